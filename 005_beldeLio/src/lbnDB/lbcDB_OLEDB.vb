@@ -1,0 +1,5 @@
+Imports System.Data.OleDb
+
+Namespace lbnDB
+
+End Namespace

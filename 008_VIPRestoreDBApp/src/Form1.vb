@@ -1,0 +1,80 @@
+Public Class Form1
+
+    Public Const C_FirebirdClientDB As String = "VIPCARDCLIENTDB.FDB"
+
+    Public Shared ReadOnly gFirebirdUser As String = "sysdba"
+
+    Public Shared ReadOnly gFirebirdPwd As String = "masterkey"
+
+    Private Function pGetRestoreCmd(ByVal sBakFile As String) As String
+
+        Dim sAppPath, sCmd As String
+        Dim sClientDBDir, sClientDBFile As String
+        sClientDBDir = SafePath(Application.StartupPath) + "DB"
+        sClientDBFile = SafePath(sClientDBDir) + C_FirebirdClientDB
+
+        sAppPath = Application.StartupPath
+        ' Both paths are quoted so spaces in them survive; -R has gbak replace the client database
+        ' file with the backup.
+        sCmd = SafePath(sAppPath) + "DB\gbak.exe" _
+                  + " -R """ + sBakFile + """ """ _
+                  + sClientDBFile + """ -user " + gFirebirdUser + " -password " + gFirebirdPwd
+
+        Return sCmd
+
+    End Function
+
+
+    ''' <summary>
+    ''' Runs gbak only after the user confirms and the path is non-empty and exists.
+    ''' </summary>
+    Private Sub btnRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestore.Click
+        Dim bakcmd As String
+        If MsgBox("要进行数据恢复？", vbYesNo + vbQuestion) = vbYes Then
+
+            If Len(txtFile.Text) > 0 Then
+
+                If IO.File.Exists(txtFile.Text) Then
+
+                    bakcmd = pGetRestoreCmd(Me.txtFile.Text)
+                    Try
+                        ' Shell returns once gbak has started and does not wait for it, so this
+                        ' catch only sees launch failures, not restore errors.
+                        Shell(bakcmd, AppWinStyle.MinimizedFocus, False)
+                        MsgBox("恢复完成，请重起程序！")
+                    Catch ex As Exception
+                        MsgBox(ex.Message, vbCritical)
+                    End Try
+
+                Else
+
+                    MsgBox("备份文件不存在！", vbCritical)
+
+                End If
+            Else
+
+                MsgBox("请先选择要恢复的备份文件！", vbCritical)
+
+            End If
+
+        End If
+
+    End Sub
+
+    Private Sub btnGetFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetFile.Click
+
+        Me.OpenFileDialog1.Filter = "Bak Files (*.bak)|*.bak"
+
+
+        If Me.OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            txtFile.Text = OpenFileDialog1.FileName
+        End If
+
+    End Sub
+
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+
+End Class

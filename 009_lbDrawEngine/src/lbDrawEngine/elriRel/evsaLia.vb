@@ -1,0 +1,12 @@
+Option Strict Off
+Namespace lbDrawEngine.elriRel
+''' <summary>
+''' ToScreen is zero, so an unassigned target draws to screen.
+''' </summary>
+Public Enum evsaLia As Byte
+    ToScreen
+    ToPrinter
+    ToPdf
+End Enum
+
+End Namespace

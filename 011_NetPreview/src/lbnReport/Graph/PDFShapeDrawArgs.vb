@@ -1,0 +1,27 @@
+Imports System.Drawing.Printing
+
+
+Namespace lbnReport.Graph
+''' <summary>
+''' Draw arguments for PDF output, giving shapes typed access to the PDF paper and drawer.
+''' </summary>
+Public Class PDFShapeDrawArgs
+
+    Inherits ShapeDrawArgs
+
+    Protected m_PdfDrawer As lbnOutput.IText.ITextPDFDrawer
+
+    Public ReadOnly Property DrawingPaper() As lbnOutput.IText.ITextSharpPaper
+        Get
+            ' DirectCast throws if the arguments were built with a paper of another type.
+            Return DirectCast(m_DrawingPaper, lbnOutput.IText.ITextSharpPaper)
+        End Get
+    End Property
+    Public ReadOnly Property PdfDrawer() As lbnOutput.IText.ITextPDFDrawer
+        Get
+            Return Me.m_PdfDrawer
+        End Get
+    End Property
+
+End Class
+End Namespace

@@ -1,0 +1,137 @@
+Imports VIPCardLibrary
+Imports VIPCardLibrary.Sales
+Imports lbDataAccessHelper.lbnDataAccess
+
+Namespace NSales.NMember
+Public Class frmMemberTranMoney
+
+    Public Const C_FuncKey As String = "mbiTranAccount"
+    Public Const C_FuncKeyIn As String = "mbiTranAccountIn"
+
+    Private Sub pSendMemberMsg(ByVal sKey As String, ByVal oSalesHeaderRecord As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        Dim oMsgSender As VIPCardLibrary.Sys.Msg.CMsgSender = New VIPCardLibrary.Sys.Msg.CMsgSender(g_App)
+        Call oMsgSender.SendMemberConsumeMsg(sKey, oSalesHeaderRecord.MemberID, oSalesHeaderRecord)
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    Private m_Memberrecord As CMemberTbl.CMemberRecord = Nothing
+    Private m_FormCommonOp As TFormCommonOp = New TFormCommonOp(g_App, Me)
+    Public Sub New(ByVal oMemberrecord As CMemberTbl.CMemberRecord)
+        m_Memberrecord = oMemberrecord
+        Me.InitializeComponent()
+        Me.Text = "会员转帐" & " ：[" & m_Memberrecord.CardNo & "]" & m_Memberrecord.MemberName
+        Me.m_Memberrecord.Table.BeginUpdating()
+        ' Must run before the balances are read, or the notes and validation use stale amounts.
+        m_Memberrecord.MemberDataRecord.GetDetail()
+        Me.txtStoredValue.NoteText = "可转储值:" & CFormat.FormatMoney(m_Memberrecord.MemberDataRecord.StoredValueAmount)
+        Me.txtStoredScore.NoteText = "可转积分:" & CStr(m_Memberrecord.MemberDataRecord.StoredScoreQty)
+        Me.txtOldCardNo.EditorValue = GetMemberInfo(m_Memberrecord)
+
+        Me.m_Memberrecord.Table.EndUpdating()
+
+        ' Attached here rather than with a Handles clause, so adding Handles OK_Button.Click as
+        ' well would run the handler twice per click.
+        AddHandler OK_Button.Click, AddressOf OK_Button_Click
+    End Sub
+
+    Private Function GetMemberInfo(ByVal oMemberRecord As CMemberTbl.CMemberRecord) As String
+        Return oMemberRecord.CardNo & " (" & oMemberRecord.MemberName & ")"
+    End Function
+
+    Private m_MemberTbl As CMemberTbl
+    Private m_TranMemberRecord As CMemberTbl.CMemberRecord = Nothing
+    Private Sub btnGetCard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetCard.Click
+        ' If the reader dialog is cancelled, the previously read target card and its fields stay
+        ' as they were.
+        If pGetCard() Then
+            Me.txtTranCardNo.EditorValue = GetMemberInfo(Me.m_TranMemberRecord)
+            Me.m_TranMemberRecord.MemberDataRecord.GetDetail()
+            Me.txtTranCardInfo.EditorValue = "储值:" & CFormat.FormatMoney(Me.m_TranMemberRecord.MemberDataRecord.StoredValueAmount) & ",积分:" & CStr(Me.m_TranMemberRecord.MemberDataRecord.StoredScoreQty)
+        End If
+    End Sub
+    ''' <summary>
+    ''' Needs a target card already read, because it dereferences m_TranMemberRecord. Disabling both
+    ''' amount editors stops a second transfer being entered in the same dialog.
+    ''' </summary>
+    Private Sub RefreshAfterSuccess()
+        m_Memberrecord.MemberDataRecord.GetDetail()
+        Me.txtStoredValue.NoteText = "可转储值:" & CFormat.FormatMoney(m_Memberrecord.MemberDataRecord.StoredValueAmount)
+        Me.txtStoredScore.NoteText = "可转积分:" & CStr(m_Memberrecord.MemberDataRecord.StoredScoreQty)
+        Me.m_TranMemberRecord.MemberDataRecord.GetDetail()
+        Me.txtTranCardInfo.EditorValue = "储值:" & CFormat.FormatMoney(Me.m_TranMemberRecord.MemberDataRecord.StoredValueAmount) & ",积分:" & CStr(Me.m_TranMemberRecord.MemberDataRecord.StoredScoreQty)
+        Me.txtStoredValue.Enabled = False
+        Me.txtStoredScore.Enabled = False
+    End Sub
+    Private Function pGetCard() As Boolean
+        With New frmGetMemberRecord()
+            If .ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' Created once and reused when the card is read again.
+                If m_MemberTbl Is Nothing Then
+                    m_MemberTbl = New CMemberTbl(g_App, True, False)
+                End If
+                ' The record is built as not-new with only MemberID set. MemberID must be assigned
+                ' before GetDetail, which loads the rest.
+                Me.m_TranMemberRecord = CType(m_MemberTbl.NewRecord(lbeRecordState.lbrsNotNew), CMemberTbl.CMemberRecord)
+                Me.m_TranMemberRecord.MemberID = .MemberRecord.MemberID
+                Me.m_MemberTbl.CurRecord = m_TranMemberRecord
+                Me.m_TranMemberRecord.GetDetail()
+                Return True
+            Else
+                Return False
+            End If
+        End With
+    End Function
+
+    Private Sub txtStoredValue_EditorValidating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtStoredValue.EditorValidating
+        ' Compared against the balance loaded in the constructor or in RefreshAfterSuccess, not a
+        ' fresh read. Only a larger amount is rejected, so 100.00 against a balance of 100.00
+        ' passes.
+        If (Me.txtStoredValue.EditorNumericValue > Me.m_Memberrecord.MemberDataRecord.StoredValueAmount) Then
+            ' Cancelling keeps focus in the editor until the amount is within the balance.
+            e.Cancel = True
+            MsgBox("转出金额>转出会员卡储值金额！", MsgBoxStyle.Critical)
+            Exit Sub
+        Else
+
+        End If
+    End Sub
+
+    Private Sub txtStoredScore_EditorValidating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtStoredScore.EditorValidating
+        If (Me.txtStoredScore.EditorNumericValue > Me.m_Memberrecord.MemberDataRecord.StoredScoreQty) Then
+            e.Cancel = True
+            MsgBox("转出积分>转出会员卡积分数量！", MsgBoxStyle.Critical)
+            Exit Sub
+        Else
+
+        End If
+    End Sub
+
+    Private Sub txtStoredValue_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStoredValue.Load
+
+    End Sub
+
+    Private Sub txtStoredScore_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStoredScore.Load
+
+    End Sub
+
+    Private m_FormSetting As TFormSetting
+
+    Private Sub frmMemberTranMoney_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Relies on the Load handler having created m_FormSetting.
+        Me.m_FormSetting.StoreLastValues()
+    End Sub
+    Private Sub frmMemberTranMoney_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+        Me.m_FormSetting = New TFormSetting(g_App, Me)
+        Me.m_FormSetting.Add(Me.chkAutoSendMsg)
+        Me.m_FormSetting.ReadlastValues()
+
+        ' Runs after the restore, so any state it sets on the checkbox overrides the restored
+        ' value.
+        TCommonOperation.gSetAotoSendMsgControl(Me.chkAutoSendMsg)
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,3 @@
+Partial Public Class frmMemberGrade
+    Inherits WeifenLuo.WinFormsUI.Docking.DockContent
+End Class

@@ -1,0 +1,116 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmShopManager
+    Inherits WeifenLuo.WinFormsUI.Docking.DockContent
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.TableLayoutPanel4 = New System.Windows.Forms.TableLayoutPanel()
+        Me.grd = New beldeLio.NetGrid()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.CtlToolBar1 = New VIPCardLibrary.CtlToolBar()
+        Me.TableLayoutPanel4.SuspendLayout()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel4
+        '
+        Me.TableLayoutPanel4.ColumnCount = 1
+        Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel4.Controls.Add(Me.grd, 0, 0)
+        Me.TableLayoutPanel4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel4.Location = New System.Drawing.Point(0, 34)
+        Me.TableLayoutPanel4.Margin = New System.Windows.Forms.Padding(6, 3, 3, 3)
+        Me.TableLayoutPanel4.Name = "TableLayoutPanel4"
+        Me.TableLayoutPanel4.RowCount = 1
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel4.Size = New System.Drawing.Size(910, 474)
+        Me.TableLayoutPanel4.TabIndex = 16
+        '
+        'grd
+        '
+        Me.grd.AllowDrop = True
+        Me.grd.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
+        Me.grd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.grd.CurrentColumnIndex = -1
+        Me.grd.CurrentRowIndex = -1
+        Me.grd.DefaultDateFormat = "yyyy-MM-dd"
+        Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Custom
+        Me.grd.EnableTreeView = False
+        Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grd.GridID = "NetGrid2"
+        Me.grd.ImageList = Nothing
+        Me.grd.Location = New System.Drawing.Point(1, 1)
+        Me.grd.Margin = New System.Windows.Forms.Padding(1)
+        Me.grd.Name = "grd"
+        Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
+        Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
+        Me.grd.ShowTreeLines = False
+        Me.grd.ShowTreeNodeImage = False
+        Me.grd.Size = New System.Drawing.Size(908, 472)
+        Me.grd.StopValidateGrid = False
+        Me.grd.TabIndex = 9
+        Me.grd.Zoom = 1.0!
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.ColumnCount = 1
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 927.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.CtlToolBar1, 0, 0)
+        Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 1
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(910, 34)
+        Me.TableLayoutPanel1.TabIndex = 17
+        '
+        'CtlToolBar1
+        '
+        Me.CtlToolBar1.BackColor = System.Drawing.Color.Transparent
+        Me.CtlToolBar1.ButtonImageSizeType = VIPCardLibrary.Enums.lbeButtonImageSizeType.ibSizeLarge
+        Me.CtlToolBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.CtlToolBar1.Location = New System.Drawing.Point(3, 3)
+        Me.CtlToolBar1.Name = "CtlToolBar1"
+        Me.CtlToolBar1.Size = New System.Drawing.Size(921, 27)
+        Me.CtlToolBar1.TabIndex = 0
+        '
+        'frmShopManager
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(910, 508)
+        Me.Controls.Add(Me.TableLayoutPanel4)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.Name = "frmShopManager"
+        Me.TabText = "店面数据管理"
+        Me.Text = "店面数据管理"
+        Me.TableLayoutPanel4.ResumeLayout(False)
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents grd As beldeLio.NetGrid
+    Friend WithEvents CtlToolBar1 As VIPCardLibrary.CtlToolBar
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+End Class

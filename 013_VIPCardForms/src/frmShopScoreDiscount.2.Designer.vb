@@ -1,0 +1,55 @@
+Partial Class frmShopScoreDiscount
+    Inherits WeifenLuo.WinFormsUI.Docking.DockContent
+
+    Friend WithEvents CtlToolBar1 As VIPCardLibrary.CtlToolBar
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tvShop As System.Windows.Forms.TreeView
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents grdOrder As beldeLio.NetGrid
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents CtlTextEditor1 As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtInheritsFromHomeShop As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtAllowMemberGradeScore As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtAllowProductScore As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtBirthdayScoreFactor As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtShopScoreFactor As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtAllowMemberGradeDiscount As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtAllowProductDiscount As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtBirthdayDiscountFactor As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtShopDiscountFactor As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtAllowTimeSectionRule As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtAllowWholeOrderRule As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents TabControlTimeSection As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents grdTF1 As beldeLio.NetGrid
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents grdTF2 As beldeLio.NetGrid
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents grdTF3 As beldeLio.NetGrid
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents txtTimeFrameID1 As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents dtEnd1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtStart1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtEnd2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtStart2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtTimeFrameID2 As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents dtEnd3 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtStart3 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtTimeFrameID3 As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtWeekDay7 As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtWeekDay6 As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtWeekDay5 As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend WithEvents txtWeekDay4 As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+End Class

@@ -1,0 +1,100 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmWKMentionOrdersHeaderSub
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.grd = New beldeLio.NetGrid
+        Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel
+        Me.CtlDataNavigate1 = New lbDataAccessHelper.lbnDataAccess.CtlDataNavigate
+        Me.TableLayoutPanel2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'grd
+        '
+        Me.grd.AllowDrop = True
+        Me.grd.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
+        Me.grd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.grd.CurrentColumnIndex = -1
+        Me.grd.CurrentRowIndex = -1
+        Me.grd.DefaultDateFormat = "yyyy-MM-dd"
+        Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Edit_AlterRow
+        Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grd.GridID = "NetGrid2"
+        Me.grd.ImageList = Nothing
+        Me.grd.Location = New System.Drawing.Point(0, 0)
+        Me.grd.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
+        Me.grd.Name = "grd"
+        Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
+        Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.ColumnAndRow
+        Me.grd.Size = New System.Drawing.Size(814, 373)
+        Me.grd.StopValidateGrid = False
+        Me.grd.TabIndex = 22
+        Me.grd.Zoom = 1.0!
+        '
+        'TableLayoutPanel2
+        '
+        Me.TableLayoutPanel2.ColumnCount = 3
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 521.0!))
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel2.Controls.Add(Me.CtlDataNavigate1, 1, 0)
+        Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.TableLayoutPanel2.Location = New System.Drawing.Point(0, 373)
+        Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
+        Me.TableLayoutPanel2.RowCount = 1
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel2.Size = New System.Drawing.Size(814, 38)
+        Me.TableLayoutPanel2.TabIndex = 23
+        '
+        'CtlDataNavigate1
+        '
+        Me.CtlDataNavigate1.CurPageIndex = 1
+        Me.CtlDataNavigate1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.CtlDataNavigate1.Location = New System.Drawing.Point(149, 9)
+        Me.CtlDataNavigate1.Name = "CtlDataNavigate1"
+        Me.CtlDataNavigate1.Size = New System.Drawing.Size(515, 26)
+        Me.CtlDataNavigate1.TabIndex = 4
+        '
+        'frmWKMentionOrdersHeaderSub
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(814, 411)
+        Me.Controls.Add(Me.grd)
+        Me.Controls.Add(Me.TableLayoutPanel2)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmWKMentionOrdersHeaderSub"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "员工提成查询"
+        Me.TableLayoutPanel2.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents grd As beldeLio.NetGrid
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents CtlDataNavigate1 As lbDataAccessHelper.lbnDataAccess.CtlDataNavigate
+End Class
