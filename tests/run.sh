@@ -4,11 +4,12 @@ set -o pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
+out=$(mktemp)
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 cd tests/bin
-mono "$runner" Tests.dll -noappdomain -parallel none 2>&1 | tee /tmp/xunit-out.txt
+mono "$runner" Tests.dll -noappdomain -parallel none 2>&1 | tee "$out"
 rc=$?
-line=$(grep -E 'Total: [0-9]+' /tmp/xunit-out.txt | tail -1)
+line=$(grep -E 'Total: [0-9]+' "$out" | tail -1)
 total=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')
 failed=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/')
 errors=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
