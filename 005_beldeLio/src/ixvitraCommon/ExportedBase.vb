@@ -4,7 +4,7 @@ Imports beldeLio.elriRel.Border
 Imports beldeLio.Enums
 
 
-Namespace ixvitraCommon
+Namespace lbnCommon
 
     ''' <summary>
     ''' Base for grid parts that expose formatting. Property getters read through DrawingProperties,

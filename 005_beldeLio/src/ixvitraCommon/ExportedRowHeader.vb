@@ -1,12 +1,12 @@
 #Region " Imports "
 
 Imports beldeLio.Enums
-Imports beldeLio.ixvitraCommon
-Imports beldeLio.ixvitraCommon.Controllers
+Imports beldeLio.lbnCommon
+Imports beldeLio.lbnCommon.Controllers
 Imports System.Windows.Forms
 
 #End Region
-Namespace ixvitraCommon
+Namespace lbnCommon
     ''' <summary>
     ''' Wraps the header of a single grid row, identified by row index. Its text and properties are
     ''' stored in the grid's shared RowHeaders object, not in this wrapper.

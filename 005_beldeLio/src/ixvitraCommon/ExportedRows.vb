@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-Namespace ixvitraCommon
+Namespace lbnCommon
     ''' <summary>
     ''' A set of rows made of two parts: row indexes added one at a time, kept sorted in m_ObjList,
     ''' and an optional unbroken range from Start to End. Count and Item go through the listed rows

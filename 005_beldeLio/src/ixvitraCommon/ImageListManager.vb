@@ -1,4 +1,4 @@
-Namespace ixvitraCommon
+Namespace lbnCommon
     ''' <summary>
     ''' Keeps one ImageList per grid column index. The dictionary is created on the first
     ''' AddImageList, so Clear and TryGetItem must cope with it being Nothing.

@@ -1,6 +1,6 @@
 Imports System.Runtime.InteropServices
 
-Namespace ixvitraCommon
+Namespace lbnCommon
 ''' <summary>
 ''' Growable Integer array. m_Count is the logical length, m_MemoryCount the allocated capacity, and
 ''' slots past m_Count are zero. It also hands out increasing IDs through AllocID.

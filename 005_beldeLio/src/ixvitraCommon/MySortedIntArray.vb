@@ -1,4 +1,4 @@
-Namespace ixvitraCommon
+Namespace lbnCommon
 ''' <summary>
 ''' Sorted array using plain Integer ordering for the comparisons the base class needs.
 ''' </summary>

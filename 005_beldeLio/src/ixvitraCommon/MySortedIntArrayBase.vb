@@ -1,4 +1,4 @@
-Namespace ixvitraCommon
+Namespace lbnCommon
 ''' <summary>
 ''' Keeps values ordered when added through Add. The ordering comes only from MyEqual, MyMore and
 ''' MyLess.

@@ -1,4 +1,4 @@
-Namespace ixvitraCommon
+Namespace lbnCommon
 ''' <summary>
 ''' Mutable holder, so indices can be shifted in place while the SortedList is enumerated without
 ''' changing the collection.

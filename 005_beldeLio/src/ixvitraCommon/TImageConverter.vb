@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Drawing.Imaging
 
-Namespace ixvitraCommon
+Namespace lbnCommon
 Public NotInheritable Class TImageConverter
     Private Sub New()
     End Sub

@@ -1,6 +1,6 @@
-Imports beldeLio.ixvitraGCursor
+Imports beldeLio.lbnGCursor
 
-Namespace ixvitraGCursor
+Namespace lbnGCursor
 Public Class gCursorDesigner
     Inherits System.ComponentModel.Design.ComponentDesigner
 

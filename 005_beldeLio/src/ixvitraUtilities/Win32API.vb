@@ -1,7 +1,7 @@
 Option Explicit On 
 
 Imports System.Runtime.InteropServices
-Namespace ixvitraUtilities
+Namespace lbnUtilities
 ''' <summary>
 ''' GDI, user32 and kernel32 declarations used for custom drawing. Structures use sequential layout,
 ''' which matches the native structs.

@@ -5,11 +5,11 @@ Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports HAlign = beldeLio.Enums.HorizontalAlignment
 
-Namespace ixvitraCommon.Editors
+Namespace lbnCommon.Editors
     
 
     Partial Public Class CellPopupList
-        Inherits beldeLio.ixvitraCommon.Editors.EditControlBase
+        Inherits beldeLio.lbnCommon.Editors.EditControlBase
 
         Private m_PopupListBox As StkListBox
 

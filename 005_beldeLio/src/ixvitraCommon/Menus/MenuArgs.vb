@@ -1,4 +1,4 @@
-Namespace ixvitraCommon.Menus
+Namespace lbnCommon.Menus
     ''' <summary>
     ''' Passed to menu handlers. Only the clicked item is stored.
     ''' </summary>

@@ -1,4 +1,4 @@
-Namespace ixvitraCommon.Menus
+Namespace lbnCommon.Menus
 
     ''' <summary>
     ''' Holds the menu items of one group so they can be built, enabled or unhooked together.
