@@ -1,4 +1,4 @@
-Namespace ixvitraDevices.Display
+Namespace lbnDevices.Display
 Public Enum CustomerDispiayType As Byte
 	Clear = 0
 	Price '显示应收金额

@@ -1,4 +1,4 @@
-Namespace ixvitraDevices.WinVideo
+Namespace lbnDevices.WinVideo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmVedioDemo
     Inherits System.Windows.Forms.Form

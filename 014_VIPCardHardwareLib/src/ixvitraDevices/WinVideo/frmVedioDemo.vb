@@ -1,5 +1,5 @@
 Imports System.Runtime.InteropServices
-Namespace ixvitraDevices.WinVideo
+Namespace lbnDevices.WinVideo
 Public Class frmVedioDemo
     Public wcam As webcam = Nothing
 
@@ -154,6 +154,18 @@ Public Class frmVedioDemo
             wcam.Start()
         End If
     End Sub
+
+#Region "btnKinescopeBegin_Click"
+
+    Private Sub btnKinescopeBegin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        '录像在后台进行
+        Dim oKinescope As New delegateKinescope(AddressOf wcam.StartKinescope)
+        oKinescope.BeginInvoke(Nothing, Nothing)
+
+        btnKinescopeBegin.Enabled = False
+        btnKinescopeStop.Enabled = True
+    End Sub
+#End Region
 
 #Region "btnKinescopeStop_Click"
 
