@@ -11,11 +11,11 @@ Public Class CSpecialIcons
     Default Public ReadOnly Property ProductIcon(ByVal eIconSize As lbeIconSize) As System.Drawing.Icon
         Get
             Select Case eIconSize
-                Case lbeIconSize.EM_Large
+                Case lbeIconSize.Big
                     Return My.Resources.产品大
-                Case lbeIconSize.EM_Middle
+                Case lbeIconSize.Middle
                     Return My.Resources.产品中
-                Case lbeIconSize.EM_Small
+                Case lbeIconSize.Small
                     Return My.Resources.产品小
                 Case Else
                     Return My.Resources.产品小
@@ -30,13 +30,13 @@ Public Class CSpecialIcons
     Public ReadOnly Property ExchangeShiftIcon(ByVal eIconSize As lbeIconSize) As System.Drawing.Icon
         Get
             Select Case eIconSize
-                Case lbeIconSize.EM_Large
+                Case lbeIconSize.Big
                     ' LargeImageList also registers this resource, as a bitmap under the key
                     ' "换班.ico".
                     Return My.Resources.换班
-                Case lbeIconSize.EM_Middle
+                Case lbeIconSize.Middle
                     Return My.Resources.换班中
-                Case lbeIconSize.EM_Small
+                Case lbeIconSize.Small
                     Return Nothing
                 Case Else
                     Return Nothing
@@ -50,11 +50,11 @@ Public Class CSpecialIcons
     Public ReadOnly Property ExitIcon(ByVal eIconSize As lbeIconSize) As System.Drawing.Icon
         Get
             Select Case eIconSize
-                Case lbeIconSize.EM_Large
+                Case lbeIconSize.Big
                     Return My.Resources.退出大
-                Case lbeIconSize.EM_Middle
+                Case lbeIconSize.Middle
                     Return My.Resources.退出中
-                Case lbeIconSize.EM_Small
+                Case lbeIconSize.Small
                     Return Nothing
                 Case Else
                     Return Nothing
@@ -68,11 +68,11 @@ Public Class CSpecialIcons
     Public ReadOnly Property GoHomeIcon(ByVal eIconSize As lbeIconSize) As System.Drawing.Icon
         Get
             Select Case eIconSize
-                Case lbeIconSize.EM_Large
+                Case lbeIconSize.Big
                     Return My.Resources.主页大
-                Case lbeIconSize.EM_Middle
+                Case lbeIconSize.Middle
                     Return My.Resources.主页中
-                Case lbeIconSize.EM_Small
+                Case lbeIconSize.Small
                     Return Nothing
                 Case Else
                     Return Nothing
@@ -86,11 +86,11 @@ Public Class CSpecialIcons
     Public ReadOnly Property HelpIcon(ByVal eIconSize As lbeIconSize) As System.Drawing.Icon
         Get
             Select Case eIconSize
-                Case lbeIconSize.EM_Large
+                Case lbeIconSize.Big
                     Return My.Resources.帮助大
-                Case lbeIconSize.EM_Middle
+                Case lbeIconSize.Middle
                     Return My.Resources.帮助中
-                Case lbeIconSize.EM_Small
+                Case lbeIconSize.Small
                     Return Nothing
                 Case Else
                     Return Nothing
