@@ -1,0 +1,159 @@
+-- VIP card system: Firebird 3 schema and the least seed data of a fresh install.
+-- Plain statements, each ended by a semicolon, with none inside a statement or comment: a tool may
+-- split the file at each semicolon and run the parts. Create the database with character set UTF8.
+-- Tables are named <Area>_<Name>, every table carries RegisterID (tenant), and the data tables
+-- DeleteFlag (soft delete), ShopID, State and Modify_Date.
+
+-- Registration (tenant): one row per registered account, RegistryInfo reads its flags.
+CREATE TABLE Sys_Registry (
+    RegisterID INTEGER NOT NULL PRIMARY KEY,
+    RegAccountID VARCHAR(50) NOT NULL,
+    RegWorkNo VARCHAR(50),
+    RegPassword VARCHAR(50),
+    RegDatabase VARCHAR(255),
+    DatabaseType INTEGER DEFAULT 0,
+    ProfessionID INTEGER DEFAULT 0,
+    IsTesting SMALLINT DEFAULT 0,
+    RegState INTEGER DEFAULT 0,
+    Cut_Off_Date TIMESTAMP,
+    MaxShopCount INTEGER DEFAULT 1,
+    MaxConnectionCount INTEGER DEFAULT 1,
+    ContactPhoneNo VARCHAR(50),
+    MustMultiMention SMALLINT DEFAULT 0,
+    IsServiceProfession SMALLINT DEFAULT 0,
+    StopProductInventory SMALLINT DEFAULT 0,
+    AllowEmployeeMention SMALLINT DEFAULT 0,
+    AllowIntroducerFunc SMALLINT DEFAULT 0,
+    EnableMemberInvest SMALLINT DEFAULT 0,
+    AllowOtherJoinMe SMALLINT DEFAULT 0,
+    TotalMaxJoinedCount INTEGER DEFAULT 0,
+    MaxJoinedMeCount INTEGER DEFAULT 0,
+    MustUseCacheDB SMALLINT DEFAULT 0,
+    MustShareStoredValue SMALLINT DEFAULT 0,
+    MustShareStoredScore SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE UNIQUE INDEX UX_Sys_Registry_Account ON Sys_Registry (RegAccountID);
+
+-- Shops: a tree (ParentShopID 0 = top shop).
+CREATE TABLE Sales_Shop (
+    ShopID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopName VARCHAR(100) NOT NULL,
+    ParentShopID INTEGER DEFAULT 0,
+    ShopOwnerUserID INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- User groups and their rights (one row per function of the menu catalogue the group may run).
+CREATE TABLE HR_UGroup (
+    GroupID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    GroupName VARCHAR(50) NOT NULL,
+    GroupNote VARCHAR(255),
+    GroupType INTEGER DEFAULT 0,
+    MemberAccessRight INTEGER DEFAULT 0,
+    NavigateIDList VARCHAR(1000),
+    MinDiscountRate NUMERIC(9,4) DEFAULT 0,
+    EnableOrderLineDiscount SMALLINT DEFAULT 0,
+    EnableWholeOrderDiscount SMALLINT DEFAULT 0,
+    EnableOrderZeroAmount SMALLINT DEFAULT 0,
+    ZeroMoneyAmount NUMERIC(18,2) DEFAULT 0,
+    EnablePresentFunc SMALLINT DEFAULT 0,
+    AllowModifySalesPerson SMALLINT DEFAULT 0,
+    StopInputCardNoManually SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE HR_UGroupRight (
+    RegisterID INTEGER NOT NULL,
+    GroupID INTEGER NOT NULL,
+    FuncID INTEGER NOT NULL,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (GroupID, FuncID)
+);
+
+-- Users: WorkerNo is the account typed at logon, OpShopID the shop the user works for.
+CREATE TABLE HR_User (
+    UserID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    WorkerNo VARCHAR(50) NOT NULL,
+    Name VARCHAR(50),
+    Password VARCHAR(50) DEFAULT '',
+    GroupID INTEGER NOT NULL,
+    UserType INTEGER DEFAULT 0,
+    OpShopID INTEGER DEFAULT 0,
+    PhoneNo VARCHAR(50),
+    MobilePhoneNo VARCHAR(50),
+    SetShopRange SMALLINT DEFAULT 0,
+    StartSafeLogon SMALLINT DEFAULT 0,
+    StartCountTimeProduct SMALLINT DEFAULT 0,
+    GridAccessRuleID INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE UNIQUE INDEX UX_HR_User_WorkerNo ON HR_User (RegisterID, WorkerNo);
+
+-- Core parameters: one value per group (ConsumeParams, PasswordParams...) and name.
+CREATE TABLE Sys_CoreParameter (
+    RegisterID INTEGER NOT NULL,
+    ParamGroup VARCHAR(50) NOT NULL,
+    ParamName VARCHAR(50) NOT NULL,
+    ParamValue VARCHAR(255),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (RegisterID, ParamGroup, ParamName)
+);
+
+-- Operation log.
+CREATE TABLE Sys_SysLog (
+    LogID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    UserID INTEGER DEFAULT 0,
+    OpType INTEGER DEFAULT 0,
+    LogDate TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    Note VARCHAR(1000),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Highest ID issued per table (CIDGeneratorTbl).
+CREATE TABLE Sys_IDGenerator (
+    TableName VARCHAR(50) NOT NULL PRIMARY KEY,
+    MaxID INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Seed: one registration, one shop, the administrator group and user, core parameters.
+INSERT INTO Sys_Registry (RegisterID, RegAccountID, RegWorkNo, IsTesting, RegState, MaxShopCount) VALUES (1, 'VIP00001', 'admin', 0, 0, 1);
+INSERT INTO Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID, ShopOwnerUserID) VALUES (1, 1, '总店', 0, 1);
+INSERT INTO HR_UGroup (GroupID, RegisterID, ShopID, GroupName, GroupType, MinDiscountRate, EnableOrderLineDiscount, EnableWholeOrderDiscount, EnableOrderZeroAmount, EnablePresentFunc, AllowModifySalesPerson) VALUES (1, 1, 1, '系统管理员', 1, 0, 1, 1, 1, 1, 1);
+INSERT INTO HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) VALUES (1, 1, 1, 'admin', '系统管理员', 'admin', 1, 1);
+INSERT INTO Sys_IDGenerator (TableName, MaxID) VALUES ('Sales_Shop', 1);
+INSERT INTO Sys_IDGenerator (TableName, MaxID) VALUES ('HR_UGroup', 1);
+INSERT INTO Sys_IDGenerator (TableName, MaxID) VALUES ('HR_User', 1);
+INSERT INTO Sys_IDGenerator (TableName, MaxID) VALUES ('Sys_SysLog', 0);
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '积分抵现值', '100');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '储值兑现比例', '100');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '会员级别最低折扣', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '是否允许修改总金额', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '是否允许修改单价', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PasswordParams', '密码输入模式', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PasswordParams', '储值消费是否需要密码', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PasswordParams', '会员登记是否输入密码', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PasswordParams', '会员卡初始密码', '');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PlaceParams', '结帐后是否设置为停用状态', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'AuthorizeParams', '员工提成', '1');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'AuthorizeParams', '单据撤消', '1');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'AuthorizeParams', '顾客退货', '1');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'OtherParams', '会员充值模式', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'Params', 'XF_CheckOutFormOption', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'Params', 'EnableSimplePayMode', '0');
