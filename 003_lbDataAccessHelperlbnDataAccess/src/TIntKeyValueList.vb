@@ -218,6 +218,7 @@ Public Class TIntKeyValueList
         ' Only a ComboBox editing control is filled. Any other control type is left as it is.
         If TypeOf oTextEditor.EditingControl Is ComboBox Then
             Dim oCBox As ComboBox = CType(oTextEditor.EditingControl, ComboBox)
+            oTextEditor.KeyValueList = Me
             FillComboBox(oCBox)
             If bAutoSelectFirstItem AndAlso oCBox.Items.Count > 0 Then
                 oCBox.SelectedIndex = 0
