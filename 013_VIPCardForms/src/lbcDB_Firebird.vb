@@ -244,13 +244,6 @@ Public Class lbcDB_Firebird
 
                 FbConnection.ClearAllPools()
 
-                Dim nIndex As Integer = 0
-                ' ClearAllPools is retried at most 10 times while pools remain, so this loop can
-                ' never spin forever.
-                While FbConnection.ConnectionPoolsCount > 0 AndAlso nIndex < 10
-                    FbConnection.ClearAllPools()
-                    nIndex += 1
-                End While
                 m_SqlConn.Dispose()
                 m_SqlConn = Nothing
                 GC.Collect(0)

@@ -1,0 +1,39 @@
+''' <summary>
+''' Files and folders of the program (g_App.FileManager): the program folder, the user settings
+''' file MySetting.ini (Ini) and the server settings file ServerInfo.ini.
+''' </summary>
+Public Class CFileManager
+    Public Const C_MySettingIni As String = "MySetting.ini"
+    Public Const C_ServerInfoIni As String = "ServerInfo.ini"
+    Private m_AppPath As String
+    Private m_Ini As CIni
+
+    Public Sub New(ByVal sAppPath As String)
+        m_AppPath = CIni.SafePath(sAppPath)
+        m_Ini = New CIni(m_AppPath & C_MySettingIni)
+    End Sub
+
+    ''' <summary>The program folder, ending in a backslash.</summary>
+    Public ReadOnly Property AppPath() As String
+        Get
+            Return m_AppPath
+        End Get
+    End Property
+
+    ''' <summary>User settings (MySetting.ini): last values of forms, notices, company name.</summary>
+    Public ReadOnly Property Ini() As CIni
+        Get
+            Return m_Ini
+        End Get
+    End Property
+
+    Public ReadOnly Property ServerInfoFile() As String
+        Get
+            Return m_AppPath & C_ServerInfoIni
+        End Get
+    End Property
+
+    Public Function GetTempPath() As String
+        Return CIni.SafePath(IO.Path.GetTempPath())
+    End Function
+End Class

@@ -1,0 +1,110 @@
+Imports lbDataAccessHelper
+Imports lbDataAccessHelper.lbnDataAccess
+
+Namespace HumanResources
+    ''' <summary>Users (HR_User): WorkerNo is the account typed at logon.</summary>
+    Public Class CUserTbl
+        Inherits TVIPCardTable
+
+        Public Sub New(ByVal oApp As TApplicationBase)
+            MyBase.New(oApp, "HR_User", "用户")
+            AddField("UserID", "用户编号", MyDataCategory.Identity, True)
+            AddField("RegisterID", "注册号", MyDataCategory.Integer)
+            AddField("ShopID", "店铺", MyDataCategory.Integer)
+            AddField("WorkerNo", "工号", MyDataCategory.General).IsUnique = True
+            AddField("Name", "姓名", MyDataCategory.General)
+            AddField("Password", "密码", MyDataCategory.General)
+            AddField("GroupID", "用户组", MyDataCategory.Integer)
+            AddField("UserType", "用户类型", MyDataCategory.Integer)
+            AddField("OpShopID", "所属店铺", MyDataCategory.Integer)
+            AddField("PhoneNo", "电话", MyDataCategory.General)
+            AddField("MobilePhoneNo", "手机", MyDataCategory.General)
+            AddField("SetShopRange", "设置店铺范围", MyDataCategory.Flag)
+            AddField("StartSafeLogon", "安全登录", MyDataCategory.Flag)
+            AddField("StartCountTimeProduct", "计时项目", MyDataCategory.Flag)
+            AddField("GridAccessRuleID", "表格规则", MyDataCategory.Integer)
+            AddField("DeleteFlag", "删除", MyDataCategory.Flag)
+            AddField("State", "状态", MyDataCategory.Integer)
+            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+        End Sub
+
+        Protected Overrides Function OnCreateRecord() As TRecordBase
+            Return New CUserRecord(Me)
+        End Function
+
+        Public Class CUserRecord
+            Inherits TVIPCardRecord
+            Private m_CurrentGroup As CUGroupTbl.CUGroupRecord
+
+            Public Sub New(ByVal oTable As TTableBase)
+                MyBase.New(oTable)
+            End Sub
+
+            Public ReadOnly Property UserID() As Integer
+                Get
+                    Return IntValue("UserID")
+                End Get
+            End Property
+            Public Property WorkerNo() As String
+                Get
+                    Return StrValue("WorkerNo")
+                End Get
+                Set(ByVal value As String)
+                    FieldValue("WorkerNo") = value
+                End Set
+            End Property
+            Public ReadOnly Property Name() As String
+                Get
+                    Return StrValue("Name")
+                End Get
+            End Property
+            Public ReadOnly Property Password() As String
+                Get
+                    Return StrValue("Password")
+                End Get
+            End Property
+            Public ReadOnly Property GroupID() As Integer
+                Get
+                    Return IntValue("GroupID")
+                End Get
+            End Property
+            Public ReadOnly Property OpShopID() As Integer
+                Get
+                    Return IntValue("OpShopID")
+                End Get
+            End Property
+            Public ReadOnly Property State() As Integer
+                Get
+                    Return IntValue("State")
+                End Get
+            End Property
+            Public ReadOnly Property GridAccessRuleID() As Integer
+                Get
+                    Return IntValue("GridAccessRuleID")
+                End Get
+            End Property
+
+            ''' <summary>The user's group, read on first use.</summary>
+            Public ReadOnly Property CurrentGroup() As CUGroupTbl.CUGroupRecord
+                Get
+                    If m_CurrentGroup Is Nothing OrElse m_CurrentGroup.GroupID <> GroupID Then
+                        Dim oTbl As New CUGroupTbl(App)
+                        m_CurrentGroup = CType(oTbl.NewRecord(lbeRecordState.rsModified), CUGroupTbl.CUGroupRecord)
+                        m_CurrentGroup.GroupID = GroupID
+                        oTbl.LoadRecordByFields(m_CurrentGroup, "GroupID")
+                    End If
+                    Return m_CurrentGroup
+                End Get
+            End Property
+
+            ''' <summary>The FuncIDs the user may run: those of the user's group.</summary>
+            Public Function GetFuncDict() As Dictionary(Of Integer, Integer)
+                Return CurrentGroup.GetFuncDict()
+            End Function
+
+            Public Function CheckRight(ByVal nFuncID As Integer) As Boolean
+                Return GetFuncDict().ContainsKey(nFuncID)
+            End Function
+        End Class
+    End Class
+End Namespace

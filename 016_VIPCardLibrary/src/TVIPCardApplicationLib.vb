@@ -1,0 +1,135 @@
+Imports lbDataAccessHelper
+Imports lbDataAccessHelper.lbnDB
+Imports lbDataAccessHelper.lbnDataAccess
+Imports VIPCardLibrary.Enums
+Imports VIPCardLibrary.HumanResources
+
+''' <summary>
+''' The VIP card application object: the tenant's licence (RegistryInfo), core parameters, the
+''' shop the user works in, the log, and the program's service objects; Logon checks a user.
+''' </summary>
+Public Class TVIPCardApplicationLib
+    Inherits TCommonApplicationLib
+
+    Protected m_CoreParameter As Sys.CCoreParameter
+    Protected m_RegistryInfo As VIPServer.Registry.CRegistryTbl.CRegistryRecord
+    Protected m_OpShop As Sales.CShopTbl.CShopRecord
+    Protected m_IconManager As VIPCardIcons.IconManager
+    Protected m_AppService As TAppServiceBase
+    Protected m_AutoTask As TAutoTaskBase
+    Protected m_CacheApp As TVIPCardApplicationCacheLib
+
+    Public Sub New()
+        m_CoreParameter = New Sys.CCoreParameter(Me)
+    End Sub
+
+    Public ReadOnly Property CoreParameter() As Sys.CCoreParameter
+        Get
+            Return m_CoreParameter
+        End Get
+    End Property
+    Public ReadOnly Property RegistryInfo() As VIPServer.Registry.CRegistryTbl.CRegistryRecord
+        Get
+            Return m_RegistryInfo
+        End Get
+    End Property
+    Public ReadOnly Property OpShop() As Sales.CShopTbl.CShopRecord
+        Get
+            Return m_OpShop
+        End Get
+    End Property
+    Public Function OpShopID() As Integer
+        If m_OpShop Is Nothing Then Return 0
+        Return m_OpShop.ShopID
+    End Function
+    Public ReadOnly Property IconManager() As VIPCardIcons.IconManager
+        Get
+            Return m_IconManager
+        End Get
+    End Property
+    Public ReadOnly Property AppService() As TAppServiceBase
+        Get
+            Return m_AppService
+        End Get
+    End Property
+    Public ReadOnly Property AutoTask() As TAutoTaskBase
+        Get
+            Return m_AutoTask
+        End Get
+    End Property
+    Public ReadOnly Property CacheApp() As TVIPCardApplicationCacheLib
+        Get
+            Return m_CacheApp
+        End Get
+    End Property
+    Public Function HasCacheApp() As Boolean
+        Return m_CacheApp IsNot Nothing
+    End Function
+    Public ReadOnly Property SysLogTbl() As Sys.CSysLogTbl
+        Get
+            Return New Sys.CSysLogTbl(Me)
+        End Get
+    End Property
+    Public Function AddSysLog(ByVal eOpType As lbeLogOpType, ByVal sNote As String) As Boolean
+        Return SysLogTbl.AddSysLog(eOpType, sNote)
+    End Function
+
+    ''' <summary>
+    ''' Runs after the connection and the function list are in: the icons and the program's
+    ''' service objects (TAppService, TAutoTask, created from the program's own classes).
+    ''' </summary>
+    Public Overridable Sub Init()
+        If m_IconManager Is Nothing Then m_IconManager = New VIPCardIcons.IconManager()
+        If m_AppService Is Nothing Then m_AppService = CType(CreateProgramObject("TAppService", Me), TAppServiceBase)
+        If m_AutoTask Is Nothing Then m_AutoTask = CType(CreateProgramObject("TAutoTask", Me), TAutoTaskBase)
+    End Sub
+
+    ''' <summary>
+    ''' Logs a worker of the tenant on: the account (WorkerNo) must exist and be enabled and the
+    ''' password must match. On success the user, the group's rights, the licence switches, the
+    ''' core parameters and the user's shop are loaded; otherwise Errors tells why.
+    ''' </summary>
+    Public Overridable Function Logon(ByVal nRegisterID As Integer, ByVal sUserKey As String, ByVal sPassword As String) As Boolean
+        Errors.Clear()
+        Dim oUserTbl As New CUserTbl(Me)
+        Dim oUser As CUserTbl.CUserRecord = CType(oUserTbl.NewRecord(), CUserTbl.CUserRecord)
+        oUser.FieldValue("RegisterID") = nRegisterID
+        oUser.WorkerNo = Trim(sUserKey)
+        If Not oUserTbl.LoadRecordByFields(oUser, "RegisterID", "WorkerNo") Then
+            Errors.Add(ClassErrorID.errWrongUserKey, "Logon", "用户 " & sUserKey & " 不存在！")
+            Return False
+        End If
+        If oUser.State <> lbeState.Enabled Then
+            Errors.Add(ClassErrorID.errUserDisabled, "Logon", "用户 " & sUserKey & " 已停用！")
+            Return False
+        End If
+        If oUser.Password <> If(sPassword, "") Then
+            Errors.Add(ClassErrorID.errWrongPassword, "Logon", "密码错误！")
+            Return False
+        End If
+        Return OnUserLoggedOn(nRegisterID, oUser)
+    End Function
+
+    ''' <summary>Makes the user the current one and loads what the session reads.</summary>
+    Protected Function OnUserLoggedOn(ByVal nRegisterID As Integer, ByVal oUser As CUserTbl.CUserRecord) As Boolean
+        m_RegisterID = nRegisterID
+        m_CurrentUser = oUser
+        UR.SetUserRights(oUser.GetFuncDict())
+        m_RegistryInfo = LoadRegistry(nRegisterID)
+        m_CoreParameter.Refresh()
+        Dim oShopTbl As New Sales.CShopTbl(Me)
+        m_OpShop = CType(oShopTbl.NewRecord(), Sales.CShopTbl.CShopRecord)
+        m_OpShop.ShopID = oUser.OpShopID
+        oShopTbl.LoadRecordByFields(m_OpShop, "ShopID")
+        Return True
+    End Function
+
+    ''' <summary>The registration row of the tenant, or Nothing.</summary>
+    Public Function LoadRegistry(ByVal nRegisterID As Integer) As VIPServer.Registry.CRegistryTbl.CRegistryRecord
+        Dim oTbl As New VIPServer.Registry.CRegistryTbl(Me)
+        Dim oRec As VIPServer.Registry.CRegistryTbl.CRegistryRecord = CType(oTbl.NewRecord(), VIPServer.Registry.CRegistryTbl.CRegistryRecord)
+        oRec.RegisterID = nRegisterID
+        If Not oTbl.LoadRecordByFields(oRec, "RegisterID") Then Return Nothing
+        Return oRec
+    End Function
+End Class

@@ -1,0 +1,86 @@
+Imports lbDataAccessHelper
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>
+''' A table of the VIP card database: TTableBase on the application object, with the reads by
+''' field values (as parameters) that the tables of this library share.
+''' </summary>
+Public Class TVIPCardTable
+    Inherits TTableBase
+
+    Public Sub New(ByVal oApp As TApplicationBase, ByVal sTableName As String, Optional ByVal sTableText As String = "")
+        MyBase.New(oApp, sTableName, sTableText)
+    End Sub
+
+    Public ReadOnly Property VIPApp() As TVIPCardApplicationLib
+        Get
+            Return CType(App, TVIPCardApplicationLib)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Rows of this table where each given field equals the value the record holds in it (values go
+    ''' in as parameters); soft-deleted rows are left out.
+    ''' </summary>
+    Public Function GetDataTableByFields(ByVal oRecord As TRecordBase, ByVal ParamArray asFieldNames() As String) As DataTable
+        Dim sWhere As String = OnGetBaseWhere("")
+        For Each sName As String In asFieldNames
+            sWhere = MergeWhere_And(sWhere, sName & "=" & oRecord.Fields(sName).ParameterName)
+        Next
+        Dim sql As String = "select * from " & TableName & If(sWhere = "", "", " where " & sWhere)
+        DB.ReOpenIsNeed()
+        Dim cmd As Object = DB.CreateCommand(sql)
+        If cmd Is Nothing Then Return Nothing
+        For Each sName As String In asFieldNames
+            cmd.Parameters.Add(DB.CreateParameter(oRecord.Fields(sName)))
+        Next
+        DB.OnLogSQLCmd(sql)
+        Dim t As New DataTable(TableName)
+        Try
+            Using rd As IDataReader = CType(cmd, IDbCommand).ExecuteReader()
+                t.Load(rd)
+            End Using
+        Catch ex As Exception
+            DB.Errors.Add(1001, "TVIPCardTable.GetDataTableByFields", ex.Message)
+            Return Nothing
+        End Try
+        Return t
+    End Function
+
+    ''' <summary>Loads the first row where the given fields equal the record's values into the record.</summary>
+    Public Function LoadRecordByFields(ByVal oRecord As TRecordBase, ByVal ParamArray asFieldNames() As String) As Boolean
+        Dim t As DataTable = GetDataTableByFields(oRecord, asFieldNames)
+        If t Is Nothing OrElse t.Rows.Count = 0 Then Return False
+        oRecord.GetValuesFromDataRow(t.Rows(0))
+        oRecord.RecordState = lbeRecordState.rsModified
+        Return True
+    End Function
+End Class
+
+''' <summary>A record of a TVIPCardTable.</summary>
+Public Class TVIPCardRecord
+    Inherits TRecordBase
+
+    Public Sub New(ByVal oTable As TTableBase)
+        MyBase.New(oTable)
+    End Sub
+
+    Public ReadOnly Property VIPApp() As TVIPCardApplicationLib
+        Get
+            Return CType(App, TVIPCardApplicationLib)
+        End Get
+    End Property
+
+    ''' <summary>The field's value as an integer (0 for empty).</summary>
+    Public Function IntValue(ByVal sName As String) As Integer
+        Dim v As Object = FieldValue(sName)
+        If v Is Nothing OrElse IsDBNull(v) OrElse CStr(v) = "" Then Return 0
+        Return CInt(v)
+    End Function
+
+    Public Function StrValue(ByVal sName As String) As String
+        Dim v As Object = FieldValue(sName)
+        If v Is Nothing OrElse IsDBNull(v) Then Return ""
+        Return CStr(v)
+    End Function
+End Class
