@@ -1,0 +1,88 @@
+Imports beldeLio
+Imports beldeLio.lbnCommon
+
+''' <summary>A select that a CtlDataNavigate pages through into a grid.</summary>
+Public Interface IEnquiryNavigate
+    Sub NewEnquiry()
+    ReadOnly Property EnquiryRecordCount() As Integer
+    ReadOnly Property MainTable() As TTableBase
+    Function GetNeedTotalFieldList() As List(Of String)
+    Sub FillGrid(ByVal grd As NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+End Interface
+
+Partial Public Class TTableBase
+    Implements IEnquiryNavigate
+
+    Public Property RelatedNetGrid As NetGrid
+
+    Private Sub IEnquiryNavigate_NewEnquiry() Implements IEnquiryNavigate.NewEnquiry
+        NewEnquiry()
+    End Sub
+    Private ReadOnly Property IEnquiryNavigate_EnquiryRecordCount() As Integer Implements IEnquiryNavigate.EnquiryRecordCount
+        Get
+            Return EnquiryRecordCount
+        End Get
+    End Property
+    Private ReadOnly Property IEnquiryNavigate_MainTable() As TTableBase Implements IEnquiryNavigate.MainTable
+        Get
+            Return MainTable
+        End Get
+    End Property
+    Private Function IEnquiryNavigate_GetNeedTotalFieldList() As List(Of String) Implements IEnquiryNavigate.GetNeedTotalFieldList
+        Return GetNeedTotalFieldList()
+    End Function
+    Private Sub IEnquiryNavigate_FillGrid(ByVal grd As NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer) Implements IEnquiryNavigate.FillGrid
+        FillGrid(grd, nStartRow, nEndRow)
+    End Sub
+
+    Friend Shared Function GridColumnIndex(ByVal grd As NetGrid, ByVal sName As String) As Integer
+        Try
+            Return grd.Columns.IndexOf(sName)
+        Catch ex As Exception
+            Return -1
+        End Try
+    End Function
+    ''' <summary>One grid column per field (named by the field); fields not shown get hidden columns.</summary>
+    Public Sub EnsureGridColumns(ByVal grd As NetGrid)
+        For i As Integer = 0 To Fields.UBound
+            Dim f As TField = Fields(i)
+            If GridColumnIndex(grd, f.Name) < 0 Then
+                Dim c As ExportedColumn = grd.Columns.Add(f.Name, f.Text, 90)
+                If Not f.ShowInGrid OrElse f.Hidden Then c.Visible = False
+            End If
+        Next
+    End Sub
+    ''' <summary>Rows nStartRow..nEndRow (1-based) of the current enquiry, replacing the grid's rows.</summary>
+    Public Overridable Sub FillGrid(ByVal grd As NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+        RelatedNetGrid = grd
+        EnsureGridColumns(grd)
+        grd.Rows.Clear()
+        Dim t As DataTable = GetDataTable(nStartRow, nEndRow)
+        If t Is Nothing Then Return
+        For Each dr As DataRow In t.Rows
+            Dim r As TRecordBase = NewRecord(lbeRecordState.rsModified)
+            r.GetValuesFromDataRow(dr)
+            r.SetValuesToGridRow(grd.Rows.Add())
+        Next
+    End Sub
+    ''' <summary>The records in Rows into the grid; bAppend keeps the rows it has.</summary>
+    Public Overridable Sub FillGrid(ByVal grd As NetGrid, ByVal bAppend As Boolean)
+        RelatedNetGrid = grd
+        EnsureGridColumns(grd)
+        If Not bAppend Then grd.Rows.Clear()
+        For i As Integer = 0 To Rows.UBound
+            Rows(i).SetValuesToGridRow(grd.Rows.Add())
+        Next
+    End Sub
+    ''' <summary>Rows from the grid's rows (those not empty); bAppend keeps the records it has.</summary>
+    Public Overridable Sub LoadFromGrid(ByVal grd As NetGrid, ByVal bAppend As Boolean, ByVal eState As lbeRecordState)
+        If Not bAppend Then Rows.Clear()
+        For i As Integer = 0 To grd.Rows.Count - 1
+            Dim row As ExportedRow = grd.Rows(i)
+            If row.IsEmpty(False) Then Continue For
+            Dim r As TRecordBase = NewRecord(eState)
+            r.GetValuesFromGridRow(row, False)
+            Rows.AddObject(r)
+        Next
+    End Sub
+End Class
