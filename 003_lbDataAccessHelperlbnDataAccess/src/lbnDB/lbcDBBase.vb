@@ -18,6 +18,7 @@ Namespace Global.lbDataAccessHelper.lbnDB
     ''' </summary>
     Public MustInherit Class lbcDBBase
         Public Event DBRollBackTransaction()
+        Public Event DBBeginTransaction()
         Public Event DBCommitTransaction()
         Public Event LogSQLCmd(ByVal sSQLCmd As String, ByVal tTime As DateTime)
 
@@ -61,6 +62,9 @@ Namespace Global.lbDataAccessHelper.lbnDB
             If Errors.Count > 0 Then
                 MsgBox(Errors(0).Message, MsgBoxStyle.Critical, "Error In DB")
             End If
+        End Sub
+        Protected Sub OnDBBeginTransaction()
+            RaiseEvent DBBeginTransaction()
         End Sub
         Protected Sub OnDBCommitTransaction()
             RaiseEvent DBCommitTransaction()
