@@ -294,4 +294,11 @@ Partial Public Class TRecordBase
         If b Then RecordState = lbeRecordState.rsDeleted Else RecordState = eOld
         Return b
     End Function
+    ''' <summary>Undoes PutToRecycle: DeleteFlag=0.</summary>
+    Public Overridable Function RestoreFromRecycle() As Boolean
+        If Not m_Table.HasDeleteFlag Then Return False
+        m_Fields("DeleteFlag").Value = 0
+        RecordState = lbeRecordState.rsModified
+        Return SubmitFields("DeleteFlag")
+    End Function
 End Class
