@@ -6,8 +6,9 @@ Public Interface IInsightWindow
     Sub DisposeForm()
     Function FormWidth() As Integer
     Function FormHeight() As Integer
-    Event ExecUserFunc(ByVal sender As Object, ByVal e As Object)
+    Event ExecUserFunc As ExecUserFuncEventHandler
 End Interface
+Public Delegate Sub ExecUserFuncEventHandler(ByVal sender As Object, ByVal e As Object)
 
 Public Class CRecordArgs
     Inherits EventArgs

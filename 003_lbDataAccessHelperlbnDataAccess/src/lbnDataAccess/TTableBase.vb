@@ -5,7 +5,16 @@ Imports lbDataAccessHelper.lbnDB
 ''' from it and the SQL that reads it. Subclasses declare the fields in their constructor with
 ''' AddField and create their own record class in OnCreateRecord.
 ''' </summary>
+''' <summary>A select over the database with a row count (tables and enquiries).</summary>
+Public Interface IEnquiry
+    Sub NewEnquiry()
+    ReadOnly Property EnquiryRecordCount() As Integer
+    ReadOnly Property MainTable() As TTableBase
+    Function GetNeedTotalFieldList() As List(Of String)
+End Interface
+
 Partial Public Class TTableBase
+    Implements IEnquiry
     Private m_App As TApplicationBase
     Private m_Fields As New TFieldList
     Private m_Rows As TRecordList
@@ -162,21 +171,21 @@ Partial Public Class TTableBase
 
     ' ---------- enquiry ----------
     ''' <summary>Starts a new enquiry with the current UserFilterWhere: counts its rows.</summary>
-    Public Overridable Sub NewEnquiry()
+    Public Overridable Sub NewEnquiry() Implements IEnquiry.NewEnquiry
         m_EnquiryRecordCount = GetRecordCount()
     End Sub
-    Public ReadOnly Property EnquiryRecordCount() As Integer
+    Public ReadOnly Property EnquiryRecordCount() As Integer Implements IEnquiry.EnquiryRecordCount
         Get
             Return m_EnquiryRecordCount
         End Get
     End Property
-    Public Overridable ReadOnly Property MainTable() As TTableBase
+    Public Overridable ReadOnly Property MainTable() As TTableBase Implements IEnquiry.MainTable
         Get
             Return Me
         End Get
     End Property
     ''' <summary>Names of the grid columns that get a total line: money and numeric fields.</summary>
-    Public Overridable Function GetNeedTotalFieldList() As List(Of String)
+    Public Overridable Function GetNeedTotalFieldList() As List(Of String) Implements IEnquiry.GetNeedTotalFieldList
         Dim l As New List(Of String)
         For i As Integer = 0 To m_Fields.UBound
             With m_Fields(i)

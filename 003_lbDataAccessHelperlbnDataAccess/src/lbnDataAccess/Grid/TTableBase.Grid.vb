@@ -1,12 +1,9 @@
 Imports beldeLio
 Imports beldeLio.lbnCommon
 
-''' <summary>A select that a CtlDataNavigate pages through into a grid.</summary>
+''' <summary>An enquiry that a CtlDataNavigate pages through into a grid.</summary>
 Public Interface IEnquiryNavigate
-    Sub NewEnquiry()
-    ReadOnly Property EnquiryRecordCount() As Integer
-    ReadOnly Property MainTable() As TTableBase
-    Function GetNeedTotalFieldList() As List(Of String)
+    Inherits IEnquiry
     Sub FillGrid(ByVal grd As NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
 End Interface
 
@@ -15,22 +12,6 @@ Partial Public Class TTableBase
 
     Public Property RelatedNetGrid As NetGrid
 
-    Private Sub IEnquiryNavigate_NewEnquiry() Implements IEnquiryNavigate.NewEnquiry
-        NewEnquiry()
-    End Sub
-    Private ReadOnly Property IEnquiryNavigate_EnquiryRecordCount() As Integer Implements IEnquiryNavigate.EnquiryRecordCount
-        Get
-            Return EnquiryRecordCount
-        End Get
-    End Property
-    Private ReadOnly Property IEnquiryNavigate_MainTable() As TTableBase Implements IEnquiryNavigate.MainTable
-        Get
-            Return MainTable
-        End Get
-    End Property
-    Private Function IEnquiryNavigate_GetNeedTotalFieldList() As List(Of String) Implements IEnquiryNavigate.GetNeedTotalFieldList
-        Return GetNeedTotalFieldList()
-    End Function
     Private Sub IEnquiryNavigate_FillGrid(ByVal grd As NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer) Implements IEnquiryNavigate.FillGrid
         FillGrid(grd, nStartRow, nEndRow)
     End Sub
