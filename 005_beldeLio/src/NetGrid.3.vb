@@ -640,7 +640,7 @@ System.ComponentModel.DefaultValue(True)> _
             .ClipRect.Height = nHeight
         End With
 
-        Dim colInfo As ColumnInfoCollection = Me.ColumnsInfo
+        Dim colInfo As lbnCommon.ColumnInfoCollection = Me.ColumnsInfo
 
         Dim nCalcLeft As Integer
         Dim nPrevLeft As Integer
@@ -1108,7 +1108,7 @@ System.ComponentModel.DefaultValue(True)> _
 
 #Region "  Simple Bind"
 
-    Public Function GetDataSource() As Object Implements lbnCommon.IFindMore.GetDataSource
+    Public Function GetDataSource() As Object
         Return m_Cells.DataSource
     End Function
 

@@ -67,8 +67,6 @@ Partial Public Class NetGrid
     Public Delegate Sub RowValidatedEventHandler(ByVal sender As Object, ByVal e As RowAfterArgs)
     Public Delegate Sub RowValidatingEventHandler(ByVal sender As Object, ByVal e As RowBeforeArgs)
     Public Delegate Sub SetScrollBoundsCallback(ByVal VsOrHs As Boolean, ByVal rect As System.Drawing.Rectangle)
-    Public Delegate Sub SetScrollValuesCallback(ByVal vsValue As Integer, ByVal hsValue As Integer)
-    Public Delegate Sub SetScrollVisiblesCallback(ByVal VsOrHs As Boolean, ByVal bVisible As Boolean)
     Public Delegate Sub UpdateBatchErrorEventHandler(ByVal sender As Object, ByVal e As CRSErrorParam)
 #End Region
 

@@ -30,6 +30,8 @@ Namespace Enums
         maMouseMovingShape
         maDragDropRow
         maDragDropColumn
+        maMovingRow
+        maMovingColumn
     End Enum
     '----Mouse Signal
 
@@ -39,6 +41,10 @@ Namespace Enums
         msResizeSignal_Col
         msMovingShapeSignal
         msScrollMoveInBtnSignal 'Mouse down on On Scroll Area --> Start move scroll
+        msColumnELResizing
+        msRowTopResizing
+        msClick
+        msDblClick
     End Enum
 #End Region
     ''' <summary>
@@ -182,6 +188,8 @@ Namespace Enums
         NormalCaption
         ColumnIndex
         ColumnChars
+        ColumnLetter = ColumnChars
+        Data = NormalCaption
     End Enum
 
     Public Enum RowCaptionType As Byte
@@ -208,12 +216,14 @@ Namespace Enums
         ''' [Default] in the flag enums.
         ''' </summary>
         [ReadOnly] 'disable resize, sort ... 
+        Normal
     End Enum
     Public Enum NetGridEditMode As Byte
         AutoEdit
         AutoEditAndSelectingText
         EditOnKeyDownOrDblClick
         EditProgrammatically
+        EditOnDblClick
     End Enum
     Public Enum NetGridSelectionMode As Byte
         CellSelect
@@ -221,6 +231,9 @@ Namespace Enums
         ColumnHeaderSelect
         FullColumnSelect
         RowHeaderSelect
+        None
+        ColumnSelect
+        Custom
     End Enum
 
     Public Enum RowHeaderDisplayStyle
@@ -234,6 +247,7 @@ Namespace Enums
         None
         Ascending
         Descending
+        [Default]
     End Enum
     Public Enum NetGridValidateType As Byte
         Disable
@@ -266,6 +280,12 @@ Namespace Enums
         Image
         ImageAndText
         TreeNode
+        DropDown
+        Text
+        TextBox
+        DataColumn
+        UnboundColumn
+        TriStateCheckBoxData
     End Enum
     ''' <summary>
     ''' Values are explicit and grouped by hundreds, numeric and string in the 100s and date and
@@ -292,6 +312,7 @@ Namespace Enums
         PopupErrorBox
         DisplayErrorToolTip
         NoErrorNotice
+        CellError
     End Enum
 
     Public Enum NetGridSaveOption As Byte
@@ -310,7 +331,10 @@ Namespace Enums
         Value_AddC
         Value_AddNC
         Value_Like
-
+        Value
+        BackEndValue
+        DataValueOnly
+        CurrentRowOption
     End Enum
 
     Public Enum NetGridEditorType
@@ -429,6 +453,36 @@ Namespace Enums
         ''' Default, while SingleClick and Focus are not.
         ''' </summary>
         [Default] = 11
+    End Enum
+    ''' <summary>
+    ''' Where a drag ends outside the rows or columns.
+    ''' </summary>
+    Public Enum ExportedRowCol
+        rcOverTop = -2
+        rcOverBottom = -3
+        rcOverLeft = -4
+        rcOverRight = -5
+    End Enum
+
+    ''' <summary>
+    ''' Bit positions of the grid-wide flags kept in one byte.
+    ''' </summary>
+    Public Enum NetGridBooleanStates As Byte
+        AllowUserToModifyPrimaryCols = 0
+    End Enum
+
+    Public Enum NetGridCellType
+        Normal
+        CheckBox
+        Button
+        Image
+        TreeNode
+    End Enum
+
+    Public Enum NetGridTextAlign
+        Left
+        Center
+        Right
     End Enum
 #Region "Range"
 

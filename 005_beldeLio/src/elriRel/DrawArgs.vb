@@ -25,7 +25,7 @@ Namespace elriRel
         Public IsBindingToDataSource As Boolean = False
         Public [ReadOnly] As Boolean = False
 
-        Public Sub New(ByVal oGrid As NetGrid, ByVal oArea As beldeLio.lbnCommon.RectArea, ByVal eg As ExtendedGraphics, ByVal tClipRect As Rectangle)
+        Public Sub New(ByVal oGrid As NetGrid, ByVal oArea As beldeLio.lbnCommon.RectArea, ByVal eg As ExtendedGraphics, Optional ByVal tClipRect As Rectangle = Nothing)
             m_Grid = oGrid
             m_Area = oArea
             m_ExGraphics = eg

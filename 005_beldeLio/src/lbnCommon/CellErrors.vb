@@ -256,9 +256,9 @@ Namespace lbnCommon
         sOneLine = ""
         For j = lStartCol To lEndCol
           If j = lStartCol Then
-            sOneLine = oRow.Item(j).Text()
+            sOneLine = oRow.Cells(j).Text()
           Else
-            sOneLine = sOneLine & vbTab & oRow.Item(j).Text()
+            sOneLine = sOneLine & vbTab & oRow.Cells(j).Text()
           End If
         Next
         If i = lStartRow Then

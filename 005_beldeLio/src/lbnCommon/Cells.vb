@@ -546,6 +546,13 @@ Namespace lbnCommon
             End If
 
         End Function
+        ''' <summary>
+        ''' The stored cell at (row, column), created when missing.
+        ''' </summary>
+        Friend Function F_NewCell(ByVal nRowIndex As Integer, ByVal nColIndex As Integer, ByVal nCount As Integer) As CellBase
+            Return SetIn_Item(nRowIndex, nColIndex)
+        End Function
+
         Friend Function SetIn_Item(ByVal oCellPosition As Position) As CellBase
 
             Return SetIn_Item(oCellPosition.Row, oCellPosition.Column)
@@ -570,7 +577,7 @@ Namespace lbnCommon
         ''' The row and column may be anything F_GetIndex accepts. A new ExportedCell wrapper is
         ''' returned on every call.
         ''' </summary>
-        Default Public ReadOnly Property Item(ByVal vRow As Object, ByVal vColumn As Object) As ExportedCell
+        Default Public ReadOnly Property Item(ByVal vRow As Object, ByVal vColumn As Object) As ExportedCell Implements ICells.Item
             Get
                 Dim nColumnIndex As Integer
                 Dim nRowIndex As Integer

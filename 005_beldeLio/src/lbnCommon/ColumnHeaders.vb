@@ -58,7 +58,7 @@ Namespace lbnCommon
             AddHandler p_grid.DefaultRowHeightChanged, New NetGrid.DefaultRowHeightChangedEventHandler(AddressOf OnDefaultRowHeightChanged)
         End Sub
 
-        Default Friend ReadOnly Property InnerHeaderProperties(ByVal nColumnIndex As Integer) As GridPropertyCollection
+        Friend ReadOnly Property InnerHeaderProperties(ByVal nColumnIndex As Integer) As GridPropertyCollection
             Get
                 ' A column whose F_ColumnID is not positive has no header properties, and Nothing
                 ' is returned.
@@ -548,7 +548,7 @@ Namespace lbnCommon
         ''' Returns one shared instance pointed at the given column. A reference kept from an
         ''' earlier call switches column on the next call.
         ''' </summary>
-        Public ReadOnly Property Item(ByVal ColumnIndex As Integer) As ExportedColumnHeader
+        Default Public ReadOnly Property Item(ByVal ColumnIndex As Integer) As ExportedColumnHeader Implements IColumnHeaders.Item
             Get
                 If m_ColumnHeader Is Nothing Then
                     m_ColumnHeader = New ExportedColumnHeader(m_Grid, ColumnIndex)

@@ -26,6 +26,13 @@ Namespace lbnCommon
         ''' </summary>
         Public Shared ReadOnly [Default] As New ColumnInfo(Nothing, 0, "", "")
 
+        ''' <summary>
+        ''' An empty column whose ID and names come from Read.
+        ''' </summary>
+        Friend Sub New(ByVal oGrid As NetGrid)
+            Me.New(oGrid, 0, "", "")
+        End Sub
+
         Private Sub InitValues()
             ' Bit 0 is Visible, so new columns start visible.
             m_StateArray.BitArray(0) = True
@@ -157,9 +164,9 @@ Namespace lbnCommon
                     m_Editor = New Editors.CellComboBox(Me.Grid, NameOfEditor)
                 Case Enums.NetGridEditorType.DateTimePicker
                     m_Editor = New Editors.CellDateTimePicker(Me.Grid, NameOfEditor)
-                Case Enums.NetGridEditorType.MaskedTextBox
+                Case Enums.NetGridEditorType.MaskTextBox
                     m_Editor = New Editors.CellMaskedMaskedTextBox(Me.Grid, NameOfEditor)
-                Case Enums.NetGridEditorType.PopupList
+                Case Enums.NetGridEditorType.CellPopupList
                     m_Editor = New Editors.CellPopupList(Me.Grid, NameOfEditor)
                 Case Enums.NetGridEditorType.TextBox
                     ' TextBox and unlisted types use the grid's default editor instead of a

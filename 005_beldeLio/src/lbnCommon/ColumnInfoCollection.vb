@@ -11,7 +11,7 @@ Namespace lbnCommon
     Public Class ColumnInfoCollection
         Inherits MyCollectionBase(Of ColumnInfo)
         Implements IColumns
-        Implements beldeLio.lbnCommon.IReadWrite
+        Implements beldeLio.IReadWrite
 
 
 #Region "member variables declare"
@@ -40,6 +40,15 @@ Namespace lbnCommon
         Private m_PrimaryColumnsCount As Integer
         Private m_MustValueCount As Integer
 #End Region
+
+        Public Sub New(ByVal p_grid As NetGrid, ByVal oColumnIndexColl As ColumnIndexCollection)
+            MyBase.New()
+            m_Grid = p_grid
+            m_ColumnIndexColl = oColumnIndexColl
+            m_LeftColumnIndex = 0
+            m_CurrentColumnIndex = -1
+            m_DefaultColumnWidth = 75
+        End Sub
 
 #Region "member methods declare"
 #Region " internal Subs "
@@ -1168,7 +1177,7 @@ Namespace lbnCommon
         ''' Example: zoom 1.5 with widths 15 and 15. CInt uses banker's rounding, so 22.5 becomes 22
         ''' and then 44.5 becomes 44, not 45.
         ''' </summary>
-        Friend Function FrozenWidth(ByVal bZoom As Boolean) As Integer
+        Friend Function FrozenWidth(Optional ByVal bZoom As Boolean = False) As Integer
             Dim Width As Integer = 0
             If bZoom Then
                 Dim zoom As Single = m_Grid.Zoom
@@ -1188,7 +1197,7 @@ Namespace lbnCommon
         ''' Width of the last m_RightFrozenCount columns. The start index is clamped at 0 when the
         ''' count exceeds the column total.
         ''' </summary>
-        Friend Function RightFrozenWidth(ByVal bZoom As Boolean) As Integer
+        Friend Function RightFrozenWidth(Optional ByVal bZoom As Boolean = False) As Integer
             If m_RightFrozenCount < 1 Then Return 0
 
             Dim Width As Integer = 0
@@ -1599,7 +1608,7 @@ Namespace lbnCommon
         ''' Must read fields in exactly the order Write writes them. Clear runs first, so old column
         ''' info, cell info and merged ranges are discarded before loading.
         ''' </summary>
-        Public Sub Read(ByVal rd As System.IO.BinaryReader) Implements lbnCommon.IReadWrite.Read
+        Public Sub Read(ByVal rd As System.IO.BinaryReader) Implements beldeLio.IReadWrite.Read
             Clear()
             m_DefaultColumnWidth = rd.ReadInt32
             m_LeftColumnIndex = rd.ReadInt32
@@ -1640,7 +1649,7 @@ Namespace lbnCommon
         ''' Field order here defines the stream layout that Read expects. Changing one side requires
         ''' the same change on the other.
         ''' </summary>
-        Public Sub Write(ByVal wt As System.IO.BinaryWriter) Implements lbnCommon.IReadWrite.Write
+        Public Sub Write(ByVal wt As System.IO.BinaryWriter) Implements beldeLio.IReadWrite.Write
             wt.Write(m_DefaultColumnWidth)
             wt.Write(m_LeftColumnIndex)
             wt.Write(m_RightColumnIndex)

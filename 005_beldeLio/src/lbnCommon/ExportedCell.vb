@@ -160,7 +160,7 @@ Public Class ExportedCell
         Get
 
             If IsBinding() Then
-                Return m_Cells.GetBindValue(m_RowInfo.Item(m_RowIndex), m_ColumnInfo.BindingID)
+                Return m_Cells.GetBindValue(m_RowInfo.GetBindingRow(m_RowIndex), m_ColumnInfo.BindingID)
             End If
 
             If m_Cell Is Nothing Then
@@ -172,7 +172,7 @@ Public Class ExportedCell
         Set(ByVal Value As Object)
 
             If IsBinding() Then
-                m_Cells.SetBindValue(m_RowInfo.Item(m_RowIndex), m_ColumnInfo.BindingID, Value)
+                m_Cells.SetBindValue(m_RowInfo.GetBindingRow(m_RowIndex), m_ColumnInfo.BindingID, Value)
             Else
 
                 If IsEmpty(Value) Then
@@ -209,7 +209,7 @@ Public Class ExportedCell
                     Else
                         Return Format(CType(o, String), sFormat)
                     End If
-                Case NetGridDataType.DTDate
+                Case NetGridDataType.DTDateTime
                     If IsEmpty(o) Then
                         Return ""
                     End If
@@ -219,7 +219,7 @@ Public Class ExportedCell
                         Return CType(o, String)
                     End If
 
-                Case NetGridDataType.DTNumber
+                Case NetGridDataType.DTNumeric
                     If IsEmpty(o) Then
                         Return ""
                     End If
@@ -380,7 +380,7 @@ Public Class ExportedCell
     Public ReadOnly Property DataSourceRowIndex() As Integer
         Get
             If m_RowInfo IsNot Nothing Then
-                Return m_RowInfo.Item(m_RowIndex)
+                Return m_RowInfo.GetBindingRow(m_RowIndex)
             Else
                 Return -1
             End If
@@ -663,16 +663,16 @@ Public Class ExportedCell
     Public Function ValueEX(ByVal oValue As Object, ByVal eValueOption As lbeValueOption) As Object
         Select Case eValueOption
 
-            Case lbeValueOption.GetValue
+            Case lbeValueOption.NormalValue
                 Return oValue
 
-            Case lbeValueOption.Addc
+            Case lbeValueOption.Value_AddC
                 Return AddC(oValue)
 
-            Case lbeValueOption.AddNC
+            Case lbeValueOption.Value_AddNC
                 Return AddNC(oValue)
 
-            Case lbeValueOption.LikeValue
+            Case lbeValueOption.Value_Like
                 Return LikeValue(oValue)
 
         End Select
@@ -694,7 +694,7 @@ Public Class ExportedCell
         Dim oColumn As ExportedColumn = Column()
         Select Case oColumn.DataType
 
-            Case NetGridDataType.DTDate
+            Case NetGridDataType.DTDateTime
                 If IsEmpty(oValue) Then
                     Return Convert.DBNull
                 End If
@@ -704,7 +704,7 @@ Public Class ExportedCell
                     Return "#" & oValue & "#"
                 End If
 
-            Case NetGridDataType.DTNumber
+            Case NetGridDataType.DTNumeric
                 Return oValue
 
             Case Else
@@ -736,7 +736,7 @@ Public Class ExportedCell
         Dim oColumn As ExportedColumn = Column()
         Select Case oColumn.DataType
 
-            Case NetGridDataType.DTDate
+            Case NetGridDataType.DTDateTime
                 If IsEmpty(oValue) Then
                     Return Convert.DBNull
                 End If
@@ -746,7 +746,7 @@ Public Class ExportedCell
                     Return "#" & oValue & "#"
                 End If
 
-            Case NetGridDataType.DTNumber
+            Case NetGridDataType.DTNumeric
                 Return oValue
 
             Case Else
@@ -776,7 +776,7 @@ Public Class ExportedCell
         Dim oColumn As ExportedColumn = Column()
         Select Case oColumn.DataType
 
-            Case NetGridDataType.DTDate
+            Case NetGridDataType.DTDateTime
                 If IsEmpty(oValue) Then
                     Return CStr(Convert.DBNull)
                 End If
@@ -786,7 +786,7 @@ Public Class ExportedCell
                     Return "#" & oValue & "#"
                 End If
 
-            Case NetGridDataType.DTNumber
+            Case NetGridDataType.DTNumeric
                 Return "'" & SqlText(DBValue()) & "%'"
 
             Case Else

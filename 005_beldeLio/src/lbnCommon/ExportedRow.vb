@@ -31,7 +31,7 @@ Public Class ExportedRow
         m_RowIndex = nRowIndex
         If m_RowsInfo.RowIsValid(nRowIndex) Then
             m_RowID = m_RowsInfo.F_RowID(nRowIndex)
-            m_RowInfo = m_Grid.RowsInfo.InnerItem(m_RowID)
+            m_RowInfo = m_Grid.RowsInfo.F_InnerItem(m_RowID)
         End If
     End Sub
     ''' <summary>
@@ -139,7 +139,7 @@ Public Class ExportedRow
     Public ReadOnly Property DataSourceRow() As Object
         Get
             If Not m_RowInfo Is Nothing Then
-                Return m_RowInfo.Item(m_RowIndex)
+                Return m_RowInfo.GetBindingRow(m_RowIndex)
             End If
         End Get
     End Property

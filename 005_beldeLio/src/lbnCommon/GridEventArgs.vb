@@ -557,12 +557,12 @@ End Class
 ''' Carries the tree node the event concerns. It is set once in the constructor.
 ''' </summary>
 Public Class RowTreeNodeAfterArgs
-    Protected m_RowTreeNode As beldeLio.IRowTreeNode
-    Public Sub New(ByVal oRowTreeNode As beldeLio.IRowTreeNode)
+    Protected m_RowTreeNode As beldeLio.lbnCommon.IRowTreeNode
+    Public Sub New(ByVal oRowTreeNode As beldeLio.lbnCommon.IRowTreeNode)
         m_RowTreeNode = oRowTreeNode
     End Sub
 
-    Public ReadOnly Property RowTreeNode() As beldeLio.IRowTreeNode
+    Public ReadOnly Property RowTreeNode() As beldeLio.lbnCommon.IRowTreeNode
         Get
             Return Me.m_RowTreeNode
         End Get
@@ -578,7 +578,7 @@ Public Class RowTreeNodeBeforeArgs
 
     Public Cancel As Boolean = False
 
-    Public Sub New(ByVal oRowTreeNode As beldeLio.IRowTreeNode)
+    Public Sub New(ByVal oRowTreeNode As beldeLio.lbnCommon.IRowTreeNode)
         MyBase.new(oRowTreeNode)
     End Sub
 End Class

@@ -14,7 +14,7 @@ Public Class GridFocus
     ''' </summary>
     Public Sub New(ByVal p_Grid As NetGrid)
         m_Grid = p_Grid
-        m_FocusBorder = New Border(ColorManager.DefaultFocusColor, Border.LineStyle.Dashed, Border.LineWeight.Medium)
+        m_FocusBorder = New Border(ColorManager.DefaultFocusColor, Border.LineStyle.Dash, Border.LineWeight.Medium)
     End Sub
     Private m_Grid As NetGrid
 

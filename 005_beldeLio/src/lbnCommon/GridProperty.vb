@@ -229,8 +229,8 @@ Namespace lbnCommon
             ' held before, which is -1 after the default constructor.
             Select Case m_PropertyID
                 Case Enums.GridPropertyID.ForeColor, _
-                        Enums.GridPropertyID.BackColor, _
-                       Enums.GridPropertyID.PatternColor, _
+                        Enums.GridPropertyID.FillColor, _
+                       Enums.GridPropertyID.FillPatternColor, _
                        Enums.GridPropertyID.LeftBorderColor, _
                        Enums.GridPropertyID.TopBorderColor, _
                        Enums.GridPropertyID.RightBorderColor, _
@@ -239,14 +239,14 @@ Namespace lbnCommon
                     ' FromArgb gives an unnamed colour with the stored ARGB. A named colour comes
                     ' back equal in components but not as the same named Color.
                     m_Value = Color.FromArgb(nColor)
-                Case Enums.GridPropertyID.FontName, beldeLio.Enums.GridPropertyID.Format
+                Case Enums.GridPropertyID.FontName, beldeLio.Enums.GridPropertyID.FormatText
                     m_Value = rd.ReadString
                 Case Enums.GridPropertyID.FontSize, Enums.GridPropertyID.Indent
                     m_Value = rd.ReadInt32
                 Case Enums.GridPropertyID.FontStyle, _
                         Enums.GridPropertyID.VerticalAlignment, _
                         Enums.GridPropertyID.HorizontalAlignment, _
-                        Enums.GridPropertyID.Pattern
+                        Enums.GridPropertyID.FillPattern
                     m_Value = rd.ReadByte
                 Case Enums.GridPropertyID.WrapText
                     m_Value = rd.ReadBoolean
@@ -270,8 +270,8 @@ Namespace lbnCommon
             wt.Write(CByte(m_PropertyID))
             Select Case m_PropertyID
                 Case Enums.GridPropertyID.ForeColor, _
-                        Enums.GridPropertyID.BackColor, _
-                       Enums.GridPropertyID.PatternColor, _
+                        Enums.GridPropertyID.FillColor, _
+                       Enums.GridPropertyID.FillPatternColor, _
                        Enums.GridPropertyID.LeftBorderColor, _
                        Enums.GridPropertyID.TopBorderColor, _
                        Enums.GridPropertyID.RightBorderColor, _
@@ -280,14 +280,14 @@ Namespace lbnCommon
                     ' ActionID and PropertyID have already been written.
                     nColor = CType(m_Value, Color).ToArgb
                     wt.Write(nColor)
-                Case Enums.GridPropertyID.FontName, beldeLio.Enums.GridPropertyID.Format
+                Case Enums.GridPropertyID.FontName, beldeLio.Enums.GridPropertyID.FormatText
                     wt.Write(CStr(m_Value))
                 Case Enums.GridPropertyID.FontSize, Enums.GridPropertyID.Indent
                     wt.Write(CInt(m_Value))
                 Case Enums.GridPropertyID.FontStyle, _
                         Enums.GridPropertyID.VerticalAlignment, _
                         Enums.GridPropertyID.HorizontalAlignment, _
-                        Enums.GridPropertyID.Pattern
+                        Enums.GridPropertyID.FillPattern
                     wt.Write(CByte(m_Value))
                 Case Enums.GridPropertyID.WrapText
                     wt.Write(CBool(m_Value))

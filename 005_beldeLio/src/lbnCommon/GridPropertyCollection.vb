@@ -465,11 +465,11 @@ Namespace lbnCommon
                             oStyle.Alignment.Indent = CInt(oProperty.Value)
                         Case Enums.GridPropertyID.WrapText
                             oStyle.Alignment.WrapText = CBool(oProperty.Value)
-                        Case Enums.GridPropertyID.BackColor
+                        Case Enums.GridPropertyID.FillColor
                             oStyle.Interior.Color = CType(oProperty.Value, Color)
-                        Case Enums.GridPropertyID.PatternColor
+                        Case Enums.GridPropertyID.FillPatternColor
                             oStyle.Interior.PatternColor = CType(oProperty.Value, Color)
-                        Case Enums.GridPropertyID.Pattern
+                        Case Enums.GridPropertyID.FillPattern
                             oStyle.Interior.Pattern = CType(oProperty.Value, beldeLio.elriRel.Interior.PatternStyle)
                         Case Enums.GridPropertyID.LeftBorderStyle
                             oStyle.LeftBorder.Style = CType(oProperty.Value, beldeLio.elriRel.Border.LineStyle)
@@ -495,9 +495,9 @@ Namespace lbnCommon
                             oStyle.BottomBorder.Color = CType(oProperty.Value, Color)
                         Case Enums.GridPropertyID.BottomBorderWeight
                             oStyle.BottomBorder.Weight = CType(oProperty.Value, beldeLio.elriRel.Border.LineWeight)
-                        Case Enums.GridPropertyID.Format
+                        Case Enums.GridPropertyID.FormatText
                             oStyle.FormatText = CStr(oProperty.Value)
-                        Case Enums.GridPropertyID.EnableButton
+                        Case Enums.GridPropertyID.ButtonEnabled
                             oStyle.ButtonEnabled = CByte(oProperty.Value)
                     End Select
                 End If

@@ -7,6 +7,7 @@ Imports beldeLio.lbnCommon
 
 Namespace lbnCommon
     Public Interface ICells
+        Default ReadOnly Property Item(ByVal vRow As Object, ByVal vColumn As Object) As ExportedCell
 
         Property DataSource() As Object
 

@@ -8,6 +8,7 @@ Imports beldeLio.Enums
 
 Namespace lbnCommon
     Public Interface IColumnHeaders
+        Default ReadOnly Property Item(ByVal ColumnIndex As Integer) As ExportedColumnHeader
         ReadOnly Property Count() As Integer
         Property SyncStyleWithColumns() As Boolean
 

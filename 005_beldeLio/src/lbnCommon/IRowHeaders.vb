@@ -7,6 +7,7 @@ Imports beldeLio.Enums
 
 Namespace lbnCommon
     Public Interface IRowHeaders
+        Default ReadOnly Property Item(ByVal RowIndex As Integer) As ExportedRowHeader
         ReadOnly Property Count() As Integer
         Property Width() As Integer
         Function DefaultWidth() As Integer

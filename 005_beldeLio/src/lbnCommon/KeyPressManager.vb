@@ -42,7 +42,7 @@ Public Class KeyPressManager
       End If
     End If
 
-    Dim oNewCell As beldeLio.ExportedCell
+    Dim oNewCell As beldeLio.lbnCommon.ExportedCell
     Dim bHandled As Boolean, oEditor As EditControlBase, lenDiff As Integer, sCellText As String, oArgs As FindMoreArgs, sInput As String
     ' Enter and Tab share one path that follows EnterKeyDirection. Both are always consumed, even
     ' with direction None or when no next cell exists.
@@ -101,7 +101,7 @@ Public Class KeyPressManager
       ElseIf m_EnterKeyDirection = beldeLio.Enums.NetGridEnterDirection.ToDown OrElse _
       m_EnterKeyDirection = Enums.NetGridEnterDirection.ToDownEditable Then
         Dim lRowIndex As Integer = m_Grid.CurrentCell.RowIndex
-        Dim oRows As beldeLio.RowInfoCollection = m_Grid.RowsInfo
+        Dim oRows As beldeLio.lbnCommon.RowInfoCollection = m_Grid.RowsInfo
         If m_EnterKeyDirection = Enums.NetGridEnterDirection.ToDown Then
           lRowIndex = oRows.NextVisibleRowIndex(lRowIndex)
         Else
@@ -135,7 +135,7 @@ Public Class KeyPressManager
         Select Case keyData
           Case Keys.Up, Keys.Down
             Dim lNewRowIndex As Integer = m_Grid.CurrentCell.RowIndex
-            Dim oRows As beldeLio.RowInfoCollection = m_Grid.RowsInfo
+            Dim oRows As beldeLio.lbnCommon.RowInfoCollection = m_Grid.RowsInfo
             If keyData = Keys.Down Then
               lNewRowIndex = oRows.NextVisibleRowIndex(lNewRowIndex)
             Else
@@ -155,7 +155,7 @@ Public Class KeyPressManager
             End If
           Case Keys.Left, Keys.Right
             Dim lNewColumnIndex As Integer = m_Grid.CurrentCell.ColumnIndex
-            Dim oColumns As beldeLio.ColumnInfoCollection = m_Grid.ColumnsInfo
+            Dim oColumns As beldeLio.lbnCommon.ColumnInfoCollection = m_Grid.ColumnsInfo
             If keyData = Keys.Right Then
               lNewColumnIndex = oColumns.NextVisibleColumnIndex(lNewColumnIndex)
             Else
@@ -178,7 +178,7 @@ Public Class KeyPressManager
       Case Keys.PageUp, Keys.PageDown
         Dim lNewRowIndex As Integer = m_Grid.CurrentCell.RowIndex
         Dim lOldRowIndex As Integer
-        Dim oRows As beldeLio.RowInfoCollection = m_Grid.RowsInfo
+        Dim oRows As beldeLio.lbnCommon.RowInfoCollection = m_Grid.RowsInfo
         Dim lNewTopRow As Integer = oRows.TopRowIndex
         Dim lPageCount As Integer = oRows.RowsCountOnPage
         ' A negative page size is clamped to 0, which makes the page move a no-op.
@@ -229,7 +229,7 @@ Public Class KeyPressManager
       ' Example: top 10, row 14, max 25 gives row 29.
       Case Keys.Home, Keys.End
         Dim lNewRowIndex As Integer = m_Grid.CurrentCell.RowIndex
-        Dim oRows As beldeLio.RowInfoCollection = m_Grid.RowsInfo
+        Dim oRows As beldeLio.lbnCommon.RowInfoCollection = m_Grid.RowsInfo
         Dim lNewTopRow As Integer = oRows.TopRowIndex
         If keyData = Keys.End Then
           lNewTopRow = m_Grid.MaximumVScroll
@@ -266,7 +266,7 @@ Public Class KeyPressManager
           If Not m_Grid.ReadOnly AndAlso m_Grid.CellsInfo.IsBindingToDataSource Then
             ' Requiring the index to be below UBound means the last row is never removed here.
             If m_Grid.AllowUserToAddRows AndAlso m_Grid.CurrentRowIndex < m_Grid.Rows.UBound Then
-              Dim oRow As beldeLio.ExportedRow = m_Grid.Rows(m_Grid.CurrentRowIndex)
+              Dim oRow As beldeLio.lbnCommon.ExportedRow = m_Grid.Rows(m_Grid.CurrentRowIndex)
               If oRow.IsNullOrEmpty(True) Then
                 m_Grid.Rows.Remove(oRow.RowIndex)
               End If
@@ -310,7 +310,7 @@ Public Class KeyPressManager
   ''' <summary>
   ''' Compares against the old row and column indices, not the old cell object.
   ''' </summary>
-  Friend Function SuccessChangeCell(ByVal oNewCell As beldeLio.ExportedCell) As Boolean
+  Friend Function SuccessChangeCell(ByVal oNewCell As beldeLio.lbnCommon.ExportedCell) As Boolean
     Dim nOldRowIndex As Integer = m_Grid.CurrentRowIndex
     Dim nOldColumnIndex As Integer = m_Grid.CurrentColumnIndex
     m_Grid.CurrentCell = oNewCell

@@ -56,9 +56,9 @@ Public Class QuickSort
         ' date-time sorts as case-sensitive string.
         If m_SortType = NetGridSortType.SortNone Then
             Select Case m_SortColumn.DataType
-                Case NetGridDataType.gdtNumeric
+                Case NetGridDataType.DTNumeric
                     m_SortType = NetGridSortType.SortNumeric
-                Case NetGridDataType.gdtDateTime
+                Case NetGridDataType.DTDateTime
                     m_SortType = NetGridSortType.DateTime
                 Case Else
                     m_SortType = NetGridSortType.SortString

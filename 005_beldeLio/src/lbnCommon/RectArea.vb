@@ -122,17 +122,17 @@ Public Class RectArea
     Public Function MouseMoveCursor() As System.Windows.Forms.Cursor
         Select Case Me.AreaType
             Case lbeAreaType.TopLeft
-                Return lbnCommon.CursorManager.CellCursor
+                Return beldeLio.CursorManager.CellCursor
             Case lbeAreaType.TopHeader
-                Return lbnCommon.CursorManager.ColumnHeaderCursor
+                Return beldeLio.CursorManager.ColumnHeaderCursor
             Case lbeAreaType.LeftHeader
-                Return lbnCommon.CursorManager.RowHeaderCursor
+                Return beldeLio.CursorManager.RowHeaderCursor
             Case lbeAreaType.GridBody
-                Return lbnCommon.CursorManager.DefaultCursor
+                Return beldeLio.CursorManager.DefaultCursor
             Case lbeAreaType.BottomRight
-                Return lbnCommon.CursorManager.DefaultCursor
+                Return beldeLio.CursorManager.DefaultCursor
             Case lbeAreaType.BottomHScroll, lbeAreaType.RightVScroll
-                Return lbnCommon.CursorManager.DefaultCursor
+                Return beldeLio.CursorManager.DefaultCursor
             Case Else
                 Return Nothing
         End Select
@@ -145,9 +145,9 @@ Public Class RectArea
             Case lbeAreaType.TopLeft
                 Return Nothing
             Case lbeAreaType.TopHeader
-                Return lbnCommon.CursorManager.ColumnResizeCursor
+                Return beldeLio.CursorManager.ColumnResizeCursor
             Case lbeAreaType.LeftHeader
-                Return lbnCommon.CursorManager.RowResizeCursor
+                Return beldeLio.CursorManager.RowResizeCursor
             Case lbeAreaType.GridBody
                 Return Nothing
             Case lbeAreaType.BottomRight

@@ -33,6 +33,15 @@ Namespace lbnCommon
         Private m_ValidatingTrigger As RowValidatingTrigger
 
         ''' <summary>
+        ''' A row of the grid under its row ID (0 when Read supplies it); rows start visible.
+        ''' </summary>
+        Friend Sub New(ByVal oGrid As NetGrid, Optional ByVal nRowID As Integer = 0)
+            m_Grid = oGrid
+            m_ID = nRowID
+            m_StateArray.SetValue(0, True)
+        End Sub
+
+        ''' <summary>
         ''' Returns Nothing until ValidatedTrigger has been read once, so callers can skip rows that
         ''' have no trigger.
         ''' </summary>

@@ -468,7 +468,7 @@ Public Class RowInfoCollection
     Private Function F_Insert(ByVal RowName As String, ByVal nInsertAt As Int32, ByRef rtRowIndex As Int32) As RowInfo
         ' Names must be unique only when non-empty. Any number of unnamed rows is allowed.
         If Len(RowName) > 0 AndAlso ContainsName(RowName) Then
-            Throw New beldeLio.lbnCommon.NetGridException("Row:" + RowName + " already exist")
+            Throw New beldeLio.NetGridException("Row:" + RowName + " already exist")
         End If
 
         'BEFORE ROW ADD
@@ -1221,7 +1221,7 @@ Public Class RowInfoCollection
     ''' times zoom. Example: three rows of 25 at zoom 1.5 give 38, 76, 114, while 75 * 1.5 rounds to
     ''' 112.
     ''' </summary>
-    Friend Function FrozenHeight(ByVal bZoom As Boolean) As Int32
+    Friend Function FrozenHeight(Optional ByVal bZoom As Boolean = False) As Int32
         Dim nResult As Int32 = 0
         Dim zoom As Single
         Dim i As Int32
@@ -1304,7 +1304,7 @@ Public Class RowInfoCollection
     ''' Clear runs first, so no earlier rows survive. The current row is restored directly, without
     ''' row events.
     ''' </summary>
-    Public Sub Read(ByVal rd As System.IO.BinaryReader) Implements beldeLio.lbnCommon.IReadWrite.Read
+    Public Sub Read(ByVal rd As System.IO.BinaryReader) Implements beldeLio.IReadWrite.Read
         Dim nCount As Int32
         Dim oRowInfo As RowInfo
         Dim i As Int32
@@ -1332,7 +1332,7 @@ Public Class RowInfoCollection
             Next
         End If
     End Sub
-    Public Sub Write(ByVal wt As System.IO.BinaryWriter) Implements beldeLio.lbnCommon.IReadWrite.Write
+    Public Sub Write(ByVal wt As System.IO.BinaryWriter) Implements beldeLio.IReadWrite.Write
         Dim nCount As Int32
         Dim i As Int32
         wt.Write(m_TopRowIndex)

@@ -441,7 +441,7 @@ Public Class RowTreeNodeInfo
             End If
         End If
         ' The node text is always written to column 0.
-        oCurrRow.Item(bColIndex).Value = sText
+        oCurrRow.Cells(bColIndex).Value = sText
         oChildRowInfo = CType(oCurrRow.RowTreeNode, RowTreeNodeInfo)
         Dim bChildLvl As Byte = Me.NodeLevel + 1
         oChildRowInfo.F_SetData(nPositon, bChildLvl)
@@ -482,7 +482,7 @@ Public Class RowTreeNodeInfo
                 End If
             End If
         End If
-        oCurrRow.Item(bColIndex).Value = sText
+        oCurrRow.Cells(bColIndex).Value = sText
         oSiblingRowInfo = CType(oCurrRow.RowTreeNode, RowTreeNodeInfo)
         Dim bSiblingLvl As Byte = Me.NodeLevel
         ' Position is reset to 0 for siblings, unlike AddChild, which stores the caller's value.

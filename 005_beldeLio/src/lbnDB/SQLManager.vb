@@ -157,9 +157,9 @@ Public Class SQLManager
                         Select Case col.DataTypeOfMe
                             Case lbnDB.lbeColumnDataType.dtNumeric
                                 col1.DataType = beldeLio.Enums.NetGridDataType.DTNumeric
-                            Case lbnDB.lbeColumnDataType.dtDateTime
+                            Case lbnDB.lbeColumnDataType.dtDate
                                 col1.DataType = beldeLio.Enums.NetGridDataType.DTDateTime
-                            Case lbnDB.lbeColumnDataType.dtUnicodeString
+                            Case lbnDB.lbeColumnDataType.dtNString
                                 col1.DataType = beldeLio.Enums.NetGridDataType.DTUnicodeString
                             ' Any other field type is treated as a plain string column.
                             Case Else

@@ -7,7 +7,7 @@ Public Class CFormItem
 End Class
 
 Public Class CConnectInfo
-    Implements beldeLio.elriRel.IReadWrite
+    Implements beldeLio.IReadWrite
     Public AccessDBFileName As String = "", ServerName As String = "", UserID As String = "", Pwd As String = "", InitDatabase As String = ""
     Public Server2 As String = "", User2 As String = "", Pwd2 As String = "", InitDatabase2 As String = "", ScalaViewPostfix As String = "H100VIEW"
     Public FileName As String = ""
@@ -23,7 +23,7 @@ Public Class CConnectInfo
         ServerName = "" : UserID = "" : Pwd = "" : InitDatabase = ""
         Server2 = "" : User2 = "" : Pwd2 = "" : InitDatabase2 = "" : ScalaViewPostfix = ""
     End Sub
-    Public Sub Read(rd As System.IO.BinaryReader) Implements beldeLio.elriRel.IReadWrite.Read
+    Public Sub Read(rd As System.IO.BinaryReader) Implements beldeLio.IReadWrite.Read
         If EncryptedSave = False Then
             ServerName = rd.ReadString
             UserID = rd.ReadString
@@ -63,7 +63,7 @@ Public Class CConnectInfo
             Next i
         End If
     End Sub
-    Public Sub Write(wt As System.IO.BinaryWriter) Implements beldeLio.elriRel.IReadWrite.Write
+    Public Sub Write(wt As System.IO.BinaryWriter) Implements beldeLio.IReadWrite.Write
         If EncryptedSave = False Then
             wt.Write(ServerName)
             wt.Write(UserID)

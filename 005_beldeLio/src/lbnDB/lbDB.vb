@@ -42,6 +42,10 @@ Namespace lbnDB
         DateTime
         dtDate
         File
+        LongVarBinary
+        Numeric
+        [Decimal]
+        SmallDateTime
     End Enum
 
     Public Enum lbeImageFormat As Byte

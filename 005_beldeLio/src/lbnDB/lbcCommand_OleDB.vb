@@ -67,7 +67,7 @@ Public Class lbcCommand_OleDB
     End Function
     Private Function GetOleDataType(ByVal eDataType As lbeDataType) As OleDbType
         Select Case eDataType
-            Case lbeDataType.Any
+            Case lbeDataType.dtVariant
                 Return OleDbType.Variant
             Case lbeDataType.Binary
                 Return OleDbType.Binary
@@ -83,15 +83,15 @@ Public Class lbcCommand_OleDB
                 Return OleDbType.LongVarWChar
             Case lbeDataType.Text
                 Return OleDbType.LongVarChar
-            Case lbeDataType.dbBigInt
+            Case lbeDataType.dtLong
                 Return OleDbType.BigInt
-            Case lbeDataType.dbInteger
+            Case lbeDataType.dtInt
                 Return OleDbType.Integer
             Case lbeDataType.Numeric
                 Return OleDbType.BigInt
             Case lbeDataType.decimal
                 Return OleDbType.Decimal
-            Case lbeDataType.Real
+            Case lbeDataType.dtSingle
                 Return OleDbType.Single
             Case lbeDataType.SmallDateTime
                 Return OleDbType.DBDate

@@ -124,7 +124,7 @@ Namespace lbnCommon.Controllers
     RefreshMe()
    End If
    If Column.ColumnType = NetGridColumnType.ButtonAndText Then
-    If m_EditorRect.Contains(e.Location) Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.CalledAfterSingleClick)
+    If m_EditorRect.Contains(e.Location) Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Edit_Click)
    End If
   End Sub
 

@@ -99,7 +99,7 @@ Namespace lbnCommon.Controllers
    If Column.ColumnType = NetGridColumnType.ImageAndText Then
     ' In ImageAndText cells, a click that also lies in the editor area starts editing after the
     ' image click event.
-    If m_EditorRect.Contains(e.Location) Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.CalledAfterSingleClick)
+    If m_EditorRect.Contains(e.Location) Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Edit_Click)
    End If
 
   End Sub

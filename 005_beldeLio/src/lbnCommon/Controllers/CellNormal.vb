@@ -45,7 +45,7 @@ Namespace lbnCommon.Controllers
 
                 If oError IsNot Nothing Then
                     rcIco = GetErrorIconRect(Column, e.ClipRect, oDrawingStyle)
-                    Ico = CellErrors.CellErrorIcon()  ' It was created when control load
+                    Ico = CellErrors.CellErrorIcon  ' It was created when control load
                     If Ico IsNot Nothing Then
                         ' Shrinks the icon 2 px on each side so it stays inside the cell border; a
                         ' 16x16 rect is drawn at 12x12.
@@ -70,8 +70,8 @@ Namespace lbnCommon.Controllers
 
                 Select Case m_Grid.EditMode
 
-                    Case Enums.NetGridEditMode.CellMouseClick, Enums.NetGridEditMode.enumCellFocus
-                        If m_EditorRect.Contains(e.Location) = True Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Mouse)
+                    Case Enums.NetGridEditMode.AutoEditAndSelectingText, Enums.NetGridEditMode.AutoEdit
+                        If m_EditorRect.Contains(e.Location) = True Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Edit_Click)
 
                     Case Else
                         m_Grid.EditorManager.HideEditor(oCell)

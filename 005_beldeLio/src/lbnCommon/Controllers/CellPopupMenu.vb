@@ -114,7 +114,7 @@ Namespace lbnCommon.Controllers
 
                 ' ButtonAndText columns can also open the text editor from the same mouse down.
                 If Column.ColumnType = Enums.NetGridColumnType.ButtonAndText Then
-                    If m_EditorRect.Contains(e.Location) = True Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Mouse)
+                    If m_EditorRect.Contains(e.Location) = True Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Edit_Click)
                 End If
             End If
             Return

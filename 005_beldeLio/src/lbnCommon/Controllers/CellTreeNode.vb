@@ -32,7 +32,7 @@ Namespace lbnCommon.Controllers
         ''' <summary>
         ''' Dashed thin black pen used for the connector lines.
         ''' </summary>
-        Public Shared ReadOnly TreeLineBorder As New beldeLio.elriRel.Border(System.Drawing.Color.Black, elriRel.Border.LineStyle.enumDash, elriRel.Border.LineWeight.thin)
+        Public Shared ReadOnly TreeLineBorder As New beldeLio.elriRel.Border(System.Drawing.Color.Black, elriRel.Border.LineStyle.Dash, elriRel.Border.LineWeight.thin)
 
         Public Sub New(ByVal p_Grid As NetGrid)
             MyBase.new(p_Grid)
@@ -270,8 +270,8 @@ Namespace lbnCommon.Controllers
                     ' toggling.
                     Select Case m_Grid.EditMode
 
-                        Case Enums.NetGridEditMode.enumCellFocus, Enums.NetGridEditMode.CellMouseClick
-                            If m_EditorRect.Contains(e.Location) = True Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Mouse)
+                        Case Enums.NetGridEditMode.AutoEdit, Enums.NetGridEditMode.AutoEditAndSelectingText
+                            If m_EditorRect.Contains(e.Location) = True Then PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Edit_Click)
 
                         Case Else
                             m_Grid.EditorManager.HideEditor(oCell)

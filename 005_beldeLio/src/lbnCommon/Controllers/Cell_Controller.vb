@@ -302,7 +302,7 @@ Namespace lbnCommon.Controllers
   Public Overridable Sub CellMouseDoubleClick(ByVal oCell As ExportedCell, ByVal e As System.Windows.Forms.MouseEventArgs) Implements ICellMouse.CellMouseDoubleClick
    Select Case m_Grid.EditMode
     Case NetGridEditMode.EditOnKeyDownOrDblClick
-     PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.CalledAfterDoubleClick)
+     PlaceEditor(oCell, m_CellClipRect, e.Location, lbeCallerFlag.Edit_DblClick)
 
     Case Else
      m_Grid.EditorManager.HideEditor(oCell)
@@ -315,7 +315,7 @@ Namespace lbnCommon.Controllers
      ' show editor
      If Not m_Grid.EditorManager.F_CellIsEditing(oCell.RowIndex, oCell.ColumnIndex) Then
       m_Grid.EditorManager.Reset()
-      PlaceEditor(oCell, m_CellClipRect, e.KeyChar, lbeCallerFlag.CalledAfterKeyPress)
+      PlaceEditor(oCell, m_CellClipRect, e.KeyChar, lbeCallerFlag.Edit_KeyPress)
      End If
     Case Else
      ' the editor should not be placed

@@ -174,7 +174,7 @@ Namespace lbnCommon.Editors
             End Set
         End Property
 
-        Public Overrides Sub SyncCellProperties(ByVal oCell As beldeLio.ExportedCell)
+        Public Overrides Sub SyncCellProperties(ByVal oCell As beldeLio.lbnCommon.ExportedCell)
             Dim oT As TextBox
             Dim oC As ExportedColumn
 

@@ -250,9 +250,9 @@ Namespace lbnCommon.Editors
                         If (bOK) Then
                             Select Case Me.m_CharState
                                 Case Enums.NetGridCharState.Normal
-                                Case Enums.NetGridCharState.Uppercase
+                                Case Enums.NetGridCharState.UCase
                                     e.KeyChar = UCase(e.KeyChar)
-                                Case Enums.NetGridCharState.Lowercase
+                                Case Enums.NetGridCharState.LCase
                                     e.KeyChar = LCase(e.KeyChar)
                             End Select
                         Else
@@ -264,9 +264,9 @@ Namespace lbnCommon.Editors
                 ' With no limit text, every character is accepted and only the case rule applies.
                 Select Case Me.m_CharState
                     Case Enums.NetGridCharState.Normal
-                    Case Enums.NetGridCharState.Uppercase
+                    Case Enums.NetGridCharState.UCase
                         e.KeyChar = UCase(e.KeyChar)
-                    Case Enums.NetGridCharState.Lowercase
+                    Case Enums.NetGridCharState.LCase
                         e.KeyChar = LCase(e.KeyChar)
                 End Select
             End If
@@ -279,7 +279,7 @@ Namespace lbnCommon.Editors
         Public MustOverride Property SectionStart() As Integer
         Public MustOverride Property SectionLength() As Integer
         Public MustOverride Sub SyncCellProperties(ByVal oCell As ExportedCell)
-        Public MustOverride Sub OnMouseClickAt(ByVal XOffset As Integer, ByVal YOffset As Integer, ByVal oCell As beldeLio.ExportedCell)
+        Public MustOverride Sub OnMouseClickAt(ByVal XOffset As Integer, ByVal YOffset As Integer, ByVal oCell As beldeLio.lbnCommon.ExportedCell)
         Public MustOverride Function RequestKeyDownContinue(ByVal KeyData As System.Windows.Forms.Keys) As Boolean
         Public MustOverride Property Visible() As Boolean
         Public MustOverride Function Copy() As String

@@ -170,6 +170,10 @@ Namespace lbnCommon.Editors
             If m_Grid.EditingControl IsNot Nothing Then m_Grid.EditingControl.SetText("")
         End Sub
 
+        Friend Sub PlaceEditor(ByVal RowIndex As Integer, ByVal ColumnIndex As Integer)
+            PlaceEditor(RowIndex, ColumnIndex, False, lbeCallerFlag.Edit_ChangeCell)
+        End Sub
+
         Friend Sub PlaceEditor(ByVal RowIndex As Integer, ByVal ColumnIndex As Integer, ByVal bOnPaintedControl As Boolean, ByVal eCallerFlag As lbeCallerFlag)
             Dim e As New PlaceEditorArgs(m_Grid.CurrentCell, Rectangle.Empty, bOnPaintedControl, eCallerFlag)
             PlaceEditor(e)

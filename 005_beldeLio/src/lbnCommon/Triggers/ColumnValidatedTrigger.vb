@@ -51,7 +51,7 @@ Public Class ColumnValidatedTrigger
   Public Overrides Function ExecTask(ByVal e As System.EventArgs) As Boolean
     ' Returns True on every path, including when SqlMgr is not ready and no query runs.
     If m_Grid.SqlMgr.IsOK Then
-      Dim oArgs As beldeLio.CellEventArgs = CType(e, beldeLio.CellEventArgs)
+      Dim oArgs As beldeLio.lbnCommon.CellEventArgs = CType(e, beldeLio.lbnCommon.CellEventArgs)
 
       Dim oDT As DataTable = ExecDynamicSql(True)
       If Not (oDT Is Nothing) Then
@@ -76,7 +76,7 @@ Public Class ColumnValidatedTrigger
   ''' </summary>
   Protected Sub InnerUpdateColumns(ByVal oDT As DataTable, ByVal lGridRowIndex As Integer, ByVal lDataTableRow As Integer)
     m_Grid.BeginUpdate()
-    Dim oColumnInfo As beldeLio.ExportedColumn = Me.GetExportedColumn(m_UpdatingColumn)
+    Dim oColumnInfo As beldeLio.lbnCommon.ExportedColumn = Me.GetExportedColumn(m_UpdatingColumn)
     If Not (oColumnInfo Is Nothing) Then
       m_Grid.Cells(lGridRowIndex, oColumnInfo.Name).UpdateValue(oDT, lDataTableRow)
     End If
