@@ -220,6 +220,27 @@ Namespace Global.lbDataAccessHelper.lbnDB
             If oDataSet Is Nothing OrElse oDataSet.Tables.Count = 0 Then Return Nothing
             Return oDataSet.Tables(0)
         End Function
+        ''' <summary>A select whose values come as parameters (the fields' ParameterName); errors go to Errors.</summary>
+        Public Function GetDataTable(ByVal sql As String, ByVal oParams As IEnumerable(Of TFieldBase)) As DataTable
+            ReOpenIsNeed()
+            If Not isTransacting() Then Errors.Clear()
+            Try
+                Dim cmd As IDbCommand = CType(CreateCommand(sql), IDbCommand)
+                If cmd Is Nothing Then Return Nothing
+                For Each f As TFieldBase In oParams
+                    OnAddParamToCmd(cmd, CreateParameter(f))
+                Next
+                Dim t As New DataTable
+                Using rd As IDataReader = cmd.ExecuteReader()
+                    t.Load(rd)
+                End Using
+                OnLogSQLCmd(sql)
+                Return t
+            Catch ex As Exception
+                Errors.Add(1, "lbcDB.GetDataTable()", ex.Message)
+                Return Nothing
+            End Try
+        End Function
         ''' <summary>Runs one SQL statement; the number of rows affected, errors go to Errors.</summary>
         Public Function ExecSql(ByVal sql As String) As Integer
             ReOpenIsNeed()

@@ -132,7 +132,7 @@ Partial Public Class TRecordBase
         Dim s As String = ""
         For Each f As TField In m_Fields.KeyFields
             s &= If(s = "", "", " and ") & f.Name & "=" & f.ParameterName
-            cmdFields.Add(f)
+            If Not cmdFields.Contains(f) Then cmdFields.Add(f)
         Next
         Return s
     End Function
@@ -141,11 +141,7 @@ Partial Public Class TRecordBase
         Dim lst As New List(Of TFieldBase)
         Dim w As String = KeyWhere(lst)
         If w = "" Then Return False
-        ' key values go in as literals typed by the field (select with parameters is not offered by the provider classes)
-        For Each f As TFieldBase In lst
-            w = w.Replace(f.ParameterName, SqlLiteral(f))
-        Next
-        Dim t As DataTable = DB.GetDataTable("select * from " & m_Table.TableName & " where " & w)
+        Dim t As DataTable = DB.GetDataTable("select * from " & m_Table.TableName & " where " & w, lst)
         If t Is Nothing OrElse t.Rows.Count = 0 Then Return False
         GetValuesFromDataRow(t.Rows(0))
         Return True
@@ -153,38 +149,32 @@ Partial Public Class TRecordBase
     Public Overridable Function GetDetailExtend() As Boolean
         Return GetDetail()
     End Function
-    Private Function SqlLiteral(ByVal f As TFieldBase) As String
-        Dim v As Object = f.SqlParamValue
-        If IsDBNull(v) Then Return "null"
-        If TypeOf v Is String Then Return DB.AddC(CStr(v))
-        If TypeOf v Is Date Then Return DB.AddC(Format(CDate(v), "yyyy-MM-dd HH:mm:ss"))
-        Return Convert.ToString(v, System.Globalization.CultureInfo.InvariantCulture)
-    End Function
     ''' <summary>
     ''' bByKey: whether a row with this record's key exists; otherwise whether another row has the
     ''' same values in the unique fields.
     ''' </summary>
     Public Overridable Function CheckExist(Optional ByVal bByKey As Boolean = True) As Boolean
+        Dim lst As New List(Of TFieldBase)
         Dim w As String = ""
         If bByKey Then
-            For Each f As TField In m_Fields.KeyFields
-                w = m_Table.MergeWhere_And(w, f.Name & "=" & SqlLiteral(f))
-            Next
+            w = KeyWhere(lst)
         Else
-            Dim bAny As Boolean = False
             For i As Integer = 0 To m_Fields.UBound
-                If m_Fields(i).IsUnique Then w = m_Table.MergeWhere_And(w, m_Fields(i).Name & "=" & SqlLiteral(m_Fields(i))) : bAny = True
+                If m_Fields(i).IsUnique Then
+                    w = m_Table.MergeWhere_And(w, m_Fields(i).Name & "=" & m_Fields(i).ParameterName)
+                    lst.Add(m_Fields(i))
+                End If
             Next
-            If Not bAny Then Return False
-            Dim wk As String = ""
-            For Each f As TField In m_Fields.KeyFields
-                wk = m_Table.MergeWhere_And(wk, f.Name & "=" & SqlLiteral(f))
-            Next
-            If wk <> "" AndAlso RecordState <> lbeRecordState.rsAdded Then w = m_Table.MergeWhere_And(w, "not (" & wk & ")")
+            If w = "" Then Return False
+            If RecordState <> lbeRecordState.rsAdded Then
+                Dim wk As String = KeyWhere(lst)
+                If wk <> "" Then w = m_Table.MergeWhere_And(w, "not (" & wk & ")")
+            End If
             If m_Table.HasDeleteFlag Then w = m_Table.MergeWhere_And(w, "DeleteFlag=0")
         End If
         If w = "" Then Return False
-        Return DB.CheckExist("select 1 from " & m_Table.TableName & " where " & w)
+        Dim t As DataTable = DB.GetDataTable("select 1 from " & m_Table.TableName & " where " & w, lst)
+        Return t IsNot Nothing AndAlso t.Rows.Count > 0
     End Function
     ''' <summary>The next key of an identity field: one above the highest in the table.</summary>
     Protected Overridable Function OnGetNewID(ByVal oField As TFieldBase) As Long
