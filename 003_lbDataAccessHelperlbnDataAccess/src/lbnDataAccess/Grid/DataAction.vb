@@ -203,7 +203,8 @@ Public Class DataAction
         If e.CloseForm Then
             Dim f As Form = FindForm()
             If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
-        ElseIf eStatus = lbeEditStatus.esNew AndAlso Not IsDisposed Then
+        ElseIf eStatus = lbeEditStatus.esNew AndAlso Not IsDisposed AndAlso (FindForm() Is Nothing OrElse FindForm().Visible) Then
+            ' the form stays open: the next new record starts
             ExecAction(lbeButtonType.btNew)
         End If
         Return True
