@@ -18,6 +18,7 @@ Namespace Global.lbDataAccessHelper.lbnDB
     ''' </summary>
     Public MustInherit Class lbcDBBase
         Public Event DBRollBackTransaction()
+        Public Event DBBeginTransaction()
         Public Event DBCommitTransaction()
         Public Event LogSQLCmd(ByVal sSQLCmd As String, ByVal tTime As DateTime)
 
@@ -61,6 +62,9 @@ Namespace Global.lbDataAccessHelper.lbnDB
             If Errors.Count > 0 Then
                 MsgBox(Errors(0).Message, MsgBoxStyle.Critical, "Error In DB")
             End If
+        End Sub
+        Protected Sub OnDBBeginTransaction()
+            RaiseEvent DBBeginTransaction()
         End Sub
         Protected Sub OnDBCommitTransaction()
             RaiseEvent DBCommitTransaction()
@@ -215,6 +219,27 @@ Namespace Global.lbDataAccessHelper.lbnDB
             Dim oDataSet As DataSet = GetDataset(sql)
             If oDataSet Is Nothing OrElse oDataSet.Tables.Count = 0 Then Return Nothing
             Return oDataSet.Tables(0)
+        End Function
+        ''' <summary>A select whose values come as parameters (the fields' ParameterName); errors go to Errors.</summary>
+        Public Function GetDataTable(ByVal sql As String, ByVal oParams As IEnumerable(Of TFieldBase)) As DataTable
+            ReOpenIsNeed()
+            If Not isTransacting() Then Errors.Clear()
+            Try
+                Dim cmd As IDbCommand = CType(CreateCommand(sql), IDbCommand)
+                If cmd Is Nothing Then Return Nothing
+                For Each f As TFieldBase In oParams
+                    OnAddParamToCmd(cmd, CreateParameter(f))
+                Next
+                Dim t As New DataTable
+                Using rd As IDataReader = cmd.ExecuteReader()
+                    t.Load(rd)
+                End Using
+                OnLogSQLCmd(sql)
+                Return t
+            Catch ex As Exception
+                Errors.Add(1, "lbcDB.GetDataTable()", ex.Message)
+                Return Nothing
+            End Try
         End Function
         ''' <summary>Runs one SQL statement; the number of rows affected, errors go to Errors.</summary>
         Public Function ExecSql(ByVal sql As String) As Integer
