@@ -284,6 +284,7 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
     End Sub
     Private Sub OnSetControlsConfig()
         Me.SuspendLayout()
+        Me.DockMain.Theme = New DockMainTheme()
         Me.DockMain.AllowEndUserDocking = False
         Me.DockMain.AllowEndUserNestedDocking = False
         Try

@@ -8,12 +8,17 @@ Public Module TestDB
     Public Const C_User As String = "SYSDBA"
     Public Const C_Pwd As String = "masterkey"
 
-    Public Function ScriptFile() As String
+    ''' <summary>A file under 013_VIPCardForms/src of the checkout.</summary>
+    Public Function SourceFile(ByVal ParamArray parts() As String) As String
         Dim sDir As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         Do Until IO.File.Exists(IO.Path.Combine(sDir, "VIPCard.sln"))
             sDir = IO.Path.GetDirectoryName(sDir)
         Loop
-        Return IO.Path.Combine(sDir, "013_VIPCardForms", "src", "DB", "VIPCard.sql")
+        Return IO.Path.Combine(IO.Path.Combine(sDir, "013_VIPCardForms", "src"), IO.Path.Combine(parts))
+    End Function
+
+    Public Function ScriptFile() As String
+        Return SourceFile("DB", "VIPCard.sql")
     End Function
 
     Public Function ConnectionString(ByVal sFile As String) As String

@@ -1,0 +1,110 @@
+Imports FirebirdSql.Data.FirebirdClient
+Imports VIPCardLibrary
+
+''' <summary>
+''' The main program's start path on a fresh database from the shipped script: behind the dongle
+''' check, mdlMain.ConnectToServer, the registration check, g_App.Logon and the user's rights.
+''' </summary>
+Public Class StartAndLogonTests
+    Implements IDisposable
+
+    Private ReadOnly m_DBFile As String
+    Private ReadOnly m_Ini As String
+
+    Public Sub New()
+        m_DBFile = TestDB.CreateFreshDB()
+        m_Ini = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(m_Ini, "[DBInfo]" & vbLf & "Server=127.0.0.1" & vbLf & "DBFile=" & m_DBFile & vbLf)
+        g_App = Nothing
+        InitApp()
+        g_App.ReadDBPath(m_Ini)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If g_App IsNot Nothing AndAlso g_App.DB IsNot Nothing Then g_App.DB.Close()
+        g_App = Nothing
+        TestDB.DropDB(m_DBFile)
+        IO.File.Delete(m_Ini)
+    End Sub
+
+    Private Sub Exec(ByVal sql As String)
+        Using cn As New FbConnection(TestDB.ConnectionString(m_DBFile))
+            cn.Open()
+            Using cmd As New FbCommand(sql, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConnectToServer_ConnectsToSeededDBAndRunsInit_MenuFileHoldsEveryKey()
+        Assert.True(mdlMain.ConnectToServer("127.0.0.1:本机"))
+        Assert.True(g_App.DB.IsOpen)
+        Assert.NotNull(g_App.IconManager)
+
+        Assert.True(g_App.UR.Funcs.LoadFromFile(TestDB.SourceFile("Menus", "FuncList.mnu"), True))
+        Dim sUtil As String = IO.File.ReadAllText(TestDB.SourceFile("frmMain.Util.vb"))
+        Dim sMain As String = IO.File.ReadAllText(TestDB.SourceFile("frmMainExtend.vb"))
+        Dim keys As New List(Of String)
+        For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(sUtil & sMain, "^\s*Case (""[^""]+""(?:,\s*""[^""]+"")*)", Text.RegularExpressions.RegexOptions.Multiline)
+            For Each k As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(m.Groups(1).Value, """([^""]+)""")
+                keys.Add(k.Groups(1).Value)
+            Next
+        Next
+        Assert.True(keys.Count > 90)
+        Assert.Empty(keys.FindAll(Function(k) g_App.UR.Funcs.Find(k) Is Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub Logon_AcceptsSeededAdministrator_RefusesWrongPasswordAndUnknownUser()
+        Dim nRegID As Integer = g_App.RequestRegisterID("", "VIP00001")
+        Assert.Equal(1, nRegID)
+        Assert.True(mdlMain.ConnectToServer(""))
+
+        Assert.False(g_App.Logon(nRegID, "admin", "wrong"))
+        Assert.Equal(CInt(ClassErrorID.errWrongPassword), g_App.Errors(0).ID)
+        Assert.Null(g_App.CurrentUser)
+        Assert.False(g_App.Logon(nRegID, "nobody", "admin"))
+        Assert.Equal(CInt(ClassErrorID.errWrongUserKey), g_App.Errors(0).ID)
+
+        Assert.True(g_App.Logon(nRegID, "admin", "admin"))
+        Assert.Equal(0, g_App.Errors.Count)
+        Assert.Equal("系统管理员", g_App.CurrentUser.Name)
+        Assert.Equal("总店", g_App.OpShop.ShopName)
+        Assert.Equal(100.0F, g_App.CoreParameter.ConsumeParams.积分抵现值)
+        Assert.NotNull(g_App.RegistryInfo)
+    End Sub
+
+    <Fact>
+    Public Sub CheckRight_AnswersFromTheGroupsRights()
+        Assert.True(mdlMain.ConnectToServer(""))
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+        Assert.True(g_App.CurrentUser.CheckRight(101))
+        Assert.True(g_App.UR.CheckUserRight(101))
+
+        Exec("delete from HR_UGroupRight where GroupID=1 and FuncID=101")
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+        Assert.False(g_App.CurrentUser.CheckRight(101))
+        Assert.False(g_App.UR.CheckUserRight(101))
+        Assert.True(g_App.CurrentUser.CheckRight(102))
+    End Sub
+
+    <Fact>
+    Public Sub RequestRegisterID_RefusesUnknownStoppedAndExpiredAccounts()
+        Assert.Equal(-1, g_App.RequestRegisterID("", "NOSUCH"))
+        Assert.Equal(CInt(ClassErrorID.errNoRegistry), g_App.Errors(0).ID)
+
+        Exec("update Sys_Registry set Cut_Off_Date='" & Format(Today.AddDays(-1), "yyyy-MM-dd") & "' where RegisterID=1")
+        Assert.Equal(-1, g_App.RequestRegisterID("", "VIP00001"))
+        Assert.Equal(CInt(ClassErrorID.errRegistryExpired), g_App.Errors(0).ID)
+
+        Exec("update Sys_Registry set Cut_Off_Date=null, RegState=" & CInt(Enums.lbeRegState.Stopped) & " where RegisterID=1")
+        Assert.Equal(-1, g_App.RequestRegisterID("", "VIP00001"))
+        Assert.Equal(CInt(ClassErrorID.errRegistryStopped), g_App.Errors(0).ID)
+    End Sub
+
+    <Fact>
+    Public Sub DongleStandIn_Refuses()
+        Assert.Equal(CInt(lbnAppHelper.FileAuthoriseRes.eNoUDisk), New CUDiskAccess().CheckRight())
+    End Sub
+End Class
