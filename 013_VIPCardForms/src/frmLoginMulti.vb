@@ -460,7 +460,7 @@ Public Class frmLoginMulti
     ''' A logout is sent only when a socket exists and a logon succeeded. The flag is always
     ''' cleared, so repeated calls send at most one logout per logon.
     ''' </summary>
-    Public Sub SafeLogout()
+    Public Sub SafeLogout() Implements IExecServerCmd.SafeLogout
         If (Not m_ClientSkt Is Nothing) Then
 
 

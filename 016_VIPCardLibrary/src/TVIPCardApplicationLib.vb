@@ -42,6 +42,12 @@ Public Class TVIPCardApplicationLib
         If m_OpShop Is Nothing Then Return 0
         Return m_OpShop.ShopID
     End Function
+    ''' <summary>The accounting period of today for the tenant.</summary>
+    Public ReadOnly Property CurPerio() As Sys.CPerioTbl.CPerioRecord
+        Get
+            Return New Sys.CPerioTbl(Me).GetPeriodOf(RegisterID, Today)
+        End Get
+    End Property
     Public ReadOnly Property IconManager() As VIPCardIcons.IconManager
         Get
             Return m_IconManager

@@ -125,6 +125,19 @@ CREATE TABLE Sys_SysLog (
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
 
+-- Accounting periods: a month without a row is the calendar month.
+CREATE TABLE Sys_Perio (
+    RegisterID INTEGER NOT NULL,
+    YearID INTEGER NOT NULL,
+    MonthID INTEGER NOT NULL,
+    PeriodStart DATE,
+    PeriodEnd DATE,
+    PeriodWorkDays INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (RegisterID, YearID, MonthID)
+);
+
 -- Highest ID issued per table (CIDGeneratorTbl).
 CREATE TABLE Sys_IDGenerator (
     TableName VARCHAR(50) NOT NULL PRIMARY KEY,
