@@ -19,9 +19,19 @@ Public Class TVIPCardApplicationLib
     Protected m_AutoTask As TAutoTaskBase
     Protected m_CacheApp As TVIPCardApplicationCacheLib
 
+    Private Shared m_gApp As TVIPCardApplicationLib
+
     Public Sub New()
         m_CoreParameter = New Sys.CCoreParameter(Me)
+        m_gApp = Me
     End Sub
+
+    ''' <summary>The application object of the program (the last one created), for the shared g* operations.</summary>
+    Public Shared ReadOnly Property gApp() As TVIPCardApplicationLib
+        Get
+            Return m_gApp
+        End Get
+    End Property
 
     Public ReadOnly Property CoreParameter() As Sys.CCoreParameter
         Get
