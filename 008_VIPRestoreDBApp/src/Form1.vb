@@ -14,10 +14,10 @@ Public Class Form1
         sClientDBFile = SafePath(sClientDBDir) + C_FirebirdClientDB
 
         sAppPath = Application.StartupPath
-        ' Both paths are quoted so spaces in them survive; -R has gbak replace the client database
-        ' file with the backup.
+        ' Both paths are quoted so spaces in them survive; -REP has gbak replace the client database
+        ' file with the backup (-R refuses a file that exists).
         sCmd = SafePath(sAppPath) + "DB\gbak.exe" _
-                  + " -R """ + sBakFile + """ """ _
+                  + " -REP """ + sBakFile + """ """ _
                   + sClientDBFile + """ -user " + gFirebirdUser + " -password " + gFirebirdPwd
 
         Return sCmd
