@@ -3,11 +3,11 @@
 ''' read from ServerInfo.ini [AgentInfo]; pictures from files named there, beside the program.
 ''' </summary>
 Public Class CAgentInfo
-    Private m_Ini As CIni
+    Private m_Ini As [LIB].[Lib].CIni
     Private m_AppPath As String
 
     Public Sub New(ByVal sServerInfoFile As String, ByVal sAppPath As String)
-        m_Ini = New CIni(sServerInfoFile)
+        m_Ini = New [LIB].[Lib].CIni(sServerInfoFile)
         m_AppPath = sAppPath
     End Sub
 

@@ -6,11 +6,11 @@ Public Class CFileManager
     Public Const C_MySettingIni As String = "MySetting.ini"
     Public Const C_ServerInfoIni As String = "ServerInfo.ini"
     Private m_AppPath As String
-    Private m_Ini As CIni
+    Private m_Ini As CSettingIni
 
     Public Sub New(ByVal sAppPath As String)
-        m_AppPath = CIni.SafePath(sAppPath)
-        m_Ini = New CIni(m_AppPath & C_MySettingIni)
+        m_AppPath = lbBasicFunctions_V1.lbnFuncs.lbcIO.SafePath(sAppPath)
+        m_Ini = New CSettingIni(m_AppPath & C_MySettingIni)
     End Sub
 
     ''' <summary>The program folder, ending in a backslash.</summary>
@@ -21,7 +21,7 @@ Public Class CFileManager
     End Property
 
     ''' <summary>User settings (MySetting.ini): last values of forms, notices, company name.</summary>
-    Public ReadOnly Property Ini() As CIni
+    Public ReadOnly Property Ini() As CSettingIni
         Get
             Return m_Ini
         End Get
@@ -34,6 +34,19 @@ Public Class CFileManager
     End Property
 
     Public Function GetTempPath() As String
-        Return CIni.SafePath(IO.Path.GetTempPath())
+        Return lbBasicFunctions_V1.lbnFuncs.lbcIO.SafePath(IO.Path.GetTempPath())
+    End Function
+End Class
+
+''' <summary>The user settings file; a value not yet written reads as "".</summary>
+Public Class CSettingIni
+    Inherits [LIB].[Lib].CIni
+
+    Public Sub New(ByVal sFileName As String)
+        MyBase.New(sFileName)
+    End Sub
+
+    Public Overloads Function ReadValue(ByVal sSection As String, ByVal sKey As String) As String
+        Return ReadValue(sSection, sKey, "")
     End Function
 End Class

@@ -41,8 +41,8 @@ Public Class TVIPCardApplication
         End Get
     End Property
 
-    Private Function ServerInfoIni(ByVal sIniFile As String) As CIni
-        Return New CIni(If(sIniFile = "", FileManager.ServerInfoFile, sIniFile))
+    Private Function ServerInfoIni(ByVal sIniFile As String) As [LIB].[Lib].CIni
+        Return New [LIB].[Lib].CIni(If(sIniFile = "", FileManager.ServerInfoFile, sIniFile))
     End Function
 
     ''' <summary>The servers to choose from, each "address:name" (ServerInfo.ini [ServerInfo] Server1, Server2…).</summary>
@@ -55,7 +55,7 @@ Public Class TVIPCardApplication
         Return ReadList(ServerInfoIni(sIniFile), "AccountNoInfo", "Account")
     End Function
 
-    Private Shared Function ReadList(ByVal oIni As CIni, ByVal sSection As String, ByVal sKeyPrefix As String) As String()
+    Private Shared Function ReadList(ByVal oIni As [LIB].[Lib].CIni, ByVal sSection As String, ByVal sKeyPrefix As String) As String()
         Dim l As New List(Of String)
         Do
             Dim s As String = oIni.ReadValue(sSection, sKeyPrefix & CStr(l.Count + 1), "")
@@ -70,7 +70,7 @@ Public Class TVIPCardApplication
     ''' DBFile); a relative file is taken from the program folder. Returns the file.
     ''' </summary>
     Public Function ReadDBPath(ByVal sIniFile As String) As String
-        Dim oIni As CIni = ServerInfoIni(sIniFile)
+        Dim oIni As [LIB].[Lib].CIni = ServerInfoIni(sIniFile)
         m_DBServer = oIni.ReadValue("DBInfo", "Server", "127.0.0.1")
         m_DBFile = oIni.ReadValue("DBInfo", "DBFile", "DB\VIPCARDCLIENTDB.FDB")
         If Not IO.Path.IsPathRooted(m_DBFile) AndAlso Not m_DBFile.Contains(":") Then m_DBFile = AppPath & m_DBFile
