@@ -264,8 +264,8 @@ Public Class FRootFile
             Me.BlockManager.F_CreateInitBlocks(Me.InitBlocksCount)
             ' Blocks 1 and 2 belong to the system files. InitBlocksCount is never below 2, so
             ' the init step is always asked for at least the two blocks indexed here.
-            Me.BlockManager.F_AttachBlockForFile(Me.BlockManager(1), Me.BlocksInfoFile)
-            Me.BlockManager.F_AttachBlockForFile(Me.BlockManager(2), Me.FilesIdxFile)
+            Me.BlockManager.F_AttachBlockForFile(Me.BlockManager(1UI), Me.BlocksInfoFile)
+            Me.BlockManager.F_AttachBlockForFile(Me.BlockManager(2UI), Me.FilesIdxFile)
 
             sysSubFileInfo = Me.BlocksInfoFile.SubFileInfo
             ' The system files are listed like ordinary subfiles.

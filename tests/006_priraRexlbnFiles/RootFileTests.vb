@@ -1,0 +1,54 @@
+Imports priraRex.lbnFiles
+
+Public Class RootFileTests
+    Private Shared Function ReadAll(ByVal oRoot As FRootFile, ByVal sName As String) As Byte()
+        Dim oSub As FSubfile = oRoot.SubFileManager.OpenExist(sName)
+        Dim rd As IO.BinaryReader = oSub.OpenBinaryReader()
+        Dim buf() As Byte = rd.ReadBytes(CInt(oSub.ActualFileLength))
+        oSub.CloseFile(False)
+        Return buf
+    End Function
+
+    <Fact>
+    Public Sub SubfilesSurviveReopenCopyAndDelete()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "p009_root_" & Guid.NewGuid().ToString("N") & ".dat")
+        ' Bigger than one 128K block, so the chain of blocks is followed.
+        Dim big(300000) As Byte
+        For I As Integer = 0 To big.Length - 1 : big(I) = CByte(I Mod 251) : Next
+        Try
+            Dim oRoot As New FRootFile(sFile)
+            Dim oSub As FSubfile = oRoot.SubFileManager.OpenOrCreate("page1.pge")
+            Dim wt As FBinaryWriter = oSub.OpenBinaryWriter(True)
+            wt.Write(big)
+            wt.Flush()
+            oSub.CloseFile(True)
+            oRoot.SubFileManager.OpenOrCreate("note.txt").WriteString("你好 hello")
+            oRoot.sysobjects_storage.SetLongBuffer(99910000000001, New Byte() {7, 8, 9})
+            oRoot.CloseFile()
+
+            oRoot = New FRootFile(sFile)
+            Assert.Equal(big, ReadAll(oRoot, "page1.pge"))
+            Assert.Equal("你好 hello", oRoot.SubFileManager.OpenExist("note.txt").ToText())
+            Dim buf() As Byte = Nothing
+            Assert.True(oRoot.sysobjects_storage.GetLongBuffer(99910000000001, buf))
+            Assert.Equal(New Byte() {7, 8, 9}, buf)
+
+            oRoot.SubFileManager.CopySubFile("page1.pge", "page1.pgebak")
+            oRoot.SubFileManager.DeleteSubfile("page1.pge")
+            oRoot.CloseFile()
+
+            oRoot = New FRootFile(sFile)
+            Assert.False(oRoot.SubfileInfoList.ContainsName("page1.pge"))
+            Assert.Equal(big, ReadAll(oRoot, "page1.pgebak"))
+            ' The freed blocks are handed to the next file instead of growing the container.
+            Dim nLength As Long = New IO.FileInfo(sFile).Length
+            Dim oNew As FSubfile = oRoot.SubFileManager.OpenOrCreate("page2.pge")
+            oNew.Write(big)
+            Assert.Equal(big, ReadAll(oRoot, "page2.pge"))
+            oRoot.CloseFile()
+            Assert.Equal(nLength, New IO.FileInfo(sFile).Length)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+End Class
