@@ -1,4 +1,4 @@
-Namespace elmeMex
+Namespace lbDrawEngine
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 <Global.System.ComponentModel.ToolboxItemAttribute(False)> _
 Partial Class NetToolTip

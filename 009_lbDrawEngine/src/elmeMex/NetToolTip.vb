@@ -1,6 +1,6 @@
-Imports elmeMex.quanoVia
+Imports lbDrawEngine.lbnUtilities
 
-Namespace elmeMex
+Namespace lbDrawEngine
 ''' <summary>
 ''' Tooltip drawn as a child control. It sizes itself to its title and lines and stays hidden until
 ''' Show.

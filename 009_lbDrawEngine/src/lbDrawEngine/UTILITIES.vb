@@ -455,7 +455,7 @@ Namespace lbDrawEngine.lbnUtilities
             ' The previous font is kept in h so it can be selected back afterwards, leaving the
             ' shared DC as it was found.
             Dim h As IntPtr = Win32API.SelectObject(MeasureString.s_hdc, hfont)
-            Dim sb As New Text.StringBuilder(s)
+            Dim sb As New System.Text.StringBuilder(s)
             Dim sz As New Win32API.SIZE
             ' The size comes in the logical units of that DC, with no zoom applied.
             Win32API.GetTextExtentPoint32(MeasureString.s_hdc, sb, sb.Length, sz)

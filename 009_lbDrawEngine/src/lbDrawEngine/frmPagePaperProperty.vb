@@ -68,7 +68,7 @@ Public Class frmPagePaperProperty
                 Call ManagePaper(cboPaperType.SelectedIndex)
 
                 'to orientation
-                If .Orientation = dorteVel.Shapes.lbeOrientation.Portrait Then
+                If .Orientation = Enums.NetRptOrientation.Portrait Then
                     rdoOrientA.Checked = True
                     rdoOrientB.Checked = False
                 Else
@@ -80,9 +80,9 @@ Public Class frmPagePaperProperty
                 ' the parent is told of the change.
                 m_Root.BeginUpdate()
                 If rdoOrientA.Checked = True Then
-                    .Orientation = dorteVel.Shapes.lbeOrientation.Portrait
+                    .Orientation = Enums.NetRptOrientation.Portrait
                 Else
-                    .Orientation = dorteVel.Shapes.lbeOrientation.Landscape
+                    .Orientation = Enums.NetRptOrientation.Landscape
                 End If
                 Dim lSelIndex As Integer
                 lSelIndex = Me.cboPaperType.SelectedIndex

@@ -184,6 +184,8 @@ Namespace lbDrawEngine
                 ''' Brackets are needed because ReadOnly is a Visual Basic keyword.
                 ''' </summary>
                 Property [ReadOnly] As Boolean
+                Property NotFireBoundsChange As Boolean
+                ReadOnly Property TempWR As RptTempWR
             End Interface
 
         End Namespace

@@ -1,4 +1,4 @@
-Namespace elmeMex.quanoVia
+Namespace lbDrawEngine.lbnUtilities
 ''' <summary>
 ''' List線程安全的類
 ''' </summary>

@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Drawing.Imaging
 
 
-Namespace elmeMex.quanoVia
+Namespace lbDrawEngine.lbnUtilities
 Public NotInheritable Class TImageConverter
 
     Private Sub New()

@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports System.Text
 
-Namespace elmeMex.quanoVia
+Namespace lbDrawEngine.lbnUtilities
 Public Class Win32API
 
     Public Structure SIZE

@@ -19,6 +19,8 @@ Namespace lbDrawEngine.Enums
     Public Enum NetRptCenterInForm As Byte
         Horizontally = 0
         Vertically = 1
+        Horizontal = Horizontally
+        Vertical = Vertically
     End Enum
 
     ''' <summary>
@@ -172,6 +174,9 @@ Namespace lbDrawEngine.Enums
         Width
         Height
         Both
+        AdjustToWidth = Width
+        AdjustToHeigth = Height
+        AdjustToBoth = Both
     End Enum
 
     ''' <summary>
@@ -185,6 +190,12 @@ Namespace lbDrawEngine.Enums
         Tops
         Middles
         Bottoms
+        AlignLeft = Lefts
+        AlignCenter = Centers
+        AlignRight = Rights
+        AlignTop = Tops
+        AlignMiddle = Middles
+        AlignBottom = Bottoms
     End Enum
 
     ''' <summary>
@@ -202,6 +213,7 @@ Namespace lbDrawEngine.Enums
         SavePerOneMinute
         SavePerFiveMinutes
         SavePerTenMinutes
+        ASP_Default = NoAutoSave
     End Enum
     Public Enum NetRptObjectType As Byte
         UserObject
@@ -282,6 +294,8 @@ Namespace lbDrawEngine.Enums
     Public Enum NetRptLanguage As Byte
         English = 0
         China = 1
+        Chinese = China
+        Invariant = English
     End Enum
     Public Enum NetRptExportType As Byte
         PdfFile
@@ -333,6 +347,11 @@ Namespace lbDrawEngine.Enums
         Right
         Bottom
         Fill
+        FillAll
+        FillLeft
+        FillRight
+        FillTop
+        DownCenter
     End Enum
 
     ''' <summary>
@@ -388,6 +407,20 @@ Namespace lbDrawEngine.Enums
         TKeyUp
         TPreviewKeyDown
         TProcessCmdKey
+        MouseMove = TMouseMove
+        MouseDown = TMouseDown
+        MouseUp = TMouseUp
+        MouseDblClick = TMouseDblClick
+        DragDrop = TDragDrop
+        DragEnter = TDragEnter
+        DragLeave = TDragLeave
+        DragOver = TDragOver
+        GiveFeedback = TGiveFeedback
+        KeyDown = TKeyDown
+        KeyPress = TKeyPress
+        KeyUp = TKeyUp
+        PreviewKeyDown = TPreviewKeyDown
+        ProcessCmdKey = TProcessCmdKey
     End Enum
 
     ''' <summary>

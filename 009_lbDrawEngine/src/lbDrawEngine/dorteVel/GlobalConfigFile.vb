@@ -97,7 +97,7 @@ Namespace lbDrawEngine.dorteVel
         End Property
 
 #Region "IReadWrite-接口"
-        Public Sub Read(ByVal rd As System.IO.BinaryReader) Implements priraRex.IReadWrite.Read 'pmc
+        Public Sub Read(ByVal rd As System.IO.BinaryReader) Implements IReadWrite.Read 'pmc
             m_LastID = rd.ReadInt32
             ' Raise the shared shape counter to the saved value but never lower it, so numbers
             ' already in this document are not handed out again.
@@ -125,7 +125,7 @@ Namespace lbDrawEngine.dorteVel
             m_Changed = False
         End Sub
 
-        Public Sub Write(ByVal wt As System.IO.BinaryWriter) Implements priraRex.IReadWrite.Write 'pmc
+        Public Sub Write(ByVal wt As System.IO.BinaryWriter) Implements IReadWrite.Write 'pmc
             ' Save the larger of the shared counter and the stored value, so the file covers every
             ' number issued so far.
             If RptShapeBase.LastID > m_LastID Then
@@ -153,22 +153,22 @@ Namespace lbDrawEngine.dorteVel
         ''' <summary>
         ''' 更新进行中.。
         ''' </summary>
-        Public Sub BeginUpdate() Implements priraRex.IUpdating.BeginUpdate
+        Public Sub BeginUpdate() Implements IUpdating.BeginUpdate
             m_Updating = True
         End Sub
         ''' <summary>
         ''' 更新完毕
         ''' </summary>
-        Public Sub EndUpdate() Implements priraRex.IUpdating.EndUpdate
+        Public Sub EndUpdate() Implements IUpdating.EndUpdate
             m_Updating = False
         End Sub
 
-        Public Function IsUpdating() As Object Implements priraRex.IUpdating.IsUpdating
+        Public Function IsUpdating() As Object Implements IUpdating.IsUpdating
             Return m_Updating
         End Function
 #End Region
 
-        Public Sub SetChanged() Implements priraRex.IUpdating.SetChanged
+        Public Sub SetChanged() Implements IUpdating.SetChanged
             m_Changed = True
         End Sub
 

@@ -6,10 +6,10 @@ Partial Class frmRptShapeProperties
     Friend WithEvents cmdOK As System.Windows.Forms.Button
     Friend WithEvents cmdApply As System.Windows.Forms.Button
     Friend WithEvents cmdExit As System.Windows.Forms.Button
-    Friend WithEvents InnerCtl_1 As lbDrawEngine.dorteVel.InnerCtl_Common
-    Friend WithEvents InnerCtl_2 As lbDrawEngine.dorteVel.InnerCtl_TextBox
-    Friend WithEvents InnerCtl_4 As lbDrawEngine.dorteVel.InnerCtl_Border
-    Friend WithEvents InnerCtl_3 As lbDrawEngine.dorteVel.InnerCtl_Fill
+    Friend WithEvents InnerCtl_1 As lbDrawEngine.InnerCtl_Common
+    Friend WithEvents InnerCtl_2 As lbDrawEngine.InnerCtl_TextBox
+    Friend WithEvents InnerCtl_4 As lbDrawEngine.InnerCtl_Border
+    Friend WithEvents InnerCtl_3 As lbDrawEngine.InnerCtl_Fill
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
@@ -38,13 +38,13 @@ Partial Class frmRptShapeProperties
         Me.cmdExit = New System.Windows.Forms.Button
         Me.TabControl1 = New System.Windows.Forms.TabControl
         Me.TabPage1 = New System.Windows.Forms.TabPage
-        Me.InnerCtl_1 = New lbDrawEngine.dorteVel.InnerCtl_Common
+        Me.InnerCtl_1 = New lbDrawEngine.InnerCtl_Common
         Me.TabPage2 = New System.Windows.Forms.TabPage
-        Me.InnerCtl_2 = New lbDrawEngine.dorteVel.InnerCtl_TextBox
+        Me.InnerCtl_2 = New lbDrawEngine.InnerCtl_TextBox
         Me.TabPage3 = New System.Windows.Forms.TabPage
-        Me.InnerCtl_3 = New lbDrawEngine.dorteVel.InnerCtl_Fill
+        Me.InnerCtl_3 = New lbDrawEngine.InnerCtl_Fill
         Me.TabPage4 = New System.Windows.Forms.TabPage
-        Me.InnerCtl_4 = New lbDrawEngine.dorteVel.InnerCtl_Border
+        Me.InnerCtl_4 = New lbDrawEngine.InnerCtl_Border
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.SuspendLayout()
         Me.TabPage2.SuspendLayout()

@@ -380,7 +380,7 @@ Namespace lbDrawEngine.elriRel
             Else
                 open = dr.GdiManager.GetBorderPen(oStyle.LeftBorder)
             End If
-            dr.ExtendedGraphics.PaintPolygon(open, obrush, points)
+            dr.ExtendedGraphics.PaintPolygon(open, obrush, Array.ConvertAll(points, Function(p) CType(p, PointF)))
 
         End Sub
         Public Sub DrawImage(ByVal dr As ReportDrawArgs, ByVal oImage As Image, ByVal rect As Rectangle) Implements IExtendedDrawing.DrawImage

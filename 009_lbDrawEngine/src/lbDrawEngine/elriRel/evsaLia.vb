@@ -7,6 +7,7 @@ Public Enum evsaLia As Byte
     ToScreen
     ToPrinter
     ToPdf
+    dtPDF = ToPdf
 End Enum
 
 End Namespace

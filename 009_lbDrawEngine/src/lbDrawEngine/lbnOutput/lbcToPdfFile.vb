@@ -56,9 +56,6 @@ Namespace lbDrawEngine.lbnOutput
                 m_document = Nothing
                 Return False
             End If
-            ' This is a shared flag on the iTextSharp Document class, so it applies to every
-            ' document created afterwards in the process.
-            iTextSharp.text.Document.Compress = True
             ' The paper must be synced before PdfPageSize is read below. It comes from the active
             ' page's paper, then the default paper, or the root's own paper when there is no pages
             ' control.

@@ -1,4 +1,4 @@
-Namespace elmeMex.IxvitraCodeHelper.CodeConvert
+Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
     ''' <summary>
     ''' Holds the lines from the last Parse. Each conversion call reads that list and joins the
     ''' generated lines with CRLF.

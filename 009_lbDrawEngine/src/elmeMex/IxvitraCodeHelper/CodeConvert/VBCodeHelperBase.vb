@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports System.Collections.Generic
 
-Namespace elmeMex.IxvitraCodeHelper.CodeConvert
+Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
     ''' <summary>
     ''' Base for user conversion code compiled at runtime. DoWithLine receives each parsed line and
     ''' returns its output text.
@@ -80,11 +80,11 @@ Namespace elmeMex.IxvitraCodeHelper.CodeConvert
 
             sList.Add("Imports System.Data")
 
-            sList.Add("Imports elmeMex.ixvitraUtilities")
-            sList.Add("Imports elmeMex.IxvitraCodeHelper.CodeConvert")
+            sList.Add("Imports lbDrawEngine.lbnUtilities")
+            sList.Add("Imports lbDrawEngine.LbnCodeHelper.CodeConvert")
 
             sList.Add("")
-            sList.Add("Namespace ixvitraMyCodeConvert")
+            sList.Add("Namespace lbnMyCodeConvert")
 
             sList.Add("Public Class VBCodeHelper")
             sList.Add("Inherits VBCodeHelperBase")
@@ -124,11 +124,11 @@ Namespace elmeMex.IxvitraCodeHelper.CodeConvert
 
             sList.Add("Imports System.Data")
 
-            sList.Add("Imports elmeMex.ixvitraUtilities")
-            sList.Add("Imports elmeMex.IxvitraCodeHelper.CodeConvert")
+            sList.Add("Imports lbDrawEngine.lbnUtilities")
+            sList.Add("Imports lbDrawEngine.LbnCodeHelper.CodeConvert")
 
             sList.Add("")
-            sList.Add("Namespace ixvitraMyCodeConvert")
+            sList.Add("Namespace lbnMyCodeConvert")
 
             sList.Add("Public Class VBCodeHelper")
             sList.Add("    Inherits VBCodeHelperBase")

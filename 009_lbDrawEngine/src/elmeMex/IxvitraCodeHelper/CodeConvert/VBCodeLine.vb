@@ -1,6 +1,6 @@
 Option Compare Text
 
-Namespace elmeMex.IxvitraCodeHelper.CodeConvert
+Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
 
     ''' <summary>
     ''' Base for one line of code. Parse fills the fields from a source line. GenerateVBCode, called

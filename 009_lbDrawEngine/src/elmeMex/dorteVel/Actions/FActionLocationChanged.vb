@@ -1,6 +1,6 @@
-Imports elmeMex.dorteVel.Shapes
+Imports lbDrawEngine.dorteVel.Shapes
 
-Namespace elmeMex.dorteVel.Actions
+Namespace lbDrawEngine.dorteVel.Actions
 
     ''' <summary>
     ''' 形状位置改变

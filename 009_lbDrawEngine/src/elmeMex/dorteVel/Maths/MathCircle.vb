@@ -1,4 +1,4 @@
-Namespace elmeMex.dorteVel.Maths
+Namespace lbDrawEngine.dorteVel.Maths
 ''' <summary>
 ''' 圆形的一些数学函数
 ''' </summary>

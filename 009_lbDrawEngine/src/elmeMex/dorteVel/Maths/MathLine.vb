@@ -1,4 +1,4 @@
-Namespace elmeMex.dorteVel.Maths
+Namespace lbDrawEngine.dorteVel.Maths
 ''' <summary>
 ''' 直线
 ''' </summary>

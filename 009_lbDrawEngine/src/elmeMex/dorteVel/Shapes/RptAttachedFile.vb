@@ -1,6 +1,6 @@
-Imports elmeMex.elriRel
+Imports lbDrawEngine.elriRel
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 Public Class RptAttachedFile
     Inherits RptShape
     ''' <summary>
@@ -13,7 +13,7 @@ Public Class RptAttachedFile
     End Function
     Public Sub New(ByVal oRoot As IRoot, ByVal bAllocID As Boolean)
         MyBase.New(oRoot, bAllocID)
-        Dim oStyle As elmeMex.elriRel.Style
+        Dim oStyle As lbDrawEngine.elriRel.Style
 
         oRoot.BeginUpdate()
         Name = "AttachedFile"
@@ -36,8 +36,8 @@ Public Class RptAttachedFile
     ''' <summary>
     ''' 绘制对象
     ''' </summary>
-    Public Overrides Sub OnPaint(ByVal sender As Object, ByVal e As elmeMex.elriRel.ReportDrawArgs)
-        Dim oStyle As elmeMex.elriRel.Style = Me.Style
+    Public Overrides Sub OnPaint(ByVal sender As Object, ByVal e As lbDrawEngine.elriRel.ReportDrawArgs)
+        Dim oStyle As lbDrawEngine.elriRel.Style = Me.Style
         Dim iWH As Integer
         If Me.AutoSize Then
             ' Text is measured at zoom 1, so the stored size is unzoomed. Zoom is set again before
@@ -89,7 +89,7 @@ Public Class RptAttachedFile
         ' shape holds one attached file.
         Return "F" & Me.ID
     End Function
-    Public Overrides Sub OnClickContextMenuItem(ByVal sender As Object, ByVal e As elmeMex.dorteVel.Shapes.ReportMenus.MenuArgs)
+    Public Overrides Sub OnClickContextMenuItem(ByVal sender As Object, ByVal e As lbDrawEngine.dorteVel.Shapes.ReportMenus.MenuArgs)
         MyBase.OnClickContextMenuItem(sender, e)
         ' These names must match the items added in ManagePopupMenus.
         Select Case e.MenuItem.Name

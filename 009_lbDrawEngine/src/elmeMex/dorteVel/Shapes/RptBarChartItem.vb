@@ -1,6 +1,6 @@
-Imports elmeMex.elriRel
+Imports lbDrawEngine.elriRel
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 Public Class RptBarChartItem
     Public Key As String = "", Name As String = ""
     Public Value As Double = 0, Tag As Object = Nothing

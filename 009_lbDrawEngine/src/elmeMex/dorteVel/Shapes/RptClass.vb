@@ -1,9 +1,9 @@
-Imports elmeMex.elriRel
-Imports elmeMex.Enums
-Imports elmeMex.dorteVel.Shapes.ReportMenus
-Imports elmeMex.dorteVel
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.dorteVel.Shapes.ReportMenus
+Imports lbDrawEngine.dorteVel
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 
     Public Class RptClass
         Inherits RptContainerBase

@@ -1,7 +1,7 @@
-Imports elmeMex.elriRel
-Imports elmeMex.dorteVel.Shapes.ReportMenus
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.dorteVel.Shapes.ReportMenus
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
     Public Class RptGrid
         Inherits RptContainerBase
 

@@ -1,7 +1,7 @@
 Imports System.IO
-Imports elmeMex.Enums
-Imports elmeMex.elriRel
-Namespace elmeMex.dorteVel.Shapes
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.elriRel
+Namespace lbDrawEngine.dorteVel.Shapes
     Public Class RptLinkLabel
         Inherits RptShape
 
@@ -30,7 +30,7 @@ Namespace elmeMex.dorteVel.Shapes
             Me.AutoSize = True
             EndUpdate(False)
         End Sub
-        Public Overrides Sub DrawBorders(ByVal e As elmeMex.elriRel.ReportDrawArgs)
+        Public Overrides Sub DrawBorders(ByVal e As lbDrawEngine.elriRel.ReportDrawArgs)
 
         End Sub
         Public Overrides Sub OnPaint(ByVal sender As Object, ByVal e As ReportDrawArgs)

@@ -1,10 +1,10 @@
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
 
-Imports elmeMex.elriRel
+Imports lbDrawEngine.elriRel
 
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 
     ''' <summary>
     ''' A scrolling list drawn one item per row with an icon and a name. Selected, top and bottom

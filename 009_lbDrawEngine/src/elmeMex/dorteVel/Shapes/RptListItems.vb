@@ -1,7 +1,7 @@
-Imports elmeMex.Enums
-Imports elmeMex.elriRel
-Imports elmeMex.lbnUtilities
-Namespace elmeMex.dorteVel.Shapes
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.lbnUtilities
+Namespace lbDrawEngine.dorteVel.Shapes
 Public Class RptListItems : Inherits lbnUtilities.MyListBase(Of RptListItemBase) : Implements IReadWrite
     Protected m_ReportDesigner As IRoot
 
@@ -82,14 +82,14 @@ Public Class RptListItems : Inherits lbnUtilities.MyListBase(Of RptListItemBase)
     ''' On a count mismatch a message is shown, but the items read so far are kept.
     ''' </summary>
     Public Sub Read(rd As IO.BinaryReader) Implements IReadWrite.Read
-        Dim objCheck As New elmeMex.CollectionObjectCheck
+        Dim objCheck As New lbDrawEngine.CollectionObjectCheck
         ' Needs a list built with a root, because the parameterless constructor leaves
         ' ReportDesigner as Nothing.
         Dim ShapeCreator = Me.ReportDesigner.ShapeCreator
         Me.Clear() : Call objCheck.Read(rd)
         If objCheck.ObjCode = 1111 _
         AndAlso objCheck.Version = 1 Then
-            Dim itmCheck As New elmeMex.ShapeCheck(),
+            Dim itmCheck As New lbDrawEngine.ShapeCheck(),
                 cnt As Integer = objCheck.ObjectCount - 1, i As Integer,
                 itm As RptListItemBase
             For i = 0 To cnt
@@ -108,9 +108,9 @@ Public Class RptListItems : Inherits lbnUtilities.MyListBase(Of RptListItemBase)
     Public Sub Write(wt As IO.BinaryWriter) Implements IReadWrite.Write
         ' Read turns each ShapeCheck name back into an item through CreateListItem, so an item's
         ' ToString decides its type on load.
-        Dim objCheck As New elmeMex.CollectionObjectCheck(1111, Me.Count)
+        Dim objCheck As New lbDrawEngine.CollectionObjectCheck(1111, Me.Count)
         objCheck.Write(wt)
-        Dim itm As RptListItemBase, itmCheck As elmeMex.ShapeCheck
+        Dim itm As RptListItemBase, itmCheck As lbDrawEngine.ShapeCheck
         For i = 0 To UBound
             itm = Me(i)
             itmCheck = New ShapeCheck(itm.ToString)
@@ -125,7 +125,7 @@ Public Class RptListItems : Inherits lbnUtilities.MyListBase(Of RptListItemBase)
         Me.m_ReportDesigner = Nothing
     End Sub
 
-    Public ReadOnly Property ReportDesigner() As elmeMex.IRoot
+    Public ReadOnly Property ReportDesigner() As lbDrawEngine.dorteVel.Shapes.IRoot
         Get
             Return Me.m_ReportDesigner
         End Get

@@ -1,11 +1,11 @@
 Imports System.Drawing.Drawing2D
 Imports System.IO
-Imports elmeMex.elriRel
-Imports elmeMex.DrawObjects
-Imports elmeMex.Enums
-Imports elmeMex.Core
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.DrawObjects
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.Core
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
     ''' <summary>
     ''' Editable rich-text shape. Its formatted content is saved with the report as an Int32 byte
     ''' count followed by that many RTF bytes.

@@ -1,10 +1,10 @@
 Imports System.Drawing.Drawing2D
 Imports System.Drawing
-Imports elmeMex.Enums
-Imports elmeMex.elriRel
-Imports elmeMex.lbnUtilities
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.lbnUtilities
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 Public Class RptRole : Inherits RptRectangle
     Public Overrides Function GetIconKey() As String
         Return "RoleIcon"

@@ -1,11 +1,11 @@
 Option Strict Off
 Option Explicit On 
 Imports System.Drawing
-Imports elmeMex.Enums
+Imports lbDrawEngine.Enums
 Imports System.Windows.Forms
-Imports elmeMex.elriRel
+Imports lbDrawEngine.elriRel
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 Partial Public Class RptScrollBar
     Inherits RptShapePart
 

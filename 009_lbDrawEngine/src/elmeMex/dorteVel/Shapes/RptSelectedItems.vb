@@ -1,19 +1,19 @@
 Option Strict Off
 Option Explicit On 
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 ''' <summary>
 ''' A selection list with an ID index. IDs decide membership, so two objects with the same ID count
 ''' as one.
 ''' </summary>
 Public Class RptSelectedItems
-    Inherits quanoVia.MyListBase(Of RptShapeBase)
+    Inherits lbnUtilities.MyListBase(Of RptShapeBase)
 
-    Private m_IDList As quanoVia.SafeDictionary(Of Int32, RptShapeBase)
+    Private m_IDList As lbnUtilities.SafeDictionary(Of Int32, RptShapeBase)
 
     Public Sub New()
         MyBase.New()
-        m_IDList = New quanoVia.SafeDictionary(Of Int32, RptShapeBase)
+        m_IDList = New lbnUtilities.SafeDictionary(Of Int32, RptShapeBase)
     End Sub
     Public Overrides Sub Clear()
         ' Deselects each shape before emptying the list. The ID index is cleared even when the
@@ -37,7 +37,7 @@ Public Class RptSelectedItems
             m_IDList.Add(oItem.ID, oItem)
         End If
     End Sub
-    Public Overrides Sub Remove(ByVal vObject As elmeMex.dorteVel.Shapes.RptShapeBase)
+    Public Overrides Sub Remove(ByVal vObject As lbDrawEngine.dorteVel.Shapes.RptShapeBase)
         If ContainsKey(vObject.ID) Then
             vObject.BeginUpdate()
             vObject.Selected = False

@@ -1,9 +1,9 @@
 Option Strict Off
 Option Explicit On 
-Imports elmeMex.Enums
+Imports lbDrawEngine.Enums
 Imports System.Drawing
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 ''' <summary>
 ''' Treats the active page's SelectedItem as index 0 and its SelectedItems as indexes 1 to Count-1.
 ''' Everything follows whichever page is active at the time of the call.

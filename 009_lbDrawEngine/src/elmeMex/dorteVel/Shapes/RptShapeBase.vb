@@ -3,16 +3,16 @@ Imports System.Drawing.Printing
 Imports System.Drawing.Drawing2D
 
 
-Imports elmeMex.elriRel
-Imports elmeMex.dorteVel
-Imports elmeMex.dorteVel.Shapes
-Imports elmeMex.dorteVel.Configs
-Imports elmeMex.dorteVel.Maths
-Imports elmeMex.quanoVia
-Imports elmeMex.Enums
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.dorteVel
+Imports lbDrawEngine.dorteVel.Shapes
+Imports lbDrawEngine.dorteVel.Configs
+Imports lbDrawEngine.dorteVel.Maths
+Imports lbDrawEngine.lbnUtilities
+Imports lbDrawEngine.Enums
 
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
     ''' <summary>
     ''' Abstract base for report and diagram shapes. It holds geometry, naming and state flags,
     ''' keeps the binary record in Read and Write, and routes input events to the MustOverride

@@ -1,10 +1,10 @@
 Imports System.Drawing
-Imports elmeMex.Enums
-Imports elmeMex.elriRel
-Imports elmeMex.lbnUtilities
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.lbnUtilities
 Imports System.Windows.Forms.VisualStyles
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 Public Class RptTable
     Inherits RptContainerBase
     ''' <summary>
@@ -149,7 +149,7 @@ Public Class RptTable
         menuMgr.Visible = True
     End Sub
 
-    Public Overrides Sub OnClickContextMenuItem(sender As Object, e As MenuArgs)
+    Public Overrides Sub OnClickContextMenuItem(sender As Object, e As ReportMenus.MenuArgs)
         MyBase.OnClickContextMenuItem(sender, e)
         Select Case e.MenuItem.Name
             Case "TableProperties"

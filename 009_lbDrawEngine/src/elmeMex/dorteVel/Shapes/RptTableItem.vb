@@ -1,7 +1,7 @@
 Imports System.Drawing
-Imports elmeMex.Enums
-Imports elmeMex.elriRel
-Namespace elmeMex.dorteVel.Shapes
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.elriRel
+Namespace lbDrawEngine.dorteVel.Shapes
 ''' <summary>
 ''' A table field row; FieldType is kept in Type1.
 ''' </summary>

@@ -1,10 +1,10 @@
 Imports System.Drawing.Drawing2D
 Imports System.Drawing
-Imports elmeMex.Enums
-Imports elmeMex.elriRel
-Imports elmeMex.lbnUtilities
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.lbnUtilities
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 Public Class RptUseCase : Inherits RptTextBox
     Public Overrides Function GetIconKey() As String
         Return "UseCaseIcon"
@@ -72,7 +72,7 @@ Public Class RptUseCase : Inherits RptTextBox
     ''' The head is split in halves: Name goes on top, and Text starts 1 px above the lower half
     ''' (head 36 puts it at Y+17).
     ''' </summary>
-    Public Overrides Sub OnPaint(sender As Object, e As elmeMex.elriRel.ReportDrawArgs)
+    Public Overrides Sub OnPaint(sender As Object, e As lbDrawEngine.elriRel.ReportDrawArgs)
         Dim rc0 As Rectangle = Me.GetHeadScreenRect(e), fh As Integer
 
 
@@ -190,7 +190,7 @@ Public Class RptUseCase : Inherits RptTextBox
     ''' start or end shape, otherwise the connecting line's Y2 or Y1. Message and other connectors
     ''' are treated alike.
     ''' </summary>
-    Public Overrides Function GetTouchPoint(eConnArgs As lbnUtilities.RptTouchPointArgs) As Point
+    Public Overrides Function GetTouchPoint(eConnArgs As RptTouchPointArgs) As Point
         Dim pt As Point
         pt.X = Me.CenterX
         With eConnArgs.Connector

@@ -1,15 +1,15 @@
 Imports System.Drawing.Drawing2D
 Imports System.Math
 Imports System.IO
-Imports elmeMex.DrawObjects
-Imports elmeMex.Core
+Imports lbDrawEngine.DrawObjects
+Imports lbDrawEngine.Core
 
-Imports elmeMex.elriRel
-Imports elmeMex.dorteVel.Shapes.ReportMenus
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.dorteVel.Shapes.ReportMenus
 Imports System.ComponentModel
-Imports elmeMex.Enums
+Imports lbDrawEngine.Enums
 
-Namespace elmeMex.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes
 
     ''' <summary>
     ''' Base for shapes hosting a Windows Forms control. It draws a rounded frame with a title strip

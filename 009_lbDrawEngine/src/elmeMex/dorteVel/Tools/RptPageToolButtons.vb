@@ -1,7 +1,7 @@
-Imports elmeMex.dorteVel.Shapes
+Imports lbDrawEngine.dorteVel.Shapes
 
 
-Namespace elmeMex.dorteVel.Tools
+Namespace lbDrawEngine.dorteVel.Tools
 
 ''' <summary>
 ''' Fills a ToolStrip with one checkable button per shape tool and turns a click into a create-shape

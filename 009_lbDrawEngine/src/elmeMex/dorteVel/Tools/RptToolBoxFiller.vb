@@ -1,10 +1,10 @@
-Imports elmeMex.ixvitraToolBox.UI
-Imports elmeMex.ixvitraToolBox
+Imports lbDrawEngine.lbnToolBox.UI
+Imports lbDrawEngine.lbnToolBox
 
-Imports elmeMex.elriRel
-Imports elmeMex.dorteVel.Shapes
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.dorteVel.Shapes
 
-Namespace elmeMex.dorteVel.Tools
+Namespace lbDrawEngine.dorteVel.Tools
 
 ''' <summary>
 ''' Fills a ToolBox with two tabs of shape tools and turns an item selection into a create-shape
@@ -188,10 +188,10 @@ Public Class RptToolBoxFiller
     Private Sub ToolBox_TabMouseUp(ByVal sender As ToolBoxTab, ByVal e As System.Windows.Forms.MouseEventArgs)
     End Sub
 
-    Private Sub ToolBox_ItemMouseUp(ByVal sender As elmeMex.ixvitraToolBox.UI.ToolBoxItem, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ToolBox_ItemMouseUp(ByVal sender As lbDrawEngine.lbnToolBox.UI.ToolBoxItem, ByVal e As System.Windows.Forms.MouseEventArgs)
     End Sub
 
-    Private Sub ToolBox_ItemKeyPress(ByVal sender As elmeMex.ixvitraToolBox.UI.ToolBoxItem, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ToolBox_ItemKeyPress(ByVal sender As lbDrawEngine.lbnToolBox.UI.ToolBoxItem, ByVal e As System.Windows.Forms.KeyPressEventArgs)
     End Sub
 End Class
 End Namespace

@@ -29,6 +29,9 @@ Namespace lbDrawEngine.dorteVel.Shapes
         ptA4
         ptA5
         ptLetter
+        ptA3Extra
+        Custom = ptCustom
+        DefaultPaper = ptA4
     End Enum
 
     Public Enum NetRptFieldType As Byte
@@ -40,6 +43,10 @@ Namespace lbDrawEngine.dorteVel.Shapes
         IsPrivate
         IsProtected
         IsFriend
+        [Public] = IsPublic
+        [Private] = IsPrivate
+        [Protected] = IsProtected
+        [Friend] = IsFriend
     End Enum
     Public Enum NetRptVarOrMethod As Byte
         IsVar

@@ -355,7 +355,7 @@ Partial Public Class RptConnector
     Private Sub DrawRotateText(ByVal e As ReportDrawArgs)
         ' Len of Nothing is 0 in VB, so a null Text also skips drawing.
         If Len(Text) > 0 Then
-            DrawRotateText(e, e.DrawingRect, Style, Text, False)
+            MyBase.DrawRotateText(e, e.DrawingRect, Style, Text, False)
         End If
     End Sub
 

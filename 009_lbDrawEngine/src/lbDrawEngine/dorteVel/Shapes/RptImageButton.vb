@@ -52,7 +52,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
             Me.m_BorderDisplayMode = NetRptBorderDisplayMode.AutoDisplay
 
             Call oRoot.BeginUpdate()
-            Me.Style.SetBorders(Color.Blue, LineStyle.Continuous, LineWeight.Thin)
+            Me.Style.SetBorders(System.Drawing.Color.Blue, LineStyle.Continuous, LineWeight.Thin)
             Me.Style.Alignment.Horizontal = Enums.HorizontalAlignment.Center
             Me.Style.Alignment.Vertical = Enums.VerticalAlignment.Center
 

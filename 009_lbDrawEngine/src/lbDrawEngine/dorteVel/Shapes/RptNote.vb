@@ -23,7 +23,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 		Public Sub New(ByVal oRoot As IRoot, ByVal bAllocID As Boolean)
 			MyBase.New(oRoot, bAllocID)
 			Call oRoot.BeginUpdate()
-			Me.Style.Interior.Color = Color.LightYellow
+			Me.Style.Interior.Color = System.Drawing.Color.LightYellow
 			Me.Name = "Note"
 			Call oRoot.EndUpdate(False)
 		End Sub

@@ -684,7 +684,7 @@ Public Class RptPage
         Return sName
     End Function
 
-    Public Sub New(ByVal oRoot As lbcRptDesignDocument, ByVal bAddToScr As Boolean)
+    Public Sub New(ByVal oRoot As IRoot, ByVal bAddToScr As Boolean)
         MyBase.New(oRoot, bAddToScr)
 
         m_PageStateArray = MyBitArray.GetInstance()

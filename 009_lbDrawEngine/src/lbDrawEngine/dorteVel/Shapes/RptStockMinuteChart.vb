@@ -92,7 +92,7 @@ Public Class RptStockMinuteChart
         End Set
     End Property
 
-    Sub New(ByVal oRoot As lbDrawEngine.elriRel.IRoot, ByVal bAllocID As Boolean)
+    Sub New(ByVal oRoot As lbDrawEngine.dorteVel.Shapes.IRoot, ByVal bAllocID As Boolean)
         MyBase.New(oRoot, bAllocID)
         InitForNew()
     End Sub

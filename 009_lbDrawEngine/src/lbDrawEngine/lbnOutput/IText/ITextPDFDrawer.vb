@@ -164,7 +164,7 @@ Namespace lbDrawEngine.lbnOutput.IText
         Public Sub DrawImage(ByVal dr As ReportDrawArgs, ByVal oImage As System.Drawing.Image, ByVal rect As Rectangle) Implements IExtendedDrawing.DrawImage
             Dim cb As PdfContentByte = Me.cb
             Dim RT As Rectangle = GetDrawingRect(dr, rect)
-            Dim img As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(oImage, iTextSharp.text.BaseColor.WHITE)
+            Dim img As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(ToPngBytes(oImage))
             ' RT carries a negative Height (see ITextSharpPaper.GetRectFrom). With Height -100 and
             ' Top 742, the image is drawn 100 high with its lower edge at 642.
             cb.AddImage(img, RT.Width, 0, 0, -RT.Height, RT.Left, RT.Top + RT.Height)
@@ -173,7 +173,7 @@ Namespace lbDrawEngine.lbnOutput.IText
         Public Sub DrawImage(ByVal dr As ReportDrawArgs, ByVal oImage As System.Drawing.Image, ByVal pt As Point) Implements IExtendedDrawing.DrawImage
             Dim cb As PdfContentByte = Me.cb
             Dim RT As Rectangle = GetDrawingRect(dr, New Rectangle(pt.X, pt.Y, oImage.Width, oImage.Height))
-            Dim img As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(oImage, Imaging.ImageFormat.Bmp)
+            Dim img As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(ToPngBytes(oImage))
             cb.AddImage(img, RT.Width, 0, 0, -RT.Height, RT.Left, RT.Top + RT.Height)
             cb.Stroke()
         End Sub

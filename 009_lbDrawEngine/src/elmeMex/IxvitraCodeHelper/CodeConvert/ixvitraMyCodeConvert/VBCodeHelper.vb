@@ -3,9 +3,9 @@ Imports System.Math
 
 Imports Microsoft.VisualBasic
 
-Imports elmeMex.ixvitraUtilities
-Imports elmeMex.IxvitraCodeHelper.CodeConvert
-Namespace elmeMex.IxvitraCodeHelper.CodeConvert.ixvitraMyCodeConvert
+Imports lbDrawEngine.lbnUtilities
+Imports lbDrawEngine.LbnCodeHelper.CodeConvert
+Namespace lbDrawEngine.LbnCodeHelper.CodeConvert.lbnMyCodeConvert
 ''' <summary>
 ''' Sample user conversion. Every source line is returned wrapped in double quotes, so Dim x becomes
 ''' "Dim x".

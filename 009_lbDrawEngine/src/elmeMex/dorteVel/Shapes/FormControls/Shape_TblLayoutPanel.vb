@@ -1,13 +1,13 @@
 Imports System.Drawing.Drawing2D
 Imports System.IO
-Imports elmeMex.elriRel
-Imports elmeMex.DrawObjects
-Imports elmeMex.Enums
-Imports elmeMex.Core
-Imports elmeMex.dorteVel.Shapes.ReportMenus
+Imports lbDrawEngine.elriRel
+Imports lbDrawEngine.DrawObjects
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.Core
+Imports lbDrawEngine.dorteVel.Shapes.ReportMenus
 Imports System.ComponentModel
 
-Namespace elmeMex.dorteVel.Shapes.FormControls
+Namespace lbDrawEngine.dorteVel.Shapes.FormControls
     Public Class RptTabelCellBase
 
     End Class
@@ -344,7 +344,7 @@ Namespace elmeMex.dorteVel.Shapes.FormControls
             MyBase.OnMouseUp(sender, e)
         End Sub
 
-        Public Overrides Sub OnPaintBackgroud(ByVal sender As System.Object, ByVal e As elmeMex.elriRel.ReportDrawArgs)
+        Public Overrides Sub OnPaintBackgroud(ByVal sender As System.Object, ByVal e As lbDrawEngine.elriRel.ReportDrawArgs)
             MyBase.OnPaintBackgroud(sender, e)
             Columns.Reset()
             Rows.Reset()

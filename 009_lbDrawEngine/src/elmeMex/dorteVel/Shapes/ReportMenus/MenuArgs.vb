@@ -1,4 +1,4 @@
-Namespace elmeMex.dorteVel.Shapes.ReportMenus
+Namespace lbDrawEngine.dorteVel.Shapes.ReportMenus
 ''' <summary>
 ''' 菜单的参数
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 
-Imports elmeMex.dorteVel.Shapes
-Namespace elmeMex.dorteVel.Shapes.ReportMenus
+Imports lbDrawEngine.dorteVel.Shapes
+Namespace lbDrawEngine.dorteVel.Shapes.ReportMenus
 
 ''' <summary>
 ''' 菜单组
@@ -298,7 +298,7 @@ Public Class MenuManager
 
                 .Add("PrintSep", "-")
 
-                .Add("Import", CStr(IIf(Root.Language = elmeMex.Enums.NetRptLanguage.China, "导入对象...", "Import...")))
+                .Add("Import", CStr(IIf(Root.Language = lbDrawEngine.Enums.NetRptLanguage.China, "导入对象...", "Import...")))
 
                 .Add("Save", oMyResManager.GetText("Save"), "Save")
                 .Add("SaveAs", oMyResManager.GetText("SaveAs"), "SaveAs")

@@ -94,13 +94,13 @@ Public Class TblLayoutPanelCell
     ''' Order must match Write. Only the shape ID is restored; the reference stays Nothing until
     ''' UpdateCellsContainedShape finds that ID.
     ''' </summary>
-    Public Sub Read(rd As System.IO.BinaryReader) Implements lbDrawEngine.elriRel.IReadWrite.Read
+    Public Sub Read(rd As System.IO.BinaryReader) Implements lbDrawEngine.IReadWrite.Read
         m_RowIndex = rd.ReadInt32
         m_ColumnIndex = rd.ReadInt32
         m_ContainedShapeID = rd.ReadInt32
         m_ContainedShape = Nothing
     End Sub
-    Public Sub Write(wt As System.IO.BinaryWriter) Implements lbDrawEngine.elriRel.IReadWrite.Write
+    Public Sub Write(wt As System.IO.BinaryWriter) Implements lbDrawEngine.IReadWrite.Write
         wt.Write(m_RowIndex)
         wt.Write(m_ColumnIndex)
         ' The ID comes from the live shape at write time, so a cell whose shape was never resolved
@@ -142,7 +142,7 @@ Public Class TblLayoutPanelCells
             Return r
         End Get
     End Property
-    Public Sub Read(rd As System.IO.BinaryReader) Implements lbDrawEngine.elriRel.IReadWrite.Read
+    Public Sub Read(rd As System.IO.BinaryReader) Implements lbDrawEngine.IReadWrite.Read
         Dim objCheck As New CollectionObjectCheck
         ' Cleared first, so a header with another code or version leaves the collection empty and
         ' reads nothing past the header.
@@ -162,7 +162,7 @@ Public Class TblLayoutPanelCells
         ' Links resolve only against shapes already in the parent's ShapeList.
         UpdateCellsContainedShape()
     End Sub
-    Public Sub Write(wt As System.IO.BinaryWriter) Implements lbDrawEngine.elriRel.IReadWrite.Write
+    Public Sub Write(wt As System.IO.BinaryWriter) Implements lbDrawEngine.IReadWrite.Write
         Dim objCheck As New CollectionObjectCheck(C_ObjCode, Me.Count)
         Call objCheck.Write(wt)
         ' Cells are written in storage order, not key order.
@@ -283,14 +283,14 @@ Public Class TblLayoutPanelColumn
     ''' Order must match Write: option byte, width Int32, percent Single, then name and text as
     ''' length-prefixed strings.
     ''' </summary>
-    Public Sub Read(rd As System.IO.BinaryReader) Implements lbDrawEngine.elriRel.IReadWrite.Read
+    Public Sub Read(rd As System.IO.BinaryReader) Implements lbDrawEngine.IReadWrite.Read
         m_CalcValOption = rd.ReadByte
         m_Width = rd.ReadInt32
         m_Percent = rd.ReadSingle
         m_Name = rd.ReadString
         m_Text = rd.ReadString
     End Sub
-    Public Sub Write(wt As System.IO.BinaryWriter) Implements lbDrawEngine.elriRel.IReadWrite.Write
+    Public Sub Write(wt As System.IO.BinaryWriter) Implements lbDrawEngine.IReadWrite.Write
         wt.Write(CByte(m_CalcValOption))
         wt.Write(m_Width)
         wt.Write(m_Percent)

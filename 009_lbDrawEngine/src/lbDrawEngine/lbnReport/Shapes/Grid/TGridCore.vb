@@ -63,7 +63,7 @@ Public Class TGridCore
 #Region " IReadWrite Members "
     Private Const C_DefaultObjCode As Integer = 11111
     Public Sub Read(ByVal rd As System.IO.BinaryReader) Implements IReadWrite.Read
-        Dim oCheck As New lbnUtilities.CollectionObjectCheck
+        Dim oCheck As New lbDrawEngine.CollectionObjectCheck
         oCheck.Read(rd)
         ' A header with another code or version stops reading right after the header and keeps the
         ' current grid.
@@ -84,7 +84,7 @@ Public Class TGridCore
     End Sub
 
     Public Sub Write(ByVal wt As System.IO.BinaryWriter) Implements IReadWrite.Write
-        Dim oCheck As New lbnUtilities.CollectionObjectCheck(C_DefaultObjCode, 0)
+        Dim oCheck As New lbDrawEngine.CollectionObjectCheck(C_DefaultObjCode, 0)
         oCheck.Write(wt)
         Dim nRows As Integer = Me.DataTable.Rows.Count
         Dim nColumns As Integer = Me.DataTable.Columns.Count
