@@ -62,7 +62,7 @@ Namespace lbDrawEngine
         Partial Public Class lbcDocumentPaper
             Public Sub New()
                 MyBase.New()
-                SetPaper(lbePaperType.ptA4, lbeScaleMode.smMM, New SizeF(210, 297), 1)
+                SetPaper(lbePaperType.ptA4, lbeScaleMode.smDpi, New SizeF(210, 297), 1)
             End Sub
             ''' <summary>
             ''' A named paper size ("A3", "A4", "A5", "Letter").
@@ -70,10 +70,10 @@ Namespace lbDrawEngine
             Public Sub New(ByVal sPaperName As String)
                 MyBase.New()
                 Select Case UCase(sPaperName)
-                    Case "A3" : SetPaper(lbePaperType.ptA3, lbeScaleMode.smMM, New SizeF(297, 420), 1)
-                    Case "A5" : SetPaper(lbePaperType.ptA5, lbeScaleMode.smMM, New SizeF(148, 210), 1)
-                    Case "LETTER" : SetPaper(lbePaperType.ptLetter, lbeScaleMode.smMM, New SizeF(216, 279), 1)
-                    Case Else : SetPaper(lbePaperType.ptA4, lbeScaleMode.smMM, New SizeF(210, 297), 1)
+                    Case "A3" : SetPaper(lbePaperType.ptA3, lbeScaleMode.smDpi, New SizeF(297, 420), 1)
+                    Case "A5" : SetPaper(lbePaperType.ptA5, lbeScaleMode.smDpi, New SizeF(148, 210), 1)
+                    Case "LETTER" : SetPaper(lbePaperType.ptLetter, lbeScaleMode.smDpi, New SizeF(216, 279), 1)
+                    Case Else : SetPaper(lbePaperType.ptA4, lbeScaleMode.smDpi, New SizeF(210, 297), 1)
                 End Select
             End Sub
         End Class

@@ -167,7 +167,7 @@ Namespace lbDrawEngine
             Dim nW As Integer = Math.Max(1, CInt((ClientSize.Width - m_Margins.Horizontal) / Zoom))
             Dim nH As Integer = Math.Max(1, CInt((ClientSize.Height - m_Margins.Vertical) / Zoom))
             If HasPage() Then
-                ActivePage.Paper.SetPaper(lbePaperType.ptCustom, lbeScaleMode.smPixel, New SizeF(nW, nH), ActivePage.Paper.Orientation)
+                ActivePage.Paper.SetPaper(lbePaperType.ptCustom, lbeScaleMode.smPixel, New SizeF(nW, nH), If(nW > nH, 2, 1))
                 ActivePage.UpdateSizeFromPaper()
                 Paper.CopyFrom(ActivePage.Paper)
             End If

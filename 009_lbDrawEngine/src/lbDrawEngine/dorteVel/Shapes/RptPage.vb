@@ -70,7 +70,7 @@ Public Class RptPage
 
 
     Protected m_PageStateArray As MyBitArray
-    Private m_Password As String
+    Private m_Password As String = ""
 
     Public Property Password() As String
         Get

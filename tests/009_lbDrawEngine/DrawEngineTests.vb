@@ -1,0 +1,159 @@
+Imports System.Reflection
+Imports lbDrawEngine
+Imports lbDrawEngine.Enums
+Imports lbDrawEngine.dorteVel.Shapes
+Imports lbDrawEngine.elriRel
+Imports priraRex.lbnFiles
+
+Public Class DrawEngineTests
+    ' A navigation button as frmNavigate_Read builds it: named by its function id.
+    Private Shared Function AddNavButton(ByVal oRoot As IRoot, ByVal nFuncID As Integer, ByVal x As Integer, ByVal y As Integer) As RptImageButton
+        Dim btn As New RptImageButton(oRoot, True)
+        btn.ImageAlign = NetRptImageAlign.Left
+        btn.Name = CStr(nFuncID)
+        btn.Text = "Func " & nFuncID
+        btn.SetBounds(x, y, 140, 55)
+        btn.CanMove = False
+        btn.Style.SetBorders(Color.Blue, Border.LineStyle.Continuous, Border.LineWeight.Medium)
+        btn.Image = New Bitmap(16, 16)
+        oRoot.ActivePage.ShapeList.Add(btn)
+        Return btn
+    End Function
+
+    Private Shared Sub SendMouse(ByVal oCtl As Control, ByVal sMethod As String, ByVal pt As Point)
+        Dim m As MethodInfo = GetType(Control).GetMethod(sMethod, BindingFlags.Instance Or BindingFlags.NonPublic)
+        m.Invoke(oCtl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, pt.X, pt.Y, 0)})
+    End Sub
+
+    Private Shared Function TempFile(ByVal sExt As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "p009_" & Guid.NewGuid().ToString("N") & sExt)
+    End Function
+
+    <Fact>
+    Public Sub NavigationPageShowsAndClickReachesHandler()
+        Using frm As New Form With {.Size = New Size(700, 500)}
+            Dim oPages As New NetPagesCtl With {.Dock = DockStyle.Fill}
+            frm.Controls.Add(oPages)
+            Dim oCtl As NetPageCtl = oPages.NetPageCtl
+            oCtl.ActivePage.Locked = True
+            AddNavButton(oCtl, 1001, 20, 20)
+            Dim btn2 As RptImageButton = AddNavButton(oCtl, 1002, 20, 100)
+            Dim sClicked As String = "", sSelected As String = ""
+            AddHandler oPages.ClickShape, Sub(s, oShape) sClicked = oShape.Name
+            AddHandler oCtl.ShapeSelected, Sub(s, oShape) sSelected = If(oShape Is Nothing, "", oShape.Name)
+            frm.Show()
+            Application.DoEvents()
+
+            ' The button is painted where the page puts it on the control.
+            Dim rc As Rectangle = CType(oCtl, IRoot).RectToScreen(btn2.GetClientRect())
+            Using bmp As New Bitmap(oCtl.Width, oCtl.Height)
+                oCtl.DrawToBitmap(bmp, New Rectangle(0, 0, oCtl.Width, oCtl.Height))
+                Dim nInk As Integer = 0
+                For x As Integer = rc.Left To rc.Right - 1
+                    For y As Integer = rc.Top To rc.Bottom - 1
+                        If bmp.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then nInk += 1
+                    Next
+                Next
+                Assert.True(nInk > 20, "caption drawn in the button")
+            End Using
+
+            Dim pt As New Point(rc.Left + rc.Width \ 2, rc.Top + rc.Height \ 2)
+            SendMouse(oCtl, "OnMouseMove", pt)
+            SendMouse(oCtl, "OnMouseDown", pt)
+            SendMouse(oCtl, "OnMouseUp", pt)
+            Assert.Equal("1002", sClicked)
+            Assert.Equal("1002", sSelected)
+            ' Icons come from the embedded (placeholder) resources.
+            Assert.Equal(16, RptRootPackage.RootIcon.Width)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PageSavedInRootFileLoadsBackTheSame()
+        Dim sFile As String = TempFile(".dat")
+        Try
+            Dim oCtl As New NetPageCtl()
+            Dim oPage As RptPage = oCtl.ActivePage
+            AddNavButton(oCtl, 2001, 10, 10)
+            Dim oArrow As New RptConnectorArrow(oCtl, True)
+            oArrow.SetBounds(200, 40, 120, 10)
+            oArrow.Style.Interior.Color = Color.LightBlue
+            oPage.ShapeList.Add(oArrow)
+            Dim oRoot As New FRootFile(sFile)
+            oPage.WriteToSubfile(oRoot)
+            Dim sName As String = oPage.GetSubfileName()
+            oRoot.CloseFile()
+
+            oRoot = New FRootFile(sFile)
+            Dim oBack As RptPage = New NetPageCtl().ReadFromSubfile(oRoot, sName, True)
+            oRoot.CloseFile()
+            Assert.Equal(2, oBack.ShapeList.Count)
+            Dim btn As RptImageButton = Assert.IsType(Of RptImageButton)(oBack.ShapeList(0))
+            Assert.Equal("2001", btn.Name)
+            Assert.Equal("Func 2001", btn.Text)
+            Assert.Equal(New Rectangle(10, 10, 140, 55), btn.GetClientRect())
+            Assert.Equal(Color.Blue.ToArgb(), btn.Style.LeftBorder.Color.ToArgb())
+            Dim arrow As RptConnectorArrow = Assert.IsType(Of RptConnectorArrow)(oBack.ShapeList(1))
+            Assert.Equal(oArrow.GetClientRect(), arrow.GetClientRect())
+            Assert.Equal(Color.LightBlue.ToArgb(), arrow.Style.Interior.Color.ToArgb())
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BarChartDrawsBarsToScale()
+        Using frm As New Form With {.Size = New Size(900, 700)}
+            Dim oCtl As New NetPageCtl() With {.Dock = DockStyle.Fill}
+            frm.Controls.Add(oCtl)
+            Dim oChart As New RptVBarChart(oCtl, True)
+            oChart.Text = "Sales"
+            oChart.SetBounds(10, 10, 400, 300)
+            For Each v As Double In {10.0, 20.0, 40.0}
+                oChart.Bars.AddObject(New RptBarChartItem("M" & v, v), -1)
+            Next
+            oCtl.ActivePage.ShapeList.Add(oChart)
+            frm.Show()
+            Using bmp As New Bitmap(oCtl.Width, oCtl.Height)
+                oCtl.DrawToBitmap(bmp, New Rectangle(0, 0, oCtl.Width, oCtl.Height))
+                Dim h() As Integer = {oChart.Bars(0).ClipRect.Height, oChart.Bars(1).ClipRect.Height, oChart.Bars(2).ClipRect.Height}
+                Assert.True(h(2) > 50)
+                Assert.InRange(h(1) * 2, h(2) - 2, h(2) + 2)
+                Assert.InRange(h(0) * 4, h(2) - 4, h(2) + 4)
+                Dim rc As Rectangle = oChart.Bars(2).ClipRect
+                Assert.Equal(Color.Green.ToArgb(), bmp.GetPixel(rc.Left + 2, rc.Bottom - 2).ToArgb())
+            End Using
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DocumentExportsToPdfWithOnePagePerPage()
+        Dim sRoot As String = TempFile(".dat"), sPdf As String = TempFile(".pdf")
+        Try
+            Using frm As New Form
+                Dim oPages As New NetPagesCtl With {.Dock = DockStyle.Fill}
+                frm.Controls.Add(oPages)
+                frm.Show()
+                oPages.OpenRootFile(sRoot)
+                For i As Integer = 1 To 3
+                    Dim oPage As RptPage = oPages.CreatePage(0, 0, True)
+                    AddNavButton(oPages.ActiveRoot, 3000 + i, 20, 20)
+                Next
+                oPages.SaveAll()
+                oPages.ExportToPdf(sPdf, NetRptPrintOption.AllPages)
+                oPages.CloseRootFile()
+            End Using
+            Dim rd As New iTextSharp.text.pdf.PdfReader(sPdf)
+            Assert.Equal(3, rd.NumberOfPages)
+            ' The buttons' pictures are in the pages as image objects.
+            Dim oRes As iTextSharp.text.pdf.PdfDictionary = rd.GetPageN(1).GetAsDict(iTextSharp.text.pdf.PdfName.Resources)
+            Assert.NotNull(oRes.GetAsDict(iTextSharp.text.pdf.PdfName.Xobject))
+            rd.Close()
+        Finally
+            IO.File.Delete(sRoot)
+            IO.File.Delete(sPdf)
+        End Try
+    End Sub
+End Class
