@@ -9,7 +9,8 @@ Public Class DrawEngineTests
     ' A navigation button as frmNavigate_Read builds it: named by its function id.
     Private Shared Function AddNavButton(ByVal oRoot As IRoot, ByVal nFuncID As Integer, ByVal x As Integer, ByVal y As Integer) As RptImageButton
         Dim btn As New RptImageButton(oRoot, True)
-        btn.ImageAlign = NetRptImageAlign.Left
+        btn.ImageAlign = NetRptImageAlign.CurrentPage
+        btn.BorderDisplayMode = NetRptBorderDisplayMode.ShowNone
         btn.Name = CStr(nFuncID)
         btn.Text = "Func " & nFuncID
         btn.SetBounds(x, y, 140, 55)
@@ -36,6 +37,7 @@ Public Class DrawEngineTests
             frm.Controls.Add(oPages)
             Dim oCtl As NetPageCtl = oPages.NetPageCtl
             oCtl.ActivePage.Locked = True
+            oCtl.ActivePage.SelectionMode = NetRptSelectionMode.BandRectSelect
             AddNavButton(oCtl, 1001, 20, 20)
             Dim btn2 As RptImageButton = AddNavButton(oCtl, 1002, 20, 100)
             Dim sClicked As String = "", sSelected As String = ""

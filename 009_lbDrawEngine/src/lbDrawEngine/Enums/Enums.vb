@@ -223,6 +223,8 @@ Namespace lbDrawEngine.Enums
     Public Enum NetRptBorderDisplayMode As Byte
         AutoDisplay
         ConstDisplay
+        ShowNone
+        Raised
     End Enum
     Public Enum NetRptFileOPOption As Byte
         ConfigFile
@@ -239,6 +241,7 @@ Namespace lbDrawEngine.Enums
         Right
         Top
         Bottom
+        CurrentPage
     End Enum
     Public Enum NetRptImageScaling As Byte
         None

@@ -16,6 +16,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
     Public Enum NetRptSelectionMode As Byte
         MultiSelection
         SingleSelection
+        BandRectSelect
     End Enum
 
     ''' <summary>
@@ -31,6 +32,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
         ptLetter
         ptA3Extra
         Custom = ptCustom
+        USER = ptCustom
         DefaultPaper = ptA4
     End Enum
 
@@ -69,6 +71,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
         PartOfShape
         Container
         Page
+        sGroup
     End Enum
 
     ''' <summary>
@@ -85,6 +88,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
         smDpi = 7
         smPoint = 8
         smPDF = 9
+        Pixel = smPixel
     End Enum
 
     Public Enum lbeMouseSign

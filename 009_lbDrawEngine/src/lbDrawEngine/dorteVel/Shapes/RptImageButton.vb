@@ -134,8 +134,8 @@ Namespace lbDrawEngine.dorteVel.Shapes
                             "")
                 End If
 
-                ' With an image, the border is drawn only in ConstDisplay mode. Without an image,
-                ' the border is always drawn so an empty button stays visible.
+                ' With an image, the border is drawn only in ConstDisplay or Raised mode. Without an
+                ' image, the border is drawn unless ShowNone, so an empty button stays visible.
                 If Not Me.m_Image Is Nothing Then
                     If Not ImageView.IsEmpty Then
                         Call oExView.DrawImage( _
@@ -143,7 +143,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                                 Me.pGetDrawingImage(), _
                                 ImageView)
                     End If
-                    If Me.m_BorderDisplayMode = NetRptBorderDisplayMode.ConstDisplay Then
+                    If Me.m_BorderDisplayMode = NetRptBorderDisplayMode.ConstDisplay OrElse Me.m_BorderDisplayMode = NetRptBorderDisplayMode.Raised Then
                         Call oExView.PaintRoundedRect( _
                                 e, _
                                 m_style, _
@@ -151,7 +151,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                                 CInt(Me.Radius * zoom), _
                                 "")
                     End If
-                Else
+                ElseIf Me.m_BorderDisplayMode <> NetRptBorderDisplayMode.ShowNone Then
                     Call oExView.PaintRoundedRect( _
                             e, _
                             m_style, _
