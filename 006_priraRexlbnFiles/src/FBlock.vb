@@ -216,6 +216,8 @@ Public Class FBlockManager
     End Function
 
     Private Function NewBlock(ByVal nBufferSize As UInteger) As FBlock
+        ' The counter is shared by every open container, so it is raised past this one's IDs first.
+        If m_Blocks.Count > 0 Then FBlock.LastBlockID = Math.Max(FBlock.LastBlockID, m_Blocks.Keys(m_Blocks.Count - 1))
         Dim oBlock As New FBlock(FBlock.LastBlockID + 1UI, EndPosition(), nBufferSize)
         m_RootFile.ExpandFileLength(oBlock.StartPosition + nBufferSize)
         F_AddLoaded(oBlock)

@@ -152,6 +152,10 @@ Public Class FSubfileManager
 
     Public Function OpenOrCreate(ByVal sName As String) As FSubfile
         If Contains(sName) Then Return OpenExist(sName)
+        ' The ID counter is shared by every open container, so it is raised past this one's IDs first.
+        For Each oExisting As FSubfileInfo In SubfileInfoList
+            FSubfileInfo.SafeUpdateLastFileID(oExisting.FileID)
+        Next
         Dim oInfo As New FSubfileInfo(SubfileInfoList, True, sName, m_RootFile.DefaultBlockSize)
         SubfileInfoList.Add(oInfo)
         Return OpenExist(oInfo)

@@ -45,8 +45,23 @@ Public Class RootFileTests
             Dim oNew As FSubfile = oRoot.SubFileManager.OpenOrCreate("page2.pge")
             oNew.Write(big)
             Assert.Equal(big, ReadAll(oRoot, "page2.pge"))
-            oRoot.CloseFile()
             Assert.Equal(nLength, New IO.FileInfo(sFile).Length)
+            ' A second container opened meanwhile shares the ID counters; both stay intact.
+            Dim sFile2 As String = sFile & "2"
+            Dim oOther As New FRootFile(sFile2)
+            Dim other() As Byte = CType(big.Clone(), Byte())
+            Array.Reverse(other)
+            oRoot.SubFileManager.OpenOrCreate("page3.pge").Write(other)
+            oOther.SubFileManager.OpenOrCreate("x").WriteString("x")
+            Assert.Equal(other, ReadAll(oRoot, "page3.pge"))
+            Assert.Equal(big, ReadAll(oRoot, "page2.pge"))
+            oOther.CloseFile()
+            IO.File.Delete(sFile2)
+            oRoot.CloseFile()
+            oRoot = New FRootFile(sFile)
+            Assert.Equal(other, ReadAll(oRoot, "page3.pge"))
+            Assert.Equal(big, ReadAll(oRoot, "page2.pge"))
+            oRoot.CloseFile()
         Finally
             IO.File.Delete(sFile)
         End Try
