@@ -140,6 +140,7 @@ Partial Class lbDrawerCtl
         m_ReportManager = oReportManager
         m_DrawerPreview = oReportManager.DrawerPreview
         m_DrawerPrint = oReportManager.DrawerPrint
+        ResizeControl()
     End Sub
 
     ''' <summary>

@@ -7,4 +7,6 @@ Public Enum lbeFileType
     ftExcel2007NoMacro
     ftExcel2007MacroEnabled
     ftPDFFile
+    ftExcel2007EnableMacro = ftExcel2007MacroEnabled
+    ftPdf = ftPDFFile
 End Enum

@@ -28,6 +28,37 @@ Friend Module mdlReportStruct
 
 #End Region
 
+	''' <summary>
+	''' Record codes written before the blocks of a page.
+	''' </summary>
+	Public Enum RecordType As Integer
+		PageInfo = C_Page_Info
+		PageSetupInfo = C_Setup_Info
+		ShapeList = C_PageContent
+	End Enum
+
+	Public Enum ExcelRecordType As Integer
+		Endfile = &HA
+		PageEnd = C_Page_End
+		SST = &HFC
+	End Enum
+
+	Public Enum OPCODE As Integer
+		S_SHAPE = C_Event
+	End Enum
+
+	''' <summary>
+	''' type1/type2 codes of containers and grid rows.
+	''' </summary>
+	Public Enum TReportItemType As Byte
+		rtTContainer = C_Container
+	End Enum
+
+	Public Enum TContainerType As Byte
+		ctContainer = 0
+		ctGrid = C_Grid
+	End Enum
+
 	Public Const C_DrawMode As Byte = 1
 	Public Const C_DrawStyle As Byte = 3
 	Public Const C_DrawWidth As Byte = 4

@@ -65,7 +65,7 @@ Namespace Utilities
                 Return False
             End If
         End Function
-        Default Public Property ItemOf(ByVal BitIndex As Byte) As Boolean
+        Default Public Property Item(ByVal BitIndex As Byte) As Boolean
             Get
                 Return Me.GetValue(BitIndex)
             End Get

@@ -1,4 +1,4 @@
-Namespace ixvitraGrouping
+Namespace lbnGrouping
     ''' <summary>
     ''' Holds one data table plus the group and sort settings, the group list and the sorted view.
     ''' All four objects are created on first access.
@@ -140,17 +140,17 @@ Namespace ixvitraGrouping
                 ' already made sure it is never -1 here.
                 i = GroupConfig.IndexOf(oSortItem.FieldName)
                 If oSortItem.isAsc Then
-                    If x(i) > y(i) Then
+                    If x.GroupFieldVal(i) > y.GroupFieldVal(i) Then
                         Return True '若已比较的任一字段的x>y,则在已比较的范围内,x>y,有x>y 则x就必须在y后面,否则不符
-                    ElseIf x(i) = y(i) Then
+                    ElseIf x.GroupFieldVal(i) = y.GroupFieldVal(i) Then
                         '若相等则继续比较下一字段
                     Else 'x<y
                         Return False '若排序时有任一字段的x小于y,,则x就必须在y的前面,否则不符
                     End If
                 Else '降序时
-                    If x(i) < y(i) Then
+                    If x.GroupFieldVal(i) < y.GroupFieldVal(i) Then
                         Return True
-                    ElseIf x(i) = y(i) Then
+                    ElseIf x.GroupFieldVal(i) = y.GroupFieldVal(i) Then
                         '若相等则继续比较下一字段
                     Else  'x>y
                         Return False

@@ -1,4 +1,4 @@
-Namespace ixvitraGrouping
+Namespace lbnGrouping
     ''' <summary>
     ''' A zero-based wrapper over List(Of T). It allows duplicates, Remove drops only the first
     ''' match, and bad indexes throw.

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Namespace ixvitraGrouping
+Namespace lbnGrouping
     Public Class lbcSortItem
         Public FieldName As String = ""
         Public isAsc As Boolean = True

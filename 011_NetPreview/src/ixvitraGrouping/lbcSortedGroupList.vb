@@ -1,4 +1,4 @@
-Namespace ixvitraGrouping
+Namespace lbnGrouping
     '这个类不应该自己排序它自己，而只能排序自己引用的grouplist，是否顺序是groupconfig的，直接排序是否升序是排序设置的
     '分组之间的排序与否由此控制，而每个分组内部的排序已经在排序中完成.
     Public Class lbcSortedGroupList

@@ -1,4 +1,4 @@
-Namespace ixvitraGrouping
+Namespace lbnGrouping
     Public MustInherit Class lbcUniqueListBase(Of T)
         ''' <summary>
         ''' Index order is key order, not insertion order. For example, string keys "10" and "9"

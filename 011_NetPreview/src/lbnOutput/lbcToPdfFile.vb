@@ -65,9 +65,6 @@ Public Class lbcToPdfFile
             Return False
         End If
 
-        ' Compress is a shared setting, so it applies to every document in the process.
-        iTextSharp.text.Document.Compress = True
-
         ' The paper is synced before the page rectangle is built, so the PDF page size matches the
         ' current report paper.
         Me.DrawingPaper.SyncFrom_DocPaper(Me.ReportManager.Paper)

@@ -7,6 +7,16 @@ Namespace lbnReport
         poPrintName = 1
         poPrintText = 2
         poPrintTotalVal = 3
+        poPrintTotalValue = poPrintTotalVal
+        poPrintTotal = poPrintTotalVal
+        poPrintCaption = poPrintName
+        Value = poPrintValue
+        poNormal = poPrintValue
+        DetailOnly = poPrintValue
+        Caption = poPrintText
+        poCaption = poPrintText
+        Head = poPrintText
+        TitleOnly = poPrintText
     End Enum
 
 
@@ -24,5 +34,12 @@ Namespace lbnReport
         smDpi
         smPoint
         smPDF
+        ByCellCount
+        ByLineCount
+        smMillimeter = smMM
+        Millimeter = smMM
+        mil100 = smMM
+        Inch = smInch
+        Point = smPoint
     End Enum
 End Namespace

@@ -11,6 +11,17 @@ Public Class Style
 
   Private _ReportManager As lbcReportManager
 
+  ''' <summary>
+  ''' Which default style a style starts from, numbered as in lbcReportManager.GetDefaultStyle.
+  ''' </summary>
+  Public Enum STY_TYPE As Byte
+    Normal = 0
+    Header = 1
+    Detail = 2
+    Footer = 3
+    Shapes = 4
+  End Enum
+
   Public Const DEFAULTFont_NAME As String = "SimSun"
   Public Const DEFAULTFont_SIZE As Single = 9.0!
   Public Const DEFAULT_EXCEL_Format As String = "General"

@@ -695,6 +695,10 @@ Public Class lbcColumnFormat
         Me.SetValues(eDataType, sColFormat, sColBorder)
     End Sub
 
+    Public Sub New(ByVal eDataType As lbeColumnDataType, ByVal sColFormat As String)
+        Me.SetValues(eDataType, sColFormat, "")
+    End Sub
+
     Public Sub New(ByVal oColumnFormat As lbcColumnFormat)
         Me.CopyFrom(oColumnFormat)
     End Sub

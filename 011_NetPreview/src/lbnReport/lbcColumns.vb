@@ -963,6 +963,11 @@ Public Class lbcColumns
         Dim oQuickWriterMgr As NetPreview.DynamicCall.TQuickWriterMananger = Me.ReportManager.ReportDrawer.QuickWriterMgr
         Dim oQuickWriter As NetPreview.DynamicCall.TQuickWriter = oQuickWriterMgr.FAdd(oRecord)
         oQuickWriterMgr = Nothing
+        Dim I As Integer, sField As String
+        For I = 0 To Me.Count() - 1
+            sField = IIf(Len(Me(I).TBFieldName) > 0, Me(I).TBFieldName, Me(I).Name)
+            If oQuickWriter.Contains(sField) Then Me(I).Value = oQuickWriter.GetValue(oRecord, sField)
+        Next
 
     End Sub
 

@@ -124,6 +124,25 @@ Public Class lbcDrawerPreview
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
+    ''' <summary>
+    ''' Paints the grey background, the paper with its shadow, and then lets BeginDraw handlers draw
+    ''' the current page. Nothing is drawn when a BeforeRedraw handler cancels.
+    ''' </summary>
+    Public Sub Draw(ByVal g As Graphics)
+        Dim bCancel As Boolean = False
+        RaiseEvent BeforeRedraw(bCancel)
+        If bCancel Then Exit Sub
+        Dim e As New Graph.DrawerArgs(ReportManager.GdiManager, g, Me)
+        m_PaperRect = RectangleF.FromLTRB(AX(0), AY(0), AX(Paper.Width), AY(Paper.Height))
+        e.PaperRect = m_PaperRect
+        e.BackgroudRect = m_BackgroudRect
+        e.ClipRect = SysToUserRect(RectangleF.Intersect(m_PaperRect, m_BackgroudRect))
+        DrawBackgroud(e)
+        DrawPaperBackgroud(e)
+        RaiseEvent BeginDraw(e)
+        RaiseEvent AfterRepaint(e)
+    End Sub
+
     Public ReadOnly Property IsUpdating() As Boolean
         Get
             Return _isUpdating

@@ -51,6 +51,50 @@ Namespace lbnReport
             End Set
         End Property
 
+        ''' <summary>
+        ''' The page events the file outputs read: one per grid row (one cell per grid cell) or
+        ''' text shape, each cell with its box in paper coordinates, its text and its style.
+        ''' </summary>
+        Private Sub BuildEventsFromShapes()
+            m_lstEvents.Clear()
+            Dim oShape As Shapes.TShapeBase
+            Dim oEvent As lbcEvent
+            For i As Integer = 0 To ShapeList.UBound
+                oShape = ShapeList(i)
+                If TypeOf oShape Is Shapes.TGridRow Then
+                    Dim oRow As Shapes.TGridRow = CType(oShape, Shapes.TGridRow)
+                    If oRow.Items.Count < 1 Then Continue For
+                    oEvent = NewShapeEvent(oShape, oRow.Items.Count)
+                    For n As Integer = 0 To oRow.Items.UBound
+                        With oRow.Items(n)
+                            SetEventCell(oEvent.Cells(n), New RectangleF(.Left, .Top, .Width, .Height), .Text, .GetStyle())
+                            If .HasUserFunction Then oEvent.Cells(n).HasUserFunction = 1
+                        End With
+                    Next
+                ElseIf TypeOf oShape Is Shapes.TText Then
+                    oEvent = NewShapeEvent(oShape, 1)
+                    SetEventCell(oEvent.Cells(0), oShape.Outline.ClientRect, CType(oShape, Shapes.TText).Text, oShape.Style)
+                Else
+                    Continue For
+                End If
+                RaiseEvent AfterReadEvent(oEvent)
+            Next
+        End Sub
+        Private Function NewShapeEvent(ByVal oShape As Shapes.TShapeBase, ByVal nCellCount As Integer) As lbcEvent
+            Dim oEvent As lbcEvent = CreateNewEvent()
+            oEvent.EventType.type1 = oShape.type1
+            oEvent.EventType.type2 = oShape.type2
+            oEvent.EventType.ReportArea = oShape.ReportArea
+            oEvent.SetCellCount(nCellCount)
+            Return oEvent
+        End Function
+        Private Sub SetEventCell(ByVal oCell As lbcCellType, ByVal rc As RectangleF, ByVal sText As String, ByVal oStyle As Style)
+            oCell.X1 = rc.Left : oCell.Y1 = rc.Top
+            oCell.X2 = rc.Right : oCell.Y2 = rc.Bottom
+            oCell.Text = sText
+            oCell.m_Style = oStyle
+        End Sub
+
         Public Sub Clear()
             m_lstEvents.Clear()
             ShapeList.Clear()
@@ -69,6 +113,7 @@ Namespace lbnReport
                             Exit While
                         Case RecordType.ShapeList
                             ShapeList.Read(rd)
+                            BuildEventsFromShapes()
                             ' ShapeList must be the last record that Read consumes; the PageEnd
                             ' header Write puts after it is left unread for the caller.
                             Exit While

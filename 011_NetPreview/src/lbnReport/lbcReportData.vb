@@ -504,9 +504,9 @@ Error_Handle:
         With oEvent
             ' Only the first cell's flag is checked. When it is set, every cell of the event is
             ' processed.
-            If .Item(0).HasUserFunction > 0 Then
+            If .Cells(0).HasUserFunction > 0 Then
                 For nIndex = 0 To .CellCount - 1
-                    Call pDoUserFuncs(.Item(nIndex))
+                    Call pDoUserFuncs(.Cells(nIndex))
                 Next
             End If
         End With

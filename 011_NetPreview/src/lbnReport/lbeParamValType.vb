@@ -7,6 +7,7 @@ Namespace lbnReport
         VTNumeric
         VTDateTime
         VTAnsiString
+        VTYesNo
     End Enum
 
 End Namespace

@@ -6,5 +6,8 @@ Namespace lbnReport
         rtReportHeader
         rtReportBody
         rtReportFooter
+        smHeader = rtReportHeader
+        smDetail = rtReportBody
+        smFooter = rtReportFooter
     End Enum
 End Namespace

@@ -22,6 +22,9 @@ Public Class lbcDocumentPaper
     Protected m_MarginTop As Single = 0
     Protected m_MarginRight As Single = 0
     Protected m_MarginBottom As Single = 0
+    Public Sub New()
+        MyBase.New()
+    End Sub
     Public Sub New(ByVal oSourPaper As lbcDocumentPaper)
         Me.CopyFrom(oSourPaper)
     End Sub
@@ -102,7 +105,7 @@ Public Class lbcDocumentPaper
         Dim uUnit As lbePageUnit
         Dim fValue As Single = 0
         Dim nResult As Single = 0
-        fendeLia.ParseSizeUnit(sWidthWithUnit, uUnit, fValue)
+        Me.ParseSizeUnit(sWidthWithUnit, uUnit, fValue)
         nResult = fValue
         If uUnit = lbePageUnit.smNone Then
             If (fValue <= 1.0!) Then
@@ -110,7 +113,7 @@ Public Class lbcDocumentPaper
             End If
             uUnit = Me.PageUnit
         End If
-        Return fendeLia.ConvertUserX(nResult, uUnit, Me.PageUnit)
+        Return Me.ConvertUserX(nResult, uUnit, Me.PageUnit)
     End Function
     ''' <summary>
     ''' A unitless value of 1 or less is a fraction of the body height, with no subtraction. For
@@ -120,14 +123,14 @@ Public Class lbcDocumentPaper
         Dim uUnit As lbePageUnit
         Dim fValue As Single = 0
         Dim nResult As Single = 0
-        fendeLia.ParseSizeUnit(sWidthWithUnit, uUnit, fValue)
+        Me.ParseSizeUnit(sWidthWithUnit, uUnit, fValue)
         nResult = fValue
         If uUnit = lbePageUnit.smNone Then
             If (fValue <= 1.0!) Then
                 nResult = ActualBodyHeight * fValue
             End If
         End If
-        Return fendeLia.ConvertUserY(nResult, uUnit, Me.PageUnit)
+        Return Me.ConvertUserY(nResult, uUnit, Me.PageUnit)
     End Function
     ''' <summary>
     ''' The field order must match Write: base fields first, then the left, top, right and bottom
@@ -250,6 +253,17 @@ Public Class lbcDrawingPaper
         End With
         Me.EndUpdating()
     End Sub
+    ''' <summary>
+    ''' Each point converted from eSourUnit to eDestUnit; Nothing stays Nothing.
+    ''' </summary>
+    Public Function ConvertPoints(ByVal pts() As PointF, ByVal eSourUnit As lbePageUnit, ByVal eDestUnit As lbePageUnit) As PointF()
+        If pts Is Nothing Then Return Nothing
+        Dim rt(pts.GetUpperBound(0)) As PointF
+        For i As Integer = 0 To pts.GetUpperBound(0)
+            rt(i) = New PointF(Me.ConvertUserX(pts(i).X, eSourUnit, eDestUnit), Me.ConvertUserY(pts(i).Y, eSourUnit, eDestUnit))
+        Next
+        Return rt
+    End Function
     Public Overridable Function GetPointFrom(ByVal pt As PointF) As PointF
         Return New PointF(Me.GetXFrom(pt.X), Me.GetYFrom(pt.Y))
     End Function
@@ -257,20 +271,20 @@ Public Class lbcDrawingPaper
     ''' This converts from the document paper's unit into this paper's unit.
     ''' </summary>
     Public Function GetXFrom(ByVal fSourX As Single) As Single
-        Return fendeLia.ConvertUserX(fSourX, Me.m_DocumentPaper.PageUnit, Me.m_PageUnit)
+        Return Me.ConvertUserX(fSourX, Me.m_DocumentPaper.PageUnit, Me.m_PageUnit)
 
     End Function
     Public Overridable Function GetYFrom(ByVal fSourY As Single) As Single
-        Return fendeLia.ConvertUserY(fSourY, Me.m_DocumentPaper.PageUnit, Me.m_PageUnit)
+        Return Me.ConvertUserY(fSourY, Me.m_DocumentPaper.PageUnit, Me.m_PageUnit)
     End Function
     Public Overridable Function GetRectFrom(ByVal tSourRect As RectangleF) As RectangleF
-        Return fendeLia.ConvertRectF(tSourRect, Me.m_DocumentPaper.PageUnit, Me.m_PageUnit)
+        Return Me.ConvertRectF(tSourRect, Me.m_DocumentPaper.PageUnit, Me.m_PageUnit)
     End Function
     ''' <summary>
     ''' The corners are given as left, top, right and bottom, not as position and size.
     ''' </summary>
     Public Overridable Function GetRectFrom(ByVal X1 As Single, ByVal Y1 As Single, ByVal X2 As Single, ByVal Y2 As Single) As RectangleF
-        Return fendeLia.ConvertRectF(RectangleF.FromLTRB(X1, Y1, X2, Y2), Me.m_DocumentPaper.PageUnit, Me.m_PageUnit)
+        Return Me.ConvertRectF(RectangleF.FromLTRB(X1, Y1, X2, Y2), Me.m_DocumentPaper.PageUnit, Me.m_PageUnit)
     End Function
 End Class
 

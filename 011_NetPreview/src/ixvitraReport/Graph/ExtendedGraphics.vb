@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.Drawing.Drawing2D
 Imports System.Runtime.InteropServices
 
-Namespace ixvitraReport.Graph
+Namespace lbnReport.Graph
 
 	''' <summary>
 	''' Wraps one Graphics and one GdiManager. Pens, fonts and brushes from GdiManager are used as
@@ -794,5 +794,49 @@ Namespace ixvitraReport.Graph
 		Private m_hasParentClip As Boolean = False
 
 #End Region
+
+		''' <summary>
+		''' Where each line of the text starts when drawn into rect (one point per piece split at
+		''' WordWrapChars), placed like InnerDrawText places it, but at the line's baseline, since
+		''' PDF text is positioned by its baseline.
+		''' </summary>
+		Public Function GetPdfTextsPoint(ByVal Text As String, ByVal oStyle As Style, ByVal rect As RectangleF, Optional ByVal WordWrapChars As String = "") As PointF()
+			Dim font As Font = m_GdiManager.GetFont(oStyle.Font)
+			Dim tAlignment As Alignment = oStyle.Alignment
+			Dim horAlig As NetPreview.Enums.HorizontalAlignment = CType(tAlignment.Horizontal, NetPreview.Enums.HorizontalAlignment)
+			Dim sArray() As String
+			If Len(WordWrapChars) > 0 Then
+				sArray = Split(Text, WordWrapChars)
+			Else
+				sArray = New String() {Text}
+			End If
+			Dim fLineHeight As Single = _graphics.MeasureString("AA", font).Height
+			If sArray.Length > 1 Then fLineHeight = fLineHeight - 2
+			Dim ff As FontFamily = font.FontFamily
+			Dim fAscent As Single = font.GetHeight(_graphics) * ff.GetCellAscent(font.Style) / ff.GetLineSpacing(font.Style)
+			Dim fFirstY As Single
+			Select Case tAlignment.Vertical
+				Case Alignment.VerticalAlignment.Bottom
+					fFirstY = rect.Bottom - fLineHeight * sArray.Length - 1
+				Case Alignment.VerticalAlignment.Center
+					fFirstY = rect.Top + (rect.Height - fLineHeight * sArray.Length) / 2
+				Case Else
+					fFirstY = rect.Top + 1
+			End Select
+			Dim pts(sArray.GetUpperBound(0)) As PointF
+			Dim oSize As SizeF
+			For i As Integer = 0 To sArray.GetUpperBound(0)
+				oSize = _graphics.MeasureString(sArray(i), font)
+				If horAlig = NetPreview.Enums.HorizontalAlignment.Center Then
+					pts(i).X = rect.X + (rect.Width - oSize.Width) / 2
+				ElseIf horAlig = NetPreview.Enums.HorizontalAlignment.Right Then
+					pts(i).X = rect.Right - oSize.Width - 3 - (tAlignment.Indent * CELL_INDENT_SIZE)
+				Else
+					pts(i).X = rect.X + CELL_XY_PAD + tAlignment.Indent * CELL_INDENT_SIZE
+				End If
+				pts(i).Y = fFirstY + fLineHeight * i + fAscent
+			Next
+			Return pts
+		End Function
 	End Class
 End Namespace

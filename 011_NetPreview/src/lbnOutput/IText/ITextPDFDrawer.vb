@@ -202,7 +202,7 @@ Public Class ITextPDFDrawer
     Public Sub DrawImage(ByVal dr As ShapeDrawArgs, ByVal oImage As System.Drawing.Image, ByVal rect As System.Drawing.RectangleF) Implements NetPreview.lbnReport.Graph.IExtendedDrawing.DrawImage
         Dim oContent As PdfContentByte = Me.cb
         Dim rcImage As RectangleF = Me.GetDrawingRect(dr, rect)
-        Dim oITextImage As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(oImage, Imaging.ImageFormat.Bmp)
+        Dim oITextImage As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(ImageToBuffer(oImage, 0))
         oContent.AddImage(oITextImage, rcImage.Width, 0, 0, -rcImage.Height, rcImage.Left, rcImage.Top + rcImage.Height)
         oContent.Stroke()
         oContent = Nothing
@@ -216,7 +216,7 @@ Public Class ITextPDFDrawer
         Dim oContent As PdfContentByte = Me.cb
         Dim rcSour As New RectangleF(pt.X, pt.Y, oImage.Width, oImage.Height)
         Dim rcImage As RectangleF = Me.GetDrawingRect(dr, rcSour)
-        Dim oITextImage As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(oImage, Imaging.ImageFormat.Bmp)
+        Dim oITextImage As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(ImageToBuffer(oImage, 0))
         oContent.AddImage(oITextImage, rcImage.Width, 0, 0, -rcImage.Height, rcImage.Left, rcImage.Top + rcImage.Height)
         oContent.Stroke()
 

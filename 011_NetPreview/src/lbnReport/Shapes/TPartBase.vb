@@ -70,7 +70,7 @@ Namespace lbnReport.Shapes
                 m_Style.Write(wt)
             End If
         End Sub
-        Public Overridable Sub OnPaint(ByVal eDrawerArgs As NetPreview.lbnReport.Graph.DrawerArgs)
+        Protected Overridable Sub OnPaint(ByVal dr As lbnReport.Graph.ShapeDrawArgs)
         End Sub
 
         Public ReadOnly Property Parent() As TShapeBase
