@@ -233,7 +233,7 @@ Public MustInherit Class lbcOutputBase
         Dim sText As String
         sText = oCellType.FormatedText()
         Dim nTextLen As Integer
-        nTextLen = Utilities.Win32API.lstrlen(sText)
+        nTextLen = System.Text.Encoding.GetEncoding(936).GetByteCount(sText)
         Dim fWidth As Single
         fWidth = oCellType.GetWidth()
         Dim fFreeSpace As Single

@@ -23,6 +23,9 @@ Public Class lbcToExcelFile
     End Sub
 
     Public Overrides Function OpenFileForWrite() As Boolean
+        If Len(m_FileName) < 1 Then Return False
+        m_Excel = New CExcelBase(m_FileName, FileFormat)
+        CalcStartX()
         Return True
     End Function
 
