@@ -116,11 +116,13 @@ Public Class NetPreviewTests
         Dim oPage = vp.CurPage.ShapeList
         Assert.Contains(Enumerable.Range(0, oPage.Count).Select(Function(i) oPage(i)).OfType(Of Shapes.TText)(), Function(t) t.Text = "End of page")
         Using bmp As New Bitmap(800, 600), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
             vp.ReportManger.DrawerPreview.Draw(g)
             Dim nDark As Integer = 0
-            For x As Integer = 0 To 799 Step 2
-                For y As Integer = 0 To 599 Step 2
-                    If bmp.GetPixel(x, y).GetBrightness() < 0.3 Then nDark += 1
+            For x As Integer = 0 To 799
+                For y As Integer = 0 To 599
+                    Dim c As Color = bmp.GetPixel(x, y)
+                    If c.R < 100 AndAlso c.G < 100 AndAlso c.B < 100 Then nDark += 1
                 Next
             Next
             Assert.True(nDark > 50, "no text painted: " & nDark)
@@ -186,7 +188,7 @@ Public Class NetPreviewTests
         If m_Form IsNot Nothing Then m_Form.Dispose()
         For Each s As String In m_Files
             Try
-                If Environment.GetEnvironmentVariable("NP011_KEEP") Is Nothing Then IO.File.Delete(s)
+                IO.File.Delete(s)
             Catch
             End Try
         Next
