@@ -2,7 +2,8 @@ Partial Class lbDrawerCtl
     ''' <summary>
     ''' Shows a scroll bar for each direction in which the zoomed paper is larger than the control,
     ''' hands the remaining client area to the preview drawer, and puts the paper at the scroll
-    ''' position, or centred across and 10 pixels down when it fits.
+    ''' position (as VS_ValueChanged and HS_ValueChanged do), or centred across and 10 pixels down
+    ''' when it fits.
     ''' </summary>
     Friend Sub ResizeControl()
         If Not IsOK() Then Exit Sub
@@ -27,9 +28,9 @@ Partial Class lbDrawerCtl
             VS.Minimum = 0
             VS.LargeChange = nViewH
             VS.SmallChange = 10
-            VS.Maximum = CInt(fPaperH + 20)
+            VS.Maximum = CInt(fPaperH)
             If VS.Value > VS.Maximum - VS.LargeChange Then VS.Value = Math.Max(0, VS.Maximum - VS.LargeChange)
-            oDrawer.CoordY = 10 - VS.Value
+            oDrawer.CoordY = -VS.Value
         Else
             oDrawer.CoordY = 10
         End If
@@ -37,9 +38,9 @@ Partial Class lbDrawerCtl
             HS.Minimum = 0
             HS.LargeChange = nViewW
             HS.SmallChange = 10
-            HS.Maximum = CInt(fPaperW + 20)
+            HS.Maximum = CInt(fPaperW)
             If HS.Value > HS.Maximum - HS.LargeChange Then HS.Value = Math.Max(0, HS.Maximum - HS.LargeChange)
-            oDrawer.CoordX = 10 - HS.Value
+            oDrawer.CoordX = -HS.Value
         Else
             oDrawer.CoordX = (nViewW - fPaperW) / 2
         End If
