@@ -36,7 +36,7 @@ Partial Class frmActiveUserList
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Add
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -44,7 +44,7 @@ Partial Class frmActiveUserList
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SingleRow
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd.Size = New System.Drawing.Size(753, 398)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 6

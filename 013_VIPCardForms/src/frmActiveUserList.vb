@@ -50,7 +50,7 @@ Public Class frmActiveUserList
     ''' </summary>
     Public Function IsListening() As Boolean
         If (m_ListonSkt Is Nothing) OrElse _
-            m_SocketResult.ResultID <> lbeSocketResultID.Successful Then Return False
+            m_SocketResult.ResultID <> lbeSocketResultID.OK Then Return False
 
         Return True
     End Function
@@ -152,14 +152,14 @@ Public Class frmActiveUserList
         Me.grd.Clear()
         CGridFormat.InitNetGrid(Me.grd)
         With Me.grd
-            .ColumnHeaders.CaptionType = beldeLio.Enums.ColumnCaptionType.Text
+            .ColumnHeaders.CaptionType = beldeLio.Enums.ColumnCaptionType.NormalCaption
             Dim nColWidth As Integer = Me.grd.Columns.DefaultColumnWidth
             Dim oColumn As beldeLio.lbnCommon.ExportedColumn
             oColumn = .Columns.Add("RegisterID", "注册人", nColWidth)
             oColumn = .Columns.Add("UserID", "用户编号", nColWidth)
             oColumn = .Columns.Add("IP4", "IP4", nColWidth)
             oColumn = .Columns.Add("CmdTime", "登录时间", nColWidth)
-            oColumn.DataType = beldeLio.Enums.NetGridDataType.DateTime
+            oColumn.DataType = beldeLio.Enums.NetGridDataType.DTDateTime
             oColumn.TextFormat = "MM/dd/yyyy HH:mm:ss"
             oColumn = .Columns.Add("ClientCmdType", "用户命令", nColWidth)
             oColumn = .Columns.Add("State", "状态", nColWidth)

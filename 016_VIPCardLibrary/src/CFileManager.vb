@@ -33,6 +33,22 @@ Public Class CFileManager
         End Get
     End Property
 
+    ''' <summary>The help document (Help\Help.uml), a page file of the drawing engine.</summary>
+    Public ReadOnly Property HelpUmlFile() As String
+        Get
+            Return m_AppPath & "Help\Help.uml"
+        End Get
+    End Property
+
+    ''' <summary>Working files of the user (Doc beside the program), created on first use.</summary>
+    Public ReadOnly Property DocPath() As String
+        Get
+            Dim s As String = m_AppPath & "Doc\"
+            If Not IO.Directory.Exists(s) Then IO.Directory.CreateDirectory(s)
+            Return s
+        End Get
+    End Property
+
     Public Function GetTempPath() As String
         Return lbBasicFunctions_V1.lbnFuncs.lbcIO.SafePath(IO.Path.GetTempPath())
     End Function

@@ -35,6 +35,12 @@ Public Enum lbeRunEnvironment
     Agent = 2
 End Enum
 
+''' <summary>What CMainMenuCreator.AddMenus leaves out.</summary>
+Public Enum lbeMainMenuCreateOption
+    None = 0
+    ExcludeShortCut = 1
+End Enum
+
 Namespace Enums
 
     Public Enum lbeYesNo
@@ -94,11 +100,6 @@ Namespace Enums
         ModeAddAfterEachSeperator = 1
         SplitButtonSimpleStyle = 2
         prCreateCaseFuncButtons = 3
-    End Enum
-
-    Public Enum lbeMainMenuCreateOption
-        None = 0
-        ExcludeShortCut = 1
     End Enum
 
     Public Enum lbeLogOpType

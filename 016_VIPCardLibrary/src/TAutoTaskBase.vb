@@ -23,6 +23,13 @@ Public Class TAutoTaskBase
         Return False
     End Function
 
+    ''' <summary>The daily backup of the timer: made once a day, when today's is not there yet.</summary>
+    Public Function AutoMakeBackup() As Boolean
+        Dim sFolder As String = m_App.AppPath & "Backup\"
+        If IO.Directory.Exists(sFolder) AndAlso IO.Directory.GetFiles(sFolder, Format(Today, "yyyyMMdd") & "*.zip").Length > 0 Then Return False
+        Return MakeBackup(False)
+    End Function
+
     ''' <summary>
     ''' Zips the database file into the Backup folder beside the program, named by date and time;
     ''' bShowMsg reports the result in a message box.

@@ -34,6 +34,20 @@ Public Class TVIPCardApplication
         Return m_ClientCustomApp IsNot Nothing
     End Function
 
+    ''' <summary>The trade the registration is for; its title suffix comes from ServerInfo.ini [AgentInfo].</summary>
+    Public ReadOnly Property ClientProfessionRecord() As CClientProfession
+        Get
+            Return New CClientProfession(ServerInfoIni("").ReadValue("AgentInfo", "FormTitleRightPrefix", ""))
+        End Get
+    End Property
+
+    Public Class CClientProfession
+        Public ReadOnly FormTitleRightPrefix As String
+        Public Sub New(ByVal sFormTitleRightPrefix As String)
+            FormTitleRightPrefix = sFormTitleRightPrefix
+        End Sub
+    End Class
+
     Public ReadOnly Property AgentInfo() As CAgentInfo
         Get
             If m_AgentInfo Is Nothing Then InstallMe()
@@ -126,10 +140,7 @@ Public Class TVIPCardApplication
         Return ConnectToServer(lbBasicFunctions_V1.lbnFuncs.lbcString.LeftString(sServerIP, ":"))
     End Function
 
-    ''' <summary>
-    ''' The registration of an account, checked: it must exist, not be stopped, and not be past
-    ''' its cut-off date. Nothing (and the reason in Errors) otherwise.
-    ''' </summary>
+    ''' <summary>The registration of an account on the server, or Nothing (the reason in Errors).</summary>
     Public Function RequestRegistry(ByVal sServerIP As String, ByVal sRegAccountNo As String) As CRegistryTbl.CRegistryRecord
         Errors.Clear()
         If Not ConnectToServer(lbBasicFunctions_V1.lbnFuncs.lbcString.LeftString(sServerIP, ":")) Then Return Nothing
@@ -140,21 +151,28 @@ Public Class TVIPCardApplication
             Errors.Add(ClassErrorID.errNoRegistry, "RequestRegistry", "注册帐号 " & sRegAccountNo & " 不存在！")
             Return Nothing
         End If
-        If oRec.RegState = lbeRegState.Stopped OrElse oRec.RegState = lbeRegState.Obsoleted Then
-            Errors.Add(ClassErrorID.errRegistryStopped, "RequestRegistry", "注册帐号 " & sRegAccountNo & " 已停用！")
-            Return Nothing
-        End If
-        If oRec.Cut_Off_Date IsNot Nothing AndAlso CDate(oRec.Cut_Off_Date) < Today Then
-            Errors.Add(ClassErrorID.errRegistryExpired, "RequestRegistry", "注册帐号 " & sRegAccountNo & " 已过期！")
-            Return Nothing
-        End If
         Return oRec
     End Function
 
-    ''' <summary>The RegisterID of a checked registration, or -1 (the reason in Errors).</summary>
+    ''' <summary>
+    ''' The RegisterID of the account, or -1 (the reason in Errors) when the registration is
+    ''' missing or refused by the rule of the multi-client login: a disabled (Obsoleted)
+    ''' registration always, a trial (Testing) or stopped one after its cut-off day.
+    ''' </summary>
     Public Function RequestRegisterID(ByVal sServerIP As String, ByVal sRegAccountNo As String) As Integer
         Dim oRec As CRegistryTbl.CRegistryRecord = RequestRegistry(sServerIP, sRegAccountNo)
         If oRec Is Nothing Then Return -1
+        Dim bExpired As Boolean = Today > oRec.Cut_Off_Date
+        Select Case oRec.RegState
+            Case lbeRegState.Obsoleted
+                Errors.Add(ClassErrorID.errRegistryStopped, "RequestRegisterID", "帐号：" & sRegAccountNo & "被禁用！")
+                Return -1
+            Case lbeRegState.Testing, lbeRegState.Stopped
+                If bExpired Then
+                    Errors.Add(ClassErrorID.errRegistryExpired, "RequestRegisterID", "帐号：" & sRegAccountNo & "(到期日期:" & CFormat.FormatDate(oRec.Cut_Off_Date) & ")到期了！")
+                    Return -1
+                End If
+        End Select
         Return oRec.RegisterID
     End Function
 

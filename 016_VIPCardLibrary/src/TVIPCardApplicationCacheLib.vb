@@ -7,9 +7,18 @@ Imports lbDataAccessHelper.lbnDB
 Public MustInherit Class TVIPCardApplicationCacheLib
     Private m_SourceApp As TVIPCardApplicationLib
 
+    Private m_TableCacheManager As Cache.CTableCacheManager
+
     Public Sub New(ByVal oSourceApp As TVIPCardApplicationLib)
         m_SourceApp = oSourceApp
+        m_TableCacheManager = New Cache.CTableCacheManager(Me)
     End Sub
+
+    Public ReadOnly Property TableCacheManager() As Cache.CTableCacheManager
+        Get
+            Return m_TableCacheManager
+        End Get
+    End Property
 
     Public ReadOnly Property SourceApp() As TVIPCardApplicationLib
         Get

@@ -33,6 +33,61 @@ Public Class TVIPCardApplicationLib
         End Get
     End Property
 
+    ''' <summary>Raised when the core parameters were read again (after they were edited).</summary>
+    Public Event CoreParamChanged()
+    Friend Sub OnCoreParamChanged()
+        RaiseEvent CoreParamChanged()
+    End Sub
+
+    Public ReadOnly Property ObjectManager() As TObjectManager
+        Get
+            Return New TObjectManager(Me)
+        End Get
+    End Property
+
+    Public ReadOnly Property FileLog() As CFileLog
+        Get
+            Return New CFileLog(AppPath)
+        End Get
+    End Property
+
+    ''' <summary>The texts of the coded values of a system column (State, DeleteFlag…); Nothing for other columns.</summary>
+    Public Function GetSysFillItems(ByVal sColumnName As String) As lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+        Dim l As New lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+        Select Case UCase(sColumnName)
+            Case "STATE"
+                l.Add(lbeState.Enabled, "启用")
+                l.Add(lbeState.Disabled, "停用")
+                l.Add(lbeState.Locked, "锁定")
+            Case "DELETEFLAG", "ISTESTING"
+                l.Add(0, "否")
+                l.Add(1, "是")
+            Case Else
+                Return Nothing
+        End Select
+        Return l
+    End Function
+
+    Public Function GetCompanyImage() As Image
+        If m_IconManager Is Nothing Then Return Nothing
+        Return m_IconManager.CompanyImage
+    End Function
+
+    ''' <summary>After logon, on the main window's background worker: the logon goes into the log.</summary>
+    Public Overridable Sub OnAfterUserLogon()
+        AddSysLog(lbeLogOpType.Other, "用户登录")
+    End Sub
+
+    ''' <summary>When the main window closes, before the backup question: the exit goes into the log.</summary>
+    Public Overridable Sub OnBeforeExitApplication()
+        If m_CurrentUser IsNot Nothing AndAlso DB IsNot Nothing AndAlso DB.IsOpen Then AddSysLog(lbeLogOpType.Other, "退出系统")
+    End Sub
+
+    ''' <summary>After the main window closed: the cache database is closed.</summary>
+    Public Overridable Sub OnExitApplication()
+        If m_CacheApp IsNot Nothing AndAlso m_CacheApp.DB IsNot Nothing AndAlso m_CacheApp.DB.IsOpen Then m_CacheApp.DB.Disconnect()
+    End Sub
+
     Public ReadOnly Property CoreParameter() As Sys.CCoreParameter
         Get
             Return m_CoreParameter

@@ -90,15 +90,19 @@ Public Class StartAndLogonTests
     End Sub
 
     <Fact>
-    Public Sub RequestRegisterID_RefusesUnknownStoppedAndExpiredAccounts()
+    Public Sub RequestRegisterID_RefusesUnknownDisabledAndExpiredTrialAccounts()
         Assert.Equal(-1, g_App.RequestRegisterID("", "NOSUCH"))
         Assert.Equal(CInt(ClassErrorID.errNoRegistry), g_App.Errors(0).ID)
 
-        Exec("update Sys_Registry set Cut_Off_Date='" & Format(Today.AddDays(-1), "yyyy-MM-dd") & "' where RegisterID=1")
+        Dim sYesterday As String = Format(Today.AddDays(-1), "yyyy-MM-dd")
+        Exec("update Sys_Registry set Cut_Off_Date='" & sYesterday & "', RegState=" & CInt(Enums.lbeRegState.Testing) & " where RegisterID=1")
         Assert.Equal(-1, g_App.RequestRegisterID("", "VIP00001"))
         Assert.Equal(CInt(ClassErrorID.errRegistryExpired), g_App.Errors(0).ID)
 
-        Exec("update Sys_Registry set Cut_Off_Date=null, RegState=" & CInt(Enums.lbeRegState.Stopped) & " where RegisterID=1")
+        Exec("update Sys_Registry set RegState=" & CInt(Enums.lbeRegState.NormalDay) & " where RegisterID=1")
+        Assert.Equal(1, g_App.RequestRegisterID("", "VIP00001"))
+
+        Exec("update Sys_Registry set Cut_Off_Date=null, RegState=" & CInt(Enums.lbeRegState.Obsoleted) & " where RegisterID=1")
         Assert.Equal(-1, g_App.RequestRegisterID("", "VIP00001"))
         Assert.Equal(CInt(ClassErrorID.errRegistryStopped), g_App.Errors(0).ID)
     End Sub

@@ -6,6 +6,6 @@ Namespace NBasicForms
         None = 0
         SetProgressMaxMin = 1
         SetProgressValue = 2
-        SetProgressCompleted = 3
+        ProgressComplete = 3
     End Enum
 End Namespace

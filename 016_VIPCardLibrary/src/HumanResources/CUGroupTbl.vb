@@ -56,6 +56,15 @@ Namespace HumanResources
                 End Get
             End Property
 
+            ''' <summary>The navigation pages the group sees (NavigateIDList "1,2,5"; key and value = NavigateID).</summary>
+            Public Function GetNavIDDict() As Dictionary(Of Integer, Integer)
+                Dim d As New Dictionary(Of Integer, Integer)
+                For Each s As String In StrValue("NavigateIDList").Split(","c)
+                    If Trim(s) <> "" Then d(CInt(Val(s))) = CInt(Val(s))
+                Next
+                Return d
+            End Function
+
             ''' <summary>The FuncIDs the group may run (key and value = FuncID), read once from HR_UGroupRight.</summary>
             Public Function GetFuncDict() As Dictionary(Of Integer, Integer)
                 If m_FuncDict IsNot Nothing Then Return m_FuncDict

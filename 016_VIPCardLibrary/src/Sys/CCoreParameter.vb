@@ -49,10 +49,12 @@ Namespace Sys
             oRec.FieldValue("RegisterID") = m_App.RegisterID
             Dim t As DataTable = oTbl.GetDataTableByFields(oRec, "RegisterID")
             m_Values.Clear()
-            If t Is Nothing Then Return
-            For Each r As DataRow In t.Rows
-                m_Values(CStr(r("ParamGroup")) & "." & CStr(r("ParamName"))) = If(IsDBNull(r("ParamValue")), "", CStr(r("ParamValue")))
-            Next
+            If t IsNot Nothing Then
+                For Each r As DataRow In t.Rows
+                    m_Values(CStr(r("ParamGroup")) & "." & CStr(r("ParamName"))) = If(IsDBNull(r("ParamValue")), "", CStr(r("ParamValue")))
+                Next
+            End If
+            m_App.OnCoreParamChanged()
         End Sub
 
         Friend Function GetValue(ByVal sGroup As String, ByVal sName As String) As String

@@ -39,6 +39,18 @@ Namespace VIPServer.Registry
             Return New CRegistryRecord(Me)
         End Function
 
+        ''' <summary>Every registration: RegisterID → account.</summary>
+        Public Function RegisterComboBoxFillItems() As TIntKeyValueList
+            Dim l As New TIntKeyValueList
+            Dim t As DataTable = DB.GetDataTable("select RegisterID, RegAccountID from " & TableName & " where DeleteFlag=0 order by RegAccountID")
+            If t IsNot Nothing Then
+                For Each r As DataRow In t.Rows
+                    l.Add(CInt(r("RegisterID")), CStr(r("RegAccountID")))
+                Next
+            End If
+            Return l
+        End Function
+
         Public Class CRegistryRecord
             Inherits TVIPCardRecord
 
@@ -71,17 +83,28 @@ Namespace VIPServer.Registry
                     Return CType(IntValue("RegState"), lbeRegState)
                 End Get
             End Property
-            ''' <summary>The last day the registration may be used; Nothing when it never ends.</summary>
-            Public ReadOnly Property Cut_Off_Date() As Object
+            Public ReadOnly Property RegWorkNo() As String
                 Get
-                    Dim v As Object = FieldValue("Cut_Off_Date")
-                    If v Is Nothing OrElse IsDBNull(v) Then Return Nothing
-                    Return CDate(v)
+                    Return StrValue("RegWorkNo")
                 End Get
             End Property
-            Public ReadOnly Property IsTesting() As Boolean
+            Public ReadOnly Property RegPassword() As String
                 Get
-                    Return Flag("IsTesting")
+                    Return StrValue("RegPassword")
+                End Get
+            End Property
+            ''' <summary>The last day the registration may be used; without one it never ends (Date.MaxValue).</summary>
+            Public ReadOnly Property Cut_Off_Date() As Date
+                Get
+                    Dim v As Object = FieldValue("Cut_Off_Date")
+                    If v Is Nothing OrElse IsDBNull(v) Then Return Date.MaxValue.Date
+                    Return CDate(v).Date
+                End Get
+            End Property
+            ''' <summary>Above 0: a trial registration.</summary>
+            Public ReadOnly Property IsTesting() As Integer
+                Get
+                    Return IntValue("IsTesting")
                 End Get
             End Property
             Public ReadOnly Property ProfessionID() As Integer
