@@ -108,6 +108,25 @@ Public Class StartAndLogonTests
     End Sub
 
     <Fact>
+    Public Sub OnAfterUserLogon_LogsTheLogonUnderAGeneratedID()
+        Assert.True(mdlMain.ConnectToServer(""))
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+        g_App.OnAfterUserLogon()
+        g_App.OnAfterUserLogon()
+        Dim t As DataTable = g_App.DB.GetDataTable("select LogID, UserID, ShopID, RegisterID from Sys_SysLog order by LogID")
+        Assert.Equal(2, t.Rows.Count)
+        Assert.Equal(New Object() {2, 1, 1, 1}, Array.ConvertAll(t.Rows(1).ItemArray, Function(v) CObj(CInt(v))))
+        Dim oGen As New CIDGeneratorTbl(g_App)
+        Dim oRec As CIDGeneratorTbl.CIDGeneratorTblRecord = oGen.NewRecord()
+        oRec.FieldValue("TableName") = "Sys_SysLog"
+        Assert.True(oGen.LoadRecordByFields(oRec, "TableName"))
+        Assert.Equal(2, oRec.MaxID)
+        Assert.Equal(2, oRec.GetActualMaxID)
+        oGen.RestoreMaxIDToZero("Sys_SysLog")
+        Assert.Equal(1, oGen.GetNewID("Sys_SysLog"))
+    End Sub
+
+    <Fact>
     Public Sub DongleStandIn_Refuses()
         Assert.Equal(CInt(lbnAppHelper.FileAuthoriseRes.eNoUDisk), New CUDiskAccess().CheckRight())
     End Sub

@@ -138,9 +138,33 @@ CREATE TABLE Sys_Perio (
     PRIMARY KEY (RegisterID, YearID, MonthID)
 );
 
+-- Pages of the navigation screen and steps of the first-use guide (NavContent: a drawn page).
+CREATE TABLE Sys_NavigateHeader (
+    NavigateID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    NavigateName VARCHAR(100),
+    RelatedFuncID INTEGER DEFAULT 0,
+    GroupIDList VARCHAR(1000),
+    NavContent BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sys_FirstNavNotice (
+    NavigateID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    NavigateName VARCHAR(100),
+    RelatedFuncID INTEGER DEFAULT 0,
+    GroupIDList VARCHAR(1000),
+    NavContent BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
 -- Highest ID issued per table (CIDGeneratorTbl).
 CREATE TABLE Sys_IDGenerator (
     TableName VARCHAR(50) NOT NULL PRIMARY KEY,
+    KeyFieldName VARCHAR(50),
     MaxID INTEGER DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
@@ -150,10 +174,10 @@ INSERT INTO Sys_Registry (RegisterID, RegAccountID, RegWorkNo, IsTesting, RegSta
 INSERT INTO Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID, ShopOwnerUserID) VALUES (1, 1, '总店', 0, 1);
 INSERT INTO HR_UGroup (GroupID, RegisterID, ShopID, GroupName, GroupType, MinDiscountRate, EnableOrderLineDiscount, EnableWholeOrderDiscount, EnableOrderZeroAmount, EnablePresentFunc, AllowModifySalesPerson) VALUES (1, 1, 1, '系统管理员', 1, 0, 1, 1, 1, 1, 1);
 INSERT INTO HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) VALUES (1, 1, 1, 'admin', '系统管理员', 'admin', 1, 1);
-INSERT INTO Sys_IDGenerator (TableName, MaxID) VALUES ('Sales_Shop', 1);
-INSERT INTO Sys_IDGenerator (TableName, MaxID) VALUES ('HR_UGroup', 1);
-INSERT INTO Sys_IDGenerator (TableName, MaxID) VALUES ('HR_User', 1);
-INSERT INTO Sys_IDGenerator (TableName, MaxID) VALUES ('Sys_SysLog', 0);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sales_Shop', 'ShopID', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('HR_UGroup', 'GroupID', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('HR_User', 'UserID', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_SysLog', 'LogID', 0);
 INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '积分抵现值', '100');
 INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '储值兑现比例', '100');
 INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '会员级别最低折扣', '0');
