@@ -1,0 +1,55 @@
+Imports System.Data
+Imports beldeLio
+Imports beldeLio.lbnCommon
+
+Public Class NetGridTests
+    Private Shared Function MemberTable() As DataTable
+        Dim dt As New DataTable("Member")
+        dt.Columns.Add("Code", GetType(String))
+        dt.Columns.Add("Name", GetType(String))
+        dt.Columns.Add("Points", GetType(Integer))
+        dt.Rows.Add("M003", "Wang", 30)
+        dt.Rows.Add("M001", "Li", 10)
+        dt.Rows.Add("M002", "Zhao", 20)
+        Return dt
+    End Function
+
+    Private Shared Function NewGrid(Optional ByVal dt As DataTable = Nothing) As NetGrid
+        Dim grd As New NetGrid With {.Size = New Size(400, 200)}
+        grd.BeginUpdate()
+        grd.SetDataSource(If(dt, MemberTable()))
+        grd.EndUpdate(True)
+        Return grd
+    End Function
+
+    <Fact>
+    Public Sub FillFromDataTableAndReadCellsBack()
+        Dim grd As NetGrid = NewGrid()
+        Assert.Equal(4, grd.Rows.Count) ' the data rows plus the empty row for adding
+        Assert.Equal("", grd.Cells(3, 0).Text)
+        Assert.Equal(3, grd.Columns.Count)
+        Assert.Equal("Code", grd.Columns(0).Name)
+        Assert.Equal("Zhao", grd.Cells(2, 1).Text)
+        Assert.Equal(20, CInt(grd.Cells(2, "Points").Value))
+        Assert.Equal("Li", grd(1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub GridShowsInAWindowWithItsIcons()
+        Dim grd As NetGrid = NewGrid()
+        grd.Dock = DockStyle.Fill
+        Using frm As New Form With {.Size = New Size(500, 300)}
+            frm.Controls.Add(grd)
+            frm.Show()
+            grd.Sort(2, Enums.NetGridSortMode.Ascending)
+            grd.Refresh()
+            Application.DoEvents()
+            Using bmp As New Bitmap(grd.Width, grd.Height)
+                grd.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                ' the body is painted white, the header strip is not
+                Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(bmp.Width \ 2, bmp.Height - 30).ToArgb())
+            End Using
+            Assert.NotNull(ColumnHeaders.SortUpIcon)
+        End Using
+    End Sub
+End Class
