@@ -280,12 +280,6 @@ Namespace Enums
         Image
         ImageAndText
         TreeNode
-        DropDown
-        Text
-        TextBox
-        DataColumn
-        UnboundColumn
-        TriStateCheckBoxData
     End Enum
     ''' <summary>
     ''' Values are explicit and grouped by hundreds, numeric and string in the 100s and date and

@@ -1452,13 +1452,13 @@ Namespace lbnCommon
             Dim oCell As ExportedCell = Nothing
             Dim sValue As String = ""
             Select Case GetColumnType(ColumnIndex)
-                Case Enums.NetGridColumnType.Button, Enums.NetGridColumnType.DropDown, Enums.NetGridColumnType.PopupMenu
+                Case Enums.NetGridColumnType.Button, Enums.NetGridColumnType.ButtonAndText, Enums.NetGridColumnType.PopupMenu
                     Dim Size2 As Size = m_Grid.MeasureText.GetStringSize(GetButtonText(ColumnIndex), oFont)
                     If iWidth < Size2.Width Then iWidth = Size2.Width
                     If GetColumnType(ColumnIndex) = Enums.NetGridColumnType.PopupMenu Then iWidth += 20
                     Return iWidth
 
-                Case Enums.NetGridColumnType.Normal, Enums.NetGridColumnType.Text, Enums.NetGridColumnType.TextBox
+                Case Enums.NetGridColumnType.Normal, Enums.NetGridColumnType.ImageAndText, Enums.NetGridColumnType.TreeNode
                     Dim MaxRows As Integer = m_Grid.RowsInfo.LastUsedRowIndex()
 
 

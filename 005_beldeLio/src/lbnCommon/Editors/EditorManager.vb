@@ -265,10 +265,10 @@ Namespace lbnCommon.Editors
             If Not (oEditor Is Nothing) Then
                 acell = e.Cell
                 acol = m_Grid.Columns.Item(ColumnIndex)
-                ' Only data, unbound and tri-state check box columns can show an editor. Any other
+                ' Only columns that show text (normal, button-and-text, image-and-text, tree) can show an editor. Any other
                 ' column type leaves it hidden.
                 Select Case acol.ColumnType
-                    Case NetGridColumnType.DataColumn, NetGridColumnType.UnboundColumn, NetGridColumnType.TriStateCheckBoxData
+                    Case NetGridColumnType.Normal, NetGridColumnType.ButtonAndText, NetGridColumnType.ImageAndText, NetGridColumnType.TreeNode
                         PlaceAndShowEditor = True
                 End Select
                 ' A hidden row or column never shows the editor.
