@@ -131,8 +131,14 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
                 Return m_RightManager
             End Get
         End Property
+        ''' <summary>By FuncID written as text (e.g. a shape's name), else by KeyValue; Nothing when absent.</summary>
         Default Public Overloads ReadOnly Property Item(ByVal sKeyValue As String) As CFunc
             Get
+                If IsNumeric(sKeyValue) Then
+                    Dim f As CFunc = Nothing
+                    TryGetValue(CInt(sKeyValue), f)
+                    Return f
+                End If
                 Return Find(sKeyValue)
             End Get
         End Property
