@@ -7,12 +7,6 @@ Namespace Global.lbDataAccessHelper.lbnUtilities
             If nIndex = 0 Then Return sText
             Return Mid(sText, nIndex + Len(SepChars))
         End Function
-        ''' <summary>The text before the first SepChars (any case); the whole text when absent.</summary>
-        Public Function LeftString(ByVal sText As String, ByVal SepChars As String) As String
-            Dim nIndex As Integer = InStr(1, sText, SepChars, CompareMethod.Text)
-            If nIndex = 0 Then Return sText
-            Return Left(sText, nIndex - 1)
-        End Function
     End Module
 
     Namespace Security
