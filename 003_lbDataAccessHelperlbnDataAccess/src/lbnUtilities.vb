@@ -49,21 +49,16 @@ Namespace Global.lbDataAccessHelper.lbnUtilities
             If m_BinWriter Is Nothing Then m_BinWriter = New System.IO.BinaryWriter(m_MemStream)
             Return m_BinWriter
         End Function
-        Public ReadOnly Property BinWriter() As System.IO.BinaryWriter
-            Get
-                Return GetBinWriter()
-            End Get
-        End Property
         ''' <summary>The bytes written so far.</summary>
-        Public Function ToArray() As Byte()
+        Public Function GetBuffer() As Byte()
             If m_BinWriter IsNot Nothing Then m_BinWriter.Flush()
             Return m_MemStream.ToArray()
         End Function
-        Public Sub Close()
-            If m_BinWriter IsNot Nothing Then m_BinWriter.Close() : m_BinWriter = Nothing
+        Public Sub CloseAndFlush()
+            If m_BinWriter IsNot Nothing Then m_BinWriter.Flush() : m_BinWriter.Close() : m_BinWriter = Nothing
         End Sub
         Public Sub Dispose()
-            Close()
+            CloseAndFlush()
             If m_MemStream IsNot Nothing Then m_MemStream.Dispose() : m_MemStream = Nothing
         End Sub
     End Class
