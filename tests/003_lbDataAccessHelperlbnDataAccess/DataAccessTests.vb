@@ -42,7 +42,7 @@ Public Class CItemTbl
     Public Sub New(ByVal oApp As TApplicationBase)
         MyBase.New(oApp, "T_Item", "商品")
         AddField("ItemID", "编号", MyDataCategory.Identity, True)
-        AddField("ItemName", "名称", MyDataCategory.General)
+        AddField("ItemName", "名称", MyDataCategory.General).IsUnique = True
         With AddField("CategID", "类别", MyDataCategory.Integer)
             .ComboBoxFillItems.Add(1, "水果")
             .ComboBoxFillItems.Add(2, "蔬菜")
@@ -128,6 +128,22 @@ Public Class DataAccessTests
         Assert.True(r.PutToRecycle())
         Assert.Equal(0, tbl.GetRecordCount())
         Assert.True(r.CheckExist(True))
+    End Sub
+
+    <Fact>
+    Public Sub UniqueCheckSkipsTheRecordItselfAndDeletedRows()
+        Dim tbl As New CItemTbl(m_Db.App)
+        Dim r As CItemTbl.CItemRecord = tbl.NewRecord(lbeRecordState.rsAdded)
+        r.ItemName = "橙子"
+        Assert.False(r.CheckExist(False))
+        Assert.True(r.SubmitExtend(False))
+        r.SetModified()
+        Assert.False(r.CheckExist(False))
+        Dim r2 As CItemTbl.CItemRecord = tbl.NewRecord(lbeRecordState.rsAdded)
+        r2.ItemName = "橙子"
+        Assert.True(r2.CheckExist(False))
+        Assert.True(r.PutToRecycle())
+        Assert.False(r2.CheckExist(False))
     End Sub
 
     <Fact>
