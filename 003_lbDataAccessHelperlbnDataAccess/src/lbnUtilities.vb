@@ -7,12 +7,6 @@ Namespace Global.lbDataAccessHelper.lbnUtilities
             If nIndex = 0 Then Return sText
             Return Mid(sText, nIndex + Len(SepChars))
         End Function
-        ''' <summary>The text before the first SepChars (any case); the whole text when absent.</summary>
-        Public Function LeftString(ByVal sText As String, ByVal SepChars As String) As String
-            Dim nIndex As Integer = InStr(1, sText, SepChars, CompareMethod.Text)
-            If nIndex = 0 Then Return sText
-            Return Left(sText, nIndex - 1)
-        End Function
     End Module
 
     Namespace Security
@@ -55,21 +49,16 @@ Namespace Global.lbDataAccessHelper.lbnUtilities
             If m_BinWriter Is Nothing Then m_BinWriter = New System.IO.BinaryWriter(m_MemStream)
             Return m_BinWriter
         End Function
-        Public ReadOnly Property BinWriter() As System.IO.BinaryWriter
-            Get
-                Return GetBinWriter()
-            End Get
-        End Property
         ''' <summary>The bytes written so far.</summary>
-        Public Function ToArray() As Byte()
+        Public Function GetBuffer() As Byte()
             If m_BinWriter IsNot Nothing Then m_BinWriter.Flush()
             Return m_MemStream.ToArray()
         End Function
-        Public Sub Close()
-            If m_BinWriter IsNot Nothing Then m_BinWriter.Close() : m_BinWriter = Nothing
+        Public Sub CloseAndFlush()
+            If m_BinWriter IsNot Nothing Then m_BinWriter.Flush() : m_BinWriter.Close() : m_BinWriter = Nothing
         End Sub
         Public Sub Dispose()
-            Close()
+            CloseAndFlush()
             If m_MemStream IsNot Nothing Then m_MemStream.Dispose() : m_MemStream = Nothing
         End Sub
     End Class
