@@ -18,6 +18,9 @@ Public Class TVIPCardTable
         End Get
     End Property
 
+    ''' <summary>The grid that shows this table's rows on the form (Nothing when none).</summary>
+    Public Property BindingGrid() As beldeLio.NetGrid
+
     ''' <summary>
     ''' Rows of this table where each given field equals the value the record holds in it (values go
     ''' in as parameters); soft-deleted rows are left out.
@@ -55,6 +58,35 @@ Public Class TVIPCardTable
         oRecord.RecordState = lbeRecordState.rsModified
         Return True
     End Function
+End Class
+
+''' <summary>
+''' The detail rows of a master record (order lines, rules of a grade…): the rows of the owner
+''' are those of UserFilterWhere; LineNumber gives their order.
+''' </summary>
+Public Class TDetailTable
+    Inherits TVIPCardTable
+
+    Public Sub New(ByVal oApp As TApplicationBase, ByVal sTableName As String, Optional ByVal sTableText As String = "")
+        MyBase.New(oApp, sTableName, sTableText)
+    End Sub
+
+    ''' <summary>Soft-deletes the owner's stored rows (deletes them when the table has no DeleteFlag).</summary>
+    Public Function PutToRecycleByOwner() As Boolean
+        If Not HasDeleteFlag() Then Return EmptyByOwner()
+        Dim s As String = DB.UpdateHead() & TableName & " set DeleteFlag=1"
+        If Trim(UserFilterWhere) <> "" Then s &= " where " & UserFilterWhere
+        DB.ExecSql(s)
+        Return Not DB.HasError
+    End Function
+
+    ''' <summary>Numbers the rows 1, 2, 3… in their current order (field LineNumber).</summary>
+    Public Sub SetLineNumbers()
+        If Not Fields.ContainsKey("LineNumber") Then Return
+        For i As Integer = 0 To Rows.UBound
+            Rows(i).FieldValue("LineNumber") = i + 1
+        Next
+    End Sub
 End Class
 
 ''' <summary>A record of a TVIPCardTable.</summary>
