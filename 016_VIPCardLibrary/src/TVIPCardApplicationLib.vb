@@ -113,6 +113,59 @@ Public Class TVIPCardApplicationLib
             Return New Sys.CPerioTbl(Me).GetPeriodOf(RegisterID, Today)
         End Get
     End Property
+    Public Function OpParentShopID() As Integer
+        If m_OpShop Is Nothing Then Return 0
+        Return m_OpShop.ParentShopID
+    End Function
+    Public Function ShopOwnerUserID() As Integer
+        If m_OpShop Is Nothing Then Return 0
+        Return m_OpShop.ShopOwnerUserID
+    End Function
+
+    ''' <summary>Every shop of the tenant: ShopID → name.</summary>
+    Public ReadOnly Property AllShopComboBoxFillItems() As lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+        Get
+            Dim l As New lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+            Dim t As DataTable = New Sales.CShopTbl(Me).GetTenantShops(RegisterID)
+            If t IsNot Nothing Then
+                For Each r As DataRow In t.Rows
+                    l.Add(CInt(r("ShopID")), CStr(r("ShopName")))
+                Next
+            End If
+            Return l
+        End Get
+    End Property
+
+    ''' <summary>The shops the user works in (the user's shop and those under it); bAddAllItem puts "全部" (0) first.</summary>
+    Public Function UserShopComboBoxFillItems(ByVal bAddAllItem As Boolean) As lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+        Dim l As New lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+        If bAddAllItem Then l.Add(0, "全部")
+        If m_CurrentUser Is Nothing Then Return l
+        Dim oShops As Sales.CShopTbl = m_CurrentUser.GetAllLevelShops()
+        For i As Integer = 0 To oShops.Rows.UBound
+            Dim oShop As Sales.CShopTbl.CShopRecord = CType(oShops.Rows(i), Sales.CShopTbl.CShopRecord)
+            l.Add(oShop.ShopID, oShop.ShopName)
+        Next
+        Return l
+    End Function
+
+    ''' <summary>Every user of the tenant: UserID → name.</summary>
+    Public ReadOnly Property AllUserComboBoxFillItems() As lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+        Get
+            Dim l As New lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+            Dim oTbl As New HumanResources.CUserTbl(Me)
+            Dim oRec As TRecordBase = oTbl.NewRecord()
+            oRec.FieldValue("RegisterID") = RegisterID
+            Dim t As DataTable = oTbl.GetDataTableByFields(oRec, "RegisterID")
+            If t IsNot Nothing Then
+                For Each r As DataRow In t.Rows
+                    l.Add(CInt(r("UserID")), If(IsDBNull(r("Name")), "", CStr(r("Name"))))
+                Next
+            End If
+            Return l
+        End Get
+    End Property
+
     Public ReadOnly Property IconManager() As VIPCardIcons.IconManager
         Get
             Return m_IconManager

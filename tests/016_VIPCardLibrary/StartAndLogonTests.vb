@@ -127,6 +127,26 @@ Public Class StartAndLogonTests
     End Sub
 
     <Fact>
+    Public Sub UserShops_AreTheUsersShopAndTheShopsUnderIt()
+        Exec("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID) values (2, 1, 'A', 1)")
+        Exec("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID) values (3, 1, 'B', 2)")
+        Exec("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID) values (4, 1, 'C', 0)")
+        Exec("insert into HR_User (UserID, RegisterID, WorkerNo, Name, Password, GroupID, OpShopID) values (2, 1, 'w2', 'W2', 'x', 1, 2)")
+        Assert.True(mdlMain.ConnectToServer(""))
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+        Assert.True(g_App.CurrentUser.IsRegistryUser())
+        Assert.True(g_App.CurrentUser.IsShopOwner())
+        Dim l As lbDataAccessHelper.lbnDataAccess.TIntKeyValueList = g_App.UserShopComboBoxFillItems(False)
+        Assert.Equal(New String() {"总店", "A", "B"}, New String() {l.GetValue(1), l.GetValue(2), l.GetValue(3)})
+        Assert.Equal(4, g_App.AllShopComboBoxFillItems.Count)
+        Assert.Equal(3, l.Count)
+
+        Assert.True(g_App.Logon(1, "w2", "x"))
+        Assert.False(g_App.CurrentUser.IsRegistryUser())
+        Assert.Equal(2, g_App.UserShopComboBoxFillItems(False).Count)
+    End Sub
+
+    <Fact>
     Public Sub DongleStandIn_Refuses()
         Assert.Equal(CInt(lbnAppHelper.FileAuthoriseRes.eNoUDisk), New CUDiskAccess().CheckRight())
     End Sub

@@ -105,6 +105,70 @@ Namespace HumanResources
             Public Function CheckRight(ByVal nFuncID As Integer) As Boolean
                 Return GetFuncDict().ContainsKey(nFuncID)
             End Function
+
+            ''' <summary>The user the registration itself names (its RegWorkNo): the tenant's own administrator.</summary>
+            Public Function IsRegistryUser() As Boolean
+                Dim oReg As VIPServer.Registry.CRegistryTbl.CRegistryRecord = VIPApp.LoadRegistry(IntValue("RegisterID"))
+                Return oReg IsNot Nothing AndAlso String.Equals(oReg.RegWorkNo, WorkerNo, StringComparison.OrdinalIgnoreCase)
+            End Function
+
+            ''' <summary>In the group of the registration's own user.</summary>
+            Public ReadOnly Property BelongToRegisterGroup() As Boolean
+                Get
+                    Dim oReg As VIPServer.Registry.CRegistryTbl.CRegistryRecord = VIPApp.LoadRegistry(IntValue("RegisterID"))
+                    If oReg Is Nothing Then Return False
+                    Dim oTbl As New CUserTbl(App)
+                    Dim oRegUser As CUserRecord = CType(oTbl.NewRecord(), CUserRecord)
+                    oRegUser.FieldValue("RegisterID") = IntValue("RegisterID")
+                    oRegUser.WorkerNo = oReg.RegWorkNo
+                    Return oTbl.LoadRecordByFields(oRegUser, "RegisterID", "WorkerNo") AndAlso oRegUser.GroupID = GroupID
+                End Get
+            End Property
+
+            ''' <summary>The shop the user works for.</summary>
+            Public ReadOnly Property OpShopRecord() As Sales.CShopTbl.CShopRecord
+                Get
+                    Dim oTbl As New Sales.CShopTbl(App)
+                    Dim oShop As Sales.CShopTbl.CShopRecord = CType(oTbl.NewRecord(), Sales.CShopTbl.CShopRecord)
+                    oShop.ShopID = OpShopID
+                    oTbl.LoadRecordByFields(oShop, "ShopID")
+                    Return oShop
+                End Get
+            End Property
+
+            ''' <summary>The owner of the user's shop.</summary>
+            Public Function IsShopOwner() As Boolean
+                Return OpShopRecord.ShopOwnerUserID = UserID
+            End Function
+
+            ''' <summary>The user's shop and every shop under it.</summary>
+            Public Function GetAllLevelShops() As Sales.CShopTbl
+                Return Sales.CShopTbl.LoadShopTree(App, IntValue("RegisterID"), OpShopID)
+            End Function
+
+            ''' <summary>The other users of the user's shop and of the shops under it.</summary>
+            Public ReadOnly Property GetAllLevelUsers() As CUserTbl
+                Get
+                    Dim oShops As New List(Of Integer)
+                    Dim oShopTbl As Sales.CShopTbl = GetAllLevelShops()
+                    For i As Integer = 0 To oShopTbl.Rows.UBound
+                        oShops.Add(CType(oShopTbl.Rows(i), Sales.CShopTbl.CShopRecord).ShopID)
+                    Next
+                    Dim oTbl As New CUserTbl(App)
+                    Dim oRec As CUserRecord = CType(oTbl.NewRecord(), CUserRecord)
+                    oRec.FieldValue("RegisterID") = IntValue("RegisterID")
+                    Dim t As DataTable = oTbl.GetDataTableByFields(oRec, "RegisterID")
+                    If t IsNot Nothing Then
+                        For Each r As DataRow In t.Rows
+                            If CInt(r("UserID")) = UserID OrElse Not oShops.Contains(CInt(r("OpShopID"))) Then Continue For
+                            Dim oUser As TRecordBase = oTbl.NewRecord(lbeRecordState.rsModified)
+                            oUser.GetValuesFromDataRow(r)
+                            oTbl.Rows.AddObject(oUser)
+                        Next
+                    End If
+                    Return oTbl
+                End Get
+            End Property
         End Class
     End Class
 End Namespace

@@ -22,6 +22,37 @@ Namespace Sales
             Return New CShopRecord(Me)
         End Function
 
+        ''' <summary>The tenant's shops (Nothing when it cannot be read).</summary>
+        Public Function GetTenantShops(ByVal nRegisterID As Integer) As DataTable
+            Dim oRec As TRecordBase = NewRecord()
+            oRec.FieldValue("RegisterID") = nRegisterID
+            Return GetDataTableByFields(oRec, "RegisterID")
+        End Function
+
+        ''' <summary>A table holding the shop nTopShopID and every shop under it, level by level.</summary>
+        Public Shared Function LoadShopTree(ByVal oApp As TApplicationBase, ByVal nRegisterID As Integer, ByVal nTopShopID As Integer) As CShopTbl
+            Dim oTbl As New CShopTbl(oApp)
+            Dim t As DataTable = oTbl.GetTenantShops(nRegisterID)
+            If t Is Nothing Then Return oTbl
+            Dim oIDs As New List(Of Integer) From {nTopShopID}
+            Dim i As Integer = 0
+            Do While i < oIDs.Count
+                For Each r As DataRow In t.Rows
+                    If CInt(r("ParentShopID")) = oIDs(i) AndAlso Not oIDs.Contains(CInt(r("ShopID"))) Then oIDs.Add(CInt(r("ShopID")))
+                Next
+                i += 1
+            Loop
+            For Each nID As Integer In oIDs
+                For Each r As DataRow In t.Rows
+                    If CInt(r("ShopID")) <> nID Then Continue For
+                    Dim oRec As TRecordBase = oTbl.NewRecord(lbeRecordState.rsModified)
+                    oRec.GetValuesFromDataRow(r)
+                    oTbl.Rows.AddObject(oRec)
+                Next
+            Next
+            Return oTbl
+        End Function
+
         Public Class CShopRecord
             Inherits TVIPCardRecord
 
