@@ -166,6 +166,58 @@ Public Class TVIPCardApplicationLib
         End Get
     End Property
 
+    ''' <summary>Set by the forms after they changed shops, users, workers or member grades.</summary>
+    Public gShopChanged As Boolean
+    Public gUserChanged As Boolean
+    Public gWorkerChanged As Boolean
+    Public gMemberGradeChanged As Boolean
+
+    Private m_UserData As CUserData
+    Private m_Importing As Boolean
+
+    Public ReadOnly Property UserData() As CUserData
+        Get
+            If m_UserData Is Nothing Then m_UserData = New CUserData(FileManager.Ini)
+            Return m_UserData
+        End Get
+    End Property
+
+    Public ReadOnly Property AppFuncs() As CAppFuncs
+        Get
+            Return New CAppFuncs(Me)
+        End Get
+    End Property
+
+    Public Function MsgBox(ByVal sPrompt As String, ByVal eStyle As MsgBoxStyle) As MsgBoxResult
+        Return Microsoft.VisualBasic.MsgBox(sPrompt, eStyle, MsgBoxTitle)
+    End Function
+
+    ''' <summary>An import of many rows runs between BeginImporting and EndImporting (EndImporting may come twice).</summary>
+    Public Sub BeginImporting()
+        m_Importing = True
+    End Sub
+    Public Sub EndImporting()
+        m_Importing = False
+    End Sub
+    Public ReadOnly Property IsImporting() As Boolean
+        Get
+            Return m_Importing
+        End Get
+    End Property
+
+    ''' <summary>After a table was changed on the server: its copy in the cache database is renewed.</summary>
+    Public Sub AutoSynchronizeTable(ByVal sTableName As String)
+        If m_CacheApp Is Nothing Then Return
+        m_CacheApp.TableCacheManager.ResetTableUpdateTime(sTableName)
+        m_CacheApp.TableCacheManager.MustCacheGroup.AutoSynchronizeTable(sTableName)
+    End Sub
+
+    ''' <summary>Before a form reads a table again: its cache copy is brought up to date first.</summary>
+    Public Sub OnBeforeRefresh(ByVal oTable As lbDataAccessHelper.lbnDataAccess.TTableBase)
+        If m_CacheApp Is Nothing OrElse oTable Is Nothing Then Return
+        m_CacheApp.TableCacheManager.MustCacheGroup.AutoSynchronizeTable(oTable.TableName)
+    End Sub
+
     Public ReadOnly Property IconManager() As VIPCardIcons.IconManager
         Get
             Return m_IconManager
