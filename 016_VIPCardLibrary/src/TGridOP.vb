@@ -1,0 +1,44 @@
+Imports beldeLio
+Imports beldeLio.lbnCommon
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>Operations on the program's grids (beldeLio NetGrid).</summary>
+Public Class TGridOP
+    ''' <summary>Widens the named column so that the columns fill the grid's width.</summary>
+    Public Shared Sub gExpandPointedColumnWidth(ByVal grd As NetGrid, ByVal sColumnName As String)
+        Dim nIndex As Integer = grd.Columns.IndexOf(sColumnName)
+        If nIndex < 0 Then Return
+        Dim nUsed As Integer = 0
+        For i As Integer = 0 To grd.Columns.Count - 1
+            If i <> nIndex AndAlso grd.Columns(i).Visible Then nUsed += grd.Columns(i).Width
+        Next
+        Dim nRest As Integer = grd.ClientSize.Width - nUsed - 4
+        If nRest > grd.Columns(nIndex).Width Then grd.Columns(nIndex).Width = nRest
+    End Sub
+
+    Public Shared Sub gSetColumnHAlign(ByVal oColumn As ExportedColumn, ByVal eAlign As beldeLio.Enums.HorizontalAlignment)
+        oColumn.HorizontalAlignment = eAlign
+    End Sub
+
+    ''' <summary>Fills the grid with the table's rows (all rows).</summary>
+    Public Shared Sub gFillGridFromTable(ByVal grd As NetGrid, ByVal oTable As TTableBase)
+        oTable.FillGrid(grd, 0, 0)
+    End Sub
+
+    ''' <summary>Gives each grid column the text format of the table field of the same name.</summary>
+    Public Shared Sub gFormatColumnsFormat(ByVal oFormatTable As TTableBase, ByVal grd As NetGrid)
+        For i As Integer = 0 To grd.Columns.Count - 1
+            Dim f As TField = Nothing
+            If oFormatTable.Fields.TryGetValue(grd.Columns(i).Name, f) AndAlso f.TextFormat <> "" Then grd.Columns(i).TextFormat = f.TextFormat
+        Next
+    End Sub
+
+    ''' <summary>Copies row nRowIndex of the data table into the grid row, column by column name.</summary>
+    Public Shared Sub gFillRowFromDataTbl(ByVal oRow As ExportedRow, ByVal dt As DataTable, ByVal nRowIndex As Integer)
+        Dim grd As NetGrid = oRow.Grid
+        For i As Integer = 0 To grd.Columns.Count - 1
+            Dim sName As String = grd.Columns(i).Name
+            If dt.Columns.Contains(sName) Then oRow(i).Value = dt.Rows(nRowIndex)(sName)
+        Next
+    End Sub
+End Class
