@@ -161,6 +161,24 @@ CREATE TABLE Sys_FirstNavNotice (
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
 
+-- Page, title and footer of each kind of print (PrintCategoryID = lbePrinterCateg).
+CREATE TABLE Sys_PrinterSetup (
+    RegisterID INTEGER NOT NULL,
+    PrintCategoryID INTEGER NOT NULL,
+    PaperType INTEGER DEFAULT 0,
+    Orientation INTEGER DEFAULT 0,
+    PageWidth NUMERIC(9,2) DEFAULT 0,
+    PageHeight NUMERIC(9,2) DEFAULT 0,
+    MarginLeft NUMERIC(9,2) DEFAULT 0,
+    MarginTop NUMERIC(9,2) DEFAULT 0,
+    MarginRight NUMERIC(9,2) DEFAULT 0,
+    MarginBottom NUMERIC(9,2) DEFAULT 0,
+    TitleText VARCHAR(255),
+    FooterText VARCHAR(255),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (RegisterID, PrintCategoryID)
+);
+
 -- Highest ID issued per table (CIDGeneratorTbl).
 CREATE TABLE Sys_IDGenerator (
     TableName VARCHAR(50) NOT NULL PRIMARY KEY,
