@@ -24,6 +24,67 @@ Public Module TCommonOperation
         Next
     End Sub
 
+    ''' <summary>Enables or disables the controls of a container, except the switch that governs them.</summary>
+    Public Sub gEnableSubControls(ByVal oContainer As Control, ByVal oSwitch As Control, ByVal bEnabled As Boolean)
+        For Each c As Control In oContainer.Controls
+            If c IsNot oSwitch Then c.Enabled = bEnabled
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs a form's work as one database task; an error is shown, and a form given is then
+    ''' disabled (its buttons stay usable).
+    ''' </summary>
+    Public Sub gCallMyFormLoadFunc(ByVal oForm As Control, ByVal oFunc As Action)
+        gCallMyFormLoadFunc(oForm, CType(oFunc, [Delegate]))
+    End Sub
+
+    Public Sub gCallMyFormLoadFunc(ByVal oForm As Control, ByVal oFunc As [Delegate])
+        Dim oApp As TVIPCardApplicationLib = TVIPCardApplicationLib.gApp
+        Try
+            oApp.DB.BeginTask()
+            oFunc.DynamicInvoke()
+        Catch ex As Exception
+            Dim oErr As Exception = If(TypeOf ex Is Reflection.TargetInvocationException AndAlso ex.InnerException IsNot Nothing, ex.InnerException, ex)
+            If oForm IsNot Nothing Then EnabledFormControls(oForm, False, True)
+            Microsoft.VisualBasic.MsgBox(oErr.Message, MsgBoxStyle.Critical, oApp.MsgBoxTitle)
+        Finally
+            oApp.DB.EndTask()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs a save in one transaction: committed when it raised no error and left none in DB.Errors,
+    ''' else rolled back and the errors shown. Returns whether it was committed.
+    ''' </summary>
+    Public Function gCallSubmitExtendFunc(ByVal oApp As TCommonApplicationLib, ByVal oFunc As Action) As Boolean
+        Return gCallSubmitExtendFunc(oApp, CType(oFunc, [Delegate]))
+    End Function
+
+    Public Function gCallSubmitExtendFunc(ByVal oApp As TCommonApplicationLib, ByVal oFunc As [Delegate]) As Boolean
+        Dim oDB As lbDataAccessHelper.lbnDB.lbcDBBase = oApp.DB
+        oDB.BeginTask()
+        Try
+            oDB.Errors.Clear()
+            oDB.BeginTransaction()
+            Try
+                oFunc.DynamicInvoke()
+            Catch ex As Exception
+                Dim oErr As Exception = If(TypeOf ex Is Reflection.TargetInvocationException AndAlso ex.InnerException IsNot Nothing, ex.InnerException, ex)
+                oDB.Errors.Add(1004, "gCallSubmitExtendFunc", oErr.Message)
+            End Try
+            If oDB.HasError() Then
+                oDB.RollbackTransaction()
+                oDB.DisplayErrorMsgIfExist()
+                Return False
+            End If
+            oDB.CommitTransaction()
+            Return True
+        Finally
+            oDB.EndTask()
+        End Try
+    End Function
+
     ''' <summary>
     ''' Fills a form's tool bar with the tool-bar functions under the function sFuncKey; with
     ''' bCheckRight only those the current user may run.
