@@ -16,7 +16,6 @@ Partial Public Class NetGrid
     Private m_ReadOnly As Boolean
     Private m_Changed As Boolean
     Private m_UpdateCount As Integer
-    Private m_ExpandLastColumnWidth As Boolean
     Private m_ExpandLastSecondColumnWidth As Boolean
     Private m_MergeColumnsAutomatically As Boolean
     Private m_PointedColumnWidth As Integer
@@ -236,10 +235,10 @@ Partial Public Class NetGrid
 
     Public Property ExpandLastColumnWidth() As Boolean
         Get
-            Return m_ExpandLastColumnWidth
+            Return m_ExpandLastColumnWidthOption = 1
         End Get
         Set(ByVal value As Boolean)
-            m_ExpandLastColumnWidth = value
+            m_ExpandLastColumnWidthOption = CByte(If(value, 1, 0))
             RefreshMe()
         End Set
     End Property
@@ -462,12 +461,11 @@ Partial Public Class NetGrid
         RaiseEvent RowValidated(Me, e)
     End Sub
     ''' <summary>
-    ''' Raised when the find-more trigger text is typed in a cell. A handler gives e.DataSource and
-    ''' clears e.Cancel to open the find-more popup on it.
+    ''' Raised when Enter follows the find-more trigger text in a cell; a handler that gives
+    ''' e.DataSource gets the find-more popup on it.
     ''' </summary>
     Public Sub OnCellFindMore(ByVal e As FindMoreArgs)
         RaiseEvent CellFindMore(Me, e)
-        If Not e.Cancel Then ShowFindMoreDlg(e)
     End Sub
     Friend Sub OnBindingDatasource()
         RaiseEvent BindingDatasource()

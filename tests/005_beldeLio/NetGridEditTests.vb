@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports System.Data
 Imports beldeLio
 Imports beldeLio.lbnCommon
@@ -60,6 +61,59 @@ Public Class NetGridEditTests
 
             Assert.Equal("15", grd(0, 1))
             Assert.Equal("VIP 20", grd(1, 1))
+        End Using
+    End Sub
+End Class
+
+Public Class FindMoreTests
+    Private Class KeyGrid
+        Inherits NetGrid
+        Public Sub PressKey(ByVal k As Keys)
+            ProcessCmdKey(New Message(), k)
+        End Sub
+    End Class
+
+    Private WithEvents grd As New KeyGrid With {.Dock = DockStyle.Fill}
+    Private WithEvents tmr As New Timer With {.Interval = 100}
+    Private m_Search As String
+
+    Private Sub grd_CellFindMore(ByVal sender As Object, ByVal e As FindMoreArgs) Handles grd.CellFindMore
+        m_Search = e.NewValue
+        Dim dt As New DataTable
+        dt.Columns.Add("Code")
+        dt.Columns.Add("Name")
+        dt.Rows.Add("P01", "Tea")
+        dt.Rows.Add("P02", "Rice")
+        e.DataSource = dt
+        tmr.Start()
+    End Sub
+
+    ''' <summary>The user double-clicks the second row of the popup.</summary>
+    Private Sub tmr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmr.Tick
+        tmr.Stop()
+        Dim dlg As Form = Application.OpenForms.Cast(Of Form).Last()
+        Dim dlgGrid As NetGrid = CType(dlg.Controls(0), NetGrid)
+        Assert.Equal(2, dlgGrid.Rows.Count)
+        dlgGrid.CurrentCell = dlgGrid.Cells(1, 0)
+        dlgGrid.OnCellDoubleClick(New PositionEventArgs(1, 0))
+    End Sub
+
+    <Fact>
+    Public Sub FindMorePopupHandsBackTheChosenValue()
+        Dim dt As New DataTable
+        dt.Columns.Add("Product")
+        dt.Rows.Add("")
+        Using frm As New Form With {.Size = New Size(400, 200)}
+            frm.Controls.Add(grd)
+            frm.Show()
+            grd.SetDataSource(dt)
+            grd.Refresh()
+            Application.DoEvents()
+            grd.StartEdit(0, 0)
+            grd.EditingControl.Control.Text = "?P0"
+            grd.PressKey(Keys.Enter)
+            Assert.Equal("P0", m_Search)
+            Assert.Equal("P02", grd.EditingControl.GetText())
         End Using
     End Sub
 End Class

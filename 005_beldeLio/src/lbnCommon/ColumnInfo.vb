@@ -36,6 +36,8 @@ Namespace lbnCommon
         Private Sub InitValues()
             ' Bit 0 is Visible, so new columns start visible.
             m_StateArray.BitArray(0) = True
+            m_TextFormat = ""
+            m_FieldName = ""
             EditorType = Enums.NetGridEditorType.TextBox
         End Sub
 

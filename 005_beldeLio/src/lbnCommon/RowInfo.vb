@@ -38,6 +38,8 @@ Namespace lbnCommon
         Friend Sub New(ByVal oGrid As NetGrid, Optional ByVal nRowID As Integer = 0)
             m_Grid = oGrid
             m_ID = nRowID
+            m_Name = ""
+            m_Text = ""
             m_StateArray.SetValue(0, True)
         End Sub
 

@@ -1,0 +1,35 @@
+''' <summary>
+''' The common set-up the forms give their grids.
+''' </summary>
+Public Class CGridFormat
+
+    ''' <summary>
+    ''' A list grid: whole rows selected, no empty row for adding, no row dragging.
+    ''' </summary>
+    Public Shared Sub InitNetGrid(ByVal grd As NetGrid)
+        grd.AllowUserToAddRows = False
+        grd.AllowUserToDragRow = False
+        grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.FullRowSelect
+    End Sub
+
+    Public Shared Sub SetGridReadOnly(ByVal grd As NetGrid)
+        InitNetGrid(grd)
+        grd.ReadOnly = True
+    End Sub
+
+    ''' <summary>
+    ''' Sets every row of the check box columns to bChecked: the first column's when
+    ''' bNotFirstColumn is False, the other check box columns' when it is True.
+    ''' </summary>
+    Public Shared Sub CheckColumn(ByVal grd As NetGrid, ByVal bNotFirstColumn As Boolean, ByVal bChecked As Boolean)
+        grd.BeginUpdate()
+        For c As Integer = 0 To grd.Columns.Count - 1
+            If grd.Columns(c).ColumnType = Enums.NetGridColumnType.CheckBox AndAlso (c <> 0) = bNotFirstColumn Then
+                For r As Integer = 0 To grd.Rows.Count - 1
+                    grd.Cells(r, c).Value = bChecked
+                Next
+            End If
+        Next
+        grd.EndUpdate(True)
+    End Sub
+End Class
