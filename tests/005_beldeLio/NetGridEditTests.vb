@@ -4,7 +4,7 @@ Imports beldeLio
 Imports beldeLio.lbnCommon
 
 Public Class NetGridEditTests
-    Private WithEvents grd As NetGrid
+    Private WithEvents grd As TestGrid
     Private m_Log As New List(Of String)
 
     Private Sub grd_CellValidating(ByVal sender As Object, ByVal e As ValidatingCellEventArgs) Handles grd.CellValidating
@@ -25,7 +25,8 @@ Public Class NetGridEditTests
 
     ''' <summary>Types sText into the editor of (r, c) and moves to the next row, as a user does.</summary>
     Private Function TypeAndLeave(ByVal r As Integer, ByVal c As Integer, ByVal sText As String) As Boolean
-        grd.CurrentCell = grd.Cells(r, c)
+        grd.ClickCell(r, c)
+        Assert.Equal({r, c}, {grd.CurrentRowIndex, grd.CurrentColumnIndex})
         Application.DoEvents()
         grd.StartEdit(r, c)
         grd.EditingControl.Control.Text = sText
@@ -41,7 +42,7 @@ Public Class NetGridEditTests
         dt.Columns.Add("Points", GetType(Integer))
         dt.Rows.Add("Li", 10)
         dt.Rows.Add("Zhao", 20)
-        grd = New NetGrid With {.Dock = DockStyle.Fill}
+        grd = New TestGrid With {.Dock = DockStyle.Fill}
         Using frm As New Form With {.Size = New Size(400, 200)}
             frm.Controls.Add(grd)
             frm.Show()
@@ -65,15 +66,22 @@ Public Class NetGridEditTests
     End Sub
 End Class
 
-Public Class FindMoreTests
-    Private Class KeyGrid
-        Inherits NetGrid
-        Public Sub PressKey(ByVal k As Keys)
-            ProcessCmdKey(New Message(), k)
-        End Sub
-    End Class
+''' <summary>A NetGrid that takes keys and clicks as a window gives them.</summary>
+Friend Class TestGrid
+    Inherits NetGrid
+    Public Sub PressKey(ByVal k As Keys)
+        ProcessCmdKey(New Message(), k)
+    End Sub
+    Public Sub ClickCell(ByVal r As Integer, ByVal c As Integer)
+        Dim rc As Rectangle = Cells(r, c).GetClipRect()
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
+        OnMouseDown(e)
+        OnMouseUp(e)
+    End Sub
+End Class
 
-    Private WithEvents grd As New KeyGrid With {.Dock = DockStyle.Fill}
+Public Class FindMoreTests
+    Private WithEvents grd As New TestGrid With {.Dock = DockStyle.Fill}
     Private WithEvents tmr As New Timer With {.Interval = 100}
     Private m_Search As String
 

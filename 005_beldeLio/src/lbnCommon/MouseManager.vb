@@ -46,7 +46,7 @@ Public Class MouseManager
   Private m_MouseDownTick As Integer
 
   Public Sub RecordTimeStart()
-    m_TimeStartTick = beldeLio.lbnUtilities.Win32API.GetTickCount()
+    m_TimeStartTick = Environment.TickCount
   End Sub
 
   Public Sub DragOver(ByVal e As DragEventArgs)
@@ -87,15 +87,15 @@ Public Class MouseManager
   ''' Tick difference since RecordTimeStart, both from the same GetTickCount source.
   ''' </summary>
   Public Function PassTime() As Long
-    Return beldeLio.lbnUtilities.Win32API.GetTickCount() - m_TimeStartTick
+    Return Environment.TickCount - m_TimeStartTick
   End Function
 
   Friend Sub RecordTimeMSDown()
-    m_MouseDownTick = beldeLio.lbnUtilities.Win32API.GetTickCount()
+    m_MouseDownTick = Environment.TickCount
   End Sub
 
   Friend Function MSDownTime() As Long
-    Return beldeLio.lbnUtilities.Win32API.GetTickCount() - m_MouseDownTick
+    Return Environment.TickCount - m_MouseDownTick
   End Function
 
   Private m_RubberLine As beldeLio.elriRel.RubberLine
