@@ -137,4 +137,17 @@ Public Class NetGridJobTests
         Assert.Equal("vip", oRead.InitDatabase)
         File.Delete(sFile)
     End Sub
+
+    <Fact>
+    Public Sub DynamicSqlTakesTheCurrentRowValues()
+        Dim g As NetGrid = NewGrid()
+        g.Columns(0).Name = "Code"
+        g.Columns(1).Name = "Name"
+        g.Rows.Add()
+        g.Cells(0, 0).Text = "M'01"
+        g.Cells(0, 1).Text = "Li"
+        g.CurrentCell = g.Cells(0, 0)
+        Assert.Equal("select * from Member where Code = 'M''01' and Name like 'Li%'", _
+            Triggers.TriggerDynamicSql.gGetlDynamicSql(g, "select * from Member where Code = @Code and Name like '@Name%'"))
+    End Sub
 End Class

@@ -325,10 +325,6 @@ Namespace Enums
         Value_AddC
         Value_AddNC
         Value_Like
-        Value
-        BackEndValue
-        DataValueOnly
-        CurrentRowOption
     End Enum
 
     Public Enum NetGridEditorType

@@ -35,7 +35,7 @@ Public Class ColumnValidatedTrigger
   ''' </summary>
   Public Overridable Function ExecDynamicSql(ByVal bPopupErrorMsg As Boolean) As DataTable
     '1. update parameters values !
-    DynamicSql.UpdateParamValues(Enums.lbeValueOption.CurrentRowOption)
+    DynamicSql.UpdateParamValues(Enums.lbeValueOption.Value_AddC)
     '2.reload dt
     Dim sDestTSQL As String = DynamicSql.GetDestinationSql()
 

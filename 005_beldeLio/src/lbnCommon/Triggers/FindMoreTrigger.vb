@@ -70,7 +70,7 @@ Public Class FindMoreTrigger
         '
         If TypeOf e Is lbnCommon.PositionEventArgs Then     '@ Column name is trigger char + @'KeyValue'
             Dim p As PositionEventArgs = CType(e, PositionEventArgs)
-            Me.DynamicSql.UpdateParamValues(lbeValueOption.BackEndValue)
+            Me.DynamicSql.UpdateParamValues(lbeValueOption.Value_AddC)
         ElseIf TypeOf e Is ValidatingCellEventArgs Then
             Dim p As ValidatingCellEventArgs = CType(e, ValidatingCellEventArgs)
             Me.DynamicSql.UpdValidatingParamValues(lbeValueOption.Value_AddNC, p.ColumnName, p.NewValueNoTriggerChar)
@@ -79,7 +79,7 @@ Public Class FindMoreTrigger
             Dim sColumName As String = Me.m_Grid.Columns(p.ColumnIndex).Name()
             Me.DynamicSql.UpdValidatingParamValues(lbeValueOption.Value_AddNC, sColumName, p.NewValue)
         Else
-            Me.DynamicSql.UpdateParamValues(lbeValueOption.BackEndValue)
+            Me.DynamicSql.UpdateParamValues(lbeValueOption.Value_AddC)
         End If
         '
         sS = Me.DynamicSql.GetDestinationSql()

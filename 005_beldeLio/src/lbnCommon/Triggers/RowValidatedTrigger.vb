@@ -63,7 +63,7 @@ Public Class RowValidatedTrigger
         Dim oTable As DataTable
         Dim sS As String
 
-        Me.DynamicSql.UpdateParamValues(lbeValueOption.Value)
+        Me.DynamicSql.UpdateParamValues(lbeValueOption.Value_AddC)
         '
         sS = Me.DynamicSql.GetDestinationSql()  ' V7.7 12 : Add #6, 16:08:53
         If Me.TaskType = lbeTriggerTaskType.UpdateDataTable Then
