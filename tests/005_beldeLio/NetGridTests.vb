@@ -50,6 +50,14 @@ Public Class NetGridTests
                 Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(bmp.Width \ 2, bmp.Height - 30).ToArgb())
             End Using
             Assert.NotNull(ColumnHeaders.SortUpIcon)
+            ' a long list scrolls to show a far row
+            For i As Integer = 1 To 50
+                grd.Rows.Add().Cells(0).Text = "X" & i
+            Next
+            grd.EnsureRowVisible(45)
+            grd.Refresh()
+            Application.DoEvents()
+            Assert.InRange(grd.Rows.TopRowIndex, 30, 45)
         End Using
     End Sub
 End Class
