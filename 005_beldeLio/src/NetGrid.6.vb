@@ -598,6 +598,31 @@ Partial Public Class NetGrid
         m_MouseMgr.MouseMovePt = e.Location
         Dim nRow As Integer = m_RowsInfo.YToRowIndex(e.Y, m_AreaMgr.LeftHeaderArea)
         Dim nCol As Integer = m_ColumnsInfo.XToColumnIndex(e.X, m_AreaMgr.TopHeaderArea)
+        If m_MouseMgr.CurrentMouseAction = NGCurrentMouseAction.maMouseResizing Then
+            ' the rubber line follows the mouse until the button is let go
+            If m_MouseMgr.MouseSignal = NGMouseSignal.msColumnELResizing Then
+                m_MouseMgr.RubberLine.DrawReversibleLine(e.X, 1, e.X, ClientRectangle.Bottom - 1)
+            Else
+                m_MouseMgr.RubberLine.DrawReversibleLine(1, e.Y, ClientRectangle.Right - 1, e.Y)
+            End If
+        ElseIf e.Button = MouseButtons.None Then
+            ' a column's right edge in the header, or a row's lower edge in the row header, can be dragged
+            Dim nResize As Integer = -1
+            m_MouseMgr.MouseSignal = NGMouseSignal.msNoSignal
+            If AllowUserToResizeColumns AndAlso m_AreaMgr.TopHeaderArea.ClipRect.Contains(e.Location) Then
+                nResize = m_ColumnsInfo.XToResizeColumnIndex(e.X, m_AreaMgr.TopHeaderArea)
+                If nResize > -1 Then m_MouseMgr.MouseSignal = NGMouseSignal.msColumnELResizing
+            ElseIf AllowUserToResizeRows AndAlso m_AreaMgr.LeftHeaderArea.ClipRect.Contains(e.Location) Then
+                nResize = m_RowsInfo.YToResizeRowIndex(e.Y, m_AreaMgr.LeftHeaderArea)
+                If nResize > -1 Then m_MouseMgr.MouseSignal = NGMouseSignal.msRowTopResizing
+            End If
+            m_MouseMgr.ResizedRowCol = nResize
+            Select Case m_MouseMgr.MouseSignal
+                Case NGMouseSignal.msColumnELResizing : UpdateCursor(Cursors.SizeWE)
+                Case NGMouseSignal.msRowTopResizing : UpdateCursor(Cursors.SizeNS)
+                Case Else : UpdateCursor(Cursors.Default)
+            End Select
+        End If
         If m_MouseMgr.CurrentMouseAction = NGCurrentMouseAction.maMouseSelecting AndAlso e.Button = MouseButtons.Left Then
             If CellIsValid(nRow, nCol) AndAlso m_MouseMgr.MoveCellIsChange(nRow, nCol) Then
                 m_MouseMgr.Row2 = nRow
@@ -623,6 +648,18 @@ Partial Public Class NetGrid
     End Sub
 
     Private Sub NetGrid_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If m_MouseMgr.CurrentMouseAction = NGCurrentMouseAction.maMouseResizing Then
+            ' the dragged edge gives the new width or height (unzoomed)
+            m_MouseMgr.RubberLine.RemoveReversibleLine()
+            Dim n As Integer = m_MouseMgr.ResizedRowCol
+            If m_MouseMgr.MouseSignal = NGMouseSignal.msColumnELResizing AndAlso m_ColumnsInfo.ColumnIsValid(n) Then
+                Columns(n).Width = Math.Max(2, CInt((e.X - m_ColumnsInfo.ColumnToX(n, m_AreaMgr.TopHeaderArea) * _zoom) / _zoom))
+            ElseIf m_MouseMgr.MouseSignal = NGMouseSignal.msRowTopResizing AndAlso m_RowsInfo.RowIsValid(n) Then
+                Rows(n).Height = Math.Max(2, CInt((e.Y - m_RowsInfo.RowToY(n, m_AreaMgr.LeftHeaderArea) * _zoom) / _zoom))
+            End If
+            StopMouseAction()
+            Exit Sub
+        End If
         StopMouseAction()
         Dim nRow As Integer = m_RowsInfo.YToRowIndex(e.Y, m_AreaMgr.LeftHeaderArea)
         Dim nCol As Integer = m_ColumnsInfo.XToColumnIndex(e.X, m_AreaMgr.TopHeaderArea)

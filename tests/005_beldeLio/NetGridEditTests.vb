@@ -78,6 +78,12 @@ Friend Class TestGrid
         OnMouseDown(e)
         OnMouseUp(e)
     End Sub
+    Public Sub DragMouse(ByVal p1 As Point, ByVal p2 As Point)
+        OnMouseMove(New MouseEventArgs(MouseButtons.None, 0, p1.X, p1.Y, 0))
+        OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, p1.X, p1.Y, 0))
+        OnMouseMove(New MouseEventArgs(MouseButtons.Left, 0, p2.X, p2.Y, 0))
+        OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, p2.X, p2.Y, 0))
+    End Sub
 End Class
 
 Public Class FindMoreTests
@@ -122,6 +128,25 @@ Public Class FindMoreTests
             grd.PressKey(Keys.Enter)
             Assert.Equal("P0", m_Search)
             Assert.Equal("P02", grd.EditingControl.GetText())
+        End Using
+    End Sub
+End Class
+
+Public Class ResizeTests
+    <Fact>
+    Public Sub DraggingAHeaderEdgeResizesTheColumn()
+        Dim grd As New TestGrid With {.Dock = DockStyle.Fill}
+        Using frm As New Form With {.Size = New Size(400, 200)}
+            frm.Controls.Add(grd)
+            frm.Show()
+            grd.ColumnsCount = 3
+            grd.Rows.Add()
+            grd.Refresh()
+            Application.DoEvents()
+            Dim rc As Rectangle = grd.Cells(0, 0).GetClipRect()
+            Dim nOld As Integer = grd.Columns(0).Width
+            grd.DragMouse(New Point(rc.Right, rc.Top - 5), New Point(rc.Right + 40, rc.Top - 5))
+            Assert.InRange(grd.Columns(0).Width, nOld + 38, nOld + 42)
         End Using
     End Sub
 End Class
