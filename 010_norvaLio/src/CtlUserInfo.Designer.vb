@@ -1,3 +1,4 @@
+Namespace valtaTia
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class CtlUserInfo
     Inherits System.Windows.Forms.UserControl
@@ -265,3 +266,4 @@ Partial Class CtlUserInfo
     Friend WithEvents txtUserID As System.Windows.Forms.TextBox
 
 End Class
+End Namespace

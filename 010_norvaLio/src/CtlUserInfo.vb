@@ -1,3 +1,4 @@
+Namespace valtaTia
 ''' <summary>
 ''' Panel that copies registration details between its controls and a CUserRegisterInfo. Call Init
 ''' before UpdateData.
@@ -76,3 +77,4 @@ Public Class CtlUserInfo
 
     End Sub
 End Class
+End Namespace
