@@ -1,29 +1,37 @@
 Imports beldeLio
 Imports beldeLio.Enums
 
-''' <summary>The common look and behaviour of the program's grids (beldeLio NetGrid).</summary>
+''' <summary>
+''' The common set-up the forms give their grids (beldeLio NetGrid). The callers in 013 name it
+''' through VIPCardLibrary; beldeLio's class of the same name and behaviour makes the name
+''' ambiguous in files importing both.
+''' </summary>
 Public Class CGridFormat
-    ''' <summary>Whole-row selection, no new row at the bottom, editing only when the form starts it.</summary>
+    ''' <summary>A list grid: whole rows selected, no empty row for adding, no row dragging.</summary>
     Public Shared Sub InitNetGrid(ByVal grd As NetGrid)
         grd.AllowUserToAddRows = False
-        grd.SelectionMode = NetGridSelectionMode.FullRowSelect
-        grd.EditMode = NetGridEditMode.EditProgrammatically
+        grd.AllowUserToDragRow = False
+        grd.SelectionManager.SelectionMode = NetGridSelectionMode.FullRowSelect
     End Sub
 
-    ''' <summary>Every column read-only.</summary>
     Public Shared Sub SetGridReadOnly(ByVal grd As NetGrid)
-        grd.AllowUserToAddRows = False
-        For i As Integer = 0 To grd.Columns.Count - 1
-            grd.Columns(i).ReadOnly = True
-        Next
+        InitNetGrid(grd)
+        grd.ReadOnly = True
     End Sub
 
-    ''' <summary>Sets the check box column vColumn (index or name) of every row to bValue.</summary>
-    Public Shared Sub CheckColumn(ByVal grd As NetGrid, ByVal vColumn As Object, ByVal bValue As Boolean)
-        Dim nColumn As Integer = grd.Columns.IndexOf(vColumn)
-        If nColumn < 0 Then Return
-        For i As Integer = 0 To grd.Rows.Count - 1
-            grd.Rows(i)(nColumn).Value = bValue
+    ''' <summary>
+    ''' Sets every row of the check box columns to bChecked: the first column's when
+    ''' bNotFirstColumn is False, the other check box columns' when it is True.
+    ''' </summary>
+    Public Shared Sub CheckColumn(ByVal grd As NetGrid, ByVal bNotFirstColumn As Boolean, ByVal bChecked As Boolean)
+        grd.BeginUpdate()
+        For c As Integer = 0 To grd.Columns.Count - 1
+            If grd.Columns(c).ColumnType = NetGridColumnType.CheckBox AndAlso (c <> 0) = bNotFirstColumn Then
+                For r As Integer = 0 To grd.Rows.Count - 1
+                    grd.Cells(r, c).Value = bChecked
+                Next
+            End If
         Next
+        grd.EndUpdate(True)
     End Sub
 End Class

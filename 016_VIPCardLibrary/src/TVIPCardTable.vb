@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' field values (as parameters) that the tables of this library share.
 ''' </summary>
 Public Class TVIPCardTable
-    Inherits TTableBase
+    Inherits TMainTable
 
     Public Sub New(ByVal oApp As TApplicationBase, ByVal sTableName As String, Optional ByVal sTableText As String = "")
         MyBase.New(oApp, sTableName, sTableText)
@@ -95,6 +95,7 @@ Public Class TVIPCardRecord
 
     Public Sub New(ByVal oTable As TTableBase)
         MyBase.New(oTable)
+        If TypeOf oTable Is TMainTable Then CType(oTable, TMainTable).OnNewRecord(Me)
     End Sub
 
     Public ReadOnly Property VIPApp() As TVIPCardApplicationLib
@@ -102,6 +103,18 @@ Public Class TVIPCardRecord
             Return CType(App, TVIPCardApplicationLib)
         End Get
     End Property
+
+    ''' <summary>After the values went to the controls the table tells the form (detail grids are filled then).</summary>
+    Public Overrides Sub SetValuesToControls()
+        MyBase.SetValuesToControls()
+        If TypeOf Table Is TMainTable Then CType(Table, TMainTable).OnSetValuesToControls(Me)
+    End Sub
+
+    ''' <summary>After the values came from the controls the table tells the form (detail grids are read then).</summary>
+    Public Overrides Sub GetValuesFromControls()
+        MyBase.GetValuesFromControls()
+        If TypeOf Table Is TMainTable Then CType(Table, TMainTable).OnGetValuesFromControls(Me)
+    End Sub
 
     ''' <summary>The field's value as an integer (0 for empty).</summary>
     Public Function IntValue(ByVal sName As String) As Integer
