@@ -1,7 +1,7 @@
 ' Enumerations of the VIP card library. Where the callers name one member under several names,
 ' the names stand as aliases of one value; names that mean different things keep their own value.
 
-''' <summary>Database engine the program runs on (TVersionInfo.gDatabaseType).</summary>
+''' <summary>Database engine the program runs on (TVersionInfo.gDatabaseType); numbered as lbDataAccessHelper.Common's.</summary>
 Public Enum lbeDBEngine
     Firebird = 0
     SqlServer = 1
@@ -29,10 +29,11 @@ Public Enum lbeSupportMode
 End Enum
 
 ''' <summary>Where the build runs: at the user's site, as the user's client, or at an agent.</summary>
+''' <summary>Numbered as lbDataAccessHelper.Common.lbeRunEnvironment, which the upgrade tool assigns.</summary>
 Public Enum lbeRunEnvironment
-    USERProgram = 0
-    UserClient = 1
-    Agent = 2
+    UserClient = 0
+    Agent = 1
+    USERProgram = 2
 End Enum
 
 ''' <summary>What CMainMenuCreator.AddMenus leaves out.</summary>
