@@ -87,7 +87,8 @@ Public Class TVIPCardApplication
         Dim oIni As [LIB].[Lib].CIni = ServerInfoIni(sIniFile)
         m_DBServer = oIni.ReadValue("DBInfo", "Server", "127.0.0.1")
         m_DBFile = oIni.ReadValue("DBInfo", "DBFile", "DB\VIPCARDCLIENTDB.FDB")
-        If Not IO.Path.IsPathRooted(m_DBFile) AndAlso Not m_DBFile.Contains(":") Then m_DBFile = AppPath & m_DBFile
+        ' The server opens the file by this name, so the separators are those of this system.
+        If Not IO.Path.IsPathRooted(m_DBFile) AndAlso Not m_DBFile.Contains(":") Then m_DBFile = (AppPath & m_DBFile).Replace("\"c, IO.Path.DirectorySeparatorChar)
         Return m_DBFile
     End Function
 

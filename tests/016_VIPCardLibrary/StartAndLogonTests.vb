@@ -52,6 +52,11 @@ Public Class StartAndLogonTests
             Next
         Next
         Assert.True(keys.Count > 90)
+
+        Dim sIni As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(sIni, "[DBInfo]" & vbLf & "DBFile=DB\VIPCARDCLIENTDB.FDB" & vbLf)
+        Assert.Equal(IO.Path.Combine(Application.StartupPath, "DB", "VIPCARDCLIENTDB.FDB"), g_App.ReadDBPath(sIni))
+        IO.File.Delete(sIni)
         Assert.Empty(keys.FindAll(Function(k) g_App.UR.Funcs.Find(k) Is Nothing))
     End Sub
 
