@@ -170,6 +170,10 @@ Namespace lbnCommon.Editors
             If m_Grid.EditingControl IsNot Nothing Then m_Grid.EditingControl.SetText("")
         End Sub
 
+        Friend Sub PlaceEditor(ByVal RowIndex As Integer, ByVal ColumnIndex As Integer)
+            PlaceEditor(RowIndex, ColumnIndex, False, lbeCallerFlag.Edit_ChangeCell)
+        End Sub
+
         Friend Sub PlaceEditor(ByVal RowIndex As Integer, ByVal ColumnIndex As Integer, ByVal bOnPaintedControl As Boolean, ByVal eCallerFlag As lbeCallerFlag)
             Dim e As New PlaceEditorArgs(m_Grid.CurrentCell, Rectangle.Empty, bOnPaintedControl, eCallerFlag)
             PlaceEditor(e)
@@ -261,10 +265,10 @@ Namespace lbnCommon.Editors
             If Not (oEditor Is Nothing) Then
                 acell = e.Cell
                 acol = m_Grid.Columns.Item(ColumnIndex)
-                ' Only data, unbound and tri-state check box columns can show an editor. Any other
+                ' Only columns that show text (normal, button-and-text, image-and-text, tree) can show an editor. Any other
                 ' column type leaves it hidden.
                 Select Case acol.ColumnType
-                    Case NetGridColumnType.DataColumn, NetGridColumnType.UnboundColumn, NetGridColumnType.TriStateCheckBoxData
+                    Case NetGridColumnType.Normal, NetGridColumnType.ButtonAndText, NetGridColumnType.ImageAndText, NetGridColumnType.TreeNode
                         PlaceAndShowEditor = True
                 End Select
                 ' A hidden row or column never shows the editor.
