@@ -16,6 +16,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
     Public Enum NetRptSelectionMode As Byte
         MultiSelection
         SingleSelection
+        BandRectSelect
     End Enum
 
     ''' <summary>
@@ -29,6 +30,10 @@ Namespace lbDrawEngine.dorteVel.Shapes
         ptA4
         ptA5
         ptLetter
+        ptA3Extra
+        Custom = ptCustom
+        USER = ptCustom
+        DefaultPaper = ptA4
     End Enum
 
     Public Enum NetRptFieldType As Byte
@@ -40,6 +45,10 @@ Namespace lbDrawEngine.dorteVel.Shapes
         IsPrivate
         IsProtected
         IsFriend
+        [Public] = IsPublic
+        [Private] = IsPrivate
+        [Protected] = IsProtected
+        [Friend] = IsFriend
     End Enum
     Public Enum NetRptVarOrMethod As Byte
         IsVar
@@ -62,6 +71,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
         PartOfShape
         Container
         Page
+        sGroup
     End Enum
 
     ''' <summary>
@@ -78,6 +88,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
         smDpi = 7
         smPoint = 8
         smPDF = 9
+        Pixel = smPixel
     End Enum
 
     Public Enum lbeMouseSign
