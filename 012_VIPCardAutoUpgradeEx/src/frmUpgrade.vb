@@ -86,7 +86,7 @@ Public Class frmUpgrade
         m_CurDownIdx = 0
         m_DownLoadCount = 0
         Dim oRegistryTbl As CRegistryTbl = New CRegistryTbl(g_App)
-        m_RegistryRecord = oRegistryTbl.NewRecord(lbeRecordState.rs_NewFind)
+        m_RegistryRecord = oRegistryTbl.NewRecord(lbeRecordState.rsAdded)
         m_RegistryRecord.RegisterID = g_UpgradeInfo.RegisterID
         If m_RegistryRecord.GetDetail() = False Then
             '没有找到注册帐号

@@ -58,8 +58,8 @@ Partial Class frmMemberInvest
         '
         'txtRuleDesc
         '
-        Me.txtRuleDesc.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbeaWidth
-        Me.txtRuleDesc.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbecNormal
+        Me.txtRuleDesc.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtRuleDesc.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRuleDesc.ColumnSepWidth = CType(1, Byte)
         Me.txtRuleDesc.EditorAutoSize = True
         Me.txtRuleDesc.EditorBackColor = System.Drawing.Color.White
@@ -73,9 +73,9 @@ Partial Class frmMemberInvest
         Me.txtRuleDesc.EditorLocked = True
         Me.txtRuleDesc.EditorMultiLine = False
         Me.txtRuleDesc.EditorText = ""
-        Me.txtRuleDesc.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbetLabel
+        Me.txtRuleDesc.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Label
         Me.txtRuleDesc.EditorValue = ""
-        Me.txtRuleDesc.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbevString
+        Me.txtRuleDesc.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRuleDesc.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtRuleDesc.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtRuleDesc.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -108,8 +108,8 @@ Partial Class frmMemberInvest
         '
         'txtRuleName
         '
-        Me.txtRuleName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbeaWidth
-        Me.txtRuleName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbecNormal
+        Me.txtRuleName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtRuleName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRuleName.ColumnSepWidth = CType(1, Byte)
         Me.txtRuleName.EditorAutoSize = True
         Me.txtRuleName.EditorBackColor = System.Drawing.Color.White
@@ -123,9 +123,9 @@ Partial Class frmMemberInvest
         Me.txtRuleName.EditorLocked = False
         Me.txtRuleName.EditorMultiLine = False
         Me.txtRuleName.EditorText = ""
-        Me.txtRuleName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbetComboBox
+        Me.txtRuleName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtRuleName.EditorValue = ""
-        Me.txtRuleName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbevString
+        Me.txtRuleName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRuleName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtRuleName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtRuleName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -157,8 +157,8 @@ Partial Class frmMemberInvest
         '
         'txtStoredValueAmount
         '
-        Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbeaWidth
-        Me.txtStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbecNormal
+        Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValueAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredValueAmount.EditorAutoSize = True
         Me.txtStoredValueAmount.EditorBackColor = System.Drawing.Color.White
@@ -172,9 +172,9 @@ Partial Class frmMemberInvest
         Me.txtStoredValueAmount.EditorLocked = False
         Me.txtStoredValueAmount.EditorMultiLine = False
         Me.txtStoredValueAmount.EditorText = ""
-        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbetEditor
+        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredValueAmount.EditorValue = ""
-        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbevPrice
+        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtStoredValueAmount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredValueAmount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredValueAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -280,8 +280,8 @@ Partial Class frmMemberInvest
         '
         'txtSalesWorkerNo
         '
-        Me.txtSalesWorkerNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbeaWidth
-        Me.txtSalesWorkerNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbecNormal
+        Me.txtSalesWorkerNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtSalesWorkerNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalesWorkerNo.ColumnSepWidth = CType(1, Byte)
         Me.txtSalesWorkerNo.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtSalesWorkerNo.EditorAutoSize = False
@@ -296,9 +296,9 @@ Partial Class frmMemberInvest
         Me.txtSalesWorkerNo.EditorLocked = False
         Me.txtSalesWorkerNo.EditorMultiLine = False
         Me.txtSalesWorkerNo.EditorText = ""
-        Me.txtSalesWorkerNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbetComboBox
+        Me.txtSalesWorkerNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtSalesWorkerNo.EditorValue = ""
-        Me.txtSalesWorkerNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbevString
+        Me.txtSalesWorkerNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalesWorkerNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSalesWorkerNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSalesWorkerNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -35,7 +35,7 @@ Public Class TAppService
         Dim oRecord As CCompanyInfoTable.CCompanyInfoRecord
 
         oTable = New CCompanyInfoTable(gApp)
-        oRecord = oTable.NewRecord(lbeRecordState.rsReadOnly)
+        oRecord = oTable.NewRecord(lbeRecordState.rsModified)
         oRecord.CompanyID = 1
         oRecord.GetDetail()
         Return oRecord
@@ -63,7 +63,7 @@ Public Class TAppService
     End Sub
     Public Shared Function gEnquiryProductRecord(ByVal sProductID As String) As Products.CProductTbl.CProductRecord
         Dim oRecord As Products.CProductTbl.CProductRecord
-        oRecord = Products.CProductTbl.DefaultTbl(gApp).NewRecord(lbeRecordState.rsReadOnly)
+        oRecord = Products.CProductTbl.DefaultTbl(gApp).NewRecord(lbeRecordState.rsModified)
         oRecord.ProductID = sProductID
         oRecord.GetDetail()
         ' Set again after GetDetail so the returned record always carries the requested ID,
@@ -73,7 +73,7 @@ Public Class TAppService
     End Function
     Public Shared Function gEnquiryMemberRecord(ByVal sCardNo As String) As Sales.CMemberTbl.CMemberRecord
         Dim oRecord As Sales.CMemberTbl.CMemberRecord
-        oRecord = Sales.CMemberTbl.DefaultTbl(gApp).NewRecord(lbeRecordState.rsReadOnly)
+        oRecord = Sales.CMemberTbl.DefaultTbl(gApp).NewRecord(lbeRecordState.rsModified)
         oRecord.CardNo = sCardNo
         oRecord.GetDetail()
         ' As for products, the returned record keeps the requested card number.

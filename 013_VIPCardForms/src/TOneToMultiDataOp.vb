@@ -14,7 +14,7 @@ Public Class TOneToMultiDataOp
     '===================== Protected Fields ==================
     Protected m_MainTable As TMainTable
     Protected m_MainTableRecord As TVIPCardRecord = Nothing
-    Protected m_EditStatus As lbeEditStatus = lbeEditStatus.none
+    Protected m_EditStatus As lbeEditStatus = lbeEditStatus.esNone
     ''' <summary>
     ''' The grid row the record was opened from; Nothing for new records.
     ''' </summary>
@@ -102,12 +102,12 @@ Public Class TOneToMultiDataOp
     End Sub
 
     Public Overridable Function AddNew() As lbDataAccessHelper.lbnDataAccess.TRecordBase
-        m_MainTableRecord = m_MainTable.NewRecord(lbeRecordState.new_1)
+        m_MainTableRecord = m_MainTable.NewRecord(lbeRecordState.rsAdded)
         m_MainTable.CurRecord = m_MainTableRecord
         Call m_MainTableRecord.SetValuesToControls()
         ' Cleared so that saving a new record never overwrites the grid row of an earlier edit.
         m_UpdatingGridRow = Nothing
-        m_EditStatus = lbeEditStatus.add
+        m_EditStatus = lbeEditStatus.esNew
         m_MainTable.SetFirstFocus()
         Return m_MainTableRecord
     End Function
@@ -117,9 +117,9 @@ Public Class TOneToMultiDataOp
     End Sub
 
     Public Overridable Function StartModify(ByVal ParamArray arrParam() As Object) As lbDataAccessHelper.lbnDataAccess.TRecordBase
-        m_MainTableRecord = m_MainTable.NewRecord(lbeRecordState.part)
+        m_MainTableRecord = m_MainTable.NewRecord(lbeRecordState.rsModified)
         m_UpdatingGridRow = Nothing
-        m_EditStatus = lbeEditStatus.modify
+        m_EditStatus = lbeEditStatus.esModify
 
         ' Only an ExportedRow as first argument fills the record from the grid and marks that row
         ' for refresh after saving.
@@ -225,7 +225,7 @@ Public Class TOneToMultiDataOp
                 If (Not oNetGrid Is Nothing) Then
                     ' Each bound grid's rows are loaded into its detail table as new records;
                     ' SubmitExtend later recycles the stored rows and saves these.
-                    oDetailTable.LoadFromGrid(oNetGrid, False, lbeRecordState.new_1)
+                    oDetailTable.LoadFromGrid(oNetGrid, False, lbeRecordState.rsAdded)
                 End If
             Next
         End If
@@ -316,7 +316,7 @@ Public Class TOneToMultiDataOp
                     End If
 
                     '将记录存入历史的时候,确定修改内容编辑的状态
-                    If (Me.EditStatus = lbeEditStatus.add) Then
+                    If (Me.EditStatus = lbeEditStatus.esNew) Then
                         eStatus = lbeExpandEditStatus.add
                     Else
                         eStatus = lbeExpandEditStatus.modify

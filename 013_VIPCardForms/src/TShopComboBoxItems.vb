@@ -11,7 +11,7 @@ Imports lbBasicFunctions.lbBasicFunctions
 Public Class TShopComboBoxItems
     Public Shared Function gUnionShopItems(Optional ByVal bAddPleaseSelect As Boolean = False) As TIntKeyValueList
         If bAddPleaseSelect = True Then
-            Dim vItems As New TIntKeyValueList(TIntKeyValueList.SortByMode.Key, True)
+            Dim vItems As New TIntKeyValueList(TIntKeyValueList.SortByMode.ByKey, True)
             vItems.Add(0, "请选择...", "")
             vItems.Append(g_App.UnionShopFillItems())
             Return vItems
@@ -22,8 +22,8 @@ Public Class TShopComboBoxItems
 
     Public Shared Function gUserShopItems(Optional ByVal bAddPleaseSelect As Boolean = False) As TIntKeyValueList
         If bAddPleaseSelect = True Then
-            ' Only this list is built with SortByMode.Value; the other three use SortByMode.Key.
-            Dim vItems As New TIntKeyValueList(TIntKeyValueList.SortByMode.Value, True)
+            ' Only this list is built with SortByMode.ByValue; the other three use SortByMode.ByKey.
+            Dim vItems As New TIntKeyValueList(TIntKeyValueList.SortByMode.ByValue, True)
             vItems.Add(0, "请选择...", "")
             ' Both branches pass False, so the shops match with or without the placeholder.
             vItems.Append(g_App.UserShopComboBoxFillItems(False))
@@ -35,7 +35,7 @@ Public Class TShopComboBoxItems
 
     Public Shared Function gAllShopItems(Optional ByVal bAddPleaseSelect As Boolean = False) As TIntKeyValueList
         If bAddPleaseSelect = True Then
-            Dim vItems As New TIntKeyValueList(TIntKeyValueList.SortByMode.Key, False)
+            Dim vItems As New TIntKeyValueList(TIntKeyValueList.SortByMode.ByKey, False)
             vItems.Add(0, "请选择...", "")
             vItems.Append(g_App.AllShopComboBoxFillItems())
             Return vItems
@@ -46,7 +46,7 @@ Public Class TShopComboBoxItems
 
     Public Shared Function gCurShopOwnerShopItems(Optional ByVal bAddPleaseSelect As Boolean = False) As TIntKeyValueList
         If bAddPleaseSelect = True Then
-            Dim vItems As New TIntKeyValueList(TIntKeyValueList.SortByMode.Key, False)
+            Dim vItems As New TIntKeyValueList(TIntKeyValueList.SortByMode.ByKey, False)
             vItems.Add(0, "请选择...", "")
             vItems.Append(g_App.CurShopOwnerShopItems())
             Return vItems

@@ -13,18 +13,18 @@ Public Class TShopParamOp
             Dim lngID As Integer = CInt(TxtToNum(CStr(arrParam(0))))
             ' The record always starts out as a new record. It becomes an edit only if a row
             ' already exists for this shop ID.
-            .m_MainTableRecord = CType(.m_MainTable.NewRecord(lbnDataAccess.lbeRecordState.rsNew), VIPCardLibrary.TVIPCardRecord)
+            .m_MainTableRecord = CType(.m_MainTable.NewRecord(lbnDataAccess.lbeRecordState.rsAdded), VIPCardLibrary.TVIPCardRecord)
             Dim curRecord As VIPCardLibrary.Sales.CShopParameterTbl.CShopParameterRecord = CType(.m_MainTableRecord, VIPCardLibrary.Sales.CShopParameterTbl.CShopParameterRecord)
             curRecord.ShopID = lngID
             If curRecord.CheckExist(True) Then
                 curRecord.SetModified()
-                .m_EditStatus = lbnDataAccess.lbeEditStatus.lbModifying
+                .m_EditStatus = lbnDataAccess.lbeEditStatus.esModify
                 ' Detail rows are loaded only for an existing shop. A new shop starts with empty
                 ' detail grids.
                 curRecord.GetDetail()
             Else
                 curRecord.SetAdded()
-                .m_EditStatus = lbnDataAccess.lbeEditStatus.lbAdding
+                .m_EditStatus = lbnDataAccess.lbeEditStatus.esNew
             End If
             ' This is set before OnStartModify and SetValuesToControls so both work on this
             ' record.

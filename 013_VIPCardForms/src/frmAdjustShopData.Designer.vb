@@ -74,7 +74,7 @@ Partial Class frmAdjustShopData
         '
         Me.txtShopName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopName.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtShopName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtShopName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopName.ColumnSepWidth = CType(1, Byte)
         Me.txtShopName.EditorAutoSize = True
         Me.txtShopName.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -88,9 +88,9 @@ Partial Class frmAdjustShopData
         Me.txtShopName.EditorLocked = False
         Me.txtShopName.EditorMultiLine = False
         Me.txtShopName.EditorText = ""
-        Me.txtShopName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.SystemType_String
+        Me.txtShopName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShopName.EditorValue = ""
-        Me.txtShopName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.默认类型
+        Me.txtShopName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopName.Enabled = False
         Me.txtShopName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopName.LabelBorderColor = System.Drawing.Color.Gray
@@ -158,7 +158,7 @@ Partial Class frmAdjustShopData
         '
         Me.txtShopData.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopData.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtShopData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtShopData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopData.ColumnSepWidth = CType(1, Byte)
         Me.txtShopData.EditorAutoSize = True
         Me.txtShopData.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -172,9 +172,9 @@ Partial Class frmAdjustShopData
         Me.txtShopData.EditorLocked = False
         Me.txtShopData.EditorMultiLine = False
         Me.txtShopData.EditorText = ""
-        Me.txtShopData.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.SystemType_String
+        Me.txtShopData.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShopData.EditorValue = ""
-        Me.txtShopData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.默认类型
+        Me.txtShopData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopData.Enabled = False
         Me.txtShopData.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopData.LabelBorderColor = System.Drawing.Color.Gray
@@ -209,7 +209,7 @@ Partial Class frmAdjustShopData
         '
         Me.txtAdjustData.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustData.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtAdjustData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtAdjustData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAdjustData.ColumnSepWidth = CType(1, Byte)
         Me.txtAdjustData.EditorAutoSize = True
         Me.txtAdjustData.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -223,9 +223,9 @@ Partial Class frmAdjustShopData
         Me.txtAdjustData.EditorLocked = False
         Me.txtAdjustData.EditorMultiLine = False
         Me.txtAdjustData.EditorText = ""
-        Me.txtAdjustData.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.SystemType_String
+        Me.txtAdjustData.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAdjustData.EditorValue = ""
-        Me.txtAdjustData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.积分数量
+        Me.txtAdjustData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtAdjustData.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAdjustData.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAdjustData.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -259,7 +259,7 @@ Partial Class frmAdjustShopData
         '
         Me.txtNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtNote.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtNote.ColumnSepWidth = CType(1, Byte)
         Me.txtNote.EditorAutoSize = True
         Me.txtNote.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -273,9 +273,9 @@ Partial Class frmAdjustShopData
         Me.txtNote.EditorLocked = False
         Me.txtNote.EditorMultiLine = False
         Me.txtNote.EditorText = ""
-        Me.txtNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.SystemType_String
+        Me.txtNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtNote.EditorValue = ""
-        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.默认类型
+        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtNote.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

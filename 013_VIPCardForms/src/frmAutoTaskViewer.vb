@@ -301,7 +301,7 @@ Public Class frmAutoTaskViewer
             If grd.RowIsValid(e.RowIndex) Then
                 ' Needs an "OrderID" column in the grid and a loaded m_SalesOrderHeaderTbl. The
                 ' detail form opens only if GetDetail succeeds.
-                Dim oRecOrderHead As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.Added)
+                Dim oRecOrderHead As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded)
                 oRecOrderHead.OrderID = grd.Rows(e.RowIndex)("OrderID").Value
                 m_SalesOrderHeaderTbl.CurRecord = oRecOrderHead
                 If oRecOrderHead.GetDetail() Then
@@ -512,7 +512,7 @@ Public Class frmAutoTaskViewer
                     Dim oMemberRecord As Sales.Order.CRuleStoredValHistoryTblEx.CRuleStoredValHistoryRecordEx
                     For i As Integer = 0 To grd.Rows.UBound
                         oRow = grd.Rows(i)
-                        oMemberRecord = m_RuleStoredValHistoryTblEx.NewRecord(lbeRecordState.Added)
+                        oMemberRecord = m_RuleStoredValHistoryTblEx.NewRecord(lbeRecordState.rsAdded)
                         oMemberRecord.GetValuesFromGridRow(oRow, False)
                         oRow.Item("IsTodayRun").Value = IIf(oMemberRecord.IsTodayRun, "是", "---")
                     Next
@@ -542,7 +542,7 @@ Public Class frmAutoTaskViewer
 
         ElseIf MsgBox("要立即执行充值吗", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then
             Dim oRow As ExportedRow = grd.Rows(e.RowIndex)
-            Dim oMemberRecord As Sales.Order.CRuleStoredValHistoryTblEx.CRuleStoredValHistoryRecordEx = m_RuleStoredValHistoryTblEx.NewRecord(lbeRecordState.Added)
+            Dim oMemberRecord As Sales.Order.CRuleStoredValHistoryTblEx.CRuleStoredValHistoryRecordEx = m_RuleStoredValHistoryTblEx.NewRecord(lbeRecordState.rsAdded)
             oMemberRecord.GetValuesFromGridRow(oRow, True)
             ' Checks again that the rule is due today, so the button cannot top up a member
             ' outside the schedule. The row and its IsTodayRun text are updated only when the

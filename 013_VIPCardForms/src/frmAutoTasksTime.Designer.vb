@@ -76,9 +76,9 @@ Partial Class frmAutoTasksTime
         Me.txtRuleStoreValTime.EditorLocked = True
         Me.txtRuleStoreValTime.EditorMultiLine = False
         Me.txtRuleStoreValTime.EditorText = ""
-        Me.txtRuleStoreValTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Time
+        Me.txtRuleStoreValTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtRuleStoreValTime.EditorValue = New Date(2013, 9, 11, 13, 49, 14, 768)
-        Me.txtRuleStoreValTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NoneType
+        Me.txtRuleStoreValTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRuleStoreValTime.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtRuleStoreValTime.LabelForeColor = System.Drawing.Color.Black
         Me.txtRuleStoreValTime.LabelText = "RuleStoreValTime"
@@ -112,9 +112,9 @@ Partial Class frmAutoTasksTime
         Me.txtServicePlanTime.EditorLocked = True
         Me.txtServicePlanTime.EditorMultiLine = False
         Me.txtServicePlanTime.EditorText = ""
-        Me.txtServicePlanTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Time
+        Me.txtServicePlanTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtServicePlanTime.EditorValue = New Date(2013, 9, 11, 13, 49, 46, 102)
-        Me.txtServicePlanTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NoneType
+        Me.txtServicePlanTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtServicePlanTime.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtServicePlanTime.LabelForeColor = System.Drawing.Color.Black
         Me.txtServicePlanTime.LabelText = "ServicePlanTime"
@@ -148,9 +148,9 @@ Partial Class frmAutoTasksTime
         Me.txtManageFeeTime.EditorLocked = True
         Me.txtManageFeeTime.EditorMultiLine = False
         Me.txtManageFeeTime.EditorText = ""
-        Me.txtManageFeeTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Time
+        Me.txtManageFeeTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtManageFeeTime.EditorValue = New Date(2013, 9, 11, 13, 49, 50, 740)
-        Me.txtManageFeeTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NoneType
+        Me.txtManageFeeTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtManageFeeTime.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtManageFeeTime.LabelForeColor = System.Drawing.Color.Black
         Me.txtManageFeeTime.LabelText = "ManageFeeTime"
@@ -186,7 +186,7 @@ Partial Class frmAutoTasksTime
         Me.txtAutoStoreVal.EditorText = "AutoStoreVal"
         Me.txtAutoStoreVal.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtAutoStoreVal.EditorValue = 0
-        Me.txtAutoStoreVal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NoneType
+        Me.txtAutoStoreVal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAutoStoreVal.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAutoStoreVal.LabelForeColor = System.Drawing.Color.Black
         Me.txtAutoStoreVal.LabelText = "AutoStoreVal"
@@ -222,7 +222,7 @@ Partial Class frmAutoTasksTime
         Me.txtAutoServicePlan.EditorText = "AutoStoreVal"
         Me.txtAutoServicePlan.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtAutoServicePlan.EditorValue = 0
-        Me.txtAutoServicePlan.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NoneType
+        Me.txtAutoServicePlan.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAutoServicePlan.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAutoServicePlan.LabelForeColor = System.Drawing.Color.Black
         Me.txtAutoServicePlan.LabelText = "AutoServicePlan"
@@ -258,7 +258,7 @@ Partial Class frmAutoTasksTime
         Me.txtAutoManageFee.EditorText = "AutoManageFee"
         Me.txtAutoManageFee.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtAutoManageFee.EditorValue = 0
-        Me.txtAutoManageFee.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NoneType
+        Me.txtAutoManageFee.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAutoManageFee.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAutoManageFee.LabelForeColor = System.Drawing.Color.Black
         Me.txtAutoManageFee.LabelText = "AutoManageFee"

@@ -119,7 +119,7 @@ Partial Class frmBobiReport
         Me.txtOrderDateTo1.EditorLocked = False
         Me.txtOrderDateTo1.EditorMultiLine = False
         Me.txtOrderDateTo1.EditorText = ""
-        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEditor
+        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo1.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.STRING
         Me.txtOrderDateTo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -156,7 +156,7 @@ Partial Class frmBobiReport
         Me.txtOrderDateFrom1.EditorLocked = False
         Me.txtOrderDateFrom1.EditorMultiLine = False
         Me.txtOrderDateFrom1.EditorText = ""
-        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEditor
+        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom1.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.STRING
         Me.txtOrderDateFrom1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -193,7 +193,7 @@ Partial Class frmBobiReport
         Me.txtGroupBy1.EditorLocked = False
         Me.txtGroupBy1.EditorMultiLine = False
         Me.txtGroupBy1.EditorText = ""
-        Me.txtGroupBy1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.List
+        Me.txtGroupBy1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupBy1.EditorValue = ""
         Me.txtGroupBy1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.STRING
         Me.txtGroupBy1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -223,7 +223,7 @@ Partial Class frmBobiReport
         '
         'CtlDateRange1
         '
-        Me.CtlDateRange1.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.DateRange
+        Me.CtlDateRange1.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.CustomRange
         Me.CtlDateRange1.CurMonthKey = 0
         Me.CtlDateRange1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.CtlDateRange1.Location = New System.Drawing.Point(0, 0)

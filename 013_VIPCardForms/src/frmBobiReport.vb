@@ -335,8 +335,8 @@ Public Class frmBobiReport
 
         If oDateFrom IsNot Nothing Then
             ' For a preset range, the end is set to the end of today and the start is worked out
-            ' back from now. The custom DateRange choice keeps whatever the user has typed.
-            If e.DateRangeIndex <> lbeRecentDateRange.DateRange Then
+            ' back from now. The CustomRange choice keeps whatever the user has typed.
+            If e.DateRangeIndex <> lbeRecentDateRange.CustomRange Then
                 Dim dNow As Date = Now()
                 oDateTo.EditorValue = CFormat.GetEnquiryEndDate(dNow)
                 oDateFrom.EditorValue = CFormat.GetEnquiryStartDate(e.CalcRecentDate(dNow))
@@ -344,7 +344,7 @@ Public Class frmBobiReport
 
             ' The editors can be typed into only in custom mode, so preset dates cannot be edited
             ' by hand.
-            Dim bEnabled As Boolean = IIf(e.DateRangeIndex = lbeRecentDateRange.DateRange, True, False)
+            Dim bEnabled As Boolean = IIf(e.DateRangeIndex = lbeRecentDateRange.CustomRange, True, False)
             oDateFrom.Enabled = bEnabled
             oDateTo.Enabled = bEnabled
         End If
@@ -359,7 +359,7 @@ Public Class frmBobiReport
         If oDateFrom IsNot Nothing Then
 
             ' A month choice fixes both ends to that month's bounds and locks the editors.
-            ' Choosing DateRange unlocks them again.
+            ' Choosing CustomRange unlocks them again.
             oDateFrom.EditorValue = VIPCardLibrary.Sys.CPerioTbl.gMonthStart(nYearID, nMonthID)
             oDateTo.EditorValue = VIPCardLibrary.Sys.CPerioTbl.gMonthEnd(nYearID, nMonthID)
 

@@ -45,14 +45,14 @@ Partial Class frmClearDataDetail
         '
         'txtEndDate0
         '
-        Me.txtEndDate0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Auto]
+        Me.txtEndDate0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEndDate0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtEndDate0.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtEndDate0.EditorForeColor = System.Drawing.Color.Black
         Me.txtEndDate0.EditorLocked = False
         Me.txtEndDate0.EditorMultiLine = False
         Me.txtEndDate0.EditorText = ""
-        Me.txtEndDate0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Date]
+        Me.txtEndDate0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtEndDate0.EditorValue = New Date(2013, 8, 1, 14, 6, 1, 781)
         Me.txtEndDate0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Date]
         Me.txtEndDate0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -82,14 +82,14 @@ Partial Class frmClearDataDetail
         '
         'txtStartDate0
         '
-        Me.txtStartDate0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Auto]
+        Me.txtStartDate0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStartDate0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStartDate0.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtStartDate0.EditorForeColor = System.Drawing.Color.Black
         Me.txtStartDate0.EditorLocked = False
         Me.txtStartDate0.EditorMultiLine = False
         Me.txtStartDate0.EditorText = ""
-        Me.txtStartDate0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Date]
+        Me.txtStartDate0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtStartDate0.EditorValue = New Date(2013, 8, 1, 14, 6, 6, 593)
         Me.txtStartDate0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Date]
         Me.txtStartDate0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -176,14 +176,14 @@ Partial Class frmClearDataDetail
         '
         'txtStartDate1
         '
-        Me.txtStartDate1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Auto]
+        Me.txtStartDate1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStartDate1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStartDate1.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtStartDate1.EditorForeColor = System.Drawing.Color.Black
         Me.txtStartDate1.EditorLocked = False
         Me.txtStartDate1.EditorMultiLine = False
         Me.txtStartDate1.EditorText = ""
-        Me.txtStartDate1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Date]
+        Me.txtStartDate1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtStartDate1.EditorValue = New Date(2013, 8, 1, 14, 6, 6, 593)
         Me.txtStartDate1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Date]
         Me.txtStartDate1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -213,13 +213,13 @@ Partial Class frmClearDataDetail
         '
         'txtEndDate1
         '
-        Me.txtEndDate1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Auto]
+        Me.txtEndDate1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEndDate1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtEndDate1.EditorForeColor = System.Drawing.Color.Black
         Me.txtEndDate1.EditorLocked = False
         Me.txtEndDate1.EditorMultiLine = False
         Me.txtEndDate1.EditorText = ""
-        Me.txtEndDate1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Date]
+        Me.txtEndDate1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtEndDate1.EditorValue = New Date(2013, 8, 1, 14, 6, 1, 781)
         Me.txtEndDate1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Date]
         Me.txtEndDate1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -287,14 +287,14 @@ Partial Class frmClearDataDetail
         '
         'txtStartDate2
         '
-        Me.txtStartDate2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Auto]
+        Me.txtStartDate2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStartDate2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStartDate2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtStartDate2.EditorForeColor = System.Drawing.Color.Black
         Me.txtStartDate2.EditorLocked = False
         Me.txtStartDate2.EditorMultiLine = False
         Me.txtStartDate2.EditorText = ""
-        Me.txtStartDate2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Date]
+        Me.txtStartDate2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtStartDate2.EditorValue = New Date(2013, 8, 1, 14, 6, 6, 593)
         Me.txtStartDate2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Date]
         Me.txtStartDate2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -324,13 +324,13 @@ Partial Class frmClearDataDetail
         '
         'txtEndDate2
         '
-        Me.txtEndDate2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Auto]
+        Me.txtEndDate2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEndDate2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtEndDate2.EditorForeColor = System.Drawing.Color.Black
         Me.txtEndDate2.EditorLocked = False
         Me.txtEndDate2.EditorMultiLine = False
         Me.txtEndDate2.EditorText = ""
-        Me.txtEndDate2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Date]
+        Me.txtEndDate2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtEndDate2.EditorValue = New Date(2013, 8, 1, 14, 6, 1, 781)
         Me.txtEndDate2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Date]
         Me.txtEndDate2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -93,14 +93,14 @@ Partial Class frmCommonImport
         '
         'txtFileName
         '
-        Me.txtFileName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbeAOWidth
+        Me.txtFileName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtFileName.EditorForeColor = System.Drawing.Color.Black
         Me.txtFileName.EditorLocked = False
         Me.txtFileName.EditorMultiLine = False
         Me.txtFileName.EditorText = ""
-        Me.txtFileName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbetTextEdit
+        Me.txtFileName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFileName.EditorValue = ""
-        Me.txtFileName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbevtString
+        Me.txtFileName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtFileName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtFileName.LabelForeColor = System.Drawing.Color.Black
         Me.txtFileName.LabelText = "Excel 文件："

@@ -117,7 +117,7 @@ Public Class frmCommonImport
                     Try
                         Dim oTbl As New Sys.CTemplateFileTbl(g_App)
                         Dim oRec As Sys.CTemplateFileTbl.CTemplateFileRecord
-                        oRec = oTbl.NewRecord(lbeRecordState.lbeStateAppend)
+                        oRec = oTbl.NewRecord(lbeRecordState.rsAdded)
                         oRec.FuncID = m_ReleatedFuncID
                         oRec.RegisterID = 0  '暂时为公用
                         oRec.ProfessionID = g_App.RegistryInfo.ProfessionID
@@ -151,7 +151,7 @@ Public Class frmCommonImport
         ' Rows before 4 are never read. The loop ends at the first row whose mapped cells are all
         ' empty, or at lMaxRows.
         For k As Integer = 4 To lMaxRows
-            oRec = CType(oTable.NewRecord(lbeRecordState.lbeStateAppend), TVIPCardRecord)
+            oRec = CType(oTable.NewRecord(lbeRecordState.rsAdded), TVIPCardRecord)
             bIsAnyFieldValued = False
             For i = 0 To oExcelColumnList.Count - 1
                 Dim oExcelColumn As CExcelColumn = oExcelColumnList(i)

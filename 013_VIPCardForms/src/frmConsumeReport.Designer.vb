@@ -192,14 +192,14 @@ Partial Class frmConsumeReport
         Me.CtlDateRange0.TabIndex = 27
         Me.CtlDateRange0.Text = "CtlDateRange1"
         'txtShopID
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID.EditorLocked = False
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
         Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -227,14 +227,14 @@ Partial Class frmConsumeReport
         Me.txtShopID.TextMultiLine = False
         Me.txtShopID.TextWidth = 200
         'txtOrderNumber
-        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNumber.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderNumber.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderNumber.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNumber.EditorLocked = False
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
         Me.txtOrderNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderNumber.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -267,14 +267,14 @@ Partial Class frmConsumeReport
         Me.CtlPrintButtons0.Size = New System.Drawing.Size(256, 34)
         Me.CtlPrintButtons0.TabIndex = 17
         'txtCardNo
-        Me.txtCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo.EditorForeColor = System.Drawing.Color.Black
         Me.txtCardNo.EditorLocked = False
         Me.txtCardNo.EditorMultiLine = False
         Me.txtCardNo.EditorText = ""
-        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo.EditorValue = ""
         Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtCardNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -302,14 +302,14 @@ Partial Class frmConsumeReport
         Me.txtCardNo.TextMultiLine = False
         Me.txtCardNo.TextWidth = 200
         'txtMemberGrade
-        Me.txtMemberGrade.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtMemberGrade.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMemberGrade.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberGrade.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtMemberGrade.EditorForeColor = System.Drawing.Color.Black
         Me.txtMemberGrade.EditorLocked = False
         Me.txtMemberGrade.EditorMultiLine = False
         Me.txtMemberGrade.EditorText = ""
-        Me.txtMemberGrade.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtMemberGrade.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberGrade.EditorValue = ""
         Me.txtMemberGrade.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtMemberGrade.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -337,13 +337,13 @@ Partial Class frmConsumeReport
         Me.txtMemberGrade.TextMultiLine = False
         Me.txtMemberGrade.TextWidth = 200
         'txtOrderDateTo
-        Me.txtOrderDateTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo.EditorLocked = False
         Me.txtOrderDateTo.EditorMultiLine = False
         Me.txtOrderDateTo.EditorText = ""
-        Me.txtOrderDateTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -371,13 +371,13 @@ Partial Class frmConsumeReport
         Me.txtOrderDateTo.TextMultiLine = False
         Me.txtOrderDateTo.TextWidth = 200
         'txtOrderDateFrom
-        Me.txtOrderDateFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom.EditorLocked = False
         Me.txtOrderDateFrom.EditorMultiLine = False
         Me.txtOrderDateFrom.EditorText = ""
-        Me.txtOrderDateFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -494,14 +494,14 @@ Partial Class frmConsumeReport
         Me.CtlDateRange1.TabIndex = 27
         Me.CtlDateRange1.Text = "CtlDateRange1"
         'txtShopID1
-        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID1.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID1.EditorLocked = False
         Me.txtShopID1.EditorMultiLine = False
         Me.txtShopID1.EditorText = ""
-        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID1.EditorValue = ""
         Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtShopID1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -529,14 +529,14 @@ Partial Class frmConsumeReport
         Me.txtShopID1.TextMultiLine = False
         Me.txtShopID1.TextWidth = 200
         'txtOrderNumber1
-        Me.txtOrderNumber1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderNumber1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNumber1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderNumber1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderNumber1.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNumber1.EditorLocked = False
         Me.txtOrderNumber1.EditorMultiLine = False
         Me.txtOrderNumber1.EditorText = ""
-        Me.txtOrderNumber1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtOrderNumber1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber1.EditorValue = ""
         Me.txtOrderNumber1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderNumber1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -569,14 +569,14 @@ Partial Class frmConsumeReport
         Me.CtlPrintButtons1.Size = New System.Drawing.Size(259, 34)
         Me.CtlPrintButtons1.TabIndex = 17
         'txtCardNo1
-        Me.txtCardNo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtCardNo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo1.EditorForeColor = System.Drawing.Color.Black
         Me.txtCardNo1.EditorLocked = False
         Me.txtCardNo1.EditorMultiLine = False
         Me.txtCardNo1.EditorText = ""
-        Me.txtCardNo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtCardNo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo1.EditorValue = ""
         Me.txtCardNo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtCardNo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -604,14 +604,14 @@ Partial Class frmConsumeReport
         Me.txtCardNo1.TextMultiLine = False
         Me.txtCardNo1.TextWidth = 200
         'txtMemberGrade1
-        Me.txtMemberGrade1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtMemberGrade1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMemberGrade1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberGrade1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtMemberGrade1.EditorForeColor = System.Drawing.Color.Black
         Me.txtMemberGrade1.EditorLocked = False
         Me.txtMemberGrade1.EditorMultiLine = False
         Me.txtMemberGrade1.EditorText = ""
-        Me.txtMemberGrade1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtMemberGrade1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberGrade1.EditorValue = ""
         Me.txtMemberGrade1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtMemberGrade1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -639,14 +639,14 @@ Partial Class frmConsumeReport
         Me.txtMemberGrade1.TextMultiLine = False
         Me.txtMemberGrade1.TextWidth = 200
         'txtOrderDateTo1
-        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo1.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo1.EditorLocked = False
         Me.txtOrderDateTo1.EditorMultiLine = False
         Me.txtOrderDateTo1.EditorText = ""
-        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo1.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateTo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -674,14 +674,14 @@ Partial Class frmConsumeReport
         Me.txtOrderDateTo1.TextMultiLine = False
         Me.txtOrderDateTo1.TextWidth = 200
         'txtOrderDateFrom1
-        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom1.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom1.EditorLocked = False
         Me.txtOrderDateFrom1.EditorMultiLine = False
         Me.txtOrderDateFrom1.EditorText = ""
-        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom1.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateFrom1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -799,14 +799,14 @@ Partial Class frmConsumeReport
         Me.CtlDateRange2.TabIndex = 27
         Me.CtlDateRange2.Text = "CtlDateRange1"
         'txtGroupBy2
-        Me.txtGroupBy2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtGroupBy2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGroupBy2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGroupBy2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtGroupBy2.EditorForeColor = System.Drawing.Color.Black
         Me.txtGroupBy2.EditorLocked = False
         Me.txtGroupBy2.EditorMultiLine = False
         Me.txtGroupBy2.EditorText = ""
-        Me.txtGroupBy2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtGroupBy2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupBy2.EditorValue = ""
         Me.txtGroupBy2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtGroupBy2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -834,14 +834,14 @@ Partial Class frmConsumeReport
         Me.txtGroupBy2.TextMultiLine = False
         Me.txtGroupBy2.TextWidth = 200
         'txtShopID2
-        Me.txtShopID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtShopID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID2.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID2.EditorLocked = False
         Me.txtShopID2.EditorMultiLine = False
         Me.txtShopID2.EditorText = ""
-        Me.txtShopID2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtShopID2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID2.EditorValue = ""
         Me.txtShopID2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtShopID2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -874,14 +874,14 @@ Partial Class frmConsumeReport
         Me.CtlPrintButtons2.Size = New System.Drawing.Size(260, 34)
         Me.CtlPrintButtons2.TabIndex = 17
         'txtProductFrom2
-        Me.txtProductFrom2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtProductFrom2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtProductFrom2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductFrom2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtProductFrom2.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductFrom2.EditorLocked = False
         Me.txtProductFrom2.EditorMultiLine = False
         Me.txtProductFrom2.EditorText = ""
-        Me.txtProductFrom2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtProductFrom2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductFrom2.EditorValue = ""
         Me.txtProductFrom2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtProductFrom2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -909,14 +909,14 @@ Partial Class frmConsumeReport
         Me.txtProductFrom2.TextMultiLine = False
         Me.txtProductFrom2.TextWidth = 200
         'txtCardNo2
-        Me.txtCardNo2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtCardNo2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo2.EditorForeColor = System.Drawing.Color.Black
         Me.txtCardNo2.EditorLocked = False
         Me.txtCardNo2.EditorMultiLine = False
         Me.txtCardNo2.EditorText = ""
-        Me.txtCardNo2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtCardNo2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo2.EditorValue = ""
         Me.txtCardNo2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtCardNo2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -944,14 +944,14 @@ Partial Class frmConsumeReport
         Me.txtCardNo2.TextMultiLine = False
         Me.txtCardNo2.TextWidth = 200
         'txtOrderDateTo2
-        Me.txtOrderDateTo2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateTo2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo2.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo2.EditorLocked = False
         Me.txtOrderDateTo2.EditorMultiLine = False
         Me.txtOrderDateTo2.EditorText = ""
-        Me.txtOrderDateTo2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateTo2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo2.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateTo2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -979,14 +979,14 @@ Partial Class frmConsumeReport
         Me.txtOrderDateTo2.TextMultiLine = False
         Me.txtOrderDateTo2.TextWidth = 200
         'txtOrderDateFrom2
-        Me.txtOrderDateFrom2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateFrom2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom2.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom2.EditorLocked = False
         Me.txtOrderDateFrom2.EditorMultiLine = False
         Me.txtOrderDateFrom2.EditorText = ""
-        Me.txtOrderDateFrom2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateFrom2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom2.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateFrom2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1104,14 +1104,14 @@ Partial Class frmConsumeReport
         Me.CtlDateRange3.TabIndex = 27
         Me.CtlDateRange3.Text = "CtlDateRange1"
         'txtGroupBy3
-        Me.txtGroupBy3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtGroupBy3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGroupBy3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGroupBy3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtGroupBy3.EditorForeColor = System.Drawing.Color.Black
         Me.txtGroupBy3.EditorLocked = False
         Me.txtGroupBy3.EditorMultiLine = False
         Me.txtGroupBy3.EditorText = ""
-        Me.txtGroupBy3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtGroupBy3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupBy3.EditorValue = ""
         Me.txtGroupBy3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtGroupBy3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1139,14 +1139,14 @@ Partial Class frmConsumeReport
         Me.txtGroupBy3.TextMultiLine = False
         Me.txtGroupBy3.TextWidth = 200
         'txtShopID3
-        Me.txtShopID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtShopID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID3.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID3.EditorLocked = False
         Me.txtShopID3.EditorMultiLine = False
         Me.txtShopID3.EditorText = ""
-        Me.txtShopID3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtShopID3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID3.EditorValue = ""
         Me.txtShopID3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtShopID3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1179,14 +1179,14 @@ Partial Class frmConsumeReport
         Me.CtlPrintButtons3.Size = New System.Drawing.Size(259, 34)
         Me.CtlPrintButtons3.TabIndex = 17
         'txtProductFrom3
-        Me.txtProductFrom3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtProductFrom3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtProductFrom3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductFrom3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtProductFrom3.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductFrom3.EditorLocked = False
         Me.txtProductFrom3.EditorMultiLine = False
         Me.txtProductFrom3.EditorText = ""
-        Me.txtProductFrom3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtProductFrom3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductFrom3.EditorValue = ""
         Me.txtProductFrom3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtProductFrom3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1214,14 +1214,14 @@ Partial Class frmConsumeReport
         Me.txtProductFrom3.TextMultiLine = False
         Me.txtProductFrom3.TextWidth = 200
         'txtCardNo3
-        Me.txtCardNo3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtCardNo3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo3.EditorForeColor = System.Drawing.Color.Black
         Me.txtCardNo3.EditorLocked = False
         Me.txtCardNo3.EditorMultiLine = False
         Me.txtCardNo3.EditorText = ""
-        Me.txtCardNo3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtCardNo3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo3.EditorValue = ""
         Me.txtCardNo3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtCardNo3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1249,14 +1249,14 @@ Partial Class frmConsumeReport
         Me.txtCardNo3.TextMultiLine = False
         Me.txtCardNo3.TextWidth = 200
         'txtOrderDateTo3
-        Me.txtOrderDateTo3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateTo3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo3.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo3.EditorLocked = False
         Me.txtOrderDateTo3.EditorMultiLine = False
         Me.txtOrderDateTo3.EditorText = ""
-        Me.txtOrderDateTo3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateTo3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo3.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateTo3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1284,14 +1284,14 @@ Partial Class frmConsumeReport
         Me.txtOrderDateTo3.TextMultiLine = False
         Me.txtOrderDateTo3.TextWidth = 200
         'txtOrderDateFrom3
-        Me.txtOrderDateFrom3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateFrom3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom3.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom3.EditorLocked = False
         Me.txtOrderDateFrom3.EditorMultiLine = False
         Me.txtOrderDateFrom3.EditorText = ""
-        Me.txtOrderDateFrom3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateFrom3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom3.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateFrom3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1384,14 +1384,14 @@ Partial Class frmConsumeReport
         Me.CtlDateRange4.TabIndex = 27
         Me.CtlDateRange4.Text = "CtlDateRange1"
         'txtShopID4
-        Me.txtShopID4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtShopID4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID4.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID4.EditorLocked = False
         Me.txtShopID4.EditorMultiLine = False
         Me.txtShopID4.EditorText = ""
-        Me.txtShopID4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtShopID4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID4.EditorValue = ""
         Me.txtShopID4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtShopID4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1424,14 +1424,14 @@ Partial Class frmConsumeReport
         Me.CtlPrintButtons4.Size = New System.Drawing.Size(259, 34)
         Me.CtlPrintButtons4.TabIndex = 17
         'txtProductFrom4
-        Me.txtProductFrom4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtProductFrom4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtProductFrom4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductFrom4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtProductFrom4.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductFrom4.EditorLocked = False
         Me.txtProductFrom4.EditorMultiLine = False
         Me.txtProductFrom4.EditorText = ""
-        Me.txtProductFrom4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtProductFrom4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductFrom4.EditorValue = ""
         Me.txtProductFrom4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtProductFrom4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1459,14 +1459,14 @@ Partial Class frmConsumeReport
         Me.txtProductFrom4.TextMultiLine = False
         Me.txtProductFrom4.TextWidth = 200
         'txtCardNo4
-        Me.txtCardNo4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtCardNo4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo4.EditorForeColor = System.Drawing.Color.Black
         Me.txtCardNo4.EditorLocked = False
         Me.txtCardNo4.EditorMultiLine = False
         Me.txtCardNo4.EditorText = ""
-        Me.txtCardNo4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.StringEdit
+        Me.txtCardNo4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo4.EditorValue = ""
         Me.txtCardNo4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtCardNo4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1494,14 +1494,14 @@ Partial Class frmConsumeReport
         Me.txtCardNo4.TextMultiLine = False
         Me.txtCardNo4.TextWidth = 200
         'txtOrderDateTo4
-        Me.txtOrderDateTo4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateTo4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo4.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo4.EditorLocked = False
         Me.txtOrderDateTo4.EditorMultiLine = False
         Me.txtOrderDateTo4.EditorText = ""
-        Me.txtOrderDateTo4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateTo4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo4.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateTo4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1529,14 +1529,14 @@ Partial Class frmConsumeReport
         Me.txtOrderDateTo4.TextMultiLine = False
         Me.txtOrderDateTo4.TextWidth = 200
         'txtOrderDateFrom4
-        Me.txtOrderDateFrom4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtOrderDateFrom4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom4.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom4.EditorLocked = False
         Me.txtOrderDateFrom4.EditorMultiLine = False
         Me.txtOrderDateFrom4.EditorText = ""
-        Me.txtOrderDateFrom4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateFrom4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom4.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtOrderDateFrom4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

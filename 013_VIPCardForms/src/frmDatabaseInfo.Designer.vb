@@ -31,14 +31,14 @@ Partial Class frmDatabaseInfo
         'txtServerIP
         '
         Me.txtServerIP.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtServerIP.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtServerIP.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtServerIP.EditorForeColor = System.Drawing.Color.Black
         Me.txtServerIP.EditorLocked = False
         Me.txtServerIP.EditorMultiLine = False
         Me.txtServerIP.EditorText = ""
-        Me.txtServerIP.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.txtEdit
+        Me.txtServerIP.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtServerIP.EditorValue = ""
-        Me.txtServerIP.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.strType
+        Me.txtServerIP.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtServerIP.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtServerIP.LabelForeColor = System.Drawing.Color.Black
         Me.txtServerIP.LabelText = "Server IP:"
@@ -67,14 +67,14 @@ Partial Class frmDatabaseInfo
         'txtDatabaseName
         '
         Me.txtDatabaseName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtDatabaseName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtDatabaseName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDatabaseName.EditorForeColor = System.Drawing.Color.Black
         Me.txtDatabaseName.EditorLocked = False
         Me.txtDatabaseName.EditorMultiLine = False
         Me.txtDatabaseName.EditorText = ""
-        Me.txtDatabaseName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.txtEdit
+        Me.txtDatabaseName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtDatabaseName.EditorValue = ""
-        Me.txtDatabaseName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.strType
+        Me.txtDatabaseName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtDatabaseName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtDatabaseName.LabelForeColor = System.Drawing.Color.Black
         Me.txtDatabaseName.LabelText = "Database Name:"
@@ -103,14 +103,14 @@ Partial Class frmDatabaseInfo
         'txtUserID
         '
         Me.txtUserID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtUserID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtUserID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtUserID.EditorForeColor = System.Drawing.Color.Black
         Me.txtUserID.EditorLocked = False
         Me.txtUserID.EditorMultiLine = False
         Me.txtUserID.EditorText = ""
-        Me.txtUserID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.txtEdit
+        Me.txtUserID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtUserID.EditorValue = ""
-        Me.txtUserID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.strType
+        Me.txtUserID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtUserID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtUserID.LabelForeColor = System.Drawing.Color.Black
         Me.txtUserID.LabelText = "User ID:"

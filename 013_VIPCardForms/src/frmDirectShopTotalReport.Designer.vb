@@ -167,7 +167,7 @@ Partial Class frmDirectShopTotalReport
         '
         'txtOrderDateTo
         '
-        Me.txtOrderDateTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.adjustNone
+        Me.txtOrderDateTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateTo.Dock = System.Windows.Forms.DockStyle.Top
@@ -185,7 +185,7 @@ Partial Class frmDirectShopTotalReport
         Me.txtOrderDateTo.EditorText = ""
         Me.txtOrderDateTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Enquiry
+        Me.txtOrderDateTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -217,7 +217,7 @@ Partial Class frmDirectShopTotalReport
         '
         'txtOrderDateFrom
         '
-        Me.txtOrderDateFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.adjustNone
+        Me.txtOrderDateFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateFrom.Dock = System.Windows.Forms.DockStyle.Top
@@ -235,7 +235,7 @@ Partial Class frmDirectShopTotalReport
         Me.txtOrderDateFrom.EditorText = ""
         Me.txtOrderDateFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Enquiry
+        Me.txtOrderDateFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -378,7 +378,7 @@ Partial Class frmDirectShopTotalReport
         '
         'txtOrderDateTo1
         '
-        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.adjustNone
+        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo1.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateTo1.Dock = System.Windows.Forms.DockStyle.Top
@@ -396,7 +396,7 @@ Partial Class frmDirectShopTotalReport
         Me.txtOrderDateTo1.EditorText = ""
         Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo1.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Enquiry
+        Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -428,7 +428,7 @@ Partial Class frmDirectShopTotalReport
         '
         'txtOrderDateFrom1
         '
-        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.adjustNone
+        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom1.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateFrom1.Dock = System.Windows.Forms.DockStyle.Top
@@ -446,7 +446,7 @@ Partial Class frmDirectShopTotalReport
         Me.txtOrderDateFrom1.EditorText = ""
         Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom1.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Enquiry
+        Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -487,7 +487,7 @@ Partial Class frmDirectShopTotalReport
         '
         'txtShopID1
         '
-        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.adjustNone
+        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID1.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID1.Dock = System.Windows.Forms.DockStyle.Top
@@ -503,9 +503,9 @@ Partial Class frmDirectShopTotalReport
         Me.txtShopID1.EditorLocked = False
         Me.txtShopID1.EditorMultiLine = False
         Me.txtShopID1.EditorText = ""
-        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.MaskEdit
+        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID1.EditorValue = ""
-        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Enquiry
+        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

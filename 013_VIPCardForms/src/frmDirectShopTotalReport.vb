@@ -225,7 +225,7 @@ Public Class frmDirectShopTotalReport
             Case 1
                 If grd.RowIsValid(e.RowIndex) Then
                     If grd.Columns.Contains("RefOrderID") Then
-                        Dim l_Record As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = SalesOrderHeaderTbl.NewRecord(lbeRecordState.dsView)
+                        Dim l_Record As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsModified)
                         l_Record.OrderID = grd.Rows(e.RowIndex)("RefOrderID").Value
                         ' The order form opens only when the order header record loads.
                         If l_Record.GetDetail() Then

@@ -57,8 +57,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtState
         '
-        Me.txtState.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAuto_0
-        Me.txtState.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtState.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtState.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtState.ColumnSepWidth = CType(1, Byte)
         Me.txtState.EditorAutoSize = True
         Me.txtState.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -74,7 +74,7 @@ Partial Class frmEmployeeConsumeMention
         Me.txtState.EditorText = ""
         Me.txtState.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtState.EditorValue = ""
-        Me.txtState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtState.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtState.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtState.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -120,8 +120,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'CtlTextEditor1
         '
-        Me.CtlTextEditor1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAutoSizeFixWidth_1
-        Me.CtlTextEditor1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.CtlTextEditor1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Width
+        Me.CtlTextEditor1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.CtlTextEditor1.ColumnSepWidth = CType(1, Byte)
         Me.CtlTextEditor1.EditorAutoSize = True
         Me.CtlTextEditor1.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -137,7 +137,7 @@ Partial Class frmEmployeeConsumeMention
         Me.CtlTextEditor1.EditorText = "项目代码："
         Me.CtlTextEditor1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Label
         Me.CtlTextEditor1.EditorValue = "项目代码："
-        Me.CtlTextEditor1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.CtlTextEditor1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.CtlTextEditor1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CtlTextEditor1.LabelBorderColor = System.Drawing.Color.Gray
         Me.CtlTextEditor1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -178,8 +178,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtProductName
         '
-        Me.txtProductName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAuto_0
-        Me.txtProductName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtProductName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtProductName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductName.ColumnSepWidth = CType(1, Byte)
         Me.txtProductName.EditorAutoSize = True
         Me.txtProductName.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -193,9 +193,9 @@ Partial Class frmEmployeeConsumeMention
         Me.txtProductName.EditorLocked = False
         Me.txtProductName.EditorMultiLine = False
         Me.txtProductName.EditorText = ""
-        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductName.EditorValue = ""
-        Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -227,8 +227,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtApplyToOtherProduct
         '
-        Me.txtApplyToOtherProduct.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAutoSizeHeight_2
-        Me.txtApplyToOtherProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtApplyToOtherProduct.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtApplyToOtherProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtApplyToOtherProduct.ColumnSepWidth = CType(1, Byte)
         Me.txtApplyToOtherProduct.EditorAutoSize = True
         Me.txtApplyToOtherProduct.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -242,9 +242,9 @@ Partial Class frmEmployeeConsumeMention
         Me.txtApplyToOtherProduct.EditorLocked = False
         Me.txtApplyToOtherProduct.EditorMultiLine = False
         Me.txtApplyToOtherProduct.EditorText = "txtApplyToOtherProduct"
-        Me.txtApplyToOtherProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Number
+        Me.txtApplyToOtherProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtApplyToOtherProduct.EditorValue = 0
-        Me.txtApplyToOtherProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtApplyToOtherProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtApplyToOtherProduct.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtApplyToOtherProduct.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtApplyToOtherProduct.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -276,8 +276,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtApplyToSameCategoryProduct
         '
-        Me.txtApplyToSameCategoryProduct.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAutoSizeHeight_2
-        Me.txtApplyToSameCategoryProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtApplyToSameCategoryProduct.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtApplyToSameCategoryProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtApplyToSameCategoryProduct.ColumnSepWidth = CType(1, Byte)
         Me.txtApplyToSameCategoryProduct.EditorAutoSize = True
         Me.txtApplyToSameCategoryProduct.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -291,9 +291,9 @@ Partial Class frmEmployeeConsumeMention
         Me.txtApplyToSameCategoryProduct.EditorLocked = False
         Me.txtApplyToSameCategoryProduct.EditorMultiLine = False
         Me.txtApplyToSameCategoryProduct.EditorText = "ApplyToSameCategoryProduct"
-        Me.txtApplyToSameCategoryProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Number
+        Me.txtApplyToSameCategoryProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtApplyToSameCategoryProduct.EditorValue = 0
-        Me.txtApplyToSameCategoryProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtApplyToSameCategoryProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtApplyToSameCategoryProduct.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtApplyToSameCategoryProduct.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtApplyToSameCategoryProduct.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -325,8 +325,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtProductID
         '
-        Me.txtProductID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAuto_0
-        Me.txtProductID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtProductID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtProductID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductID.ColumnSepWidth = CType(1, Byte)
         Me.txtProductID.EditorAutoSize = True
         Me.txtProductID.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -340,9 +340,9 @@ Partial Class frmEmployeeConsumeMention
         Me.txtProductID.EditorLocked = False
         Me.txtProductID.EditorMultiLine = False
         Me.txtProductID.EditorText = ""
-        Me.txtProductID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtProductID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductID.EditorValue = ""
-        Me.txtProductID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtProductID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -375,8 +375,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtShopID
         '
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAuto_0
-        Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID.EditorAutoSize = True
         Me.txtShopID.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -392,7 +392,7 @@ Partial Class frmEmployeeConsumeMention
         Me.txtShopID.EditorText = ""
         Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -424,8 +424,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtMemberGradeID
         '
-        Me.txtMemberGradeID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAuto_0
-        Me.txtMemberGradeID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtMemberGradeID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtMemberGradeID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberGradeID.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberGradeID.EditorAutoSize = True
         Me.txtMemberGradeID.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -441,7 +441,7 @@ Partial Class frmEmployeeConsumeMention
         Me.txtMemberGradeID.EditorText = ""
         Me.txtMemberGradeID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberGradeID.EditorValue = ""
-        Me.txtMemberGradeID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtMemberGradeID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberGradeID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberGradeID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMemberGradeID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -473,8 +473,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtPosiID
         '
-        Me.txtPosiID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAuto_0
-        Me.txtPosiID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtPosiID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtPosiID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPosiID.ColumnSepWidth = CType(1, Byte)
         Me.txtPosiID.EditorAutoSize = True
         Me.txtPosiID.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -490,7 +490,7 @@ Partial Class frmEmployeeConsumeMention
         Me.txtPosiID.EditorText = ""
         Me.txtPosiID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtPosiID.EditorValue = ""
-        Me.txtPosiID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtPosiID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPosiID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPosiID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPosiID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -522,8 +522,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtCashMentionValue2
         '
-        Me.txtCashMentionValue2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAuto_0
-        Me.txtCashMentionValue2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtCashMentionValue2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCashMentionValue2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCashMentionValue2.ColumnSepWidth = CType(1, Byte)
         Me.txtCashMentionValue2.EditorAutoSize = True
         Me.txtCashMentionValue2.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -537,9 +537,9 @@ Partial Class frmEmployeeConsumeMention
         Me.txtCashMentionValue2.EditorLocked = False
         Me.txtCashMentionValue2.EditorMultiLine = False
         Me.txtCashMentionValue2.EditorText = ""
-        Me.txtCashMentionValue2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtCashMentionValue2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCashMentionValue2.EditorValue = ""
-        Me.txtCashMentionValue2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtCashMentionValue2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCashMentionValue2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCashMentionValue2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCashMentionValue2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -571,8 +571,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtCashMentionType
         '
-        Me.txtCashMentionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAutoSizeHeight_2
-        Me.txtCashMentionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtCashMentionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtCashMentionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCashMentionType.ColumnSepWidth = CType(1, Byte)
         Me.txtCashMentionType.EditorAutoSize = True
         Me.txtCashMentionType.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -588,7 +588,7 @@ Partial Class frmEmployeeConsumeMention
         Me.txtCashMentionType.EditorText = ""
         Me.txtCashMentionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtCashMentionType.EditorValue = ""
-        Me.txtCashMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EmptyType
+        Me.txtCashMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCashMentionType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCashMentionType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCashMentionType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -620,8 +620,8 @@ Partial Class frmEmployeeConsumeMention
         '
         'txtCashMentionValue
         '
-        Me.txtCashMentionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAuto_0
-        Me.txtCashMentionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCharCaseNormal
+        Me.txtCashMentionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCashMentionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCashMentionValue.ColumnSepWidth = CType(1, Byte)
         Me.txtCashMentionValue.EditorAutoSize = True
         Me.txtCashMentionValue.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -635,7 +635,7 @@ Partial Class frmEmployeeConsumeMention
         Me.txtCashMentionValue.EditorLocked = False
         Me.txtCashMentionValue.EditorMultiLine = False
         Me.txtCashMentionValue.EditorText = ""
-        Me.txtCashMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtCashMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCashMentionValue.EditorValue = ""
         Me.txtCashMentionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtCashMentionValue.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

@@ -85,15 +85,15 @@ Public Class frmEmployeeConsumeMention
         AC.TabIndex = m_EmployeeConsumeMentionTbl.Fields.Count + 1
 
         'MEM：加入查询的模式
-        If m_CurAction = lbeEditStatus.lbEditNew Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text &= "->新增"
-            AC.ExecAction(lbeButtonType.lb_Save)
-        ElseIf m_CurAction = lbeEditStatus.lbEditModify Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text &= "->修改"
-            AC.ExecAction(lbeButtonType.lb_Modify)
-        ElseIf m_CurAction = lbeEditStatus.lbEditQuery Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text &= "->查询"
-            AC.ExecAction(lbeButtonType.lb_Find)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
         ' CashMentionValue2 is shown only for a service business.
         If g_App.RegistryInfo.IsServiceProfession Then
@@ -106,13 +106,13 @@ Public Class frmEmployeeConsumeMention
     '数据操作的事件
     '数据操作改变后的操作，根据编辑状态看是否显示继续添加菜单项
     Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.DataAction.CDataActionParams) Handles AC.AfterAction
-        If e.ClickButton <> lbeButtonType.lb_Cancel Then
-            If e.EditStatus = lbeButtonType.lb_Modify Then
+        If e.ClickButton <> lbeButtonType.btCancel Then
+            If e.EditStatus = lbeButtonType.btModify Then
                 ' When editing, the product name is filled from the stored ID, and the code box is
                 ' locked so the rule's product cannot change.
                 Me.txtProductID_Validated(sender, Nothing)
                 Me.txtProductCode.Enabled = False
-            ElseIf e.EditStatus = lbeButtonType.lb_Save Then
+            ElseIf e.EditStatus = lbeButtonType.btNew Then
                 txtProductName.EditorValue = ""
                 Me.txtProductCode.Enabled = True
             End If
@@ -122,7 +122,7 @@ Public Class frmEmployeeConsumeMention
     End Sub
     '添加记录后时添加店铺的id
     Private Sub AC_AfterNewRecord(ByVal eEditStatus As lbDataAccessHelper.lbnDataAccess.lbeEditStatus, ByVal oCurRecord As lbDataAccessHelper.lbnDataAccess.TRecordBase) Handles AC.AfterNewRecord
-        If eEditStatus = lbeEditStatus.lbEditNew Then
+        If eEditStatus = lbeEditStatus.esNew Then
             With CType(oCurRecord, VIPCardLibrary.HumanResources.CEmployeeConsumeMentionTbl.CEmployeeConsumeMentionRecord)
                 ' A new rule starts in the shop selected in the application.
                 .ShopID = CInt(g_App.AppService.GlobalValue("SelectedShopID"))
@@ -132,14 +132,14 @@ Public Class frmEmployeeConsumeMention
     '添加或改变后更新列表记录
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeButtonType.lb_Save
+            Case lbeButtonType.btNew
                 ' DataChanged tells the owner of the table that its data must be shown again.
                 m_EmployeeConsumeMentionTbl.DataChanged = True
                 ' Answering Yes keeps the dialog open for another new record.
                 If MsgBox("是否继续新增记录吗？", vbQuestion + vbYesNo) <> MsgBoxResult.Yes Then
                     Me.Close()
                 End If
-            Case lbeButtonType.lb_Modify
+            Case lbeButtonType.btModify
                 If True Then
                     ' The grid row is refreshed between BeginUpdate and EndUpdate, so the list
                     ' shows the edit without a reload.
@@ -199,7 +199,7 @@ Public Class frmEmployeeConsumeMention
     '根据商品的ID查找商品
     Private Sub txtProductID_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProductID.Validated
         '根据商品的ID查找商品
-        Dim oProductRecord As VIPCardLibrary.Products.CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.lbRecordQuery)
+        Dim oProductRecord As VIPCardLibrary.Products.CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
         ' This shared lookup runs after a search pick and when a Modify starts, and refreshes code
         ' and name from the stored ProductID.
         oProductRecord.ProductID = CInt(TxtToNum(CStr(txtProductID.EditorValue)))
@@ -226,7 +226,7 @@ Public Class frmEmployeeConsumeMention
 
         ' A typed code is replaced by the code, ID and name of the record that GetDetailExtend
         ' returns, so the three boxes always show one looked-up product rather than raw input.
-        oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.lbRecordQuery)
+        oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
         oProductRecord.GetDetailExtend(strProductCode)
         txtProductID.EditorValue = oProductRecord.ProductID
         Me.txtProductCode.Text = oProductRecord.ProductCode

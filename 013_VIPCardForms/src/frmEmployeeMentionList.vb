@@ -81,11 +81,11 @@ Public Class frmEmployeeMentionList
 
             Select Case GetCurTabPageIdx()
                 Case 0
-                    frm = New frmEmployeeConsumeMention(CType(tbl, CEmployeeConsumeMentionTbl), lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_Modify, grd0.CurrentCell.Row)
+                    frm = New frmEmployeeConsumeMention(CType(tbl, CEmployeeConsumeMentionTbl), lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, grd0.CurrentCell.Row)
                 Case 1
-                    frm = New frmEmployeeSaleCardMention(CType(tbl, CEmployeeSaleCardMentionTbl), lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_Modify, grd1.CurrentCell.Row)
+                    frm = New frmEmployeeSaleCardMention(CType(tbl, CEmployeeSaleCardMentionTbl), lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, grd1.CurrentCell.Row)
                 Case 2
-                    frm = New frmEmployeeStoreValMention(CType(tbl, CEmployeeStoreValMentionTbl), lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_Modify, grd2.CurrentCell.Row)
+                    frm = New frmEmployeeStoreValMention(CType(tbl, CEmployeeStoreValMentionTbl), lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, grd2.CurrentCell.Row)
             End Select
 
             If Not frm Is Nothing Then
@@ -516,7 +516,7 @@ Public Class frmEmployeeMentionList
             ' before the add dialog opens.
             g_App.AppService.GlobalValue("SelectedShopID") = Me.GetSelectedShopID(0)
             Me.m_EmployeeConsumeMentionTbl.RelatedNetGrid = Me.GetNetGridByIdx(nTabPageIdx)
-            frm = New frmEmployeeConsumeMention(Me.m_EmployeeConsumeMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_AddNew, Nothing)
+            frm = New frmEmployeeConsumeMention(Me.m_EmployeeConsumeMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If Me.m_EmployeeConsumeMentionTbl.DataChanged Then
                 Me.LoadGrid(nTabPageIdx)
@@ -524,7 +524,7 @@ Public Class frmEmployeeMentionList
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If g.CurrentCell.IsValid() Then
-                frm = New frmEmployeeConsumeMention(Me.m_EmployeeConsumeMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_Modify, g.CurrentCell.Row)
+                frm = New frmEmployeeConsumeMention(Me.m_EmployeeConsumeMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, g.CurrentCell.Row)
                 frm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
@@ -535,7 +535,7 @@ Public Class frmEmployeeMentionList
                     Dim rec As CEmployeeConsumeMentionTbl.CEmployeeConsumeMentionRecord
                     ' Delete is soft. The record is built from the grid row and moved to the
                     ' recycle table inside a transaction.
-                    rec = m_EmployeeConsumeMentionTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbeRecordState_Deleted)
+                    rec = m_EmployeeConsumeMentionTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDeleted)
                     rec.GetValuesFromGridRow(g.CurrentCell.Row, False)
                     rec.DB.BeginTransaction()
                     ' The row leaves the grid only after a commit. On failure the transaction is
@@ -571,7 +571,7 @@ Public Class frmEmployeeMentionList
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
             g_App.AppService.GlobalValue("SelectedShopID") = Me.GetSelectedShopID(1)
             Me.m_EmployeeSaleCardMentionTbl.RelatedNetGrid = Me.GetNetGridByIdx(nTabPageIdx)
-            frm = New frmEmployeeSaleCardMention(Me.m_EmployeeSaleCardMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_AddNew, Nothing)
+            frm = New frmEmployeeSaleCardMention(Me.m_EmployeeSaleCardMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If Me.m_EmployeeSaleCardMentionTbl.DataChanged Then
                 Me.LoadGrid(nTabPageIdx)
@@ -579,7 +579,7 @@ Public Class frmEmployeeMentionList
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If g.CurrentCell.IsValid() Then
-                frm = New frmEmployeeSaleCardMention(Me.m_EmployeeSaleCardMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_Modify, g.CurrentCell.Row)
+                frm = New frmEmployeeSaleCardMention(Me.m_EmployeeSaleCardMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, g.CurrentCell.Row)
                 frm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
@@ -587,7 +587,7 @@ Public Class frmEmployeeMentionList
                 If MsgBox("你确定要删除此记录吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 
                     Dim rec As CEmployeeSaleCardMentionTbl.CEmployeeSaleCardMentionRecord
-                    rec = m_EmployeeSaleCardMentionTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbeRecordState_Deleted)
+                    rec = m_EmployeeSaleCardMentionTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDeleted)
                     rec.GetValuesFromGridRow(g.CurrentCell.Row, False)
                     rec.DB.BeginTransaction()
                     If rec.PutToRecycle Then
@@ -620,7 +620,7 @@ Public Class frmEmployeeMentionList
             g_App.AppService.GlobalValue("SelectedShopID") = Me.GetSelectedShopID(2)
 
             Me.m_EmployeeStoreValMentionTbl.RelatedNetGrid = Me.GetNetGridByIdx(nTabPageIdx)
-            frm = New frmEmployeeStoreValMention(Me.m_EmployeeStoreValMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_AddNew, Nothing)
+            frm = New frmEmployeeStoreValMention(Me.m_EmployeeStoreValMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If Me.m_EmployeeStoreValMentionTbl.DataChanged Then
                 Me.LoadGrid(nTabPageIdx)
@@ -628,7 +628,7 @@ Public Class frmEmployeeMentionList
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If g.CurrentCell.IsValid() Then
-                frm = New frmEmployeeStoreValMention(Me.m_EmployeeStoreValMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.lbeEditStatus_Modify, g.CurrentCell.Row)
+                frm = New frmEmployeeStoreValMention(Me.m_EmployeeStoreValMentionTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, g.CurrentCell.Row)
                 frm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
@@ -636,7 +636,7 @@ Public Class frmEmployeeMentionList
                 If MsgBox("你确定要删除此记录吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 
                     Dim rec As CEmployeeStoreValMentionTbl.CEmployeeStoreValMentionRecord
-                    rec = m_EmployeeStoreValMentionTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbeRecordState_Deleted)
+                    rec = m_EmployeeStoreValMentionTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDeleted)
                     rec.GetValuesFromGridRow(g.CurrentCell.Row, False)
                     rec.DB.BeginTransaction()
                     If rec.PutToRecycle Then

@@ -59,7 +59,7 @@ Partial Class frmEmployeeSaleCardMention
         '
         'txtShopID
         '
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.day_month_year
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.normal
         Me.txtShopID.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID.EditorAutoSize = True
@@ -74,9 +74,9 @@ Partial Class frmEmployeeSaleCardMention
         Me.txtShopID.EditorLocked = False
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.comboList
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.edvtString
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -108,7 +108,7 @@ Partial Class frmEmployeeSaleCardMention
         '
         'txtMemberGradeID
         '
-        Me.txtMemberGradeID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.day_month_year
+        Me.txtMemberGradeID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMemberGradeID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.normal
         Me.txtMemberGradeID.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberGradeID.EditorAutoSize = True
@@ -123,9 +123,9 @@ Partial Class frmEmployeeSaleCardMention
         Me.txtMemberGradeID.EditorLocked = False
         Me.txtMemberGradeID.EditorMultiLine = False
         Me.txtMemberGradeID.EditorText = ""
-        Me.txtMemberGradeID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.comboList
+        Me.txtMemberGradeID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberGradeID.EditorValue = ""
-        Me.txtMemberGradeID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.edvtString
+        Me.txtMemberGradeID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberGradeID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberGradeID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMemberGradeID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -157,7 +157,7 @@ Partial Class frmEmployeeSaleCardMention
         '
         'txtPosiID
         '
-        Me.txtPosiID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.day_month_year
+        Me.txtPosiID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPosiID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.normal
         Me.txtPosiID.ColumnSepWidth = CType(1, Byte)
         Me.txtPosiID.EditorAutoSize = True
@@ -172,9 +172,9 @@ Partial Class frmEmployeeSaleCardMention
         Me.txtPosiID.EditorLocked = False
         Me.txtPosiID.EditorMultiLine = False
         Me.txtPosiID.EditorText = ""
-        Me.txtPosiID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.comboList
+        Me.txtPosiID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtPosiID.EditorValue = ""
-        Me.txtPosiID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.edvtString
+        Me.txtPosiID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPosiID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPosiID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPosiID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -206,7 +206,7 @@ Partial Class frmEmployeeSaleCardMention
         '
         'txtMentionType
         '
-        Me.txtMentionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.year
+        Me.txtMentionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
         Me.txtMentionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.normal
         Me.txtMentionType.ColumnSepWidth = CType(1, Byte)
         Me.txtMentionType.EditorAutoSize = True
@@ -221,9 +221,9 @@ Partial Class frmEmployeeSaleCardMention
         Me.txtMentionType.EditorLocked = False
         Me.txtMentionType.EditorMultiLine = False
         Me.txtMentionType.EditorText = ""
-        Me.txtMentionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.comboList
+        Me.txtMentionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMentionType.EditorValue = ""
-        Me.txtMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.edvtString
+        Me.txtMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMentionType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -255,7 +255,7 @@ Partial Class frmEmployeeSaleCardMention
         '
         'txtMentionValue
         '
-        Me.txtMentionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.day_month_year
+        Me.txtMentionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMentionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.normal
         Me.txtMentionValue.ColumnSepWidth = CType(1, Byte)
         Me.txtMentionValue.EditorAutoSize = True
@@ -270,9 +270,9 @@ Partial Class frmEmployeeSaleCardMention
         Me.txtMentionValue.EditorLocked = False
         Me.txtMentionValue.EditorMultiLine = False
         Me.txtMentionValue.EditorText = ""
-        Me.txtMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.edEdit
+        Me.txtMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionValue.EditorValue = ""
-        Me.txtMentionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.edvtReal
+        Me.txtMentionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtMentionValue.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionValue.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -304,7 +304,7 @@ Partial Class frmEmployeeSaleCardMention
         '
         'txtState
         '
-        Me.txtState.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.day_month_year
+        Me.txtState.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtState.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.normal
         Me.txtState.ColumnSepWidth = CType(1, Byte)
         Me.txtState.EditorAutoSize = True
@@ -319,9 +319,9 @@ Partial Class frmEmployeeSaleCardMention
         Me.txtState.EditorLocked = False
         Me.txtState.EditorMultiLine = False
         Me.txtState.EditorText = ""
-        Me.txtState.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.comboList
+        Me.txtState.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtState.EditorValue = ""
-        Me.txtState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.edvtString
+        Me.txtState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtState.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtState.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtState.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -68,13 +68,13 @@ Public Class frmEmployeeSaleCardMention
         AC.TabIndex = m_EmployeeSaleCardMentionTbl.Fields.Count + 1
         ' Only insert, modify and single-select statuses start an action; any other status leaves
         ' the form idle.
-        If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.DataInsert Then
+        If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew Then
             Text = Text & "->新增"
             AC.ExecAction(rows_option_type.Add)
-        ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.DataModify Then
+        ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify Then
             Text = Text & "->修改"
             AC.ExecAction(rows_option_type.Modify)
-        ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.SelectOne Then
+        ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esSearch Then
             Text = Text & "->查询"
             AC.ExecAction(rows_option_type.Query)
         End If
@@ -84,7 +84,7 @@ Public Class frmEmployeeSaleCardMention
     Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As DataAction.CDataActionParams) Handles AC.AfterAction
     End Sub
     Private Sub AC_AfterNewRecord(ByVal eEditStatus As lbDataAccessHelper.lbnDataAccess.lbeEditStatus, ByVal oCurRecord As TRecordBase) Handles AC.AfterNewRecord
-        If eEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.DataInsert Then
+        If eEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew Then
             With CType(oCurRecord, CEmployeeSaleCardMentionTbl.CEmployeeSaleCardMentionRecord)
                 ' A new record starts with the shop held in the global "SelectedShopID" value, so
                 ' staff usually only pick grade, position and value.
@@ -96,13 +96,13 @@ Public Class frmEmployeeSaleCardMention
         ' After an insert, answering Yes keeps the form open for the next record; DataChanged is
         ' set either way so the caller can tell rows were added.
         Select Case e.EditStatus
-            Case lbeEditStatus.DataInsert
+            Case lbeEditStatus.esNew
                 m_EmployeeSaleCardMentionTbl.DataChanged = True
                 If MsgBox("是否继续新增记录吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Else
                     Me.Close()
                 End If
-            Case lbeEditStatus.DataModify
+            Case lbeEditStatus.esModify
                 ' The modify branch relies on the grid row passed to the constructor; opening in
                 ' modify mode without one stops here before the message or close.
                 If True Then

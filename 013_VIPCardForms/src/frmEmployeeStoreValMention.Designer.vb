@@ -36,7 +36,7 @@ Partial Class frmEmployeeStoreValMention
         '
         'txtMentionType
         '
-        Me.txtMentionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitBoth
+        Me.txtMentionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
         Me.txtMentionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionType.ColumnSepWidth = CType(1, Byte)
         Me.txtMentionType.EditorAutoSize = True
@@ -53,7 +53,7 @@ Partial Class frmEmployeeStoreValMention
         Me.txtMentionType.EditorText = ""
         Me.txtMentionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMentionType.EditorValue = ""
-        Me.txtMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMentionType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -85,7 +85,7 @@ Partial Class frmEmployeeStoreValMention
         '
         'txtMentionValue
         '
-        Me.txtMentionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitHeight
+        Me.txtMentionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMentionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionValue.ColumnSepWidth = CType(1, Byte)
         Me.txtMentionValue.EditorAutoSize = True
@@ -100,9 +100,9 @@ Partial Class frmEmployeeStoreValMention
         Me.txtMentionValue.EditorLocked = False
         Me.txtMentionValue.EditorMultiLine = False
         Me.txtMentionValue.EditorText = ""
-        Me.txtMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionValue.EditorValue = ""
-        Me.txtMentionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Currency
+        Me.txtMentionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtMentionValue.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionValue.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -158,7 +158,7 @@ Partial Class frmEmployeeStoreValMention
         '
         'txtShopID
         '
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitHeight
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID.EditorAutoSize = True
@@ -175,7 +175,7 @@ Partial Class frmEmployeeStoreValMention
         Me.txtShopID.EditorText = ""
         Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -207,7 +207,7 @@ Partial Class frmEmployeeStoreValMention
         '
         'txtPosiID
         '
-        Me.txtPosiID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitHeight
+        Me.txtPosiID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPosiID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPosiID.ColumnSepWidth = CType(1, Byte)
         Me.txtPosiID.EditorAutoSize = True
@@ -224,7 +224,7 @@ Partial Class frmEmployeeStoreValMention
         Me.txtPosiID.EditorText = ""
         Me.txtPosiID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtPosiID.EditorValue = ""
-        Me.txtPosiID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtPosiID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPosiID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPosiID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPosiID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -256,7 +256,7 @@ Partial Class frmEmployeeStoreValMention
         '
         'txtReceiveMoneyFrom
         '
-        Me.txtReceiveMoneyFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitHeight
+        Me.txtReceiveMoneyFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtReceiveMoneyFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtReceiveMoneyFrom.ColumnSepWidth = CType(1, Byte)
         Me.txtReceiveMoneyFrom.EditorAutoSize = True
@@ -271,9 +271,9 @@ Partial Class frmEmployeeStoreValMention
         Me.txtReceiveMoneyFrom.EditorLocked = False
         Me.txtReceiveMoneyFrom.EditorMultiLine = False
         Me.txtReceiveMoneyFrom.EditorText = ""
-        Me.txtReceiveMoneyFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtReceiveMoneyFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtReceiveMoneyFrom.EditorValue = ""
-        Me.txtReceiveMoneyFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Currency
+        Me.txtReceiveMoneyFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtReceiveMoneyFrom.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtReceiveMoneyFrom.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtReceiveMoneyFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -305,7 +305,7 @@ Partial Class frmEmployeeStoreValMention
         '
         'txtReceiveMoneyTo
         '
-        Me.txtReceiveMoneyTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitHeight
+        Me.txtReceiveMoneyTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtReceiveMoneyTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtReceiveMoneyTo.ColumnSepWidth = CType(1, Byte)
         Me.txtReceiveMoneyTo.EditorAutoSize = True
@@ -320,9 +320,9 @@ Partial Class frmEmployeeStoreValMention
         Me.txtReceiveMoneyTo.EditorLocked = False
         Me.txtReceiveMoneyTo.EditorMultiLine = False
         Me.txtReceiveMoneyTo.EditorText = ""
-        Me.txtReceiveMoneyTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtReceiveMoneyTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtReceiveMoneyTo.EditorValue = ""
-        Me.txtReceiveMoneyTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Currency
+        Me.txtReceiveMoneyTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtReceiveMoneyTo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtReceiveMoneyTo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtReceiveMoneyTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -354,7 +354,7 @@ Partial Class frmEmployeeStoreValMention
         '
         'txtState
         '
-        Me.txtState.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitHeight
+        Me.txtState.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtState.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtState.ColumnSepWidth = CType(1, Byte)
         Me.txtState.EditorAutoSize = True
@@ -371,7 +371,7 @@ Partial Class frmEmployeeStoreValMention
         Me.txtState.EditorText = ""
         Me.txtState.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtState.EditorValue = ""
-        Me.txtState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtState.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtState.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtState.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

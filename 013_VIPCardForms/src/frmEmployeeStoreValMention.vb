@@ -70,18 +70,18 @@ Public Class frmEmployeeStoreValMention
 
         AC.TabIndex = m_EmployeeStoreValMentionTbl.Fields.Count + 1
 
-        If m_CurAction = lbeEditStatus.ADDING Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->" & "新增"
 
-            AC.ExecAction(lbeButtonType.CBT_NEW)
-        ElseIf m_CurAction = lbeEditStatus.RESTORING Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->" & "修改"
 
-            AC.ExecAction(lbeButtonType.CBT_EDIT)
-        ElseIf m_CurAction = lbeEditStatus.QUERYING Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text = Me.Text & "->" & "查询"
 
-            AC.ExecAction(lbeButtonType.CBT_QUERY)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
 
     End Sub
@@ -91,7 +91,7 @@ Public Class frmEmployeeStoreValMention
     End Sub
 
     Private Sub AC_AfterNewRecord(ByVal eEditStatus As lbeEditStatus, ByVal oCurRecord As TRecordBase) Handles AC.AfterNewRecord
-        If eEditStatus = lbeEditStatus.ADDING Then
+        If eEditStatus = lbeEditStatus.esNew Then
             With CType(oCurRecord, CEmployeeStoreValMentionTbl.CEmployeeStoreValMentionRecord)
                 ' Only new records take the currently selected shop as their default; edited
                 ' records keep their own shop.
@@ -104,7 +104,7 @@ Public Class frmEmployeeStoreValMention
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.ADDING
+            Case lbeEditStatus.esNew
                 ' DataChanged tells the caller that the table was changed while this dialog was
                 ' open.
                 m_EmployeeStoreValMentionTbl.DataChanged = True
@@ -113,7 +113,7 @@ Public Class frmEmployeeStoreValMention
                 If MsgBox("是否继续新增记录吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then
                     Me.Close()
                 End If
-            Case lbeEditStatus.RESTORING
+            Case lbeEditStatus.esModify
                 ' Editing needs the constructor that takes a grid row, because the edited row is
                 ' redrawn through m_GridRow.Grid; BeginUpdate/EndUpdate keep the grid from
                 ' repainting until the row values are written.

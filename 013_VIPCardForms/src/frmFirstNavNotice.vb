@@ -616,7 +616,7 @@ Public Class frmFirstNavNotice
             End If
             ' A fresh record is built for every selection, and only NavigateID is set.
             ' LoadNavContent fills in the rest through GetDetail.
-            Me.m_FirstNavNoticeRecord = Me.m_FirstNavNoticeTbl.NewRecord(lbeRecordState.Added)
+            Me.m_FirstNavNoticeRecord = Me.m_FirstNavNoticeTbl.NewRecord(lbeRecordState.rsAdded)
             Me.m_FirstNavNoticeRecord.NavigateID = TxtToNum(oShape.Name)
             Try
                 g_App.DB.BeginTask()

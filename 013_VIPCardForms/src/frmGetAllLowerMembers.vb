@@ -46,14 +46,14 @@ Public Class frmGetAllLowerMembers
             m_SourMemberTbl = New CMemberTbl(g_App, True, False)
         End If
         Dim oMemberRecord As VIPCardLibrary.Sales.CMemberTbl.CMemberRecord
-        oMemberRecord = CType(m_SourMemberTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsNew), CMemberTbl.CMemberRecord)
+        oMemberRecord = CType(m_SourMemberTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded), CMemberTbl.CMemberRecord)
         oMemberRecord.MemberID = nMemberID
         oMemberRecord.GetDetail()
 
         oMemberRecord.MemberDataRecord.GetDetail()
 
 
-        Dim oRec As CMemberTreeNodeTbl.CMemberTreeNodeRecord = CType(m_MemberTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsNew), CMemberTreeNodeTbl.CMemberTreeNodeRecord)
+        Dim oRec As CMemberTreeNodeTbl.CMemberTreeNodeRecord = CType(m_MemberTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded), CMemberTreeNodeTbl.CMemberTreeNodeRecord)
 
         oRec.CopyFromExtend(oMemberRecord)
         ' MemberID is set again after CopyFromExtend, so the record always carries the requested

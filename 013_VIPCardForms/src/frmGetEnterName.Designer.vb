@@ -65,12 +65,12 @@ Partial Class frmGetEnterName
         '
         'txtEnterName
         '
-        Me.txtEnterName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FullAutoSize
+        Me.txtEnterName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEnterName.EditorForeColor = System.Drawing.Color.Black
         Me.txtEnterName.EditorLocked = False
         Me.txtEnterName.EditorMultiLine = False
         Me.txtEnterName.EditorText = ""
-        Me.txtEnterName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.edTextBox
+        Me.txtEnterName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtEnterName.EditorValue = ""
         Me.txtEnterName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtEnterName.LabelForeColor = System.Drawing.Color.Black

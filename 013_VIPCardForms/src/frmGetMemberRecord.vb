@@ -27,7 +27,7 @@ Public Class frmGetMemberRecord
         ' Load normally supplies the shared table; a new one is built only if that was Nothing.
         If m_MemberTbl Is Nothing Then m_MemberTbl = New Sales.CMemberTbl(g_App, False, False)
 
-        Dim oMemberRecord As Sales.CMemberTbl.CMemberRecord = m_MemberTbl.NewRecord(lbeRecordState.lbdsNormal)
+        Dim oMemberRecord As Sales.CMemberTbl.CMemberRecord = m_MemberTbl.NewRecord(lbeRecordState.rsUnknown)
         If oMemberRecord.GetDetailExtend(txtCardNo.Text) = False Then
             MsgBox("会员卡号不存在！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
             txtCardNo.TextBoxSelect()
@@ -60,7 +60,7 @@ Public Class frmGetMemberRecord
             ' e carries the chosen member ID; a value that cannot convert throws and is shown by
             ' the Catch.
             Dim fMemberID As Integer = e
-            Dim oMemberRecord As Sales.CMemberTbl.CMemberRecord = m_MemberTbl.NewRecord(lbeRecordState.lbdsNormal)
+            Dim oMemberRecord As Sales.CMemberTbl.CMemberRecord = m_MemberTbl.NewRecord(lbeRecordState.rsUnknown)
             oMemberRecord.MemberID = fMemberID
             oMemberRecord.GetDetail()
             ' Only the card number is copied back; OK must still be pressed to validate it.

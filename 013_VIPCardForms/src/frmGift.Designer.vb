@@ -74,15 +74,15 @@ Partial Class frmGift
         '
         'txtGiftName
         '
-        Me.txtGiftName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeByHeight
+        Me.txtGiftName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGiftName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGiftName.EditorForeColor = System.Drawing.Color.Black
         Me.txtGiftName.EditorLocked = False
         Me.txtGiftName.EditorMultiLine = False
         Me.txtGiftName.EditorText = ""
-        Me.txtGiftName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etTextEditor
+        Me.txtGiftName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtGiftName.EditorValue = ""
-        Me.txtGiftName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evStringValue
+        Me.txtGiftName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGiftName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtGiftName.LabelForeColor = System.Drawing.Color.Black
         Me.txtGiftName.LabelText = "GiftName"
@@ -110,15 +110,15 @@ Partial Class frmGift
         '
         'txtShopID
         '
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeByHeight
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID.EditorLocked = False
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etComboBoxEditor
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evStringValue
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID.LabelForeColor = System.Drawing.Color.Black
         Me.txtShopID.LabelText = "txtShopID"
@@ -146,15 +146,15 @@ Partial Class frmGift
         '
         'txtGiftCategoryID
         '
-        Me.txtGiftCategoryID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeByHeight
+        Me.txtGiftCategoryID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGiftCategoryID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGiftCategoryID.EditorForeColor = System.Drawing.Color.Black
         Me.txtGiftCategoryID.EditorLocked = False
         Me.txtGiftCategoryID.EditorMultiLine = False
         Me.txtGiftCategoryID.EditorText = ""
-        Me.txtGiftCategoryID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etComboBoxEditor
+        Me.txtGiftCategoryID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGiftCategoryID.EditorValue = ""
-        Me.txtGiftCategoryID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evStringValue
+        Me.txtGiftCategoryID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGiftCategoryID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtGiftCategoryID.LabelForeColor = System.Drawing.Color.Black
         Me.txtGiftCategoryID.LabelText = "txtGiftCategoryID"
@@ -182,15 +182,15 @@ Partial Class frmGift
         '
         'txtNeedScoreQty
         '
-        Me.txtNeedScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeByHeight
+        Me.txtNeedScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtNeedScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtNeedScoreQty.EditorForeColor = System.Drawing.Color.Black
         Me.txtNeedScoreQty.EditorLocked = False
         Me.txtNeedScoreQty.EditorMultiLine = False
         Me.txtNeedScoreQty.EditorText = ""
-        Me.txtNeedScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etTextEditor
+        Me.txtNeedScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtNeedScoreQty.EditorValue = ""
-        Me.txtNeedScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evStringValue
+        Me.txtNeedScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtNeedScoreQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtNeedScoreQty.LabelForeColor = System.Drawing.Color.Black
         Me.txtNeedScoreQty.LabelText = "txtNeedScoreQty"
@@ -218,15 +218,15 @@ Partial Class frmGift
         '
         'txtCutOffDate
         '
-        Me.txtCutOffDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeByHeight
+        Me.txtCutOffDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCutOffDate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCutOffDate.EditorForeColor = System.Drawing.Color.Black
         Me.txtCutOffDate.EditorLocked = False
         Me.txtCutOffDate.EditorMultiLine = False
         Me.txtCutOffDate.EditorText = ""
-        Me.txtCutOffDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etDateTimeEditor
+        Me.txtCutOffDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtCutOffDate.EditorValue = New Date(2012, 11, 29, 15, 5, 14, 172)
-        Me.txtCutOffDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evStringValue
+        Me.txtCutOffDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCutOffDate.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCutOffDate.LabelForeColor = System.Drawing.Color.Black
         Me.txtCutOffDate.LabelText = "txtCutOffDate"
@@ -254,15 +254,15 @@ Partial Class frmGift
         '
         'txtQuantity
         '
-        Me.txtQuantity.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeByHeight
+        Me.txtQuantity.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtQuantity.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtQuantity.EditorForeColor = System.Drawing.Color.Black
         Me.txtQuantity.EditorLocked = False
         Me.txtQuantity.EditorMultiLine = False
         Me.txtQuantity.EditorText = ""
-        Me.txtQuantity.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etTextEditor
+        Me.txtQuantity.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtQuantity.EditorValue = ""
-        Me.txtQuantity.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evStringValue
+        Me.txtQuantity.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtQuantity.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtQuantity.LabelForeColor = System.Drawing.Color.Black
         Me.txtQuantity.LabelText = "txtQuantity"
@@ -299,15 +299,15 @@ Partial Class frmGift
         '
         'txtMaxExchangeQty
         '
-        Me.txtMaxExchangeQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeByHeight
+        Me.txtMaxExchangeQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMaxExchangeQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMaxExchangeQty.EditorForeColor = System.Drawing.Color.Black
         Me.txtMaxExchangeQty.EditorLocked = False
         Me.txtMaxExchangeQty.EditorMultiLine = False
         Me.txtMaxExchangeQty.EditorText = ""
-        Me.txtMaxExchangeQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etTextEditor
+        Me.txtMaxExchangeQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMaxExchangeQty.EditorValue = ""
-        Me.txtMaxExchangeQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evStringValue
+        Me.txtMaxExchangeQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMaxExchangeQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMaxExchangeQty.LabelForeColor = System.Drawing.Color.Black
         Me.txtMaxExchangeQty.LabelText = "MaxExchangeQty"

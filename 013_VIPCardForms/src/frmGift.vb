@@ -199,7 +199,7 @@ Public Class frmGift
 
     Private Sub txtPhotoFileID_WriteFileBodyEvent(ByVal sender As Object, ByVal e As CWriteImageFileBodyArgs) Handles txtPhotoFileID.WriteFileBodyEvent
         Dim oTbl As New Sys.CFileTbl(g_App)
-        Dim oRecord As Sys.CFileTbl.CFileRecord = oTbl.NewRecord(lbeRecordState.rsNew)
+        Dim oRecord As Sys.CFileTbl.CFileRecord = oTbl.NewRecord(lbeRecordState.rsAdded)
 
         oRecord.FileID = e.rtFileID
 

@@ -61,7 +61,7 @@ Partial Class frmGiftCategory
         Me.txtCategoryName.EditorText = ""
         Me.txtCategoryName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCategoryName.EditorValue = ""
-        Me.txtCategoryName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NotSet
+        Me.txtCategoryName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCategoryName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCategoryName.LabelForeColor = System.Drawing.Color.Black
         Me.txtCategoryName.LabelText = "txtCategoryName"
@@ -94,7 +94,7 @@ Partial Class frmGiftCategory
         Me.txtCategoryNote.EditorText = ""
         Me.txtCategoryNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCategoryNote.EditorValue = ""
-        Me.txtCategoryNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NotSet
+        Me.txtCategoryNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCategoryNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCategoryNote.LabelForeColor = System.Drawing.Color.Black
         Me.txtCategoryNote.LabelText = "txtCategoryNote"

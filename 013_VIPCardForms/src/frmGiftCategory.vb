@@ -79,25 +79,25 @@ Public Class frmGiftCategory
         AC.TabIndex = m_GiftCategoryTbl.Fields.Count + 1
 
         ' Any other status runs no action and leaves the title unchanged.
-        If m_CurAction = lbeEditStatus.eAdd Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text = Me.Text + "->新增"
-            AC.ExecAction(lbeButtonType.eAdd)
-        ElseIf m_CurAction = lbeEditStatus.eModify Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text + "->修改"
-            AC.ExecAction(lbeButtonType.eModify)
-        ElseIf m_CurAction = lbeEditStatus.eView Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esBrowse Then
             Me.Text = Me.Text + "->查询"
-            AC.ExecAction(lbeButtonType.eView)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
     End Sub
 
     Private Sub AC_AfterAction(sender As Object, e As lbDataAccessHelper.lbnDataAccess.DataAction.CDataActionParams) Handles AC.AfterAction
         Dim ua As lbeButtonType
-        If e.ClickButton = lbeButtonType.eSave Then
+        If e.ClickButton = lbeButtonType.btSave Then
         Else
             Select Case AC.EditStatus
-                Case lbeEditStatus.eAdd
-                Case lbeEditStatus.eModify
+                Case lbeEditStatus.esNew
+                Case lbeEditStatus.esModify
             End Select
         End If
     End Sub
@@ -105,16 +105,16 @@ Public Class frmGiftCategory
     Private Sub AC_AfterCommitTransaction(sender As Object, e As lbDataAccessHelper.lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Dim ua, ub As lbeButtonType
         Select Case e.EditStatus
-            Case lbeEditStatus.eAdd
-            Case lbeEditStatus.eModify
+            Case lbeEditStatus.esNew
+            Case lbeEditStatus.esModify
         End Select
 
         Select Case e.EditStatus
-            Case lbeEditStatus.eAdd
+            Case lbeEditStatus.esNew
                 ' 新增记录
                 m_GiftCategoryTbl.DataChanged = True
 
-            Case lbeEditStatus.eModify
+            Case lbeEditStatus.esModify
                 ' 同步网格行显示
                 m_GridRow.Grid.BeginUpdate()
 

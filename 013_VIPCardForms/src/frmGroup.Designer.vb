@@ -75,7 +75,7 @@ Partial Class frmGroup
     '
     'txtGroupNote
     '
-    Me.txtGroupNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeDisabled
+    Me.txtGroupNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
     Me.txtGroupNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtGroupNote.ColumnSepWidth = CType(1, Byte)
     Me.txtGroupNote.EditorAutoSize = True
@@ -90,9 +90,9 @@ Partial Class frmGroup
     Me.txtGroupNote.EditorLocked = False
     Me.txtGroupNote.EditorMultiLine = False
     Me.txtGroupNote.EditorText = ""
-    Me.txtGroupNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Textbox
+    Me.txtGroupNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
     Me.txtGroupNote.EditorValue = ""
-    Me.txtGroupNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+    Me.txtGroupNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
     Me.txtGroupNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.txtGroupNote.LabelBorderColor = System.Drawing.Color.Gray
     Me.txtGroupNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -124,7 +124,7 @@ Partial Class frmGroup
     '
     'txtGroupName
     '
-    Me.txtGroupName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeDisabled
+    Me.txtGroupName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
     Me.txtGroupName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtGroupName.ColumnSepWidth = CType(1, Byte)
     Me.txtGroupName.EditorAutoSize = True
@@ -139,9 +139,9 @@ Partial Class frmGroup
     Me.txtGroupName.EditorLocked = False
     Me.txtGroupName.EditorMultiLine = False
     Me.txtGroupName.EditorText = ""
-    Me.txtGroupName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Textbox
+    Me.txtGroupName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
     Me.txtGroupName.EditorValue = ""
-    Me.txtGroupName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+    Me.txtGroupName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
     Me.txtGroupName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.txtGroupName.LabelBorderColor = System.Drawing.Color.Gray
     Me.txtGroupName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -226,7 +226,7 @@ Partial Class frmGroup
     '
     'txtZeroMoneyAmount
     '
-    Me.txtZeroMoneyAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitControl
+    Me.txtZeroMoneyAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
     Me.txtZeroMoneyAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtZeroMoneyAmount.ColumnSepWidth = CType(1, Byte)
     Me.txtZeroMoneyAmount.EditorAutoSize = True
@@ -241,9 +241,9 @@ Partial Class frmGroup
     Me.txtZeroMoneyAmount.EditorLocked = False
     Me.txtZeroMoneyAmount.EditorMultiLine = False
     Me.txtZeroMoneyAmount.EditorText = ""
-    Me.txtZeroMoneyAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Textbox
+    Me.txtZeroMoneyAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
     Me.txtZeroMoneyAmount.EditorValue = ""
-    Me.txtZeroMoneyAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+    Me.txtZeroMoneyAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
     Me.txtZeroMoneyAmount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.txtZeroMoneyAmount.LabelBorderColor = System.Drawing.Color.Gray
     Me.txtZeroMoneyAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -275,7 +275,7 @@ Partial Class frmGroup
     '
     'txtMinDiscountRate
     '
-    Me.txtMinDiscountRate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitControl
+    Me.txtMinDiscountRate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
     Me.txtMinDiscountRate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtMinDiscountRate.ColumnSepWidth = CType(1, Byte)
     Me.txtMinDiscountRate.EditorAutoSize = True
@@ -290,9 +290,9 @@ Partial Class frmGroup
     Me.txtMinDiscountRate.EditorLocked = False
     Me.txtMinDiscountRate.EditorMultiLine = False
     Me.txtMinDiscountRate.EditorText = ""
-    Me.txtMinDiscountRate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Textbox
+    Me.txtMinDiscountRate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
     Me.txtMinDiscountRate.EditorValue = ""
-    Me.txtMinDiscountRate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DecimalType
+    Me.txtMinDiscountRate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
     Me.txtMinDiscountRate.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.txtMinDiscountRate.LabelBorderColor = System.Drawing.Color.Gray
     Me.txtMinDiscountRate.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -351,7 +351,7 @@ Partial Class frmGroup
     Me.txtNavigateIDList.Dock = System.Windows.Forms.DockStyle.Fill
     Me.txtNavigateIDList.EditorValue = ""
     Me.txtNavigateIDList.LabelHeight = 25
-    Me.txtNavigateIDList.LabelHeightMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeLabelHeightMode.PermanentSize
+    Me.txtNavigateIDList.LabelHeightMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeLabelHeightMode.Fixed
     Me.txtNavigateIDList.LabelText = "导航"
     Me.txtNavigateIDList.Location = New System.Drawing.Point(3, 3)
     Me.txtNavigateIDList.Name = "txtNavigateIDList"
@@ -386,7 +386,7 @@ Partial Class frmGroup
     '
     'txtMemberAccessRight
     '
-    Me.txtMemberAccessRight.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeDisabled
+    Me.txtMemberAccessRight.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
     Me.txtMemberAccessRight.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtMemberAccessRight.ColumnSepWidth = CType(1, Byte)
     Me.txtMemberAccessRight.EditorAutoSize = True
@@ -403,7 +403,7 @@ Partial Class frmGroup
     Me.txtMemberAccessRight.EditorText = ""
     Me.txtMemberAccessRight.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
     Me.txtMemberAccessRight.EditorValue = ""
-    Me.txtMemberAccessRight.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+    Me.txtMemberAccessRight.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
     Me.txtMemberAccessRight.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.txtMemberAccessRight.LabelBorderColor = System.Drawing.Color.Gray
     Me.txtMemberAccessRight.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -71,15 +71,15 @@ Public Class frmGroup
     ' This places the button after every field control; with 6 fields its TabIndex is 7.
     AC.TabIndex = m_GroupTbl.Fields.Count + 1
 
-    If m_CurAction = lbeEditStatus.AddnewStatus Then
+    If m_CurAction = lbeEditStatus.esNew Then
       Text &= "->新增"
-      AC.ExecAction(lbeButtonType.Add)
-    ElseIf m_CurAction = lbeEditStatus.UpdateStatus Then
+      AC.ExecAction(lbeButtonType.btNew)
+    ElseIf m_CurAction = lbeEditStatus.esModify Then
       Text &= "->修改"
-      AC.ExecAction(lbeButtonType.Modify)
-    ElseIf m_CurAction = lbeEditStatus.ExploreStatus Then
+      AC.ExecAction(lbeButtonType.btModify)
+    ElseIf m_CurAction = lbeEditStatus.esBrowse Then
       Text &= "->查询"
-      AC.ExecAction(lbeButtonType.Explorer)
+      AC.ExecAction(lbeButtonType.btSearch)
     End If
 
   End Sub
@@ -91,7 +91,7 @@ Public Class frmGroup
   ''' </summary>
   Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As DataAction.CDataActionParams) Handles AC.AfterAction
     Select Case e.ClickButton
-      Case lbeButtonType.Add, lbeButtonType.Modify
+      Case lbeButtonType.btNew, lbeButtonType.btModify
         Dim oRec As CUGroupTbl.CUGroupRecord = AC.TableOperater.CurrentRecord
         chkEnableOrderLineDiscount.Checked = oRec.EnableOrderLineDiscount
         chkEnableWholeOrderDiscount.Checked = oRec.EnableWholeOrderDiscount
@@ -104,10 +104,10 @@ Public Class frmGroup
 
   Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
     Select Case e.EditStatus
-      Case lbeEditStatus.AddnewStatus
+      Case lbeEditStatus.esNew
         ' A new group only sets DataChanged; the form stays open.
         m_GroupTbl.DataChanged = True
-      Case lbeEditStatus.UpdateStatus
+      Case lbeEditStatus.esModify
         Dim bClose As Boolean = True
         If bClose Then
           m_GridRow.Grid.BeginUpdate()

@@ -83,8 +83,8 @@ Partial Class frmHardwareSetting
         '
         'txtMoneyBoxAutoPopup
         '
-        Me.txtMoneyBoxAutoPopup.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtMoneyBoxAutoPopup.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtMoneyBoxAutoPopup.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtMoneyBoxAutoPopup.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMoneyBoxAutoPopup.ColumnSepWidth = CType(1, Byte)
         Me.txtMoneyBoxAutoPopup.EditorAutoSize = True
         Me.txtMoneyBoxAutoPopup.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -100,7 +100,7 @@ Partial Class frmHardwareSetting
         Me.txtMoneyBoxAutoPopup.EditorText = "MoneyBoxAutoPopup"
         Me.txtMoneyBoxAutoPopup.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtMoneyBoxAutoPopup.EditorValue = 0
-        Me.txtMoneyBoxAutoPopup.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtMoneyBoxAutoPopup.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMoneyBoxAutoPopup.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMoneyBoxAutoPopup.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMoneyBoxAutoPopup.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -132,8 +132,8 @@ Partial Class frmHardwareSetting
         '
         'txtMoneyBoxPrinterType
         '
-        Me.txtMoneyBoxPrinterType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtMoneyBoxPrinterType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtMoneyBoxPrinterType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtMoneyBoxPrinterType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMoneyBoxPrinterType.ColumnSepWidth = CType(1, Byte)
         Me.txtMoneyBoxPrinterType.EditorAutoSize = True
         Me.txtMoneyBoxPrinterType.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -147,9 +147,9 @@ Partial Class frmHardwareSetting
         Me.txtMoneyBoxPrinterType.EditorLocked = False
         Me.txtMoneyBoxPrinterType.EditorMultiLine = False
         Me.txtMoneyBoxPrinterType.EditorText = ""
-        Me.txtMoneyBoxPrinterType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combox
+        Me.txtMoneyBoxPrinterType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMoneyBoxPrinterType.EditorValue = ""
-        Me.txtMoneyBoxPrinterType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtMoneyBoxPrinterType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMoneyBoxPrinterType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMoneyBoxPrinterType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMoneyBoxPrinterType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -190,8 +190,8 @@ Partial Class frmHardwareSetting
         '
         'txtMoneyBoxEnabled
         '
-        Me.txtMoneyBoxEnabled.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtMoneyBoxEnabled.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtMoneyBoxEnabled.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtMoneyBoxEnabled.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMoneyBoxEnabled.ColumnSepWidth = CType(1, Byte)
         Me.txtMoneyBoxEnabled.EditorAutoSize = True
         Me.txtMoneyBoxEnabled.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -205,9 +205,9 @@ Partial Class frmHardwareSetting
         Me.txtMoneyBoxEnabled.EditorLocked = False
         Me.txtMoneyBoxEnabled.EditorMultiLine = False
         Me.txtMoneyBoxEnabled.EditorText = ""
-        Me.txtMoneyBoxEnabled.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combox
+        Me.txtMoneyBoxEnabled.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMoneyBoxEnabled.EditorValue = ""
-        Me.txtMoneyBoxEnabled.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtMoneyBoxEnabled.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMoneyBoxEnabled.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMoneyBoxEnabled.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMoneyBoxEnabled.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -239,8 +239,8 @@ Partial Class frmHardwareSetting
         '
         'txtMoneyBoxStartBy
         '
-        Me.txtMoneyBoxStartBy.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtMoneyBoxStartBy.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtMoneyBoxStartBy.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtMoneyBoxStartBy.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMoneyBoxStartBy.ColumnSepWidth = CType(1, Byte)
         Me.txtMoneyBoxStartBy.EditorAutoSize = True
         Me.txtMoneyBoxStartBy.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -254,9 +254,9 @@ Partial Class frmHardwareSetting
         Me.txtMoneyBoxStartBy.EditorLocked = False
         Me.txtMoneyBoxStartBy.EditorMultiLine = False
         Me.txtMoneyBoxStartBy.EditorText = ""
-        Me.txtMoneyBoxStartBy.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combox
+        Me.txtMoneyBoxStartBy.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMoneyBoxStartBy.EditorValue = ""
-        Me.txtMoneyBoxStartBy.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtMoneyBoxStartBy.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMoneyBoxStartBy.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMoneyBoxStartBy.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMoneyBoxStartBy.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -311,8 +311,8 @@ Partial Class frmHardwareSetting
         '
         'txtCustomerDisplayBaudRate
         '
-        Me.txtCustomerDisplayBaudRate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtCustomerDisplayBaudRate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtCustomerDisplayBaudRate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCustomerDisplayBaudRate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCustomerDisplayBaudRate.ColumnSepWidth = CType(1, Byte)
         Me.txtCustomerDisplayBaudRate.EditorAutoSize = True
         Me.txtCustomerDisplayBaudRate.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -328,7 +328,7 @@ Partial Class frmHardwareSetting
         Me.txtCustomerDisplayBaudRate.EditorText = ""
         Me.txtCustomerDisplayBaudRate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCustomerDisplayBaudRate.EditorValue = ""
-        Me.txtCustomerDisplayBaudRate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtCustomerDisplayBaudRate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCustomerDisplayBaudRate.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCustomerDisplayBaudRate.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCustomerDisplayBaudRate.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -360,8 +360,8 @@ Partial Class frmHardwareSetting
         '
         'txtCustomerDisplayEnabled
         '
-        Me.txtCustomerDisplayEnabled.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtCustomerDisplayEnabled.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtCustomerDisplayEnabled.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCustomerDisplayEnabled.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCustomerDisplayEnabled.ColumnSepWidth = CType(1, Byte)
         Me.txtCustomerDisplayEnabled.EditorAutoSize = True
         Me.txtCustomerDisplayEnabled.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -375,9 +375,9 @@ Partial Class frmHardwareSetting
         Me.txtCustomerDisplayEnabled.EditorLocked = False
         Me.txtCustomerDisplayEnabled.EditorMultiLine = False
         Me.txtCustomerDisplayEnabled.EditorText = ""
-        Me.txtCustomerDisplayEnabled.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combox
+        Me.txtCustomerDisplayEnabled.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtCustomerDisplayEnabled.EditorValue = ""
-        Me.txtCustomerDisplayEnabled.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtCustomerDisplayEnabled.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCustomerDisplayEnabled.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCustomerDisplayEnabled.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCustomerDisplayEnabled.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -409,8 +409,8 @@ Partial Class frmHardwareSetting
         '
         'txtCustomerDisplayPortNum
         '
-        Me.txtCustomerDisplayPortNum.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtCustomerDisplayPortNum.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtCustomerDisplayPortNum.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCustomerDisplayPortNum.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCustomerDisplayPortNum.ColumnSepWidth = CType(1, Byte)
         Me.txtCustomerDisplayPortNum.EditorAutoSize = True
         Me.txtCustomerDisplayPortNum.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -424,9 +424,9 @@ Partial Class frmHardwareSetting
         Me.txtCustomerDisplayPortNum.EditorLocked = False
         Me.txtCustomerDisplayPortNum.EditorMultiLine = False
         Me.txtCustomerDisplayPortNum.EditorText = ""
-        Me.txtCustomerDisplayPortNum.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combox
+        Me.txtCustomerDisplayPortNum.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtCustomerDisplayPortNum.EditorValue = ""
-        Me.txtCustomerDisplayPortNum.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtCustomerDisplayPortNum.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCustomerDisplayPortNum.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCustomerDisplayPortNum.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCustomerDisplayPortNum.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -485,8 +485,8 @@ Partial Class frmHardwareSetting
         '
         'txtElecScaleDecimalTo
         '
-        Me.txtElecScaleDecimalTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtElecScaleDecimalTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtElecScaleDecimalTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtElecScaleDecimalTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtElecScaleDecimalTo.ColumnSepWidth = CType(1, Byte)
         Me.txtElecScaleDecimalTo.EditorAutoSize = True
         Me.txtElecScaleDecimalTo.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -502,7 +502,7 @@ Partial Class frmHardwareSetting
         Me.txtElecScaleDecimalTo.EditorText = ""
         Me.txtElecScaleDecimalTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtElecScaleDecimalTo.EditorValue = ""
-        Me.txtElecScaleDecimalTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtElecScaleDecimalTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtElecScaleDecimalTo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtElecScaleDecimalTo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtElecScaleDecimalTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -534,8 +534,8 @@ Partial Class frmHardwareSetting
         '
         'txtElecScaleDecimalFrom
         '
-        Me.txtElecScaleDecimalFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtElecScaleDecimalFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtElecScaleDecimalFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtElecScaleDecimalFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtElecScaleDecimalFrom.ColumnSepWidth = CType(1, Byte)
         Me.txtElecScaleDecimalFrom.EditorAutoSize = True
         Me.txtElecScaleDecimalFrom.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -551,7 +551,7 @@ Partial Class frmHardwareSetting
         Me.txtElecScaleDecimalFrom.EditorText = ""
         Me.txtElecScaleDecimalFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtElecScaleDecimalFrom.EditorValue = ""
-        Me.txtElecScaleDecimalFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtElecScaleDecimalFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtElecScaleDecimalFrom.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtElecScaleDecimalFrom.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtElecScaleDecimalFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -583,8 +583,8 @@ Partial Class frmHardwareSetting
         '
         'txtElecScaleIntFrom
         '
-        Me.txtElecScaleIntFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtElecScaleIntFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtElecScaleIntFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtElecScaleIntFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtElecScaleIntFrom.ColumnSepWidth = CType(1, Byte)
         Me.txtElecScaleIntFrom.EditorAutoSize = True
         Me.txtElecScaleIntFrom.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -600,7 +600,7 @@ Partial Class frmHardwareSetting
         Me.txtElecScaleIntFrom.EditorText = ""
         Me.txtElecScaleIntFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtElecScaleIntFrom.EditorValue = ""
-        Me.txtElecScaleIntFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtElecScaleIntFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtElecScaleIntFrom.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtElecScaleIntFrom.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtElecScaleIntFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -632,8 +632,8 @@ Partial Class frmHardwareSetting
         '
         'txtElecScaleIntTo
         '
-        Me.txtElecScaleIntTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtElecScaleIntTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtElecScaleIntTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtElecScaleIntTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtElecScaleIntTo.ColumnSepWidth = CType(1, Byte)
         Me.txtElecScaleIntTo.EditorAutoSize = True
         Me.txtElecScaleIntTo.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -649,7 +649,7 @@ Partial Class frmHardwareSetting
         Me.txtElecScaleIntTo.EditorText = ""
         Me.txtElecScaleIntTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtElecScaleIntTo.EditorValue = ""
-        Me.txtElecScaleIntTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtElecScaleIntTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtElecScaleIntTo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtElecScaleIntTo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtElecScaleIntTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -681,8 +681,8 @@ Partial Class frmHardwareSetting
         '
         'txtElecScaleProdCodeTo
         '
-        Me.txtElecScaleProdCodeTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtElecScaleProdCodeTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtElecScaleProdCodeTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtElecScaleProdCodeTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtElecScaleProdCodeTo.ColumnSepWidth = CType(1, Byte)
         Me.txtElecScaleProdCodeTo.EditorAutoSize = True
         Me.txtElecScaleProdCodeTo.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -698,7 +698,7 @@ Partial Class frmHardwareSetting
         Me.txtElecScaleProdCodeTo.EditorText = ""
         Me.txtElecScaleProdCodeTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtElecScaleProdCodeTo.EditorValue = ""
-        Me.txtElecScaleProdCodeTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtElecScaleProdCodeTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtElecScaleProdCodeTo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtElecScaleProdCodeTo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtElecScaleProdCodeTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -730,8 +730,8 @@ Partial Class frmHardwareSetting
         '
         'txtElecScaleProdCodeFrom
         '
-        Me.txtElecScaleProdCodeFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtElecScaleProdCodeFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtElecScaleProdCodeFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtElecScaleProdCodeFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtElecScaleProdCodeFrom.ColumnSepWidth = CType(1, Byte)
         Me.txtElecScaleProdCodeFrom.EditorAutoSize = True
         Me.txtElecScaleProdCodeFrom.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -747,7 +747,7 @@ Partial Class frmHardwareSetting
         Me.txtElecScaleProdCodeFrom.EditorText = ""
         Me.txtElecScaleProdCodeFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtElecScaleProdCodeFrom.EditorValue = ""
-        Me.txtElecScaleProdCodeFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtElecScaleProdCodeFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtElecScaleProdCodeFrom.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtElecScaleProdCodeFrom.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtElecScaleProdCodeFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -779,8 +779,8 @@ Partial Class frmHardwareSetting
         '
         'txtElectronicScaleMode
         '
-        Me.txtElectronicScaleMode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtElectronicScaleMode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtElectronicScaleMode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtElectronicScaleMode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtElectronicScaleMode.ColumnSepWidth = CType(1, Byte)
         Me.txtElectronicScaleMode.EditorAutoSize = True
         Me.txtElectronicScaleMode.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -794,9 +794,9 @@ Partial Class frmHardwareSetting
         Me.txtElectronicScaleMode.EditorLocked = False
         Me.txtElectronicScaleMode.EditorMultiLine = False
         Me.txtElectronicScaleMode.EditorText = ""
-        Me.txtElectronicScaleMode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combox
+        Me.txtElectronicScaleMode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtElectronicScaleMode.EditorValue = ""
-        Me.txtElectronicScaleMode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtElectronicScaleMode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtElectronicScaleMode.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtElectronicScaleMode.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtElectronicScaleMode.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -828,8 +828,8 @@ Partial Class frmHardwareSetting
         '
         'txtElecScaleMarkCode
         '
-        Me.txtElecScaleMarkCode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAuto
-        Me.txtElecScaleMarkCode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoAuto
+        Me.txtElecScaleMarkCode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtElecScaleMarkCode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtElecScaleMarkCode.ColumnSepWidth = CType(1, Byte)
         Me.txtElecScaleMarkCode.EditorAutoSize = True
         Me.txtElecScaleMarkCode.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -845,7 +845,7 @@ Partial Class frmHardwareSetting
         Me.txtElecScaleMarkCode.EditorText = ""
         Me.txtElecScaleMarkCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtElecScaleMarkCode.EditorValue = ""
-        Me.txtElecScaleMarkCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultType
+        Me.txtElecScaleMarkCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtElecScaleMarkCode.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtElecScaleMarkCode.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtElecScaleMarkCode.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -140,7 +140,7 @@ Public Class frmHelpInfoEditor
             ' A fresh record is built on every selection. Its version, function and profession
             ' keys are filled before GetDetail is called, and FuncID is set again afterwards so
             ' the record always carries the selected function.
-            m_HelpRecord = DirectCast(m_HelpInfoTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.New), CHelpInfoTbl.CHelpInfoRecord)
+            m_HelpRecord = DirectCast(m_HelpInfoTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded), CHelpInfoTbl.CHelpInfoRecord)
             With m_HelpRecord
                 .VersionID = g_App.VersionInfo.VersionNumber
                 .FuncID = m_CurFunc.FuncID

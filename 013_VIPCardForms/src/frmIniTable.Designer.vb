@@ -86,9 +86,9 @@ Partial Class frmIniTable
         Me.CtlTextEditor1.EditorLocked = False
         Me.CtlTextEditor1.EditorMultiLine = False
         Me.CtlTextEditor1.EditorText = ""
-        Me.CtlTextEditor1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ctlText
+        Me.CtlTextEditor1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.CtlTextEditor1.EditorValue = ""
-        Me.CtlTextEditor1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NotDefined
+        Me.CtlTextEditor1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.CtlTextEditor1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.CtlTextEditor1.LabelForeColor = System.Drawing.Color.Black
         Me.CtlTextEditor1.LabelText = "Label"

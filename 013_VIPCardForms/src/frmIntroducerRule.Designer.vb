@@ -33,15 +33,15 @@ Partial Class frmIntroducerRule
         '
         'txtLvl
         '
-        Me.txtLvl.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAutoSzTextBox
-        Me.txtLvl.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCaseNormal
+        Me.txtLvl.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtLvl.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtLvl.EditorForeColor = System.Drawing.Color.Black
         Me.txtLvl.EditorLocked = False
         Me.txtLvl.EditorMultiLine = False
         Me.txtLvl.EditorText = ""
-        Me.txtLvl.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbEdTextBox
+        Me.txtLvl.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtLvl.EditorValue = ""
-        Me.txtLvl.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbStringType
+        Me.txtLvl.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtLvl.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtLvl.LabelForeColor = System.Drawing.Color.Black
         Me.txtLvl.LabelText = "Lvl"
@@ -93,15 +93,15 @@ Partial Class frmIntroducerRule
         '
         'txtMemtionType
         '
-        Me.txtMemtionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAutoSzNoteTextDown
-        Me.txtMemtionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCaseNormal
+        Me.txtMemtionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtMemtionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemtionType.EditorForeColor = System.Drawing.Color.Black
         Me.txtMemtionType.EditorLocked = False
         Me.txtMemtionType.EditorMultiLine = False
         Me.txtMemtionType.EditorText = ""
-        Me.txtMemtionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbEdTextBox
+        Me.txtMemtionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMemtionType.EditorValue = ""
-        Me.txtMemtionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbStringType
+        Me.txtMemtionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemtionType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMemtionType.LabelForeColor = System.Drawing.Color.Black
         Me.txtMemtionType.LabelText = "MemtionType"
@@ -129,15 +129,15 @@ Partial Class frmIntroducerRule
         '
         'txtMemtionValue
         '
-        Me.txtMemtionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAutoSzTextBox
-        Me.txtMemtionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCaseNormal
+        Me.txtMemtionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtMemtionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemtionValue.EditorForeColor = System.Drawing.Color.Black
         Me.txtMemtionValue.EditorLocked = False
         Me.txtMemtionValue.EditorMultiLine = False
         Me.txtMemtionValue.EditorText = ""
-        Me.txtMemtionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbEdNumberBox
+        Me.txtMemtionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtMemtionValue.EditorValue = ""
-        Me.txtMemtionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbStringType
+        Me.txtMemtionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemtionValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMemtionValue.LabelForeColor = System.Drawing.Color.Black
         Me.txtMemtionValue.LabelText = "MemtionValue"
@@ -165,15 +165,15 @@ Partial Class frmIntroducerRule
         '
         'txtMinSalesAmountLtd
         '
-        Me.txtMinSalesAmountLtd.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbAutoSzNoteTextDown
-        Me.txtMinSalesAmountLtd.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.lbCaseNormal
+        Me.txtMinSalesAmountLtd.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtMinSalesAmountLtd.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMinSalesAmountLtd.EditorForeColor = System.Drawing.Color.Black
         Me.txtMinSalesAmountLtd.EditorLocked = False
         Me.txtMinSalesAmountLtd.EditorMultiLine = False
         Me.txtMinSalesAmountLtd.EditorText = ""
-        Me.txtMinSalesAmountLtd.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbEdNumberBox
+        Me.txtMinSalesAmountLtd.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtMinSalesAmountLtd.EditorValue = ""
-        Me.txtMinSalesAmountLtd.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbStringType
+        Me.txtMinSalesAmountLtd.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMinSalesAmountLtd.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMinSalesAmountLtd.LabelForeColor = System.Drawing.Color.Black
         Me.txtMinSalesAmountLtd.LabelText = "MinSalesAmountLtd"

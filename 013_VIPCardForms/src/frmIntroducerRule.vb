@@ -53,17 +53,17 @@ Public Class frmIntroducerRule
             ' This places the action button after the field editors; with four attached fields its
             ' TabIndex is 5.
             Me.AC.TabIndex = .Fields.Count + 1
-            ' Only lbAdd, lbModify and lbSeek start an action; any other status leaves the form
+            ' Only esNew, esModify and esSearch start an action; any other status leaves the form
             ' idle with the plain title.
-            If m_CurAction = lbeEditStatus.lbAdd Then
+            If m_CurAction = lbeEditStatus.esNew Then
                 Me.Text = Me.Text & "->新增"
-                Me.AC.ExecAction(lbeButtonType.lbBtnNew)
-            ElseIf m_CurAction = lbeEditStatus.lbModify Then
+                Me.AC.ExecAction(lbeButtonType.btNew)
+            ElseIf m_CurAction = lbeEditStatus.esModify Then
                 Me.Text = Me.Text & "->修改"
-                Me.AC.ExecAction(lbeButtonType.lbBtnModify)
-            ElseIf m_CurAction = lbeEditStatus.lbSeek Then
+                Me.AC.ExecAction(lbeButtonType.btModify)
+            ElseIf m_CurAction = lbeEditStatus.esSearch Then
                 Me.Text = Me.Text & "->查询"
-                Me.AC.ExecAction(lbeButtonType.lbBtnSeek)
+                Me.AC.ExecAction(lbeButtonType.btSearch)
             End If
 
         End With
@@ -76,17 +76,17 @@ Public Class frmIntroducerRule
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.lbAdd
+            Case lbeEditStatus.esNew
                 ' The flag is set on the table passed in, so the caller can tell that a refresh is
                 ' needed after the dialog closes.
                 m_IntroducerRuleTbl.DataChanged = True
                 If MsgBox("是否继续新增记录吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then
                     Me.Close()
                 End If
-            Case lbeEditStatus.lbModify
+            Case lbeEditStatus.esModify
                 If True Then
                     ' The modify path reads m_GridRow without a Nothing check, so a caller opening
-                    ' the form with lbModify must pass the grid row to the constructor.
+                    ' the form with esModify must pass the grid row to the constructor.
                     With m_GridRow
                         ' The updated values are written between BeginUpdate and EndUpdate so the
                         ' grid is not redrawn during the write.

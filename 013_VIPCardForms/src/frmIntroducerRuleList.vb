@@ -29,7 +29,7 @@ Public Class frmIntroducerRuleList
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If grd.CurrentCell.IsValid Then
             ' The edit dialog is opened only for a valid cell and gets the current grid row.
-            Dim sfrm As New frmIntroducerRule(m_IntroducerRuleTbl, lbeEditStatus.Modify, grd.CurrentCell.Row)
+            Dim sfrm As New frmIntroducerRule(m_IntroducerRuleTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
             sfrm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -193,7 +193,7 @@ Public Class frmIntroducerRuleList
         ' wins, so a key that contains both "AddNew" and "Modify" opens the add dialog.
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
             m_IntroducerRuleTbl.RelatedNetGrid = grd
-            sfrm = New frmIntroducerRule(m_IntroducerRuleTbl, lbeEditStatus.Add, Nothing)
+            sfrm = New frmIntroducerRule(m_IntroducerRuleTbl, lbeEditStatus.esNew, Nothing)
             sfrm.ShowDialog()
             If m_IntroducerRuleTbl.DataChanged Then
                 Me.CtlDataNavigate1.RefreshEnquiry()
@@ -201,14 +201,14 @@ Public Class frmIntroducerRuleList
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
-                sfrm = New frmIntroducerRule(m_IntroducerRuleTbl, lbeEditStatus.Modify, grd.CurrentCell.Row)
+                sfrm = New frmIntroducerRule(m_IntroducerRuleTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
                 sfrm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
                 If MsgBox("你确定要删除此单位吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Dim aSponsor As VIPCardLibrary.Sales.CIntroducerRuleTbl.CIntroducerRuleRecord
-                    aSponsor = m_IntroducerRuleTbl.NewRecord(lbeRecordState.Delete)
+                    aSponsor = m_IntroducerRuleTbl.NewRecord(lbeRecordState.rsDeleted)
                     aSponsor.GetValuesFromGridRow(grd.CurrentCell.Row, False)
                     aSponsor.DB.BeginTransaction()
                     ' The grid row is removed only after the commit. On failure the transaction

@@ -146,8 +146,8 @@ Partial Class frmInvCheckOut
         '
         'txtShopID
         '
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID.EditorLocked = False

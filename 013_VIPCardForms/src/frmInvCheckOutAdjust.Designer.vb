@@ -81,7 +81,7 @@ Partial Class frmInvCheckOutAdjust
         Me.txtSpecification.EditorLocked = True
         Me.txtSpecification.EditorMultiLine = False
         Me.txtSpecification.EditorText = ""
-        Me.txtSpecification.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtSpecification.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSpecification.EditorValue = ""
         Me.txtSpecification.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtSpecification.Enabled = False
@@ -119,7 +119,7 @@ Partial Class frmInvCheckOutAdjust
         Me.txtProductCode.EditorLocked = True
         Me.txtProductCode.EditorMultiLine = False
         Me.txtProductCode.EditorText = ""
-        Me.txtProductCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtProductCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductCode.EditorValue = ""
         Me.txtProductCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtProductCode.Enabled = False
@@ -157,7 +157,7 @@ Partial Class frmInvCheckOutAdjust
         Me.txtProductName.EditorLocked = True
         Me.txtProductName.EditorMultiLine = False
         Me.txtProductName.EditorText = ""
-        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductName.EditorValue = ""
         Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtProductName.Enabled = False
@@ -233,7 +233,7 @@ Partial Class frmInvCheckOutAdjust
         Me.txtPurchasePrice.EditorLocked = True
         Me.txtPurchasePrice.EditorMultiLine = False
         Me.txtPurchasePrice.EditorText = ""
-        Me.txtPurchasePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtPurchasePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPurchasePrice.EditorValue = ""
         Me.txtPurchasePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtPurchasePrice.Enabled = False
@@ -271,7 +271,7 @@ Partial Class frmInvCheckOutAdjust
         Me.txtProductInventory.EditorLocked = False
         Me.txtProductInventory.EditorMultiLine = False
         Me.txtProductInventory.EditorText = ""
-        Me.txtProductInventory.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtProductInventory.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductInventory.EditorValue = ""
         Me.txtProductInventory.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtProductInventory.Enabled = False
@@ -309,7 +309,7 @@ Partial Class frmInvCheckOutAdjust
         Me.txtAdjustNote.EditorLocked = False
         Me.txtAdjustNote.EditorMultiLine = False
         Me.txtAdjustNote.EditorText = ""
-        Me.txtAdjustNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtAdjustNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAdjustNote.EditorValue = ""
         Me.txtAdjustNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtAdjustNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -345,7 +345,7 @@ Partial Class frmInvCheckOutAdjust
         Me.txtQtyAdjusted.EditorLocked = False
         Me.txtQtyAdjusted.EditorMultiLine = False
         Me.txtQtyAdjusted.EditorText = ""
-        Me.txtQtyAdjusted.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtQtyAdjusted.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtQtyAdjusted.EditorValue = ""
         Me.txtQtyAdjusted.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtQtyAdjusted.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -50,7 +50,7 @@ Public Class frmInvCheckOutAdjust
     Private Sub pSubmitExtend()
 
         Dim oInventoryAdjustHistoryTbl As New CInventoryAdjustHistoryTbl(g_App, False)
-        m_InventoryAdjustHistoryRecord = oInventoryAdjustHistoryTbl.NewRecord(lbeRecordState.Added)
+        m_InventoryAdjustHistoryRecord = oInventoryAdjustHistoryTbl.NewRecord(lbeRecordState.rsAdded)
         With m_InventoryAdjustHistoryRecord
             .ProductID = m_ProductRecord.ProductID
             .ShopID = m_InvRecord.ShopID

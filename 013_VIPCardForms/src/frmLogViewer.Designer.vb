@@ -145,9 +145,9 @@ Partial Class frmLogViewer
         Me.txtKeyWord.EditorLocked = False
         Me.txtKeyWord.EditorMultiLine = False
         Me.txtKeyWord.EditorText = ""
-        Me.txtKeyWord.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Editor
+        Me.txtKeyWord.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtKeyWord.EditorValue = ""
-        Me.txtKeyWord.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtKeyWord.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtKeyWord.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtKeyWord.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtKeyWord.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -197,7 +197,7 @@ Partial Class frmLogViewer
         Me.txtShopID.EditorText = ""
         Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -247,7 +247,7 @@ Partial Class frmLogViewer
         Me.txtOpUserID.EditorText = ""
         Me.txtOpUserID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtOpUserID.EditorValue = ""
-        Me.txtOpUserID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtOpUserID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOpUserID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOpUserID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOpUserID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

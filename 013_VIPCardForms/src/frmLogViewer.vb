@@ -181,7 +181,7 @@ Public Class frmLogViewer
 
         g_App.UserShopComboBoxFillItems(False).FillComboBox(txtShopID, False)
 
-        m_UserFillItems = New TIntKeyValueList(TIntKeyValueList.SortByMode.None, False)
+        m_UserFillItems = New TIntKeyValueList(TIntKeyValueList.SortByMode.ByKey, False)
 
         m_UserFillItems.AddFrom(g_App.AllUserComboBoxFillItems(), True)
         m_UserFillItems.Add(0, "请选择...", "")

@@ -407,12 +407,12 @@ Public Class frmLoginMulti
             If ConnectToServer(cboServers.Text, oRecord) Then
                 Select Case eUserType
 
-                    Case lbeUserType.Agent
+                    Case lbeUserType.eRegisteredCustomer
                         bRet = True
                         g_App.LogonWithRegister(nRegisterID)
-                    ' A customer never logs on here. The agent functions dialog opens and False is
+                    ' An agent-catalogue user never logs on here. The agent functions dialog opens and False is
                     ' returned.
-                    Case lbeUserType.Customer
+                    Case lbeUserType.eRegAgentCatelog
                         bRet = False
                         Dim oFormReg As New frmAgentFuncs(Me)
                         oFormReg.ShowDialog()
@@ -557,7 +557,7 @@ Public Class frmLoginMulti
         oApp.DB.ConnectInfo.Pwd = "YOUR_DB_PASSWORD"
         If oApp.ConnectToServer(oApp.DB.ConnectInfo.ServerName) Then
             Dim oRegTbl As New CRegistryTbl(oApp)
-            Dim oFrmRegistry As New frmRegistry(oRegTbl, lbeEditStatus.NewRecord, Nothing)
+            Dim oFrmRegistry As New frmRegistry(oRegTbl, lbeEditStatus.esNew, Nothing)
             If oFrmRegistry.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 Dim oNewREcord As CRegistryTbl.CRegistryRecord = oFrmRegistry.RegistryRecord
 

@@ -121,14 +121,14 @@ Partial Class frmLtdInfo
         'txtLtdPhoneNo
         '
         Me.txtLtdPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtLtdPhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtLtdPhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtLtdPhoneNo.EditorForeColor = System.Drawing.Color.Black
         Me.txtLtdPhoneNo.EditorLocked = False
         Me.txtLtdPhoneNo.EditorMultiLine = False
         Me.txtLtdPhoneNo.EditorText = ""
-        Me.txtLtdPhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtLtdPhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtLtdPhoneNo.EditorValue = ""
-        Me.txtLtdPhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtLtdPhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtLtdPhoneNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtLtdPhoneNo.LabelForeColor = System.Drawing.Color.Black
         Me.txtLtdPhoneNo.LabelText = "LtdPhoneNo"
@@ -157,14 +157,14 @@ Partial Class frmLtdInfo
         'txtLtdName
         '
         Me.txtLtdName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtLtdName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtLtdName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtLtdName.EditorForeColor = System.Drawing.Color.Black
         Me.txtLtdName.EditorLocked = False
         Me.txtLtdName.EditorMultiLine = False
         Me.txtLtdName.EditorText = ""
-        Me.txtLtdName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtLtdName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtLtdName.EditorValue = ""
-        Me.txtLtdName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtLtdName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtLtdName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtLtdName.LabelForeColor = System.Drawing.Color.Black
         Me.txtLtdName.LabelText = "LtdName"
@@ -193,14 +193,14 @@ Partial Class frmLtdInfo
         'txtLtdURL
         '
         Me.txtLtdURL.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtLtdURL.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtLtdURL.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtLtdURL.EditorForeColor = System.Drawing.Color.Black
         Me.txtLtdURL.EditorLocked = False
         Me.txtLtdURL.EditorMultiLine = False
         Me.txtLtdURL.EditorText = ""
-        Me.txtLtdURL.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtLtdURL.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtLtdURL.EditorValue = ""
-        Me.txtLtdURL.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtLtdURL.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtLtdURL.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtLtdURL.LabelForeColor = System.Drawing.Color.Black
         Me.txtLtdURL.LabelText = "LtdURL"

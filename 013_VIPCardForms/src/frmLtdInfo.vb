@@ -34,7 +34,7 @@ Public Class frmLtdInfo
         ' Lets the form see Escape even while a child control has focus.
         KeyPreview = True
         m_LtdInfoTbl = New CLtdInfoTbl(g_App)
-        m_LtdInfoRecord = CType(m_LtdInfoTbl.NewRecord(lbeRecordState.Add), CLtdInfoTbl.CLtdInfoRecord)
+        m_LtdInfoRecord = CType(m_LtdInfoTbl.NewRecord(lbeRecordState.rsAdded), CLtdInfoTbl.CLtdInfoRecord)
         '连接属性和控件
         With m_LtdInfoTbl.Fields
             ' Fields must be attached to their controls before SetValuesToControls and
@@ -58,7 +58,7 @@ Public Class frmLtdInfo
         Dim tFileTbl As New CFileTbl(g_App)
         Dim tFileRecord As CFileTbl.CFileRecord
 
-        tFileRecord = CType(tFileTbl.NewRecord(lbeRecordState.Detail), CFileTbl.CFileRecord)
+        tFileRecord = CType(tFileTbl.NewRecord(lbeRecordState.rsModified), CFileTbl.CFileRecord)
 
         tFileRecord.FileID = e.FileID
 
@@ -78,7 +78,7 @@ Public Class frmLtdInfo
         Dim tFileTbl As New CFileTbl(g_App)
         Dim tFileRecord As CFileTbl.CFileRecord
 
-        tFileRecord = CType(tFileTbl.NewRecord(lbeRecordState.Add), CFileTbl.CFileRecord)
+        tFileRecord = CType(tFileTbl.NewRecord(lbeRecordState.rsAdded), CFileTbl.CFileRecord)
         tFileRecord.FileID = e.rtFileID
         ' Zero means no file row yet. A nonzero ID whose row no longer exists is inserted again
         ' rather than updated.
@@ -103,7 +103,7 @@ Public Class frmLtdInfo
         Dim tFileTbl As New CFileTbl(g_App)
         Dim tFileRecord As CFileTbl.CFileRecord
 
-        tFileRecord = CType(tFileTbl.NewRecord(lbeRecordState.Detail), CFileTbl.CFileRecord)
+        tFileRecord = CType(tFileTbl.NewRecord(lbeRecordState.rsModified), CFileTbl.CFileRecord)
 
         tFileRecord.FileID = e.FileID
 
@@ -120,7 +120,7 @@ Public Class frmLtdInfo
         Dim tFileTbl As New CFileTbl(g_App)
         Dim tFileRecord As CFileTbl.CFileRecord
 
-        tFileRecord = CType(tFileTbl.NewRecord(lbeRecordState.Add), CFileTbl.CFileRecord)
+        tFileRecord = CType(tFileTbl.NewRecord(lbeRecordState.rsAdded), CFileTbl.CFileRecord)
         tFileRecord.FileID = e.rtFileID
         ' Same add-or-update rule as the logo handler.
         If tFileRecord.FileID = 0 Then

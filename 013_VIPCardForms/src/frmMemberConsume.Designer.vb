@@ -135,7 +135,7 @@ Partial Class frmMemberConsume
         'txtTotalAmountDiscount
         '
         Me.txtTotalAmountDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtTotalAmountDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtTotalAmountDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalAmountDiscount.ColumnSepWidth = CType(1, Byte)
         Me.txtTotalAmountDiscount.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtTotalAmountDiscount.EditorAutoSize = True
@@ -150,9 +150,9 @@ Partial Class frmMemberConsume
         Me.txtTotalAmountDiscount.EditorLocked = True
         Me.txtTotalAmountDiscount.EditorMultiLine = False
         Me.txtTotalAmountDiscount.EditorText = ""
-        Me.txtTotalAmountDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEdit
+        Me.txtTotalAmountDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalAmountDiscount.EditorValue = ""
-        Me.txtTotalAmountDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.AsIs
+        Me.txtTotalAmountDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalAmountDiscount.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalAmountDiscount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtTotalAmountDiscount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -186,7 +186,7 @@ Partial Class frmMemberConsume
         'txtTotalScoreQty
         '
         Me.txtTotalScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtTotalScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtTotalScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalScoreQty.ColumnSepWidth = CType(1, Byte)
         Me.txtTotalScoreQty.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtTotalScoreQty.EditorAutoSize = True
@@ -201,9 +201,9 @@ Partial Class frmMemberConsume
         Me.txtTotalScoreQty.EditorLocked = True
         Me.txtTotalScoreQty.EditorMultiLine = False
         Me.txtTotalScoreQty.EditorText = ""
-        Me.txtTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEdit
+        Me.txtTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalScoreQty.EditorValue = ""
-        Me.txtTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.AsIs
+        Me.txtTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalScoreQty.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalScoreQty.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtTotalScoreQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -498,7 +498,7 @@ Partial Class frmMemberConsume
         'txtMemberSex
         '
         Me.txtMemberSex.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtMemberSex.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtMemberSex.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberSex.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberSex.EditorAutoSize = True
         Me.txtMemberSex.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -512,9 +512,9 @@ Partial Class frmMemberConsume
         Me.txtMemberSex.EditorLocked = False
         Me.txtMemberSex.EditorMultiLine = False
         Me.txtMemberSex.EditorText = ""
-        Me.txtMemberSex.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtMemberSex.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberSex.EditorValue = ""
-        Me.txtMemberSex.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.AsIs
+        Me.txtMemberSex.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberSex.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberSex.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMemberSex.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

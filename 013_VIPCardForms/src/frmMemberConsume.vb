@@ -134,8 +134,8 @@ Public Class frmMemberConsume
                 m_OrdDetailFormula.CalculateFts()
             Else
                 dr = .Rows.Add("")
-                sdr = CType(m_CurSalesOrderHRecord.OrderDetailTbl.NewRecord(lbeRecordState.rsNew), Order.CSalesOrderDetailTbl.CSalesOrderDetailRecord)
-                pdr = CType(m_ProductTbl.NewRecord(lbeRecordState.rsQuery), Products.CProductTbl.CProductRecord)
+                sdr = CType(m_CurSalesOrderHRecord.OrderDetailTbl.NewRecord(lbeRecordState.rsAdded), Order.CSalesOrderDetailTbl.CSalesOrderDetailRecord)
+                pdr = CType(m_ProductTbl.NewRecord(lbeRecordState.rsModified), Products.CProductTbl.CProductRecord)
                 pdr.ProductID = nProductID
                 pdr.GetDetail()
                 pdr.AdjustSpecialProductSalesPrice()
@@ -554,7 +554,7 @@ Public Class frmMemberConsume
     Private Sub m_ProductSearch_ExecUserFunc(ByVal sender As Object, ByVal e As Object) Handles m_ProductSearch.ExecUserFunc
         ' e carries the selected ProductID.
         Dim nProductID As Integer = CType(e, Integer)
-        Dim pdr As Products.CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsQuery), Products.CProductTbl.CProductRecord)
+        Dim pdr As Products.CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsModified), Products.CProductTbl.CProductRecord)
         pdr.ProductID = nProductID
         pdr.GetDetail()
         txtProductCode.Text = pdr.ProductCode
@@ -695,7 +695,7 @@ Public Class frmMemberConsume
         Dim odr As CSalesOrderDetailTbl.CSalesOrderDetailRecord = Nothing
         Dim oLister As New TBatchSubmit(g_App)
 
-        Dim pdr As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = CType(oHCache.NewRecord(lbeRecordState.rsNew), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        Dim pdr As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = CType(oHCache.NewRecord(lbeRecordState.rsAdded), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
         oHCache.CurRecord = pdr
         ' OnUpdateOrderData runs before the header is copied, so grid edits and the member sex are
         ' included in the parked order.
@@ -705,7 +705,7 @@ Public Class frmMemberConsume
         oLister.Add(pdr)
         With m_CurSalesOrderHRecord.OrderDetailTbl
             For i As Integer = 0 To .Rows.UBound
-                odr = CType(oCache.NewRecord(lbeRecordState.rsNew), CSalesOrderDetailTbl.CSalesOrderDetailRecord)
+                odr = CType(oCache.NewRecord(lbeRecordState.rsAdded), CSalesOrderDetailTbl.CSalesOrderDetailRecord)
                 odr.CopyFrom(.Rows(i))
                 oCache.Rows.AddObject(odr, -1)
                 oLister.Add(odr)
@@ -986,7 +986,7 @@ Public Class frmMemberConsume
         Dim sProductCode As String = txtProductCode.Text
         If Len(txtProductCode.Text) < 1 Then Exit Sub
         Dim r As Products.CProductTbl.CProductRecord
-        r = CType(m_ProductTbl.NewRecord(lbeRecordState.rsQuery), Products.CProductTbl.CProductRecord)
+        r = CType(m_ProductTbl.NewRecord(lbeRecordState.rsModified), Products.CProductTbl.CProductRecord)
         If Not r.GetDetailExtend(sProductCode) Then
             MsgBox("产品代码不存在!", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
             txtProductCode.Key = r.ProductID

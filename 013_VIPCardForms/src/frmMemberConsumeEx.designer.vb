@@ -237,8 +237,8 @@ Partial Class frmMemberConsumeEx
         '
         'txtMemberSex
         '
-        Me.txtMemberSex.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asoNo
-        Me.txtMemberSex.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.AsTyped
+        Me.txtMemberSex.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtMemberSex.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberSex.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberSex.EditorAutoSize = True
         Me.txtMemberSex.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -252,9 +252,9 @@ Partial Class frmMemberConsumeEx
         Me.txtMemberSex.EditorLocked = False
         Me.txtMemberSex.EditorMultiLine = False
         Me.txtMemberSex.EditorText = ""
-        Me.txtMemberSex.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combox
+        Me.txtMemberSex.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberSex.EditorValue = ""
-        Me.txtMemberSex.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtMemberSex.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberSex.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberSex.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMemberSex.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -443,8 +443,8 @@ Partial Class frmMemberConsumeEx
         '
         'txtTotalAmountDiscount
         '
-        Me.txtTotalAmountDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asoNo
-        Me.txtTotalAmountDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.AsTyped
+        Me.txtTotalAmountDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTotalAmountDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalAmountDiscount.ColumnSepWidth = CType(1, Byte)
         Me.txtTotalAmountDiscount.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTotalAmountDiscount.EditorAutoSize = True
@@ -459,9 +459,9 @@ Partial Class frmMemberConsumeEx
         Me.txtTotalAmountDiscount.EditorLocked = True
         Me.txtTotalAmountDiscount.EditorMultiLine = False
         Me.txtTotalAmountDiscount.EditorText = ""
-        Me.txtTotalAmountDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Str
+        Me.txtTotalAmountDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalAmountDiscount.EditorValue = ""
-        Me.txtTotalAmountDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtTotalAmountDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalAmountDiscount.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalAmountDiscount.ForeColor = System.Drawing.Color.Red
         Me.txtTotalAmountDiscount.LabelBorderColor = System.Drawing.Color.Gray
@@ -495,8 +495,8 @@ Partial Class frmMemberConsumeEx
         '
         'txtRemoveZeroAmount
         '
-        Me.txtRemoveZeroAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asoNo
-        Me.txtRemoveZeroAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.AsTyped
+        Me.txtRemoveZeroAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtRemoveZeroAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRemoveZeroAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtRemoveZeroAmount.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtRemoveZeroAmount.EditorAutoSize = True
@@ -511,9 +511,9 @@ Partial Class frmMemberConsumeEx
         Me.txtRemoveZeroAmount.EditorLocked = True
         Me.txtRemoveZeroAmount.EditorMultiLine = False
         Me.txtRemoveZeroAmount.EditorText = ""
-        Me.txtRemoveZeroAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Str
+        Me.txtRemoveZeroAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtRemoveZeroAmount.EditorValue = ""
-        Me.txtRemoveZeroAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtRemoveZeroAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRemoveZeroAmount.Enabled = False
         Me.txtRemoveZeroAmount.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtRemoveZeroAmount.LabelBorderColor = System.Drawing.Color.Gray
@@ -547,8 +547,8 @@ Partial Class frmMemberConsumeEx
         '
         'txtWholeOrdDiscountAmount
         '
-        Me.txtWholeOrdDiscountAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asoNo
-        Me.txtWholeOrdDiscountAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.AsTyped
+        Me.txtWholeOrdDiscountAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtWholeOrdDiscountAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWholeOrdDiscountAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtWholeOrdDiscountAmount.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtWholeOrdDiscountAmount.EditorAutoSize = True
@@ -563,9 +563,9 @@ Partial Class frmMemberConsumeEx
         Me.txtWholeOrdDiscountAmount.EditorLocked = True
         Me.txtWholeOrdDiscountAmount.EditorMultiLine = False
         Me.txtWholeOrdDiscountAmount.EditorText = ""
-        Me.txtWholeOrdDiscountAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Str
+        Me.txtWholeOrdDiscountAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtWholeOrdDiscountAmount.EditorValue = ""
-        Me.txtWholeOrdDiscountAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtWholeOrdDiscountAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtWholeOrdDiscountAmount.Enabled = False
         Me.txtWholeOrdDiscountAmount.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtWholeOrdDiscountAmount.LabelBorderColor = System.Drawing.Color.Gray
@@ -599,8 +599,8 @@ Partial Class frmMemberConsumeEx
         '
         'txtTotalAmountPayable
         '
-        Me.txtTotalAmountPayable.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asoNo
-        Me.txtTotalAmountPayable.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.AsTyped
+        Me.txtTotalAmountPayable.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTotalAmountPayable.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalAmountPayable.ColumnSepWidth = CType(1, Byte)
         Me.txtTotalAmountPayable.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTotalAmountPayable.EditorAutoSize = True
@@ -615,9 +615,9 @@ Partial Class frmMemberConsumeEx
         Me.txtTotalAmountPayable.EditorLocked = True
         Me.txtTotalAmountPayable.EditorMultiLine = False
         Me.txtTotalAmountPayable.EditorText = ""
-        Me.txtTotalAmountPayable.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Str
+        Me.txtTotalAmountPayable.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalAmountPayable.EditorValue = ""
-        Me.txtTotalAmountPayable.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtTotalAmountPayable.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalAmountPayable.Enabled = False
         Me.txtTotalAmountPayable.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalAmountPayable.LabelBorderColor = System.Drawing.Color.Gray
@@ -663,8 +663,8 @@ Partial Class frmMemberConsumeEx
         '
         'txtTotalScoreQty
         '
-        Me.txtTotalScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asoNo
-        Me.txtTotalScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.AsTyped
+        Me.txtTotalScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTotalScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalScoreQty.ColumnSepWidth = CType(1, Byte)
         Me.txtTotalScoreQty.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTotalScoreQty.EditorAutoSize = True
@@ -679,9 +679,9 @@ Partial Class frmMemberConsumeEx
         Me.txtTotalScoreQty.EditorLocked = True
         Me.txtTotalScoreQty.EditorMultiLine = False
         Me.txtTotalScoreQty.EditorText = ""
-        Me.txtTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Str
+        Me.txtTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalScoreQty.EditorValue = ""
-        Me.txtTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Str
+        Me.txtTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalScoreQty.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalScoreQty.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtTotalScoreQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

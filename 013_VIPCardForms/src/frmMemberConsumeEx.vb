@@ -179,8 +179,8 @@ Partial Public Class frmMemberConsumeEx
                 m_OrdDetailFormula.CalculateFts()
             Else
                 oRow = .Rows.Add("")
-                oOrderDetailRecord = m_CurSalesOrderHRecord.OrderDetailTbl.NewRecord(lbeRecordState.rsNew)
-                oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsCreated)
+                oOrderDetailRecord = m_CurSalesOrderHRecord.OrderDetailTbl.NewRecord(lbeRecordState.rsAdded)
+                oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
 
                 oProductRecord.ProductID = nProductID
                 oProductRecord.GetDetail()
@@ -657,7 +657,7 @@ Partial Public Class frmMemberConsumeEx
     Private WithEvents m_ProductSearch As frmProductSearch
     Private Sub m_ProductSearch_ExecUserFunc(ByVal sender As Object, ByVal e As Object) Handles m_ProductSearch.ExecUserFunc
         Dim nProductID As Integer = e
-        Dim oProductRecord As CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsCreated)
+        Dim oProductRecord As CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
         oProductRecord.ProductID = nProductID
         oProductRecord.GetDetail()
 
@@ -815,7 +815,7 @@ Partial Public Class frmMemberConsumeEx
             Dim oSuspendSubmit As New TBatchSubmit(g_App)
 
             Dim oSuspendRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
-            oSuspendRecord = oSuspendTbl.NewRecord(lbeRecordState.rsNew)
+            oSuspendRecord = oSuspendTbl.NewRecord(lbeRecordState.rsAdded)
             oSuspendTbl.CurRecord = oSuspendRecord
             ' Sync the grid into the current record before copying it, so the suspended copy has
             ' the latest edits.
@@ -826,7 +826,7 @@ Partial Public Class frmMemberConsumeEx
 
             Dim oCurDetailTbl As CSalesOrderDetailTbl = m_CurSalesOrderHRecord.OrderDetailTbl
             For I As Integer = 0 To oCurDetailTbl.Rows.UBound
-                oSuspendDetailRecord = oSuspendDetailTbl.NewRecord(lbeRecordState.rsNew)
+                oSuspendDetailRecord = oSuspendDetailTbl.NewRecord(lbeRecordState.rsAdded)
                 oSuspendDetailRecord.CopyFrom(oCurDetailTbl.Rows(I))
                 oSuspendDetailTbl.Rows.AddObject(oSuspendDetailRecord, -1)
                 oSuspendSubmit.Add(oSuspendDetailRecord)
@@ -1158,7 +1158,7 @@ Partial Public Class frmMemberConsumeEx
         If Len(txtProductCode.Text) < 1 Then Exit Sub
 
         Dim oProductRecord As CProductTbl.CProductRecord
-        oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsCreated)
+        oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
         ' When no product is found, Key and Text are taken from the empty record.
         If Not oProductRecord.GetDetailExtend(nCode) Then
             MsgBox("产品代码不存在!", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, g_App.MsgBoxTitle)

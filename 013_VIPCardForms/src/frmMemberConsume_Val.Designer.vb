@@ -87,15 +87,15 @@ Partial Class frmMemberConsume_Val
         '
         'txtVal
         '
-        Me.txtVal.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eaoEditorWidthWithNote
-        Me.txtVal.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eccNormal
+        Me.txtVal.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtVal.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtVal.EditorForeColor = System.Drawing.Color.Black
         Me.txtVal.EditorLocked = False
         Me.txtVal.EditorMultiLine = False
         Me.txtVal.EditorText = ""
-        Me.txtVal.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eetTextLine
+        Me.txtVal.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtVal.EditorValue = CType(0, Decimal)
-        Me.txtVal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eetBigInteger
+        Me.txtVal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Integer]
         Me.txtVal.Enabled = False
         Me.txtVal.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtVal.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

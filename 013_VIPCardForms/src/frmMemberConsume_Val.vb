@@ -177,7 +177,7 @@ Public Class frmMemberConsume_Val
                 txtVal.EditorValue = Math.Round(m_DetailRecord.DiscountFactor * 100, 2)
                 Me.Text = "设置订单行折扣"
             Case lbeVerifyRightType.SetPresentQty
-                txtVal.EditorType = lbeEditorType.eetNumeric
+                txtVal.EditorType = lbeEditorType.Numeric
                 txtVal.LabelText = "赠送数量："
                 lblStatus.Text = m_DetailRecord.ProductName
                 txtVal.MaxValue = m_DetailRecord.QtyOrdered
@@ -194,7 +194,7 @@ Public Class frmMemberConsume_Val
                 ' Shows the amount after discount, rounded to 2 places, so staff can pick the
                 ' amount to drop.
                 lblStatus.Text = "抹去零头,实收金额：" & Math.Round(m_SalesOrderHeaderRecord.TotalAmountDiscount, 2)
-                txtVal.EditorType = lbeEditorType.eetNumeric
+                txtVal.EditorType = lbeEditorType.Numeric
                 txtVal.LabelText = "抹零金额："
                 ' The rounding-off amount may not exceed the amount payable, as long as that
                 ' amount is above 0.

@@ -420,16 +420,16 @@ Partial Public Class frmMemberCountConsume
                 nLineNum += 1
 
                 Dim MemberProductInventoryRecord As CMemberProductInventoryTbl.CMemberProductInventoryRecord = _
-                                m_MemberProductInventoryTbl.NewRecord(lbeRecordState.lbrsEdit)
+                                m_MemberProductInventoryTbl.NewRecord(lbeRecordState.rsModified)
                 MemberProductInventoryRecord.GetValuesFromGridRow(currentRow, False)
 
                 Dim ProductRecord As CProductTbl.CProductRecord
-                ProductRecord = ProductTbl2.NewRecord(lbeRecordState.lbrsEdit)
+                ProductRecord = ProductTbl2.NewRecord(lbeRecordState.rsModified)
 
                 ProductRecord.ProductID = MemberProductInventoryRecord.ProductID
                 ProductRecord.GetDetail()
                 Dim SalesOrderDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord
-                SalesOrderDetailRecord = records.NewRecord(lbeRecordState.lbrsAddNew)
+                SalesOrderDetailRecord = records.NewRecord(lbeRecordState.rsAdded)
                 SalesOrderDetailRecord.LineNumber = nLineNum
                 SalesOrderDetailRecord.ProductID = MemberProductInventoryRecord.ProductID
                 SalesOrderDetailRecord.ProductCode = ProductRecord.ProductCode

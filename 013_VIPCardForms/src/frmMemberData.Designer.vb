@@ -69,7 +69,7 @@ Partial Class frmMemberData
         'txtSubCardNo
         '
         Me.txtSubCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSubCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSubCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSubCardNo.ColumnSepWidth = CType(1, Byte)
         Me.txtSubCardNo.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtSubCardNo.EditorAutoSize = True
@@ -84,9 +84,9 @@ Partial Class frmMemberData
         Me.txtSubCardNo.EditorLocked = False
         Me.txtSubCardNo.EditorMultiLine = False
         Me.txtSubCardNo.EditorText = ""
-        Me.txtSubCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtSubCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSubCardNo.EditorValue = ""
-        Me.txtSubCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtSubCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSubCardNo.Enabled = False
         Me.txtSubCardNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSubCardNo.LabelBorderColor = System.Drawing.Color.Gray
@@ -120,7 +120,7 @@ Partial Class frmMemberData
         'txtCardNo
         '
         Me.txtCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtCardNo.EditorAutoSize = True
@@ -135,9 +135,9 @@ Partial Class frmMemberData
         Me.txtCardNo.EditorLocked = False
         Me.txtCardNo.EditorMultiLine = False
         Me.txtCardNo.EditorText = ""
-        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo.EditorValue = ""
-        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo.Enabled = False
         Me.txtCardNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo.LabelBorderColor = System.Drawing.Color.Gray
@@ -171,7 +171,7 @@ Partial Class frmMemberData
         'txtMemberName
         '
         Me.txtMemberName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtMemberName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtMemberName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberName.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberName.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtMemberName.EditorAutoSize = True
@@ -186,9 +186,9 @@ Partial Class frmMemberData
         Me.txtMemberName.EditorLocked = False
         Me.txtMemberName.EditorMultiLine = False
         Me.txtMemberName.EditorText = ""
-        Me.txtMemberName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtMemberName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMemberName.EditorValue = ""
-        Me.txtMemberName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtMemberName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberName.Enabled = False
         Me.txtMemberName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberName.LabelBorderColor = System.Drawing.Color.Gray
@@ -222,7 +222,7 @@ Partial Class frmMemberData
         'txtShopID
         '
         Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtShopID.EditorAutoSize = True
@@ -237,9 +237,9 @@ Partial Class frmMemberData
         Me.txtShopID.EditorLocked = False
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookUp
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.Enabled = False
         Me.txtShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID.LabelBorderColor = System.Drawing.Color.Gray
@@ -273,7 +273,7 @@ Partial Class frmMemberData
         'txtCut_Off_Date
         '
         Me.txtCut_Off_Date.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtCut_Off_Date.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtCut_Off_Date.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCut_Off_Date.ColumnSepWidth = CType(1, Byte)
         Me.txtCut_Off_Date.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtCut_Off_Date.EditorAutoSize = True
@@ -288,9 +288,9 @@ Partial Class frmMemberData
         Me.txtCut_Off_Date.EditorLocked = True
         Me.txtCut_Off_Date.EditorMultiLine = False
         Me.txtCut_Off_Date.EditorText = ""
-        Me.txtCut_Off_Date.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtCut_Off_Date.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtCut_Off_Date.EditorValue = New Date(2013, 12, 4, 16, 29, 42, 869)
-        Me.txtCut_Off_Date.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtCut_Off_Date.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCut_Off_Date.Enabled = False
         Me.txtCut_Off_Date.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.txtCut_Off_Date.LabelBorderColor = System.Drawing.Color.Gray
@@ -324,7 +324,7 @@ Partial Class frmMemberData
         'txtStoredScoreQty
         '
         Me.txtStoredScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtStoredScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtStoredScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredScoreQty.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredScoreQty.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtStoredScoreQty.EditorAutoSize = True
@@ -339,9 +339,9 @@ Partial Class frmMemberData
         Me.txtStoredScoreQty.EditorLocked = True
         Me.txtStoredScoreQty.EditorMultiLine = False
         Me.txtStoredScoreQty.EditorText = ""
-        Me.txtStoredScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Integer
+        Me.txtStoredScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtStoredScoreQty.EditorValue = ""
-        Me.txtStoredScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtStoredScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredScoreQty.Enabled = False
         Me.txtStoredScoreQty.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredScoreQty.LabelBorderColor = System.Drawing.Color.Gray
@@ -375,7 +375,7 @@ Partial Class frmMemberData
         'txtAccTotalScoreQty
         '
         Me.txtAccTotalScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtAccTotalScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtAccTotalScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAccTotalScoreQty.ColumnSepWidth = CType(1, Byte)
         Me.txtAccTotalScoreQty.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtAccTotalScoreQty.EditorAutoSize = True
@@ -390,9 +390,9 @@ Partial Class frmMemberData
         Me.txtAccTotalScoreQty.EditorLocked = True
         Me.txtAccTotalScoreQty.EditorMultiLine = False
         Me.txtAccTotalScoreQty.EditorText = ""
-        Me.txtAccTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Integer
+        Me.txtAccTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtAccTotalScoreQty.EditorValue = ""
-        Me.txtAccTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtAccTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAccTotalScoreQty.Enabled = False
         Me.txtAccTotalScoreQty.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAccTotalScoreQty.LabelBorderColor = System.Drawing.Color.Gray
@@ -426,7 +426,7 @@ Partial Class frmMemberData
         'txtStoredValueAmount
         '
         Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValueAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredValueAmount.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtStoredValueAmount.EditorAutoSize = True
@@ -441,9 +441,9 @@ Partial Class frmMemberData
         Me.txtStoredValueAmount.EditorLocked = True
         Me.txtStoredValueAmount.EditorMultiLine = False
         Me.txtStoredValueAmount.EditorText = ""
-        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Integer
+        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtStoredValueAmount.EditorValue = ""
-        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredValueAmount.Enabled = False
         Me.txtStoredValueAmount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredValueAmount.LabelBorderColor = System.Drawing.Color.Gray
@@ -477,7 +477,7 @@ Partial Class frmMemberData
         'txtMemberGradeID
         '
         Me.txtMemberGradeID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtMemberGradeID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtMemberGradeID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberGradeID.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberGradeID.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtMemberGradeID.EditorAutoSize = True
@@ -492,9 +492,9 @@ Partial Class frmMemberData
         Me.txtMemberGradeID.EditorLocked = False
         Me.txtMemberGradeID.EditorMultiLine = False
         Me.txtMemberGradeID.EditorText = ""
-        Me.txtMemberGradeID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookUp
+        Me.txtMemberGradeID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberGradeID.EditorValue = ""
-        Me.txtMemberGradeID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtMemberGradeID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberGradeID.Enabled = False
         Me.txtMemberGradeID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberGradeID.LabelBorderColor = System.Drawing.Color.Gray

@@ -64,7 +64,7 @@ Public Class frmMemberData
         grd.AutoResizeColumns()
 
         Dim rec As VIPCardLibrary.Sales.CMemberTbl.CMemberRecord
-        rec = CType(MemberTbl.NewRecord(lbeRecordState.rsEdit), VIPCardLibrary.Sales.CMemberTbl.CMemberRecord)
+        rec = CType(MemberTbl.NewRecord(lbeRecordState.rsModified), VIPCardLibrary.Sales.CMemberTbl.CMemberRecord)
         rec.MemberID = nMemberID
         rec.GetDetail()
         rec.SetValuesToControls()

@@ -134,16 +134,16 @@ Partial Class frmMemberExgMoneyRpt
         '
         'txtOrderDateTo0
         '
-        Me.txtOrderDateTo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.PreventResizeWidth
+        Me.txtOrderDateTo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo0.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo0.EditorLocked = False
         Me.txtOrderDateTo0.EditorMultiLine = False
         Me.txtOrderDateTo0.EditorText = ""
-        Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEditor
+        Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo0.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateTo0.LabelForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo0.LabelText = "至："
@@ -171,16 +171,16 @@ Partial Class frmMemberExgMoneyRpt
         '
         'txtOrderDateFrom0
         '
-        Me.txtOrderDateFrom0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.PreventResizeWidth
+        Me.txtOrderDateFrom0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom0.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom0.EditorLocked = False
         Me.txtOrderDateFrom0.EditorMultiLine = False
         Me.txtOrderDateFrom0.EditorText = ""
-        Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEditor
+        Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom0.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateFrom0.LabelForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom0.LabelText = "变动日期："
@@ -208,16 +208,16 @@ Partial Class frmMemberExgMoneyRpt
         '
         'txtCardNo5
         '
-        Me.txtCardNo5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.PreventResizeWidth
+        Me.txtCardNo5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo5.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo5.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo5.EditorForeColor = System.Drawing.Color.Black
         Me.txtCardNo5.EditorLocked = False
         Me.txtCardNo5.EditorMultiLine = False
         Me.txtCardNo5.EditorText = ""
-        Me.txtCardNo5.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.NormalEditor
+        Me.txtCardNo5.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo5.EditorValue = ""
-        Me.txtCardNo5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtCardNo5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo5.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCardNo5.LabelForeColor = System.Drawing.Color.Black
         Me.txtCardNo5.LabelText = "会员卡号/姓名："
@@ -245,7 +245,7 @@ Partial Class frmMemberExgMoneyRpt
         '
         'txtShopID0
         '
-        Me.txtShopID0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.PreventResizeWidth
+        Me.txtShopID0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID0.EditorForeColor = System.Drawing.Color.Black
@@ -254,7 +254,7 @@ Partial Class frmMemberExgMoneyRpt
         Me.txtShopID0.EditorText = ""
         Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID0.EditorValue = ""
-        Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID0.LabelForeColor = System.Drawing.Color.Black
         Me.txtShopID0.LabelText = "店铺："
@@ -386,16 +386,16 @@ Partial Class frmMemberExgMoneyRpt
         '
         'txtCardNo1
         '
-        Me.txtCardNo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.PreventResizeWidth
+        Me.txtCardNo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo1.EditorForeColor = System.Drawing.Color.Black
         Me.txtCardNo1.EditorLocked = False
         Me.txtCardNo1.EditorMultiLine = False
         Me.txtCardNo1.EditorText = ""
-        Me.txtCardNo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.NormalEditor
+        Me.txtCardNo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo1.EditorValue = ""
-        Me.txtCardNo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtCardNo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCardNo1.LabelForeColor = System.Drawing.Color.Black
         Me.txtCardNo1.LabelText = "会员卡号/姓名："
@@ -423,16 +423,16 @@ Partial Class frmMemberExgMoneyRpt
         '
         'txtOrderDateTo1
         '
-        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.PreventResizeWidth
+        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo1.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo1.EditorLocked = False
         Me.txtOrderDateTo1.EditorMultiLine = False
         Me.txtOrderDateTo1.EditorText = ""
-        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEditor
+        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo1.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateTo1.LabelForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo1.LabelText = "至："
@@ -460,16 +460,16 @@ Partial Class frmMemberExgMoneyRpt
         '
         'txtOrderDateFrom1
         '
-        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.PreventResizeWidth
+        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom1.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom1.EditorLocked = False
         Me.txtOrderDateFrom1.EditorMultiLine = False
         Me.txtOrderDateFrom1.EditorText = ""
-        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEditor
+        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom1.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateFrom1.LabelForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom1.LabelText = "兑换日期："
@@ -497,7 +497,7 @@ Partial Class frmMemberExgMoneyRpt
         '
         'txtShopID1
         '
-        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.PreventResizeWidth
+        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID1.EditorForeColor = System.Drawing.Color.Black
@@ -506,7 +506,7 @@ Partial Class frmMemberExgMoneyRpt
         Me.txtShopID1.EditorText = ""
         Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID1.EditorValue = ""
-        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID1.LabelForeColor = System.Drawing.Color.Black
         Me.txtShopID1.LabelText = "店铺："

@@ -257,7 +257,7 @@ Partial Public Class frmMemberExgMoneyRpt
         ' not just the key.
         If grd.Columns.Contains("OrderID") = False Then Exit Sub
         oExportedRow = grd.Rows(e.RowIndex)
-        oSalesOrderHeaderRecord = CType(m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.RecFromGridRow), VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        oSalesOrderHeaderRecord = CType(m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsModified), VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
 
         oSalesOrderHeaderRecord.GetValuesFromGridRow(oExportedRow, True)
 
@@ -274,7 +274,7 @@ Partial Public Class frmMemberExgMoneyRpt
             If grd.RowIsValid(e.RowIndex) = True Then
                 ' Only OrderID is copied here. The dialog opens only if GetDetail loads the order
                 ' and returns True.
-                oOrderHeaderRec = CType(m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.RecFromGridRow), VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+                oOrderHeaderRec = CType(m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsModified), VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
                 oOrderHeaderRec.OrderID = CType(grd.Rows(e.RowIndex)("OrderID").Value, Long)
                 ' The enquired record becomes the table's current record before the detail form
                 ' opens.

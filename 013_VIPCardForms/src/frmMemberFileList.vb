@@ -26,7 +26,7 @@ Public Class frmMemberFileList
 
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If grd.CurrentCell.IsValid Then
-            Dim frm As Form = New frmMemberFile(Me.m_MemberFileTbl, lbeEditStatus.Modify, grd.CurrentCell.Row)
+            Dim frm As Form = New frmMemberFile(Me.m_MemberFileTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
             frm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -195,7 +195,7 @@ Public Class frmMemberFileList
         ''Insert Action
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
             m_MemberFileTbl.RelatedNetGrid = Me.grd
-            frmEdit = New frmMemberFile(Me.m_MemberFileTbl, lbeEditStatus.AddNew, Nothing)
+            frmEdit = New frmMemberFile(Me.m_MemberFileTbl, lbeEditStatus.esNew, Nothing)
             frmEdit.ShowDialog()
             If m_MemberFileTbl.DataChanged Then
                 CtlDataNavigate1.RefreshEnquiry()
@@ -203,13 +203,13 @@ Public Class frmMemberFileList
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
-                frmEdit = New frmMemberFile(Me.m_MemberFileTbl, lbeEditStatus.Modify, grd.CurrentCell.Row)
+                frmEdit = New frmMemberFile(Me.m_MemberFileTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
                 frmEdit.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
                 If MsgBox("你确定要删除此文件吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    Dim rec As CMemberFileTbl.CMemberFileRecord = CType(m_MemberFileTbl.NewRecord(lbeRecordState.Retrieved), CMemberFileTbl.CMemberFileRecord)
+                    Dim rec As CMemberFileTbl.CMemberFileRecord = CType(m_MemberFileTbl.NewRecord(lbeRecordState.rsModified), CMemberFileTbl.CMemberFileRecord)
                     rec.GetValuesFromGridRow(grd.CurrentCell.Row, False)
                     ' The recycle move runs in a transaction. The grid row is removed only after a
                     ' commit; on failure it rolls back and the row stays.
@@ -249,7 +249,7 @@ Public Class frmMemberFileList
             Dim gRow As ExportedRow = grd.Rows(e.RowIndex)
             Dim rec As CMemberFileTbl.CMemberFileRecord
 
-            rec = CType(m_MemberFileTbl.NewRecord(lbeRecordState.Blank), CMemberFileTbl.CMemberFileRecord)
+            rec = CType(m_MemberFileTbl.NewRecord(lbeRecordState.rsModified), CMemberFileTbl.CMemberFileRecord)
 
             rec.GetValuesFromGridRow(gRow, True)
             Dim sCol As String = grd.Columns(e.ColumnIndex).Name
@@ -324,7 +324,7 @@ Public Class frmMemberFileList
         m_bAddHandler = False
         Dim tbl As New CMemberTbl(g_App, False, False)
         ' The member is loaded by ID before the designer controls are created.
-        m_MemberRecord = CType(tbl.NewRecord(lbeRecordState.Blank), CMemberTbl.CMemberRecord)
+        m_MemberRecord = CType(tbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
         m_MemberRecord.MemberID = nMemberID
         m_MemberRecord.GetDetail()
 

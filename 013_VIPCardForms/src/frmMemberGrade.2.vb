@@ -415,7 +415,7 @@ Partial Public Class frmMemberGrade
         End If
 
         Dim rcd As Sales.CMemberGradeInitTbl.CMemberGradeInitTblRecord
-        rcd = Me.m_MemberGradeTbl.MemberGradeInitTbl.NewRecord(lbeRecordState.rsInsert)
+        rcd = Me.m_MemberGradeTbl.MemberGradeInitTbl.NewRecord(lbeRecordState.rsAdded)
 
 
         rcd.GetValuesFromControls()
@@ -448,7 +448,7 @@ Partial Public Class frmMemberGrade
         End If
 
         Dim rcd As Sales.CMemberGradeStoreValueRuleTbl.CMemberGradeStoreValueRuleRecord
-        rcd = m_MemberGradeTbl.MemberGradeStoreValueRuleTbl.NewRecord(lbeRecordState.rsInsert)
+        rcd = m_MemberGradeTbl.MemberGradeStoreValueRuleTbl.NewRecord(lbeRecordState.rsAdded)
 
         rcd.GetValuesFromControls()
 
@@ -471,7 +471,7 @@ Partial Public Class frmMemberGrade
         End If
 
         Dim rcd As Sales.CMemberGradeQuickStoreValueTbl.CMemberGradeQuickStoreValueRecord
-        rcd = Me.m_MemberGradeTbl.MemberGradeQuickStoreValueTbl.NewRecord(lbeRecordState.rsInsert)
+        rcd = Me.m_MemberGradeTbl.MemberGradeQuickStoreValueTbl.NewRecord(lbeRecordState.rsAdded)
 
 
         rcd.GetValuesFromControls()

@@ -12,7 +12,7 @@ Partial Public Class frmMemberGrade
 
         ' The new fee record takes its values from the edit controls and is shown as a grid row;
         ' BeginUpdate and EndUpdate give a single repaint.
-        Record = m_MemberGradeTbl.MemberManagementFeeTbl.NewRecord(LbeRecordState.New_)
+        Record = m_MemberGradeTbl.MemberManagementFeeTbl.NewRecord(LbeRecordState.rsAdded)
         Record.GetValuesFromControls()
         With grd5
             .BeginUpdate()
@@ -142,7 +142,7 @@ Partial Public Class frmMemberGrade
                 If m_Record3 Is Nothing Then
                     ' Created once with state Deleted and reused for every formatted cell as a
                     ' scratch record; it is only loaded and described, never added to the table.
-                    m_Record3 = m_MemberGradeTbl.MemberGradeStoreValueRuleTbl.NewRecord(LbeRecordState.Deleted)
+                    m_Record3 = m_MemberGradeTbl.MemberGradeStoreValueRuleTbl.NewRecord(LbeRecordState.rsDeleted)
                 End If
                 ' Every field is overwritten from the current row, so values left over from the
                 ' row formatted before cannot leak into this one.
@@ -159,7 +159,7 @@ Partial Public Class frmMemberGrade
             If e.ColumnIndex = .Columns.UBound - 1 Then
                 row = .Rows.Item(e.RowIndex)
                 If m_Record4 Is Nothing Then
-                    m_Record4 = m_MemberGradeTbl.MemberGradeQuickStoreValueTbl.NewRecord(LbeRecordState.Deleted)
+                    m_Record4 = m_MemberGradeTbl.MemberGradeQuickStoreValueTbl.NewRecord(LbeRecordState.rsDeleted)
                 End If
                 m_Record4.GetValuesFromGridRow(row, False)
                 e.Value = m_Record4.GetDescription()
@@ -172,7 +172,7 @@ Partial Public Class frmMemberGrade
             If e.ColumnIndex = .Columns.UBound - 1 Then
                 row = .Rows.Item(e.RowIndex)
                 If m_mgRecord Is Nothing Then
-                    m_mgRecord = m_MemberGradeTbl.MemberManagementFeeTbl.NewRecord(LbeRecordState.Deleted)
+                    m_mgRecord = m_MemberGradeTbl.MemberManagementFeeTbl.NewRecord(LbeRecordState.rsDeleted)
                 End If
                 m_mgRecord.GetValuesFromGridRow(row, False)
                 e.Value = m_mgRecord.GetDescription()
@@ -195,7 +195,7 @@ Partial Public Class frmMemberGrade
         Dim id As Integer = CType(e, Integer)
         Dim r As VIPCardLibrary.Products.CProductTbl.CProductRecord
 
-        r = m_ProductTbl.NewRecord(LbeRecordState.Deleted)
+        r = m_ProductTbl.NewRecord(LbeRecordState.rsDeleted)
         r.ProductID = id
         r.GetDetail()
         ' Key holds the ID, Text the code and Tag the name; all three are set together from one
@@ -216,7 +216,7 @@ Partial Public Class frmMemberGrade
         Dim code As String = txtProductCode.Text
         Dim r As VIPCardLibrary.Products.CProductTbl.CProductRecord
 
-        r = m_ProductTbl.NewRecord(LbeRecordState.Deleted)
+        r = m_ProductTbl.NewRecord(LbeRecordState.rsDeleted)
         ' The typed code is looked up again and the box is rewritten with the stored code, ID and
         ' name.
         r.GetDetailExtend(code)

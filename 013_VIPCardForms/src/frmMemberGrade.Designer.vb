@@ -195,7 +195,7 @@ Partial Class frmMemberGrade
         '
         'txtGradeNote
         '
-        Me.txtGradeNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtGradeNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGradeNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGradeNote.ColumnSepWidth = CType(1, Byte)
         Me.txtGradeNote.Dock = System.Windows.Forms.DockStyle.Top
@@ -211,9 +211,9 @@ Partial Class frmMemberGrade
         Me.txtGradeNote.EditorLocked = False
         Me.txtGradeNote.EditorMultiLine = True
         Me.txtGradeNote.EditorText = ""
-        Me.txtGradeNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtGradeNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtGradeNote.EditorValue = ""
-        Me.txtGradeNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtGradeNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGradeNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGradeNote.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGradeNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -287,7 +287,7 @@ Partial Class frmMemberGrade
         '
         'txtValidityType
         '
-        Me.txtValidityType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtValidityType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtValidityType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtValidityType.ColumnSepWidth = CType(1, Byte)
         Me.txtValidityType.Dock = System.Windows.Forms.DockStyle.Top
@@ -305,7 +305,7 @@ Partial Class frmMemberGrade
         Me.txtValidityType.EditorText = ""
         Me.txtValidityType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtValidityType.EditorValue = ""
-        Me.txtValidityType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtValidityType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtValidityType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtValidityType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtValidityType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -337,7 +337,7 @@ Partial Class frmMemberGrade
         '
         'txtPeriodOfValidity
         '
-        Me.txtPeriodOfValidity.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtPeriodOfValidity.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPeriodOfValidity.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPeriodOfValidity.ColumnSepWidth = CType(1, Byte)
         Me.txtPeriodOfValidity.Dock = System.Windows.Forms.DockStyle.Top
@@ -355,7 +355,7 @@ Partial Class frmMemberGrade
         Me.txtPeriodOfValidity.EditorText = ""
         Me.txtPeriodOfValidity.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtPeriodOfValidity.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
-        Me.txtPeriodOfValidity.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtPeriodOfValidity.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPeriodOfValidity.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPeriodOfValidity.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPeriodOfValidity.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -387,7 +387,7 @@ Partial Class frmMemberGrade
         '
         'txtGradeName
         '
-        Me.txtGradeName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtGradeName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGradeName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGradeName.ColumnSepWidth = CType(1, Byte)
         Me.txtGradeName.Dock = System.Windows.Forms.DockStyle.Top
@@ -403,9 +403,9 @@ Partial Class frmMemberGrade
         Me.txtGradeName.EditorLocked = False
         Me.txtGradeName.EditorMultiLine = False
         Me.txtGradeName.EditorText = ""
-        Me.txtGradeName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtGradeName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtGradeName.EditorValue = ""
-        Me.txtGradeName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtGradeName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGradeName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGradeName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGradeName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -437,7 +437,7 @@ Partial Class frmMemberGrade
         '
         'txtDiccountFactor
         '
-        Me.txtDiccountFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtDiccountFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtDiccountFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDiccountFactor.ColumnSepWidth = CType(1, Byte)
         Me.txtDiccountFactor.Dock = System.Windows.Forms.DockStyle.Top
@@ -455,7 +455,7 @@ Partial Class frmMemberGrade
         Me.txtDiccountFactor.EditorText = ""
         Me.txtDiccountFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtDiccountFactor.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
-        Me.txtDiccountFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtDiccountFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtDiccountFactor.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtDiccountFactor.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtDiccountFactor.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -487,7 +487,7 @@ Partial Class frmMemberGrade
         '
         'txtInitStoredValueAmount
         '
-        Me.txtInitStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtInitStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtInitStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInitStoredValueAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtInitStoredValueAmount.Dock = System.Windows.Forms.DockStyle.Top
@@ -503,9 +503,9 @@ Partial Class frmMemberGrade
         Me.txtInitStoredValueAmount.EditorLocked = False
         Me.txtInitStoredValueAmount.EditorMultiLine = False
         Me.txtInitStoredValueAmount.EditorText = ""
-        Me.txtInitStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtInitStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtInitStoredValueAmount.EditorValue = ""
-        Me.txtInitStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtInitStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtInitStoredValueAmount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtInitStoredValueAmount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtInitStoredValueAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -537,7 +537,7 @@ Partial Class frmMemberGrade
         '
         'txtCardSalePrice
         '
-        Me.txtCardSalePrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtCardSalePrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardSalePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardSalePrice.ColumnSepWidth = CType(1, Byte)
         Me.txtCardSalePrice.Dock = System.Windows.Forms.DockStyle.Top
@@ -553,9 +553,9 @@ Partial Class frmMemberGrade
         Me.txtCardSalePrice.EditorLocked = False
         Me.txtCardSalePrice.EditorMultiLine = False
         Me.txtCardSalePrice.EditorText = ""
-        Me.txtCardSalePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtCardSalePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardSalePrice.EditorValue = ""
-        Me.txtCardSalePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtCardSalePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtCardSalePrice.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardSalePrice.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardSalePrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -587,7 +587,7 @@ Partial Class frmMemberGrade
         '
         'txtInitStoredScoreQty
         '
-        Me.txtInitStoredScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtInitStoredScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtInitStoredScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInitStoredScoreQty.ColumnSepWidth = CType(1, Byte)
         Me.txtInitStoredScoreQty.Dock = System.Windows.Forms.DockStyle.Top
@@ -603,9 +603,9 @@ Partial Class frmMemberGrade
         Me.txtInitStoredScoreQty.EditorLocked = False
         Me.txtInitStoredScoreQty.EditorMultiLine = False
         Me.txtInitStoredScoreQty.EditorText = ""
-        Me.txtInitStoredScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtInitStoredScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtInitStoredScoreQty.EditorValue = ""
-        Me.txtInitStoredScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtInitStoredScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtInitStoredScoreQty.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtInitStoredScoreQty.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtInitStoredScoreQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -637,7 +637,7 @@ Partial Class frmMemberGrade
         '
         'txtScoreFactor
         '
-        Me.txtScoreFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtScoreFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtScoreFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtScoreFactor.ColumnSepWidth = CType(1, Byte)
         Me.txtScoreFactor.EditorAutoSize = True
@@ -652,9 +652,9 @@ Partial Class frmMemberGrade
         Me.txtScoreFactor.EditorLocked = False
         Me.txtScoreFactor.EditorMultiLine = False
         Me.txtScoreFactor.EditorText = ""
-        Me.txtScoreFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtScoreFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtScoreFactor.EditorValue = ""
-        Me.txtScoreFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtScoreFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtScoreFactor.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtScoreFactor.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtScoreFactor.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -687,7 +687,7 @@ Partial Class frmMemberGrade
         '
         'txtScoreFactorExtend
         '
-        Me.txtScoreFactorExtend.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.EntireRecord
+        Me.txtScoreFactorExtend.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
         Me.txtScoreFactorExtend.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtScoreFactorExtend.ColumnSepWidth = CType(1, Byte)
         Me.txtScoreFactorExtend.Dock = System.Windows.Forms.DockStyle.Top
@@ -703,9 +703,9 @@ Partial Class frmMemberGrade
         Me.txtScoreFactorExtend.EditorLocked = False
         Me.txtScoreFactorExtend.EditorMultiLine = False
         Me.txtScoreFactorExtend.EditorText = ""
-        Me.txtScoreFactorExtend.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtScoreFactorExtend.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtScoreFactorExtend.EditorValue = ""
-        Me.txtScoreFactorExtend.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtScoreFactorExtend.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtScoreFactorExtend.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtScoreFactorExtend.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtScoreFactorExtend.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -825,7 +825,7 @@ Partial Class frmMemberGrade
         '
         'txtInitProductValue
         '
-        Me.txtInitProductValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtInitProductValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtInitProductValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInitProductValue.ColumnSepWidth = CType(1, Byte)
         Me.txtInitProductValue.Dock = System.Windows.Forms.DockStyle.Top
@@ -841,9 +841,9 @@ Partial Class frmMemberGrade
         Me.txtInitProductValue.EditorLocked = False
         Me.txtInitProductValue.EditorMultiLine = False
         Me.txtInitProductValue.EditorText = ""
-        Me.txtInitProductValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtInitProductValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtInitProductValue.EditorValue = ""
-        Me.txtInitProductValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtInitProductValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtInitProductValue.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtInitProductValue.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtInitProductValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -875,7 +875,7 @@ Partial Class frmMemberGrade
         '
         'txtPeriodOfValidity_B
         '
-        Me.txtPeriodOfValidity_B.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtPeriodOfValidity_B.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPeriodOfValidity_B.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPeriodOfValidity_B.ColumnSepWidth = CType(1, Byte)
         Me.txtPeriodOfValidity_B.Dock = System.Windows.Forms.DockStyle.Top
@@ -893,7 +893,7 @@ Partial Class frmMemberGrade
         Me.txtPeriodOfValidity_B.EditorText = ""
         Me.txtPeriodOfValidity_B.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtPeriodOfValidity_B.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
-        Me.txtPeriodOfValidity_B.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtPeriodOfValidity_B.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtPeriodOfValidity_B.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPeriodOfValidity_B.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPeriodOfValidity_B.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -925,7 +925,7 @@ Partial Class frmMemberGrade
         '
         'txtValidityTypeB
         '
-        Me.txtValidityTypeB.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtValidityTypeB.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtValidityTypeB.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtValidityTypeB.ColumnSepWidth = CType(1, Byte)
         Me.txtValidityTypeB.Dock = System.Windows.Forms.DockStyle.Top
@@ -943,7 +943,7 @@ Partial Class frmMemberGrade
         Me.txtValidityTypeB.EditorText = ""
         Me.txtValidityTypeB.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtValidityTypeB.EditorValue = ""
-        Me.txtValidityTypeB.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtValidityTypeB.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtValidityTypeB.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtValidityTypeB.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtValidityTypeB.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1049,7 +1049,7 @@ Partial Class frmMemberGrade
         '
         'txtGiveTotalCount
         '
-        Me.txtGiveTotalCount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtGiveTotalCount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGiveTotalCount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGiveTotalCount.ColumnSepWidth = CType(1, Byte)
         Me.txtGiveTotalCount.Dock = System.Windows.Forms.DockStyle.Top
@@ -1065,9 +1065,9 @@ Partial Class frmMemberGrade
         Me.txtGiveTotalCount.EditorLocked = False
         Me.txtGiveTotalCount.EditorMultiLine = False
         Me.txtGiveTotalCount.EditorText = ""
-        Me.txtGiveTotalCount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtGiveTotalCount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtGiveTotalCount.EditorValue = ""
-        Me.txtGiveTotalCount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtGiveTotalCount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtGiveTotalCount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGiveTotalCount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGiveTotalCount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1099,7 +1099,7 @@ Partial Class frmMemberGrade
         '
         'txtGiveAmountEveryTime
         '
-        Me.txtGiveAmountEveryTime.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtGiveAmountEveryTime.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGiveAmountEveryTime.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGiveAmountEveryTime.ColumnSepWidth = CType(1, Byte)
         Me.txtGiveAmountEveryTime.Dock = System.Windows.Forms.DockStyle.Top
@@ -1115,9 +1115,9 @@ Partial Class frmMemberGrade
         Me.txtGiveAmountEveryTime.EditorLocked = False
         Me.txtGiveAmountEveryTime.EditorMultiLine = False
         Me.txtGiveAmountEveryTime.EditorText = ""
-        Me.txtGiveAmountEveryTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtGiveAmountEveryTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtGiveAmountEveryTime.EditorValue = ""
-        Me.txtGiveAmountEveryTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtGiveAmountEveryTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtGiveAmountEveryTime.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGiveAmountEveryTime.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGiveAmountEveryTime.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1149,7 +1149,7 @@ Partial Class frmMemberGrade
         '
         'txtStoredValueAmount
         '
-        Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValueAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredValueAmount.Dock = System.Windows.Forms.DockStyle.Top
@@ -1165,9 +1165,9 @@ Partial Class frmMemberGrade
         Me.txtStoredValueAmount.EditorLocked = False
         Me.txtStoredValueAmount.EditorMultiLine = False
         Me.txtStoredValueAmount.EditorText = ""
-        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredValueAmount.EditorValue = ""
-        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtStoredValueAmount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredValueAmount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredValueAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1199,7 +1199,7 @@ Partial Class frmMemberGrade
         '
         'txtSeperateDays
         '
-        Me.txtSeperateDays.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtSeperateDays.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtSeperateDays.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSeperateDays.ColumnSepWidth = CType(1, Byte)
         Me.txtSeperateDays.Dock = System.Windows.Forms.DockStyle.Top
@@ -1215,9 +1215,9 @@ Partial Class frmMemberGrade
         Me.txtSeperateDays.EditorLocked = False
         Me.txtSeperateDays.EditorMultiLine = False
         Me.txtSeperateDays.EditorText = ""
-        Me.txtSeperateDays.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtSeperateDays.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSeperateDays.EditorValue = ""
-        Me.txtSeperateDays.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtSeperateDays.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtSeperateDays.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSeperateDays.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSeperateDays.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1249,7 +1249,7 @@ Partial Class frmMemberGrade
         '
         'txtFirstGiveScoreQty
         '
-        Me.txtFirstGiveScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtFirstGiveScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtFirstGiveScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtFirstGiveScoreQty.ColumnSepWidth = CType(1, Byte)
         Me.txtFirstGiveScoreQty.Dock = System.Windows.Forms.DockStyle.Top
@@ -1265,9 +1265,9 @@ Partial Class frmMemberGrade
         Me.txtFirstGiveScoreQty.EditorLocked = False
         Me.txtFirstGiveScoreQty.EditorMultiLine = False
         Me.txtFirstGiveScoreQty.EditorText = ""
-        Me.txtFirstGiveScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtFirstGiveScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFirstGiveScoreQty.EditorValue = ""
-        Me.txtFirstGiveScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtFirstGiveScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtFirstGiveScoreQty.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtFirstGiveScoreQty.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtFirstGiveScoreQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1299,7 +1299,7 @@ Partial Class frmMemberGrade
         '
         'txtFirstGiveAmount
         '
-        Me.txtFirstGiveAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtFirstGiveAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtFirstGiveAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtFirstGiveAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtFirstGiveAmount.Dock = System.Windows.Forms.DockStyle.Top
@@ -1315,9 +1315,9 @@ Partial Class frmMemberGrade
         Me.txtFirstGiveAmount.EditorLocked = False
         Me.txtFirstGiveAmount.EditorMultiLine = False
         Me.txtFirstGiveAmount.EditorText = ""
-        Me.txtFirstGiveAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtFirstGiveAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFirstGiveAmount.EditorValue = ""
-        Me.txtFirstGiveAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtFirstGiveAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtFirstGiveAmount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtFirstGiveAmount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtFirstGiveAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1419,7 +1419,7 @@ Partial Class frmMemberGrade
         '
         'txtStoredValueAmountFrom
         '
-        Me.txtStoredValueAmountFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtStoredValueAmountFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredValueAmountFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValueAmountFrom.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredValueAmountFrom.Dock = System.Windows.Forms.DockStyle.Top
@@ -1435,9 +1435,9 @@ Partial Class frmMemberGrade
         Me.txtStoredValueAmountFrom.EditorLocked = False
         Me.txtStoredValueAmountFrom.EditorMultiLine = False
         Me.txtStoredValueAmountFrom.EditorText = ""
-        Me.txtStoredValueAmountFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtStoredValueAmountFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredValueAmountFrom.EditorValue = ""
-        Me.txtStoredValueAmountFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtStoredValueAmountFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtStoredValueAmountFrom.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredValueAmountFrom.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredValueAmountFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1469,7 +1469,7 @@ Partial Class frmMemberGrade
         '
         'txtGivePercent
         '
-        Me.txtGivePercent.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtGivePercent.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGivePercent.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGivePercent.ColumnSepWidth = CType(1, Byte)
         Me.txtGivePercent.Dock = System.Windows.Forms.DockStyle.Top
@@ -1487,7 +1487,7 @@ Partial Class frmMemberGrade
         Me.txtGivePercent.EditorText = ""
         Me.txtGivePercent.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtGivePercent.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
-        Me.txtGivePercent.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtGivePercent.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtGivePercent.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGivePercent.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGivePercent.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1519,7 +1519,7 @@ Partial Class frmMemberGrade
         '
         'txtStoredValueAmountTo
         '
-        Me.txtStoredValueAmountTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtStoredValueAmountTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredValueAmountTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValueAmountTo.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredValueAmountTo.Dock = System.Windows.Forms.DockStyle.Top
@@ -1535,9 +1535,9 @@ Partial Class frmMemberGrade
         Me.txtStoredValueAmountTo.EditorLocked = False
         Me.txtStoredValueAmountTo.EditorMultiLine = False
         Me.txtStoredValueAmountTo.EditorText = ""
-        Me.txtStoredValueAmountTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtStoredValueAmountTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredValueAmountTo.EditorValue = ""
-        Me.txtStoredValueAmountTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtStoredValueAmountTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtStoredValueAmountTo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredValueAmountTo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredValueAmountTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1641,7 +1641,7 @@ Partial Class frmMemberGrade
         '
         'txtDeductValue
         '
-        Me.txtDeductValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtDeductValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtDeductValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDeductValue.ColumnSepWidth = CType(1, Byte)
         Me.txtDeductValue.EditorAutoSize = True
@@ -1656,9 +1656,9 @@ Partial Class frmMemberGrade
         Me.txtDeductValue.EditorLocked = False
         Me.txtDeductValue.EditorMultiLine = False
         Me.txtDeductValue.EditorText = ""
-        Me.txtDeductValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtDeductValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtDeductValue.EditorValue = ""
-        Me.txtDeductValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtNumber
+        Me.txtDeductValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtDeductValue.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtDeductValue.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtDeductValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1690,7 +1690,7 @@ Partial Class frmMemberGrade
         '
         'txtDeductType
         '
-        Me.txtDeductType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtDeductType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtDeductType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDeductType.ColumnSepWidth = CType(1, Byte)
         Me.txtDeductType.Dock = System.Windows.Forms.DockStyle.Top
@@ -1708,7 +1708,7 @@ Partial Class frmMemberGrade
         Me.txtDeductType.EditorText = ""
         Me.txtDeductType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtDeductType.EditorValue = ""
-        Me.txtDeductType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtDeductType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtDeductType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtDeductType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtDeductType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1740,7 +1740,7 @@ Partial Class frmMemberGrade
         '
         'txtDeductActionType
         '
-        Me.txtDeductActionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtDeductActionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtDeductActionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDeductActionType.ColumnSepWidth = CType(1, Byte)
         Me.txtDeductActionType.Dock = System.Windows.Forms.DockStyle.Top
@@ -1758,7 +1758,7 @@ Partial Class frmMemberGrade
         Me.txtDeductActionType.EditorText = ""
         Me.txtDeductActionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtDeductActionType.EditorValue = ""
-        Me.txtDeductActionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtDeductActionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtDeductActionType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtDeductActionType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtDeductActionType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1810,7 +1810,7 @@ Partial Class frmMemberGrade
         '
         'txtDayOfWeek
         '
-        Me.txtDayOfWeek.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.DisableAutoSize
+        Me.txtDayOfWeek.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtDayOfWeek.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDayOfWeek.ColumnSepWidth = CType(1, Byte)
         Me.txtDayOfWeek.EditorAutoSize = True
@@ -1827,7 +1827,7 @@ Partial Class frmMemberGrade
         Me.txtDayOfWeek.EditorText = ""
         Me.txtDayOfWeek.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtDayOfWeek.EditorValue = ""
-        Me.txtDayOfWeek.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtDayOfWeek.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtDayOfWeek.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtDayOfWeek.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtDayOfWeek.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

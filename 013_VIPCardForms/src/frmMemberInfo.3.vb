@@ -259,7 +259,7 @@ Partial Public Class frmMemberInfo
 
         ' Start from a blank record in original state. Setting the ID and then calling GetDetail
         ' loads that member.
-        m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.lbrsOriginal)
+        m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.rsModified)
 
         m_MemberRecord.MemberID = nMemberID
         m_MemberTbl.CurRecord = m_MemberRecord

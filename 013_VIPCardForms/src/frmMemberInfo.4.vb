@@ -48,7 +48,7 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
     If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
       ' The dialog's record only supplies the ID; a fresh detail record is made current before
       ' GetDetail loads it. Cancelling leaves the member already shown untouched.
-      m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.rsDetail)
+      m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.rsModified)
       m_MemberRecord.MemberID = frm.MemberRecord.MemberID
       m_MemberTbl.CurRecord = m_MemberRecord
       m_MemberRecord.GetDetail()
@@ -370,7 +370,7 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
     Me.m_MemberTbl.CurRecord = m_MemberRecord
 
     If HasExpandTbl() Then
-      m_MemberExpandRecord = Me.m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.rsNew)
+      m_MemberExpandRecord = Me.m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.rsAdded)
     End If
 
     Dim oMemberDataRecord As CMemberDataTbl.CMemberDataRecord = m_MemberRecord.MemberDataRecord
@@ -398,7 +398,7 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
       m_MemberRecord.SetValuesToControls()
       ' The introducer is read through m_CheckMemberTbl, so m_MemberTbl's current record stays on
       ' the member. An IntroducerID of zero or less is never queried; both fields are blanked.
-      Dim oIntroducerMemberRecord As CMemberTbl.CMemberRecord = m_CheckMemberTbl.NewRecord(lbeRecordState.rsID)
+      Dim oIntroducerMemberRecord As CMemberTbl.CMemberRecord = m_CheckMemberTbl.NewRecord(lbeRecordState.rsModified)
       oIntroducerMemberRecord.MemberID = m_MemberRecord.IntroducerID
       With oIntroducerMemberRecord
         If .MemberID > 0 Then
@@ -462,13 +462,13 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
       ' Preset ranges run from the enquiry start of the computed recent date to the enquiry end of
       ' now, and both editors are locked. "All dates" leaves the values as they are and unlocks
       ' the editors for typing.
-      If e.DateRangeIndex <> lbeRecentDateRange.AllDate Then
+      If e.DateRangeIndex <> lbeRecentDateRange.All Then
         Dim dtTemp As Date = Now
         edtD2.EditorValue = CFormat.GetEnquiryEndDate(dtTemp)
         edtD1.EditorValue = CFormat.GetEnquiryStartDate(e.CalcRecentDate(dtTemp))
       End If
 
-      Dim bEnabled As Boolean = IIf(e.DateRangeIndex = lbeRecentDateRange.AllDate, True, False)
+      Dim bEnabled As Boolean = IIf(e.DateRangeIndex = lbeRecentDateRange.All, True, False)
       edtD1.Enabled = bEnabled
       edtD2.Enabled = bEnabled
     End If

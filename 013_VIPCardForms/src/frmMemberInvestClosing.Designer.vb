@@ -155,8 +155,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtSalesWorkerNo
         '
-        Me.txtSalesWorkerNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtSalesWorkerNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtSalesWorkerNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtSalesWorkerNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalesWorkerNo.ColumnSepWidth = CType(1, Byte)
         Me.txtSalesWorkerNo.EditorAutoSize = True
         Me.txtSalesWorkerNo.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -172,7 +172,7 @@ Partial Class frmMemberInvestClosing
         Me.txtSalesWorkerNo.EditorText = ""
         Me.txtSalesWorkerNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtSalesWorkerNo.EditorValue = ""
-        Me.txtSalesWorkerNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettString
+        Me.txtSalesWorkerNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalesWorkerNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSalesWorkerNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSalesWorkerNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -234,8 +234,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtCutOffDate
         '
-        Me.txtCutOffDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtCutOffDate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtCutOffDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCutOffDate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCutOffDate.ColumnSepWidth = CType(1, Byte)
         Me.txtCutOffDate.EditorAutoSize = True
         Me.txtCutOffDate.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -249,9 +249,9 @@ Partial Class frmMemberInvestClosing
         Me.txtCutOffDate.EditorLocked = True
         Me.txtCutOffDate.EditorMultiLine = False
         Me.txtCutOffDate.EditorText = ""
-        Me.txtCutOffDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtCutOffDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtCutOffDate.EditorValue = New Date(2013, 11, 10, 18, 31, 55, 803)
-        Me.txtCutOffDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettString
+        Me.txtCutOffDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCutOffDate.Enabled = False
         Me.txtCutOffDate.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCutOffDate.LabelBorderColor = System.Drawing.Color.Gray
@@ -284,8 +284,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtDueDays
         '
-        Me.txtDueDays.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtDueDays.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtDueDays.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtDueDays.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDueDays.ColumnSepWidth = CType(1, Byte)
         Me.txtDueDays.EditorAutoSize = True
         Me.txtDueDays.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -299,9 +299,9 @@ Partial Class frmMemberInvestClosing
         Me.txtDueDays.EditorLocked = False
         Me.txtDueDays.EditorMultiLine = False
         Me.txtDueDays.EditorText = ""
-        Me.txtDueDays.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtDueDays.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtDueDays.EditorValue = ""
-        Me.txtDueDays.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettString
+        Me.txtDueDays.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtDueDays.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtDueDays.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtDueDays.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -333,8 +333,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtStoredDays
         '
-        Me.txtStoredDays.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtStoredDays.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtStoredDays.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtStoredDays.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredDays.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredDays.EditorAutoSize = True
         Me.txtStoredDays.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -348,9 +348,9 @@ Partial Class frmMemberInvestClosing
         Me.txtStoredDays.EditorLocked = False
         Me.txtStoredDays.EditorMultiLine = False
         Me.txtStoredDays.EditorText = ""
-        Me.txtStoredDays.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtStoredDays.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredDays.EditorValue = ""
-        Me.txtStoredDays.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettString
+        Me.txtStoredDays.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredDays.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredDays.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredDays.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -382,8 +382,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtStoreTime
         '
-        Me.txtStoreTime.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtStoreTime.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtStoreTime.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtStoreTime.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoreTime.ColumnSepWidth = CType(1, Byte)
         Me.txtStoreTime.EditorAutoSize = True
         Me.txtStoreTime.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -397,9 +397,9 @@ Partial Class frmMemberInvestClosing
         Me.txtStoreTime.EditorLocked = True
         Me.txtStoreTime.EditorMultiLine = False
         Me.txtStoreTime.EditorText = ""
-        Me.txtStoreTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtStoreTime.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtStoreTime.EditorValue = New Date(2013, 11, 10, 18, 31, 55, 803)
-        Me.txtStoreTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettString
+        Me.txtStoreTime.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoreTime.Enabled = False
         Me.txtStoreTime.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoreTime.LabelBorderColor = System.Drawing.Color.Gray
@@ -432,8 +432,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtClosedAmount
         '
-        Me.txtClosedAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtClosedAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtClosedAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtClosedAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtClosedAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtClosedAmount.EditorAutoSize = True
         Me.txtClosedAmount.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -447,9 +447,9 @@ Partial Class frmMemberInvestClosing
         Me.txtClosedAmount.EditorLocked = True
         Me.txtClosedAmount.EditorMultiLine = False
         Me.txtClosedAmount.EditorText = ""
-        Me.txtClosedAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtClosedAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtClosedAmount.EditorValue = ""
-        Me.txtClosedAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettFloat
+        Me.txtClosedAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtClosedAmount.Font = New System.Drawing.Font("SimSun", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.txtClosedAmount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtClosedAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -481,8 +481,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtInterestAmount
         '
-        Me.txtInterestAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtInterestAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtInterestAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtInterestAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInterestAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtInterestAmount.EditorAutoSize = True
         Me.txtInterestAmount.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -496,9 +496,9 @@ Partial Class frmMemberInvestClosing
         Me.txtInterestAmount.EditorLocked = True
         Me.txtInterestAmount.EditorMultiLine = False
         Me.txtInterestAmount.EditorText = ""
-        Me.txtInterestAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtInterestAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtInterestAmount.EditorValue = ""
-        Me.txtInterestAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettFloat
+        Me.txtInterestAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtInterestAmount.Font = New System.Drawing.Font("SimSun", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.txtInterestAmount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtInterestAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -530,8 +530,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtClosingRuleDesc
         '
-        Me.txtClosingRuleDesc.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtClosingRuleDesc.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtClosingRuleDesc.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtClosingRuleDesc.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtClosingRuleDesc.ColumnSepWidth = CType(1, Byte)
         Me.txtClosingRuleDesc.EditorAutoSize = True
         Me.txtClosingRuleDesc.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -545,9 +545,9 @@ Partial Class frmMemberInvestClosing
         Me.txtClosingRuleDesc.EditorLocked = True
         Me.txtClosingRuleDesc.EditorMultiLine = False
         Me.txtClosingRuleDesc.EditorText = ""
-        Me.txtClosingRuleDesc.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtClosingRuleDesc.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtClosingRuleDesc.EditorValue = ""
-        Me.txtClosingRuleDesc.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettString
+        Me.txtClosingRuleDesc.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtClosingRuleDesc.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtClosingRuleDesc.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtClosingRuleDesc.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -580,8 +580,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtRuleDesc
         '
-        Me.txtRuleDesc.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtRuleDesc.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtRuleDesc.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtRuleDesc.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRuleDesc.ColumnSepWidth = CType(1, Byte)
         Me.txtRuleDesc.EditorAutoSize = True
         Me.txtRuleDesc.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -595,9 +595,9 @@ Partial Class frmMemberInvestClosing
         Me.txtRuleDesc.EditorLocked = True
         Me.txtRuleDesc.EditorMultiLine = False
         Me.txtRuleDesc.EditorText = ""
-        Me.txtRuleDesc.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtRuleDesc.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtRuleDesc.EditorValue = ""
-        Me.txtRuleDesc.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettString
+        Me.txtRuleDesc.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRuleDesc.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtRuleDesc.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtRuleDesc.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -630,8 +630,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtRuleName
         '
-        Me.txtRuleName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtRuleName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtRuleName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtRuleName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRuleName.ColumnSepWidth = CType(1, Byte)
         Me.txtRuleName.EditorAutoSize = True
         Me.txtRuleName.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -645,9 +645,9 @@ Partial Class frmMemberInvestClosing
         Me.txtRuleName.EditorLocked = False
         Me.txtRuleName.EditorMultiLine = False
         Me.txtRuleName.EditorText = ""
-        Me.txtRuleName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtRuleName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtRuleName.EditorValue = ""
-        Me.txtRuleName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettString
+        Me.txtRuleName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRuleName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtRuleName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtRuleName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -679,8 +679,8 @@ Partial Class frmMemberInvestClosing
         '
         'txtStoredValueAmount
         '
-        Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValueAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredValueAmount.EditorAutoSize = True
         Me.txtStoredValueAmount.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -694,9 +694,9 @@ Partial Class frmMemberInvestClosing
         Me.txtStoredValueAmount.EditorLocked = True
         Me.txtStoredValueAmount.EditorMultiLine = False
         Me.txtStoredValueAmount.EditorText = ""
-        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredValueAmount.EditorValue = ""
-        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ettFloat
+        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtStoredValueAmount.Font = New System.Drawing.Font("SimSun", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.txtStoredValueAmount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredValueAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -141,8 +141,8 @@ Partial Class frmMemberInvestReport
         '
         'txtOrderDateTo0
         '
-        Me.txtOrderDateTo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eConstant
-        Me.txtOrderDateTo0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eNormal
+        Me.txtOrderDateTo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderDateTo0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo0.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateTo0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo0.EditorAutoSize = True
@@ -157,9 +157,9 @@ Partial Class frmMemberInvestReport
         Me.txtOrderDateTo0.EditorLocked = False
         Me.txtOrderDateTo0.EditorMultiLine = False
         Me.txtOrderDateTo0.EditorText = ""
-        Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eDate
+        Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo0.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eValuePlain
+        Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo0.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -191,8 +191,8 @@ Partial Class frmMemberInvestReport
         '
         'txtOrderDateFrom0
         '
-        Me.txtOrderDateFrom0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eConstant
-        Me.txtOrderDateFrom0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eNormal
+        Me.txtOrderDateFrom0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderDateFrom0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom0.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateFrom0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom0.EditorAutoSize = True
@@ -207,9 +207,9 @@ Partial Class frmMemberInvestReport
         Me.txtOrderDateFrom0.EditorLocked = False
         Me.txtOrderDateFrom0.EditorMultiLine = False
         Me.txtOrderDateFrom0.EditorText = ""
-        Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eDate
+        Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom0.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eValuePlain
+        Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom0.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -241,8 +241,8 @@ Partial Class frmMemberInvestReport
         '
         'txtCardNo0
         '
-        Me.txtCardNo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eConstant
-        Me.txtCardNo0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eNormal
+        Me.txtCardNo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCardNo0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo0.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo0.EditorAutoSize = True
@@ -257,9 +257,9 @@ Partial Class frmMemberInvestReport
         Me.txtCardNo0.EditorLocked = False
         Me.txtCardNo0.EditorMultiLine = False
         Me.txtCardNo0.EditorText = ""
-        Me.txtCardNo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eChar
+        Me.txtCardNo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo0.EditorValue = ""
-        Me.txtCardNo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eValuePlain
+        Me.txtCardNo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo0.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -291,8 +291,8 @@ Partial Class frmMemberInvestReport
         '
         'txtShopID0
         '
-        Me.txtShopID0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eConstant
-        Me.txtShopID0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eNormal
+        Me.txtShopID0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopID0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID0.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID0.EditorAutoSize = True
@@ -307,9 +307,9 @@ Partial Class frmMemberInvestReport
         Me.txtShopID0.EditorLocked = False
         Me.txtShopID0.EditorMultiLine = False
         Me.txtShopID0.EditorText = ""
-        Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID0.EditorValue = ""
-        Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eValuePlain
+        Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID0.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -341,7 +341,7 @@ Partial Class frmMemberInvestReport
         '
         'CtlDateRange0
         '
-        Me.CtlDateRange0.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.eCustom
+        Me.CtlDateRange0.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.CustomRange
         Me.CtlDateRange0.CurMonthKey = 0
         Me.CtlDateRange0.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.CtlDateRange0.Location = New System.Drawing.Point(0, 0)
@@ -439,8 +439,8 @@ Partial Class frmMemberInvestReport
         '
         'txtCardNo1
         '
-        Me.txtCardNo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eConstant
-        Me.txtCardNo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eNormal
+        Me.txtCardNo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCardNo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo1.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCardNo1.EditorAutoSize = True
@@ -455,9 +455,9 @@ Partial Class frmMemberInvestReport
         Me.txtCardNo1.EditorLocked = False
         Me.txtCardNo1.EditorMultiLine = False
         Me.txtCardNo1.EditorText = ""
-        Me.txtCardNo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eChar
+        Me.txtCardNo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo1.EditorValue = ""
-        Me.txtCardNo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eValuePlain
+        Me.txtCardNo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -489,8 +489,8 @@ Partial Class frmMemberInvestReport
         '
         'txtOrderDateTo1
         '
-        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eConstant
-        Me.txtOrderDateTo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eNormal
+        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderDateTo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo1.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateTo1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo1.EditorAutoSize = True
@@ -505,9 +505,9 @@ Partial Class frmMemberInvestReport
         Me.txtOrderDateTo1.EditorLocked = False
         Me.txtOrderDateTo1.EditorMultiLine = False
         Me.txtOrderDateTo1.EditorText = ""
-        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eDate
+        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo1.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eValuePlain
+        Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -539,8 +539,8 @@ Partial Class frmMemberInvestReport
         '
         'txtOrderDateFrom1
         '
-        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eConstant
-        Me.txtOrderDateFrom1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eNormal
+        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderDateFrom1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom1.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateFrom1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom1.EditorAutoSize = True
@@ -555,9 +555,9 @@ Partial Class frmMemberInvestReport
         Me.txtOrderDateFrom1.EditorLocked = False
         Me.txtOrderDateFrom1.EditorMultiLine = False
         Me.txtOrderDateFrom1.EditorText = ""
-        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eDate
+        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom1.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eValuePlain
+        Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -589,8 +589,8 @@ Partial Class frmMemberInvestReport
         '
         'txtShopID1
         '
-        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.eConstant
-        Me.txtShopID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.eNormal
+        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID1.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID1.EditorAutoSize = True
@@ -605,9 +605,9 @@ Partial Class frmMemberInvestReport
         Me.txtShopID1.EditorLocked = False
         Me.txtShopID1.EditorMultiLine = False
         Me.txtShopID1.EditorText = ""
-        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID1.EditorValue = ""
-        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.eValuePlain
+        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -639,7 +639,7 @@ Partial Class frmMemberInvestReport
         '
         'CtlDateRange1
         '
-        Me.CtlDateRange1.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.eCustom
+        Me.CtlDateRange1.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.CustomRange
         Me.CtlDateRange1.CurMonthKey = 0
         Me.CtlDateRange1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.CtlDateRange1.Location = New System.Drawing.Point(0, 0)

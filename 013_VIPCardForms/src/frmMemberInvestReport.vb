@@ -397,12 +397,12 @@ Public Class frmMemberInvestReport
         If Not oDateFrom Is Nothing Then
             ' Preset ranges end today and start at the date CalcRecentDate gives from today. Only
             ' the custom range leaves the date editors editable.
-            If e.DateRangeIndex <> lbnDataAccess.lbeRecentDateRange.eCustom Then
+            If e.DateRangeIndex <> lbnDataAccess.lbeRecentDateRange.CustomRange Then
                 Dim dToday As Date = Now()
                 oDateTo.EditorValue = CFormat.GetEnquiryEndDate(dToday)
                 oDateFrom.EditorValue = CFormat.GetEnquiryStartDate(e.CalcRecentDate(dToday))
             End If
-            Dim bEnabled As Boolean = IIf(e.DateRangeIndex = lbnDataAccess.lbeRecentDateRange.eCustom, True, False)
+            Dim bEnabled As Boolean = IIf(e.DateRangeIndex = lbnDataAccess.lbeRecentDateRange.CustomRange, True, False)
             oDateFrom.Enabled = bEnabled
             oDateTo.Enabled = bEnabled
         End If
@@ -542,7 +542,7 @@ Public Class frmMemberInvestReport
         End If
         If m_StoredAmountOpComboItems Is Nothing Then
             ' Keys 0, 1 and 2 map to ">=", "<=" and "=".
-            m_StoredAmountOpComboItems = New TIntKeyValueList(TIntKeyValueList.SortByMode.eSortByKey, False)
+            m_StoredAmountOpComboItems = New TIntKeyValueList(TIntKeyValueList.SortByMode.ByKey, False)
             m_StoredAmountOpComboItems.Add(0, ">=", "")
             m_StoredAmountOpComboItems.Add(1, "<=", "")
             m_StoredAmountOpComboItems.Add(2, "=", "")

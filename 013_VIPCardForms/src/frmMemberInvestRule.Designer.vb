@@ -35,14 +35,14 @@ Partial Class frmMemberInvestRule
         'txtRuleName
         '
         Me.txtRuleName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtRuleName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtRuleName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRuleName.EditorForeColor = System.Drawing.Color.Black
         Me.txtRuleName.EditorLocked = False
         Me.txtRuleName.EditorMultiLine = False
         Me.txtRuleName.EditorText = ""
         Me.txtRuleName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtRuleName.EditorValue = ""
-        Me.txtRuleName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.str
+        Me.txtRuleName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRuleName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtRuleName.LabelForeColor = System.Drawing.Color.Black
         Me.txtRuleName.LabelText = "RuleName"
@@ -95,14 +95,14 @@ Partial Class frmMemberInvestRule
         'txtPeriodOperation
         '
         Me.txtPeriodOperation.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtPeriodOperation.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtPeriodOperation.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPeriodOperation.EditorForeColor = System.Drawing.Color.Black
         Me.txtPeriodOperation.EditorLocked = False
         Me.txtPeriodOperation.EditorMultiLine = False
         Me.txtPeriodOperation.EditorText = ""
         Me.txtPeriodOperation.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtPeriodOperation.EditorValue = ""
-        Me.txtPeriodOperation.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.str
+        Me.txtPeriodOperation.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPeriodOperation.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPeriodOperation.LabelForeColor = System.Drawing.Color.Black
         Me.txtPeriodOperation.LabelText = "PeriodOperation"
@@ -131,14 +131,14 @@ Partial Class frmMemberInvestRule
         'txtPeriodType
         '
         Me.txtPeriodType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtPeriodType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtPeriodType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPeriodType.EditorForeColor = System.Drawing.Color.Black
         Me.txtPeriodType.EditorLocked = False
         Me.txtPeriodType.EditorMultiLine = False
         Me.txtPeriodType.EditorText = ""
         Me.txtPeriodType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtPeriodType.EditorValue = ""
-        Me.txtPeriodType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.str
+        Me.txtPeriodType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPeriodType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPeriodType.LabelForeColor = System.Drawing.Color.Black
         Me.txtPeriodType.LabelText = "PeriodType"
@@ -167,14 +167,14 @@ Partial Class frmMemberInvestRule
         'txtPeriodValue
         '
         Me.txtPeriodValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtPeriodValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtPeriodValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPeriodValue.EditorForeColor = System.Drawing.Color.Black
         Me.txtPeriodValue.EditorLocked = False
         Me.txtPeriodValue.EditorMultiLine = False
         Me.txtPeriodValue.EditorText = ""
         Me.txtPeriodValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPeriodValue.EditorValue = ""
-        Me.txtPeriodValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.str
+        Me.txtPeriodValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPeriodValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPeriodValue.LabelForeColor = System.Drawing.Color.Black
         Me.txtPeriodValue.LabelText = "PeriodValue"
@@ -203,14 +203,14 @@ Partial Class frmMemberInvestRule
         'txtIncomeRatePerYear
         '
         Me.txtIncomeRatePerYear.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtIncomeRatePerYear.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtIncomeRatePerYear.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtIncomeRatePerYear.EditorForeColor = System.Drawing.Color.Black
         Me.txtIncomeRatePerYear.EditorLocked = False
         Me.txtIncomeRatePerYear.EditorMultiLine = False
         Me.txtIncomeRatePerYear.EditorText = ""
-        Me.txtIncomeRatePerYear.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.NumericEditor
+        Me.txtIncomeRatePerYear.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtIncomeRatePerYear.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
-        Me.txtIncomeRatePerYear.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.str
+        Me.txtIncomeRatePerYear.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtIncomeRatePerYear.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtIncomeRatePerYear.LabelForeColor = System.Drawing.Color.Black
         Me.txtIncomeRatePerYear.LabelText = "IncomeRatePerYear"

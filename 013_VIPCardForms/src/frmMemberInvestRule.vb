@@ -57,15 +57,15 @@ Public Class frmMemberInvestRule
         ' 6.
         Me.AC.TabIndex = Me.m_MemberInvestRuleTbl.Fields.Count() + 1
         ' Any other status leaves the title unchanged and starts no action.
-        If m_CurAction = lbnDataAccess.lbeEditStatus.ecInsert Then
+        If m_CurAction = lbnDataAccess.lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->新增"
-            Me.AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btAppend)
-        ElseIf m_CurAction = lbeEditStatus.ecModify Then
+            Me.AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->修改"
-            Me.AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btEdit)
-        ElseIf m_CurAction = lbeEditStatus.ecBrowser Then
+            Me.AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esBrowse Then
             Me.Text = Me.Text & "->查询"
-            Me.AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btBrowser)
+            Me.AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSearch)
         End If
     End Sub
 
@@ -75,7 +75,7 @@ Public Class frmMemberInvestRule
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbnDataAccess.lbeEditStatus.ecInsert
+            Case lbnDataAccess.lbeEditStatus.esNew
                 ' Insert and modify both set these same two change flags.
                 Me.m_MemberInvestRuleTbl.DataChanged = True
                 CType(g_App, TCommonApplicationLib).ObjectManager.EnumComboItems.gUnitChanged = True
@@ -85,7 +85,7 @@ Public Class frmMemberInvestRule
                 If MsgBox("是否继续新增记录吗？", vbQuestion + vbYesNo) <> vbYes Then
                     Me.Close()
                 End If
-            Case lbnDataAccess.lbeEditStatus.ecModify
+            Case lbnDataAccess.lbeEditStatus.esModify
                 Dim Flag As Boolean = True
                 If Flag = True Then
                     ' m_GridRow is used here without a check, so a modify dialog must be given the

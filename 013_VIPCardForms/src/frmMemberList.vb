@@ -191,7 +191,7 @@ Public Class frmMemberList
             Dim nFuncID As Integer = CInt(e.MenuItem.Name)
             If g_App.UR.Funcs.ContainsKey(nFuncID) Then
                 Dim oFunc As CFunc = g_App.UR.Funcs.Item(nFuncID)
-                Dim oArgs0 As New CFuncExecArgs(oFunc, lbeExecMethod.MenuClick)
+                Dim oArgs0 As New CFuncExecArgs(oFunc, lbeExecMethod.ByMenuClick)
                 Me.CtlToolBar1_ExecuteFunc(sender, oArgs0)
             End If
         End If
@@ -523,7 +523,7 @@ Public Class frmMemberList
         If grd.RowIsValid(grd.CurrentRowIndex) Then
             ' This builds the record from the current grid row's values without a database read.
             ' It returns Nothing when no row is current.
-            Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.Triggered), CMemberTbl.CMemberRecord)
+            Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
             oMemberRecord.GetValuesFromGridRow(grd.Rows(grd.CurrentRowIndex), False)
             Return oMemberRecord
         End If
@@ -558,7 +558,7 @@ Public Class frmMemberList
             Dim r As lbnCommon.ExportedRow = grd.Rows(i)
             If CBool(r.Item("Selected").Value) Then
                 nSelectCount = nSelectCount + 1
-                Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.Modified), CMemberTbl.CMemberRecord)
+                Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
                 oMemberRecord.GetValuesFromGridRow(r, False)
                 If (oMemberList.ContainsKey(oMemberRecord.MemberID) = False) Then
                     oMemberList.Add(oMemberRecord.MemberID, oMemberRecord)
@@ -567,7 +567,7 @@ Public Class frmMemberList
         Next
         If (nSelectCount < 1 AndAlso grd.RowIsValid(grd.CurrentRowIndex)) Then
             Dim r As lbnCommon.ExportedRow = grd.Rows(grd.CurrentRowIndex)
-            Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.Modified), CMemberTbl.CMemberRecord)
+            Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
             oMemberRecord.GetValuesFromGridRow(r, False)
             If (oMemberList.ContainsKey(oMemberRecord.MemberID) = False) Then
                 oMemberList.Add(oMemberRecord.MemberID, oMemberRecord)
@@ -593,7 +593,7 @@ Public Class frmMemberList
             Dim r As lbnCommon.ExportedRow = grd.Rows(i)
             If CBool(r.Item("Selected").Value) Then
                 nCurSelNum = nCurSelNum + 1
-                Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.Modified), CMemberTbl.CMemberRecord)
+                Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
                 oMemberRecord.GetValuesFromGridRow(r, bOnlyMustColSelected)
                 If (oMemberIDList.ContainsKey(oMemberRecord.MemberID) = False) Then
                     oList.Add(oMemberRecord)
@@ -603,7 +603,7 @@ Public Class frmMemberList
         Next
         If (nCurSelNum < 1 AndAlso grd.RowIsValid(grd.CurrentRowIndex)) Then
             Dim r As lbnCommon.ExportedRow = grd.Rows(grd.CurrentRowIndex)
-            Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.Modified), CMemberTbl.CMemberRecord)
+            Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
             oMemberRecord.GetValuesFromGridRow(r, bOnlyMustColSelected)
             If (oMemberIDList.ContainsKey(oMemberRecord.MemberID) = False) Then
                 oList.Add(oMemberRecord)
@@ -622,7 +622,7 @@ Public Class frmMemberList
             For i As Integer = 0 To grd.Rows.UBound
                 Dim r As lbnCommon.ExportedRow = grd.Rows(i)
                 If CBool(r.Item("Selected").Value) Then
-                    Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.Modified), CMemberTbl.CMemberRecord)
+                    Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
                     oMemberRecord.GetValuesFromGridRow(r, False)
                     ' Rows that CanChangeState refuses are skipped silently and are not counted.
                     If (oMemberRecord.CanChangeState()) Then
@@ -640,7 +640,7 @@ Public Class frmMemberList
             ' row is tried.
             If (nModifyRowNum < 1 AndAlso grd.RowIsValid(grd.CurrentRowIndex)) Then
                 Dim r As lbnCommon.ExportedRow = grd.Rows(grd.CurrentRowIndex)
-                Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.Modified), CMemberTbl.CMemberRecord)
+                Dim oMemberRecord As CMemberTbl.CMemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
                 oMemberRecord.GetValuesFromGridRow(r, False)
                 If (oMemberRecord.CanChangeState()) Then
                     oMemberRecord.State = bState

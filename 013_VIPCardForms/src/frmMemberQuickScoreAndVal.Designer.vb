@@ -65,15 +65,15 @@ Partial Class frmMemberQuickScoreAndVal
         '
         'txtNote
         '
-        Me.txtNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Auto
-        Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtNote.EditorForeColor = System.Drawing.Color.Red
         Me.txtNote.EditorLocked = False
         Me.txtNote.EditorMultiLine = True
         Me.txtNote.EditorText = ""
-        Me.txtNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Default]
+        Me.txtNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtNote.EditorValue = ""
-        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.et_String
+        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtNote.Enabled = False
         Me.txtNote.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -104,15 +104,15 @@ Partial Class frmMemberQuickScoreAndVal
         '
         'txtQuickValue
         '
-        Me.txtQuickValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Auto
-        Me.txtQuickValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtQuickValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtQuickValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtQuickValue.EditorForeColor = System.Drawing.Color.Red
         Me.txtQuickValue.EditorLocked = False
         Me.txtQuickValue.EditorMultiLine = False
         Me.txtQuickValue.EditorText = ""
-        Me.txtQuickValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Default]
+        Me.txtQuickValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtQuickValue.EditorValue = ""
-        Me.txtQuickValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.et_Integer
+        Me.txtQuickValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Integer]
         Me.txtQuickValue.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtQuickValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtQuickValue.LabelForeColor = System.Drawing.Color.Black

@@ -65,7 +65,7 @@ Partial Class frmMemberRejectReport
         'CtlDateRange0
         '
         Me.CtlDateRange0.BackColor = System.Drawing.Color.White
-        Me.CtlDateRange0.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.UserDefine
+        Me.CtlDateRange0.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.CustomRange
         Me.CtlDateRange0.CurMonthKey = 0
         Me.CtlDateRange0.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.CtlDateRange0.Location = New System.Drawing.Point(0, 0)
@@ -101,9 +101,9 @@ Partial Class frmMemberRejectReport
         Me.txtCardNo.EditorLocked = False
         Me.txtCardNo.EditorMultiLine = False
         Me.txtCardNo.EditorText = ""
-        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ValuedEdit
+        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo.EditorValue = ""
-        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.sString
+        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -151,9 +151,9 @@ Partial Class frmMemberRejectReport
         Me.txtOrderDateTo.EditorLocked = False
         Me.txtOrderDateTo.EditorMultiLine = False
         Me.txtOrderDateTo.EditorText = ""
-        Me.txtOrderDateTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.sString
+        Me.txtOrderDateTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -201,9 +201,9 @@ Partial Class frmMemberRejectReport
         Me.txtOrderDateFrom.EditorLocked = False
         Me.txtOrderDateFrom.EditorMultiLine = False
         Me.txtOrderDateFrom.EditorText = ""
-        Me.txtOrderDateFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEdit
+        Me.txtOrderDateFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.sString
+        Me.txtOrderDateFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -251,9 +251,9 @@ Partial Class frmMemberRejectReport
         Me.txtShopID.EditorLocked = False
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboEdit
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.sString
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

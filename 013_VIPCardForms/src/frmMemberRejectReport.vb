@@ -190,7 +190,7 @@ Public Class frmMemberRejectReport
             Dim oGridRow As beldeLio.lbnCommon.ExportedRow = oNetGrid.Rows.Item(e.RowIndex)
             ' The record is built from the whole grid row and opened in HidenMention view; this
             ' path only runs when the grid has an OrderID column.
-            Dim oSalesOrderHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = DirectCast(Me.m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsSystem), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+            Dim oSalesOrderHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = DirectCast(Me.m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsModified), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
             oSalesOrderHeaderRecord.GetValuesFromGridRow(oGridRow, True)
             Dim oFrmNormalSalesDetail As New frmNormalOrderDetail(oSalesOrderHeaderRecord, frmNormalOrderDetail.enmViewMode.HidenMention)
             oFrmNormalSalesDetail.ShowDialog()
@@ -202,7 +202,7 @@ Public Class frmMemberRejectReport
             Dim oNetGrid As NetGrid = DirectCast(sender, NetGrid)
             If oNetGrid.RowIsValid(e.RowIndex) Then
                 Dim oSalesOrderHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord _
-                = DirectCast(Me.m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsSystem), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+                = DirectCast(Me.m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsModified), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
                 ' Only OrderID is copied from the row, and CLng throws if that cell holds DBNull
                 ' or non-numeric text.
                 oSalesOrderHeaderRecord.OrderID = CLng(oNetGrid.Rows.Item(e.RowIndex)("OrderID").Value)
@@ -269,13 +269,13 @@ Public Class frmMemberRejectReport
         If Not oDateFrom Is Nothing Then
             ' A preset range sets the end to the enquiry end of today and the start from the
             ' preset's recent date relative to the same moment.
-            If e.DateRangeIndex <> lbeRecentDateRange.UserDefine Then
+            If e.DateRangeIndex <> lbeRecentDateRange.CustomRange Then
                 Dim dDateTime As Date = Now
                 oDateTo.EditorValue = CFormat.GetEnquiryEndDate(dDateTime)
                 oDateFrom.EditorValue = CFormat.GetEnquiryStartDate(e.CalcRecentDate(dDateTime))
             End If
-            ' Only UserDefine lets the date editors be typed into; every preset locks them.
-            Dim bCanInput As Boolean = CBool(IIf(e.DateRangeIndex = lbeRecentDateRange.UserDefine, True, False))
+            ' Only CustomRange lets the date editors be typed into; every preset locks them.
+            Dim bCanInput As Boolean = CBool(IIf(e.DateRangeIndex = lbeRecentDateRange.CustomRange, True, False))
             oDateFrom.Enabled = bCanInput
             oDateTo.Enabled = bCanInput
         End If

@@ -124,7 +124,7 @@ Public Class frmMemberRejected
         If nMemberID < 1 Then
             m_MemberRecord = New CMemberTbl.CMemberFITRecord(m_MemberTbl)
         Else
-            m_MemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsNew), CMemberTbl.CMemberRecord)
+            m_MemberRecord = DirectCast(m_MemberTbl.NewRecord(lbeRecordState.rsAdded), CMemberTbl.CMemberRecord)
             m_MemberRecord.MemberID = nMemberID
             m_MemberRecord.GetDetail()
             m_MemberRecord.MemberID = nMemberID
@@ -596,7 +596,7 @@ Public Class frmMemberRejected
 
             ' Each row entered gets a new browse record, filled from that grid row. The record
             ' becomes the table's current record and the source for the detail grid.
-            m_RefSalesOrderHRecord = m_RefSalesOrderHeaderTbl.NewRecord(lbeRecordState.rsBrowse)
+            m_RefSalesOrderHRecord = m_RefSalesOrderHeaderTbl.NewRecord(lbeRecordState.rsModified)
             m_RefSalesOrderHeaderTbl.CurRecord = m_RefSalesOrderHRecord
             m_RefSalesOrderHRecord.GetValuesFromGridRow(Me.grdOrderHead.Rows(e.RowIndex), True)
 

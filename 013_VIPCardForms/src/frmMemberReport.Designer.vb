@@ -218,7 +218,7 @@ Partial Class frmMemberReport
         '
         'txtGroupBy
         '
-        Me.txtGroupBy.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtGroupBy.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGroupBy.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGroupBy.ColumnSepWidth = CType(1, Byte)
         Me.txtGroupBy.Dock = System.Windows.Forms.DockStyle.Fill
@@ -234,9 +234,9 @@ Partial Class frmMemberReport
         Me.txtGroupBy.EditorLocked = False
         Me.txtGroupBy.EditorMultiLine = False
         Me.txtGroupBy.EditorText = ""
-        Me.txtGroupBy.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtGroupBy.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupBy.EditorValue = ""
-        Me.txtGroupBy.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtGroupBy.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGroupBy.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGroupBy.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGroupBy.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -275,7 +275,7 @@ Partial Class frmMemberReport
         '
         'txtCardNo
         '
-        Me.txtCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo.Dock = System.Windows.Forms.DockStyle.Top
@@ -293,7 +293,7 @@ Partial Class frmMemberReport
         Me.txtCardNo.EditorText = ""
         Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo.EditorValue = ""
-        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -325,7 +325,7 @@ Partial Class frmMemberReport
         '
         'txtMemberGrade
         '
-        Me.txtMemberGrade.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtMemberGrade.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMemberGrade.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberGrade.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberGrade.Dock = System.Windows.Forms.DockStyle.Top
@@ -341,9 +341,9 @@ Partial Class frmMemberReport
         Me.txtMemberGrade.EditorLocked = False
         Me.txtMemberGrade.EditorMultiLine = False
         Me.txtMemberGrade.EditorText = ""
-        Me.txtMemberGrade.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtMemberGrade.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberGrade.EditorValue = ""
-        Me.txtMemberGrade.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtMemberGrade.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberGrade.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberGrade.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMemberGrade.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -375,7 +375,7 @@ Partial Class frmMemberReport
         '
         'txtShopID
         '
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID.Dock = System.Windows.Forms.DockStyle.Top
@@ -391,9 +391,9 @@ Partial Class frmMemberReport
         Me.txtShopID.EditorLocked = False
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -425,7 +425,7 @@ Partial Class frmMemberReport
         '
         'txtOrderDateTo
         '
-        Me.txtOrderDateTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtOrderDateTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateTo.Dock = System.Windows.Forms.DockStyle.Top
@@ -443,7 +443,7 @@ Partial Class frmMemberReport
         Me.txtOrderDateTo.EditorText = ""
         Me.txtOrderDateTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtOrderDateTo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -475,7 +475,7 @@ Partial Class frmMemberReport
         '
         'txtOrderDateFrom
         '
-        Me.txtOrderDateFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtOrderDateFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateFrom.Dock = System.Windows.Forms.DockStyle.Top
@@ -493,7 +493,7 @@ Partial Class frmMemberReport
         Me.txtOrderDateFrom.EditorText = ""
         Me.txtOrderDateFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtOrderDateFrom.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -646,7 +646,7 @@ Partial Class frmMemberReport
         '
         'txtGroupBy1
         '
-        Me.txtGroupBy1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtGroupBy1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGroupBy1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGroupBy1.ColumnSepWidth = CType(1, Byte)
         Me.txtGroupBy1.Dock = System.Windows.Forms.DockStyle.Fill
@@ -662,9 +662,9 @@ Partial Class frmMemberReport
         Me.txtGroupBy1.EditorLocked = False
         Me.txtGroupBy1.EditorMultiLine = False
         Me.txtGroupBy1.EditorText = ""
-        Me.txtGroupBy1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtGroupBy1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupBy1.EditorValue = ""
-        Me.txtGroupBy1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtGroupBy1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGroupBy1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGroupBy1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGroupBy1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -696,7 +696,7 @@ Partial Class frmMemberReport
         '
         'txtShopID1
         '
-        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID1.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID1.Dock = System.Windows.Forms.DockStyle.Top
@@ -712,9 +712,9 @@ Partial Class frmMemberReport
         Me.txtShopID1.EditorLocked = False
         Me.txtShopID1.EditorMultiLine = False
         Me.txtShopID1.EditorText = ""
-        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID1.EditorValue = ""
-        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -753,7 +753,7 @@ Partial Class frmMemberReport
         '
         'txtCardNo1
         '
-        Me.txtCardNo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtCardNo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo1.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo1.Dock = System.Windows.Forms.DockStyle.Top
@@ -771,7 +771,7 @@ Partial Class frmMemberReport
         Me.txtCardNo1.EditorText = ""
         Me.txtCardNo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo1.EditorValue = ""
-        Me.txtCardNo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtCardNo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -803,7 +803,7 @@ Partial Class frmMemberReport
         '
         'txtMemberGrade1
         '
-        Me.txtMemberGrade1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtMemberGrade1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMemberGrade1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberGrade1.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberGrade1.Dock = System.Windows.Forms.DockStyle.Top
@@ -819,9 +819,9 @@ Partial Class frmMemberReport
         Me.txtMemberGrade1.EditorLocked = False
         Me.txtMemberGrade1.EditorMultiLine = False
         Me.txtMemberGrade1.EditorText = ""
-        Me.txtMemberGrade1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtMemberGrade1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberGrade1.EditorValue = ""
-        Me.txtMemberGrade1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtMemberGrade1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberGrade1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberGrade1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMemberGrade1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -853,7 +853,7 @@ Partial Class frmMemberReport
         '
         'txtOrderDateTo1
         '
-        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo1.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateTo1.Dock = System.Windows.Forms.DockStyle.Top
@@ -871,7 +871,7 @@ Partial Class frmMemberReport
         Me.txtOrderDateTo1.EditorText = ""
         Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo1.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtOrderDateTo1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -903,7 +903,7 @@ Partial Class frmMemberReport
         '
         'txtOrderDateFrom1
         '
-        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom1.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateFrom1.Dock = System.Windows.Forms.DockStyle.Top
@@ -921,7 +921,7 @@ Partial Class frmMemberReport
         Me.txtOrderDateFrom1.EditorText = ""
         Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom1.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtOrderDateFrom1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1040,7 +1040,7 @@ Partial Class frmMemberReport
         '
         'txtCardNo2
         '
-        Me.txtCardNo2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtCardNo2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo2.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo2.Dock = System.Windows.Forms.DockStyle.Top
@@ -1058,7 +1058,7 @@ Partial Class frmMemberReport
         Me.txtCardNo2.EditorText = ""
         Me.txtCardNo2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo2.EditorValue = ""
-        Me.txtCardNo2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtCardNo2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1090,7 +1090,7 @@ Partial Class frmMemberReport
         '
         'txtShopID2
         '
-        Me.txtShopID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtShopID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID2.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID2.Dock = System.Windows.Forms.DockStyle.Top
@@ -1106,9 +1106,9 @@ Partial Class frmMemberReport
         Me.txtShopID2.EditorLocked = False
         Me.txtShopID2.EditorMultiLine = False
         Me.txtShopID2.EditorText = ""
-        Me.txtShopID2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtShopID2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID2.EditorValue = ""
-        Me.txtShopID2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtShopID2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1233,7 +1233,7 @@ Partial Class frmMemberReport
         '
         'txtNoConsumedDays3
         '
-        Me.txtNoConsumedDays3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtNoConsumedDays3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtNoConsumedDays3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtNoConsumedDays3.ColumnSepWidth = CType(1, Byte)
         Me.txtNoConsumedDays3.Dock = System.Windows.Forms.DockStyle.Top
@@ -1251,7 +1251,7 @@ Partial Class frmMemberReport
         Me.txtNoConsumedDays3.EditorText = ""
         Me.txtNoConsumedDays3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtNoConsumedDays3.EditorValue = ""
-        Me.txtNoConsumedDays3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtNoConsumedDays3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtNoConsumedDays3.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtNoConsumedDays3.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtNoConsumedDays3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1283,7 +1283,7 @@ Partial Class frmMemberReport
         '
         'txtShopID3
         '
-        Me.txtShopID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtShopID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID3.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID3.Dock = System.Windows.Forms.DockStyle.Top
@@ -1299,9 +1299,9 @@ Partial Class frmMemberReport
         Me.txtShopID3.EditorLocked = False
         Me.txtShopID3.EditorMultiLine = False
         Me.txtShopID3.EditorText = ""
-        Me.txtShopID3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtShopID3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID3.EditorValue = ""
-        Me.txtShopID3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtShopID3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID3.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID3.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1426,7 +1426,7 @@ Partial Class frmMemberReport
         '
         'txtCutOffDateLtd4
         '
-        Me.txtCutOffDateLtd4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtCutOffDateLtd4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCutOffDateLtd4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCutOffDateLtd4.ColumnSepWidth = CType(1, Byte)
         Me.txtCutOffDateLtd4.Dock = System.Windows.Forms.DockStyle.Top
@@ -1444,7 +1444,7 @@ Partial Class frmMemberReport
         Me.txtCutOffDateLtd4.EditorText = ""
         Me.txtCutOffDateLtd4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCutOffDateLtd4.EditorValue = ""
-        Me.txtCutOffDateLtd4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtCutOffDateLtd4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCutOffDateLtd4.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCutOffDateLtd4.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCutOffDateLtd4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1476,7 +1476,7 @@ Partial Class frmMemberReport
         '
         'txtShopID4
         '
-        Me.txtShopID4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtShopID4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID4.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID4.Dock = System.Windows.Forms.DockStyle.Top
@@ -1492,9 +1492,9 @@ Partial Class frmMemberReport
         Me.txtShopID4.EditorLocked = False
         Me.txtShopID4.EditorMultiLine = False
         Me.txtShopID4.EditorText = ""
-        Me.txtShopID4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtShopID4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID4.EditorValue = ""
-        Me.txtShopID4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtShopID4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID4.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID4.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1644,7 +1644,7 @@ Partial Class frmMemberReport
         '
         'txtStoredDateTo5
         '
-        Me.txtStoredDateTo5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtStoredDateTo5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredDateTo5.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredDateTo5.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredDateTo5.Dock = System.Windows.Forms.DockStyle.Top
@@ -1662,7 +1662,7 @@ Partial Class frmMemberReport
         Me.txtStoredDateTo5.EditorText = ""
         Me.txtStoredDateTo5.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtStoredDateTo5.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtStoredDateTo5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtStoredDateTo5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredDateTo5.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredDateTo5.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredDateTo5.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1694,7 +1694,7 @@ Partial Class frmMemberReport
         '
         'txtStoredDateFrom5
         '
-        Me.txtStoredDateFrom5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtStoredDateFrom5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredDateFrom5.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredDateFrom5.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredDateFrom5.Dock = System.Windows.Forms.DockStyle.Top
@@ -1712,7 +1712,7 @@ Partial Class frmMemberReport
         Me.txtStoredDateFrom5.EditorText = ""
         Me.txtStoredDateFrom5.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtStoredDateFrom5.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtStoredDateFrom5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtStoredDateFrom5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredDateFrom5.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredDateFrom5.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredDateFrom5.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1744,7 +1744,7 @@ Partial Class frmMemberReport
         '
         'txtCardNo5
         '
-        Me.txtCardNo5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtCardNo5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo5.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo5.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo5.Dock = System.Windows.Forms.DockStyle.Top
@@ -1762,7 +1762,7 @@ Partial Class frmMemberReport
         Me.txtCardNo5.EditorText = ""
         Me.txtCardNo5.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo5.EditorValue = ""
-        Me.txtCardNo5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtCardNo5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo5.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo5.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo5.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1794,7 +1794,7 @@ Partial Class frmMemberReport
         '
         'txtShopID5
         '
-        Me.txtShopID5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtShopID5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID5.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID5.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID5.Dock = System.Windows.Forms.DockStyle.Top
@@ -1810,9 +1810,9 @@ Partial Class frmMemberReport
         Me.txtShopID5.EditorLocked = False
         Me.txtShopID5.EditorMultiLine = False
         Me.txtShopID5.EditorText = ""
-        Me.txtShopID5.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtShopID5.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID5.EditorValue = ""
-        Me.txtShopID5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtShopID5.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID5.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID5.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID5.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1948,7 +1948,7 @@ Partial Class frmMemberReport
         '
         'txtGiftID6
         '
-        Me.txtGiftID6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtGiftID6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGiftID6.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGiftID6.ColumnSepWidth = CType(1, Byte)
         Me.txtGiftID6.Dock = System.Windows.Forms.DockStyle.Top
@@ -1966,7 +1966,7 @@ Partial Class frmMemberReport
         Me.txtGiftID6.EditorText = ""
         Me.txtGiftID6.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtGiftID6.EditorValue = ""
-        Me.txtGiftID6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtGiftID6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGiftID6.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGiftID6.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGiftID6.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2005,7 +2005,7 @@ Partial Class frmMemberReport
         '
         'txtCardNo6
         '
-        Me.txtCardNo6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtCardNo6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo6.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo6.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo6.Dock = System.Windows.Forms.DockStyle.Top
@@ -2023,7 +2023,7 @@ Partial Class frmMemberReport
         Me.txtCardNo6.EditorText = ""
         Me.txtCardNo6.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo6.EditorValue = ""
-        Me.txtCardNo6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtCardNo6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo6.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo6.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo6.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2055,7 +2055,7 @@ Partial Class frmMemberReport
         '
         'txtShopID6
         '
-        Me.txtShopID6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtShopID6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID6.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID6.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID6.Dock = System.Windows.Forms.DockStyle.Top
@@ -2071,9 +2071,9 @@ Partial Class frmMemberReport
         Me.txtShopID6.EditorLocked = False
         Me.txtShopID6.EditorMultiLine = False
         Me.txtShopID6.EditorText = ""
-        Me.txtShopID6.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtShopID6.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID6.EditorValue = ""
-        Me.txtShopID6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtShopID6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID6.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID6.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID6.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2105,7 +2105,7 @@ Partial Class frmMemberReport
         '
         'txtOrderDateTo6
         '
-        Me.txtOrderDateTo6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtOrderDateTo6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo6.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo6.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateTo6.Dock = System.Windows.Forms.DockStyle.Top
@@ -2123,7 +2123,7 @@ Partial Class frmMemberReport
         Me.txtOrderDateTo6.EditorText = ""
         Me.txtOrderDateTo6.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo6.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtOrderDateTo6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo6.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo6.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo6.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2155,7 +2155,7 @@ Partial Class frmMemberReport
         '
         'txtOrderDateFrom6
         '
-        Me.txtOrderDateFrom6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtOrderDateFrom6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom6.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom6.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateFrom6.Dock = System.Windows.Forms.DockStyle.Top
@@ -2173,7 +2173,7 @@ Partial Class frmMemberReport
         Me.txtOrderDateFrom6.EditorText = ""
         Me.txtOrderDateFrom6.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom6.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtOrderDateFrom6.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom6.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom6.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom6.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2412,7 +2412,7 @@ Partial Class frmMemberReport
         '
         'txtStoredAmount8
         '
-        Me.txtStoredAmount8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtStoredAmount8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredAmount8.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredAmount8.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredAmount8.Dock = System.Windows.Forms.DockStyle.Fill
@@ -2430,7 +2430,7 @@ Partial Class frmMemberReport
         Me.txtStoredAmount8.EditorText = ""
         Me.txtStoredAmount8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredAmount8.EditorValue = ""
-        Me.txtStoredAmount8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtStoredAmount8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredAmount8.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredAmount8.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredAmount8.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2462,7 +2462,7 @@ Partial Class frmMemberReport
         '
         'txtStoredAmountOp8
         '
-        Me.txtStoredAmountOp8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtStoredAmountOp8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredAmountOp8.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredAmountOp8.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredAmountOp8.Dock = System.Windows.Forms.DockStyle.Top
@@ -2478,9 +2478,9 @@ Partial Class frmMemberReport
         Me.txtStoredAmountOp8.EditorLocked = False
         Me.txtStoredAmountOp8.EditorMultiLine = False
         Me.txtStoredAmountOp8.EditorText = ""
-        Me.txtStoredAmountOp8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtStoredAmountOp8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtStoredAmountOp8.EditorValue = ""
-        Me.txtStoredAmountOp8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtStoredAmountOp8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredAmountOp8.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredAmountOp8.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredAmountOp8.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2512,7 +2512,7 @@ Partial Class frmMemberReport
         '
         'txtShopID8
         '
-        Me.txtShopID8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtShopID8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID8.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID8.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID8.Dock = System.Windows.Forms.DockStyle.Top
@@ -2528,9 +2528,9 @@ Partial Class frmMemberReport
         Me.txtShopID8.EditorLocked = False
         Me.txtShopID8.EditorMultiLine = False
         Me.txtShopID8.EditorText = ""
-        Me.txtShopID8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtShopID8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID8.EditorValue = ""
-        Me.txtShopID8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtShopID8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID8.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID8.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID8.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2569,7 +2569,7 @@ Partial Class frmMemberReport
         '
         'txtCardNo8
         '
-        Me.txtCardNo8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtCardNo8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo8.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo8.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo8.Dock = System.Windows.Forms.DockStyle.Top
@@ -2587,7 +2587,7 @@ Partial Class frmMemberReport
         Me.txtCardNo8.EditorText = ""
         Me.txtCardNo8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo8.EditorValue = ""
-        Me.txtCardNo8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtCardNo8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo8.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo8.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCardNo8.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2619,7 +2619,7 @@ Partial Class frmMemberReport
         '
         'txtMemberGrade8
         '
-        Me.txtMemberGrade8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtMemberGrade8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMemberGrade8.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberGrade8.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberGrade8.Dock = System.Windows.Forms.DockStyle.Top
@@ -2635,9 +2635,9 @@ Partial Class frmMemberReport
         Me.txtMemberGrade8.EditorLocked = False
         Me.txtMemberGrade8.EditorMultiLine = False
         Me.txtMemberGrade8.EditorText = ""
-        Me.txtMemberGrade8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Combo
+        Me.txtMemberGrade8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMemberGrade8.EditorValue = ""
-        Me.txtMemberGrade8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtMemberGrade8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberGrade8.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberGrade8.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMemberGrade8.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2669,7 +2669,7 @@ Partial Class frmMemberReport
         '
         'txtStoredDateTo8
         '
-        Me.txtStoredDateTo8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtStoredDateTo8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredDateTo8.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredDateTo8.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredDateTo8.Dock = System.Windows.Forms.DockStyle.Top
@@ -2687,7 +2687,7 @@ Partial Class frmMemberReport
         Me.txtStoredDateTo8.EditorText = ""
         Me.txtStoredDateTo8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtStoredDateTo8.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtStoredDateTo8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtStoredDateTo8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredDateTo8.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredDateTo8.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredDateTo8.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -2719,7 +2719,7 @@ Partial Class frmMemberReport
         '
         'txtStoredDateFrom8
         '
-        Me.txtStoredDateFrom8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtStoredDateFrom8.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredDateFrom8.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredDateFrom8.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredDateFrom8.Dock = System.Windows.Forms.DockStyle.Top
@@ -2737,7 +2737,7 @@ Partial Class frmMemberReport
         Me.txtStoredDateFrom8.EditorText = ""
         Me.txtStoredDateFrom8.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtStoredDateFrom8.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtStoredDateFrom8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DefaultObject
+        Me.txtStoredDateFrom8.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredDateFrom8.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredDateFrom8.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredDateFrom8.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

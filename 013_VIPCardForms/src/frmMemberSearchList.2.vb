@@ -68,7 +68,7 @@ Partial Public Class frmMemberSearchList
         ' With no search loaded yet, a new record is created and made current so the form's
         ' criteria have somewhere to go.
         If m_SearchHeaderRecord Is Nothing Then
-            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsNew)
+            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsAdded)
             m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
         End If
         ' This must run before GenUserFilterWhere, or the filter would be built from the record's
@@ -78,7 +78,7 @@ Partial Public Class frmMemberSearchList
         strSearch = m_SearchHeaderRecord.GenUserFilterWhere(m_MemberTbl)
         ' The name is cleared only after the filter is built and just before the button text is
         ' taken, so an unsaved search reaches the caller without a name.
-        If m_EditStatus = lbeEditStatus.esAppend Then
+        If m_EditStatus = lbeEditStatus.esNew Then
             m_SearchHeaderRecord.SearchName = ""
         End If
 
@@ -100,13 +100,13 @@ Partial Public Class frmMemberSearchList
         Else
 
             If m_SearchHeaderRecord Is Nothing Then
-                m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsNew)
+                m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsAdded)
                 m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
             End If
             pUpdateCurSearchFromForm()
 
             strSearch = m_SearchHeaderRecord.GenUserFilterWhere(m_MemberTbl)
-            If m_EditStatus = lbeEditStatus.esAppend Then
+            If m_EditStatus = lbeEditStatus.esNew Then
                 m_SearchHeaderRecord.SearchName = ""
             End If
 
@@ -126,7 +126,7 @@ Partial Public Class frmMemberSearchList
 
     Private Sub btnSaveAndSerch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveAndSerch.Click
         Dim strName As String = ""
-        If m_EditStatus = lbeEditStatus.esAppend Then
+        If m_EditStatus = lbeEditStatus.esNew Then
             Dim dlg As New frmGetEnterName("搜索名称：")
             If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 strName = dlg.EnterName
@@ -138,7 +138,7 @@ Partial Public Class frmMemberSearchList
                     ' The grid is reloaded only when the save succeeds for a newly added search,
                     ' so the new entry appears in the saved list.
                     If pSave(strName, True) Then
-                        If saveStatus = lbeEditStatus.esAppend Then
+                        If saveStatus = lbeEditStatus.esNew Then
                             LoadGrid_Searchs()
                         End If
                     End If

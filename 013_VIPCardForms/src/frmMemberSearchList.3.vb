@@ -8,7 +8,7 @@ Imports VIPCardLibrary
 Partial Public Class frmMemberSearchList
     Inherits System.Windows.Forms.Form
 
-    Private m_EditStatus As lbeEditStatus = lbeEditStatus.eCreateNew
+    Private m_EditStatus As lbeEditStatus = lbeEditStatus.esNew
     Private m_HideWhenCloseMe As Boolean = False
 
     Private m_ControlList As New List(Of CtlTextEditor)
@@ -22,7 +22,7 @@ Partial Public Class frmMemberSearchList
         ' has an expand table. Otherwise it stays Nothing, and every later use checks for that.
         If (m_MemberExpandRecord Is Nothing) Then
             If (m_MemberTbl.HasExpandTable) Then
-                m_MemberExpandRecord = m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.eRecordInserted)
+                m_MemberExpandRecord = m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.rsAdded)
             End If
         Else
             m_MemberExpandRecord.EmptyValues()
@@ -73,11 +73,11 @@ Partial Public Class frmMemberSearchList
         m_MemberTbl = New CMemberTbl(g_App, True, False)
         ' 在表达式中需要使用字段名称组成不同的运算表达式
         If Not m_MemberTbl.Fields.ContainsKey("Cut_Off_DateDays") Then
-            Dim oFldCutOffDays As TField = m_MemberTbl.Fields.AddUnUsableField("Cut_Off_DateDays", "到", MyDataCategory.eNumeric)
+            Dim oFldCutOffDays As TField = m_MemberTbl.Fields.AddUnUsableField("Cut_Off_DateDays", "到", MyDataCategory.Numeric)
             oFldCutOffDays.ShowInGrid = False
             oFldCutOffDays = Nothing
             ' 最近登记时间
-            Dim oFld As TField = m_MemberTbl.Fields.AddUnUsableField("RegisterDateRecent", "最近登记时间", MyDataCategory.eNumeric)
+            Dim oFld As TField = m_MemberTbl.Fields.AddUnUsableField("RegisterDateRecent", "最近登记时间", MyDataCategory.Numeric)
             oFld.ComboBoxFillItems.AddFrom(TRecentDateRange.gComboBoxFillItems(), True)
             oFld.ShowInGrid = False
             oFld = Nothing
@@ -93,15 +93,15 @@ Partial Public Class frmMemberSearchList
         m_CallerForm = oMemberListForm
 
         m_SearchHeaderTbl = New CSearchHeaderTbl(g_App, m_MemberTbl.TableName)
-        m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.eRecordDefault)
+        m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.rsUnknown)
 
         If (m_MemberTbl.HasExpandTable) Then
-            m_MemberExpandRecord = m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.eRecordDefault)
+            m_MemberExpandRecord = m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.rsUnknown)
         Else
             m_MemberExpandRecord = Nothing
         End If
 
-        m_EditStatus = lbeEditStatus.eCreateNew
+        m_EditStatus = lbeEditStatus.esNew
         InitializeComponent()
 
     End Sub
@@ -178,8 +178,8 @@ Partial Public Class frmMemberSearchList
 
     Public Sub CreateNewSearch()
 
-        m_EditStatus = lbeEditStatus.eCreateNew
-        m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.eRecordInserted)
+        m_EditStatus = lbeEditStatus.esNew
+        m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsAdded)
         m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
         pResetCurSearch()
         UpdateMeText()
@@ -227,7 +227,7 @@ Partial Public Class frmMemberSearchList
         If (grd.RowIsValid(e.RowIndex)) Then
             ' Each click rebuilds the header record from the clicked grid row, whatever was being
             ' edited before.
-            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.eRecordDefault)
+            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsUnknown)
             m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
             m_SearchHeaderRecord.GetValuesFromGridRow(grd.Rows(e.RowIndex), False)
             Dim oDetailTbl As CSearchDetailTbl = m_SearchHeaderRecord.SearchDetailTbl
@@ -242,10 +242,10 @@ Partial Public Class frmMemberSearchList
                 ' header back instead of inserting a new one.
                 m_SearchHeaderRecord.SetModified()
 
-                m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.eRecordDefault)
+                m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.rsUnknown)
                 m_MemberTbl.CurRecord = m_MemberRecord
                 If (m_MemberTbl.HasExpandTable) Then
-                    m_MemberExpandRecord = m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.eRecordDefault)
+                    m_MemberExpandRecord = m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.rsUnknown)
                 Else
                     m_MemberExpandRecord = Nothing
                 End If
@@ -273,7 +273,7 @@ Partial Public Class frmMemberSearchList
 
                 pLoadCtlValues(m_SearchHeaderRecord)
 
-                m_EditStatus = lbeEditStatus.eModifyExistRecord
+                m_EditStatus = lbeEditStatus.esModify
                 UpdateMeText()
 
                 TabControl1.SelectedTab = TabPage1
@@ -313,9 +313,9 @@ Partial Public Class frmMemberSearchList
 
         ' In create mode a fresh header is built from the name. An existing search with the same
         ' name is overwritten only after the user confirms.
-        If (m_EditStatus = lbeEditStatus.eCreateNew) Then
+        If (m_EditStatus = lbeEditStatus.esNew) Then
             ' 从零开始建立一个新的
-            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.eRecordInserted)
+            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsAdded)
             m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
             m_SearchHeaderRecord.SearchName = sSearchName
             m_SearchHeaderRecord.SearchType = lbeUserSearchType.MemberSearch
@@ -332,7 +332,7 @@ Partial Public Class frmMemberSearchList
                 m_SearchHeaderRecord.SearchType = lbeUserSearchType.MemberSearch
             End If
 
-        ElseIf (m_EditStatus = lbeEditStatus.eModifyExistRecord) Then
+        ElseIf (m_EditStatus = lbeEditStatus.esModify) Then
             m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
         Else
             ' Any other edit status saves nothing and reports failure.
@@ -344,7 +344,7 @@ Partial Public Class frmMemberSearchList
         m_SearchHeaderTbl.DB.BeginTransaction()
         ' For a modified search the old detail rows are deleted inside the same transaction, so
         ' the new lines replace them rather than add to them.
-        If (m_SearchHeaderRecord.RecordState = lbeRecordState.eRecordModified) Then
+        If (m_SearchHeaderRecord.RecordState = lbeRecordState.rsModified) Then
             m_SearchHeaderRecord.SearchDetailTbl.EmptyByOwner()
         End If
 
@@ -372,7 +372,7 @@ Partial Public Class frmMemberSearchList
         ' Later saves of the same search update it in place instead of prompting about an existing
         ' name.
         m_SearchHeaderRecord.SetModified()
-        m_EditStatus = lbeEditStatus.eModifyExistRecord
+        m_EditStatus = lbeEditStatus.esModify
         UpdateMeText()
 
         pSave = True
@@ -384,14 +384,14 @@ Partial Public Class frmMemberSearchList
         ' Nothing to show until a header record exists.
         If (m_SearchHeaderRecord Is Nothing) Then
         Else
-            Me.Text = "搜索条件:" & IIf(m_EditStatus = lbeEditStatus.eCreateNew, "新增", "修改->" & m_SearchHeaderRecord.SearchName)
+            Me.Text = "搜索条件:" & IIf(m_EditStatus = lbeEditStatus.esNew, "新增", "修改->" & m_SearchHeaderRecord.SearchName)
         End If
     End Sub
 
 
     Private Function pAddSearchDetailRecord(ByVal oSearchDetailTbl As CSearchDetailTbl, ByVal sTableAlias As String, ByVal nSearchLineID As Integer, ByVal oField As TField, ByVal sValueA As String, ByVal sValueB As String) As CSearchDetailTbl.CSearchDetailRecord
 
-        Dim oResult As CSearchDetailTbl.CSearchDetailRecord = oSearchDetailTbl.NewRecord(lbeRecordState.eRecordInserted)
+        Dim oResult As CSearchDetailTbl.CSearchDetailRecord = oSearchDetailTbl.NewRecord(lbeRecordState.rsAdded)
 
         oResult.ConditionType = lbeSearchLineType.eCondition
         oResult.TableAlias = sTableAlias

@@ -22,14 +22,14 @@ Partial Public Class frmMemberSearchList
       If Not m_MemberExpandRecord Is Nothing Then m_MemberExpandRecord.GetValuesFromControls()
 
       oMemberTbl = New Sales.CMemberTbl(g_App, True, False)
-      oMemberRecord = oMemberTbl.NewRecord(lbeRecordState.asNew)
+      oMemberRecord = oMemberTbl.NewRecord(lbeRecordState.rsAdded)
       oMemberRecord.MemberGradeID = 0   '指定为零,则意味着表格的所有字段都是没有初始默认.
       ' Baseline values go into oMemberRecord's table fields. pFieldValueIsSet compares the screen
       ' values against them, so only entries that differ from a blank record become criteria.
       oMemberRecord.SetValuesToFields()
 
       If oMemberTbl.HasExpandTable Then
-         oMemberExpandRecord = oMemberTbl.ExpandTbl.NewRecord(lbeRecordState.asNew)
+         oMemberExpandRecord = oMemberTbl.ExpandTbl.NewRecord(lbeRecordState.rsAdded)
       Else
          oMemberExpandRecord = Nothing
       End If
@@ -226,7 +226,7 @@ Partial Public Class frmMemberSearchList
          oSearchCtlValuesTbl.Rows.Clear()
          For Each oCtl As CtlTextEditor In m_ControlList
             If Not oCtl.ValueIsEmpty Then
-               oSearchCtlValuesRecord = oSearchCtlValuesTbl.NewRecord(lbeRecordState.asNew)
+               oSearchCtlValuesRecord = oSearchCtlValuesTbl.NewRecord(lbeRecordState.rsAdded)
                oSearchCtlValuesRecord.CtlName = oCtl.Name
                oSearchCtlValuesRecord.CtlValue = oCtl.EditorValue
                oSearchCtlValuesTbl.Rows.AddObject(oSearchCtlValuesRecord, -1)
@@ -292,7 +292,7 @@ Partial Public Class frmMemberSearchList
       Dim s As String
       Dim oMember As Sales.CMemberTbl.CMemberRecord
 
-      oMember = m_MemberTbl.NewRecord(lbeRecordState.asFind)
+      oMember = m_MemberTbl.NewRecord(lbeRecordState.rsModified)
 
       txt = txtIntroducerCardNo
       s = txt.Text

@@ -71,15 +71,15 @@ Partial Public Class frmMemberSign
         ' AdjustTabIndex starts the fields at 0, so Fields.Count + 1 puts the action buttons after
         ' every field.
         Me.AC.TabIndex = m_MemberTbl.Fields.Count + 1
-        If m_CurAction = lbeEditStatus.estNewrecord Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text &= "->新增"
-            AC.ExecAction(lbeButtonType.btnNew)
-        ElseIf m_CurAction = lbeEditStatus.estEditing Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text &= "->修改"
-            AC.ExecAction(lbeButtonType.btnModify)
-        ElseIf m_CurAction = lbeEditStatus.estQuerying Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text &= "->查询"
-            AC.ExecAction(lbeButtonType.btnSearch)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
 
         ' This runs after the opening action, so the password defaults land on the record that
@@ -116,10 +116,10 @@ Partial Public Class frmMemberSign
     Private Sub AC_AfterAction(ByVal sender As System.Object, ByVal e As lbnDataAccess.DataAction.CDataActionParams) Handles AC.AfterAction
         ' Search results are left as they are. Only a new record gets introducer and card-number
         ' setup.
-        If e.ClickButton = lbnDataAccess.lbeButtonType.btnSearch Then Return
+        If e.ClickButton = lbnDataAccess.lbeButtonType.btSearch Then Return
         Dim lSetParentInitValue As Boolean
         Select Case Me.AC.EditStatus
-            Case lbnDataAccess.lbeButtonType.btnNew
+            Case lbnDataAccess.lbeButtonType.btNew
                 lSetParentInitValue = True
         End Select
         If lSetParentInitValue Then
@@ -129,7 +129,7 @@ Partial Public Class frmMemberSign
             OnSetValuesToControls()
             ' The temporary record is used only to look up the introducer's card number and name
             ' for display.
-            Dim oMemberRecord As CMemberTbl.CMemberRecord = m_CheckMemberTbl.NewRecord(lbeRecordState.rsTemporary)
+            Dim oMemberRecord As CMemberTbl.CMemberRecord = m_CheckMemberTbl.NewRecord(lbeRecordState.rsUnknown)
             oMemberRecord.MemberID = mCurMemberRecord.IntroducerID
             With oMemberRecord
                 ' When IsFIT is true, no detail is loaded and both introducer fields are blanked.
@@ -151,7 +151,7 @@ Partial Public Class frmMemberSign
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbnDataAccess.lbeButtonType.btnNew, lbnDataAccess.lbeButtonType.btnModify
+            Case lbnDataAccess.lbeButtonType.btNew, lbnDataAccess.lbeButtonType.btModify
                 Try
                     ' The member is already committed at this point, so a failure in the child
                     ' records is only shown and the save stays in place.
@@ -162,7 +162,7 @@ Partial Public Class frmMemberSign
             Case Else
         End Select
         Select Case e.EditStatus
-            Case lbnDataAccess.lbeButtonType.btnNew
+            Case lbnDataAccess.lbeButtonType.btNew
                 m_MemberTbl.DataChanged = True
                 Dim oMemberRecord As CMemberTbl.CMemberRecord = Me.AC.TableOperater.CurrentRecord
                 Dim oGradeRecord As CMemberGradeTbl.CMemberGradeRecord = oMemberRecord.GetGradeRecord
@@ -179,7 +179,7 @@ Partial Public Class frmMemberSign
     End Sub
 
     Private Function CheckRightForTestVer() As Boolean
-        If gTestingVersion AndAlso m_CurAction = lbeEditStatus.estNewrecord Then
+        If gTestingVersion AndAlso m_CurAction = lbeEditStatus.esNew Then
             ' The count is compared with >=. With a limit of 100 and 100 members on file, the next
             ' sign-up is refused.
             If m_MemberTbl.GetRecordCount >= gTestVerMemberLtd Then
@@ -358,7 +358,7 @@ Partial Public Class frmMemberSign
     End Function
 
     Private Sub AC_AfterNewRecord(ByVal eEditStatus As lbnDataAccess.lbeEditStatus, ByVal oCurRecord As lbnDataAccess.TRecordBase) Handles AC.AfterNewRecord
-        If eEditStatus = lbnDataAccess.lbeEditStatus.estAppending Then
+        If eEditStatus = lbnDataAccess.lbeEditStatus.esNew Then
             ' Clearing the record value and the editor together makes the user enter the
             ' confirmation again for each appended record.
             CType(oCurRecord, CMemberTbl.CMemberRecord).FieldValue("Confirm_Password") = ""
@@ -368,7 +368,7 @@ Partial Public Class frmMemberSign
 
     Private Sub AC_BeforeTransaction(ByRef bCancel As Boolean) Handles AC.BeforeTransaction
         ' The password and introducer checks apply only when modifying.
-        If Me.AC.EditStatus = lbnDataAccess.lbeButtonType.btnModify Then
+        If Me.AC.EditStatus = lbnDataAccess.lbeButtonType.btModify Then
             Dim oMemberRecord As CMemberTbl.CMemberRecord = Me.AC.TableOperater.CurrentRecord
             If g_App.CoreParameter.PasswordParams.会员登记是否输入密码 = lbeYesNo.ynYes Then
                 If txtPasswordHash.EditorValue <> txtConfirm_Password.EditorValue Then

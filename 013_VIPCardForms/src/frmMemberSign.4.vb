@@ -31,7 +31,7 @@ Partial Public Class frmMemberSign
         DirectCast(m_MemberTbl, TMainTable).CurRecord = R
 
         If Me.HasExpandTbl Then
-            Me.m_MemberExpandRecord = DirectCast(m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.lbsEmptyRecord), CMemberExpandTbl.CMemberExpanRecord)
+            Me.m_MemberExpandRecord = DirectCast(m_MemberTbl.ExpandTbl.NewRecord(lbeRecordState.rsAdded), CMemberExpandTbl.CMemberExpanRecord)
         End If
     End Sub
     Private Sub OnSaveChildRecords()
@@ -47,7 +47,7 @@ Partial Public Class frmMemberSign
         End If
 
         ' The zero-value data record is written only when a new member is added, not on edits.
-        If Me.AC.EditStatus = lbeButtonType.App_AC_BeforeAdd Then
+        If Me.AC.EditStatus = lbeButtonType.btNew Then
             R_Master.MemberDataRecord.SaveZeroData()
 
         End If
@@ -60,7 +60,7 @@ Partial Public Class frmMemberSign
         '因程序比较复杂,采取了被动事件方式,但获取详细记录失败之后,把控件初始化为空值显得不专业
         '通过延迟到此时再取值
         If Me.HasExpandTbl Then
-            If Me.AC.EditStatus = lbeButtonType.App_AC_BeforeView Then
+            If Me.AC.EditStatus = lbeButtonType.btModify Then
                 Me.m_MemberExpandRecord.GetDetail()
             End If
 
@@ -98,7 +98,7 @@ Partial Public Class frmMemberSign
 
         ' Created on the first lookup and reused for every later one.
         If m_CheckMemberTbl Is Nothing Then m_CheckMemberTbl = New CMemberTbl(g_App, False, False)
-        R = DirectCast((m_CheckMemberTbl.NewRecord(lbeRecordState.lbsDetail)), CMemberTbl.CMemberRecord)
+        R = DirectCast((m_CheckMemberTbl.NewRecord(lbeRecordState.rsModified)), CMemberTbl.CMemberRecord)
 
         bFound = False
         If m_FindByIDOrCard Then
@@ -211,7 +211,7 @@ Partial Public Class frmMemberSign
     End Sub
     Private Sub txtPhotoFileID_ReadFileBodyEvent(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.CReadImageFileBodyArgs) Handles txtPhotoFileID.ReadFileBodyEvent
         Dim mFileTb As New Sys.CFileTbl(g_App)
-        Dim mFileR As Sys.CFileTbl.CFileRecord = DirectCast(mFileTb.NewRecord(lbeRecordState.lbsDetail), Sys.CFileTbl.CFileRecord)
+        Dim mFileR As Sys.CFileTbl.CFileRecord = DirectCast(mFileTb.NewRecord(lbeRecordState.rsModified), Sys.CFileTbl.CFileRecord)
 
         mFileR.FileID = e.FileID
 
@@ -227,7 +227,7 @@ Partial Public Class frmMemberSign
     End Sub
     Private Sub txtPhotoFileID_WriteFileBodyEvent(ByVal sender As Object, ByVal e As CWriteImageFileBodyArgs) Handles txtPhotoFileID.WriteFileBodyEvent
         Dim mFileTb As New Sys.CFileTbl(g_App)
-        Dim mFileR As Sys.CFileTbl.CFileRecord = DirectCast(mFileTb.NewRecord(lbeRecordState.lbsEmptyRecord), Sys.CFileTbl.CFileRecord)
+        Dim mFileR As Sys.CFileTbl.CFileRecord = DirectCast(mFileTb.NewRecord(lbeRecordState.rsAdded), Sys.CFileTbl.CFileRecord)
 
         mFileR.FileID = e.rtFileID
         ' Zero means there is no stored file yet. A nonzero ID whose row no longer exists is also

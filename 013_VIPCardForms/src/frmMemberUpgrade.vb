@@ -58,15 +58,15 @@ Public Class frmMemberUpgrade
 
         ' Any other status, including the one left by the parameterless constructor, starts no
         ' action and keeps the plain title.
-        If m_CurAction = lbeEditStatus.AddNew Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->新增"
-            AC.ExecAction(lbeButtonType.AddNew)
-        ElseIf m_CurAction = lbeEditStatus.Modified Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->修改"
-            AC.ExecAction(lbeButtonType.Modify)
-        ElseIf m_CurAction = lbeEditStatus.Query Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text = Me.Text & "->查询"
-            AC.ExecAction(lbeButtonType.Query)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
 
 
@@ -78,14 +78,14 @@ Public Class frmMemberUpgrade
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.AddNew
+            Case lbeEditStatus.esNew
                 m_MemberUpgradeTbl.DataChanged = True
                 ' DataChanged is set before asking, so the caller sees the new record even if the
                 ' user goes on adding.
                 If MsgBox("是否继续新增记录吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then
                     Me.Close()
                 End If
-            Case lbeEditStatus.Modified
+            Case lbeEditStatus.esModify
                 Dim bSuccess As Boolean
                 bSuccess = True
                 If bSuccess Then

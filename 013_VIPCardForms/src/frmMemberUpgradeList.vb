@@ -29,7 +29,7 @@ Public Class frmMemberUpgradeList
 
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If (grd.CurrentCell.IsValid()) Then
-            Dim form As Form = New frmMemberUpgrade(m_MemberUpgradeTbl, lbeEditStatus.emModify, grd.CurrentCell.Row)
+            Dim form As Form = New frmMemberUpgrade(m_MemberUpgradeTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
             form.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -234,7 +234,7 @@ Public Class frmMemberUpgradeList
             ' The add dialog reaches the grid through the table, so the grid is attached before
             ' the dialog opens.
             m_MemberUpgradeTbl.RelatedNetGrid = grd
-            frm = New frmMemberUpgrade(m_MemberUpgradeTbl, lbeEditStatus.emInsert, Nothing)
+            frm = New frmMemberUpgrade(m_MemberUpgradeTbl, lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             ' Only adding reloads the current page through the navigator; the modify branch does
             ' no refresh here.
@@ -244,7 +244,7 @@ Public Class frmMemberUpgradeList
             End If
         ElseIf InStr(sFuncKey, "Modify", CompareMethod.Text) > 0 Then
             If (grd.CurrentCell.IsValid()) Then
-                frm = New frmMemberUpgrade(m_MemberUpgradeTbl, lbeEditStatus.emModify, grd.CurrentCell.Row)
+                frm = New frmMemberUpgrade(m_MemberUpgradeTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
                 frm.ShowDialog()
             End If
         ElseIf InStr(sFuncKey, "Delete", CompareMethod.Text) > 0 Then
@@ -252,7 +252,7 @@ Public Class frmMemberUpgradeList
                 If MsgBox("你确定要删除此会员升级规则吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                     ' A record in delete state is filled from the selected grid row, so the row
                     ' must still be present until the recycle succeeds.
-                    Dim rec As CMemberUpgradeTbl.CMemberUpgradeTblRecord = DirectCast(m_MemberUpgradeTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.emDelete), CMemberUpgradeTbl.CMemberUpgradeTblRecord)
+                    Dim rec As CMemberUpgradeTbl.CMemberUpgradeTblRecord = DirectCast(m_MemberUpgradeTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDeleted), CMemberUpgradeTbl.CMemberUpgradeTblRecord)
                     rec.GetValuesFromGridRow(grd.CurrentCell.Row, False)
                     ' Moving to the recycle bin runs in one transaction. The grid row is removed
                     ' only after commit; on failure the transaction is rolled back and the grid

@@ -61,9 +61,9 @@ Partial Class frmMsgSetting
         Me.txtEnabled.EditorLocked = False
         Me.txtEnabled.EditorMultiLine = False
         Me.txtEnabled.EditorText = ""
-        Me.txtEnabled.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
+        Me.txtEnabled.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtEnabled.EditorValue = ""
-        Me.txtEnabled.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VarChar
+        Me.txtEnabled.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtEnabled.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtEnabled.LabelForeColor = System.Drawing.Color.Black
         Me.txtEnabled.LabelText = "Enabled"
@@ -99,7 +99,7 @@ Partial Class frmMsgSetting
         Me.txtMsgAccountNo.EditorText = ""
         Me.txtMsgAccountNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMsgAccountNo.EditorValue = ""
-        Me.txtMsgAccountNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VarChar
+        Me.txtMsgAccountNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMsgAccountNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMsgAccountNo.LabelForeColor = System.Drawing.Color.Black
         Me.txtMsgAccountNo.LabelText = "MsgAccountNo"
@@ -133,9 +133,9 @@ Partial Class frmMsgSetting
         Me.txtMsgSupplierID.EditorLocked = False
         Me.txtMsgSupplierID.EditorMultiLine = False
         Me.txtMsgSupplierID.EditorText = ""
-        Me.txtMsgSupplierID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
+        Me.txtMsgSupplierID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMsgSupplierID.EditorValue = ""
-        Me.txtMsgSupplierID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VarChar
+        Me.txtMsgSupplierID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMsgSupplierID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMsgSupplierID.LabelForeColor = System.Drawing.Color.Black
         Me.txtMsgSupplierID.LabelText = "MsgSupplierID"
@@ -171,7 +171,7 @@ Partial Class frmMsgSetting
         Me.txtMsgAccountPwd.EditorText = ""
         Me.txtMsgAccountPwd.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMsgAccountPwd.EditorValue = ""
-        Me.txtMsgAccountPwd.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VarChar
+        Me.txtMsgAccountPwd.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMsgAccountPwd.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMsgAccountPwd.LabelForeColor = System.Drawing.Color.Black
         Me.txtMsgAccountPwd.LabelText = "MsgAccountPwd"
@@ -422,7 +422,7 @@ Partial Class frmMsgSetting
         Me.txtMsgUnitPrice.EditorText = ""
         Me.txtMsgUnitPrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMsgUnitPrice.EditorValue = ""
-        Me.txtMsgUnitPrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VarChar
+        Me.txtMsgUnitPrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMsgUnitPrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMsgUnitPrice.LabelForeColor = System.Drawing.Color.Black
         Me.txtMsgUnitPrice.LabelText = "txtMsgUnitPrice"

@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 Public Class frmMsgSetting
     Private m_MsgSettingRecord As [CMsgSettingTbl].[CMsgSettingRecord] = Nothing
     Private m_MsgSettingTbl As CMsgSettingTbl = Nothing
-    Private m_CurAction As lbeEditStatus = lbeEditStatus.None
+    Private m_CurAction As lbeEditStatus = lbeEditStatus.esNone
 
     Private m_MsgCostTbl As CMsgCostTbl
     ''' <summary>
@@ -74,7 +74,7 @@ Public Class frmMsgSetting
 
         ' AC is hidden, so it is put straight into edit mode here, leaving btnSave as the only way
         ' to save.
-        AC.ExecAction(lbeButtonType.Edit)
+        AC.ExecAction(lbeButtonType.btModify)
 
         ' Places Save after the field editors numbered by AdjustTabIndex.
         btnSave.TabIndex = m_MsgSettingTbl.Fields.Count + 1
@@ -89,10 +89,10 @@ Public Class frmMsgSetting
     Private Sub AC_AfterUpdate(ByVal sender As System.Object, ByVal e As DataAction.DataActionAfterUpdateArgs)
 
         Select Case e.EditStatus
-            Case lbeEditStatus.DelStart
+            Case lbeEditStatus.esNew
                 g_App.DB.DisplayErrorMsgIfExist()
 
-            Case lbeEditStatus.DelCompleted
+            Case lbeEditStatus.esModify
                 If g_App.DB.Errors.Count() < 1 Then
                     MsgBox("时段信息修改成功!")
                     Me.Close()

@@ -155,7 +155,7 @@ Partial Class frmMsgTemplateList
         'txtTemplateName
         '
         Me.txtTemplateName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtTemplateName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtTemplateName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTemplateName.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTemplateName.EditorForeColor = System.Drawing.Color.Black
         Me.txtTemplateName.EditorLocked = False
@@ -163,7 +163,7 @@ Partial Class frmMsgTemplateList
         Me.txtTemplateName.EditorText = ""
         Me.txtTemplateName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTemplateName.EditorValue = ""
-        Me.txtTemplateName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtTemplateName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTemplateName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTemplateName.LabelForeColor = System.Drawing.Color.Black
         Me.txtTemplateName.LabelText = "TemplateName"
@@ -192,7 +192,7 @@ Partial Class frmMsgTemplateList
         'txtInsert4
         '
         Me.txtInsert4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtInsert4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtInsert4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInsert4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtInsert4.EditorForeColor = System.Drawing.Color.Black
         Me.txtInsert4.EditorLocked = False
@@ -200,7 +200,7 @@ Partial Class frmMsgTemplateList
         Me.txtInsert4.EditorText = ""
         Me.txtInsert4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtInsert4.EditorValue = ""
-        Me.txtInsert4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtInsert4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtInsert4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtInsert4.LabelForeColor = System.Drawing.Color.Black
         Me.txtInsert4.LabelText = "插入汇总数据"
@@ -229,7 +229,7 @@ Partial Class frmMsgTemplateList
         'txtInsert2
         '
         Me.txtInsert2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtInsert2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtInsert2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInsert2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtInsert2.EditorForeColor = System.Drawing.Color.Black
         Me.txtInsert2.EditorLocked = False
@@ -237,7 +237,7 @@ Partial Class frmMsgTemplateList
         Me.txtInsert2.EditorText = ""
         Me.txtInsert2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtInsert2.EditorValue = ""
-        Me.txtInsert2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtInsert2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtInsert2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtInsert2.LabelForeColor = System.Drawing.Color.Black
         Me.txtInsert2.LabelText = "插入销售数据："
@@ -266,7 +266,7 @@ Partial Class frmMsgTemplateList
         'txtInsert0
         '
         Me.txtInsert0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtInsert0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtInsert0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInsert0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtInsert0.EditorForeColor = System.Drawing.Color.Black
         Me.txtInsert0.EditorLocked = False
@@ -274,7 +274,7 @@ Partial Class frmMsgTemplateList
         Me.txtInsert0.EditorText = ""
         Me.txtInsert0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtInsert0.EditorValue = ""
-        Me.txtInsert0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtInsert0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtInsert0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtInsert0.LabelForeColor = System.Drawing.Color.Black
         Me.txtInsert0.LabelText = "插入店面信息："
@@ -303,7 +303,7 @@ Partial Class frmMsgTemplateList
         'txtInsert3
         '
         Me.txtInsert3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtInsert3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtInsert3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInsert3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtInsert3.EditorForeColor = System.Drawing.Color.Black
         Me.txtInsert3.EditorLocked = False
@@ -311,7 +311,7 @@ Partial Class frmMsgTemplateList
         Me.txtInsert3.EditorText = ""
         Me.txtInsert3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtInsert3.EditorValue = ""
-        Me.txtInsert3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtInsert3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtInsert3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtInsert3.LabelForeColor = System.Drawing.Color.Black
         Me.txtInsert3.LabelText = "插入员工数据："
@@ -340,7 +340,7 @@ Partial Class frmMsgTemplateList
         'txtInsert1
         '
         Me.txtInsert1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtInsert1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtInsert1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInsert1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtInsert1.EditorForeColor = System.Drawing.Color.Black
         Me.txtInsert1.EditorLocked = False
@@ -348,7 +348,7 @@ Partial Class frmMsgTemplateList
         Me.txtInsert1.EditorText = ""
         Me.txtInsert1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtInsert1.EditorValue = ""
-        Me.txtInsert1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtInsert1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtInsert1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtInsert1.LabelForeColor = System.Drawing.Color.Black
         Me.txtInsert1.LabelText = "插入会员数据："
@@ -377,7 +377,7 @@ Partial Class frmMsgTemplateList
         'txtEnabled
         '
         Me.txtEnabled.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtEnabled.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtEnabled.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtEnabled.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtEnabled.EditorForeColor = System.Drawing.Color.Black
         Me.txtEnabled.EditorLocked = False
@@ -385,7 +385,7 @@ Partial Class frmMsgTemplateList
         Me.txtEnabled.EditorText = ""
         Me.txtEnabled.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtEnabled.EditorValue = ""
-        Me.txtEnabled.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtEnabled.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtEnabled.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtEnabled.LabelForeColor = System.Drawing.Color.Black
         Me.txtEnabled.LabelText = "Enabled"
@@ -430,7 +430,7 @@ Partial Class frmMsgTemplateList
         'txtRelatedFuncID
         '
         Me.txtRelatedFuncID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtRelatedFuncID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtRelatedFuncID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRelatedFuncID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtRelatedFuncID.EditorForeColor = System.Drawing.Color.Black
         Me.txtRelatedFuncID.EditorLocked = False
@@ -438,7 +438,7 @@ Partial Class frmMsgTemplateList
         Me.txtRelatedFuncID.EditorText = ""
         Me.txtRelatedFuncID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtRelatedFuncID.EditorValue = ""
-        Me.txtRelatedFuncID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtRelatedFuncID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRelatedFuncID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtRelatedFuncID.LabelForeColor = System.Drawing.Color.Black
         Me.txtRelatedFuncID.LabelText = "相关联的功能："
@@ -562,7 +562,7 @@ Partial Class frmMsgTemplateList
         'txtTemplateContent
         '
         Me.txtTemplateContent.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtTemplateContent.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtTemplateContent.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTemplateContent.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTemplateContent.EditorForeColor = System.Drawing.Color.Black
         Me.txtTemplateContent.EditorLocked = False
@@ -570,7 +570,7 @@ Partial Class frmMsgTemplateList
         Me.txtTemplateContent.EditorText = ""
         Me.txtTemplateContent.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTemplateContent.EditorValue = ""
-        Me.txtTemplateContent.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.TString
+        Me.txtTemplateContent.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTemplateContent.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTemplateContent.LabelForeColor = System.Drawing.Color.Black
         Me.txtTemplateContent.LabelText = "TemplateContent"

@@ -174,7 +174,7 @@ Public Class frmMsgTemplateList
             End If
             If MsgBox("真要删除当前模板吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                 Dim oMsgTemplateRecord As CMsgTemplateTbl.CMsgTemplateRecord = _
-                m_MsgTemplateTbl.NewRecord(lbeRecordState.DataBaseValue_MEM)
+                m_MsgTemplateTbl.NewRecord(lbeRecordState.rsModified)
                 oMsgTemplateRecord.MsgTemplateID = TxtToNum(nodX.Name)
                 oMsgTemplateRecord.GetDetail()
                 ' System templates can be deleted only when btnSendToSvr is visible, which
@@ -284,7 +284,7 @@ Public Class frmMsgTemplateList
                 Dim nodX As TreeNode = CType(m_CurMsgTemplateRecord.Tag, TreeNode)
                 If Not nodX Is Nothing Then
                     nodX.Text = m_CurMsgTemplateRecord.TemplateName
-                ElseIf m_CurMsgTemplateRecord.RecordState = lbeRecordState.DefaultValue_MEM Then
+                ElseIf m_CurMsgTemplateRecord.RecordState = lbeRecordState.rsAdded Then
                     ' The category key is the template type as a number, matching the names
                     ' LoadTreeViews gives with CStr of the enum.
                     Dim nodCateg As TreeNode = tvLeft.Nodes(CStr(CType(m_CurMsgTemplateRecord.TemplateType, Byte)))
@@ -297,14 +297,14 @@ Public Class frmMsgTemplateList
                     nodX.SelectedImageIndex = VIPCardLibrary.Enums.lbeSEImageType.Table
                     nodX.EnsureVisible()
                     ' m_Changed was already cleared, so BeforeSelect does not prompt. AfterSelect
-                    ' does not reload because the state is still DefaultValue_MEM, and SetModified
+                    ' does not reload because the state is still rsAdded, and SetModified
                     ' is called only after this.
                     tvLeft.SelectedNode = nodX
                     m_CurMsgTemplateRecord.Tag = nodX
                     m_CurMsgTemplateRecord.SetModified()
                 End If
             End If
-            If m_CurMsgTemplateRecord.RecordState = lbeRecordState.DefaultValue_MEM Then
+            If m_CurMsgTemplateRecord.RecordState = lbeRecordState.rsAdded Then
                 m_CurMsgTemplateRecord.SetModified()
 
             End If
@@ -313,7 +313,7 @@ Public Class frmMsgTemplateList
     End Sub
 
     Private Sub StartModify(ByVal oTreeNode As TreeNode, ByVal nMsgTemplateID As Integer)
-        m_CurMsgTemplateRecord = m_MsgTemplateTbl.NewRecord(lbeRecordState.DataBase_DB)
+        m_CurMsgTemplateRecord = m_MsgTemplateTbl.NewRecord(lbeRecordState.rsModified)
         m_CurMsgTemplateRecord.MsgTemplateID = nMsgTemplateID
         m_CurMsgTemplateRecord.GetDetail()
         m_CurMsgTemplateRecord.SetValuesToControls()
@@ -366,7 +366,7 @@ Public Class frmMsgTemplateList
                 Case Else
             End Select
         End If
-        m_CurMsgTemplateRecord = m_MsgTemplateTbl.NewRecord(lbeRecordState.DefaultValue_MEM)
+        m_CurMsgTemplateRecord = m_MsgTemplateTbl.NewRecord(lbeRecordState.rsAdded)
         m_CurMsgTemplateRecord.TemplateType = eTemplateType
         ' A Tag of Nothing tells pSave to add a tree node after the first successful submit.
         m_CurMsgTemplateRecord.Tag = Nothing
@@ -376,11 +376,11 @@ Public Class frmMsgTemplateList
     End Sub
 
     Private Sub tvGroup_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvLeft.AfterSelect
-        ' While the current record is still in the DefaultValue_MEM state, a node selection does
+        ' While the current record is still in the rsAdded state, a node selection does
         ' not load another record. This keeps an unsaved new template in the editor. pSave relies
         ' on this when it selects the node it has just added.
         If Not m_CurMsgTemplateRecord Is Nothing AndAlso _
-        m_CurMsgTemplateRecord.RecordState = lbeRecordState.DefaultValue_MEM Then
+        m_CurMsgTemplateRecord.RecordState = lbeRecordState.rsAdded Then
             Exit Sub
         End If
         Dim nMsgTemplateID As Integer = TxtToNum(e.Node.Name)

@@ -40,15 +40,15 @@ Partial Class frmNavigateHeader
         '
         'txtNavigateName
         '
-        Me.txtNavigateName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtNavigateName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtNavigateName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtNavigateName.EditorForeColor = System.Drawing.Color.Black
         Me.txtNavigateName.EditorLocked = False
         Me.txtNavigateName.EditorMultiLine = False
         Me.txtNavigateName.EditorText = ""
-        Me.txtNavigateName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditBox
+        Me.txtNavigateName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtNavigateName.EditorValue = ""
-        Me.txtNavigateName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Other
+        Me.txtNavigateName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtNavigateName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtNavigateName.LabelForeColor = System.Drawing.Color.Black
         Me.txtNavigateName.LabelText = "NavigateName"
@@ -76,7 +76,7 @@ Partial Class frmNavigateHeader
         '
         'txtRelatedFuncID
         '
-        Me.txtRelatedFuncID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Fixed
+        Me.txtRelatedFuncID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtRelatedFuncID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRelatedFuncID.EditorForeColor = System.Drawing.Color.Black
         Me.txtRelatedFuncID.EditorLocked = False
@@ -84,7 +84,7 @@ Partial Class frmNavigateHeader
         Me.txtRelatedFuncID.EditorText = ""
         Me.txtRelatedFuncID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtRelatedFuncID.EditorValue = ""
-        Me.txtRelatedFuncID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Other
+        Me.txtRelatedFuncID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtRelatedFuncID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtRelatedFuncID.LabelForeColor = System.Drawing.Color.Black
         Me.txtRelatedFuncID.LabelText = "RelatedFuncID"

@@ -36,7 +36,7 @@ Public Class frmNavigateHeader
 
         m_NavigateHeaderTbl = Nothing
         m_NavigateHeaderTbl = oNavigateHeaderTbl
-        m_CurAction = lbeEditStatus.Append
+        m_CurAction = lbeEditStatus.esNew
         m_GridRow = Nothing
 
         pCreateUGroupTbl()
@@ -88,15 +88,15 @@ Public Class frmNavigateHeader
         Me.AC.TabIndex = Me.m_NavigateHeaderTbl.Fields.Count + 1
 
         ' Any other status leaves the title and the action state unchanged.
-        If m_CurAction = lbeEditStatus.Append Then  '新增
+        If m_CurAction = lbeEditStatus.esNew Then  '新增
             Me.Text = Me.Text & "->新增"
-            Me.AC.ExecAction(lbeButtonType.Append)
-        ElseIf m_CurAction = lbeEditStatus.Update Then '修改
+            Me.AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then '修改
             Me.Text = Me.Text & "->修改"
-            Me.AC.ExecAction(lbeButtonType.edit)
-        ElseIf m_CurAction = lbeEditStatus.Browse Then
+            Me.AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esBrowse Then
             Me.Text = Me.Text & "->查询"
-            Me.AC.ExecAction(lbeButtonType.goTop)
+            Me.AC.ExecAction(lbeButtonType.btSearch)
         End If
     End Sub
 
@@ -105,8 +105,8 @@ Public Class frmNavigateHeader
 
     Private Sub AC_AfterUpdate(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterUpdate
         Select Case e.EditStatus    '编辑模式
-            Case lbeEditStatus.Append   '新建记录
-            Case lbeEditStatus.Update   '修改模式
+            Case lbeEditStatus.esNew   '新建记录
+            Case lbeEditStatus.esModify   '修改模式
                 ' Update mode needs the grid row passed to the first constructor; the one-argument
                 ' constructor leaves it Nothing.
                 m_GridRow.Grid.BeginUpdate()
@@ -115,7 +115,7 @@ Public Class frmNavigateHeader
                 e.CloseForm = True
                 MsgBox("导航头个信息修改成功!")
                 Me.Close()
-            Case lbeEditStatus.Browse       '浏览模式
+            Case lbeEditStatus.esBrowse       '浏览模式
         End Select
     End Sub
 

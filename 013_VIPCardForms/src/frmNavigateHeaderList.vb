@@ -95,7 +95,7 @@ Public Class frmNavigateHeaderList
         ElseIf InStr(e.Func.KeyValue, "Modify") > 0 Then
             ' Opens the editor only when a row is selected.
             If grd.CurrentCell.IsValid Then
-                oForm = New frmNavigateHeader(m_NavigateHeaderTbl, lbeEditStatus.Modify, grd.CurrentCell.Row)
+                oForm = New frmNavigateHeader(m_NavigateHeaderTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
                 oForm.ShowDialog()
             End If
             Exit Sub
@@ -104,7 +104,7 @@ Public Class frmNavigateHeaderList
 
     Private Sub grd_CellDoubleClick(ByVal sender As Object, ByVal e As PositionEventArgs) Handles grd.CellDoubleClick
         If grd.CurrentCell.IsValid Then
-            Dim oForm As Form = New frmNavigateHeader(m_NavigateHeaderTbl, lbeEditStatus.Modify, grd.CurrentCell.Row)
+            Dim oForm As Form = New frmNavigateHeader(m_NavigateHeaderTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
             oForm.ShowDialog()
         End If
     End Sub

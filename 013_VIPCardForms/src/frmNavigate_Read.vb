@@ -620,7 +620,7 @@ Public Class frmNavigate_Read
             End If
             ' The record is replaced before loading. After a failed load, selecting the same
             ' button again is skipped by the check above.
-            Me.m_NavigateHeaderRecord = Me.m_NavigateHeaderTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDetail)
+            Me.m_NavigateHeaderRecord = Me.m_NavigateHeaderTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
             Me.m_NavigateHeaderRecord.NavigateID = CInt(TxtToNum(oShape.Name))
             Try
                 g_App.DB.BeginTask() '开始数据库任务

@@ -136,7 +136,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtTotalAmountDiscount
         '
-        Me.txtTotalAmountDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtTotalAmountDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTotalAmountDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalAmountDiscount.ColumnSepWidth = CType(1, Byte)
         Me.txtTotalAmountDiscount.Dock = System.Windows.Forms.DockStyle.Top
@@ -152,9 +152,9 @@ Partial Class frmNormalOrderDetail
         Me.txtTotalAmountDiscount.EditorLocked = False
         Me.txtTotalAmountDiscount.EditorMultiLine = False
         Me.txtTotalAmountDiscount.EditorText = ""
-        Me.txtTotalAmountDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtTotalAmountDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalAmountDiscount.EditorValue = ""
-        Me.txtTotalAmountDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtTotalAmountDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalAmountDiscount.Enabled = False
         Me.txtTotalAmountDiscount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalAmountDiscount.LabelBorderColor = System.Drawing.Color.Gray
@@ -187,7 +187,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtOrderNumber
         '
-        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNumber.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderNumber.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderNumber.Dock = System.Windows.Forms.DockStyle.Top
@@ -203,9 +203,9 @@ Partial Class frmNormalOrderDetail
         Me.txtOrderNumber.EditorLocked = False
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
-        Me.txtOrderNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtOrderNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderNumber.Enabled = False
         Me.txtOrderNumber.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderNumber.LabelBorderColor = System.Drawing.Color.Gray
@@ -238,7 +238,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtMemberName
         '
-        Me.txtMemberName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtMemberName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMemberName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMemberName.ColumnSepWidth = CType(1, Byte)
         Me.txtMemberName.Dock = System.Windows.Forms.DockStyle.Top
@@ -254,9 +254,9 @@ Partial Class frmNormalOrderDetail
         Me.txtMemberName.EditorLocked = False
         Me.txtMemberName.EditorMultiLine = False
         Me.txtMemberName.EditorText = ""
-        Me.txtMemberName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtMemberName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMemberName.EditorValue = ""
-        Me.txtMemberName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtMemberName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberName.Enabled = False
         Me.txtMemberName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMemberName.LabelBorderColor = System.Drawing.Color.Gray
@@ -289,7 +289,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtOrderType
         '
-        Me.txtOrderType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtOrderType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderType.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderType.Dock = System.Windows.Forms.DockStyle.Top
@@ -305,9 +305,9 @@ Partial Class frmNormalOrderDetail
         Me.txtOrderType.EditorLocked = False
         Me.txtOrderType.EditorMultiLine = False
         Me.txtOrderType.EditorText = ""
-        Me.txtOrderType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtOrderType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderType.EditorValue = ""
-        Me.txtOrderType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtOrderType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderType.Enabled = False
         Me.txtOrderType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderType.LabelBorderColor = System.Drawing.Color.Gray
@@ -340,7 +340,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtCardNo
         '
-        Me.txtCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCardNo.ColumnSepWidth = CType(1, Byte)
         Me.txtCardNo.Dock = System.Windows.Forms.DockStyle.Top
@@ -356,9 +356,9 @@ Partial Class frmNormalOrderDetail
         Me.txtCardNo.EditorLocked = False
         Me.txtCardNo.EditorMultiLine = False
         Me.txtCardNo.EditorText = ""
-        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo.EditorValue = ""
-        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo.Enabled = False
         Me.txtCardNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCardNo.LabelBorderColor = System.Drawing.Color.Gray
@@ -391,7 +391,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtPayment_Cash
         '
-        Me.txtPayment_Cash.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtPayment_Cash.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPayment_Cash.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPayment_Cash.ColumnSepWidth = CType(1, Byte)
         Me.txtPayment_Cash.Dock = System.Windows.Forms.DockStyle.Top
@@ -407,9 +407,9 @@ Partial Class frmNormalOrderDetail
         Me.txtPayment_Cash.EditorLocked = False
         Me.txtPayment_Cash.EditorMultiLine = False
         Me.txtPayment_Cash.EditorText = ""
-        Me.txtPayment_Cash.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtPayment_Cash.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPayment_Cash.EditorValue = ""
-        Me.txtPayment_Cash.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtPayment_Cash.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPayment_Cash.Enabled = False
         Me.txtPayment_Cash.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPayment_Cash.LabelBorderColor = System.Drawing.Color.Gray
@@ -442,7 +442,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtPayment_StoredVal
         '
-        Me.txtPayment_StoredVal.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtPayment_StoredVal.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPayment_StoredVal.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPayment_StoredVal.ColumnSepWidth = CType(1, Byte)
         Me.txtPayment_StoredVal.Dock = System.Windows.Forms.DockStyle.Top
@@ -458,9 +458,9 @@ Partial Class frmNormalOrderDetail
         Me.txtPayment_StoredVal.EditorLocked = False
         Me.txtPayment_StoredVal.EditorMultiLine = False
         Me.txtPayment_StoredVal.EditorText = ""
-        Me.txtPayment_StoredVal.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtPayment_StoredVal.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPayment_StoredVal.EditorValue = ""
-        Me.txtPayment_StoredVal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtPayment_StoredVal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPayment_StoredVal.Enabled = False
         Me.txtPayment_StoredVal.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPayment_StoredVal.LabelBorderColor = System.Drawing.Color.Gray
@@ -493,7 +493,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtPayment_BankCard
         '
-        Me.txtPayment_BankCard.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtPayment_BankCard.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPayment_BankCard.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPayment_BankCard.ColumnSepWidth = CType(1, Byte)
         Me.txtPayment_BankCard.Dock = System.Windows.Forms.DockStyle.Top
@@ -509,9 +509,9 @@ Partial Class frmNormalOrderDetail
         Me.txtPayment_BankCard.EditorLocked = False
         Me.txtPayment_BankCard.EditorMultiLine = False
         Me.txtPayment_BankCard.EditorText = ""
-        Me.txtPayment_BankCard.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtPayment_BankCard.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPayment_BankCard.EditorValue = ""
-        Me.txtPayment_BankCard.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtPayment_BankCard.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPayment_BankCard.Enabled = False
         Me.txtPayment_BankCard.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPayment_BankCard.LabelBorderColor = System.Drawing.Color.Gray
@@ -544,7 +544,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtStoredScoreQty
         '
-        Me.txtStoredScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtStoredScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredScoreQty.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredScoreQty.Dock = System.Windows.Forms.DockStyle.Top
@@ -560,9 +560,9 @@ Partial Class frmNormalOrderDetail
         Me.txtStoredScoreQty.EditorLocked = False
         Me.txtStoredScoreQty.EditorMultiLine = False
         Me.txtStoredScoreQty.EditorText = ""
-        Me.txtStoredScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtStoredScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredScoreQty.EditorValue = ""
-        Me.txtStoredScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtStoredScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredScoreQty.Enabled = False
         Me.txtStoredScoreQty.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredScoreQty.LabelBorderColor = System.Drawing.Color.Gray
@@ -595,7 +595,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtPayment_ReplaceMoney
         '
-        Me.txtPayment_ReplaceMoney.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtPayment_ReplaceMoney.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPayment_ReplaceMoney.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPayment_ReplaceMoney.ColumnSepWidth = CType(1, Byte)
         Me.txtPayment_ReplaceMoney.Dock = System.Windows.Forms.DockStyle.Top
@@ -611,9 +611,9 @@ Partial Class frmNormalOrderDetail
         Me.txtPayment_ReplaceMoney.EditorLocked = False
         Me.txtPayment_ReplaceMoney.EditorMultiLine = False
         Me.txtPayment_ReplaceMoney.EditorText = ""
-        Me.txtPayment_ReplaceMoney.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtPayment_ReplaceMoney.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPayment_ReplaceMoney.EditorValue = ""
-        Me.txtPayment_ReplaceMoney.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtPayment_ReplaceMoney.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPayment_ReplaceMoney.Enabled = False
         Me.txtPayment_ReplaceMoney.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPayment_ReplaceMoney.LabelBorderColor = System.Drawing.Color.Gray
@@ -646,7 +646,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtPayment_Other
         '
-        Me.txtPayment_Other.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtPayment_Other.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPayment_Other.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPayment_Other.ColumnSepWidth = CType(1, Byte)
         Me.txtPayment_Other.Dock = System.Windows.Forms.DockStyle.Top
@@ -662,9 +662,9 @@ Partial Class frmNormalOrderDetail
         Me.txtPayment_Other.EditorLocked = False
         Me.txtPayment_Other.EditorMultiLine = False
         Me.txtPayment_Other.EditorText = ""
-        Me.txtPayment_Other.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtPayment_Other.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPayment_Other.EditorValue = ""
-        Me.txtPayment_Other.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtPayment_Other.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPayment_Other.Enabled = False
         Me.txtPayment_Other.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPayment_Other.LabelBorderColor = System.Drawing.Color.Gray
@@ -697,7 +697,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtOpUserID
         '
-        Me.txtOpUserID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtOpUserID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOpUserID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOpUserID.ColumnSepWidth = CType(1, Byte)
         Me.txtOpUserID.Dock = System.Windows.Forms.DockStyle.Top
@@ -713,9 +713,9 @@ Partial Class frmNormalOrderDetail
         Me.txtOpUserID.EditorLocked = False
         Me.txtOpUserID.EditorMultiLine = False
         Me.txtOpUserID.EditorText = ""
-        Me.txtOpUserID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtOpUserID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOpUserID.EditorValue = ""
-        Me.txtOpUserID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtOpUserID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOpUserID.Enabled = False
         Me.txtOpUserID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOpUserID.LabelBorderColor = System.Drawing.Color.Gray
@@ -748,7 +748,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtOrderDate
         '
-        Me.txtOrderDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtOrderDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDate.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDate.Dock = System.Windows.Forms.DockStyle.Fill
@@ -764,9 +764,9 @@ Partial Class frmNormalOrderDetail
         Me.txtOrderDate.EditorLocked = False
         Me.txtOrderDate.EditorMultiLine = False
         Me.txtOrderDate.EditorText = ""
-        Me.txtOrderDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtOrderDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderDate.EditorValue = ""
-        Me.txtOrderDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtOrderDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDate.Enabled = False
         Me.txtOrderDate.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDate.LabelBorderColor = System.Drawing.Color.Gray
@@ -799,7 +799,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtStoredValueAmount
         '
-        Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtStoredValueAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredValueAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValueAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtStoredValueAmount.Dock = System.Windows.Forms.DockStyle.Top
@@ -815,9 +815,9 @@ Partial Class frmNormalOrderDetail
         Me.txtStoredValueAmount.EditorLocked = False
         Me.txtStoredValueAmount.EditorMultiLine = False
         Me.txtStoredValueAmount.EditorText = ""
-        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtStoredValueAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredValueAmount.EditorValue = ""
-        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtStoredValueAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredValueAmount.Enabled = False
         Me.txtStoredValueAmount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredValueAmount.LabelBorderColor = System.Drawing.Color.Gray
@@ -957,7 +957,7 @@ Partial Class frmNormalOrderDetail
         '
         'txtOrderNote
         '
-        Me.txtOrderNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Limited
+        Me.txtOrderNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderNote.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderNote.Dock = System.Windows.Forms.DockStyle.Top
@@ -973,9 +973,9 @@ Partial Class frmNormalOrderDetail
         Me.txtOrderNote.EditorLocked = False
         Me.txtOrderNote.EditorMultiLine = False
         Me.txtOrderNote.EditorText = ""
-        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etgTextBox
+        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNote.EditorValue = ""
-        Me.txtOrderNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.etvString
+        Me.txtOrderNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderNote.Enabled = False
         Me.txtOrderNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderNote.LabelBorderColor = System.Drawing.Color.Gray

@@ -227,7 +227,7 @@ Partial Public Class frmOrderManage
             ' The new browsing record becomes the table's current record before the header values
             ' are copied from the grid row. The detail rows are loaded only after the header is
             ' filled.
-            OrderRec = m_SalesOrderHeaderTbl.NewRecord(lbn.lbeRecordState.rsBrowsing)
+            OrderRec = m_SalesOrderHeaderTbl.NewRecord(lbn.lbeRecordState.rsModified)
             m_SalesOrderHeaderTbl.CurOrderHeaderRecord = OrderRec
 
             OrderRow = grd.Rows(grd.CurrentRowIndex)
@@ -364,7 +364,7 @@ Partial Public Class frmOrderManage
         Dim SalesOrderRec As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
         ' The record is built only from the grid row's values, in browsing state. The detail form
         ' opens modally in ViewAll mode.
-        SalesOrderRec = m_SalesOrderHeaderTbl.NewRecord(lbn.lbeRecordState.rsBrowsing)
+        SalesOrderRec = m_SalesOrderHeaderTbl.NewRecord(lbn.lbeRecordState.rsModified)
         SalesOrderRec.GetValuesFromGridRow(GridRow, True)
 
         Dim formOrder As frmNormalOrderDetail
@@ -391,7 +391,7 @@ Partial Public Class frmOrderManage
         If strColName = "undo" Then
             SalesOrderRec = Nothing
             Try
-                SalesOrderRec = m_SalesOrderHeaderTbl.NewRecord(lbn.lbeRecordState.rsBrowsing)
+                SalesOrderRec = m_SalesOrderHeaderTbl.NewRecord(lbn.lbeRecordState.rsModified)
                 SalesOrderRec.GetValuesFromGridRow(GridRow, True)
                 ' When CanDelete is False, the DB error message is shown and no confirmation is
                 ' asked.

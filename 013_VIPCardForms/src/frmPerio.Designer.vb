@@ -39,7 +39,7 @@ Partial Class frmPerio
         Me.txtPeriodStart.EditorLocked = False
         Me.txtPeriodStart.EditorMultiLine = False
         Me.txtPeriodStart.EditorText = ""
-        Me.txtPeriodStart.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEditor
+        Me.txtPeriodStart.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtPeriodStart.EditorValue = New Date(2013, 1, 31, 13, 59, 37, 134)
         Me.txtPeriodStart.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPeriodStart.LabelForeColor = System.Drawing.Color.Black
@@ -95,7 +95,7 @@ Partial Class frmPerio
         Me.txtYearID.EditorLocked = False
         Me.txtYearID.EditorMultiLine = False
         Me.txtYearID.EditorText = ""
-        Me.txtYearID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.NumberEditor
+        Me.txtYearID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtYearID.EditorValue = ""
         Me.txtYearID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtYearID.LabelForeColor = System.Drawing.Color.Black
@@ -127,7 +127,7 @@ Partial Class frmPerio
         Me.txtPeriodEnd.EditorLocked = False
         Me.txtPeriodEnd.EditorMultiLine = False
         Me.txtPeriodEnd.EditorText = ""
-        Me.txtPeriodEnd.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateEditor
+        Me.txtPeriodEnd.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtPeriodEnd.EditorValue = New Date(2013, 1, 31, 13, 59, 37, 134)
         Me.txtPeriodEnd.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPeriodEnd.LabelForeColor = System.Drawing.Color.Black
@@ -159,7 +159,7 @@ Partial Class frmPerio
         Me.txtMonthID.EditorLocked = False
         Me.txtMonthID.EditorMultiLine = False
         Me.txtMonthID.EditorText = ""
-        Me.txtMonthID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.NumberEditor
+        Me.txtMonthID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtMonthID.EditorValue = ""
         Me.txtMonthID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMonthID.LabelForeColor = System.Drawing.Color.Black
@@ -191,7 +191,7 @@ Partial Class frmPerio
         Me.txtPeriodWorkDays.EditorLocked = True
         Me.txtPeriodWorkDays.EditorMultiLine = False
         Me.txtPeriodWorkDays.EditorText = ""
-        Me.txtPeriodWorkDays.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.NumberEditor
+        Me.txtPeriodWorkDays.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtPeriodWorkDays.EditorValue = ""
         Me.txtPeriodWorkDays.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPeriodWorkDays.LabelForeColor = System.Drawing.Color.Black

@@ -66,15 +66,15 @@ Public Class frmPerio
             ' The action button's tab index comes after all the attached fields.
             AC.TabIndex = m_PerioTbl.Fields.Count + 1
 
-            If m_CurAction = lbeEditStatus.NewRecord Then
+            If m_CurAction = lbeEditStatus.esNew Then
                 .Text = .Text & "->新增"
-                AC.ExecAction(lbeButtonType.Save)
-            ElseIf m_CurAction = lbeEditStatus.Edit Then
+                AC.ExecAction(lbeButtonType.btNew)
+            ElseIf m_CurAction = lbeEditStatus.esModify Then
                 .Text = .Text & "->修改"
-                AC.ExecAction(lbeButtonType.EditGo)
-            ElseIf m_CurAction = lbeEditStatus.Inquiry Then
+                AC.ExecAction(lbeButtonType.btModify)
+            ElseIf m_CurAction = lbeEditStatus.esSearch Then
                 .Text = .Text & "->查询"
-                AC.ExecAction(lbeButtonType.Inquiry)
+                AC.ExecAction(lbeButtonType.btSearch)
             End If
         End With
     End Sub
@@ -87,13 +87,13 @@ Public Class frmPerio
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) _
         Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.NewRecord
+            Case lbeEditStatus.esNew
                 m_PerioTbl.DataChanged = True
                 ' Answering Yes keeps the dialog open for another new record.
                 If MsgBox("是否继续新增记录吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then
                     Me.Close()
                 End If
-            Case lbeEditStatus.Edit
+            Case lbeEditStatus.esModify
                 If True Then
                     ' Edit mode needs the grid row passed to the constructor, because this line
                     ' dereferences it.
@@ -139,10 +139,10 @@ Public Class frmPerio
     Private Sub txtMonthID_EditorValidated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMonthID.EditorValidated
         Dim OldMonth1, OldMonth2 As Date
 
-        ' Fill-in runs only while the action control is in Save status, which is what a new record
+        ' Fill-in runs only while the action control is in New status, which is what a new record
         ' starts in. Year 2024, month 2 gives 2024-02-01 to 2024-02-29. DateSerial rolls an
         ' overflowing month, so month 13 becomes January of the next year.
-        If AC.EditStatus = lbeButtonType.Save Then
+        If AC.EditStatus = lbeButtonType.btNew Then
             ' If either year or month is zero or not yet entered, the dates are left untouched.
             If TxtToNum(CStr(txtYearID.EditorValue)) > 0 AndAlso TxtToNum(CStr(txtMonthID.EditorValue)) > 0 Then
                 OldMonth1 = DateSerial(CInt(txtYearID.EditorValue), CInt(txtMonthID.EditorValue), 1)

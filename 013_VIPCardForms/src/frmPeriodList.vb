@@ -29,7 +29,7 @@ Public Class frmPeriodList
 
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As lbnCommon.PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If Me.grd.CurrentCell.IsValid Then
-            Dim frm As Form = New frmPerio(m_PerioTbl, lbeEditStatus.es_Modify, grd.CurrentCell.Row)
+            Dim frm As Form = New frmPerio(m_PerioTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
             frm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -176,7 +176,7 @@ Public Class frmPeriodList
         ' Case-insensitive substring match, tested in this order; a key containing more than one
         ' of these words runs the first branch that matches.
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
-            mForm = New frmPerio(m_PerioTbl, lbeEditStatus.es_Append)
+            mForm = New frmPerio(m_PerioTbl, lbeEditStatus.esNew)
             mForm.ShowDialog()
             If m_PerioTbl.DataChanged Then
                 CtlDataNavigate1.RefreshEnquiry()
@@ -184,13 +184,13 @@ Public Class frmPeriodList
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
-                mForm = New frmPerio(m_PerioTbl, lbeEditStatus.es_Modify, grd.CurrentCell.Row)
+                mForm = New frmPerio(m_PerioTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
                 mForm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then   '删除
             If grd.CurrentCell.IsValid Then
                 If MsgBox("你确定要删除此日期吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = vbYes Then
-                    Dim aRecord As CPerioTbl.CPerioRecord = m_PerioTbl.NewRecord(lbeRecordState.rs_Detail)
+                    Dim aRecord As CPerioTbl.CPerioRecord = m_PerioTbl.NewRecord(lbeRecordState.rsModified)
                     aRecord.GetValuesFromGridRow(Me.grd.CurrentCell.Row)
 
                     ' The recycle move runs in its own transaction: commit only when it succeeds,

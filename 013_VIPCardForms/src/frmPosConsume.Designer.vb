@@ -85,7 +85,7 @@ Partial Class frmPosConsume
         '
         'txtTotalAmountDiscount
         '
-        Me.txtTotalAmountDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbeAutoSizeNone
+        Me.txtTotalAmountDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTotalAmountDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalAmountDiscount.ColumnSepWidth = CType(1,Byte)
         Me.txtTotalAmountDiscount.Dock = System.Windows.Forms.DockStyle.Top
@@ -101,9 +101,9 @@ Partial Class frmPosConsume
         Me.txtTotalAmountDiscount.EditorLocked = true
         Me.txtTotalAmountDiscount.EditorMultiLine = false
         Me.txtTotalAmountDiscount.EditorText = ""
-        Me.txtTotalAmountDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbeTextBox
+        Me.txtTotalAmountDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalAmountDiscount.EditorValue = CType("",Object)
-        Me.txtTotalAmountDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbeString
+        Me.txtTotalAmountDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalAmountDiscount.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
         Me.txtTotalAmountDiscount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtTotalAmountDiscount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -135,7 +135,7 @@ Partial Class frmPosConsume
         '
         'txtTotalScoreQty
         '
-        Me.txtTotalScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbeAutoSizeNone
+        Me.txtTotalScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTotalScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalScoreQty.ColumnSepWidth = CType(1,Byte)
         Me.txtTotalScoreQty.Dock = System.Windows.Forms.DockStyle.Top
@@ -151,9 +151,9 @@ Partial Class frmPosConsume
         Me.txtTotalScoreQty.EditorLocked = true
         Me.txtTotalScoreQty.EditorMultiLine = false
         Me.txtTotalScoreQty.EditorText = ""
-        Me.txtTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbeTextBox
+        Me.txtTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalScoreQty.EditorValue = CType("",Object)
-        Me.txtTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbeString
+        Me.txtTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalScoreQty.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
         Me.txtTotalScoreQty.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtTotalScoreQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

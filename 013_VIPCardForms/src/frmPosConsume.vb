@@ -171,8 +171,8 @@ Public Class frmPosConsume
         Else
             '产品不存在
             oLvRow = oNetGrid.Rows.Add("")
-            oOrderDetailRecord = m_CurSalesOrderHRecord.OrderDetailTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbeAddNew)
-            oProductRecord = m_ProductTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbeBrowse)
+            oOrderDetailRecord = m_CurSalesOrderHRecord.OrderDetailTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
+            oProductRecord = m_ProductTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
 
             oProductRecord.ProductID = nProductID
             oProductRecord.GetDetail()
@@ -469,7 +469,7 @@ Public Class frmPosConsume
     ''' </summary>
     Private Sub m_ProductSearch_ExecUserFunc(ByVal sender As Object, ByVal e As Object) Handles m_ProductSearch.ExecUserFunc
         Dim nProductID As Integer = e
-        Dim oProductRecord As Products.CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbeBrowse)
+        Dim oProductRecord As Products.CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
         oProductRecord.ProductID = nProductID
         oProductRecord.GetDetail() '将明细数据加载到主数据中
 
@@ -640,7 +640,7 @@ Public Class frmPosConsume
             Dim oBatchSubmit As New TBatchSubmit(g_App)
             Dim oSuspendHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
 
-            oSuspendHeaderRecord = oSuspendHeaderTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbeAddNew)
+            oSuspendHeaderRecord = oSuspendHeaderTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
             oSuspendHeaderTbl.CurRecord = oSuspendHeaderRecord
 
             ' Grid values must be synced into the header record before it is copied into the cache
@@ -653,7 +653,7 @@ Public Class frmPosConsume
 
             With m_CurSalesOrderHRecord.OrderDetailTbl
                 For i As Integer = 0 To .Rows.UBound
-                    oDetailRecord = oSuspendDetailTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbeAddNew)
+                    oDetailRecord = oSuspendDetailTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
                     oDetailRecord.CopyFrom(.Rows(i))
                     oSuspendDetailTbl.Rows.AddObject(oDetailRecord, -1)
                     oBatchSubmit.Add(oDetailRecord)

@@ -104,7 +104,7 @@ Partial Class frmProdSalesTotalByMonthEnquiry
         Me.txtOrderDateFrom0.EditorText = ""
         Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom0.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateFrom0.LabelForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom0.LabelText = "消费日期："
@@ -139,9 +139,9 @@ Partial Class frmProdSalesTotalByMonthEnquiry
         Me.txtGroupBy0.EditorLocked = False
         Me.txtGroupBy0.EditorMultiLine = False
         Me.txtGroupBy0.EditorText = ""
-        Me.txtGroupBy0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Object]
+        Me.txtGroupBy0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupBy0.EditorValue = CType("", Object)
-        Me.txtGroupBy0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtGroupBy0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGroupBy0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtGroupBy0.LabelForeColor = System.Drawing.Color.Black
         Me.txtGroupBy0.LabelText = "分组类型："
@@ -178,7 +178,7 @@ Partial Class frmProdSalesTotalByMonthEnquiry
         Me.txtOrderDateTo0.EditorText = ""
         Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo0.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateTo0.LabelForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo0.LabelText = "至："
@@ -213,9 +213,9 @@ Partial Class frmProdSalesTotalByMonthEnquiry
         Me.txtShopID0.EditorLocked = False
         Me.txtShopID0.EditorMultiLine = False
         Me.txtShopID0.EditorText = ""
-        Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Object]
+        Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID0.EditorValue = CType("", Object)
-        Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID0.LabelForeColor = System.Drawing.Color.Black
         Me.txtShopID0.LabelText = "店铺："

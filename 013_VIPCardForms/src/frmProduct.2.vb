@@ -11,11 +11,11 @@ Partial Public Class frmProduct
     Private Sub frmProduct_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The save prompt appears only while modifying. Closing in add or query mode discards
         ' edits without asking.
-        If AC.EditStatus = lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbModifyData AndAlso DataIsChanged() Then
+        If AC.EditStatus = lbDataAccessHelper.lbnDataAccess.lbeButtonType.btModify AndAlso DataIsChanged() Then
             Dim rt As DialogResult = MsgBox("内容已修改，要保存吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel, "保存")
             Select Case rt
                 Case MsgBoxResult.Yes, MsgBoxResult.Ok
-                    AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbSave)
+                    AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
                     ' If the save failed, closing is cancelled so the unsaved edits stay on
                     ' screen.
                     If g_App.DB.HasError Then
@@ -130,15 +130,15 @@ Partial Public Class frmProduct
 
         ' m_CurAction must be set before the form loads. Any other value leaves AC without a
         ' starting action.
-        If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbAdd Then
+        If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->新增"
-            AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbAdd)
-        ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbModifyData Then
+            AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btNew)
+        ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->修改"
-            AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbModifyData)
-        ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbQueryCondition Then
+            AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btModify)
+        ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esSearch Then
             Me.Text = Me.Text & "->查询"
-            AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbQueryCondition)
+            AC.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSearch)
         End If
 
         If Not g_App.UR.CheckUserRight("pdCategory") Then
@@ -165,7 +165,7 @@ Partial Public Class frmProduct
             txtMentionValue2.Visible = False
         End If
 
-        If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbModifyData Then
+        If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify Then
             Dim right As String = "pdModify"
             ' Without the pdModify right the form opens read-only. All three tab pages and the
             ' action control are disabled.
@@ -191,14 +191,14 @@ Partial Public Class frmProduct
     Private Sub pDoWithProdInv_Read()
         Me.txtProductInventory.Visible = False
         ' A new product has no stock, so the box shows zero without a lookup.
-        If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbAdd Then
+        If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew Then
             Me.txtProductInventory.EditorValue = 0
         Else
             ' Stock is read from the inventory table for this product in the operator's own shop
             ' only.
             If g_App.RegistryInfo.StopProductInventory > 0 Then
                 Dim tDbp As New CProductInventoryTbl(g_App, False)
-                Dim tRec As CProductInventoryTbl.CProductInventoryRecord = tDbp.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.crStaticRecord)
+                Dim tRec As CProductInventoryTbl.CProductInventoryRecord = tDbp.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
                 tRec.ProductID = CType(AC.TableOperater.CurrentRecord, CProductTbl.CProductRecord).ProductID
                 tRec.ShopID = g_App.CurrentUser.OpShopID
                 tRec.GetDetail()
@@ -225,11 +225,11 @@ Partial Public Class frmProduct
     ''' rebuilds the child records.
     ''' </summary>
     Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.DataAction.CDataActionParams) Handles AC.AfterAction
-        If e.ClickButton <> lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbSave Then
+        If e.ClickButton <> lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave Then
             Select Case AC.EditStatus
-                Case lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbAdd, lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbModifyData
+                Case lbDataAccessHelper.lbnDataAccess.lbeButtonType.btNew, lbDataAccessHelper.lbnDataAccess.lbeButtonType.btModify
                     Dim bEnabled As Boolean = False
-                    If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbAdd Then
+                    If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew Then
                         bEnabled = True
                     Else
                         ' In modify mode the special-price controls receive Not bEnabled, so they
@@ -259,7 +259,7 @@ Partial Public Class frmProduct
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbAdd
+            Case lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew
                 ' Flag the table as changed after a successful add.
                 m_ProductTbl.DataChanged = True
                 If m_ProductTbl.HasExpandTable Then
@@ -278,7 +278,7 @@ Partial Public Class frmProduct
                 End If
 
 
-            Case lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbModifyData
+            Case lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify
                 If True Then
                     If m_ProductTbl.HasExpandTable Then
                         m_GridRow.Grid.BeginUpdate()
@@ -295,7 +295,7 @@ Partial Public Class frmProduct
     End Sub
 
     Private Sub AC_AfterNewRecord(ByVal eEditStatus As lbDataAccessHelper.lbnDataAccess.lbeEditStatus, ByVal oCurRecord As lbDataAccessHelper.lbnDataAccess.TRecordBase) Handles AC.AfterNewRecord
-        If eEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbAdd Then
+        If eEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew Then
             ' A new product defaults to the category held in the global value InitCategoryID,
             ' converted to a number.
             Dim InitCategoryID As String = g_App.AppService.GlobalValue("InitCategoryID")
@@ -307,7 +307,7 @@ Partial Public Class frmProduct
 
     Private Sub AC_AfterUpdate(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterUpdate
         Select Case e.EditStatus
-            Case lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbAdd, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.cbModifyData
+            Case lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify
                 ' Child records are saved only after the main record update, for both add and
                 ' modify.
                 OnSaveChildRecords()
@@ -319,7 +319,7 @@ Partial Public Class frmProduct
     ''' limit of 50 with 50 products already stored blocks the save.
     ''' </summary>
     Private Function CheckRightForTestVer() As Boolean
-        If TVersionInfo.gTestingVersion AndAlso AC.EditStatus = lbDataAccessHelper.lbnDataAccess.lbeButtonType.cbAdd Then
+        If TVersionInfo.gTestingVersion AndAlso AC.EditStatus = lbDataAccessHelper.lbnDataAccess.lbeButtonType.btNew Then
             If m_ProductTbl.GetRecordCount >= TVersionInfo.gTestVerProductLtd Then
                 MsgBox("此为测试版本，最多允许" & TVersionInfo.gTestVerProductLtd & "个消费项目！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
                 Return False
@@ -376,14 +376,14 @@ Partial Public Class frmProduct
     Private Sub pCreateChildRecords()
         Dim tPr As CProductTbl.CProductRecord = AC.TableOperater.CurrentRecord
         m_ProductTbl.CurRecord = tPr
-        m_ProductDocumentRecord = m_ProductTbl.DocumentTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.crEmptyRecord)
+        m_ProductDocumentRecord = m_ProductTbl.DocumentTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
         If m_ProductTbl.HasExpandTable Then
             ' The expand record is created only when the product has an expand table. Otherwise
             ' m_ProductExpandRecord keeps its earlier value.
-            m_ProductExpandRecord = m_ProductTbl.ExpandTable.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.crEmptyRecord)
+            m_ProductExpandRecord = m_ProductTbl.ExpandTable.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
         End If
-        m_ProductOverTimeRuleRecord = m_ProductTbl.OverTimeRule.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.crEmptyRecord)
-        m_ProductMentionRecord = m_ProductTbl.ProductMentionTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.crEmptyRecord)
+        m_ProductOverTimeRuleRecord = m_ProductTbl.OverTimeRule.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
+        m_ProductMentionRecord = m_ProductTbl.ProductMentionTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
 
     End Sub
 

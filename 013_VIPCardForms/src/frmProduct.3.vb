@@ -89,7 +89,7 @@ Partial Public Class frmProduct
         If g_App.RegistryInfo.StopProductInventory > 0 AndAlso txtProductInventory.Visible = True Then
             Dim oProductInventoryTbl As New CProductInventoryTbl(g_App)
             Dim ProductInventoryRecord As CProductInventoryTbl.CProductInventoryRecord
-            ProductInventoryRecord = CType(oProductInventoryTbl.NewRecord(lbeRecordState.NewRecord), CProductInventoryTbl.CProductInventoryRecord)
+            ProductInventoryRecord = CType(oProductInventoryTbl.NewRecord(lbeRecordState.rsAdded), CProductInventoryTbl.CProductInventoryRecord)
 
             ProductInventoryRecord.ProductID = CType(AC.TableOperater.CurrentRecord, CProductRecord).ProductID
             ProductInventoryRecord.ShopID = g_App.CurrentUser.OpShopID
@@ -244,7 +244,7 @@ Partial Public Class frmProduct
             Dim oRecord As CProductOverTimeRuleRecord
             ' The new rule is taken from the input controls and only shown as a grid row. It
             ' reaches the table when OnSaveChildRecords reads the grid.
-            oRecord = CType(m_ProductTbl.OverTimeRule.NewRecord(lbeRecordState.Add), CProductOverTimeRuleRecord)
+            oRecord = CType(m_ProductTbl.OverTimeRule.NewRecord(lbeRecordState.rsAdded), CProductOverTimeRuleRecord)
             oRecord.GetValuesFromControls()
 
             .BeginUpdate()
@@ -261,7 +261,7 @@ Partial Public Class frmProduct
     Private Sub btnAddProductMention_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddProductMention.Click
         With grdProductMention
             Dim oRecord As CProductMentionRecord
-            oRecord = CType(m_ProductTbl.ProductMentionTbl.NewRecord(lbeRecordState.Add), CProductMentionRecord)
+            oRecord = CType(m_ProductTbl.ProductMentionTbl.NewRecord(lbeRecordState.rsAdded), CProductMentionRecord)
             oRecord.GetValuesFromControls()
 
             .BeginUpdate()
@@ -348,7 +348,7 @@ Partial Public Class frmProduct
         Dim tblFile As New CFileTbl(g_App)
         Dim recFile As CFileRecord
         Dim bGetFileOK As Boolean
-        recFile = CType(tblFile.NewRecord(lbeRecordState.NewRecord), CFileRecord)
+        recFile = CType(tblFile.NewRecord(lbeRecordState.rsAdded), CFileRecord)
         recFile.FileID = e.FileID
         ' A file ID of zero or less means there is no photo. AndAlso skips the lookup and an
         ' empty result is returned.

@@ -120,7 +120,7 @@ Partial Class frmProduct
         Me.GroupBoxSpecial.TabStop = False
         'txtSP_IsSpecialProduct
         Me.txtSP_IsSpecialProduct.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSP_IsSpecialProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSP_IsSpecialProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSP_IsSpecialProduct.ColumnSepWidth = CType(1, Byte)
         Me.txtSP_IsSpecialProduct.EditorAutoSize = True
         Me.txtSP_IsSpecialProduct.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -134,9 +134,9 @@ Partial Class frmProduct
         Me.txtSP_IsSpecialProduct.EditorLocked = False
         Me.txtSP_IsSpecialProduct.EditorMultiLine = False
         Me.txtSP_IsSpecialProduct.EditorText = "SP_IsSpeci"
-        Me.txtSP_IsSpecialProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eCheckBox
+        Me.txtSP_IsSpecialProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtSP_IsSpecialProduct.EditorValue = 0
-        Me.txtSP_IsSpecialProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSP_IsSpecialProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSP_IsSpecialProduct.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSP_IsSpecialProduct.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSP_IsSpecialProduct.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -167,7 +167,7 @@ Partial Class frmProduct
         Me.txtSP_IsSpecialProduct.TextWidth = 200
         'txtSP_SpecialPrice
         Me.txtSP_SpecialPrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSP_SpecialPrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSP_SpecialPrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSP_SpecialPrice.ColumnSepWidth = CType(1, Byte)
         Me.txtSP_SpecialPrice.EditorAutoSize = True
         Me.txtSP_SpecialPrice.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -181,9 +181,9 @@ Partial Class frmProduct
         Me.txtSP_SpecialPrice.EditorLocked = False
         Me.txtSP_SpecialPrice.EditorMultiLine = False
         Me.txtSP_SpecialPrice.EditorText = ""
-        Me.txtSP_SpecialPrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtSP_SpecialPrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSP_SpecialPrice.EditorValue = ""
-        Me.txtSP_SpecialPrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSP_SpecialPrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSP_SpecialPrice.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSP_SpecialPrice.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSP_SpecialPrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -214,7 +214,7 @@ Partial Class frmProduct
         Me.txtSP_SpecialPrice.TextWidth = 200
         'txtSP_AllowScore
         Me.txtSP_AllowScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSP_AllowScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSP_AllowScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSP_AllowScore.ColumnSepWidth = CType(1, Byte)
         Me.txtSP_AllowScore.EditorAutoSize = True
         Me.txtSP_AllowScore.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -228,9 +228,9 @@ Partial Class frmProduct
         Me.txtSP_AllowScore.EditorLocked = False
         Me.txtSP_AllowScore.EditorMultiLine = False
         Me.txtSP_AllowScore.EditorText = ""
-        Me.txtSP_AllowScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtSP_AllowScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtSP_AllowScore.EditorValue = ""
-        Me.txtSP_AllowScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSP_AllowScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSP_AllowScore.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSP_AllowScore.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSP_AllowScore.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -261,7 +261,7 @@ Partial Class frmProduct
         Me.txtSP_AllowScore.TextWidth = 200
         'txtSP_AllowDiscount
         Me.txtSP_AllowDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSP_AllowDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSP_AllowDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSP_AllowDiscount.ColumnSepWidth = CType(1, Byte)
         Me.txtSP_AllowDiscount.EditorAutoSize = True
         Me.txtSP_AllowDiscount.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -275,9 +275,9 @@ Partial Class frmProduct
         Me.txtSP_AllowDiscount.EditorLocked = False
         Me.txtSP_AllowDiscount.EditorMultiLine = False
         Me.txtSP_AllowDiscount.EditorText = ""
-        Me.txtSP_AllowDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtSP_AllowDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtSP_AllowDiscount.EditorValue = ""
-        Me.txtSP_AllowDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSP_AllowDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSP_AllowDiscount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSP_AllowDiscount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSP_AllowDiscount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -343,7 +343,7 @@ Partial Class frmProduct
         Me.GroupBox3.TabStop = False
         'txtSalePrice1
         Me.txtSalePrice1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSalePrice1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSalePrice1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalePrice1.ColumnSepWidth = CType(1, Byte)
         Me.txtSalePrice1.EditorAutoSize = True
         Me.txtSalePrice1.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -357,9 +357,9 @@ Partial Class frmProduct
         Me.txtSalePrice1.EditorLocked = False
         Me.txtSalePrice1.EditorMultiLine = False
         Me.txtSalePrice1.EditorText = ""
-        Me.txtSalePrice1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtSalePrice1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSalePrice1.EditorValue = ""
-        Me.txtSalePrice1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSalePrice1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalePrice1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSalePrice1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSalePrice1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -390,7 +390,7 @@ Partial Class frmProduct
         Me.txtSalePrice1.TextWidth = 200
         'txtSalePrice2
         Me.txtSalePrice2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSalePrice2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSalePrice2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalePrice2.ColumnSepWidth = CType(1, Byte)
         Me.txtSalePrice2.EditorAutoSize = True
         Me.txtSalePrice2.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -404,9 +404,9 @@ Partial Class frmProduct
         Me.txtSalePrice2.EditorLocked = False
         Me.txtSalePrice2.EditorMultiLine = False
         Me.txtSalePrice2.EditorText = ""
-        Me.txtSalePrice2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtSalePrice2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSalePrice2.EditorValue = ""
-        Me.txtSalePrice2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSalePrice2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalePrice2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSalePrice2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSalePrice2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -437,7 +437,7 @@ Partial Class frmProduct
         Me.txtSalePrice2.TextWidth = 200
         'txtPurchasePrice
         Me.txtPurchasePrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtPurchasePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtPurchasePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPurchasePrice.ColumnSepWidth = CType(1, Byte)
         Me.txtPurchasePrice.EditorAutoSize = True
         Me.txtPurchasePrice.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -451,9 +451,9 @@ Partial Class frmProduct
         Me.txtPurchasePrice.EditorLocked = False
         Me.txtPurchasePrice.EditorMultiLine = False
         Me.txtPurchasePrice.EditorText = ""
-        Me.txtPurchasePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtPurchasePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPurchasePrice.EditorValue = ""
-        Me.txtPurchasePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtPurchasePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPurchasePrice.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPurchasePrice.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPurchasePrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -484,7 +484,7 @@ Partial Class frmProduct
         Me.txtPurchasePrice.TextWidth = 200
         'txtSalePrice
         Me.txtSalePrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSalePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSalePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalePrice.ColumnSepWidth = CType(1, Byte)
         Me.txtSalePrice.EditorAutoSize = True
         Me.txtSalePrice.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -498,9 +498,9 @@ Partial Class frmProduct
         Me.txtSalePrice.EditorLocked = False
         Me.txtSalePrice.EditorMultiLine = False
         Me.txtSalePrice.EditorText = ""
-        Me.txtSalePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtSalePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSalePrice.EditorValue = ""
-        Me.txtSalePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSalePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalePrice.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSalePrice.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSalePrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -531,7 +531,7 @@ Partial Class frmProduct
         Me.txtSalePrice.TextWidth = 200
         'txtABC
         Me.txtABC.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtABC.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtABC.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtABC.ColumnSepWidth = CType(1, Byte)
         Me.txtABC.EditorAutoSize = True
         Me.txtABC.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -545,9 +545,9 @@ Partial Class frmProduct
         Me.txtABC.EditorLocked = False
         Me.txtABC.EditorMultiLine = False
         Me.txtABC.EditorText = ""
-        Me.txtABC.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtABC.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtABC.EditorValue = ""
-        Me.txtABC.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtABC.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtABC.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtABC.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtABC.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -585,7 +585,7 @@ Partial Class frmProduct
         Me.Label2.Text = "图片尺寸" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "不要过大"
         'txtSpecification
         Me.txtSpecification.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSpecification.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSpecification.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSpecification.ColumnSepWidth = CType(1, Byte)
         Me.txtSpecification.EditorAutoSize = True
         Me.txtSpecification.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -599,9 +599,9 @@ Partial Class frmProduct
         Me.txtSpecification.EditorLocked = False
         Me.txtSpecification.EditorMultiLine = False
         Me.txtSpecification.EditorText = ""
-        Me.txtSpecification.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtSpecification.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSpecification.EditorValue = ""
-        Me.txtSpecification.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSpecification.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSpecification.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSpecification.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSpecification.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -639,7 +639,7 @@ Partial Class frmProduct
         Me.Label1.Text = "产品图片："
         'txtProductInventory
         Me.txtProductInventory.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtProductInventory.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtProductInventory.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductInventory.ColumnSepWidth = CType(1, Byte)
         Me.txtProductInventory.EditorAutoSize = True
         Me.txtProductInventory.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -653,9 +653,9 @@ Partial Class frmProduct
         Me.txtProductInventory.EditorLocked = False
         Me.txtProductInventory.EditorMultiLine = False
         Me.txtProductInventory.EditorText = ""
-        Me.txtProductInventory.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtProductInventory.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductInventory.EditorValue = ""
-        Me.txtProductInventory.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtProductInventory.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductInventory.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductInventory.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductInventory.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -714,7 +714,7 @@ Partial Class frmProduct
         Me.btnCategoryID.Text = "设置"
         'txtProductCode
         Me.txtProductCode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtProductCode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtProductCode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductCode.ColumnSepWidth = CType(1, Byte)
         Me.txtProductCode.EditorAutoSize = True
         Me.txtProductCode.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -728,9 +728,9 @@ Partial Class frmProduct
         Me.txtProductCode.EditorLocked = False
         Me.txtProductCode.EditorMultiLine = False
         Me.txtProductCode.EditorText = ""
-        Me.txtProductCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtProductCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductCode.EditorValue = ""
-        Me.txtProductCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtProductCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductCode.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductCode.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductCode.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -761,7 +761,7 @@ Partial Class frmProduct
         Me.txtProductCode.TextWidth = 200
         'txtProductName
         Me.txtProductName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtProductName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtProductName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductName.ColumnSepWidth = CType(1, Byte)
         Me.txtProductName.EditorAutoSize = True
         Me.txtProductName.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -775,9 +775,9 @@ Partial Class frmProduct
         Me.txtProductName.EditorLocked = False
         Me.txtProductName.EditorMultiLine = False
         Me.txtProductName.EditorText = ""
-        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductName.EditorValue = ""
-        Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -808,7 +808,7 @@ Partial Class frmProduct
         Me.txtProductName.TextWidth = 200
         'txtUnitID
         Me.txtUnitID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtUnitID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtUnitID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtUnitID.ColumnSepWidth = CType(1, Byte)
         Me.txtUnitID.EditorAutoSize = True
         Me.txtUnitID.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -822,9 +822,9 @@ Partial Class frmProduct
         Me.txtUnitID.EditorLocked = False
         Me.txtUnitID.EditorMultiLine = False
         Me.txtUnitID.EditorText = ""
-        Me.txtUnitID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtUnitID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtUnitID.EditorValue = ""
-        Me.txtUnitID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtUnitID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtUnitID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtUnitID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtUnitID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -855,7 +855,7 @@ Partial Class frmProduct
         Me.txtUnitID.TextWidth = 200
         'txtSafetyStockLevel
         Me.txtSafetyStockLevel.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtSafetyStockLevel.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtSafetyStockLevel.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSafetyStockLevel.ColumnSepWidth = CType(1, Byte)
         Me.txtSafetyStockLevel.EditorAutoSize = True
         Me.txtSafetyStockLevel.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -869,9 +869,9 @@ Partial Class frmProduct
         Me.txtSafetyStockLevel.EditorLocked = False
         Me.txtSafetyStockLevel.EditorMultiLine = False
         Me.txtSafetyStockLevel.EditorText = ""
-        Me.txtSafetyStockLevel.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtSafetyStockLevel.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSafetyStockLevel.EditorValue = ""
-        Me.txtSafetyStockLevel.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtSafetyStockLevel.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSafetyStockLevel.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSafetyStockLevel.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSafetyStockLevel.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -902,7 +902,7 @@ Partial Class frmProduct
         Me.txtSafetyStockLevel.TextWidth = 200
         'txtProductNote
         Me.txtProductNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtProductNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtProductNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductNote.ColumnSepWidth = CType(1, Byte)
         Me.txtProductNote.EditorAutoSize = True
         Me.txtProductNote.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -916,9 +916,9 @@ Partial Class frmProduct
         Me.txtProductNote.EditorLocked = False
         Me.txtProductNote.EditorMultiLine = False
         Me.txtProductNote.EditorText = ""
-        Me.txtProductNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtProductNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductNote.EditorValue = ""
-        Me.txtProductNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtProductNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductNote.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -949,7 +949,7 @@ Partial Class frmProduct
         Me.txtProductNote.TextWidth = 200
         'txtCategoryID
         Me.txtCategoryID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtCategoryID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtCategoryID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCategoryID.ColumnSepWidth = CType(1, Byte)
         Me.txtCategoryID.EditorAutoSize = True
         Me.txtCategoryID.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -963,9 +963,9 @@ Partial Class frmProduct
         Me.txtCategoryID.EditorLocked = False
         Me.txtCategoryID.EditorMultiLine = False
         Me.txtCategoryID.EditorText = ""
-        Me.txtCategoryID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtCategoryID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtCategoryID.EditorValue = ""
-        Me.txtCategoryID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtCategoryID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCategoryID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCategoryID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCategoryID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -996,7 +996,7 @@ Partial Class frmProduct
         Me.txtCategoryID.TextWidth = 200
         'txtShortCut
         Me.txtShortCut.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtShortCut.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtShortCut.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShortCut.ColumnSepWidth = CType(1, Byte)
         Me.txtShortCut.EditorAutoSize = True
         Me.txtShortCut.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1010,9 +1010,9 @@ Partial Class frmProduct
         Me.txtShortCut.EditorLocked = False
         Me.txtShortCut.EditorMultiLine = False
         Me.txtShortCut.EditorText = ""
-        Me.txtShortCut.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtShortCut.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShortCut.EditorValue = ""
-        Me.txtShortCut.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtShortCut.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShortCut.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShortCut.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShortCut.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1067,7 +1067,7 @@ Partial Class frmProduct
         Me.GroupBoxOverTime.Text = "计费规则"
         'txtCT_ChargeUnit
         Me.txtCT_ChargeUnit.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtCT_ChargeUnit.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtCT_ChargeUnit.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCT_ChargeUnit.ColumnSepWidth = CType(1, Byte)
         Me.txtCT_ChargeUnit.EditorAutoSize = True
         Me.txtCT_ChargeUnit.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1081,9 +1081,9 @@ Partial Class frmProduct
         Me.txtCT_ChargeUnit.EditorLocked = False
         Me.txtCT_ChargeUnit.EditorMultiLine = False
         Me.txtCT_ChargeUnit.EditorText = ""
-        Me.txtCT_ChargeUnit.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtCT_ChargeUnit.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtCT_ChargeUnit.EditorValue = ""
-        Me.txtCT_ChargeUnit.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtCT_ChargeUnit.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCT_ChargeUnit.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCT_ChargeUnit.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCT_ChargeUnit.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1114,7 +1114,7 @@ Partial Class frmProduct
         Me.txtCT_ChargeUnit.TextWidth = 200
         'txtCT_FirstPeriodTakeAll
         Me.txtCT_FirstPeriodTakeAll.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtCT_FirstPeriodTakeAll.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtCT_FirstPeriodTakeAll.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCT_FirstPeriodTakeAll.ColumnSepWidth = CType(1, Byte)
         Me.txtCT_FirstPeriodTakeAll.EditorAutoSize = True
         Me.txtCT_FirstPeriodTakeAll.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1128,9 +1128,9 @@ Partial Class frmProduct
         Me.txtCT_FirstPeriodTakeAll.EditorLocked = False
         Me.txtCT_FirstPeriodTakeAll.EditorMultiLine = False
         Me.txtCT_FirstPeriodTakeAll.EditorText = "CT_FirstPeriodTakeAll"
-        Me.txtCT_FirstPeriodTakeAll.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eCheckBox
+        Me.txtCT_FirstPeriodTakeAll.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtCT_FirstPeriodTakeAll.EditorValue = 0
-        Me.txtCT_FirstPeriodTakeAll.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtCT_FirstPeriodTakeAll.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCT_FirstPeriodTakeAll.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCT_FirstPeriodTakeAll.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCT_FirstPeriodTakeAll.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1194,8 +1194,8 @@ Partial Class frmProduct
         Me.grdOverTime.TabStop = False
         Me.grdOverTime.Zoom = 1.0!
         'txtChargeTimePeriod
-        Me.txtChargeTimePeriod.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Horizontal
-        Me.txtChargeTimePeriod.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtChargeTimePeriod.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Width
+        Me.txtChargeTimePeriod.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtChargeTimePeriod.ColumnSepWidth = CType(1, Byte)
         Me.txtChargeTimePeriod.EditorAutoSize = True
         Me.txtChargeTimePeriod.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1209,9 +1209,9 @@ Partial Class frmProduct
         Me.txtChargeTimePeriod.EditorLocked = False
         Me.txtChargeTimePeriod.EditorMultiLine = False
         Me.txtChargeTimePeriod.EditorText = ""
-        Me.txtChargeTimePeriod.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtChargeTimePeriod.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtChargeTimePeriod.EditorValue = ""
-        Me.txtChargeTimePeriod.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtChargeTimePeriod.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtChargeTimePeriod.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtChargeTimePeriod.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtChargeTimePeriod.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1241,8 +1241,8 @@ Partial Class frmProduct
         Me.txtChargeTimePeriod.TextMultiLine = False
         Me.txtChargeTimePeriod.TextWidth = 70
         'txtLessThanTimePeriod
-        Me.txtLessThanTimePeriod.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Horizontal
-        Me.txtLessThanTimePeriod.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtLessThanTimePeriod.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Width
+        Me.txtLessThanTimePeriod.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtLessThanTimePeriod.ColumnSepWidth = CType(1, Byte)
         Me.txtLessThanTimePeriod.EditorAutoSize = True
         Me.txtLessThanTimePeriod.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1256,9 +1256,9 @@ Partial Class frmProduct
         Me.txtLessThanTimePeriod.EditorLocked = False
         Me.txtLessThanTimePeriod.EditorMultiLine = False
         Me.txtLessThanTimePeriod.EditorText = ""
-        Me.txtLessThanTimePeriod.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtLessThanTimePeriod.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtLessThanTimePeriod.EditorValue = ""
-        Me.txtLessThanTimePeriod.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtLessThanTimePeriod.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtLessThanTimePeriod.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtLessThanTimePeriod.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtLessThanTimePeriod.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1304,7 +1304,7 @@ Partial Class frmProduct
         Me.GroupBox2.Text = "消费项目多步提成设置"
         'txtMentionValue2
         Me.txtMentionValue2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtMentionValue2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtMentionValue2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionValue2.ColumnSepWidth = CType(1, Byte)
         Me.txtMentionValue2.EditorAutoSize = True
         Me.txtMentionValue2.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1318,9 +1318,9 @@ Partial Class frmProduct
         Me.txtMentionValue2.EditorLocked = False
         Me.txtMentionValue2.EditorMultiLine = False
         Me.txtMentionValue2.EditorText = ""
-        Me.txtMentionValue2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtMentionValue2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionValue2.EditorValue = ""
-        Me.txtMentionValue2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DoubleType
+        Me.txtMentionValue2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtMentionValue2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionValue2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionValue2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1351,7 +1351,7 @@ Partial Class frmProduct
         Me.txtMentionValue2.TextWidth = 70
         'txtMentionType
         Me.txtMentionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtMentionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtMentionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionType.ColumnSepWidth = CType(1, Byte)
         Me.txtMentionType.EditorAutoSize = True
         Me.txtMentionType.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1365,9 +1365,9 @@ Partial Class frmProduct
         Me.txtMentionType.EditorLocked = False
         Me.txtMentionType.EditorMultiLine = False
         Me.txtMentionType.EditorText = ""
-        Me.txtMentionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eComboBox
+        Me.txtMentionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMentionType.EditorValue = ""
-        Me.txtMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMentionType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1398,7 +1398,7 @@ Partial Class frmProduct
         Me.txtMentionType.TextWidth = 70
         'txtMentionName
         Me.txtMentionName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtMentionName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtMentionName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionName.ColumnSepWidth = CType(1, Byte)
         Me.txtMentionName.EditorAutoSize = True
         Me.txtMentionName.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1412,9 +1412,9 @@ Partial Class frmProduct
         Me.txtMentionName.EditorLocked = False
         Me.txtMentionName.EditorMultiLine = False
         Me.txtMentionName.EditorText = ""
-        Me.txtMentionName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtMentionName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionName.EditorValue = ""
-        Me.txtMentionName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtMentionName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMentionName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1445,7 +1445,7 @@ Partial Class frmProduct
         Me.txtMentionName.TextWidth = 200
         'txtDeductFromTotal
         Me.txtDeductFromTotal.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtDeductFromTotal.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtDeductFromTotal.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDeductFromTotal.ColumnSepWidth = CType(1, Byte)
         Me.txtDeductFromTotal.EditorAutoSize = True
         Me.txtDeductFromTotal.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1459,9 +1459,9 @@ Partial Class frmProduct
         Me.txtDeductFromTotal.EditorLocked = False
         Me.txtDeductFromTotal.EditorMultiLine = False
         Me.txtDeductFromTotal.EditorText = "DeductFromTotal"
-        Me.txtDeductFromTotal.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eCheckBox
+        Me.txtDeductFromTotal.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtDeductFromTotal.EditorValue = 0
-        Me.txtDeductFromTotal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringType
+        Me.txtDeductFromTotal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtDeductFromTotal.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtDeductFromTotal.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtDeductFromTotal.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -1526,7 +1526,7 @@ Partial Class frmProduct
         Me.grdProductMention.Zoom = 1.0!
         'txtMentionValue
         Me.txtMentionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtMentionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtMentionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionValue.ColumnSepWidth = CType(1, Byte)
         Me.txtMentionValue.EditorAutoSize = True
         Me.txtMentionValue.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1540,9 +1540,9 @@ Partial Class frmProduct
         Me.txtMentionValue.EditorLocked = False
         Me.txtMentionValue.EditorMultiLine = False
         Me.txtMentionValue.EditorText = ""
-        Me.txtMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eTextBox
+        Me.txtMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionValue.EditorValue = ""
-        Me.txtMentionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.DoubleType
+        Me.txtMentionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtMentionValue.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionValue.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -59,11 +59,11 @@ Partial Class frmProductCategory
         '
         'CtlShopSelected
         '
-        Me.CtlShopSelected.BtnMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeBtnMode.AddOneItem
+        Me.CtlShopSelected.BtnMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeBtnMode.AddAndRemove
         Me.CtlShopSelected.DataChanged = False
         Me.CtlShopSelected.EditorValue = ""
         Me.CtlShopSelected.LabelHeight = 25
-        Me.CtlShopSelected.LabelHeightMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeLabelHeightMode.Specifid
+        Me.CtlShopSelected.LabelHeightMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeLabelHeightMode.Fixed
         Me.CtlShopSelected.LabelText = "项目"
         Me.CtlShopSelected.Location = New System.Drawing.Point(20, 166)
         Me.CtlShopSelected.Name = "CtlShopSelected"
@@ -72,7 +72,7 @@ Partial Class frmProductCategory
         '
         'txtCategoryName
         '
-        Me.txtCategoryName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeAll
+        Me.txtCategoryName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCategoryName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCategoryName.ColumnSepWidth = CType(1, Byte)
         Me.txtCategoryName.EditorAutoSize = True
@@ -87,9 +87,9 @@ Partial Class frmProductCategory
         Me.txtCategoryName.EditorLocked = False
         Me.txtCategoryName.EditorMultiLine = False
         Me.txtCategoryName.EditorText = ""
-        Me.txtCategoryName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtCategoryName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCategoryName.EditorValue = ""
-        Me.txtCategoryName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.SmallString
+        Me.txtCategoryName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCategoryName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCategoryName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCategoryName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -121,7 +121,7 @@ Partial Class frmProductCategory
         '
         'txtCategoryType
         '
-        Me.txtCategoryType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeAll
+        Me.txtCategoryType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCategoryType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCategoryType.ColumnSepWidth = CType(1, Byte)
         Me.txtCategoryType.EditorAutoSize = True
@@ -138,7 +138,7 @@ Partial Class frmProductCategory
         Me.txtCategoryType.EditorText = ""
         Me.txtCategoryType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtCategoryType.EditorValue = ""
-        Me.txtCategoryType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.SmallString
+        Me.txtCategoryType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCategoryType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCategoryType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCategoryType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -170,7 +170,7 @@ Partial Class frmProductCategory
         '
         'txtSafetyStockLevel
         '
-        Me.txtSafetyStockLevel.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeAll
+        Me.txtSafetyStockLevel.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtSafetyStockLevel.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSafetyStockLevel.ColumnSepWidth = CType(1, Byte)
         Me.txtSafetyStockLevel.EditorAutoSize = True
@@ -185,9 +185,9 @@ Partial Class frmProductCategory
         Me.txtSafetyStockLevel.EditorLocked = False
         Me.txtSafetyStockLevel.EditorMultiLine = False
         Me.txtSafetyStockLevel.EditorText = ""
-        Me.txtSafetyStockLevel.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtSafetyStockLevel.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSafetyStockLevel.EditorValue = ""
-        Me.txtSafetyStockLevel.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.SmallString
+        Me.txtSafetyStockLevel.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSafetyStockLevel.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSafetyStockLevel.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSafetyStockLevel.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -219,7 +219,7 @@ Partial Class frmProductCategory
         '
         'txtCategoryNote
         '
-        Me.txtCategoryNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeAll
+        Me.txtCategoryNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCategoryNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCategoryNote.ColumnSepWidth = CType(1, Byte)
         Me.txtCategoryNote.EditorAutoSize = True
@@ -234,9 +234,9 @@ Partial Class frmProductCategory
         Me.txtCategoryNote.EditorLocked = False
         Me.txtCategoryNote.EditorMultiLine = False
         Me.txtCategoryNote.EditorText = ""
-        Me.txtCategoryNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtCategoryNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCategoryNote.EditorValue = ""
-        Me.txtCategoryNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.SmallString
+        Me.txtCategoryNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCategoryNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCategoryNote.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCategoryNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -268,7 +268,7 @@ Partial Class frmProductCategory
         '
         'txtAllowShopLimited
         '
-        Me.txtAllowShopLimited.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeAll
+        Me.txtAllowShopLimited.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAllowShopLimited.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowShopLimited.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowShopLimited.EditorAutoSize = True
@@ -285,7 +285,7 @@ Partial Class frmProductCategory
         Me.txtAllowShopLimited.EditorText = "AllowShopLimited"
         Me.txtAllowShopLimited.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtAllowShopLimited.EditorValue = 0
-        Me.txtAllowShopLimited.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.SmallString
+        Me.txtAllowShopLimited.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAllowShopLimited.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAllowShopLimited.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAllowShopLimited.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -89,15 +89,15 @@ Public Class frmProductCategory
 		' The action button tabs after every field.
 		Me.AC.TabIndex = m_ProductCategoryTbl.Fields.Count + 1
 
-		If m_CurAction = lbeEditStatus.eAdd Then
+		If m_CurAction = lbeEditStatus.esNew Then
 			Me.Text = Me.Text & "->新增"
-			Me.AC.ExecAction(lbeButtonType.eNew)
-		ElseIf m_CurAction = lbeEditStatus.eEdit Then
+			Me.AC.ExecAction(lbeButtonType.btNew)
+		ElseIf m_CurAction = lbeEditStatus.esModify Then
 			Me.Text = Me.Text & "->修改"
-			Me.AC.ExecAction(lbeButtonType.eEdit)
-		ElseIf m_CurAction = lbeEditStatus.eQuery Then
+			Me.AC.ExecAction(lbeButtonType.btModify)
+		ElseIf m_CurAction = lbeEditStatus.esSearch Then
 			Me.Text = Me.Text & "->查询"
-			Me.AC.ExecAction(lbeButtonType.eQuery)
+			Me.AC.ExecAction(lbeButtonType.btSearch)
 		End If
 
         ' This runs after ExecAction so the checkbox holds the loaded record's value; the shop
@@ -112,9 +112,9 @@ Public Class frmProductCategory
 	Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As DataAction.CDataActionParams) Handles AC.AfterAction
 		Dim oCurRecord As CProductCategoryTbl.CProductCategoryRecord
 		' Cancel skips reloading the shop list, so the last shown selection stays.
-		If e.ClickButton <> lbeButtonType.eCancel Then
+		If e.ClickButton <> lbeButtonType.btCancel Then
             Select Case AC.EditStatus
-                Case lbeEditStatus.eAdd, lbeEditStatus.eEdit
+                Case lbeEditStatus.esNew, lbeEditStatus.esModify
                     oCurRecord = DirectCast(AC.TableOperater.CurrentRecord, CProductCategoryTbl.CProductCategoryRecord)
                     m_ProductCategoryTbl.CurProductCategRecord = oCurRecord
                     oCurRecord.CategoryShopTbl.LoadFromTable()
@@ -125,7 +125,7 @@ Public Class frmProductCategory
     End Sub
 
     Private Function pGetShopComboBoxItems() As TIntKeyValueList
-        Dim retList As New TIntKeyValueList(TKeyValueList(Of Integer).SortByMode.SortByKeyString, True)
+        Dim retList As New TIntKeyValueList(TIntKeyValueList.SortByMode.ByKey, True)
 
 
         Dim oShopList As TIntKeyValueList
@@ -154,7 +154,7 @@ Public Class frmProductCategory
         Dim oCurRecord As CProductCategoryTbl.CProductCategoryRecord
         Select Case e.EditStatus
 
-            Case lbeEditStatus.eAdd, lbeEditStatus.eEdit
+            Case lbeEditStatus.esNew, lbeEditStatus.esModify
                 If CtlShopSelected.DataChanged Then
                     oCurRecord = DirectCast(AC.TableOperater.CurrentRecord, CProductCategoryTbl.CProductCategoryRecord)
                     m_ProductCategoryTbl.CurProductCategRecord = oCurRecord
@@ -174,10 +174,10 @@ Public Class frmProductCategory
         Select Case e.EditStatus
             ' Adding keeps the dialog open and only flags the table and the shared category lists
             ' as changed. Editing also closes the form.
-            Case lbeEditStatus.eAdd
+            Case lbeEditStatus.esNew
 				m_ProductCategoryTbl.DataChanged = True
                 g_App.ObjectManager.EnumComboItems.gProductCategChanged = True
-			Case lbeEditStatus.eEdit
+			Case lbeEditStatus.esModify
 				' m_GridRow is only optional in the constructor; editing needs a row passed in,
 				' because it is used here without a check.
 				m_GridRow.Grid.BeginUpdate()
@@ -210,9 +210,9 @@ Public Class frmProductCategory
 
     Private Sub AC_AfterNewRecord(ByVal eEditStatus As lbDataAccessHelper.lbnDataAccess.lbeEditStatus, ByVal oCurRecord As lbDataAccessHelper.lbnDataAccess.TRecordBase) Handles AC.AfterNewRecord
         Dim TempRecord As VIPCardLibrary.Products.CProductCategoryTbl.CProductCategoryRecord
-        If eEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.eAdd Then
+        If eEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew Then
             TempRecord = oCurRecord
-        ElseIf eEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.eEdit Then
+        ElseIf eEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify Then
         End If
     End Sub
 End Class

@@ -31,7 +31,7 @@ Public Class frmProductCategoryList
 
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If Me.grd.CurrentCell.IsValid Then
-            Dim oForm As New frmProductCategory(m_ProductCategoryTbl, lbeEditStatus.emModifying, Me.grd.CurrentCell.Row)
+            Dim oForm As New frmProductCategory(m_ProductCategoryTbl, lbeEditStatus.esModify, Me.grd.CurrentCell.Row)
             oForm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -250,7 +250,7 @@ Public Class frmProductCategoryList
             ' made in this dialog. Only those changes trigger a re-query.
             Me.m_ProductCategoryTbl.DataChanged = False
             Me.m_ProductCategoryTbl.RelatedNetGrid = Me.grd
-            oForm = New frmProductCategory(Me.m_ProductCategoryTbl, lbeEditStatus.emNew, Nothing)
+            oForm = New frmProductCategory(Me.m_ProductCategoryTbl, lbeEditStatus.esNew, Nothing)
             oForm.ShowDialog()
             If Me.m_ProductCategoryTbl.DataChanged Then
                 Me.CtlDataNavigate1.RefreshEnquiry()
@@ -261,7 +261,7 @@ Public Class frmProductCategoryList
 
         If InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If Me.grd.CurrentCell.IsValid Then
-                oForm = New frmProductCategory(Me.m_ProductCategoryTbl, lbeEditStatus.emModifying, Me.grd.CurrentCell.Row)
+                oForm = New frmProductCategory(Me.m_ProductCategoryTbl, lbeEditStatus.esModify, Me.grd.CurrentCell.Row)
                 oForm.ShowDialog()
             End If
             Return

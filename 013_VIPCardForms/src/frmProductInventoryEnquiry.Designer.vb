@@ -202,7 +202,7 @@ Partial Class frmProductInventoryEnquiry
         Me.txtProductState.EditorText = ""
         Me.txtProductState.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtProductState.EditorValue = ""
-        Me.txtProductState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EditorDefault
+        Me.txtProductState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductState.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtProductState.LabelForeColor = System.Drawing.Color.Black
         Me.txtProductState.LabelText = "State"
@@ -239,7 +239,7 @@ Partial Class frmProductInventoryEnquiry
         Me.txtShopID.EditorText = ""
         Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.EditorDefault
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID.LabelForeColor = System.Drawing.Color.Black
         Me.txtShopID.LabelText = "ShopID"

@@ -75,7 +75,7 @@ Public Class frmProductInventoryEnquiry
         End With
         m_ProductInventoryEnquiryTbl.AdjustTabIndex(0)
 
-        m_ProductInventoryRecord = m_ProductInventoryEnquiryTbl.NewRecord(lbeRecordState.Fresh)
+        m_ProductInventoryRecord = m_ProductInventoryEnquiryTbl.NewRecord(lbeRecordState.rsAdded)
         ' Starts on the operating shop, so the first query is limited to that shop.
         m_ProductInventoryRecord.ShopID = g_App.OpShopID
 
@@ -272,7 +272,7 @@ Public Class frmProductInventoryEnquiry
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         ' The report is built from the rows currently held in the grid, not from a new query.
-        m_ProductInventoryEnquiryTbl.LoadFromGrid(grdDetail, False, lbeRecordState.Unchanged)
+        m_ProductInventoryEnquiryTbl.LoadFromGrid(grdDetail, False, lbeRecordState.rsModified)
 
         Dim p As New RptProductInventoryEnquiry(m_ProductInventoryEnquiryTbl, Me)
         Dim f As New frmCommonPrint(p)

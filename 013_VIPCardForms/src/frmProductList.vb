@@ -127,7 +127,7 @@ Public Class frmProductList
         If grd.Rows.Count > 0 AndAlso grd.RowIsValid(lRow) Then
             Dim SelectedRow As ExportedRow = grd.Rows(lRow)
 
-            Dim oProductRecord As CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.NewToAddToDB)
+            Dim oProductRecord As CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsAdded)
 
             oProductRecord.GetValuesFromGridRow(SelectedRow, True)
 
@@ -137,11 +137,11 @@ Public Class frmProductList
             Else
                 If g_App.HasClientCustomApp AndAlso _
                     g_App.ClientCustomApp.TryGetCustomFunc("pdModify") Then
-                    g_App.ClientCustomApp.CallCustomFunc(g_App, "pdModify", m_ProductTbl, lbeEditStatus.eModify, SelectedRow)
+                    g_App.ClientCustomApp.CallCustomFunc(g_App, "pdModify", m_ProductTbl, lbeEditStatus.esModify, SelectedRow)
                 ElseIf True Then
                     Dim frmEdit As Windows.Forms.Form
 
-                    frmEdit = New frmProduct(m_ProductTbl, lbeEditStatus.eModify, SelectedRow)
+                    frmEdit = New frmProduct(m_ProductTbl, lbeEditStatus.esModify, SelectedRow)
                     frmEdit.ShowDialog(g_App.MainForm)
                 End If
             End If
@@ -327,7 +327,7 @@ Public Class frmProductList
             If g_App.UR.Funcs.ContainsKey(FuncID) Then
                 Func = g_App.UR.Funcs.Item(FuncID)
 
-                FuncExecArg = New CFuncExecArgs(Func, lbDataAccessHelper.lbnUserRight.lbeExecMethod.AllMethod)
+                FuncExecArg = New CFuncExecArgs(Func, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
 
                 CtlToolBar1_ExecuteFunc(sender, FuncExecArg)
             End If
@@ -547,9 +547,9 @@ Public Class frmProductList
 
             If g_App.HasClientCustomApp AndAlso _
                 g_App.ClientCustomApp.TryGetCustomFunc("pdAddNew") Then
-                g_App.ClientCustomApp.CallCustomFunc(g_App, "pdAddNew", m_ProductTbl, lbeEditStatus.eAddNew, Nothing)
+                g_App.ClientCustomApp.CallCustomFunc(g_App, "pdAddNew", m_ProductTbl, lbeEditStatus.esNew, Nothing)
             ElseIf True Then
-                frm = New frmProduct(m_ProductTbl, lbeEditStatus.eAddNew, Nothing)
+                frm = New frmProduct(m_ProductTbl, lbeEditStatus.esNew, Nothing)
                 frm.ShowDialog()
                 ' A category change during the add reloads the whole form, which also requeries,
                 ' so the normal refresh is skipped.
@@ -693,7 +693,7 @@ Public Class frmProductList
 
             If CBool(oSelectedRow("Selected").Value) Then
 
-                Record = m_ProductTbl.NewRecord(lbeRecordState.NewToAddToDB)
+                Record = m_ProductTbl.NewRecord(lbeRecordState.rsAdded)
                 Record.GetValuesFromGridRow(oSelectedRow, False)
 
                 If Not oProductRecords.ContainsKey(Record.ProductID) Then
@@ -705,7 +705,7 @@ Public Class frmProductList
         If oProductRecords.Count < 1 AndAlso grd.RowIsValid(grd.CurrentRowIndex) Then
             oSelectedRow = grd.Rows(grd.CurrentRowIndex)
 
-            Record = m_ProductTbl.NewRecord(lbeRecordState.NewToAddToDB)
+            Record = m_ProductTbl.NewRecord(lbeRecordState.rsAdded)
             Record.GetValuesFromGridRow(oSelectedRow, False)
             If Not oProductRecords.ContainsKey(Record.ProductID) Then
                 oProductRecords.Add(Record.ProductID, Record)
@@ -722,7 +722,7 @@ Public Class frmProductList
 
             oSelectedRow = grd.Rows(grd.CurrentRowIndex)
 
-            oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.NewToAddToDB)
+            oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsAdded)
             oProductRecord.GetValuesFromGridRow(oSelectedRow, bGetDetail)
             Return oProductRecord
         Else
@@ -745,7 +745,7 @@ Public Class frmProductList
 
                 If CBool(oSelectedRow("Selected").Value) Then
 
-                    oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.BeModifyFromGrid)
+                    oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
                     oProductRecord.GetValuesFromGridRow(oSelectedRow, False)
 
                     If oProductRecord.CanChangeState Then
@@ -764,7 +764,7 @@ Public Class frmProductList
             If nChecked < 1 AndAlso grd.RowIsValid(grd.CurrentRowIndex) Then
                 oSelectedRow = grd.Rows(grd.CurrentRowIndex)
 
-                oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.BeModifyFromGrid)
+                oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
                 oProductRecord.GetValuesFromGridRow(oSelectedRow, False)
 
                 If oProductRecord.CanChangeState Then

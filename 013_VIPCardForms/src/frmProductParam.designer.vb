@@ -40,7 +40,7 @@ Partial Class frmProductParam
         '
         'txtMemberGradeIDList
         '
-        Me.txtMemberGradeIDList.BtnMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeBtnMode.ForList
+        Me.txtMemberGradeIDList.BtnMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeBtnMode.AddAndRemove
         Me.txtMemberGradeIDList.DataChanged = false
         Me.txtMemberGradeIDList.EditorValue = ""
         Me.txtMemberGradeIDList.LabelHeight = 25
@@ -83,7 +83,7 @@ Partial Class frmProductParam
         Me.txtProductID.EditorLocked = false
         Me.txtProductID.EditorMultiLine = false
         Me.txtProductID.EditorText = ""
-        Me.txtProductID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtProductID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductID.EditorValue = CType("",Object)
         Me.txtProductID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -121,9 +121,9 @@ Partial Class frmProductParam
         Me.txtDiscountFactor.EditorLocked = false
         Me.txtDiscountFactor.EditorMultiLine = false
         Me.txtDiscountFactor.EditorText = ""
-        Me.txtDiscountFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtDiscountFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtDiscountFactor.EditorValue = CType("",Object)
-        Me.txtDiscountFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Int32
+        Me.txtDiscountFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Integer]
         Me.txtDiscountFactor.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtDiscountFactor.LabelForeColor = System.Drawing.Color.Black
         Me.txtDiscountFactor.LabelText = "DiscountFactor"
@@ -157,9 +157,9 @@ Partial Class frmProductParam
         Me.txtScoreFactorExtend.EditorLocked = false
         Me.txtScoreFactorExtend.EditorMultiLine = false
         Me.txtScoreFactorExtend.EditorText = ""
-        Me.txtScoreFactorExtend.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtScoreFactorExtend.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtScoreFactorExtend.EditorValue = CType("",Object)
-        Me.txtScoreFactorExtend.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Int32
+        Me.txtScoreFactorExtend.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Integer]
         Me.txtScoreFactorExtend.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtScoreFactorExtend.LabelForeColor = System.Drawing.Color.Black
         Me.txtScoreFactorExtend.LabelText = "积分系数："
@@ -193,7 +193,7 @@ Partial Class frmProductParam
         Me.txtApplyToSameCategoryProduct.EditorLocked = false
         Me.txtApplyToSameCategoryProduct.EditorMultiLine = false
         Me.txtApplyToSameCategoryProduct.EditorText = "ApplyToSameCategoryProduct"
-        Me.txtApplyToSameCategoryProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Boolean
+        Me.txtApplyToSameCategoryProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtApplyToSameCategoryProduct.EditorValue = CType(0,Object)
         Me.txtApplyToSameCategoryProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtApplyToSameCategoryProduct.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -261,9 +261,9 @@ Partial Class frmProductParam
         Me.txtScoreFactorType.EditorLocked = false
         Me.txtScoreFactorType.EditorMultiLine = false
         Me.txtScoreFactorType.EditorText = ""
-        Me.txtScoreFactorType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ForList
+        Me.txtScoreFactorType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtScoreFactorType.EditorValue = CType("",Object)
-        Me.txtScoreFactorType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Int32
+        Me.txtScoreFactorType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[Integer]
         Me.txtScoreFactorType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtScoreFactorType.LabelForeColor = System.Drawing.Color.Black
         Me.txtScoreFactorType.LabelText = "ScoreFactorType"
@@ -297,7 +297,7 @@ Partial Class frmProductParam
         Me.txtOnlyProductScore.EditorLocked = false
         Me.txtOnlyProductScore.EditorMultiLine = false
         Me.txtOnlyProductScore.EditorText = "OnlyProductScore"
-        Me.txtOnlyProductScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Boolean
+        Me.txtOnlyProductScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtOnlyProductScore.EditorValue = CType(0,Object)
         Me.txtOnlyProductScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOnlyProductScore.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -333,7 +333,7 @@ Partial Class frmProductParam
         Me.txtScoreFactor.EditorLocked = false
         Me.txtScoreFactor.EditorMultiLine = false
         Me.txtScoreFactor.EditorText = ""
-        Me.txtScoreFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtScoreFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtScoreFactor.EditorValue = CType("",Object)
         Me.txtScoreFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtScoreFactor.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

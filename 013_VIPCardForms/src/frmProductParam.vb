@@ -55,15 +55,15 @@ Public Class frmProductParam
             AC.AttachTableOperater(m_ProductParamTbl.TableOperater)
             m_ProductParamTbl.TableOperater.AdjustTabIndex(1)
             AC.TabIndex = m_ProductParamTbl.Fields.Count + 1
-            If m_CurAction = lbeEditStatus.dsInsert Then
+            If m_CurAction = lbeEditStatus.esNew Then
                 Me.Text += "->新增"
-                AC.ExecAction(lbeButtonType.btnAdd)
-            ElseIf m_CurAction = lbeEditStatus.dsEdit Then
+                AC.ExecAction(lbeButtonType.btNew)
+            ElseIf m_CurAction = lbeEditStatus.esModify Then
                 Me.Text += "->修改"
-                AC.ExecAction(lbeButtonType.btnEdit)
-            ElseIf m_CurAction = lbeEditStatus.dsView Then
+                AC.ExecAction(lbeButtonType.btModify)
+            ElseIf m_CurAction = lbeEditStatus.esBrowse Then
                 Me.Text += "->查询"
-                AC.ExecAction(lbeButtonType.btnFirstRow)
+                AC.ExecAction(lbeButtonType.btSearch)
             End If
 
             ' txtScoreFactorExtend is not attached to any field, so it takes its tab position from
@@ -83,8 +83,8 @@ Public Class frmProductParam
 
             ' Only when editing is the code box filled from the bound product ID. It is then
             ' disabled, so an existing rule keeps its product.
-            If (m_CurAction = lbeEditStatus.dsEdit) Then
-                Dim rProduct As CProductTbl.CProductRecord = CType(GetProductTbl.NewRecord(lbeRecordState.View), CProductTbl.CProductRecord)
+            If (m_CurAction = lbeEditStatus.esModify) Then
+                Dim rProduct As CProductTbl.CProductRecord = CType(GetProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
                 rProduct.ProductID = CType(txtProductID.EditorValue, Integer)
                 rProduct.GetDetail()
                 txtProductCode.Text = rProduct.ProductCode
@@ -100,9 +100,9 @@ Public Class frmProductParam
 
     End Sub
     Private Sub AC_AfterAction(ByVal sender As Object,ByVal e As DataAction.CDataActionParams) Handles AC.AfterAction
-        If e.ClickButton <> lbeButtonType.btnCancel Then
+        If e.ClickButton <> lbeButtonType.btCancel Then
             Select Case AC.EditStatus
-                Case lbeEditStatus.dsEdit, lbeEditStatus.dsInsert
+                Case lbeEditStatus.esModify, lbeEditStatus.esNew
                     Dim rec As CProductParamTbl.CProductParamRecord = CType(AC.TableOperater.CurrentRecord, CProductParamTbl.CProductParamRecord)
             End Select
         End If
@@ -110,12 +110,12 @@ Public Class frmProductParam
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.dsInsert
+            Case lbeEditStatus.esNew
                 m_ProductParamTbl.DataChanged = True
                 If MsgBox("是否继续新增记录吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then
                     Me.Close()
                 End If
-            Case lbeEditStatus.dsEdit
+            Case lbeEditStatus.esModify
                 If True Then
                     ' In edit mode m_GridRow is dereferenced, so callers opening the form to edit
                     ' must pass oGridRow.
@@ -177,7 +177,7 @@ Public Class frmProductParam
     Private Sub m_ProductSearch_ExecUserFunc(ByVal sender As Object, ByVal e As Object) Handles m_ProductSearch.ExecUserFunc
         Dim iProductID As Integer = CType(e, Integer)
         Dim rSearchProduct As CProductTbl.CProductRecord
-        rSearchProduct = CType(GetProductTbl.NewRecord(lbeRecordState.View), CProductTbl.CProductRecord)
+        rSearchProduct = CType(GetProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
         rSearchProduct.ProductID = iProductID
         rSearchProduct.GetDetail()
         txtProductCode.Text = rSearchProduct.ProductCode
@@ -211,7 +211,7 @@ Public Class frmProductParam
         Else
 
             Dim rSearchProduct As CProductTbl.CProductRecord
-            rSearchProduct = CType(GetProductTbl.NewRecord(lbeRecordState.View), CProductTbl.CProductRecord)
+            rSearchProduct = CType(GetProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
             If rSearchProduct.GetDetailExtend(strProductCode) = False Then
                 MsgBox("产品代码不存在!", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
                 txtProductCode.Key = rSearchProduct.ProductID

@@ -31,7 +31,7 @@ Public Class frmProductParamList
     Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If grd.CurrentCell.IsValid() Then
             Dim MyFrm As Form
-            MyFrm = New frmProductParam(m_ProductParamTbl, lbeEditStatus.Modify, grd.CurrentCell.Row)
+            MyFrm = New frmProductParam(m_ProductParamTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
             MyFrm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -209,7 +209,7 @@ Public Class frmProductParamList
     Private Function GetCurProductRecord() As CProductTbl.CProductRecord
         With grd
             If .RowIsValid(.CurrentRowIndex) AndAlso .Columns.Contains("ProductID") Then
-                GetCurProductRecord = m_ProductTbl.NewRecord(lbeRecordState.GetOnly)
+                GetCurProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
                 GetCurProductRecord.ProductID = .Rows(.CurrentRowIndex)("ProductID").Value
             End If
         End With
@@ -225,7 +225,7 @@ Public Class frmProductParamList
             ' refresh below.
             m_ProductParamTbl.DataChanged = False
             m_ProductParamTbl.RelatedNetGrid = Me.grd
-            frm = New frmProductParam(m_ProductParamTbl, lbeEditStatus.AddNew, Nothing)
+            frm = New frmProductParam(m_ProductParamTbl, lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
 
             If m_ProductParamTbl.DataChanged Then
@@ -235,14 +235,14 @@ Public Class frmProductParamList
 
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid() Then
-                frm = New frmProductParam(m_ProductParamTbl, lbeEditStatus.Modify, grd.CurrentCell.Row)
+                frm = New frmProductParam(m_ProductParamTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
                 frm.ShowDialog()
             End If
 
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
             Dim rec As CProductParamTbl.CProductParamRecord
             If grd.RowIsValid(grd.CurrentRowIndex) AndAlso MsgBox("你确定要删除此产品类别吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                rec = m_ProductParamTbl.NewRecord(lbeRecordState.GetOnly)
+                rec = m_ProductParamTbl.NewRecord(lbeRecordState.rsModified)
                 rec.GetValuesFromGridRow(grd.Rows(grd.CurrentRowIndex), True)
                 ' The grid row is removed only after the record is recycled successfully.
                 If rec.PutToRecycle Then grd.Rows.Remove(grd.CurrentRowIndex)
@@ -281,7 +281,7 @@ Public Class frmProductParamList
     Private Function GetShopParameterRecord(ByVal nShopID As Integer) As VIPCardLibrary.Sales.CShopParameterTbl.CShopParameterRecord
         Dim mytbl As New CShopParameterTbl(g_App, False, 0)
         Dim MyRec As CShopParameterTbl.CShopParameterRecord
-        MyRec = mytbl.NewRecord(lbeRecordState.GetOnly)
+        MyRec = mytbl.NewRecord(lbeRecordState.rsModified)
         MyRec.ShopID = nShopID
         MyRec.GetDetail()
         Return MyRec

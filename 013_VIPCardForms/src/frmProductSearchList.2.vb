@@ -79,7 +79,7 @@ Partial Public Class frmProductSearchList
 			' The first search run from the criteria tab creates a new header record and makes it
 			' the table's current record. Later runs reuse it.
 			If m_SearchHeaderRecord Is Nothing Then
-				m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.lbRecordState_New)
+				m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsAdded)
 				m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
 			End If
 
@@ -92,7 +92,7 @@ Partial Public Class frmProductSearchList
 			' An unsaved search carries no name. It is blanked after the filter is built but
 			' before GetSearchButtonText, so the caller's button text is derived from the empty
 			' name.
-			If m_EditStatus = lbeEditStatus.lbEditStatus_New Then
+			If m_EditStatus = lbeEditStatus.esNew Then
 				m_SearchHeaderRecord.SearchName = ""
 
 			End If
@@ -116,7 +116,7 @@ Partial Public Class frmProductSearchList
 
 		' A new search must be named first. If the name dialog is cancelled or the name is empty,
 		' nothing is saved.
-		If m_EditStatus = lbeEditStatus.lbEditStatus_New Then
+		If m_EditStatus = lbeEditStatus.esNew Then
 			frmGet = New frmGetEnterName("搜索名称：")
 			If frmGet.ShowDialog(Me) = DialogResult.OK Then
 				aStr = frmGet.EnterName
@@ -124,7 +124,7 @@ Partial Public Class frmProductSearchList
 					' The status is captured before pSave because saving may change m_EditStatus.
 					lastStatus = m_EditStatus
 					If pSave(aStr, True) = True Then
-						If (lastStatus = lbeEditStatus.lbEditStatus_New) Then
+						If (lastStatus = lbeEditStatus.esNew) Then
 							' The saved-search list is reloaded only after a successful first
 							' save, so the new name appears in the grid.
 							LoadGrid_Searchs()
@@ -159,7 +159,7 @@ Partial Public Class frmProductSearchList
 		' table.
 		If m_ProductExpandRecord Is Nothing Then
 			If m_ProductTbl.HasExpandTable() = True Then
-				m_ProductExpandRecord = m_ProductTbl.ExpandTable.NewRecord(lbeRecordState.lbRecordState_New)
+				m_ProductExpandRecord = m_ProductTbl.ExpandTable.NewRecord(lbeRecordState.rsAdded)
 				m_ProductExpandRecord.SetValuesToControls()
 			End If
 		Else

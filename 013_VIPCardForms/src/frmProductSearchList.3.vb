@@ -10,7 +10,7 @@ Partial Public Class frmProductSearchList
 
     '搜索条件头表
 
-    Private m_EditStatus As lbeEditStatus = lbeEditStatus.lbEdit_Inserting
+    Private m_EditStatus As lbeEditStatus = lbeEditStatus.esNew
     Private m_ControlList As New List(Of CtlTextEditor)
 
     Public Sub New(ByVal oProductListForm As ISearch_SortForm)
@@ -22,7 +22,7 @@ Partial Public Class frmProductSearchList
         ' The extra date-range field is added only once per table. It is used as a criterion and
         ' never shown in the grid.
         If Not m_ProductTbl.Fields.ContainsKey("Insert_DateRecent") Then
-            oInsertField = m_ProductTbl.Fields.AddUnUsableField("Insert_DateRecent", "最近登记时间", MyDataCategory.lbDate)
+            oInsertField = m_ProductTbl.Fields.AddUnUsableField("Insert_DateRecent", "最近登记时间", MyDataCategory.Numeric)
             oInsertField.ComboBoxFillItems.AddFrom(TRecentDateRange.gComboBoxFillItems, True)
             oInsertField.ShowInGrid = False
             oInsertField = Nothing
@@ -32,13 +32,13 @@ Partial Public Class frmProductSearchList
         m_SearchHeaderTbl = New CSearchHeaderTbl(g_App, m_ProductTbl.TableName)
         ' Records with state None serve only as holders for the editor values; they are never
         ' saved as products.
-        m_ProductRecord = m_ProductTbl.NewRecord(lbRecordState.lbRecord_None)
+        m_ProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsUnknown)
         If m_ProductTbl.HasExpandTable Then
-            m_ProductExpandRecord = m_ProductTbl.ExpandTable.NewRecord(lbRecordState.lbRecord_None)
+            m_ProductExpandRecord = m_ProductTbl.ExpandTable.NewRecord(lbeRecordState.rsUnknown)
         Else
             m_ProductExpandRecord = Nothing
         End If
-        m_EditStatus = lbeEditStatus.lbEdit_Inserting
+        m_EditStatus = lbeEditStatus.esNew
         '
         'This call is required by the Windows Form Designer.
         '
@@ -106,8 +106,8 @@ Partial Public Class frmProductSearchList
     ''' Starts a new search in Inserting mode. Until it is saved, the header is only a New record.
     ''' </summary>
     Public Sub CreateNewSearch()
-        m_EditStatus = lbeEditStatus.lbEdit_Inserting
-        m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbRecordState.lbRecord_New)
+        m_EditStatus = lbeEditStatus.esNew
+        m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsAdded)
         m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
         pResetCurSearch()
         UpdateMeText()
@@ -156,7 +156,7 @@ Partial Public Class frmProductSearchList
         If grd.RowIsValid(e.RowIndex) Then
             ' The header is rebuilt from the clicked grid row with state None, not New, so later
             ' Delete and save act on the stored record rather than inserting one.
-            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbRecordState.lbRecord_None)
+            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsUnknown)
             m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
             m_SearchHeaderRecord.GetValuesFromGridRow(grd.Rows(e.RowIndex), False)
             Dim oPorductSearchDetailTbl As CSearchDetailTbl
@@ -170,10 +170,10 @@ Partial Public Class frmProductSearchList
                 ' Marking the header Modified makes pSave empty its old detail rows before writing
                 ' the new ones.
                 m_SearchHeaderRecord.SetModified()
-                m_ProductRecord = m_ProductTbl.NewRecord(lbRecordState.lbRecord_None)
+                m_ProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsUnknown)
                 m_ProductTbl.CurRecord = m_ProductRecord
                 If m_ProductTbl.HasExpandTable Then
-                    m_ProductExpandRecord = m_ProductTbl.ExpandTable.NewRecord(lbRecordState.lbRecord_None)
+                    m_ProductExpandRecord = m_ProductTbl.ExpandTable.NewRecord(lbeRecordState.rsUnknown)
                 Else
                     m_ProductExpandRecord = Nothing
                 End If
@@ -197,7 +197,7 @@ Partial Public Class frmProductSearchList
                     m_ProductExpandRecord.SetValuesToControls()
                 End If
                 pLoadCtlValues(m_SearchHeaderRecord)
-                m_EditStatus = lbeEditStatus.lbEdit_Modify
+                m_EditStatus = lbeEditStatus.esModify
                 UpdateMeText()
                 TabControl1.SelectedTab = TabPage1
             ElseIf sCtlName = "btnSearch" Then
@@ -230,8 +230,8 @@ Partial Public Class frmProductSearchList
 
     Private Function pSave(ByVal sSearchName As String, ByVal bForceSearch As Boolean) As Boolean
         Dim sWhere As String
-        If m_EditStatus = lbeEditStatus.lbEdit_Inserting Then
-            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbRecordState.lbRecord_New)
+        If m_EditStatus = lbeEditStatus.esNew Then
+            m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsAdded)
             m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
             m_SearchHeaderRecord.SearchName = sSearchName
             m_SearchHeaderRecord.SearchType = lbeUserSearchType.lb_usrSearch
@@ -247,7 +247,7 @@ Partial Public Class frmProductSearchList
                 m_SearchHeaderRecord.SearchName = sSearchName
                 m_SearchHeaderRecord.SearchType = lbeUserSearchType.lb_usrSearch
             End If
-        ElseIf m_EditStatus = lbeEditStatus.lbEdit_Modify Then
+        ElseIf m_EditStatus = lbeEditStatus.esModify Then
             m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
         Else
             ' Any edit status other than Inserting or Modify saves nothing.
@@ -259,7 +259,7 @@ Partial Public Class frmProductSearchList
         m_SearchHeaderTbl.DB.BeginTransaction()
         ' An overwritten or edited search has its old detail rows removed first, so a resave
         ' replaces the conditions instead of adding to them.
-        If m_SearchHeaderRecord.RecordState = lbRecordState.lbRecord_Modified Then
+        If m_SearchHeaderRecord.RecordState = lbeRecordState.rsModified Then
             m_SearchHeaderRecord.SearchDetailTbl.EmptyByOwner()
         End If
         m_SearchHeaderRecord.SubmitExtend(False)
@@ -280,7 +280,7 @@ Partial Public Class frmProductSearchList
             ' After a successful save the form stays on this record in Modify mode, so saving
             ' again updates it instead of inserting a duplicate.
             m_SearchHeaderRecord.SetModified()
-            m_EditStatus = lbeEditStatus.lbEdit_Modify
+            m_EditStatus = lbeEditStatus.esModify
             UpdateMeText()
             Return True
         End If
@@ -302,7 +302,7 @@ Partial Public Class frmProductSearchList
             '记录控件值，读取时通过
             For Each oControl In m_ControlList
                 If Not oControl.ValueIsEmpty Then
-                    oSearchCtlValuesRecord = oSearchCtlValuesTbl.NewRecord(lbRecordState.lbRecord_New)
+                    oSearchCtlValuesRecord = oSearchCtlValuesTbl.NewRecord(lbeRecordState.rsAdded)
                     oSearchCtlValuesRecord.CtlName = oControl.Name
                     oSearchCtlValuesRecord.CtlValue = oControl.EditorValue
                     oSearchCtlValuesTbl.Rows.AddObject(oSearchCtlValuesRecord, -1)
@@ -357,7 +357,7 @@ Partial Public Class frmProductSearchList
     Private Sub UpdateMeText()
         If Not m_SearchHeaderRecord Is Nothing Then
             ' The title shows "新增" while inserting, otherwise "修改->" and the search name.
-            Me.Text = "搜索条件:" & IIf(m_EditStatus = lbeEditStatus.lbEdit_Inserting, "新增", "修改->" & m_SearchHeaderRecord.SearchName)
+            Me.Text = "搜索条件:" & IIf(m_EditStatus = lbeEditStatus.esNew, "新增", "修改->" & m_SearchHeaderRecord.SearchName)
         End If
     End Sub
 
@@ -368,7 +368,7 @@ Partial Public Class frmProductSearchList
     Private Function pAddSearchDetailRecord(ByVal oSearchDetailTbl As CSearchDetailTbl, ByVal sTableAlias As String, ByVal nSearchLineID As Integer, ByVal oField As TField, ByVal sValueA As String, ByVal sValueB As String) As CSearchDetailTbl.CSearchDetailRecord
         Dim oSearchDetailRecord As CSearchDetailTbl.CSearchDetailRecord
 
-        oSearchDetailRecord = oSearchDetailTbl.NewRecord(lbRecordState.lbRecord_New)
+        oSearchDetailRecord = oSearchDetailTbl.NewRecord(lbeRecordState.rsAdded)
         oSearchDetailRecord.ConditionType = lbeSearchLineType.lb1
         oSearchDetailRecord.TableAlias = sTableAlias
         oSearchDetailRecord.FieldName = oField.Name

@@ -21,7 +21,7 @@ Partial Public Class frmProductSearchList
     Private Function pFieldValueIsSet(ByVal oField As TField, ByVal oTable As TTableBase, _
                                       Optional ByVal bExpandTable As Boolean = False) As Boolean
         If oTable.Fields.ContainsKey(oField.Name) Then
-            If oField.MyDataCategory = MyDataCategory.Numeric_Date Then
+            If oField.MyDataCategory = MyDataCategory.[Date] Then
                 If IsDate(oField.Value) AndAlso IsDate(oTable.Fields(oField.Name).Value) Then
                     Return oField.Value <> oTable.Fields(oField.Name).Value
                 ElseIf IsDate(oField.Value) Then
@@ -32,7 +32,7 @@ Partial Public Class frmProductSearchList
 
                 ' A non-date value never counts.
                 Return False
-            ElseIf bExpandTable AndAlso oField.MyDataCategory = MyDataCategory.Numeric_Class Then
+            ElseIf bExpandTable AndAlso oField.MyDataCategory = MyDataCategory.[Integer] Then
                 ' Zero class codes count as unset, checked only when bExpandTable is True.
                 If oField.Value = 0 Then
                     Return False

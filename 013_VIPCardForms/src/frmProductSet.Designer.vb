@@ -178,8 +178,8 @@ Partial Class frmProductSet
         '
         'txtProductCode
         '
-        Me.txtProductCode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtProductCode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prUpperCase
+        Me.txtProductCode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtProductCode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Upper
         Me.txtProductCode.ColumnSepWidth = CType(1, Byte)
         Me.txtProductCode.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtProductCode.EditorAutoSize = True
@@ -194,9 +194,9 @@ Partial Class frmProductSet
         Me.txtProductCode.EditorLocked = False
         Me.txtProductCode.EditorMultiLine = False
         Me.txtProductCode.EditorText = ""
-        Me.txtProductCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prStdText
+        Me.txtProductCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductCode.EditorValue = ""
-        Me.txtProductCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtProductCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductCode.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductCode.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductCode.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -228,8 +228,8 @@ Partial Class frmProductSet
         '
         'txtProductName
         '
-        Me.txtProductName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtProductName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtProductName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtProductName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductName.ColumnSepWidth = CType(1, Byte)
         Me.txtProductName.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtProductName.EditorAutoSize = True
@@ -244,9 +244,9 @@ Partial Class frmProductSet
         Me.txtProductName.EditorLocked = False
         Me.txtProductName.EditorMultiLine = False
         Me.txtProductName.EditorText = ""
-        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prStdText
+        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductName.EditorValue = ""
-        Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -278,8 +278,8 @@ Partial Class frmProductSet
         '
         'txtAllowScore
         '
-        Me.txtAllowScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtAllowScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtAllowScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtAllowScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowScore.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowScore.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtAllowScore.EditorAutoSize = True
@@ -294,9 +294,9 @@ Partial Class frmProductSet
         Me.txtAllowScore.EditorLocked = False
         Me.txtAllowScore.EditorMultiLine = False
         Me.txtAllowScore.EditorText = ""
-        Me.txtAllowScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prLabel
+        Me.txtAllowScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAllowScore.EditorValue = ""
-        Me.txtAllowScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtAllowScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAllowScore.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAllowScore.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAllowScore.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -328,8 +328,8 @@ Partial Class frmProductSet
         '
         'txtAllowDiscount
         '
-        Me.txtAllowDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtAllowDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtAllowDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtAllowDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowDiscount.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowDiscount.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtAllowDiscount.EditorAutoSize = True
@@ -344,9 +344,9 @@ Partial Class frmProductSet
         Me.txtAllowDiscount.EditorLocked = False
         Me.txtAllowDiscount.EditorMultiLine = False
         Me.txtAllowDiscount.EditorText = ""
-        Me.txtAllowDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prLabel
+        Me.txtAllowDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAllowDiscount.EditorValue = ""
-        Me.txtAllowDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtAllowDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAllowDiscount.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAllowDiscount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAllowDiscount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -378,8 +378,8 @@ Partial Class frmProductSet
         '
         'txtSalePrice
         '
-        Me.txtSalePrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtSalePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtSalePrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtSalePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalePrice.ColumnSepWidth = CType(1, Byte)
         Me.txtSalePrice.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtSalePrice.EditorAutoSize = True
@@ -394,9 +394,9 @@ Partial Class frmProductSet
         Me.txtSalePrice.EditorLocked = False
         Me.txtSalePrice.EditorMultiLine = False
         Me.txtSalePrice.EditorText = ""
-        Me.txtSalePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prStdText
+        Me.txtSalePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSalePrice.EditorValue = ""
-        Me.txtSalePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtSalePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalePrice.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSalePrice.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSalePrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -428,8 +428,8 @@ Partial Class frmProductSet
         '
         'txtShortCut
         '
-        Me.txtShortCut.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtShortCut.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtShortCut.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShortCut.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShortCut.ColumnSepWidth = CType(1, Byte)
         Me.txtShortCut.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShortCut.EditorAutoSize = True
@@ -444,9 +444,9 @@ Partial Class frmProductSet
         Me.txtShortCut.EditorLocked = False
         Me.txtShortCut.EditorMultiLine = False
         Me.txtShortCut.EditorText = ""
-        Me.txtShortCut.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prStdText
+        Me.txtShortCut.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShortCut.EditorValue = ""
-        Me.txtShortCut.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtShortCut.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShortCut.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShortCut.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShortCut.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -478,8 +478,8 @@ Partial Class frmProductSet
         '
         'txtCategoryID
         '
-        Me.txtCategoryID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtCategoryID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtCategoryID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCategoryID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCategoryID.ColumnSepWidth = CType(1, Byte)
         Me.txtCategoryID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCategoryID.EditorAutoSize = True
@@ -494,9 +494,9 @@ Partial Class frmProductSet
         Me.txtCategoryID.EditorLocked = False
         Me.txtCategoryID.EditorMultiLine = False
         Me.txtCategoryID.EditorText = ""
-        Me.txtCategoryID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prLabel
+        Me.txtCategoryID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtCategoryID.EditorValue = ""
-        Me.txtCategoryID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtCategoryID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCategoryID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCategoryID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCategoryID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -528,8 +528,8 @@ Partial Class frmProductSet
         '
         'txtUnitID
         '
-        Me.txtUnitID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtUnitID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtUnitID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtUnitID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtUnitID.ColumnSepWidth = CType(1, Byte)
         Me.txtUnitID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtUnitID.EditorAutoSize = True
@@ -544,9 +544,9 @@ Partial Class frmProductSet
         Me.txtUnitID.EditorLocked = False
         Me.txtUnitID.EditorMultiLine = False
         Me.txtUnitID.EditorText = ""
-        Me.txtUnitID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prLabel
+        Me.txtUnitID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtUnitID.EditorValue = ""
-        Me.txtUnitID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtUnitID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtUnitID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtUnitID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtUnitID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -589,12 +589,12 @@ Partial Class frmProductSet
         '
         'ctlSelectedShops
         '
-        Me.ctlSelectedShops.BtnMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeBtnMode.prShift
+        Me.ctlSelectedShops.BtnMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeBtnMode.AddAndRemove
         Me.ctlSelectedShops.DataChanged = False
         Me.ctlSelectedShops.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ctlSelectedShops.EditorValue = ""
         Me.ctlSelectedShops.LabelHeight = 25
-        Me.ctlSelectedShops.LabelHeightMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeLabelHeightMode.prFixHeight
+        Me.ctlSelectedShops.LabelHeightMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeLabelHeightMode.Fixed
         Me.ctlSelectedShops.LabelText = "项目"
         Me.ctlSelectedShops.Location = New System.Drawing.Point(3, 22)
         Me.ctlSelectedShops.Name = "ctlSelectedShops"
@@ -603,8 +603,8 @@ Partial Class frmProductSet
         '
         'txtAllowLimitShop
         '
-        Me.txtAllowLimitShop.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFillParent
-        Me.txtAllowLimitShop.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtAllowLimitShop.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtAllowLimitShop.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowLimitShop.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowLimitShop.EditorAutoSize = True
         Me.txtAllowLimitShop.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -618,9 +618,9 @@ Partial Class frmProductSet
         Me.txtAllowLimitShop.EditorLocked = False
         Me.txtAllowLimitShop.EditorMultiLine = False
         Me.txtAllowLimitShop.EditorText = "AllowLimitShop"
-        Me.txtAllowLimitShop.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prCheckBox
+        Me.txtAllowLimitShop.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtAllowLimitShop.EditorValue = 0
-        Me.txtAllowLimitShop.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtAllowLimitShop.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAllowLimitShop.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAllowLimitShop.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAllowLimitShop.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -652,8 +652,8 @@ Partial Class frmProductSet
         '
         'txtProductNote
         '
-        Me.txtProductNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.prFixSize
-        Me.txtProductNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.prNormal
+        Me.txtProductNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtProductNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductNote.ColumnSepWidth = CType(1, Byte)
         Me.txtProductNote.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtProductNote.EditorAutoSize = True
@@ -668,9 +668,9 @@ Partial Class frmProductSet
         Me.txtProductNote.EditorLocked = False
         Me.txtProductNote.EditorMultiLine = False
         Me.txtProductNote.EditorText = ""
-        Me.txtProductNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.prStdText
+        Me.txtProductNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductNote.EditorValue = ""
-        Me.txtProductNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.prtvString
+        Me.txtProductNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProductNote.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtProductNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -321,7 +321,7 @@ Partial Public Class frmProductSet
     End Sub
 
     Public Sub StartAddNew()
-        Me.m_CurProductSetRecord = CType(Me.m_ProductSetTbl.NewRecord(lbeRecordState.prRS_New), CProductTbl.CProductSetRecord)
+        Me.m_CurProductSetRecord = CType(Me.m_ProductSetTbl.NewRecord(lbeRecordState.rsAdded), CProductTbl.CProductSetRecord)
         Me.m_ProductSetTbl.CurRecord = Me.m_CurProductSetRecord
         StartModify(Me.m_CurProductSetRecord)
         ' Pick the first category only after StartModify, whose SetValuesToControls would
@@ -331,7 +331,7 @@ Partial Public Class frmProductSet
     End Sub
 
     Public Sub StartModify(ByVal oGrdRow As ExportedRow)
-        Me.m_CurProductSetRecord = CType(Me.m_ProductSetTbl.NewRecord(lbeRecordState.prRS_Modify), CProductTbl.CProductSetRecord)
+        Me.m_CurProductSetRecord = CType(Me.m_ProductSetTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductSetRecord)
         Me.m_CurProductSetRecord.GetValuesFromGridRow(oGrdRow, True)
         StartModify(Me.m_CurProductSetRecord)
     End Sub
@@ -373,7 +373,7 @@ Partial Public Class frmProductSet
                 Dim r As Integer
                 For r = 0 To Me.grdDetail.Rows.UBound
                     Dim oDeRecord As CProductSetProductTbl.CProductSetProductRecord
-                    oDeRecord = CType(oTbl.ProductSetProductTbl.NewRecord(lbeRecordState.prRS_New), CProductSetProductTbl.CProductSetProductRecord)
+                    oDeRecord = CType(oTbl.ProductSetProductTbl.NewRecord(lbeRecordState.rsAdded), CProductSetProductTbl.CProductSetProductRecord)
                     oDeRecord.GetValuesFromGridRow((Me.grdDetail.Rows(r)), False)
                     ' Rows with no product or no positive quantity are dropped, which skips the
                     ' blank entry row.
@@ -399,7 +399,7 @@ Partial Public Class frmProductSet
                 Dim oGrdRow As ExportedRow
                 ' A new bundle gets a new header row. An existing one overwrites the current
                 ' header row, which must still be the row it was loaded from.
-                If Me.m_CurProductSetRecord.RecordState = lbeRecordState.prRS_New Then
+                If Me.m_CurProductSetRecord.RecordState = lbeRecordState.rsAdded Then
                     oGrdRow = Me.grdHeader.Rows.Add("")
                 Else
                     oGrdRow = Me.grdHeader.Rows(Me.grdHeader.CurrentRowIndex)
@@ -506,7 +506,7 @@ Partial Public Class frmProductSet
             MsgBox("商品编号已经存在了,在第" & CStr(nGridRow + 1) & "行", MsgBoxStyle.Critical)
             Exit Sub
         Else
-            Dim oRecord As CProductTbl.CProductRecord = CType((m_ProductTbl.NewRecord(lbeRecordState.prRS_ReadOnly)), CProductTbl.CProductRecord)
+            Dim oRecord As CProductTbl.CProductRecord = CType((m_ProductTbl.NewRecord(lbeRecordState.rsModified)), CProductTbl.CProductRecord)
             oRecord.ProductID = CInt(e)
             If oRecord.GetDetail Then
                 Me.grdDetail.BeginUpdate()
@@ -611,7 +611,7 @@ Partial Public Class frmProductSet
                 If Me.m_ProductTbl Is Nothing Then
                     m_ProductTbl = New CProductTbl(g_App, lbeProductType.prStandard, False)
                 End If
-                Dim oRecord As CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.prRS_ReadOnly), CProductTbl.CProductRecord)
+                Dim oRecord As CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
                 oRecord.ProductCode = sProductCode
                 If oRecord.GetDetailExtend(sProductCode) Then
                     '确定商品编号是否已经在表格中存在

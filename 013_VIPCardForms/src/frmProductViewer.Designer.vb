@@ -109,14 +109,14 @@ Partial Class frmProductViewer
         'txtSP_IsSpecialProduct
         '
         Me.txtSP_IsSpecialProduct.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSP_IsSpecialProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSP_IsSpecialProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSP_IsSpecialProduct.EditorForeColor = System.Drawing.Color.Black
         Me.txtSP_IsSpecialProduct.EditorLocked = False
         Me.txtSP_IsSpecialProduct.EditorMultiLine = False
         Me.txtSP_IsSpecialProduct.EditorText = "SP_IsSpeci"
         Me.txtSP_IsSpecialProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtSP_IsSpecialProduct.EditorValue = 0
-        Me.txtSP_IsSpecialProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSP_IsSpecialProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSP_IsSpecialProduct.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSP_IsSpecialProduct.LabelForeColor = System.Drawing.Color.Black
         Me.txtSP_IsSpecialProduct.LabelText = ""
@@ -145,14 +145,14 @@ Partial Class frmProductViewer
         'txtSP_SpecialPrice
         '
         Me.txtSP_SpecialPrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSP_SpecialPrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSP_SpecialPrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSP_SpecialPrice.EditorForeColor = System.Drawing.Color.Black
         Me.txtSP_SpecialPrice.EditorLocked = False
         Me.txtSP_SpecialPrice.EditorMultiLine = False
         Me.txtSP_SpecialPrice.EditorText = ""
-        Me.txtSP_SpecialPrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtSP_SpecialPrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSP_SpecialPrice.EditorValue = ""
-        Me.txtSP_SpecialPrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSP_SpecialPrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSP_SpecialPrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSP_SpecialPrice.LabelForeColor = System.Drawing.Color.Black
         Me.txtSP_SpecialPrice.LabelText = "txtSP_SpecialPrice"
@@ -181,14 +181,14 @@ Partial Class frmProductViewer
         'txtSP_AllowScore
         '
         Me.txtSP_AllowScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSP_AllowScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSP_AllowScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSP_AllowScore.EditorForeColor = System.Drawing.Color.Black
         Me.txtSP_AllowScore.EditorLocked = False
         Me.txtSP_AllowScore.EditorMultiLine = False
         Me.txtSP_AllowScore.EditorText = ""
-        Me.txtSP_AllowScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.number
+        Me.txtSP_AllowScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtSP_AllowScore.EditorValue = ""
-        Me.txtSP_AllowScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSP_AllowScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSP_AllowScore.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSP_AllowScore.LabelForeColor = System.Drawing.Color.Black
         Me.txtSP_AllowScore.LabelText = "txtSP_AllowScore"
@@ -217,14 +217,14 @@ Partial Class frmProductViewer
         'txtSP_AllowDiscount
         '
         Me.txtSP_AllowDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSP_AllowDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSP_AllowDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSP_AllowDiscount.EditorForeColor = System.Drawing.Color.Black
         Me.txtSP_AllowDiscount.EditorLocked = False
         Me.txtSP_AllowDiscount.EditorMultiLine = False
         Me.txtSP_AllowDiscount.EditorText = ""
-        Me.txtSP_AllowDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.number
+        Me.txtSP_AllowDiscount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtSP_AllowDiscount.EditorValue = ""
-        Me.txtSP_AllowDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSP_AllowDiscount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSP_AllowDiscount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSP_AllowDiscount.LabelForeColor = System.Drawing.Color.Black
         Me.txtSP_AllowDiscount.LabelText = "txtSP_AllowDiscount"
@@ -280,12 +280,12 @@ Partial Class frmProductViewer
         'txtMentionValue2
         '
         Me.txtMentionValue2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtMentionValue2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtMentionValue2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionValue2.EditorForeColor = System.Drawing.Color.Black
         Me.txtMentionValue2.EditorLocked = False
         Me.txtMentionValue2.EditorMultiLine = False
         Me.txtMentionValue2.EditorText = ""
-        Me.txtMentionValue2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtMentionValue2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionValue2.EditorValue = ""
         Me.txtMentionValue2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.number
         Me.txtMentionValue2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -316,14 +316,14 @@ Partial Class frmProductViewer
         'txtMentionType
         '
         Me.txtMentionType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtMentionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtMentionType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionType.EditorForeColor = System.Drawing.Color.Black
         Me.txtMentionType.EditorLocked = False
         Me.txtMentionType.EditorMultiLine = False
         Me.txtMentionType.EditorText = ""
-        Me.txtMentionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.number
+        Me.txtMentionType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtMentionType.EditorValue = ""
-        Me.txtMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtMentionType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMentionType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMentionType.LabelForeColor = System.Drawing.Color.Black
         Me.txtMentionType.LabelText = "MentionType"
@@ -352,14 +352,14 @@ Partial Class frmProductViewer
         'txtMentionName
         '
         Me.txtMentionName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtMentionName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtMentionName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionName.EditorForeColor = System.Drawing.Color.Black
         Me.txtMentionName.EditorLocked = False
         Me.txtMentionName.EditorMultiLine = False
         Me.txtMentionName.EditorText = ""
-        Me.txtMentionName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtMentionName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionName.EditorValue = ""
-        Me.txtMentionName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtMentionName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMentionName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMentionName.LabelForeColor = System.Drawing.Color.Black
         Me.txtMentionName.LabelText = "MentionName"
@@ -388,14 +388,14 @@ Partial Class frmProductViewer
         'txtDeductFromTotal
         '
         Me.txtDeductFromTotal.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtDeductFromTotal.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtDeductFromTotal.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDeductFromTotal.EditorForeColor = System.Drawing.Color.Black
         Me.txtDeductFromTotal.EditorLocked = False
         Me.txtDeductFromTotal.EditorMultiLine = False
         Me.txtDeductFromTotal.EditorText = "DeductFromTotal"
         Me.txtDeductFromTotal.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtDeductFromTotal.EditorValue = 0
-        Me.txtDeductFromTotal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtDeductFromTotal.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtDeductFromTotal.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtDeductFromTotal.LabelForeColor = System.Drawing.Color.Black
         Me.txtDeductFromTotal.LabelText = "DeductFromTotal"
@@ -459,12 +459,12 @@ Partial Class frmProductViewer
         'txtMentionValue
         '
         Me.txtMentionValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtMentionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtMentionValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionValue.EditorForeColor = System.Drawing.Color.Black
         Me.txtMentionValue.EditorLocked = False
         Me.txtMentionValue.EditorMultiLine = False
         Me.txtMentionValue.EditorText = ""
-        Me.txtMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtMentionValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionValue.EditorValue = ""
         Me.txtMentionValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.number
         Me.txtMentionValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -542,14 +542,14 @@ Partial Class frmProductViewer
         'txtSalePrice1
         '
         Me.txtSalePrice1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSalePrice1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSalePrice1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalePrice1.EditorForeColor = System.Drawing.Color.Black
         Me.txtSalePrice1.EditorLocked = False
         Me.txtSalePrice1.EditorMultiLine = False
         Me.txtSalePrice1.EditorText = ""
-        Me.txtSalePrice1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtSalePrice1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSalePrice1.EditorValue = ""
-        Me.txtSalePrice1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSalePrice1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalePrice1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSalePrice1.LabelForeColor = System.Drawing.Color.Black
         Me.txtSalePrice1.LabelText = "txtSalePrice1"
@@ -578,14 +578,14 @@ Partial Class frmProductViewer
         'txtSalePrice2
         '
         Me.txtSalePrice2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSalePrice2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSalePrice2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalePrice2.EditorForeColor = System.Drawing.Color.Black
         Me.txtSalePrice2.EditorLocked = False
         Me.txtSalePrice2.EditorMultiLine = False
         Me.txtSalePrice2.EditorText = ""
-        Me.txtSalePrice2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtSalePrice2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSalePrice2.EditorValue = ""
-        Me.txtSalePrice2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSalePrice2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalePrice2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSalePrice2.LabelForeColor = System.Drawing.Color.Black
         Me.txtSalePrice2.LabelText = "txtSalePrice2"
@@ -614,14 +614,14 @@ Partial Class frmProductViewer
         'txtPurchasePrice
         '
         Me.txtPurchasePrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtPurchasePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtPurchasePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPurchasePrice.EditorForeColor = System.Drawing.Color.Black
         Me.txtPurchasePrice.EditorLocked = False
         Me.txtPurchasePrice.EditorMultiLine = False
         Me.txtPurchasePrice.EditorText = ""
-        Me.txtPurchasePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtPurchasePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPurchasePrice.EditorValue = ""
-        Me.txtPurchasePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtPurchasePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPurchasePrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPurchasePrice.LabelForeColor = System.Drawing.Color.Black
         Me.txtPurchasePrice.LabelText = "txtPurchasePrice"
@@ -650,14 +650,14 @@ Partial Class frmProductViewer
         'txtSalePrice
         '
         Me.txtSalePrice.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSalePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSalePrice.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSalePrice.EditorForeColor = System.Drawing.Color.Black
         Me.txtSalePrice.EditorLocked = False
         Me.txtSalePrice.EditorMultiLine = False
         Me.txtSalePrice.EditorText = ""
-        Me.txtSalePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtSalePrice.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSalePrice.EditorValue = ""
-        Me.txtSalePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSalePrice.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSalePrice.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSalePrice.LabelForeColor = System.Drawing.Color.Black
         Me.txtSalePrice.LabelText = "txtSalePrice"
@@ -686,14 +686,14 @@ Partial Class frmProductViewer
         'txtABC
         '
         Me.txtABC.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtABC.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtABC.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtABC.EditorForeColor = System.Drawing.Color.Black
         Me.txtABC.EditorLocked = False
         Me.txtABC.EditorMultiLine = False
         Me.txtABC.EditorText = ""
-        Me.txtABC.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.number
+        Me.txtABC.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtABC.EditorValue = ""
-        Me.txtABC.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtABC.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtABC.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtABC.LabelForeColor = System.Drawing.Color.Black
         Me.txtABC.LabelText = "txtABC"
@@ -731,14 +731,14 @@ Partial Class frmProductViewer
         'txtSpecification
         '
         Me.txtSpecification.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSpecification.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSpecification.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSpecification.EditorForeColor = System.Drawing.Color.Black
         Me.txtSpecification.EditorLocked = False
         Me.txtSpecification.EditorMultiLine = False
         Me.txtSpecification.EditorText = ""
-        Me.txtSpecification.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtSpecification.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSpecification.EditorValue = ""
-        Me.txtSpecification.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSpecification.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSpecification.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSpecification.LabelForeColor = System.Drawing.Color.Black
         Me.txtSpecification.LabelText = "Specification"
@@ -776,14 +776,14 @@ Partial Class frmProductViewer
         'txtProductInventory
         '
         Me.txtProductInventory.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtProductInventory.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtProductInventory.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductInventory.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductInventory.EditorLocked = False
         Me.txtProductInventory.EditorMultiLine = False
         Me.txtProductInventory.EditorText = ""
-        Me.txtProductInventory.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtProductInventory.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductInventory.EditorValue = ""
-        Me.txtProductInventory.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtProductInventory.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductInventory.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtProductInventory.LabelForeColor = System.Drawing.Color.Black
         Me.txtProductInventory.LabelText = "库存数量:"
@@ -846,14 +846,14 @@ Partial Class frmProductViewer
         'txtProductCode
         '
         Me.txtProductCode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtProductCode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtProductCode.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductCode.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductCode.EditorLocked = False
         Me.txtProductCode.EditorMultiLine = False
         Me.txtProductCode.EditorText = ""
-        Me.txtProductCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtProductCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductCode.EditorValue = ""
-        Me.txtProductCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtProductCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductCode.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtProductCode.LabelForeColor = System.Drawing.Color.Black
         Me.txtProductCode.LabelText = "txtProductCode"
@@ -882,14 +882,14 @@ Partial Class frmProductViewer
         'txtProductName
         '
         Me.txtProductName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtProductName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtProductName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductName.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductName.EditorLocked = False
         Me.txtProductName.EditorMultiLine = False
         Me.txtProductName.EditorText = ""
-        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtProductName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductName.EditorValue = ""
-        Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtProductName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtProductName.LabelForeColor = System.Drawing.Color.Black
         Me.txtProductName.LabelText = "txtProductName"
@@ -918,14 +918,14 @@ Partial Class frmProductViewer
         'txtUnitID
         '
         Me.txtUnitID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtUnitID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtUnitID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtUnitID.EditorForeColor = System.Drawing.Color.Black
         Me.txtUnitID.EditorLocked = False
         Me.txtUnitID.EditorMultiLine = False
         Me.txtUnitID.EditorText = ""
-        Me.txtUnitID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.number
+        Me.txtUnitID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtUnitID.EditorValue = ""
-        Me.txtUnitID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtUnitID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtUnitID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtUnitID.LabelForeColor = System.Drawing.Color.Black
         Me.txtUnitID.LabelText = "txtUnitID"
@@ -954,14 +954,14 @@ Partial Class frmProductViewer
         'txtSafetyStockLevel
         '
         Me.txtSafetyStockLevel.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtSafetyStockLevel.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtSafetyStockLevel.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSafetyStockLevel.EditorForeColor = System.Drawing.Color.Black
         Me.txtSafetyStockLevel.EditorLocked = False
         Me.txtSafetyStockLevel.EditorMultiLine = False
         Me.txtSafetyStockLevel.EditorText = ""
-        Me.txtSafetyStockLevel.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtSafetyStockLevel.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSafetyStockLevel.EditorValue = ""
-        Me.txtSafetyStockLevel.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtSafetyStockLevel.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSafetyStockLevel.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSafetyStockLevel.LabelForeColor = System.Drawing.Color.Black
         Me.txtSafetyStockLevel.LabelText = "txtSafetyStockLevel"
@@ -990,14 +990,14 @@ Partial Class frmProductViewer
         'txtProductNote
         '
         Me.txtProductNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtProductNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtProductNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProductNote.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductNote.EditorLocked = False
         Me.txtProductNote.EditorMultiLine = False
         Me.txtProductNote.EditorText = ""
-        Me.txtProductNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtProductNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductNote.EditorValue = ""
-        Me.txtProductNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtProductNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtProductNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtProductNote.LabelForeColor = System.Drawing.Color.Black
         Me.txtProductNote.LabelText = "ProductNote"
@@ -1026,14 +1026,14 @@ Partial Class frmProductViewer
         'txtCategoryID
         '
         Me.txtCategoryID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtCategoryID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtCategoryID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCategoryID.EditorForeColor = System.Drawing.Color.Black
         Me.txtCategoryID.EditorLocked = False
         Me.txtCategoryID.EditorMultiLine = False
         Me.txtCategoryID.EditorText = ""
-        Me.txtCategoryID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.number
+        Me.txtCategoryID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtCategoryID.EditorValue = ""
-        Me.txtCategoryID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtCategoryID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCategoryID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCategoryID.LabelForeColor = System.Drawing.Color.Black
         Me.txtCategoryID.LabelText = "txtCategoryID"
@@ -1062,14 +1062,14 @@ Partial Class frmProductViewer
         'txtShortCut
         '
         Me.txtShortCut.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.none
-        Me.txtShortCut.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.none
+        Me.txtShortCut.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShortCut.EditorForeColor = System.Drawing.Color.Black
         Me.txtShortCut.EditorLocked = False
         Me.txtShortCut.EditorMultiLine = False
         Me.txtShortCut.EditorText = ""
-        Me.txtShortCut.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.text
+        Me.txtShortCut.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShortCut.EditorValue = ""
-        Me.txtShortCut.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.text
+        Me.txtShortCut.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShortCut.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShortCut.LabelForeColor = System.Drawing.Color.Black
         Me.txtShortCut.LabelText = "txtShortCut"

@@ -154,12 +154,12 @@ Public Class frmProductViewer
 
         ' The child records start in the Added state. The document and expand records are filled
         ' later by GetDetail in OnSetValuesToControls.
-        m_ProductDocumentRecord = DirectCast(m_ProductTbl.DocumentTbl.NewRecord(lbeRecordState.Added), CProductDocumentTbl.CProductDocumentRecord)
+        m_ProductDocumentRecord = DirectCast(m_ProductTbl.DocumentTbl.NewRecord(lbeRecordState.rsAdded), CProductDocumentTbl.CProductDocumentRecord)
         If m_ProductTbl.HasExpandTable Then
-            m_ProductExpandRecord = DirectCast(m_ProductTbl.ExpandTable.NewRecord(lbeRecordState.Added), CProductExpandTbl.CProductExpanRecord)
+            m_ProductExpandRecord = DirectCast(m_ProductTbl.ExpandTable.NewRecord(lbeRecordState.rsAdded), CProductExpandTbl.CProductExpanRecord)
         End If
-        m_ProductOverTimeRuleRecord = DirectCast(m_ProductTbl.OverTimeRule.NewRecord(lbeRecordState.Added), CProductOverTimeRuleTbl.CProductOverTimeRuleRecord)
-        m_ProductMentionRecord = DirectCast(m_ProductTbl.ProductMentionTbl.NewRecord(lbeRecordState.Added), CProductMentionTbl.CProductMentionRecord)
+        m_ProductOverTimeRuleRecord = DirectCast(m_ProductTbl.OverTimeRule.NewRecord(lbeRecordState.rsAdded), CProductOverTimeRuleTbl.CProductOverTimeRuleRecord)
+        m_ProductMentionRecord = DirectCast(m_ProductTbl.ProductMentionTbl.NewRecord(lbeRecordState.rsAdded), CProductMentionTbl.CProductMentionRecord)
     End Sub
 
     Private Sub OnSetValuesToControls()
@@ -221,7 +221,7 @@ Public Class frmProductViewer
         Dim oRecord As CFileTbl.CFileRecord
 
         oTable = New CFileTbl(g_App)
-        oRecord = DirectCast(oTable.NewRecord(lbeRecordState.Loaded), CFileTbl.CFileRecord)
+        oRecord = DirectCast(oTable.NewRecord(lbeRecordState.rsModified), CFileTbl.CFileRecord)
         oRecord.FileID = e.FileID
         ' A FileID of 0 or less, or one not found, gives no bytes and an empty title.
         If oRecord.FileID > 0 AndAlso oRecord.GetDetail Then
@@ -238,7 +238,7 @@ Public Class frmProductViewer
         Dim oRecord As CFileTbl.CFileRecord
 
         oTable = New CFileTbl(g_App)
-        oRecord = DirectCast(oTable.NewRecord(lbeRecordState.Added), CFileTbl.CFileRecord)
+        oRecord = DirectCast(oTable.NewRecord(lbeRecordState.rsAdded), CFileTbl.CFileRecord)
         ' FileID 0 means a new file. An existing ID is updated. An ID that is not found is added
         ' as new.
         oRecord.FileID = e.rtFileID

@@ -82,16 +82,16 @@ Public Class frmProgramTask
         Me.AC.TabIndex = m_ProgramTaskTbl.Fields.Count + 1
 
 
-        If Me.m_CurAction = lbeEditStatus.lbeAddNew Then
+        If Me.m_CurAction = lbeEditStatus.esNew Then
             Me.Text &= "->新增"
-            AC.ExecAction(lbeButtonType.lbbAddNew)
+            AC.ExecAction(lbeButtonType.btNew)
             '
-        ElseIf m_CurAction = lbeEditStatus.lbeModify Then
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text &= "->修改"
-            AC.ExecAction(lbeButtonType.lbbModify)
-        ElseIf m_CurAction = lbeEditStatus.lbeQuery Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text &= "->查询"
-            AC.ExecAction(lbeButtonType.lbbQuery)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
         ' Runs after ExecAction so CurrentRecord is the record the chosen action selected.
         pReadFileBodys()
@@ -102,7 +102,7 @@ Public Class frmProgramTask
             ' An ID of zero or less means no file is attached, and the box keeps its current text.
             If rcTask.FileID > 0 Then
                 Dim Tbl As New CFileTbl(g_App)
-                Dim Rc As CFileTbl.CFileRecord = Tbl.NewRecord(lbeRecordState.lbRecordBrowsing)
+                Dim Rc As CFileTbl.CFileRecord = Tbl.NewRecord(lbeRecordState.rsModified)
                 Rc.FileID = rcTask.FileID
                 If Rc.GetDetail Then
                     Rc.FileBodyToRichTextBox(Me.txtFileID)
@@ -112,7 +112,7 @@ Public Class frmProgramTask
             End If
             If rcTask.SovledFileID > 0 Then
                 Dim Tbl As New CFileTbl(g_App)
-                Dim Rc As CFileTbl.CFileRecord = Tbl.NewRecord(lbeRecordState.lbRecordBrowsing)
+                Dim Rc As CFileTbl.CFileRecord = Tbl.NewRecord(lbeRecordState.rsModified)
                 Rc.FileID = rcTask.SovledFileID
                 If Rc.GetDetail Then
                     Rc.FileBodyToRichTextBox(Me.txtSovledFileID)
@@ -133,7 +133,7 @@ Public Class frmProgramTask
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         '
         Select Case e.EditStatus
-            Case lbeEditStatus.lbeAddNew
+            Case lbeEditStatus.esNew
                 ' 提交之后，数据改变了，需要标记所操作表的DataChanged属性为真。
                 m_ProgramTaskTbl.DataChanged = True
                 g_App.ObjectManager.EnumComboItems.gUnitChanged = True
@@ -142,7 +142,7 @@ Public Class frmProgramTask
                     Me.Close()
                 End If
                 '
-            Case lbeEditStatus.lbeModify
+            Case lbeEditStatus.esModify
                 If True Then
 
 
@@ -174,7 +174,7 @@ Public Class frmProgramTask
         Dim Rc As CProgramTaskTbl.CProgramTaskRecord = Me.AC.TableOperater.CurrentRecord
         If m_FileChanged Then
             Dim Tbl As New CFileTbl(g_App)
-            Dim rcFile As CFileTbl.CFileRecord = Tbl.NewRecord(lbeRecordState.lbRecordEditing)
+            Dim rcFile As CFileTbl.CFileRecord = Tbl.NewRecord(lbeRecordState.rsModified)
             rcFile.FileID = Rc.FileID
             ' If the ID is zero or its file is not found, a new file is added and its ID is
             ' written back instead.
@@ -191,7 +191,7 @@ Public Class frmProgramTask
         If m_SovledFileChanged Then
             '文件
             Dim Tbl As New CFileTbl(g_App)
-            Dim rcFile As CFileTbl.CFileRecord = Tbl.NewRecord(lbeRecordState.lbRecordEditing)
+            Dim rcFile As CFileTbl.CFileRecord = Tbl.NewRecord(lbeRecordState.rsModified)
             rcFile.FileID = Rc.SovledFileID
             If rcFile.FileID > 0 AndAlso rcFile.GetDetail Then
                 rcFile.SetModified()

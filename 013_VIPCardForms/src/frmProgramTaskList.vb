@@ -120,7 +120,7 @@ Public Class frmProgramTaskList
                 Dim fe As lbDataAccessHelper.lbnUserRight.CFuncExecArgs
                 Dim f As lbDataAccessHelper.lbnUserRight.CFunc
                 f = g_App.UR.Funcs.Item(FuncID)
-                fe = New lbDataAccessHelper.lbnUserRight.CFuncExecArgs(f, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Method_MenuItemClick)
+                fe = New lbDataAccessHelper.lbnUserRight.CFuncExecArgs(f, lbDataAccessHelper.lbnUserRight.lbeExecMethod.ByMenuClick)
                 ' Menu clicks go through the toolbar handler, so both share one set of actions.
                 Me.CtlToolBar1_ExecuteFunc(sender, fe)
             End If
@@ -211,7 +211,7 @@ Public Class frmProgramTaskList
             ' dialog changed the data.
             m_ProgramTaskTbl.DataChanged = False
             m_ProgramTaskTbl.RelatedNetGrid = grd
-            frm = New frmProgramTask(m_ProgramTaskTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esAddNew, Nothing)
+            frm = New frmProgramTask(m_ProgramTaskTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If m_ProgramTaskTbl.DataChanged Then
                 Me.CtlDataNavigate1.RefreshEnquiry()

@@ -45,15 +45,15 @@ Partial Class frmProgramTaskType
         '
         'txtTaskTypeText
         '
-        Me.txtTaskTypeText.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ByParent
+        Me.txtTaskTypeText.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTaskTypeText.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTaskTypeText.EditorForeColor = System.Drawing.Color.Black
         Me.txtTaskTypeText.EditorLocked = False
         Me.txtTaskTypeText.EditorMultiLine = False
         Me.txtTaskTypeText.EditorText = ""
-        Me.txtTaskTypeText.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtTaskTypeText.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTaskTypeText.EditorValue = ""
-        Me.txtTaskTypeText.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.None
+        Me.txtTaskTypeText.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTaskTypeText.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTaskTypeText.LabelForeColor = System.Drawing.Color.Black
         Me.txtTaskTypeText.LabelText = "TaskTypeText"

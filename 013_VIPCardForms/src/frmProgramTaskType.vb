@@ -96,26 +96,26 @@ Public Class frmProgramTaskType
         ' gets 2.
         AC.TabIndex = m_ProgramTaskTypeTbl.Fields.Count + 1
         ' Any other status runs no action and leaves the title unchanged.
-        If m_CurAction = lbeEditStatus.Insert Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->新增"
-            AC.ExecAction(lbeButtonType.Insert)
-        ElseIf m_CurAction = lbeEditStatus.Update Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->修改"
-            AC.ExecAction(lbeButtonType.Update)
-        ElseIf m_CurAction = lbeEditStatus.Query Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text = Me.Text & "->查询"
-            AC.ExecAction(lbeButtonType.Query)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
     End Sub
 
     Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.DataAction.CDataActionParams) Handles AC.AfterAction
-        If e.ClickButton = lbeButtonType.Save Then Return
+        If e.ClickButton = lbeButtonType.btSave Then Return
 
         Select Case AC.EditStatus
 
-            Case lbeEditStatus.Insert
+            Case lbeEditStatus.esNew
 
-            Case lbeEditStatus.Update
+            Case lbeEditStatus.esModify
 
         End Select
 
@@ -127,18 +127,18 @@ Public Class frmProgramTaskType
 
         Select Case e.EditStatus
 
-            Case lbeEditStatus.Insert
+            Case lbeEditStatus.esNew
 
-            Case lbeEditStatus.Update
+            Case lbeEditStatus.esModify
 
         End Select
 
         Select Case e.EditStatus
             ' Insert only flags the change and leaves the form open.
-            Case lbeEditStatus.Insert
+            Case lbeEditStatus.esNew
                 m_ProgramTaskTypeTbl.DataChanged = True
 
-            Case lbeEditStatus.Update
+            Case lbeEditStatus.esModify
                 ' Update mode needs the grid row passed to the constructor; the parameterless
                 ' constructor leaves m_GridRow as Nothing.
                 m_GridRow.Grid.BeginUpdate()

@@ -49,7 +49,7 @@ Public Class frmProgramTaskTypeList
             Dim frm As Form
             ' Unlike the toolbar Modify, this path neither clears the table's DataChanged flag nor
             ' sets m_DataModified.
-            frm = New frmProgramTaskType(m_ProgramTaskTypeTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.ModifyRecord, grd.CurrentCell.Row)
+            frm = New frmProgramTaskType(m_ProgramTaskTypeTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
             frm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -225,7 +225,7 @@ Public Class frmProgramTaskTypeList
             '添加新记录
             m_ProgramTaskTypeTbl.DataChanged = False
             m_ProgramTaskTypeTbl.RelatedNetGrid = Me.grd
-            frm = New frmProgramTaskType(m_ProgramTaskTypeTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.AddNewRecord, Nothing)
+            frm = New frmProgramTaskType(m_ProgramTaskTypeTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If m_ProgramTaskTypeTbl.DataChanged Then
                 ' Only an add reloads the current page from the navigator; a modify just records
@@ -236,7 +236,7 @@ Public Class frmProgramTaskTypeList
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
-                frm = New frmProgramTaskType(m_ProgramTaskTypeTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.ModifyRecord, grd.CurrentCell.Row)
+                frm = New frmProgramTaskType(m_ProgramTaskTypeTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
                 frm.ShowDialog()
                 If m_ProgramTaskTypeTbl.DataChanged Then
                     m_ProgramTaskTypeTbl.DataChanged = False
@@ -246,7 +246,7 @@ Public Class frmProgramTaskTypeList
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
             If grd.RowIsValid(grd.CurrentRowIndex) Then
                 If MsgBox("你确定要删除此任务类型吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    Dim rec As VIPCardLibrary.Sys.CProgramTaskTypeTbl.CProgramTaskTypeRecord = m_ProgramTaskTypeTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbKeyForDelete)
+                    Dim rec As VIPCardLibrary.Sys.CProgramTaskTypeTbl.CProgramTaskTypeRecord = m_ProgramTaskTypeTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDeleted)
                     rec.GetValuesFromGridRow(Me.grd.Rows(grd.CurrentRowIndex), True)
                     ' The row leaves the grid only when moving the record to the recycle bin
                     ' succeeds; on failure the grid is left unchanged.

@@ -236,7 +236,7 @@ Partial Class frmPurchAdjustOrder
         Me.txtOrderNumber.EditorLocked = False
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[String]
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
         Me.txtOrderNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderNumber.Enabled = False
@@ -311,7 +311,7 @@ Partial Class frmPurchAdjustOrder
         Me.txtWorkerID.EditorLocked = False
         Me.txtWorkerID.EditorMultiLine = False
         Me.txtWorkerID.EditorText = ""
-        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtWorkerID.EditorValue = ""
         Me.txtWorkerID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtWorkerID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -348,7 +348,7 @@ Partial Class frmPurchAdjustOrder
         Me.txtOrderNote.EditorLocked = False
         Me.txtOrderNote.EditorMultiLine = False
         Me.txtOrderNote.EditorText = ""
-        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[String]
+        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNote.EditorValue = ""
         Me.txtOrderNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -385,7 +385,7 @@ Partial Class frmPurchAdjustOrder
         Me.txtAdjustInShopID.EditorLocked = False
         Me.txtAdjustInShopID.EditorMultiLine = False
         Me.txtAdjustInShopID.EditorText = ""
-        Me.txtAdjustInShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtAdjustInShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAdjustInShopID.EditorValue = ""
         Me.txtAdjustInShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAdjustInShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -422,7 +422,7 @@ Partial Class frmPurchAdjustOrder
         Me.txtAdjustOutShopID.EditorLocked = False
         Me.txtAdjustOutShopID.EditorMultiLine = False
         Me.txtAdjustOutShopID.EditorText = ""
-        Me.txtAdjustOutShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtAdjustOutShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAdjustOutShopID.EditorValue = ""
         Me.txtAdjustOutShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAdjustOutShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -48,7 +48,7 @@ Public Class frmPurchAdjustOrder
         m_VendorTbl = Nothing
         m_PurchOrderType = ePurchOrderType
 
-        m_CurAction = lbeEditStatus.es_AppendStatus
+        m_CurAction = lbeEditStatus.esNew
         m_GridRow = Nothing
         ' 此调用是 Windows 窗体设计器所必需的。
         CreateMusts()
@@ -62,7 +62,7 @@ Public Class frmPurchAdjustOrder
         m_ProductTbl = New CProductTbl(g_App, lbeProductType.TangiblePrds, False)
         m_ProductEnquiry = New CProductEnquiry(m_ProductTbl)
 
-        m_PurchOrderHeaderRecord = DirectCast(m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAppend), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
+        m_PurchOrderHeaderRecord = DirectCast(m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
         m_PurchOrderHeaderTbl.CurRecord = m_PurchOrderHeaderRecord
 
         m_WorkerTbl = New CWorkerTbl(g_App, False, g_App.CurrentUser, True)
@@ -101,7 +101,7 @@ Public Class frmPurchAdjustOrder
         End With
 
         Dim oVendorRecord As CVendorTbl.CVendorRecord
-        oVendorRecord = DirectCast(m_VendorTbl.NewRecord(lbeRecordState.rsClean), CVendorTbl.CVendorRecord)
+        oVendorRecord = DirectCast(m_VendorTbl.NewRecord(lbeRecordState.rsModified), CVendorTbl.CVendorRecord)
         oVendorRecord.SetValuesToControls()
 
 
@@ -223,7 +223,7 @@ Public Class frmPurchAdjustOrder
                 Case "ProductCode"
                     Dim sProductCode As String = CStr(DirectCast(e, lbnCommon.ValidatingEventArgs).NewValue)
                     Dim oProduct As CProductTbl.CProductRecord = _
-                        CType(m_ProductTbl.NewRecord(lbeRecordState.rsClean), CProductTbl.CProductRecord)
+                        CType(m_ProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
 
                     oProduct.ProductCode = sProductCode
                     If oProduct.GetDetailExtend(sProductCode) = True Then
@@ -321,7 +321,7 @@ Public Class frmPurchAdjustOrder
         If m_PurchOrderHeaderTbl Is Nothing Then
             m_PurchOrderHeaderTbl = New CPurchOrderHeaderTbl(g_App, True)
         End If
-        m_PurchOrderHeaderRecord = DirectCast(m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAppend), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
+        m_PurchOrderHeaderRecord = DirectCast(m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
         m_PurchOrderHeaderTbl.CurRecord = m_PurchOrderHeaderRecord
         With m_PurchOrderHeaderRecord
             .OrderType = lbePurchOrderType.None
@@ -362,9 +362,9 @@ Public Class frmPurchAdjustOrder
             Else
                 oRow = .Rows.Add("")
                 oDetailRecord = _
-                    CType(m_PurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.rsAppend), CPurchOrderDetailTbl.CPurchOrderDetailRecord)
+                    CType(m_PurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.rsAdded), CPurchOrderDetailTbl.CPurchOrderDetailRecord)
                 Dim oProductRecord As CProductTbl.CProductRecord
-                oProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsClean), CProductTbl.CProductRecord)
+                oProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
 
                 oProductRecord.ProductID = nProductID
                 oProductRecord.GetDetail()
@@ -572,7 +572,7 @@ Public Class frmPurchAdjustOrder
         ' discarded, so the grid alone decides what is saved.
         m_PurchOrderHeaderTbl.PurchOrderDetailTbl.Rows.Clear()
         For nRow As Integer = 0 To grdDetail.Rows.UBound
-            oPurchaseOrderDetailRecord = DirectCast(m_PurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.rsAppend), CPurchOrderDetailTbl.CPurchOrderDetailRecord)
+            oPurchaseOrderDetailRecord = DirectCast(m_PurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.rsAdded), CPurchOrderDetailTbl.CPurchOrderDetailRecord)
             oPurchaseOrderDetailRecord.GetValuesFromGridRow( _
                 grdDetail.Rows.Item(nRow), False)
 
@@ -588,7 +588,7 @@ Public Class frmPurchAdjustOrder
         m_PurchOrderHeaderRecord.SubTotal = CSng(nSubTotal)
 
         Dim oInShopPurchOrderHeaderTbl As CPurchOrderHeaderTbl = New CPurchOrderHeaderTbl(g_App, True)
-        Dim oInShopPurchOrderHeaderRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord = DirectCast(oInShopPurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAppend), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
+        Dim oInShopPurchOrderHeaderRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord = DirectCast(oInShopPurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
         oInShopPurchOrderHeaderTbl.CurRecord = oInShopPurchOrderHeaderRecord
 
         oInShopPurchOrderHeaderRecord.CopyFrom(m_PurchOrderHeaderRecord)
@@ -607,7 +607,7 @@ Public Class frmPurchAdjustOrder
             ' kept by the loop above appear on the incoming order.
             For nRow As Integer = 0 To m_PurchOrderHeaderTbl.PurchOrderDetailTbl.Rows.UBound
                 oPurchaseOrderDetailRecord = _
-                   DirectCast(oInShopPurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.rsAppend), CPurchOrderDetailTbl.CPurchOrderDetailRecord)
+                   DirectCast(oInShopPurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.rsAdded), CPurchOrderDetailTbl.CPurchOrderDetailRecord)
                 oPurchaseOrderDetailRecord.CopyFrom(m_PurchOrderHeaderTbl.PurchOrderDetailTbl.Rows.Item(nRow))
                 ' Each copied line keeps the outgoing values except QtyOrdered, whose sign is
                 ' flipped, so 3 units out become -3 on this order.
@@ -678,7 +678,7 @@ Public Class frmPurchAdjustOrder
     Dim WithEvents m_ProductSearch As frmProductSearch
     Private Sub m_ProductSearch_ExecUserFunc(ByVal sender As Object, ByVal e As Object) Handles m_ProductSearch.ExecUserFunc
         Dim nProductID As Integer = CInt(e)
-        Dim oProductRecord As CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsClean), CProductTbl.CProductRecord)
+        Dim oProductRecord As CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
         oProductRecord.ProductID = nProductID
         oProductRecord.GetDetail()
         txtProductCode.Text = oProductRecord.ProductCode
@@ -715,7 +715,7 @@ Public Class frmPurchAdjustOrder
     Private Sub txtProductCode_TextBoxValidated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProductCode.TextBoxValidated
         Dim sProductCode As String = txtProductCode.Text
         If Len(txtProductCode.Text) < 1 Then Exit Sub
-        Dim oProductRecord As CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsClean), CProductTbl.CProductRecord)
+        Dim oProductRecord As CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
         If Not oProductRecord.GetDetailExtend(sProductCode) Then
             MsgBox("产品代码不存在!", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         End If

@@ -79,13 +79,13 @@ Partial Class frmPurchAdjustOrderEnquiry
         '
         'txtOrderNumber
         '
-        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeBoth
+        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNumber.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtOrderNumber.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNumber.EditorLocked = True
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.enuNone
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
         Me.txtOrderNumber.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNumber.LabelForeColor = System.Drawing.Color.Black
@@ -135,13 +135,13 @@ Partial Class frmPurchAdjustOrderEnquiry
         '
         'txtWorkerID
         '
-        Me.txtWorkerID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeBoth
+        Me.txtWorkerID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtWorkerID.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtWorkerID.EditorForeColor = System.Drawing.Color.Black
         Me.txtWorkerID.EditorLocked = True
         Me.txtWorkerID.EditorMultiLine = False
         Me.txtWorkerID.EditorText = ""
-        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.enuLabel
+        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtWorkerID.EditorValue = ""
         Me.txtWorkerID.Enabled = False
         Me.txtWorkerID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -168,12 +168,12 @@ Partial Class frmPurchAdjustOrderEnquiry
         '
         'txtOrderNote
         '
-        Me.txtOrderNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeBoth
+        Me.txtOrderNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNote.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNote.EditorLocked = True
         Me.txtOrderNote.EditorMultiLine = False
         Me.txtOrderNote.EditorText = ""
-        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.enuNone
+        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNote.EditorValue = ""
         Me.txtOrderNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNote.LabelForeColor = System.Drawing.Color.Black
@@ -236,13 +236,13 @@ Partial Class frmPurchAdjustOrderEnquiry
         '
         'txtAdjustInShopID
         '
-        Me.txtAdjustInShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeBoth
+        Me.txtAdjustInShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustInShopID.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtAdjustInShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtAdjustInShopID.EditorLocked = True
         Me.txtAdjustInShopID.EditorMultiLine = False
         Me.txtAdjustInShopID.EditorText = ""
-        Me.txtAdjustInShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.enuLabel
+        Me.txtAdjustInShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAdjustInShopID.EditorValue = ""
         Me.txtAdjustInShopID.Enabled = False
         Me.txtAdjustInShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -269,13 +269,13 @@ Partial Class frmPurchAdjustOrderEnquiry
         '
         'txtOrderDate
         '
-        Me.txtOrderDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeBoth
+        Me.txtOrderDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDate.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtOrderDate.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDate.EditorLocked = True
         Me.txtOrderDate.EditorMultiLine = False
         Me.txtOrderDate.EditorText = ""
-        Me.txtOrderDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.enuDateBox
+        Me.txtOrderDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDate.EditorValue = New Date(2012, 12, 27, 15, 0, 56, 811)
         Me.txtOrderDate.Enabled = False
         Me.txtOrderDate.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -302,13 +302,13 @@ Partial Class frmPurchAdjustOrderEnquiry
         '
         'txtAdjustOutShopID
         '
-        Me.txtAdjustOutShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeBoth
+        Me.txtAdjustOutShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustOutShopID.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtAdjustOutShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtAdjustOutShopID.EditorLocked = True
         Me.txtAdjustOutShopID.EditorMultiLine = False
         Me.txtAdjustOutShopID.EditorText = ""
-        Me.txtAdjustOutShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.enuLabel
+        Me.txtAdjustOutShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAdjustOutShopID.EditorValue = ""
         Me.txtAdjustOutShopID.Enabled = False
         Me.txtAdjustOutShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -94,7 +94,7 @@ Partial Public Class frmPurchAdjustOrderEnquiry
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         ' Printing reads the detail rows back from the grid, marked as new records, so the report
         ' shows what the grid shows.
-        m_PurchOrderHeaderRecord.PurchOrderDetailTbl.LoadFromGrid(Me.grdDetail, False, lbeRecordState.enuNew)
+        m_PurchOrderHeaderRecord.PurchOrderDetailTbl.LoadFromGrid(Me.grdDetail, False, lbeRecordState.rsAdded)
         Dim rWork As New VIPCardForms.Printing.RptPurchAdjustOrder(m_PurchOrderHeaderRecord, True)
         Dim oForm As New frmCommonPrint(rWork)
         oForm.ShowDialog()

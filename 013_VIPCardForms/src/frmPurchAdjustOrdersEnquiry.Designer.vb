@@ -130,7 +130,7 @@ Partial Class frmPurchAdjustOrdersEnquiry
         '
         'txtAdjustOutShopID
         '
-        Me.txtAdjustOutShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSizing
+        Me.txtAdjustOutShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustOutShopID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtAdjustOutShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtAdjustOutShopID.EditorLocked = False
@@ -162,7 +162,7 @@ Partial Class frmPurchAdjustOrdersEnquiry
         '
         'txtAdjustInShopID
         '
-        Me.txtAdjustInShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSizing
+        Me.txtAdjustInShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustInShopID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtAdjustInShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtAdjustInShopID.EditorLocked = False
@@ -194,13 +194,13 @@ Partial Class frmPurchAdjustOrdersEnquiry
         '
         'txtOrderNumber
         '
-        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSizing
+        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNumber.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderNumber.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNumber.EditorLocked = False
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.NumericUpDown
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
         Me.txtOrderNumber.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNumber.LabelForeColor = System.Drawing.Color.Black

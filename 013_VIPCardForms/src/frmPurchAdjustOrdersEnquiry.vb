@@ -59,7 +59,7 @@ Public Class frmPurchAdjustOrdersEnquiry
             .Item("AdjustInShopID").ShowInGrid = True
         End With
         m_PurchOrderHeaderTbl.AdjustTabIndex(0) '调整控件tabindex
-        m_PurchOrderHeaderRecord = m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.Normal)
+        m_PurchOrderHeaderRecord = m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsUnknown)
         m_PurchOrderHeaderRecord.SetValuesToControls()
 
 
@@ -180,7 +180,7 @@ Public Class frmPurchAdjustOrdersEnquiry
             If Not .RowIsValid(nRowIndex) Then Exit Sub
 
             '获得 SQL 语句对应的 record 对象，及 grid 行内容。
-            Dim record As CPurchOrderHeaderRecord = m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.GridFilled)
+            Dim record As CPurchOrderHeaderRecord = m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsModified)
             record.GetValuesFromGridRow(.Rows(nRowIndex), False)
             ' Make the chosen row the table's current record before opening the detail form.
             m_PurchOrderHeaderTbl.CurRecord = record

@@ -120,7 +120,7 @@ Partial Class frmPurchOrder
         '
         'txtOrderNumber
         '
-        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNumber.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderNumber.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderNumber.Dock = System.Windows.Forms.DockStyle.Fill
@@ -136,9 +136,9 @@ Partial Class frmPurchOrder
         Me.txtOrderNumber.EditorLocked = False
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eString
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
-        Me.txtOrderNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtOrderNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderNumber.Enabled = False
         Me.txtOrderNumber.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderNumber.LabelBorderColor = System.Drawing.Color.Gray
@@ -171,7 +171,7 @@ Partial Class frmPurchOrder
         '
         'txtVendorID
         '
-        Me.txtVendorID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtVendorID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtVendorID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtVendorID.ColumnSepWidth = CType(1, Byte)
         Me.txtVendorID.Dock = System.Windows.Forms.DockStyle.Fill
@@ -187,9 +187,9 @@ Partial Class frmPurchOrder
         Me.txtVendorID.EditorLocked = False
         Me.txtVendorID.EditorMultiLine = False
         Me.txtVendorID.EditorText = ""
-        Me.txtVendorID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eVchSearch
+        Me.txtVendorID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtVendorID.EditorValue = ""
-        Me.txtVendorID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtVendorID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtVendorID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtVendorID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtVendorID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -221,7 +221,7 @@ Partial Class frmPurchOrder
         '
         'txtWorkerID
         '
-        Me.txtWorkerID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtWorkerID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtWorkerID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWorkerID.ColumnSepWidth = CType(1, Byte)
         Me.txtWorkerID.Dock = System.Windows.Forms.DockStyle.Fill
@@ -237,9 +237,9 @@ Partial Class frmPurchOrder
         Me.txtWorkerID.EditorLocked = False
         Me.txtWorkerID.EditorMultiLine = False
         Me.txtWorkerID.EditorText = ""
-        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eVchSearch
+        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtWorkerID.EditorValue = ""
-        Me.txtWorkerID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtWorkerID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtWorkerID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtWorkerID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtWorkerID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -271,7 +271,7 @@ Partial Class frmPurchOrder
         '
         'txtOrderDate
         '
-        Me.txtOrderDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtOrderDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDate.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDate.Dock = System.Windows.Forms.DockStyle.Fill
@@ -287,9 +287,9 @@ Partial Class frmPurchOrder
         Me.txtOrderDate.EditorLocked = False
         Me.txtOrderDate.EditorMultiLine = False
         Me.txtOrderDate.EditorText = ""
-        Me.txtOrderDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eDate
+        Me.txtOrderDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDate.EditorValue = New Date(2012, 12, 27, 15, 0, 56, 811)
-        Me.txtOrderDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtOrderDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDate.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDate.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDate.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -321,7 +321,7 @@ Partial Class frmPurchOrder
         '
         'txtShopID
         '
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID.Dock = System.Windows.Forms.DockStyle.Fill
@@ -337,9 +337,9 @@ Partial Class frmPurchOrder
         Me.txtShopID.EditorLocked = False
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eVchSearch
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -371,7 +371,7 @@ Partial Class frmPurchOrder
         '
         'txtOrderNote
         '
-        Me.txtOrderNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtOrderNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderNote.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderNote.Dock = System.Windows.Forms.DockStyle.Fill
@@ -387,9 +387,9 @@ Partial Class frmPurchOrder
         Me.txtOrderNote.EditorLocked = False
         Me.txtOrderNote.EditorMultiLine = False
         Me.txtOrderNote.EditorText = ""
-        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eString
+        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNote.EditorValue = ""
-        Me.txtOrderNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtOrderNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderNote.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -564,7 +564,7 @@ Partial Class frmPurchOrder
         '
         'txtTotalDue
         '
-        Me.txtTotalDue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtTotalDue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTotalDue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalDue.ColumnSepWidth = CType(1, Byte)
         Me.txtTotalDue.Dock = System.Windows.Forms.DockStyle.Fill
@@ -580,9 +580,9 @@ Partial Class frmPurchOrder
         Me.txtTotalDue.EditorLocked = True
         Me.txtTotalDue.EditorMultiLine = False
         Me.txtTotalDue.EditorText = ""
-        Me.txtTotalDue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eString
+        Me.txtTotalDue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalDue.EditorValue = ""
-        Me.txtTotalDue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtTotalDue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalDue.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalDue.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtTotalDue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -614,7 +614,7 @@ Partial Class frmPurchOrder
         '
         'txtTotalQty
         '
-        Me.txtTotalQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtTotalQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTotalQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalQty.ColumnSepWidth = CType(1, Byte)
         Me.txtTotalQty.Dock = System.Windows.Forms.DockStyle.Fill
@@ -630,9 +630,9 @@ Partial Class frmPurchOrder
         Me.txtTotalQty.EditorLocked = True
         Me.txtTotalQty.EditorMultiLine = False
         Me.txtTotalQty.EditorText = ""
-        Me.txtTotalQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eString
+        Me.txtTotalQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalQty.EditorValue = ""
-        Me.txtTotalQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtTotalQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalQty.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalQty.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtTotalQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -664,7 +664,7 @@ Partial Class frmPurchOrder
         '
         'txtCurPayAmount
         '
-        Me.txtCurPayAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeToFit
+        Me.txtCurPayAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCurPayAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCurPayAmount.ColumnSepWidth = CType(1, Byte)
         Me.txtCurPayAmount.Dock = System.Windows.Forms.DockStyle.Fill
@@ -680,9 +680,9 @@ Partial Class frmPurchOrder
         Me.txtCurPayAmount.EditorLocked = False
         Me.txtCurPayAmount.EditorMultiLine = False
         Me.txtCurPayAmount.EditorText = ""
-        Me.txtCurPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.eString
+        Me.txtCurPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCurPayAmount.EditorValue = ""
-        Me.txtCurPayAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.evString
+        Me.txtCurPayAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCurPayAmount.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCurPayAmount.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtCurPayAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

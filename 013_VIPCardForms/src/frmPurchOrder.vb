@@ -40,7 +40,7 @@ Public Class frmPurchOrder
         m_ProductTbl = New CProductTbl(g_App, lbeProductType.eProduct, False)
         m_ProductEnquiry = New CProductEnquiry(m_ProductTbl)
 
-        m_PurchOrderHeaderRecord = m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.eDetached)
+        m_PurchOrderHeaderRecord = m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded)
         m_PurchOrderHeaderTbl.CurRecord = m_PurchOrderHeaderRecord
 
         m_WorkerTbl = New CWorkerTbl(g_App, False, g_App.CurrentUser, True)
@@ -54,7 +54,7 @@ Public Class frmPurchOrder
         MyBase.New()
 
         m_PurchOrderType = ePurchOrderType
-        m_CurAction = lbeEditStatus.eBrowse
+        m_CurAction = lbeEditStatus.esBrowse
 
         m_GridRow = Nothing
 
@@ -99,7 +99,7 @@ Public Class frmPurchOrder
 
         Dim oVendorRecord As CVendorTbl.CVendorRecord
 
-        oVendorRecord = m_VendorTbl.NewRecord(lbeRecordState.eNewRecordState)
+        oVendorRecord = m_VendorTbl.NewRecord(lbeRecordState.rsModified)
         oVendorRecord.SetValuesToControls()
 
         txtWorkerID.EditorValue = ""
@@ -235,7 +235,7 @@ Public Class frmPurchOrder
         Select Case sColumnName
             Case "ProductCode"
                 sProductCode = CStr(CType(e, beldeLio.lbnCommon.ValidatingEventArgs).NewValue)
-                oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.eNewRecordState)
+                oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
                 oProductRecord.ProductCode = sProductCode
                 If oProductRecord.GetDetailExtend(sProductCode) Then
 
@@ -354,7 +354,7 @@ Public Class frmPurchOrder
             m_PurchOrderHeaderTbl = New CPurchOrderHeaderTbl(g_App, True)
         End If
 
-        m_PurchOrderHeaderRecord = m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.eDetached)
+        m_PurchOrderHeaderRecord = m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded)
         m_PurchOrderHeaderTbl.CurRecord = m_PurchOrderHeaderRecord
         With m_PurchOrderHeaderRecord
             .OrderType = lbePurchOrderType.eInStockBoom
@@ -401,8 +401,8 @@ Public Class frmPurchOrder
             oPurchOrderDetailRecord.CalculateFts()
         Else
             oRow = grdTemp.Rows.Add("")
-            oPurchOrderDetailRecord = m_PurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.eDetached)
-            oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.eNewRecordState)
+            oPurchOrderDetailRecord = m_PurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.rsAdded)
+            oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
             oProductRecord.ProductID = nProductID
             oProductRecord.GetDetail()
 
@@ -544,7 +544,7 @@ Public Class frmPurchOrder
             oVendorRecord.SetValuesToControls()
             txtVendorID.Text = oVendorRecord.VendorName
         Else
-            Dim oNewVendorRecord As CVendorTbl.CVendorRecord = m_VendorTbl.NewRecord(lbeRecordState.eNewRecordState)
+            Dim oNewVendorRecord As CVendorTbl.CVendorRecord = m_VendorTbl.NewRecord(lbeRecordState.rsModified)
             oNewVendorRecord.SetValuesToControls()
             txtVendorID.Text = oNewVendorRecord.VendorName
         End If
@@ -633,7 +633,7 @@ Public Class frmPurchOrder
         Dim oVendorTbl As CVendorTbl
         Dim oVendorRecord As CVendorTbl.CVendorRecord
         oVendorTbl = New CVendorTbl(g_App, lbeVendorType.eBarGoodsVendor, True)
-        oVendorRecord = oVendorTbl.NewRecord(lbeRecordState.eNewRecordState)
+        oVendorRecord = oVendorTbl.NewRecord(lbeRecordState.rsModified)
         oVendorRecord.VendorID = m_PurchOrderHeaderRecord.VendorID
         oVendorRecord.GetDetail()
 
@@ -651,7 +651,7 @@ Public Class frmPurchOrder
             Dim oPayoutTbl As CPurchPayTbl
 
             oPayoutTbl = New CPurchPayTbl(g_App, False)
-            oPayoutRecord = oPayoutTbl.NewRecord(lbeRecordState.eDetached)
+            oPayoutRecord = oPayoutTbl.NewRecord(lbeRecordState.rsAdded)
             With m_PurchOrderHeaderRecord
                 oPayoutRecord.VendorID = .VendorID
                 oPayoutRecord.WorkerID = .WorkerID
@@ -759,7 +759,7 @@ Public Class frmPurchOrder
         Dim nProductID As Integer
 
         nProductID = CInt(e)
-        Dim oProductRecord As CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.eNewRecordState)
+        Dim oProductRecord As CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
         oProductRecord.ProductID = nProductID
         oProductRecord.GetDetail()
         Me.txtProductCode.Text = oProductRecord.ProductCode
@@ -811,7 +811,7 @@ Public Class frmPurchOrder
             Exit Sub
         End If
 
-        oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.eNewRecordState)
+        oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
         If Not oProductRecord.GetDetailExtend(sProductCode) Then
             MsgBox("产品代码不存在!", vbCritical, g_App.MsgBoxTitle)
         End If

@@ -110,7 +110,7 @@ Partial Class frmPurchOrderEnquiry
         Me.txtVendorID.EditorLocked = True
         Me.txtVendorID.EditorMultiLine = False
         Me.txtVendorID.EditorText = ""
-        Me.txtVendorID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtVendorID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtVendorID.EditorValue = ""
         Me.txtVendorID.Enabled = False
         Me.txtVendorID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -176,7 +176,7 @@ Partial Class frmPurchOrderEnquiry
         Me.txtOrderNumber.EditorLocked = True
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
         Me.txtOrderNumber.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNumber.LabelForeColor = System.Drawing.Color.Black
@@ -208,7 +208,7 @@ Partial Class frmPurchOrderEnquiry
         Me.txtWorkerID.EditorLocked = True
         Me.txtWorkerID.EditorMultiLine = False
         Me.txtWorkerID.EditorText = ""
-        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtWorkerID.EditorValue = ""
         Me.txtWorkerID.Enabled = False
         Me.txtWorkerID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -241,7 +241,7 @@ Partial Class frmPurchOrderEnquiry
         Me.txtShopID.EditorLocked = True
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
         Me.txtShopID.Enabled = False
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -273,7 +273,7 @@ Partial Class frmPurchOrderEnquiry
         Me.txtOrderNote.EditorLocked = True
         Me.txtOrderNote.EditorMultiLine = False
         Me.txtOrderNote.EditorText = ""
-        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNote.EditorValue = ""
         Me.txtOrderNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNote.LabelForeColor = System.Drawing.Color.Black

@@ -125,7 +125,7 @@ Public Class frmPurchOrderEnquiry
 
         ' The record's detail rows are reloaded from the grid as Unchanged, so the report is built
         ' from the rows shown.
-        m_PurchOrderHeaderRecord.PurchOrderDetailTbl.LoadFromGrid(Me.grdDetail, False, lbeRecordState.Unchanged)
+        m_PurchOrderHeaderRecord.PurchOrderDetailTbl.LoadFromGrid(Me.grdDetail, False, lbeRecordState.rsModified)
         Dim rptPurchOrdersEnquiry As New Printing.RptPurchOrder(m_PurchOrderHeaderRecord, True)
 
         Dim frmRpt As New frmCommonPrint(rptPurchOrdersEnquiry)

@@ -147,11 +147,11 @@ Public Class frmPurchOrderList
                 objGrid = Me.grdHeader
                 ' With no valid selected row, printing does nothing.
                 If objGrid.RowIsValid(objGrid.CurrentRowIndex) Then
-                    ' A fresh record in Retrieve state is made the table's current record before
+                    ' A fresh record in rsModified state is made the table's current record before
                     ' the selected row is copied in. This replaces the record that AfterRowEnter
                     ' fills.
                     Dim objCurRec As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord = CType(Me.m_PurchOrderHeaderTbl.NewRecord( _
-                                    lbDataAccessHelper.lbnDataAccess.lbeRecordState.Retrieve), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
+                                    lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
                     Me.m_PurchOrderHeaderTbl.CurRecord = objCurRec
                     objCurRec.GetValuesFromGridRow(objGrid.Rows(objGrid.CurrentRowIndex), True)
                     ' Order lines are loaded so the report prints them with the header.

@@ -43,7 +43,7 @@ Public Class frmPurchOrdersEnquiry
         m_PurchOrderHeaderTbl.AdjustTabIndex(0)
         ' This record only carries the filter values read from the attached controls; it is never
         ' loaded from a row.
-        m_PurchOrderHeaderRecord = CType(m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.Added), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
+        m_PurchOrderHeaderRecord = CType(m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
         m_PurchOrderHeaderRecord.SetValuesToControls()
         With Me.rdo1
             .Checked = True
@@ -139,7 +139,7 @@ Public Class frmPurchOrdersEnquiry
             ' Guards against indexes that do not point at a data row.
             If .RowIsValid(nRowIndex) = False Then Return
             Dim r As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord
-            r = CType(m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.Loaded), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
+            r = CType(m_PurchOrderHeaderTbl.NewRecord(lbeRecordState.rsModified), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
             r.GetValuesFromGridRow(.Rows(nRowIndex), False)
             m_PurchOrderHeaderTbl.CurRecord = r
 
@@ -171,7 +171,7 @@ Public Class frmPurchOrdersEnquiry
         Dim rpt As New Printing.RptPurchOrdersEnquiry(m_PurchOrderHeaderTbl, Me)
         ' The report is given the rows currently in the grid, so it prints the filtered list as
         ' shown.
-        m_PurchOrderHeaderTbl.LoadFromGrid(grdDetail, False, lbeRecordState.Loaded)
+        m_PurchOrderHeaderTbl.LoadFromGrid(grdDetail, False, lbeRecordState.rsModified)
         Dim frm As frmCommonPrint = New frmCommonPrint(rpt)
         Call frm.ShowDialog()
     End Sub

@@ -83,16 +83,16 @@ Partial Class frmPurchPay
         '
         'txtShouldPayAmount
         '
-        Me.txtShouldPayAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeHeightWidth
+        Me.txtShouldPayAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShouldPayAmount.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShouldPayAmount.EditorForeColor = System.Drawing.Color.Red
         Me.txtShouldPayAmount.EditorLocked = True
         Me.txtShouldPayAmount.EditorMultiLine = False
         Me.txtShouldPayAmount.EditorText = ""
-        Me.txtShouldPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtShouldPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShouldPayAmount.EditorValue = ""
         Me.txtShouldPayAmount.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtShouldPayAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueString
+        Me.txtShouldPayAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShouldPayAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShouldPayAmount.LabelForeColor = System.Drawing.Color.Black
         Me.txtShouldPayAmount.LabelText = "应付金额："
@@ -120,15 +120,15 @@ Partial Class frmPurchPay
         '
         'txtAdjustNote
         '
-        Me.txtAdjustNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeHeightWidth
+        Me.txtAdjustNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustNote.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtAdjustNote.EditorForeColor = System.Drawing.Color.Black
         Me.txtAdjustNote.EditorLocked = False
         Me.txtAdjustNote.EditorMultiLine = False
         Me.txtAdjustNote.EditorText = ""
-        Me.txtAdjustNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtAdjustNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAdjustNote.EditorValue = ""
-        Me.txtAdjustNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueString
+        Me.txtAdjustNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAdjustNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAdjustNote.LabelForeColor = System.Drawing.Color.Black
         Me.txtAdjustNote.LabelText = "AdjustNote"
@@ -154,15 +154,15 @@ Partial Class frmPurchPay
         '
         'txtAdjustAmount
         '
-        Me.txtAdjustAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeHeightWidth
+        Me.txtAdjustAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustAmount.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtAdjustAmount.EditorForeColor = System.Drawing.Color.Black
         Me.txtAdjustAmount.EditorLocked = False
         Me.txtAdjustAmount.EditorMultiLine = False
         Me.txtAdjustAmount.EditorText = ""
-        Me.txtAdjustAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtAdjustAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAdjustAmount.EditorValue = ""
-        Me.txtAdjustAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueString
+        Me.txtAdjustAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAdjustAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAdjustAmount.LabelForeColor = System.Drawing.Color.Black
         Me.txtAdjustAmount.LabelText = "AdjustAmount"
@@ -188,15 +188,15 @@ Partial Class frmPurchPay
         '
         'txtPayAmount
         '
-        Me.txtPayAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeHeightWidth
+        Me.txtPayAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPayAmount.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtPayAmount.EditorForeColor = System.Drawing.Color.Black
         Me.txtPayAmount.EditorLocked = False
         Me.txtPayAmount.EditorMultiLine = False
         Me.txtPayAmount.EditorText = ""
-        Me.txtPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPayAmount.EditorValue = ""
-        Me.txtPayAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueString
+        Me.txtPayAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPayAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPayAmount.LabelForeColor = System.Drawing.Color.Black
         Me.txtPayAmount.LabelText = "PayAmount"
@@ -222,15 +222,15 @@ Partial Class frmPurchPay
         '
         'txtWorkerID
         '
-        Me.txtWorkerID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeHeightWidth
+        Me.txtWorkerID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtWorkerID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtWorkerID.EditorForeColor = System.Drawing.Color.Black
         Me.txtWorkerID.EditorLocked = False
         Me.txtWorkerID.EditorMultiLine = False
         Me.txtWorkerID.EditorText = ""
-        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ListSelect
+        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtWorkerID.EditorValue = ""
-        Me.txtWorkerID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueString
+        Me.txtWorkerID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtWorkerID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtWorkerID.LabelForeColor = System.Drawing.Color.Black
         Me.txtWorkerID.LabelText = "WorkerID"

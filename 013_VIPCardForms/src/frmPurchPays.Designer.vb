@@ -77,7 +77,7 @@ Partial Class frmPurchPays
         Me.txtVendorName.EditorLocked = False
         Me.txtVendorName.EditorMultiLine = False
         Me.txtVendorName.EditorText = ""
-        Me.txtVendorName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etText
+        Me.txtVendorName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtVendorName.EditorValue = ""
         Me.txtVendorName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVendorName.LabelForeColor = System.Drawing.Color.Black
@@ -193,7 +193,7 @@ Partial Class frmPurchPays
         Me.txtPayAmount.EditorLocked = True
         Me.txtPayAmount.EditorMultiLine = False
         Me.txtPayAmount.EditorText = ""
-        Me.txtPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etText
+        Me.txtPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPayAmount.EditorValue = ""
         Me.txtPayAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPayAmount.LabelForeColor = System.Drawing.Color.Black
@@ -224,7 +224,7 @@ Partial Class frmPurchPays
         Me.txtVendorID.EditorLocked = False
         Me.txtVendorID.EditorMultiLine = False
         Me.txtVendorID.EditorText = ""
-        Me.txtVendorID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.etComboList
+        Me.txtVendorID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtVendorID.EditorValue = ""
         Me.txtVendorID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVendorID.LabelForeColor = System.Drawing.Color.Black

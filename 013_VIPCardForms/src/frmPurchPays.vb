@@ -100,7 +100,7 @@ Public Class frmPurchPays
             m_BeginUpdating = True
 
             ' Record Vendor
-            m_CurVendorRecord = CType(m_VendorPayEnquiryTbl.NewRecord(lbeRecordState.stVirgin), Purchase.CVendorTbl.CVendorRecord)
+            m_CurVendorRecord = CType(m_VendorPayEnquiryTbl.NewRecord(lbeRecordState.rsModified), Purchase.CVendorTbl.CVendorRecord)
             m_CurVendorRecord.VendorID = nVendorID
             m_CurVendorRecord.GetDetail()
             m_CurVendorRecord.SetValuesToControls()
@@ -168,7 +168,7 @@ Public Class frmPurchPays
         Dim print As New VIPCardForms.Printing.Purch.RptPurchPays(m_VendorPayEnquiryTbl, Me)
         ' The report reads the table, so the table is reloaded here from the rows now in the grid,
         ' including any name filter in force.
-        m_VendorPayEnquiryTbl.LoadFromGrid(grd, False, lbeRecordState.stVirgin)
+        m_VendorPayEnquiryTbl.LoadFromGrid(grd, False, lbeRecordState.rsModified)
         Dim f As New frmCommonPrint(print)
         f.ShowDialog()
     End Sub
@@ -185,7 +185,7 @@ Public Class frmPurchPays
         End If
 
         ' insert vendor pay record
-        Dim rec As Purchase.CPurchPayTbl.CPurchPayRecord = CType(m_PurchPayTbl.NewRecord(lbeRecordState.stNew), Purchase.CPurchPayTbl.CPurchPayRecord)
+        Dim rec As Purchase.CPurchPayTbl.CPurchPayRecord = CType(m_PurchPayTbl.NewRecord(lbeRecordState.rsAdded), Purchase.CPurchPayTbl.CPurchPayRecord)
         rec.VendorID = m_CurVendorRecord.VendorID
 
         Dim frm As New VIPCardForms.frmPurchPay(m_CurVendorRecord, rec)
@@ -204,7 +204,7 @@ Public Class frmPurchPays
         Dim print As New VIPCardForms.Printing.Purch.RptPurchPay(m_PurchPayTbl, Me)
         ' Loads the rows shown in grdPay, which are only the current page, into the table that the
         ' report reads.
-        m_PurchPayTbl.LoadFromGrid(grdPay, False, lbeRecordState.stVirgin)
+        m_PurchPayTbl.LoadFromGrid(grdPay, False, lbeRecordState.rsModified)
         Dim f As New frmCommonPrint(print)
         f.ShowDialog()
     End Sub

@@ -486,7 +486,7 @@ Partial Public Class frmPurchReport
         If m_PurchQtyComboItems Is Nothing Then
             ' The keys 0, 1 and 2 identify the comparison operator chosen in the quantity filter.
             ' The text shown is the operator symbol.
-            m_PurchQtyComboItems = New TIntKeyValueList(TIntKeyValueList.SortByMode.NoSort, False)
+            m_PurchQtyComboItems = New TIntKeyValueList(TIntKeyValueList.SortByMode.ByKey, False)
             m_PurchQtyComboItems.Add(0, ">=", "")
             m_PurchQtyComboItems.Add(1, "<=", "")
             m_PurchQtyComboItems.Add(2, "=", "")

@@ -196,13 +196,13 @@ Partial Class frmPurchReport
         '
         'txtAdjustInShopID
         '
-        Me.txtAdjustInShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtAdjustInShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustInShopID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtAdjustInShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtAdjustInShopID.EditorLocked = False
         Me.txtAdjustInShopID.EditorMultiLine = False
         Me.txtAdjustInShopID.EditorText = ""
-        Me.txtAdjustInShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtAdjustInShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAdjustInShopID.EditorValue = ""
         Me.txtAdjustInShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAdjustInShopID.LabelForeColor = System.Drawing.Color.Black
@@ -236,13 +236,13 @@ Partial Class frmPurchReport
         '
         'txtOrderNumber
         '
-        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNumber.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderNumber.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNumber.EditorLocked = False
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.String
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
         Me.txtOrderNumber.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNumber.LabelForeColor = System.Drawing.Color.Black
@@ -269,13 +269,13 @@ Partial Class frmPurchReport
         '
         'txtAdjustOutShopID
         '
-        Me.txtAdjustOutShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtAdjustOutShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustOutShopID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtAdjustOutShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtAdjustOutShopID.EditorLocked = False
         Me.txtAdjustOutShopID.EditorMultiLine = False
         Me.txtAdjustOutShopID.EditorText = ""
-        Me.txtAdjustOutShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtAdjustOutShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAdjustOutShopID.EditorValue = ""
         Me.txtAdjustOutShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAdjustOutShopID.LabelForeColor = System.Drawing.Color.Black
@@ -313,13 +313,13 @@ Partial Class frmPurchReport
         '
         'txtQtyOrdered
         '
-        Me.txtQtyOrdered.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtQtyOrdered.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtQtyOrdered.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtQtyOrdered.EditorForeColor = System.Drawing.Color.Black
         Me.txtQtyOrdered.EditorLocked = False
         Me.txtQtyOrdered.EditorMultiLine = False
         Me.txtQtyOrdered.EditorText = ""
-        Me.txtQtyOrdered.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.String
+        Me.txtQtyOrdered.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtQtyOrdered.EditorValue = ""
         Me.txtQtyOrdered.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtQtyOrdered.LabelForeColor = System.Drawing.Color.Black
@@ -346,13 +346,13 @@ Partial Class frmPurchReport
         '
         'txtQtyOrderedOP
         '
-        Me.txtQtyOrderedOP.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtQtyOrderedOP.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtQtyOrderedOP.Dock = System.Windows.Forms.DockStyle.Left
         Me.txtQtyOrderedOP.EditorForeColor = System.Drawing.Color.Black
         Me.txtQtyOrderedOP.EditorLocked = False
         Me.txtQtyOrderedOP.EditorMultiLine = False
         Me.txtQtyOrderedOP.EditorText = ""
-        Me.txtQtyOrderedOP.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtQtyOrderedOP.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtQtyOrderedOP.EditorValue = ""
         Me.txtQtyOrderedOP.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtQtyOrderedOP.LabelForeColor = System.Drawing.Color.Black
@@ -379,13 +379,13 @@ Partial Class frmPurchReport
         '
         'txtOrderDateTo
         '
-        Me.txtOrderDateTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderDateTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo.EditorLocked = False
         Me.txtOrderDateTo.EditorMultiLine = False
         Me.txtOrderDateTo.EditorText = ""
-        Me.txtOrderDateTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtOrderDateTo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateTo.LabelForeColor = System.Drawing.Color.Black
@@ -412,13 +412,13 @@ Partial Class frmPurchReport
         '
         'txtOrderDateFrom
         '
-        Me.txtOrderDateFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderDateFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom.EditorLocked = False
         Me.txtOrderDateFrom.EditorMultiLine = False
         Me.txtOrderDateFrom.EditorText = ""
-        Me.txtOrderDateFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtOrderDateFrom.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateFrom.LabelForeColor = System.Drawing.Color.Black
@@ -550,13 +550,13 @@ Partial Class frmPurchReport
         '
         'txtOrderNumber1
         '
-        Me.txtOrderNumber1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderNumber1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderNumber1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderNumber1.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNumber1.EditorLocked = False
         Me.txtOrderNumber1.EditorMultiLine = False
         Me.txtOrderNumber1.EditorText = ""
-        Me.txtOrderNumber1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.String
+        Me.txtOrderNumber1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber1.EditorValue = ""
         Me.txtOrderNumber1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNumber1.LabelForeColor = System.Drawing.Color.Black
@@ -583,13 +583,13 @@ Partial Class frmPurchReport
         '
         'txtVendorID1
         '
-        Me.txtVendorID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtVendorID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtVendorID1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtVendorID1.EditorForeColor = System.Drawing.Color.Black
         Me.txtVendorID1.EditorLocked = False
         Me.txtVendorID1.EditorMultiLine = False
         Me.txtVendorID1.EditorText = ""
-        Me.txtVendorID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtVendorID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtVendorID1.EditorValue = ""
         Me.txtVendorID1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVendorID1.LabelForeColor = System.Drawing.Color.Black
@@ -616,13 +616,13 @@ Partial Class frmPurchReport
         '
         'txtShopID1
         '
-        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID1.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID1.EditorLocked = False
         Me.txtShopID1.EditorMultiLine = False
         Me.txtShopID1.EditorText = ""
-        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID1.EditorValue = ""
         Me.txtShopID1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID1.LabelForeColor = System.Drawing.Color.Black
@@ -660,13 +660,13 @@ Partial Class frmPurchReport
         '
         'txtQtyOrdered1
         '
-        Me.txtQtyOrdered1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtQtyOrdered1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtQtyOrdered1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtQtyOrdered1.EditorForeColor = System.Drawing.Color.Black
         Me.txtQtyOrdered1.EditorLocked = False
         Me.txtQtyOrdered1.EditorMultiLine = False
         Me.txtQtyOrdered1.EditorText = ""
-        Me.txtQtyOrdered1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.String
+        Me.txtQtyOrdered1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtQtyOrdered1.EditorValue = ""
         Me.txtQtyOrdered1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtQtyOrdered1.LabelForeColor = System.Drawing.Color.Black
@@ -693,13 +693,13 @@ Partial Class frmPurchReport
         '
         'txtQtyOrderedOP1
         '
-        Me.txtQtyOrderedOP1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtQtyOrderedOP1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtQtyOrderedOP1.Dock = System.Windows.Forms.DockStyle.Left
         Me.txtQtyOrderedOP1.EditorForeColor = System.Drawing.Color.Black
         Me.txtQtyOrderedOP1.EditorLocked = False
         Me.txtQtyOrderedOP1.EditorMultiLine = False
         Me.txtQtyOrderedOP1.EditorText = ""
-        Me.txtQtyOrderedOP1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtQtyOrderedOP1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtQtyOrderedOP1.EditorValue = ""
         Me.txtQtyOrderedOP1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtQtyOrderedOP1.LabelForeColor = System.Drawing.Color.Black
@@ -726,12 +726,12 @@ Partial Class frmPurchReport
         '
         'txtOrderDateTo1
         '
-        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderDateTo1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo1.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo1.EditorLocked = False
         Me.txtOrderDateTo1.EditorMultiLine = False
         Me.txtOrderDateTo1.EditorText = ""
-        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtOrderDateTo1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo1.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateTo1.LabelForeColor = System.Drawing.Color.Black
@@ -758,12 +758,12 @@ Partial Class frmPurchReport
         '
         'txtOrderDateFrom1
         '
-        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderDateFrom1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom1.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom1.EditorLocked = False
         Me.txtOrderDateFrom1.EditorMultiLine = False
         Me.txtOrderDateFrom1.EditorText = ""
-        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtOrderDateFrom1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom1.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateFrom1.LabelForeColor = System.Drawing.Color.Black
@@ -889,13 +889,13 @@ Partial Class frmPurchReport
         '
         'txtGroupBy2
         '
-        Me.txtGroupBy2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtGroupBy2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGroupBy2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtGroupBy2.EditorForeColor = System.Drawing.Color.Black
         Me.txtGroupBy2.EditorLocked = False
         Me.txtGroupBy2.EditorMultiLine = False
         Me.txtGroupBy2.EditorText = ""
-        Me.txtGroupBy2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtGroupBy2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupBy2.EditorValue = ""
         Me.txtGroupBy2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtGroupBy2.LabelForeColor = System.Drawing.Color.Black
@@ -929,13 +929,13 @@ Partial Class frmPurchReport
         '
         'txtProductFrom2
         '
-        Me.txtProductFrom2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtProductFrom2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtProductFrom2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtProductFrom2.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductFrom2.EditorLocked = False
         Me.txtProductFrom2.EditorMultiLine = False
         Me.txtProductFrom2.EditorText = ""
-        Me.txtProductFrom2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.String
+        Me.txtProductFrom2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductFrom2.EditorValue = ""
         Me.txtProductFrom2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtProductFrom2.LabelForeColor = System.Drawing.Color.Black
@@ -962,13 +962,13 @@ Partial Class frmPurchReport
         '
         'txtVendorID2
         '
-        Me.txtVendorID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtVendorID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtVendorID2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtVendorID2.EditorForeColor = System.Drawing.Color.Black
         Me.txtVendorID2.EditorLocked = False
         Me.txtVendorID2.EditorMultiLine = False
         Me.txtVendorID2.EditorText = ""
-        Me.txtVendorID2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtVendorID2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtVendorID2.EditorValue = ""
         Me.txtVendorID2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVendorID2.LabelForeColor = System.Drawing.Color.Black
@@ -995,13 +995,13 @@ Partial Class frmPurchReport
         '
         'txtShopID2
         '
-        Me.txtShopID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtShopID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID2.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID2.EditorLocked = False
         Me.txtShopID2.EditorMultiLine = False
         Me.txtShopID2.EditorText = ""
-        Me.txtShopID2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtShopID2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID2.EditorValue = ""
         Me.txtShopID2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID2.LabelForeColor = System.Drawing.Color.Black
@@ -1028,13 +1028,13 @@ Partial Class frmPurchReport
         '
         'txtOrderDateTo2
         '
-        Me.txtOrderDateTo2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderDateTo2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo2.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo2.EditorLocked = False
         Me.txtOrderDateTo2.EditorMultiLine = False
         Me.txtOrderDateTo2.EditorText = ""
-        Me.txtOrderDateTo2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtOrderDateTo2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo2.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateTo2.LabelForeColor = System.Drawing.Color.Black
@@ -1061,13 +1061,13 @@ Partial Class frmPurchReport
         '
         'txtOrderDateFrom2
         '
-        Me.txtOrderDateFrom2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderDateFrom2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom2.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom2.EditorLocked = False
         Me.txtOrderDateFrom2.EditorMultiLine = False
         Me.txtOrderDateFrom2.EditorText = ""
-        Me.txtOrderDateFrom2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtOrderDateFrom2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom2.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateFrom2.LabelForeColor = System.Drawing.Color.Black
@@ -1193,13 +1193,13 @@ Partial Class frmPurchReport
         '
         'txtGroupBy3
         '
-        Me.txtGroupBy3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtGroupBy3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtGroupBy3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtGroupBy3.EditorForeColor = System.Drawing.Color.Black
         Me.txtGroupBy3.EditorLocked = False
         Me.txtGroupBy3.EditorMultiLine = False
         Me.txtGroupBy3.EditorText = ""
-        Me.txtGroupBy3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtGroupBy3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupBy3.EditorValue = ""
         Me.txtGroupBy3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtGroupBy3.LabelForeColor = System.Drawing.Color.Black
@@ -1233,13 +1233,13 @@ Partial Class frmPurchReport
         '
         'txtProductFrom3
         '
-        Me.txtProductFrom3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtProductFrom3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtProductFrom3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtProductFrom3.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductFrom3.EditorLocked = False
         Me.txtProductFrom3.EditorMultiLine = False
         Me.txtProductFrom3.EditorText = ""
-        Me.txtProductFrom3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.String
+        Me.txtProductFrom3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtProductFrom3.EditorValue = ""
         Me.txtProductFrom3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtProductFrom3.LabelForeColor = System.Drawing.Color.Black
@@ -1266,13 +1266,13 @@ Partial Class frmPurchReport
         '
         'txtVendorID3
         '
-        Me.txtVendorID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtVendorID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtVendorID3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtVendorID3.EditorForeColor = System.Drawing.Color.Black
         Me.txtVendorID3.EditorLocked = False
         Me.txtVendorID3.EditorMultiLine = False
         Me.txtVendorID3.EditorText = ""
-        Me.txtVendorID3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtVendorID3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtVendorID3.EditorValue = ""
         Me.txtVendorID3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVendorID3.LabelForeColor = System.Drawing.Color.Black
@@ -1299,13 +1299,13 @@ Partial Class frmPurchReport
         '
         'txtShopID3
         '
-        Me.txtShopID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtShopID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopID3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID3.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID3.EditorLocked = False
         Me.txtShopID3.EditorMultiLine = False
         Me.txtShopID3.EditorText = ""
-        Me.txtShopID3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LookupList
+        Me.txtShopID3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID3.EditorValue = ""
         Me.txtShopID3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID3.LabelForeColor = System.Drawing.Color.Black
@@ -1332,13 +1332,13 @@ Partial Class frmPurchReport
         '
         'txtOrderDateTo3
         '
-        Me.txtOrderDateTo3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderDateTo3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateTo3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateTo3.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateTo3.EditorLocked = False
         Me.txtOrderDateTo3.EditorMultiLine = False
         Me.txtOrderDateTo3.EditorText = ""
-        Me.txtOrderDateTo3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtOrderDateTo3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo3.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
         Me.txtOrderDateTo3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateTo3.LabelForeColor = System.Drawing.Color.Black
@@ -1365,13 +1365,13 @@ Partial Class frmPurchReport
         '
         'txtOrderDateFrom3
         '
-        Me.txtOrderDateFrom3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.[Default]
+        Me.txtOrderDateFrom3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtOrderDateFrom3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDateFrom3.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDateFrom3.EditorLocked = False
         Me.txtOrderDateFrom3.EditorMultiLine = False
         Me.txtOrderDateFrom3.EditorText = ""
-        Me.txtOrderDateFrom3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Date
+        Me.txtOrderDateFrom3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom3.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
         Me.txtOrderDateFrom3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDateFrom3.LabelForeColor = System.Drawing.Color.Black

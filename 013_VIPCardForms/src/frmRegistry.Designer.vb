@@ -72,7 +72,7 @@ Partial Class frmRegistry
         '
         'txtCompanyName
         '
-        Me.txtCompanyName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtCompanyName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCompanyName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCompanyName.ColumnSepWidth = CType(1, Byte)
         Me.txtCompanyName.EditorAutoSize = True
@@ -121,7 +121,7 @@ Partial Class frmRegistry
         '
         'txtProfessionID
         '
-        Me.txtProfessionID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtProfessionID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtProfessionID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtProfessionID.ColumnSepWidth = CType(1, Byte)
         Me.txtProfessionID.EditorAutoSize = True
@@ -170,7 +170,7 @@ Partial Class frmRegistry
         '
         'txtContactQQ
         '
-        Me.txtContactQQ.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtContactQQ.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtContactQQ.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtContactQQ.ColumnSepWidth = CType(1, Byte)
         Me.txtContactQQ.EditorAutoSize = True
@@ -219,7 +219,7 @@ Partial Class frmRegistry
         '
         'txtContactPhoneNo
         '
-        Me.txtContactPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtContactPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtContactPhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtContactPhoneNo.ColumnSepWidth = CType(1, Byte)
         Me.txtContactPhoneNo.EditorAutoSize = True
@@ -268,7 +268,7 @@ Partial Class frmRegistry
         '
         'txtContactSexID
         '
-        Me.txtContactSexID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitAllControls
+        Me.txtContactSexID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
         Me.txtContactSexID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtContactSexID.ColumnSepWidth = CType(1, Byte)
         Me.txtContactSexID.EditorAutoSize = True
@@ -317,7 +317,7 @@ Partial Class frmRegistry
         '
         'txtContactPerson
         '
-        Me.txtContactPerson.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtContactPerson.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtContactPerson.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtContactPerson.ColumnSepWidth = CType(1, Byte)
         Me.txtContactPerson.EditorAutoSize = True
@@ -366,7 +366,7 @@ Partial Class frmRegistry
         '
         'txtAddressLine4
         '
-        Me.txtAddressLine4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtAddressLine4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAddressLine4.ColumnSepWidth = CType(1, Byte)
         Me.txtAddressLine4.EditorAutoSize = True
@@ -415,7 +415,7 @@ Partial Class frmRegistry
         '
         'txtAddressLine3
         '
-        Me.txtAddressLine3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtAddressLine3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAddressLine3.ColumnSepWidth = CType(1, Byte)
         Me.txtAddressLine3.EditorAutoSize = True
@@ -464,7 +464,7 @@ Partial Class frmRegistry
         '
         'txtAddressLine2
         '
-        Me.txtAddressLine2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtAddressLine2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAddressLine2.ColumnSepWidth = CType(1, Byte)
         Me.txtAddressLine2.EditorAutoSize = True
@@ -513,7 +513,7 @@ Partial Class frmRegistry
         '
         'txtAddressLine1
         '
-        Me.txtAddressLine1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtAddressLine1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAddressLine1.ColumnSepWidth = CType(1, Byte)
         Me.txtAddressLine1.EditorAutoSize = True
@@ -586,7 +586,7 @@ Partial Class frmRegistry
         '
         'txtRegAccountID
         '
-        Me.txtRegAccountID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtRegAccountID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtRegAccountID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRegAccountID.ColumnSepWidth = CType(1, Byte)
         Me.txtRegAccountID.EditorAutoSize = True
@@ -635,7 +635,7 @@ Partial Class frmRegistry
         '
         'txtRegWorkNo
         '
-        Me.txtRegWorkNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtRegWorkNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtRegWorkNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRegWorkNo.ColumnSepWidth = CType(1, Byte)
         Me.txtRegWorkNo.EditorAutoSize = True
@@ -684,7 +684,7 @@ Partial Class frmRegistry
         '
         'txtPasswordConfirm
         '
-        Me.txtPasswordConfirm.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtPasswordConfirm.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPasswordConfirm.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPasswordConfirm.ColumnSepWidth = CType(1, Byte)
         Me.txtPasswordConfirm.EditorAutoSize = True
@@ -733,7 +733,7 @@ Partial Class frmRegistry
         '
         'txtRegPassword
         '
-        Me.txtRegPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FitRedundancyWidth
+        Me.txtRegPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtRegPassword.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRegPassword.ColumnSepWidth = CType(1, Byte)
         Me.txtRegPassword.EditorAutoSize = True

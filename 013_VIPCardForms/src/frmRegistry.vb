@@ -89,28 +89,28 @@ Public Class frmRegistry
 
         ' The view status is opened with the search button. Any other status runs no action and
         ' leaves the title unchanged.
-        If m_CurAction = lbeEditStatus.AC_ADD Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text += "->新增"
 
-            AC.ExecAction(lbeButtonType.AC_ADD)
+            AC.ExecAction(lbeButtonType.btNew)
 
-        ElseIf m_CurAction = lbeEditStatus.AC_EDIT Then
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text += "->修改"
 
-            AC.ExecAction(lbeButtonType.AC_EDIT)
+            AC.ExecAction(lbeButtonType.btModify)
 
-        ElseIf m_CurAction = lbeEditStatus.AC_VIEW Then
+        ElseIf m_CurAction = lbeEditStatus.esBrowse Then
             Me.Text += "->查询"
 
-            AC.ExecAction(lbeButtonType.AC_SEARCH)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
     End Sub
 
     Private Sub AC_AfterUpdate(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterUpdate
         Select Case e.EditStatus
-            Case lbeEditStatus.AC_ADD
+            Case lbeEditStatus.esNew
 
-            Case lbeEditStatus.AC_EDIT
+            Case lbeEditStatus.esModify
                 ' m_GridRow must have been passed to the constructor when editing. Otherwise this
                 ' line fails with a null reference.
                 With m_GridRow

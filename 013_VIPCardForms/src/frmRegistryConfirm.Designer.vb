@@ -52,8 +52,8 @@ Partial Class frmRegistryConfirm
         '
         'txtPhoneNo
         '
-        Me.txtPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
-        Me.txtPhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Full
+        Me.txtPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtPhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPhoneNo.EditorForeColor = System.Drawing.Color.Black
         Me.txtPhoneNo.EditorLocked = False
         Me.txtPhoneNo.EditorMultiLine = False
@@ -88,8 +88,8 @@ Partial Class frmRegistryConfirm
         '
         'txtRegPassword
         '
-        Me.txtRegPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
-        Me.txtRegPassword.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Full
+        Me.txtRegPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtRegPassword.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtRegPassword.EditorForeColor = System.Drawing.Color.Black
         Me.txtRegPassword.EditorLocked = False
         Me.txtRegPassword.EditorMultiLine = False

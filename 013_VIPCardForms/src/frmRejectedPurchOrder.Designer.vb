@@ -88,16 +88,16 @@ Partial Class frmRejectedPurchOrder
         '
         'txtTotalDue
         '
-        Me.txtTotalDue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtTotalDue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtTotalDue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTotalDue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalDue.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTotalDue.EditorForeColor = System.Drawing.Color.Red
         Me.txtTotalDue.EditorLocked = True
         Me.txtTotalDue.EditorMultiLine = False
         Me.txtTotalDue.EditorText = ""
-        Me.txtTotalDue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.AnyInput
+        Me.txtTotalDue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalDue.EditorValue = ""
-        Me.txtTotalDue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtTotalDue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalDue.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalDue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTotalDue.LabelForeColor = System.Drawing.Color.Black
@@ -127,16 +127,16 @@ Partial Class frmRejectedPurchOrder
         '
         'txtTotalQty
         '
-        Me.txtTotalQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtTotalQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtTotalQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTotalQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTotalQty.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTotalQty.EditorForeColor = System.Drawing.Color.Red
         Me.txtTotalQty.EditorLocked = True
         Me.txtTotalQty.EditorMultiLine = False
         Me.txtTotalQty.EditorText = ""
-        Me.txtTotalQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.AnyInput
+        Me.txtTotalQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTotalQty.EditorValue = ""
-        Me.txtTotalQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtTotalQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTotalQty.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTotalQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTotalQty.LabelForeColor = System.Drawing.Color.Black
@@ -166,15 +166,15 @@ Partial Class frmRejectedPurchOrder
         '
         'txtCurPayAmount
         '
-        Me.txtCurPayAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtCurPayAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtCurPayAmount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtCurPayAmount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCurPayAmount.EditorForeColor = System.Drawing.Color.Blue
         Me.txtCurPayAmount.EditorLocked = False
         Me.txtCurPayAmount.EditorMultiLine = False
         Me.txtCurPayAmount.EditorText = ""
-        Me.txtCurPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.AnyInput
+        Me.txtCurPayAmount.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCurPayAmount.EditorValue = ""
-        Me.txtCurPayAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtCurPayAmount.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCurPayAmount.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtCurPayAmount.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCurPayAmount.LabelForeColor = System.Drawing.Color.Black
@@ -394,16 +394,16 @@ Partial Class frmRejectedPurchOrder
         '
         'txtVerdorPayMoney
         '
-        Me.txtVerdorPayMoney.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtVerdorPayMoney.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtVerdorPayMoney.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtVerdorPayMoney.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtVerdorPayMoney.Dock = System.Windows.Forms.DockStyle.Right
         Me.txtVerdorPayMoney.EditorForeColor = System.Drawing.Color.Black
         Me.txtVerdorPayMoney.EditorLocked = True
         Me.txtVerdorPayMoney.EditorMultiLine = False
         Me.txtVerdorPayMoney.EditorText = ""
-        Me.txtVerdorPayMoney.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.AnyInput
+        Me.txtVerdorPayMoney.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtVerdorPayMoney.EditorValue = ""
-        Me.txtVerdorPayMoney.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtVerdorPayMoney.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtVerdorPayMoney.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtVerdorPayMoney.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVerdorPayMoney.LabelForeColor = System.Drawing.Color.Black
@@ -465,16 +465,16 @@ Partial Class frmRejectedPurchOrder
         '
         'txtOrderNumber
         '
-        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtOrderNumber.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtOrderNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderNumber.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderNumber.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderNumber.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNumber.EditorLocked = False
         Me.txtOrderNumber.EditorMultiLine = False
         Me.txtOrderNumber.EditorText = ""
-        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.AnyInput
+        Me.txtOrderNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNumber.EditorValue = ""
-        Me.txtOrderNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtOrderNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderNumber.Enabled = False
         Me.txtOrderNumber.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNumber.LabelForeColor = System.Drawing.Color.Black
@@ -503,16 +503,16 @@ Partial Class frmRejectedPurchOrder
         '
         'txtVendorID
         '
-        Me.txtVendorID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtVendorID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtVendorID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtVendorID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtVendorID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtVendorID.EditorForeColor = System.Drawing.Color.Black
         Me.txtVendorID.EditorLocked = False
         Me.txtVendorID.EditorMultiLine = False
         Me.txtVendorID.EditorText = ""
-        Me.txtVendorID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Selection
+        Me.txtVendorID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtVendorID.EditorValue = ""
-        Me.txtVendorID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtVendorID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtVendorID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVendorID.LabelForeColor = System.Drawing.Color.Black
         Me.txtVendorID.LabelText = "VendorID"
@@ -540,16 +540,16 @@ Partial Class frmRejectedPurchOrder
         '
         'txtWorkerID
         '
-        Me.txtWorkerID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtWorkerID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtWorkerID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtWorkerID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWorkerID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtWorkerID.EditorForeColor = System.Drawing.Color.Black
         Me.txtWorkerID.EditorLocked = False
         Me.txtWorkerID.EditorMultiLine = False
         Me.txtWorkerID.EditorText = ""
-        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Selection
+        Me.txtWorkerID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtWorkerID.EditorValue = ""
-        Me.txtWorkerID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtWorkerID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtWorkerID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtWorkerID.LabelForeColor = System.Drawing.Color.Black
         Me.txtWorkerID.LabelText = "WorkerID"
@@ -577,8 +577,8 @@ Partial Class frmRejectedPurchOrder
         '
         'txtOrderDate
         '
-        Me.txtOrderDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtOrderDate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtOrderDate.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderDate.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDate.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderDate.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderDate.EditorLocked = False
@@ -586,7 +586,7 @@ Partial Class frmRejectedPurchOrder
         Me.txtOrderDate.EditorText = ""
         Me.txtOrderDate.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDate.EditorValue = New Date(2012, 12, 27, 15, 0, 56, 811)
-        Me.txtOrderDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtOrderDate.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDate.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderDate.LabelForeColor = System.Drawing.Color.Black
         Me.txtOrderDate.LabelText = "OrderDate"
@@ -614,16 +614,16 @@ Partial Class frmRejectedPurchOrder
         '
         'txtShopID
         '
-        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID.EditorLocked = False
         Me.txtShopID.EditorMultiLine = False
         Me.txtShopID.EditorText = ""
-        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Selection
+        Me.txtShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID.EditorValue = ""
-        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID.LabelForeColor = System.Drawing.Color.Black
         Me.txtShopID.LabelText = "ShopID"
@@ -651,16 +651,16 @@ Partial Class frmRejectedPurchOrder
         '
         'txtOrderNote
         '
-        Me.txtOrderNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AdjustNone
-        Me.txtOrderNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.[Default]
+        Me.txtOrderNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderNote.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtOrderNote.EditorForeColor = System.Drawing.Color.Black
         Me.txtOrderNote.EditorLocked = False
         Me.txtOrderNote.EditorMultiLine = False
         Me.txtOrderNote.EditorText = ""
-        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.AnyInput
+        Me.txtOrderNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOrderNote.EditorValue = ""
-        Me.txtOrderNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.StringEditor
+        Me.txtOrderNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOrderNote.LabelForeColor = System.Drawing.Color.Black
         Me.txtOrderNote.LabelText = "OrderNote"

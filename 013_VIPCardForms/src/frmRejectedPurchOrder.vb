@@ -22,7 +22,7 @@ Public Class frmRejectedPurchOrder
         m_PurchOrderHeaderTbl = Nothing
         m_VendorTbl = Nothing
         m_PurchOrderType = ePurchOrderType
-        m_CurAction = lbeEditStatus.ddicAddStatus
+        m_CurAction = lbeEditStatus.esNew
         m_GridRow = Nothing
         CreateMusts()
         InitializeComponent()
@@ -88,7 +88,7 @@ Public Class frmRejectedPurchOrder
 
         Dim VendorRecord As CVendorTbl.CVendorRecord
         ' A blank vendor record is pushed to the controls to clear the vendor fields.
-        VendorRecord = m_VendorTbl.NewRecord(lbeRecordState.lbgEditingRecord)
+        VendorRecord = m_VendorTbl.NewRecord(lbeRecordState.rsModified)
         VendorRecord.SetValuesToControls()
 
         Me.txtWorkerID.EditorValue = ""
@@ -204,7 +204,7 @@ Public Class frmRejectedPurchOrder
         Select Case e.ColumnName
             Case "ProductCode"
                 sText = CStr(CType(e, beldeLio.lbnCommon.ValidatingEventArgs).NewValue)
-                oProdRecord = m_ProductTbl.NewRecord(lbeRecordState.lbgEditingRecord)
+                oProdRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
                 oProdRecord.ProductCode = sText
                 If oProdRecord.GetDetailExtend(sText) Then
                     nIndex = grdDtl.Find("ProductCode", sText)
@@ -352,8 +352,8 @@ Public Class frmRejectedPurchOrder
                 oRecord.CalculateFts()
             Else
                 oUIGridRow = .Rows.Add("")
-                oRecord = m_PurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.lbgNewRecord)
-                oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.lbgEditingRecord)
+                oRecord = m_PurchOrderHeaderTbl.PurchOrderDetailTbl.NewRecord(lbeRecordState.rsAdded)
+                oProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
                 oProductRecord.ProductID = nProductID
                 oProductRecord.GetDetail()
                 oProductRecord.AdjustSpecialProductSalesPrice()
@@ -462,7 +462,7 @@ Public Class frmRejectedPurchOrder
             oVendorRecord.SetValuesToControls()
             Me.txtVendorID.Text = oVendorRecord.VendorName
         Else
-            Dim Rec As CVendorTbl.CVendorRecord = m_VendorTbl.NewRecord(lbeRecordState.lbgEditingRecord)
+            Dim Rec As CVendorTbl.CVendorRecord = m_VendorTbl.NewRecord(lbeRecordState.rsModified)
             Rec.SetValuesToControls()
             Me.txtVendorID.Text = Rec.VendorName
         End If
@@ -552,7 +552,7 @@ Public Class frmRejectedPurchOrder
         End With
 
         Dim VendorTbl As New CVendorTbl(g_App, lbeVendorType.lbgReceiptVendor, True)
-        VendorRecord = VendorTbl.NewRecord(CType(lbeRecordState.lbgEditingRecord, lbeRecordState))
+        VendorRecord = VendorTbl.NewRecord(CType(lbeRecordState.rsModified, lbeRecordState))
         VendorRecord.VendorID = m_PurchOrderHeaderRecord.VendorID
         VendorRecord.GetDetail()
 
@@ -657,7 +657,7 @@ Public Class frmRejectedPurchOrder
 
     Private Sub m_ProductSearch_ExecUserFunc(ByVal sender As Object, ByVal e As Object) Handles m_ProductSearch.ExecUserFunc
         Dim nProductID As Integer = CInt(e)
-        Dim oProduct As CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(CType(lbeRecordState.lbgEditingRecord, lbeRecordState)), CProductTbl.CProductRecord)
+        Dim oProduct As CProductTbl.CProductRecord = CType(m_ProductTbl.NewRecord(CType(lbeRecordState.rsModified, lbeRecordState)), CProductTbl.CProductRecord)
         oProduct.ProductID = nProductID
         oProduct.GetDetail()
         Me.txtProductCode.Text = oProduct.ProductCode
@@ -700,7 +700,7 @@ Public Class frmRejectedPurchOrder
                 Exit Sub
             End If
 
-            RetRecord = m_ProductTbl.NewRecord(CType(lbeRecordState.lbgEditingRecord, lbeRecordState))
+            RetRecord = m_ProductTbl.NewRecord(CType(lbeRecordState.rsModified, lbeRecordState))
             ' An unknown code still overwrites Key and Text from the empty record after the
             ' message is shown.
             If Not RetRecord.GetDetailExtend(sKey) Then
@@ -738,7 +738,7 @@ Public Class frmRejectedPurchOrder
 
     Private Sub txtVendorID_EditorSelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtVendorID.EditorSelectedIndexChanged
         Dim VendorRec As CVendorTbl.CVendorRecord
-        VendorRec = m_VendorTbl.NewRecord(lbeRecordState.lbgEditingRecord)
+        VendorRec = m_VendorTbl.NewRecord(lbeRecordState.rsModified)
 
         ' Choosing a vendor shows that vendor's PayAmount balance.
         VendorRec.VendorID = CType(Me.m_PurchOrderHeaderTbl.Fields("VendorID").ComboBoxFillItems.GetKey(Me.txtVendorID.EditorValue), Integer)

@@ -97,7 +97,7 @@ Public Class frmScoreExchangeGift
                 oRecord.CostedScoreQty = oRecord.NeedScoreQty * oRecord.QtyOrdered
             Else
                 Dim oGift As CGiftTbl.CGiftRecord
-                oGift = m_GiftTbl.NewRecord(lbeRecordState.lbBrowse)
+                oGift = m_GiftTbl.NewRecord(lbeRecordState.rsModified)
                 oGift.GiftID = nGiftID
                 oGift.GetDetail()
 
@@ -111,7 +111,7 @@ Public Class frmScoreExchangeGift
                     Return Nothing
                 End If
                 oRow = .Rows.Add("")
-                oRecord = m_MemberExchangeGiftTbl.NewRecord(lbeRecordState.lbAdd)
+                oRecord = m_MemberExchangeGiftTbl.NewRecord(lbeRecordState.rsAdded)
                 oRecord.MemberID = m_MemberRecord.MemberID
                 oRecord.ShopID = m_MemberRecord.App.OpShopID
                 oRecord.CopyDataFromGift(oGift, nQty)
@@ -273,7 +273,7 @@ Public Class frmScoreExchangeGift
         grdDetail.RowHeaders.Visible = False
         m_GiftTbl = New CGiftTbl(g_App, False)
         m_MemberGiftQtyTbl = New CMemberGiftQtyTbl(g_App, False)
-        m_MemberGiftQtyRecord = m_MemberGiftQtyTbl.NewRecord(lbeRecordState.lbBrowse)
+        m_MemberGiftQtyRecord = m_MemberGiftQtyTbl.NewRecord(lbeRecordState.rsModified)
         CGridFormat.InitNetGrid(grdDetail)
         grdDetail.ColumnFooters.Visible = True
 
@@ -359,7 +359,7 @@ Public Class frmScoreExchangeGift
             For I As Integer = 0 To .Rows.UBound
                 Dim oExchangeRecord As CMemberExchangeGiftTbl.CMemberExchangeGiftRecord = .Rows(I)
                 Dim oStoredValHistoryRecord As Sales.CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord
-                oStoredValHistoryRecord = oStoredValHistoryTbl.NewRecord(lbeRecordState.lbAdd)
+                oStoredValHistoryRecord = oStoredValHistoryTbl.NewRecord(lbeRecordState.rsAdded)
                 With oStoredValHistoryRecord
                     .ReasonID = lbeStoredValReasonID.礼品兑换
                     .Note = m_MemberExchangeGiftTbl.Fields("GiftID").ComboBoxFillItems.GetValue(oExchangeRecord.GiftID) & _
@@ -394,11 +394,11 @@ Public Class frmScoreExchangeGift
                 For I As Integer = 0 To .Rows.UBound
                     Dim oExchangeRecord As CMemberExchangeGiftTbl.CMemberExchangeGiftRecord = .Rows(I)
                     Dim oGiftRecord As Products.CGiftTbl.CGiftRecord
-                    oGiftRecord = m_GiftTbl.NewRecord(lbeRecordState.lbUpdateValue)
+                    oGiftRecord = m_GiftTbl.NewRecord(lbeRecordState.rsModified)
                     oGiftRecord.GiftID = oExchangeRecord.GiftID
                     oGiftRecord.UpdateCoreData(oExchangeRecord.QtyOrdered)
                     Dim oGiftQtyRecord As CMemberGiftQtyTbl.CMemberGiftQtyRecord
-                    oGiftQtyRecord = oMemberGiftQtyTbl.NewRecord(lbeRecordState.lbNone)
+                    oGiftQtyRecord = oMemberGiftQtyTbl.NewRecord(lbeRecordState.rsUnknown)
                     oGiftQtyRecord.AddConsumedQty(m_MemberRecord.MemberID, oGiftRecord.GiftID, oExchangeRecord.QtyOrdered)
                 Next
                 With m_MemberRecord.MemberDataRecord
@@ -585,7 +585,7 @@ Public Class frmScoreExchangeGift
         If nMemberID < 1 Then
             m_MemberRecord = New CMemberTbl.CMemberFITRecord(m_MemberTbl)
         Else
-            m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.lbAdd)
+            m_MemberRecord = m_MemberTbl.NewRecord(lbeRecordState.rsAdded)
 
             m_MemberRecord.MemberID = nMemberID
             m_MemberRecord.GetDetail()

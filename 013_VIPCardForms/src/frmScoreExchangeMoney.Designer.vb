@@ -182,7 +182,7 @@ Partial Class frmScoreExchangeMoney
         'txtNote
         '
         Me.txtNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtNote.EditorForeColor = System.Drawing.Color.Black
         Me.txtNote.EditorLocked = False
         Me.txtNote.EditorMultiLine = True
@@ -218,7 +218,7 @@ Partial Class frmScoreExchangeMoney
         'txtCostScoreQty
         '
         Me.txtCostScoreQty.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtCostScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtCostScoreQty.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtCostScoreQty.EditorForeColor = System.Drawing.Color.Black
         Me.txtCostScoreQty.EditorLocked = False
         Me.txtCostScoreQty.EditorMultiLine = False

@@ -99,7 +99,7 @@ Public Class frmScoreExchangeMoney
             Dim MemberStoredValHistoryTbl As New CMemberStoredValHistoryTbl(g_App, m_MemberRecord, m_SalesOrderHeaderRecord)
             m_SalesOrderHeaderRecord.MemberID = m_MemberRecord.MemberID
             m_SalesOrderHeaderRecord.OrderNote = CType(txtNote.EditorValue, String)
-            Dim MemberStoredValHistoryRecord As CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord = CType(MemberStoredValHistoryTbl.NewRecord(lbeRecordState.普通Insert), CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord)
+            Dim MemberStoredValHistoryRecord As CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord = CType(MemberStoredValHistoryTbl.NewRecord(lbeRecordState.rsAdded), CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord)
             With MemberStoredValHistoryRecord
                 .ReasonID = m_SalesOrderHeaderRecord.OrderType
                 .Note = CType(txtNote.EditorValue, String)

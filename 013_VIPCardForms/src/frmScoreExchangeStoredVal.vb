@@ -102,7 +102,7 @@ Public Class frmScoreExchangeStoredVal
             m_SalesOrderHeaderRecord.MemberID = m_MemberRecord.MemberID
             m_SalesOrderHeaderRecord.OrderNote = CStr(txtNote.EditorValue)
 
-            MyStoredValHistoryRecord = CType(MyStoredValExchangeTbl.NewRecord(lbnDataAccess.lbeRecordState.rsNewRecord), CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord)
+            MyStoredValHistoryRecord = CType(MyStoredValExchangeTbl.NewRecord(lbnDataAccess.lbeRecordState.rsAdded), CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord)
 
             With MyStoredValHistoryRecord
                 .ReasonID = m_SalesOrderHeaderRecord.OrderType

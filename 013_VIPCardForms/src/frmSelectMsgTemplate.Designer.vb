@@ -42,16 +42,16 @@ Partial Class frmSelectMsgTemplate
         '
         'txtTemplateName
         '
-        Me.txtTemplateName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AlwaysAutoSize_W
+        Me.txtTemplateName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTemplateName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTemplateName.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTemplateName.EditorForeColor = System.Drawing.Color.Black
         Me.txtTemplateName.EditorLocked = False
         Me.txtTemplateName.EditorMultiLine = False
         Me.txtTemplateName.EditorText = ""
-        Me.txtTemplateName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtTemplateName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTemplateName.EditorValue = CType("", Object)
-        Me.txtTemplateName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vbString
+        Me.txtTemplateName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTemplateName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTemplateName.LabelForeColor = System.Drawing.Color.Black
         Me.txtTemplateName.LabelText = "TemplateName"
@@ -162,16 +162,16 @@ Partial Class frmSelectMsgTemplate
         '
         'txtTemplateContent
         '
-        Me.txtTemplateContent.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AlwaysAutoSize_W
+        Me.txtTemplateContent.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTemplateContent.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTemplateContent.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtTemplateContent.EditorForeColor = System.Drawing.Color.Black
         Me.txtTemplateContent.EditorLocked = False
         Me.txtTemplateContent.EditorMultiLine = True
         Me.txtTemplateContent.EditorText = ""
-        Me.txtTemplateContent.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtTemplateContent.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTemplateContent.EditorValue = CType("", Object)
-        Me.txtTemplateContent.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vbString
+        Me.txtTemplateContent.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTemplateContent.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTemplateContent.LabelForeColor = System.Drawing.Color.Black
         Me.txtTemplateContent.LabelText = "TemplateContent"

@@ -108,7 +108,7 @@ Public Class frmSelectMsgTemplate
     End Sub
 
     Private Sub StartEnquiry(ByVal oTreeNode As TreeNode, ByVal nMsgTemplateID As Integer)
-        m_CurMsgTemplateRecord = CType(m_MsgTemplateTbl.NewRecord(lbeRecordState.Detail), CMsgTemplateTbl.CMsgTemplateRecord)
+        m_CurMsgTemplateRecord = CType(m_MsgTemplateTbl.NewRecord(lbeRecordState.rsModified), CMsgTemplateTbl.CMsgTemplateRecord)
         m_CurMsgTemplateRecord.MsgTemplateID = nMsgTemplateID
         m_CurMsgTemplateRecord.GetDetail()
         m_CurMsgTemplateRecord.SetValuesToControls()

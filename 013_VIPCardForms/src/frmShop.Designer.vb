@@ -99,7 +99,7 @@ Partial Class frmShop
         '
         'txtNote
         '
-        Me.txtNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtNote.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtNote.ColumnSepWidth = CType(1, Byte)
@@ -116,9 +116,9 @@ Partial Class frmShop
         Me.txtNote.EditorLocked = False
         Me.txtNote.EditorMultiLine = True
         Me.txtNote.EditorText = ""
-        Me.txtNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtNote.EditorValue = ""
-        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtNote.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -185,7 +185,7 @@ Partial Class frmShop
         '
         'txtShopOwnerUserID
         '
-        Me.txtShopOwnerUserID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtShopOwnerUserID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopOwnerUserID.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtShopOwnerUserID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopOwnerUserID.ColumnSepWidth = CType(1, Byte)
@@ -202,9 +202,9 @@ Partial Class frmShop
         Me.txtShopOwnerUserID.EditorLocked = False
         Me.txtShopOwnerUserID.EditorMultiLine = False
         Me.txtShopOwnerUserID.EditorText = ""
-        Me.txtShopOwnerUserID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboxEditor
+        Me.txtShopOwnerUserID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopOwnerUserID.EditorValue = ""
-        Me.txtShopOwnerUserID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtShopOwnerUserID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopOwnerUserID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopOwnerUserID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopOwnerUserID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -236,7 +236,7 @@ Partial Class frmShop
         '
         'txtParentShopID
         '
-        Me.txtParentShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtParentShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtParentShopID.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtParentShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtParentShopID.ColumnSepWidth = CType(1, Byte)
@@ -253,9 +253,9 @@ Partial Class frmShop
         Me.txtParentShopID.EditorLocked = False
         Me.txtParentShopID.EditorMultiLine = False
         Me.txtParentShopID.EditorText = ""
-        Me.txtParentShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboxEditor
+        Me.txtParentShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtParentShopID.EditorValue = ""
-        Me.txtParentShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtParentShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtParentShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtParentShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtParentShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -287,7 +287,7 @@ Partial Class frmShop
         '
         'txtScoreConsumeModeIfNo
         '
-        Me.txtScoreConsumeModeIfNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtScoreConsumeModeIfNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtScoreConsumeModeIfNo.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtScoreConsumeModeIfNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtScoreConsumeModeIfNo.ColumnSepWidth = CType(1, Byte)
@@ -304,9 +304,9 @@ Partial Class frmShop
         Me.txtScoreConsumeModeIfNo.EditorLocked = False
         Me.txtScoreConsumeModeIfNo.EditorMultiLine = False
         Me.txtScoreConsumeModeIfNo.EditorText = ""
-        Me.txtScoreConsumeModeIfNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboxEditor
+        Me.txtScoreConsumeModeIfNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtScoreConsumeModeIfNo.EditorValue = ""
-        Me.txtScoreConsumeModeIfNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtScoreConsumeModeIfNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtScoreConsumeModeIfNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtScoreConsumeModeIfNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtScoreConsumeModeIfNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -338,7 +338,7 @@ Partial Class frmShop
         '
         'txtAllowSendMsgIfNo
         '
-        Me.txtAllowSendMsgIfNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtAllowSendMsgIfNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAllowSendMsgIfNo.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtAllowSendMsgIfNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowSendMsgIfNo.ColumnSepWidth = CType(1, Byte)
@@ -355,9 +355,9 @@ Partial Class frmShop
         Me.txtAllowSendMsgIfNo.EditorLocked = False
         Me.txtAllowSendMsgIfNo.EditorMultiLine = False
         Me.txtAllowSendMsgIfNo.EditorText = ""
-        Me.txtAllowSendMsgIfNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboxEditor
+        Me.txtAllowSendMsgIfNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtAllowSendMsgIfNo.EditorValue = ""
-        Me.txtAllowSendMsgIfNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtAllowSendMsgIfNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAllowSendMsgIfNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAllowSendMsgIfNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAllowSendMsgIfNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -389,7 +389,7 @@ Partial Class frmShop
         '
         'txtShopName
         '
-        Me.txtShopName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtShopName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopName.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtShopName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopName.ColumnSepWidth = CType(1, Byte)
@@ -406,9 +406,9 @@ Partial Class frmShop
         Me.txtShopName.EditorLocked = False
         Me.txtShopName.EditorMultiLine = False
         Me.txtShopName.EditorText = ""
-        Me.txtShopName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtShopName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShopName.EditorValue = ""
-        Me.txtShopName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtShopName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -440,7 +440,7 @@ Partial Class frmShop
         '
         'txtPostNo
         '
-        Me.txtPostNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtPostNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPostNo.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtPostNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPostNo.ColumnSepWidth = CType(1, Byte)
@@ -457,9 +457,9 @@ Partial Class frmShop
         Me.txtPostNo.EditorLocked = False
         Me.txtPostNo.EditorMultiLine = False
         Me.txtPostNo.EditorText = ""
-        Me.txtPostNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtPostNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPostNo.EditorValue = ""
-        Me.txtPostNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtPostNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPostNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPostNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPostNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -491,7 +491,7 @@ Partial Class frmShop
         '
         'txtMentionRateForOtherShop
         '
-        Me.txtMentionRateForOtherShop.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtMentionRateForOtherShop.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMentionRateForOtherShop.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtMentionRateForOtherShop.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMentionRateForOtherShop.ColumnSepWidth = CType(1, Byte)
@@ -508,9 +508,9 @@ Partial Class frmShop
         Me.txtMentionRateForOtherShop.EditorLocked = False
         Me.txtMentionRateForOtherShop.EditorMultiLine = False
         Me.txtMentionRateForOtherShop.EditorText = ""
-        Me.txtMentionRateForOtherShop.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtMentionRateForOtherShop.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMentionRateForOtherShop.EditorValue = ""
-        Me.txtMentionRateForOtherShop.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.FloatPrice
+        Me.txtMentionRateForOtherShop.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtMentionRateForOtherShop.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMentionRateForOtherShop.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMentionRateForOtherShop.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -542,7 +542,7 @@ Partial Class frmShop
         '
         'txtAddressLine4
         '
-        Me.txtAddressLine4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtAddressLine4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine4.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtAddressLine4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAddressLine4.ColumnSepWidth = CType(1, Byte)
@@ -559,9 +559,9 @@ Partial Class frmShop
         Me.txtAddressLine4.EditorLocked = False
         Me.txtAddressLine4.EditorMultiLine = False
         Me.txtAddressLine4.EditorText = ""
-        Me.txtAddressLine4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtAddressLine4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAddressLine4.EditorValue = ""
-        Me.txtAddressLine4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtAddressLine4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAddressLine4.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAddressLine4.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAddressLine4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -593,7 +593,7 @@ Partial Class frmShop
         '
         'txtAddressLine3
         '
-        Me.txtAddressLine3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtAddressLine3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine3.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtAddressLine3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAddressLine3.ColumnSepWidth = CType(1, Byte)
@@ -610,9 +610,9 @@ Partial Class frmShop
         Me.txtAddressLine3.EditorLocked = False
         Me.txtAddressLine3.EditorMultiLine = False
         Me.txtAddressLine3.EditorText = ""
-        Me.txtAddressLine3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtAddressLine3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAddressLine3.EditorValue = ""
-        Me.txtAddressLine3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtAddressLine3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAddressLine3.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAddressLine3.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAddressLine3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -644,7 +644,7 @@ Partial Class frmShop
         '
         'txtAddressLine1
         '
-        Me.txtAddressLine1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtAddressLine1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine1.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtAddressLine1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAddressLine1.ColumnSepWidth = CType(1, Byte)
@@ -661,9 +661,9 @@ Partial Class frmShop
         Me.txtAddressLine1.EditorLocked = False
         Me.txtAddressLine1.EditorMultiLine = False
         Me.txtAddressLine1.EditorText = ""
-        Me.txtAddressLine1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtAddressLine1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAddressLine1.EditorValue = ""
-        Me.txtAddressLine1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtAddressLine1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAddressLine1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAddressLine1.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAddressLine1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -695,7 +695,7 @@ Partial Class frmShop
         '
         'txtContactPerson
         '
-        Me.txtContactPerson.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtContactPerson.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtContactPerson.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtContactPerson.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtContactPerson.ColumnSepWidth = CType(1, Byte)
@@ -712,9 +712,9 @@ Partial Class frmShop
         Me.txtContactPerson.EditorLocked = False
         Me.txtContactPerson.EditorMultiLine = False
         Me.txtContactPerson.EditorText = ""
-        Me.txtContactPerson.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtContactPerson.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtContactPerson.EditorValue = ""
-        Me.txtContactPerson.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtContactPerson.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtContactPerson.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtContactPerson.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtContactPerson.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -746,7 +746,7 @@ Partial Class frmShop
         '
         'txtAddressLine2
         '
-        Me.txtAddressLine2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtAddressLine2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine2.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtAddressLine2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAddressLine2.ColumnSepWidth = CType(1, Byte)
@@ -763,9 +763,9 @@ Partial Class frmShop
         Me.txtAddressLine2.EditorLocked = False
         Me.txtAddressLine2.EditorMultiLine = False
         Me.txtAddressLine2.EditorText = ""
-        Me.txtAddressLine2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtAddressLine2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAddressLine2.EditorValue = ""
-        Me.txtAddressLine2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtAddressLine2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAddressLine2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAddressLine2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAddressLine2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -797,7 +797,7 @@ Partial Class frmShop
         '
         'txtPhoneNo
         '
-        Me.txtPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPhoneNo.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtPhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPhoneNo.ColumnSepWidth = CType(1, Byte)
@@ -814,9 +814,9 @@ Partial Class frmShop
         Me.txtPhoneNo.EditorLocked = False
         Me.txtPhoneNo.EditorMultiLine = False
         Me.txtPhoneNo.EditorText = ""
-        Me.txtPhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtPhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPhoneNo.EditorValue = ""
-        Me.txtPhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtPhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPhoneNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPhoneNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPhoneNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -848,7 +848,7 @@ Partial Class frmShop
         '
         'txtState
         '
-        Me.txtState.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtState.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtState.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtState.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtState.ColumnSepWidth = CType(1, Byte)
@@ -865,9 +865,9 @@ Partial Class frmShop
         Me.txtState.EditorLocked = False
         Me.txtState.EditorMultiLine = False
         Me.txtState.EditorText = ""
-        Me.txtState.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboxEditor
+        Me.txtState.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtState.EditorValue = ""
-        Me.txtState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtState.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtState.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtState.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtState.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -899,7 +899,7 @@ Partial Class frmShop
         '
         'txtStoredValConsumeModeIfNo
         '
-        Me.txtStoredValConsumeModeIfNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Normal
+        Me.txtStoredValConsumeModeIfNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStoredValConsumeModeIfNo.BackColor = System.Drawing.SystemColors.ButtonFace
         Me.txtStoredValConsumeModeIfNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValConsumeModeIfNo.ColumnSepWidth = CType(1, Byte)
@@ -916,9 +916,9 @@ Partial Class frmShop
         Me.txtStoredValConsumeModeIfNo.EditorLocked = False
         Me.txtStoredValConsumeModeIfNo.EditorMultiLine = False
         Me.txtStoredValConsumeModeIfNo.EditorText = ""
-        Me.txtStoredValConsumeModeIfNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboxEditor
+        Me.txtStoredValConsumeModeIfNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtStoredValConsumeModeIfNo.EditorValue = ""
-        Me.txtStoredValConsumeModeIfNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtStoredValConsumeModeIfNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredValConsumeModeIfNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStoredValConsumeModeIfNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStoredValConsumeModeIfNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

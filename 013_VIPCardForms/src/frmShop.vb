@@ -144,15 +144,15 @@ Public Class frmShop
         m_ShopParamTbl.AdjustTabIndex(m_ShopTbl.Fields.Count + 1)
         Me.AC.TabIndex = m_ShopTbl.Fields.Count + 1 + m_ShopParamTbl.Fields.Count
 
-        If m_CurAction = lbeEditStatus.msAdd Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text &= "->新增"
-            Me.AC.ExecAction(lbeButtonType.cbAdd)
-        ElseIf m_CurAction = lbeEditStatus.msModify Then
+            Me.AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text &= "->修改"
-            Me.AC.ExecAction(lbeButtonType.cbModify)
-        ElseIf m_CurAction = lbeEditStatus.msEnquiry Then
+            Me.AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text &= "->查询"
-            Me.AC.ExecAction(lbeButtonType.cbEnquiry)
+            Me.AC.ExecAction(lbeButtonType.btSearch)
         End If
         ' Runs after ExecAction, so the role-based Enabled settings are the last ones applied.
         pManageControls()
@@ -162,7 +162,7 @@ Public Class frmShop
         Dim bEnawledmealType As Boolean
 
         ' Parent shop, owner and state are editable only when adding.
-        bEnawledmealType = (m_CurAction = lbeEditStatus.msAdd)
+        bEnawledmealType = (m_CurAction = lbeEditStatus.esNew)
         Me.txtParentShopID.Enabled = bEnawledmealType
         Me.txtShopOwnerUserID.Enabled = bEnawledmealType
         Me.txtState.Enabled = bEnawledmealType
@@ -198,17 +198,17 @@ Public Class frmShop
     Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As DataAction.CDataActionParams) Handles AC.AfterAction
         Dim ShopRec As CShopTbl.CShopRecord
 
-        If Me.AC.ClickButton = lbeButtonType.cbCancel Then
+        If Me.AC.ClickButton = lbeButtonType.btCancel Then
             Exit Sub
         End If
-        If Me.AC.EditStatus = lbeButtonType.cbAdd Then
-            m_ShopParamRecord = m_ShopParamTbl.NewRecord(lbeRecordState.rsNew)
+        If Me.AC.EditStatus = lbeButtonType.btNew Then
+            m_ShopParamRecord = m_ShopParamTbl.NewRecord(lbeRecordState.rsAdded)
             m_ShopParamRecord.SetValuesToControls()
-        ElseIf Me.AC.EditStatus = lbeButtonType.cbModify Then
+        ElseIf Me.AC.EditStatus = lbeButtonType.btModify Then
             ShopRec = Me.AC.TableOperater.CurrentRecord
             ' Looks up the parameter row by ShopID. If a row exists it is marked modified,
             ' otherwise added, so a shop without parameters gets a row on save.
-            m_ShopParamRecord = m_ShopParamTbl.NewRecord(lbeRecordState.rsNew)
+            m_ShopParamRecord = m_ShopParamTbl.NewRecord(lbeRecordState.rsAdded)
             m_ShopParamRecord.ShopID = ShopRec.ShopID
             If m_ShopParamRecord.GetDetail = True Then
                 m_ShopParamRecord.SetModified()
@@ -227,7 +227,7 @@ Public Class frmShop
     ''' </summary>
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeButtonType.cbAdd
+            Case lbeButtonType.btNew
                 If (m_ShopParamRecord Is Nothing) = False Then
                     m_ShopParamRecord.GetValuesFromControls()
                     m_ShopParamRecord.SubmitExtend(True)
@@ -237,7 +237,7 @@ Public Class frmShop
                 If MsgBox("是否继续新增店铺吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then
                     Me.Close()
                 End If
-            Case lbeButtonType.cbModify
+            Case lbeButtonType.btModify
                 If True Then
                     If (m_ShopParamRecord Is Nothing) = False Then
                         m_ShopParamRecord.GetValuesFromControls()
@@ -277,7 +277,7 @@ Public Class frmShop
     ''' is refused.
     ''' </summary>
     Private Function CheckRightForTestVer() As Boolean
-        If TVersionInfo.gTestingVersion = True AndAlso Me.AC.EditStatus = lbeButtonType.cbAdd Then
+        If TVersionInfo.gTestingVersion = True AndAlso Me.AC.EditStatus = lbeButtonType.btNew Then
             If m_ShopTbl.GetRecordCount() >= TVersionInfo.gTestVerShopLtd Then
                 MsgBox("此为测试版本，最多允许" & TVersionInfo.gTestVerShopLtd & "个店铺！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
                 Return False
@@ -290,12 +290,12 @@ Public Class frmShop
     ''' under the operating parent shop if there is one, otherwise under the operating shop.
     ''' </summary>
     Private Sub AC_AfterNewRecord(ByVal eEditStatus As lbeEditStatus, ByVal oCurRecord As TRecordBase) Handles AC.AfterNewRecord
-        If eEditStatus = lbeEditStatus.msModify Then
+        If eEditStatus = lbeEditStatus.esModify Then
             Dim oRec As CShopTbl.CShopRecord = oCurRecord
             If oRec.IsTopShop() Then
                 Me.txtState.Enabled = False
             End If
-        ElseIf eEditStatus = lbeEditStatus.msAdd Then
+        ElseIf eEditStatus = lbeEditStatus.esNew Then
             Dim oRec As CShopTbl.CShopRecord = oCurRecord
             Dim GroupType As Enums.lbeUserGroupType = g_App.CurrentUser.CurrentGroup.GroupType
             If GroupType = lbeUserGroupType.SystemAdministrator Then
@@ -322,7 +322,7 @@ Public Class frmShop
             Exit Sub
         End If
 
-        If Me.AC.EditStatus = lbeButtonType.cbAdd Then
+        If Me.AC.EditStatus = lbeButtonType.btNew Then
             Reg = g_App.RegistryInfo
             Dim lRec As Integer
             lRec = m_ShopTbl.GetEnquiryRecordCount
@@ -350,7 +350,7 @@ Public Class frmShop
     Private Sub txtParentShopID_EditorSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtParentShopID.EditorSelectedIndexChanged
         Dim nParentShopID As Integer
         Dim nUserID As Integer
-        If m_CurAction <> lbeEditStatus.msAdd Then
+        If m_CurAction <> lbeEditStatus.esNew Then
             Exit Sub
         End If
         nParentShopID = Me.txtParentShopID.GetComboxEditorKey

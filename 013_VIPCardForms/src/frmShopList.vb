@@ -54,7 +54,7 @@ Public Class frmShopList
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         Dim dlg As Form
         If grd.CurrentCell.IsValid() Then
-            dlg = New frmShop(m_ShopTbl, lbeEditStatus.lbesModify, grd.CurrentCell.Row)
+            dlg = New frmShop(m_ShopTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
 
             dlg.ShowDialog(g_App.MainForm)
         End If
@@ -218,7 +218,7 @@ Public Class frmShopList
             nFuncId = e.MenuItem.Name
             If g_App.UR.Funcs.ContainsKey(nFuncId) Then
                 func = g_App.UR.Funcs.Item(nFuncId)
-                args = New CFuncExecArgs(func, lbeExecMethod.lbemMenu)
+                args = New CFuncExecArgs(func, lbeExecMethod.ByMenuClick)
                 Call CtlToolBar1_ExecuteFunc(sender, args)
             End If
         End If
@@ -336,7 +336,7 @@ Public Class frmShopList
             End If
             '创建新店铺
             m_ShopTbl.RelatedNetGrid = Me.grd
-            frm = New frmShop(m_ShopTbl, lbeEditStatus.lbesAdd, Nothing)
+            frm = New frmShop(m_ShopTbl, lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If m_ShopTbl.DataChanged Then
                 '表示修改了数据表结构 需要重新刷新表结构
@@ -345,7 +345,7 @@ Public Class frmShopList
             End If
         ElseIf InStr(sKey, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid() Then
-                frm = New frmShop(m_ShopTbl, lbeEditStatus.lbesModify, Me.grd.CurrentCell.Row)
+                frm = New frmShop(m_ShopTbl, lbeEditStatus.esModify, Me.grd.CurrentCell.Row)
                 frm.ShowDialog()
             End If
         ElseIf InStr(sKey, "Delete", CompareMethod.Text) > 0 Then
@@ -353,7 +353,7 @@ Public Class frmShopList
                 If MsgBox("你确定要删除此店铺吗？", vbQuestion + vbYesNo) = vbYes Then
                     ' The grid row is removed and gShopChanged is set only after a commit. A
                     ' failed delete rolls back and shows the DB error instead.
-                    Dim rec As lbDataAccessHelper.lbnDataAccess.TRecordBase = m_ShopTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbesDeleting)
+                    Dim rec As lbDataAccessHelper.lbnDataAccess.TRecordBase = m_ShopTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDeleted)
                     rec.GetValuesFromGridRow(Me.grd.CurrentCell.Row, False)
                     rec.DB.BeginTransaction()
                     If rec.Delete() Then
@@ -456,7 +456,7 @@ Public Class frmShopList
             For i As Integer = 0 To grd.Rows.UBound
                 row = grd.Rows(i)
                 If row("Selected").Value Then
-                    rec = m_ShopTbl.NewRecord(lbeRecordState.lbesModify)
+                    rec = m_ShopTbl.NewRecord(lbeRecordState.rsModified)
                     rec.GetValuesFromGridRow(row, False)
                     If rec.CanChangeState() Then
                         rec.State = bState
@@ -471,7 +471,7 @@ Public Class frmShopList
             ' rows that all refuse the change.
             If nCount < 1 AndAlso grd.RowIsValid(grd.CurrentRowIndex) Then
                 row = grd.Rows(grd.CurrentRowIndex)
-                rec = m_ShopTbl.NewRecord(lbeRecordState.lbesModify)
+                rec = m_ShopTbl.NewRecord(lbeRecordState.rsModified)
                 rec.GetValuesFromGridRow(row, False)
                 If rec.CanChangeState() Then
                     rec.State = bState

@@ -29,7 +29,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
         If grd.Columns(e.ColumnIndex).ColumnType <> beldeLio.Enums.NetGridColumnType.CategColumn Then
             If grd.CurrentCell.IsValid Then
                 Dim frmMO As System.Windows.Forms.Form
-                frmMO = New frmShop(m_ShopTbl, lbnDataAccess.lbeEditStatus.ModifyStatus, grd.CurrentCell.Row)
+                frmMO = New frmShop(m_ShopTbl, lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
                 If frmMO.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 End If
             End If
@@ -153,7 +153,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
             funcID = CInt(e.MenuItem.Name)
             If g_App.UR.Funcs.ContainsKey(funcID) Then
                 func = g_App.UR.Funcs.Item(funcID)
-                agrs = New lbDataAccessHelper.lbnUserRight.CFuncExecArgs(func, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Click)
+                agrs = New lbDataAccessHelper.lbnUserRight.CFuncExecArgs(func, lbDataAccessHelper.lbnUserRight.lbeExecMethod.ByMenuClick)
                 CtlToolBar1_ExecuteFunc(sender, agrs)
             End If
         End If
@@ -263,21 +263,21 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
                 Exit Sub
             End If
 
-            frm = New frmShop(m_ShopTbl, lbnDataAccess.lbeEditStatus.NewDataStatus, Nothing)
+            frm = New frmShop(m_ShopTbl, lbnDataAccess.lbeEditStatus.esNew, Nothing)
             Call frm.ShowDialog()
             If m_ShopTbl.DataChanged Then
                 m_ShopTbl.DataChanged = False
             End If
         ElseIf InStr(sFuncKey, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
-                frm = New frmShop(m_ShopTbl, lbnDataAccess.lbeEditStatus.ModifyStatus, grd.CurrentCell.Row)
+                frm = New frmShop(m_ShopTbl, lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
                 If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 End If
             End If
         ElseIf InStr(sFuncKey, "Delete", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
                 If MsgBox("你确定要删除此店铺吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
-                    record = m_ShopTbl.NewRecord(lbnDataAccess.lbeRecordState.lbrDelete)
+                    record = m_ShopTbl.NewRecord(lbnDataAccess.lbeRecordState.rsDeleted)
                     record.GetValuesFromGridRow(grd.CurrentCell.Row, False)
                     ' The grid row is removed and gShopChanged is set only after the commit
                     ' succeeds. On failure the transaction is rolled back, the row stays, and the
@@ -327,7 +327,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
     Private Function GetShopViewRecord() As Sales.CShopDataView.CShopDataViewRecord
         Dim rec As Sales.CShopDataView.CShopDataViewRecord
         If grd.RowIsValid(grd.CurrentRowIndex) Then
-            rec = DirectCast(m_ShopDataView.NewRecord(lbnDataAccess.lbeRecordState.lbrNew), Sales.CShopDataView.CShopDataViewRecord)
+            rec = DirectCast(m_ShopDataView.NewRecord(lbnDataAccess.lbeRecordState.rsAdded), Sales.CShopDataView.CShopDataViewRecord)
             rec.GetValuesFromGridRow(grd.CurrentCell.Row, False)
             Return rec
         Else
@@ -407,7 +407,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
             nChangeRecordsCount = 0
             If grd.RowIsValid(grd.CurrentRowIndex) Then
                 row = grd.Rows.Item(grd.CurrentRowIndex)
-                rec = DirectCast(m_ShopTbl.NewRecord(lbnDataAccess.lbeRecordState.lbrModify), Sales.CShopTbl.CShopRecord)
+                rec = DirectCast(m_ShopTbl.NewRecord(lbnDataAccess.lbeRecordState.rsModified), Sales.CShopTbl.CShopRecord)
                 rec.GetValuesFromGridRow(row, False)
                 If rec.CanChangeState Then
                     rec.State = bState

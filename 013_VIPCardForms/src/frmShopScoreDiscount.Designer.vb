@@ -238,8 +238,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtAllowWholeOrderRule
         '
-        Me.txtAllowWholeOrderRule.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Both
-        Me.txtAllowWholeOrderRule.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtAllowWholeOrderRule.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtAllowWholeOrderRule.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowWholeOrderRule.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowWholeOrderRule.EditorAutoSize = True
         Me.txtAllowWholeOrderRule.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -319,8 +319,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtOrderAmountFrom
         '
-        Me.txtOrderAmountFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtOrderAmountFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtOrderAmountFrom.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtOrderAmountFrom.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderAmountFrom.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderAmountFrom.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtOrderAmountFrom.EditorAutoSize = True
@@ -369,8 +369,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtOrderAmountTo
         '
-        Me.txtOrderAmountTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtOrderAmountTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtOrderAmountTo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtOrderAmountTo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderAmountTo.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderAmountTo.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtOrderAmountTo.EditorAutoSize = True
@@ -419,8 +419,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtScoreSpecialFavour
         '
-        Me.txtScoreSpecialFavour.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtScoreSpecialFavour.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtScoreSpecialFavour.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtScoreSpecialFavour.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtScoreSpecialFavour.ColumnSepWidth = CType(1, Byte)
         Me.txtScoreSpecialFavour.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtScoreSpecialFavour.EditorAutoSize = True
@@ -435,7 +435,7 @@ Partial Class frmShopScoreDiscount
         Me.txtScoreSpecialFavour.EditorLocked = False
         Me.txtScoreSpecialFavour.EditorMultiLine = False
         Me.txtScoreSpecialFavour.EditorText = ""
-        Me.txtScoreSpecialFavour.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtScoreSpecialFavour.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtScoreSpecialFavour.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.txtScoreSpecialFavour.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtScoreSpecialFavour.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -469,8 +469,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtDiscountSpecialFavour
         '
-        Me.txtDiscountSpecialFavour.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtDiscountSpecialFavour.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtDiscountSpecialFavour.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtDiscountSpecialFavour.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDiscountSpecialFavour.ColumnSepWidth = CType(1, Byte)
         Me.txtDiscountSpecialFavour.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtDiscountSpecialFavour.EditorAutoSize = True
@@ -485,7 +485,7 @@ Partial Class frmShopScoreDiscount
         Me.txtDiscountSpecialFavour.EditorLocked = False
         Me.txtDiscountSpecialFavour.EditorMultiLine = False
         Me.txtDiscountSpecialFavour.EditorText = ""
-        Me.txtDiscountSpecialFavour.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtDiscountSpecialFavour.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtDiscountSpecialFavour.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.txtDiscountSpecialFavour.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtDiscountSpecialFavour.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -549,8 +549,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtAllowMemberGradeScore
         '
-        Me.txtAllowMemberGradeScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Both
-        Me.txtAllowMemberGradeScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtAllowMemberGradeScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtAllowMemberGradeScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowMemberGradeScore.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowMemberGradeScore.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtAllowMemberGradeScore.EditorAutoSize = True
@@ -599,8 +599,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtShopScoreFactor
         '
-        Me.txtShopScoreFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtShopScoreFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtShopScoreFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopScoreFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopScoreFactor.ColumnSepWidth = CType(1, Byte)
         Me.txtShopScoreFactor.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtShopScoreFactor.EditorAutoSize = True
@@ -615,7 +615,7 @@ Partial Class frmShopScoreDiscount
         Me.txtShopScoreFactor.EditorLocked = False
         Me.txtShopScoreFactor.EditorMultiLine = False
         Me.txtShopScoreFactor.EditorText = "ShopScoreFactor"
-        Me.txtShopScoreFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtShopScoreFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtShopScoreFactor.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.txtShopScoreFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtShopScoreFactor.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -649,8 +649,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtAllowProductScore
         '
-        Me.txtAllowProductScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Both
-        Me.txtAllowProductScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtAllowProductScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtAllowProductScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowProductScore.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowProductScore.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtAllowProductScore.EditorAutoSize = True
@@ -699,8 +699,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtBirthdayScoreFactor
         '
-        Me.txtBirthdayScoreFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtBirthdayScoreFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtBirthdayScoreFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtBirthdayScoreFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtBirthdayScoreFactor.ColumnSepWidth = CType(1, Byte)
         Me.txtBirthdayScoreFactor.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtBirthdayScoreFactor.EditorAutoSize = True
@@ -715,7 +715,7 @@ Partial Class frmShopScoreDiscount
         Me.txtBirthdayScoreFactor.EditorLocked = False
         Me.txtBirthdayScoreFactor.EditorMultiLine = False
         Me.txtBirthdayScoreFactor.EditorText = ""
-        Me.txtBirthdayScoreFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtBirthdayScoreFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtBirthdayScoreFactor.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.txtBirthdayScoreFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtBirthdayScoreFactor.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -776,8 +776,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtAllowTimeSectionRule
         '
-        Me.txtAllowTimeSectionRule.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Both
-        Me.txtAllowTimeSectionRule.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtAllowTimeSectionRule.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtAllowTimeSectionRule.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowTimeSectionRule.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowTimeSectionRule.EditorAutoSize = True
         Me.txtAllowTimeSectionRule.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -926,8 +926,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtTimeFrameID1
         '
-        Me.txtTimeFrameID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtTimeFrameID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtTimeFrameID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTimeFrameID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTimeFrameID1.ColumnSepWidth = CType(1, Byte)
         Me.txtTimeFrameID1.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtTimeFrameID1.EditorAutoSize = True
@@ -1102,8 +1102,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtTimeFrameID2
         '
-        Me.txtTimeFrameID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtTimeFrameID2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtTimeFrameID2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTimeFrameID2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTimeFrameID2.ColumnSepWidth = CType(1, Byte)
         Me.txtTimeFrameID2.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtTimeFrameID2.EditorAutoSize = True
@@ -1277,8 +1277,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtTimeFrameID3
         '
-        Me.txtTimeFrameID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtTimeFrameID3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtTimeFrameID3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTimeFrameID3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTimeFrameID3.ColumnSepWidth = CType(1, Byte)
         Me.txtTimeFrameID3.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtTimeFrameID3.EditorAutoSize = True
@@ -1380,8 +1380,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtWeekDay7
         '
-        Me.txtWeekDay7.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtWeekDay7.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtWeekDay7.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtWeekDay7.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWeekDay7.ColumnSepWidth = CType(1, Byte)
         Me.txtWeekDay7.EditorAutoSize = True
         Me.txtWeekDay7.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1429,8 +1429,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtWeekDay6
         '
-        Me.txtWeekDay6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtWeekDay6.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtWeekDay6.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtWeekDay6.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWeekDay6.ColumnSepWidth = CType(1, Byte)
         Me.txtWeekDay6.EditorAutoSize = True
         Me.txtWeekDay6.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1478,8 +1478,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtWeekDay5
         '
-        Me.txtWeekDay5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtWeekDay5.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtWeekDay5.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtWeekDay5.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWeekDay5.ColumnSepWidth = CType(1, Byte)
         Me.txtWeekDay5.EditorAutoSize = True
         Me.txtWeekDay5.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1527,8 +1527,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtWeekDay4
         '
-        Me.txtWeekDay4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtWeekDay4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtWeekDay4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtWeekDay4.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWeekDay4.ColumnSepWidth = CType(1, Byte)
         Me.txtWeekDay4.EditorAutoSize = True
         Me.txtWeekDay4.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1576,8 +1576,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtWeekDay3
         '
-        Me.txtWeekDay3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtWeekDay3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtWeekDay3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtWeekDay3.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWeekDay3.ColumnSepWidth = CType(1, Byte)
         Me.txtWeekDay3.EditorAutoSize = True
         Me.txtWeekDay3.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1625,8 +1625,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtWeekDay2
         '
-        Me.txtWeekDay2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtWeekDay2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtWeekDay2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtWeekDay2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWeekDay2.ColumnSepWidth = CType(1, Byte)
         Me.txtWeekDay2.EditorAutoSize = True
         Me.txtWeekDay2.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1674,8 +1674,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtWeekDay1
         '
-        Me.txtWeekDay1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Vertical
-        Me.txtWeekDay1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtWeekDay1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtWeekDay1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWeekDay1.ColumnSepWidth = CType(1, Byte)
         Me.txtWeekDay1.EditorAutoSize = True
         Me.txtWeekDay1.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -1764,8 +1764,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtAllowMemberGradeDiscount
         '
-        Me.txtAllowMemberGradeDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Both
-        Me.txtAllowMemberGradeDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtAllowMemberGradeDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtAllowMemberGradeDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowMemberGradeDiscount.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowMemberGradeDiscount.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtAllowMemberGradeDiscount.EditorAutoSize = True
@@ -1814,8 +1814,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtShopDiscountFactor
         '
-        Me.txtShopDiscountFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtShopDiscountFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtShopDiscountFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopDiscountFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopDiscountFactor.ColumnSepWidth = CType(1, Byte)
         Me.txtShopDiscountFactor.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtShopDiscountFactor.EditorAutoSize = True
@@ -1830,7 +1830,7 @@ Partial Class frmShopScoreDiscount
         Me.txtShopDiscountFactor.EditorLocked = False
         Me.txtShopDiscountFactor.EditorMultiLine = False
         Me.txtShopDiscountFactor.EditorText = ""
-        Me.txtShopDiscountFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtShopDiscountFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtShopDiscountFactor.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.txtShopDiscountFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtShopDiscountFactor.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -1864,8 +1864,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtAllowProductDiscount
         '
-        Me.txtAllowProductDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Both
-        Me.txtAllowProductDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtAllowProductDiscount.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtAllowProductDiscount.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAllowProductDiscount.ColumnSepWidth = CType(1, Byte)
         Me.txtAllowProductDiscount.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtAllowProductDiscount.EditorAutoSize = True
@@ -1914,8 +1914,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtBirthdayDiscountFactor
         '
-        Me.txtBirthdayDiscountFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
-        Me.txtBirthdayDiscountFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtBirthdayDiscountFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtBirthdayDiscountFactor.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtBirthdayDiscountFactor.ColumnSepWidth = CType(1, Byte)
         Me.txtBirthdayDiscountFactor.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtBirthdayDiscountFactor.EditorAutoSize = True
@@ -1930,7 +1930,7 @@ Partial Class frmShopScoreDiscount
         Me.txtBirthdayDiscountFactor.EditorLocked = False
         Me.txtBirthdayDiscountFactor.EditorMultiLine = False
         Me.txtBirthdayDiscountFactor.EditorText = ""
-        Me.txtBirthdayDiscountFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.[Integer]
+        Me.txtBirthdayDiscountFactor.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtBirthdayDiscountFactor.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.txtBirthdayDiscountFactor.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.String
         Me.txtBirthdayDiscountFactor.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -1964,8 +1964,8 @@ Partial Class frmShopScoreDiscount
         '
         'txtInheritsFromHomeShop
         '
-        Me.txtInheritsFromHomeShop.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Both
-        Me.txtInheritsFromHomeShop.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.txtInheritsFromHomeShop.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtInheritsFromHomeShop.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtInheritsFromHomeShop.ColumnSepWidth = CType(1, Byte)
         Me.txtInheritsFromHomeShop.EditorAutoSize = True
         Me.txtInheritsFromHomeShop.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -2040,8 +2040,8 @@ Partial Class frmShopScoreDiscount
         '
         'CtlTextEditor1
         '
-        Me.CtlTextEditor1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSize_Both
-        Me.CtlTextEditor1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoCase
+        Me.CtlTextEditor1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.CtlTextEditor1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.CtlTextEditor1.ColumnSepWidth = CType(1, Byte)
         Me.CtlTextEditor1.Dock = System.Windows.Forms.DockStyle.Top
         Me.CtlTextEditor1.EditorAutoSize = True

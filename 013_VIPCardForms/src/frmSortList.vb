@@ -40,7 +40,7 @@ Public Class frmSortList
             End If
             Me.pUpdateCurSortFromForm()
             Dim sSortDetailXML As String = Me.m_SortHeaderRecord.GenUserOrderBySegment(Me.m_MainTbl, Me.m_ExpandTbl)
-            If Me.m_EditStatus = lbeEditStatus.Add Then
+            If Me.m_EditStatus = lbeEditStatus.esNew Then
                 ' In Add state the name is cleared before the button text is taken, so the caller
                 ' is not given a name that was never saved.
                 Me.m_SortHeaderRecord.SortName = ""
@@ -59,7 +59,7 @@ Public Class frmSortList
     Private Sub btnSaveAndSerch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveAndSort.Click
 
         Dim sSortName As String = ""
-        If Me.m_EditStatus = lbeEditStatus.Add Then
+        If Me.m_EditStatus = lbeEditStatus.esNew Then
             Dim fForm As New frmGetEnterName("排序名称：")
             If fForm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 sSortName = fForm.EnterName
@@ -70,7 +70,7 @@ Public Class frmSortList
                     ' entry.
                     Dim eOldStatus As lbeEditStatus = Me.m_EditStatus
                     If Me.pSave(sSortName, True) Then
-                        If eOldStatus = lbeEditStatus.Add Then
+                        If eOldStatus = lbeEditStatus.esNew Then
                             Me.LoadGrid_Sorts()
                         End If
                     End If
@@ -94,7 +94,7 @@ Public Class frmSortList
     Public Sub New(ByVal oCallerForm As ISearch_SortForm, ByVal oMainTbl As lbDataAccessHelper.lbnDataAccess.TTableBase, ByVal oExpandTbl As lbDataAccessHelper.lbnDataAccess.TTableBase)
         MyBase.New()
 
-        Me.m_EditStatus = lbeEditStatus.Add
+        Me.m_EditStatus = lbeEditStatus.esNew
 
         If oMainTbl Is Nothing Then
             Throw New Exception("oMainTbl is nothing.")
@@ -111,7 +111,7 @@ Public Class frmSortList
         Me.m_CallerForm = oCallerForm
         Me.m_SortHeaderTbl = New CSortHeaderTbl(g_App, Me.m_MainTbl.TableName)
 
-        Me.m_EditStatus = lbeEditStatus.Add
+        Me.m_EditStatus = lbeEditStatus.esNew
         ' This call is required by the Windows Form Designer.
         Me.InitializeComponent()
     End Sub
@@ -146,7 +146,7 @@ Public Class frmSortList
     End Sub
 
     Private Sub pCreateNewSort()
-        Me.m_EditStatus = lbeEditStatus.Add
+        Me.m_EditStatus = lbeEditStatus.esNew
         Me.m_SortHeaderRecord = Me.m_SortHeaderTbl.NewRecord
         Me.m_SortHeaderTbl.CurRecord = Me.m_SortHeaderRecord
         Me.pResetCurSort()
@@ -264,7 +264,7 @@ Public Class frmSortList
 
             ' A fresh record is built from the clicked row each time, so every button works on
             ' that row's data and not on an earlier selection.
-            Me.m_SortHeaderRecord = Me.m_SortHeaderTbl.NewRecord(lbeRecordState.Normal)
+            Me.m_SortHeaderRecord = Me.m_SortHeaderTbl.NewRecord(lbeRecordState.rsUnknown)
             Me.m_SortHeaderTbl.CurRecord = Me.m_SortHeaderRecord
             Me.m_SortHeaderRecord.GetValuesFromGridRow(Me.grd.Rows(e.RowIndex))
             With Me.m_SortHeaderRecord.SortDetailTbl
@@ -276,7 +276,7 @@ Public Class frmSortList
                         ' detail rows for records in Modify state.
                         Me.m_SortHeaderRecord.SetModified()
                         Me.pStartModifySort(Me.m_SortHeaderRecord)
-                        Me.m_EditStatus = lbeEditStatus.Modify
+                        Me.m_EditStatus = lbeEditStatus.esModify
                         Me.UpdateMeText()
                         Me.TabControl1.SelectedTab = Me.TabPage1
                     Case "btnSort"
@@ -315,7 +315,7 @@ Public Class frmSortList
     ''' </summary>
     Private Function pSave(ByVal sSortName As String, ByVal bForceSort As Boolean) As Boolean
         Dim sSortDetailXML As String
-        If m_EditStatus = lbeEditStatus.Add Then
+        If m_EditStatus = lbeEditStatus.esNew Then
             Me.m_SortHeaderRecord = Me.m_SortHeaderTbl.NewRecord
             Me.m_SortHeaderTbl.CurRecord = Me.m_SortHeaderRecord
             Me.m_SortHeaderRecord.SortName = sSortName
@@ -331,7 +331,7 @@ Public Class frmSortList
                     Me.m_SortHeaderRecord.SortType = lbeUserSearchType.VIPMemberUser
                 End If
             End If
-        ElseIf m_EditStatus = lbeEditStatus.Modify Then
+        ElseIf m_EditStatus = lbeEditStatus.esModify Then
             Me.m_SortHeaderTbl.CurRecord = Me.m_SortHeaderRecord
         Else
             ' Any edit status other than Add or Modify saves nothing.
@@ -341,7 +341,7 @@ Public Class frmSortList
         Me.m_SortHeaderTbl.DB.BeginTransaction()
         ' For a record in Modify state, its stored detail rows are emptied first, so the saved
         ' list replaces the old one instead of being added to it.
-        If Me.m_SortHeaderRecord.RecordState = lbeRecordState.Modify Then
+        If Me.m_SortHeaderRecord.RecordState = lbeRecordState.rsModified Then
             Me.m_SortHeaderRecord.SortDetailTbl.EmptyByOwner()
         End If
         Me.m_SortHeaderRecord.SubmitExtend(False)
@@ -364,7 +364,7 @@ Public Class frmSortList
             ' After a successful save the form switches to Modify, so a second save updates this
             ' record instead of asking for a new name.
             Me.m_SortHeaderRecord.SetModified()
-            Me.m_EditStatus = lbeEditStatus.Modify
+            Me.m_EditStatus = lbeEditStatus.esModify
 
             Me.UpdateMeText()
             Return True
@@ -374,7 +374,7 @@ Public Class frmSortList
     Private Sub UpdateMeText()
         ' With no current record the title is left as it is.
         If Not Me.m_SortHeaderRecord Is Nothing Then
-            Me.Text = "搜索条件:" & IIf(m_EditStatus = lbeEditStatus.Add, "新增", "修改->" & Me.m_SortHeaderRecord.SortName)
+            Me.Text = "搜索条件:" & IIf(m_EditStatus = lbeEditStatus.esNew, "新增", "修改->" & Me.m_SortHeaderRecord.SortName)
         End If
     End Sub
 

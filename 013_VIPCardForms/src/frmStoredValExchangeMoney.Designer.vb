@@ -181,7 +181,7 @@ Partial Class frmStoredValExchangeMoney
         Me.txtNote.EditorText = ""
         Me.txtNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtNote.EditorValue = CType("", Object)
-        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Text
+        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtNote.LabelForeColor = System.Drawing.Color.Black
         Me.txtNote.LabelText = "备注： "
@@ -218,7 +218,7 @@ Partial Class frmStoredValExchangeMoney
         Me.txtTakeOutMoney.EditorText = ""
         Me.txtTakeOutMoney.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTakeOutMoney.EditorValue = CType("", Object)
-        Me.txtTakeOutMoney.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Numeric
+        Me.txtTakeOutMoney.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtTakeOutMoney.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTakeOutMoney.LabelForeColor = System.Drawing.Color.Black
         Me.txtTakeOutMoney.LabelText = "提现金额："

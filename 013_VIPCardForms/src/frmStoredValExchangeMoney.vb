@@ -39,7 +39,7 @@ Public Class frmStoredValExchangeMoney
         If nMemberID < 1 Then
             m_MemberRecord = New CMemberTbl.CMemberFITRecord(m_MemberTbl)
         Else
-            m_MemberRecord = m_MemberTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.Edit)
+            m_MemberRecord = m_MemberTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
             m_MemberRecord.MemberID = nMemberID
             m_MemberRecord.GetDetail()
             ' Reassigned after GetDetail, so SafeCreateMemberData works on nMemberID whatever the

@@ -73,7 +73,7 @@ Partial Class frmSummaryReport
         'CtlDateRange0
         '
         Me.CtlDateRange0.BackColor = System.Drawing.Color.White
-        Me.CtlDateRange0.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.rcDateCustom
+        Me.CtlDateRange0.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.CustomRange
         Me.CtlDateRange0.CurMonthKey = 0
         Me.CtlDateRange0.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.CtlDateRange0.Location = New System.Drawing.Point(0, 0)
@@ -86,8 +86,8 @@ Partial Class frmSummaryReport
         '
         'txtOrderDateFrom0
         '
-        Me.txtOrderDateFrom0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asLabelWidth
-        Me.txtOrderDateFrom0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ccNormal
+        Me.txtOrderDateFrom0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderDateFrom0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateFrom0.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateFrom0.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtOrderDateFrom0.EditorAutoSize = True
@@ -102,9 +102,9 @@ Partial Class frmSummaryReport
         Me.txtOrderDateFrom0.EditorLocked = False
         Me.txtOrderDateFrom0.EditorMultiLine = False
         Me.txtOrderDateFrom0.EditorText = ""
-        Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.edDateEditor
+        Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateFrom0.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-        Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateFrom0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateFrom0.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateFrom0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -136,8 +136,8 @@ Partial Class frmSummaryReport
         '
         'txtOrderDateTo0
         '
-        Me.txtOrderDateTo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asLabelWidth
-        Me.txtOrderDateTo0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ccNormal
+        Me.txtOrderDateTo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOrderDateTo0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOrderDateTo0.ColumnSepWidth = CType(1, Byte)
         Me.txtOrderDateTo0.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtOrderDateTo0.EditorAutoSize = True
@@ -152,9 +152,9 @@ Partial Class frmSummaryReport
         Me.txtOrderDateTo0.EditorLocked = False
         Me.txtOrderDateTo0.EditorMultiLine = False
         Me.txtOrderDateTo0.EditorText = ""
-        Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.edDateEditor
+        Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
         Me.txtOrderDateTo0.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-        Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOrderDateTo0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOrderDateTo0.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOrderDateTo0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -186,8 +186,8 @@ Partial Class frmSummaryReport
         '
         'txtShopID0
         '
-        Me.txtShopID0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asLabelWidth
-        Me.txtShopID0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ccNormal
+        Me.txtShopID0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopID0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID0.ColumnSepWidth = CType(1, Byte)
         Me.txtShopID0.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtShopID0.EditorAutoSize = True
@@ -202,9 +202,9 @@ Partial Class frmSummaryReport
         Me.txtShopID0.EditorLocked = False
         Me.txtShopID0.EditorMultiLine = False
         Me.txtShopID0.EditorText = ""
-        Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.edTextEditor
+        Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID0.EditorValue = ""
-        Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopID0.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtShopID0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -236,8 +236,8 @@ Partial Class frmSummaryReport
         '
         'txtOpUser0
         '
-        Me.txtOpUser0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.asLabelWidth
-        Me.txtOpUser0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ccNormal
+        Me.txtOpUser0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOpUser0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOpUser0.ColumnSepWidth = CType(1, Byte)
         Me.txtOpUser0.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtOpUser0.EditorAutoSize = True
@@ -252,9 +252,9 @@ Partial Class frmSummaryReport
         Me.txtOpUser0.EditorLocked = False
         Me.txtOpUser0.EditorMultiLine = False
         Me.txtOpUser0.EditorText = ""
-        Me.txtOpUser0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.edTextEditor
+        Me.txtOpUser0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtOpUser0.EditorValue = ""
-        Me.txtOpUser0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.vtString
+        Me.txtOpUser0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOpUser0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOpUser0.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOpUser0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -213,7 +213,7 @@ Public Class frmSummaryReport
 
             ' For a preset period the end is the enquiry end of today and the start is counted
             ' back from the same moment. Custom keeps whatever dates are already typed.
-            If e.DateRangeIndex <> lbeRecentDateRange.rcDateCustom Then
+            If e.DateRangeIndex <> lbeRecentDateRange.CustomRange Then
                 Dim dtNow As Date
                 dtNow = Now()
                 oOrderDateTo.EditorValue = CFormat.GetEnquiryEndDate(dtNow)
@@ -222,7 +222,7 @@ Public Class frmSummaryReport
             Dim bEnabled As Boolean
             ' The date editors are editable only in custom mode. Presets and month picks fill them
             ' and lock them.
-            bEnabled = IIf(e.DateRangeIndex = lbeRecentDateRange.rcDateCustom, True, False)
+            bEnabled = IIf(e.DateRangeIndex = lbeRecentDateRange.CustomRange, True, False)
             oOrderDateFrom.Enabled = bEnabled
             oOrderDateTo.Enabled = bEnabled
 
@@ -298,7 +298,7 @@ Public Class frmSummaryReport
             oCtlDateRange.AddMonths(m_MonthKeyList)
             ' Opens in month mode after the months are added, rather than the custom mode set in
             ' the designer.
-            oCtlDateRange.CurDateRangeIndex = lbeRecentDateRange.rcDateMonth
+            oCtlDateRange.CurDateRangeIndex = lbeRecentDateRange.MonthRange
         End If
 
         If m_UserCombBoxItems Is Nothing Then
@@ -413,7 +413,7 @@ Public Class frmSummaryReport
         GetDateFromToCtls(nCurTabIndex, oOrderDateFrom, oOrderDateTo)
 
         Dim oSManager As New CSummaryReportTbl(g_App)
-        Dim oRecord As CSummaryReportTbl.CSummaryReportRecord = oSManager.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsNew)
+        Dim oRecord As CSummaryReportTbl.CSummaryReportRecord = oSManager.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
         Select Case nCurTabIndex
             Case 0
                 Dim oRpt As New VIPCardForms.Printing.RptSummaryReport(g_App, oRecord)

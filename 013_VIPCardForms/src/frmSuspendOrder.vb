@@ -290,9 +290,9 @@ Public Class frmSuspendOrder
                 If grdH.CurrentCell.IsValid AndAlso Not m_CurOrderHeaderRecord Is Nothing Then
 
                     m_SalesOrderHeaderCacheTbl.CurOrderHeaderRecord = m_CurOrderHeaderRecord
-                    ' Lines are rebuilt from what grdD shows and marked RecordNew, so the caller
+                    ' Lines are rebuilt from what grdD shows and marked rsAdded, so the caller
                     ' receives them as new rows rather than loaded ones.
-                    m_SalesOrderHeaderCacheTbl.OrderDetailTbl.LoadFromGrid(Me.grdD, False, lbeRecordState.RecordNew)
+                    m_SalesOrderHeaderCacheTbl.OrderDetailTbl.LoadFromGrid(Me.grdD, False, lbeRecordState.rsAdded)
 
                     ' Only the three caller types accepted by the constructors are handled. Any
                     ' other caller gets nothing, but the held order is still deleted below.
@@ -352,9 +352,9 @@ Public Class frmSuspendOrder
     Private Sub grdH_AfterRowEnter(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.RowAfterArgs) Handles grdH.AfterRowEnter
         If grdH.RowIsValid(e.RowIndex) Then
 
-            ' A fresh record in RecordLoad state is filled from the selected row on every row
+            ' A fresh record in rsModified state is filled from the selected row on every row
             ' change. It becomes the current record used by resume.
-            m_CurOrderHeaderRecord = DirectCast(DirectCast(Me.m_SalesOrderHeaderCacheTbl, lbDataAccessHelper.lbnDataAccess.TTableBase).NewRecord(lbeRecordState.RecordLoad), Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+            m_CurOrderHeaderRecord = DirectCast(DirectCast(Me.m_SalesOrderHeaderCacheTbl, lbDataAccessHelper.lbnDataAccess.TTableBase).NewRecord(lbeRecordState.rsModified), Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
             m_CurOrderHeaderRecord.GetValuesFromGridRow(grdH.Rows(e.RowIndex), False)
             m_SalesOrderHeaderCacheTbl.CurRecord = m_CurOrderHeaderRecord
             LoadDetail(m_CurOrderHeaderRecord)

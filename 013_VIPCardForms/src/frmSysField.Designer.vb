@@ -68,7 +68,7 @@ Partial Class frmSysField
         '
         'txtFieldType
         '
-        Me.txtFieldType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtFieldType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtFieldType.EditorForeColor = System.Drawing.Color.Black
         Me.txtFieldType.EditorLocked = False
         Me.txtFieldType.EditorMultiLine = False
@@ -99,7 +99,7 @@ Partial Class frmSysField
         '
         'txtFieldText
         '
-        Me.txtFieldText.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtFieldText.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtFieldText.EditorForeColor = System.Drawing.Color.Black
         Me.txtFieldText.EditorLocked = False
         Me.txtFieldText.EditorMultiLine = False
@@ -130,7 +130,7 @@ Partial Class frmSysField
         '
         'txtEditorWidthMode
         '
-        Me.txtEditorWidthMode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtEditorWidthMode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEditorWidthMode.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorWidthMode.EditorLocked = False
         Me.txtEditorWidthMode.EditorMultiLine = False
@@ -161,7 +161,7 @@ Partial Class frmSysField
         '
         'txtValueList
         '
-        Me.txtValueList.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtValueList.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtValueList.EditorForeColor = System.Drawing.Color.Black
         Me.txtValueList.EditorLocked = False
         Me.txtValueList.EditorMultiLine = True
@@ -192,7 +192,7 @@ Partial Class frmSysField
         '
         'txtDataLength
         '
-        Me.txtDataLength.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtDataLength.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtDataLength.EditorForeColor = System.Drawing.Color.Black
         Me.txtDataLength.EditorLocked = False
         Me.txtDataLength.EditorMultiLine = False
@@ -228,7 +228,7 @@ Partial Class frmSysField
         Me.txtCanRepeated.EditorLocked = False
         Me.txtCanRepeated.EditorMultiLine = False
         Me.txtCanRepeated.EditorText = "txtCanRepeated"
-        Me.txtCanRepeated.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Checkbox
+        Me.txtCanRepeated.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtCanRepeated.EditorValue = 0
         Me.txtCanRepeated.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCanRepeated.LabelForeColor = System.Drawing.Color.Black
@@ -259,7 +259,7 @@ Partial Class frmSysField
         Me.txtAllowNull.EditorLocked = False
         Me.txtAllowNull.EditorMultiLine = False
         Me.txtAllowNull.EditorText = "txtAllowNull"
-        Me.txtAllowNull.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Checkbox
+        Me.txtAllowNull.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtAllowNull.EditorValue = 0
         Me.txtAllowNull.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAllowNull.LabelForeColor = System.Drawing.Color.Black
@@ -300,7 +300,7 @@ Partial Class frmSysField
         '
         'txtEditorHeight
         '
-        Me.txtEditorHeight.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtEditorHeight.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEditorHeight.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorHeight.EditorLocked = False
         Me.txtEditorHeight.EditorMultiLine = False
@@ -331,7 +331,7 @@ Partial Class frmSysField
         '
         'txtEditorHeightMode
         '
-        Me.txtEditorHeightMode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtEditorHeightMode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEditorHeightMode.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorHeightMode.EditorLocked = False
         Me.txtEditorHeightMode.EditorMultiLine = False
@@ -362,7 +362,7 @@ Partial Class frmSysField
         '
         'txtEditorWidth
         '
-        Me.txtEditorWidth.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtEditorWidth.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEditorWidth.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorWidth.EditorLocked = False
         Me.txtEditorWidth.EditorMultiLine = False
@@ -393,7 +393,7 @@ Partial Class frmSysField
         '
         'txtEditorType
         '
-        Me.txtEditorType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.WidthAndHeight
+        Me.txtEditorType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEditorType.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorType.EditorLocked = False
         Me.txtEditorType.EditorMultiLine = False
@@ -429,7 +429,7 @@ Partial Class frmSysField
         Me.txtShowInGrid.EditorLocked = False
         Me.txtShowInGrid.EditorMultiLine = False
         Me.txtShowInGrid.EditorText = "txtShowInGrid"
-        Me.txtShowInGrid.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Checkbox
+        Me.txtShowInGrid.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtShowInGrid.EditorValue = 0
         Me.txtShowInGrid.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShowInGrid.LabelForeColor = System.Drawing.Color.Black
@@ -460,7 +460,7 @@ Partial Class frmSysField
         Me.txtIsSearchField.EditorLocked = False
         Me.txtIsSearchField.EditorMultiLine = False
         Me.txtIsSearchField.EditorText = "IsSearchField"
-        Me.txtIsSearchField.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Checkbox
+        Me.txtIsSearchField.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtIsSearchField.EditorValue = 0
         Me.txtIsSearchField.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtIsSearchField.LabelForeColor = System.Drawing.Color.Black

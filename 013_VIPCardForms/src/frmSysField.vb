@@ -85,20 +85,20 @@ Public Class frmSysField
         AC.TabIndex = m_SysFieldTbl.Fields.Count + 1
 
         ' Any other status opens the form without starting an action.
-        If m_CurAction = lbeEditStatus.lbeInsertStatus Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->新增"
-            AC.ExecAction(lbeButtonType.lbeBtInsert)
-        ElseIf m_CurAction = lbeEditStatus.lbeUpdateStatus Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->修改"
-            AC.ExecAction(lbeButtonType.lbeBtUpdate)
-        ElseIf m_CurAction = lbeEditStatus.lbeQueryStatus Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text = Me.Text & "->查询"
-            AC.ExecAction(lbeButtonType.lbeBtQueryByCondition)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
     End Sub
 
     Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As lbnDataAccess.DataAction.CDataActionParams) Handles AC.AfterAction
-        If e.ClickButton = lbeButtonType.lbeBtCancel Then
+        If e.ClickButton = lbeButtonType.btCancel Then
             Exit Sub
         End If
     End Sub
@@ -109,7 +109,7 @@ Public Class frmSysField
 
     Private Sub AC_AfterUpdate(ByVal sender As Object, ByVal e As lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterUpdate
         Select Case e.EditStatus
-            Case lbeEditStatus.lbeInsertStatus
+            Case lbeEditStatus.esNew
                 m_SysFieldTbl.DataChanged = True
                 Dim oSql As New CCreateTableSql(g_App, m_SysTableRecord.TableType, m_SysTableRecord.TableID)
                 ' The table is created only once per table record; the flag is saved only when the
@@ -133,7 +133,7 @@ Public Class frmSysField
                 If g_App.DB.Errors.Count < 1 Then
                     Me.Close()
                 End If
-            Case lbeEditStatus.lbeUpdateStatus
+            Case lbeEditStatus.esModify
                 ' Without a grid row, nothing is refreshed and the form is not closed here.
                 If Not m_GridRow Is Nothing Then
                     m_GridRow.Grid.BeginUpdate()
@@ -166,18 +166,18 @@ Public Class frmSysField
         ' The combo shows display text, so GetKey maps it back to the data type enum.
         enm = m_SysFieldTbl.Fields("FieldType").ComboBoxFillItems.GetKey(txtFieldType.EditorValue)
         Select Case lbDataAccessHelper.lbnDBConvert.DataTypes.TMyDataType.GetDataCategory(enm)
-            Case MyDataCategory.CurrencyDataEnum, MyDataCategory.LongDataEnum, _
-                MyDataCategory.TextDataEnum
+            Case MyDataCategory.Money, MyDataCategory.[Integer], _
+                MyDataCategory.General
 
                 txtDataLength.Enabled = True
                 ' Currency, long and text types need a length; an empty or zero length becomes 10.
                 ' All other categories disable the length editor.
                 If TxtToNum(txtDataLength.EditorValue) = 0 Then txtDataLength.EditorValue = 10
-            Case MyDataCategory.DateDataEnum
+            Case MyDataCategory.[Date]
                 txtDataLength.Enabled = False
-            Case MyDataCategory.FloatDataEnum
+            Case MyDataCategory.Numeric
                 txtDataLength.Enabled = False
-            Case MyDataCategory.IdentityDataEnum, MyDataCategory.AutoIncrementDataEnum
+            Case MyDataCategory.Identity, MyDataCategory.Identity
                 txtDataLength.Enabled = False
             Case Else
                 txtDataLength.Enabled = False

@@ -143,7 +143,7 @@ Public Class frmSysTableList
         End If
         Select Case e.MenuItem.Name
             Case "miTableProperty"
-                frmSysTableProperty = New frmSysTableProperty(Me.m_SysTableTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.modiMode, Me.m_CurSysTableRecord)
+                frmSysTableProperty = New frmSysTableProperty(Me.m_SysTableTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, Me.m_CurSysTableRecord)
                 frmSysTableProperty.ShowDialog()
             Case "miDropExpandTable"
                 If MsgBox("要删除扩展实体表", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then
@@ -255,7 +255,7 @@ Public Class frmSysTableList
     Private Sub pModifyCurRecord()
         If grd.RowIsValid(grd.CurrentRowIndex) Then
             If m_SysFieldTbl IsNot Nothing Then
-                Dim frmSysexpendField As New frmSysField(m_SysFieldTbl, lbeEditStatus.modiMode, grd.Rows(grd.CurrentRowIndex))
+                Dim frmSysexpendField As New frmSysField(m_SysFieldTbl, lbeEditStatus.esModify, grd.Rows(grd.CurrentRowIndex))
                 frmSysexpendField.ShowDialog()
             End If
         End If
@@ -274,7 +274,7 @@ Public Class frmSysTableList
             ' saved anything; only then are the fields reloaded.
             m_SysFieldTbl.DataChanged = False
             m_SysFieldTbl.RelatedNetGrid = grd
-            frmSysField = New frmSysField(m_SysFieldTbl, lbeEditStatus.addMode, Nothing)
+            frmSysField = New frmSysField(m_SysFieldTbl, lbeEditStatus.esNew, Nothing)
             frmSysField.ShowDialog()
 
 
@@ -295,7 +295,7 @@ Public Class frmSysTableList
                             Dim oSysFieldRecord As CSysFieldTbl.CSysFieldRecord
                             ' A record is filled from the current grid row to get the FieldID that
                             ' both the record delete and the field script need.
-                            oSysFieldRecord = m_SysFieldTbl.NewRecord(lbeRecordState.lngRecForModify)
+                            oSysFieldRecord = m_SysFieldTbl.NewRecord(lbeRecordState.rsModified)
                             oSysFieldRecord.GetValuesFromGridRow(grd.Rows(grd.CurrentRowIndex), False)
                             g_App.DB.BeginTransaction()
                             oSysFieldRecord.Delete()
@@ -401,7 +401,7 @@ Public Class frmSysTableList
 
         ' The record is created as already queried so GetDetail loads the stored row for this
         ' TableID.
-        m_CurSysTableRecord = m_SysTableTbl.NewRecord(lbeRecordState.lngRecAfterQuery)
+        m_CurSysTableRecord = m_SysTableTbl.NewRecord(lbeRecordState.rsModified)
         m_CurSysTableRecord.TableID = nTableID
         m_CurSysTableRecord.GetDetail()
         m_SysTableTbl.CurRecord = m_CurSysTableRecord

@@ -37,7 +37,7 @@ Partial Class frmSysTableProperty
         Me.txtEditorColumns.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorColumns.EditorMultiLine = False
         Me.txtEditorColumns.EditorText = ""
-        Me.txtEditorColumns.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtEditorColumns.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtEditorColumns.EditorValue = ""
         Me.txtEditorColumns.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtEditorColumns.LabelForeColor = System.Drawing.Color.Black
@@ -67,7 +67,7 @@ Partial Class frmSysTableProperty
         Me.txtDefaultEditorHeight.EditorForeColor = System.Drawing.Color.Black
         Me.txtDefaultEditorHeight.EditorMultiLine = False
         Me.txtDefaultEditorHeight.EditorText = ""
-        Me.txtDefaultEditorHeight.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtDefaultEditorHeight.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtDefaultEditorHeight.EditorValue = ""
         Me.txtDefaultEditorHeight.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtDefaultEditorHeight.LabelForeColor = System.Drawing.Color.Black
@@ -97,7 +97,7 @@ Partial Class frmSysTableProperty
         Me.txtEditorRowSep.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorRowSep.EditorMultiLine = False
         Me.txtEditorRowSep.EditorText = ""
-        Me.txtEditorRowSep.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtEditorRowSep.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtEditorRowSep.EditorValue = ""
         Me.txtEditorRowSep.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtEditorRowSep.LabelForeColor = System.Drawing.Color.Black
@@ -127,7 +127,7 @@ Partial Class frmSysTableProperty
         Me.txtEditorColumnSep.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorColumnSep.EditorMultiLine = False
         Me.txtEditorColumnSep.EditorText = ""
-        Me.txtEditorColumnSep.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtEditorColumnSep.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtEditorColumnSep.EditorValue = ""
         Me.txtEditorColumnSep.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtEditorColumnSep.LabelForeColor = System.Drawing.Color.Black
@@ -175,7 +175,7 @@ Partial Class frmSysTableProperty
         Me.txtEditorLabelWidth.EditorForeColor = System.Drawing.Color.Black
         Me.txtEditorLabelWidth.EditorMultiLine = False
         Me.txtEditorLabelWidth.EditorText = ""
-        Me.txtEditorLabelWidth.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtEditorLabelWidth.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtEditorLabelWidth.EditorValue = ""
         Me.txtEditorLabelWidth.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtEditorLabelWidth.LabelForeColor = System.Drawing.Color.Black

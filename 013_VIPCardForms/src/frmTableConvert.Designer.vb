@@ -589,8 +589,8 @@ Partial Public Class frmTableConvert
         '
         'txtTableName
         '
-        Me.txtTableName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ConstrainToLabelMarkNote
-        Me.txtTableName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Leave
+        Me.txtTableName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtTableName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTableName.ColumnSepWidth = CType(1, Byte)
         Me.txtTableName.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtTableName.EditorAutoSize = True
@@ -605,9 +605,9 @@ Partial Public Class frmTableConvert
         Me.txtTableName.EditorLocked = False
         Me.txtTableName.EditorMultiLine = False
         Me.txtTableName.EditorText = ""
-        Me.txtTableName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LBPopupList
+        Me.txtTableName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtTableName.EditorValue = ""
-        Me.txtTableName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbString
+        Me.txtTableName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTableName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtTableName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtTableName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -639,8 +639,8 @@ Partial Public Class frmTableConvert
         '
         'txtLog
         '
-        Me.txtLog.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ConstrainToLabelMarkNote
-        Me.txtLog.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Leave
+        Me.txtLog.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtLog.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtLog.ColumnSepWidth = CType(1, Byte)
         Me.txtLog.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtLog.EditorAutoSize = True
@@ -655,9 +655,9 @@ Partial Public Class frmTableConvert
         Me.txtLog.EditorLocked = False
         Me.txtLog.EditorMultiLine = True
         Me.txtLog.EditorText = ""
-        Me.txtLog.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LBTextEdit
+        Me.txtLog.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtLog.EditorValue = ""
-        Me.txtLog.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbString
+        Me.txtLog.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtLog.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtLog.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtLog.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -689,8 +689,8 @@ Partial Public Class frmTableConvert
         '
         'txtFUserId
         '
-        Me.txtFUserId.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ConstrainToLabelMarkNote
-        Me.txtFUserId.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Leave
+        Me.txtFUserId.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtFUserId.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtFUserId.ColumnSepWidth = CType(1, Byte)
         Me.txtFUserId.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtFUserId.EditorAutoSize = True
@@ -705,9 +705,9 @@ Partial Public Class frmTableConvert
         Me.txtFUserId.EditorLocked = False
         Me.txtFUserId.EditorMultiLine = False
         Me.txtFUserId.EditorText = ""
-        Me.txtFUserId.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LBTextEdit
+        Me.txtFUserId.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFUserId.EditorValue = ""
-        Me.txtFUserId.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbString
+        Me.txtFUserId.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtFUserId.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtFUserId.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtFUserId.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -739,8 +739,8 @@ Partial Public Class frmTableConvert
         '
         'txtFPwd
         '
-        Me.txtFPwd.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ConstrainToLabelMarkNote
-        Me.txtFPwd.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Leave
+        Me.txtFPwd.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtFPwd.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtFPwd.ColumnSepWidth = CType(1, Byte)
         Me.txtFPwd.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtFPwd.EditorAutoSize = True
@@ -755,9 +755,9 @@ Partial Public Class frmTableConvert
         Me.txtFPwd.EditorLocked = False
         Me.txtFPwd.EditorMultiLine = False
         Me.txtFPwd.EditorText = ""
-        Me.txtFPwd.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LBTextEdit
+        Me.txtFPwd.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFPwd.EditorValue = ""
-        Me.txtFPwd.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbString
+        Me.txtFPwd.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtFPwd.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtFPwd.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtFPwd.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -789,8 +789,8 @@ Partial Public Class frmTableConvert
         '
         'txtFirebirdFile
         '
-        Me.txtFirebirdFile.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ConstrainToLabelMarkNote
-        Me.txtFirebirdFile.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Leave
+        Me.txtFirebirdFile.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtFirebirdFile.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtFirebirdFile.ColumnSepWidth = CType(1, Byte)
         Me.txtFirebirdFile.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtFirebirdFile.EditorAutoSize = True
@@ -805,9 +805,9 @@ Partial Public Class frmTableConvert
         Me.txtFirebirdFile.EditorLocked = False
         Me.txtFirebirdFile.EditorMultiLine = False
         Me.txtFirebirdFile.EditorText = ""
-        Me.txtFirebirdFile.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LBTextEdit
+        Me.txtFirebirdFile.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFirebirdFile.EditorValue = ""
-        Me.txtFirebirdFile.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbString
+        Me.txtFirebirdFile.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtFirebirdFile.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtFirebirdFile.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtFirebirdFile.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -839,8 +839,8 @@ Partial Public Class frmTableConvert
         '
         'txtFirebirdUser2
         '
-        Me.txtFirebirdUser2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ConstrainToLabelMarkNote
-        Me.txtFirebirdUser2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Leave
+        Me.txtFirebirdUser2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtFirebirdUser2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtFirebirdUser2.ColumnSepWidth = CType(1, Byte)
         Me.txtFirebirdUser2.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtFirebirdUser2.EditorAutoSize = True
@@ -855,9 +855,9 @@ Partial Public Class frmTableConvert
         Me.txtFirebirdUser2.EditorLocked = False
         Me.txtFirebirdUser2.EditorMultiLine = False
         Me.txtFirebirdUser2.EditorText = ""
-        Me.txtFirebirdUser2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LBTextEdit
+        Me.txtFirebirdUser2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFirebirdUser2.EditorValue = ""
-        Me.txtFirebirdUser2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbString
+        Me.txtFirebirdUser2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtFirebirdUser2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtFirebirdUser2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtFirebirdUser2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -889,8 +889,8 @@ Partial Public Class frmTableConvert
         '
         'txtFirebirdPwd2
         '
-        Me.txtFirebirdPwd2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ConstrainToLabelMarkNote
-        Me.txtFirebirdPwd2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Leave
+        Me.txtFirebirdPwd2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtFirebirdPwd2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtFirebirdPwd2.ColumnSepWidth = CType(1, Byte)
         Me.txtFirebirdPwd2.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtFirebirdPwd2.EditorAutoSize = True
@@ -905,9 +905,9 @@ Partial Public Class frmTableConvert
         Me.txtFirebirdPwd2.EditorLocked = False
         Me.txtFirebirdPwd2.EditorMultiLine = False
         Me.txtFirebirdPwd2.EditorText = ""
-        Me.txtFirebirdPwd2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LBTextEdit
+        Me.txtFirebirdPwd2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFirebirdPwd2.EditorValue = ""
-        Me.txtFirebirdPwd2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbString
+        Me.txtFirebirdPwd2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtFirebirdPwd2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtFirebirdPwd2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtFirebirdPwd2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -939,8 +939,8 @@ Partial Public Class frmTableConvert
         '
         'txtFirebirdFile2
         '
-        Me.txtFirebirdFile2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ConstrainToLabelMarkNote
-        Me.txtFirebirdFile2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Leave
+        Me.txtFirebirdFile2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtFirebirdFile2.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtFirebirdFile2.ColumnSepWidth = CType(1, Byte)
         Me.txtFirebirdFile2.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtFirebirdFile2.EditorAutoSize = True
@@ -955,9 +955,9 @@ Partial Public Class frmTableConvert
         Me.txtFirebirdFile2.EditorLocked = False
         Me.txtFirebirdFile2.EditorMultiLine = False
         Me.txtFirebirdFile2.EditorText = ""
-        Me.txtFirebirdFile2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LBTextEdit
+        Me.txtFirebirdFile2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtFirebirdFile2.EditorValue = ""
-        Me.txtFirebirdFile2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbString
+        Me.txtFirebirdFile2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtFirebirdFile2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtFirebirdFile2.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtFirebirdFile2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

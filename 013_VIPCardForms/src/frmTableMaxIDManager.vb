@@ -22,7 +22,7 @@ Public Class frmTableMaxIDManager
 
             For i As Integer = 0 To .Rows.UBound
 
-                Dim m_rcd As VIPCardLibrary.CIDGeneratorTbl.CIDGeneratorTblRecord = m_IDGeneratorTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.STATE_AS_QUERY)
+                Dim m_rcd As VIPCardLibrary.CIDGeneratorTbl.CIDGeneratorTblRecord = m_IDGeneratorTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
                 Dim row As beldeLio.lbnCommon.ExportedRow = grd.Rows(i)
 
                 m_rcd.GetValuesFromGridRow(row, False)

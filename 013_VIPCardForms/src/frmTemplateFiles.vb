@@ -28,7 +28,7 @@ Public Class frmTemplateFiles
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If grd.CurrentCell.IsValid Then
             Dim F As Windows.Forms.Form
-            F = New frmTemplateFile(m_TemplateFileTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.Modify, grd.CurrentCell.Row)
+            F = New frmTemplateFile(m_TemplateFileTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
             F.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -186,7 +186,7 @@ Public Class frmTemplateFiles
         m_TemplateFileTbl.DataChanged = False
         ' KeyValue is matched as a case-insensitive substring, and the first matching branch wins.
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
-            FTemplateFileForm = New frmTemplateFile(m_TemplateFileTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.AddNew, Nothing)
+            FTemplateFileForm = New frmTemplateFile(m_TemplateFileTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew, Nothing)
             FTemplateFileForm.ShowDialog()
             If m_TemplateFileTbl.DataChanged Then
                 Me.CtlDataNavigate1.RefreshEnquiry()
@@ -194,13 +194,13 @@ Public Class frmTemplateFiles
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid() Then
-                FTemplateFileForm = New frmTemplateFile(m_TemplateFileTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.Modify, grd.CurrentCell.Row)
+                FTemplateFileForm = New frmTemplateFile(m_TemplateFileTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
                 FTemplateFileForm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid() Then
                 If MsgBox("你确定要删除此文件吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                    TemplateFileRC = m_TemplateFileTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.Delete)
+                    TemplateFileRC = m_TemplateFileTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDeleted)
                     TemplateFileRC.GetValuesFromGridRow(grd.CurrentCell.Row, False)
                     ' Moving the row to the recycle bin runs in a transaction. The grid row is
                     ' removed only after the commit; on failure the transaction rolls back and the
@@ -235,7 +235,7 @@ Public Class frmTemplateFiles
                 Case "btnOpen"
                     Dim RC As Sys.CTemplateFileTbl.CTemplateFileRecord
                     Dim sFileName As String
-                    RC = m_TemplateFileTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.ReadOnly)
+                    RC = m_TemplateFileTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
                     RC.GetValuesFromGridRow(grd.Rows(e.RowIndex), True)
                     ' Nothing is opened, and no message is shown, when the title is empty or no
                     ' file content is stored.

@@ -66,7 +66,7 @@ Partial Class frmTimeFrameD
         '
         'txtProductID
         '
-        Me.txtProductID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtProductID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtProductID.EditorForeColor = System.Drawing.Color.Black
         Me.txtProductID.EditorLocked = False
         Me.txtProductID.EditorMultiLine = False
@@ -124,7 +124,7 @@ Partial Class frmTimeFrameD
         '
         'txtStartTime
         '
-        Me.txtStartTime.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtStartTime.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtStartTime.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtStartTime.EditorForeColor = System.Drawing.Color.Black
         Me.txtStartTime.EditorLocked = False
@@ -157,7 +157,7 @@ Partial Class frmTimeFrameD
         '
         'txtEndTime
         '
-        Me.txtEndTime.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtEndTime.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEndTime.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtEndTime.EditorForeColor = System.Drawing.Color.Black
         Me.txtEndTime.EditorLocked = False
@@ -190,7 +190,7 @@ Partial Class frmTimeFrameD
         '
         'txtDiscountFactor
         '
-        Me.txtDiscountFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtDiscountFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtDiscountFactor.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtDiscountFactor.EditorForeColor = System.Drawing.Color.Black
         Me.txtDiscountFactor.EditorLocked = False
@@ -223,7 +223,7 @@ Partial Class frmTimeFrameD
         '
         'txtScoreFactor
         '
-        Me.txtScoreFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Default
+        Me.txtScoreFactor.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtScoreFactor.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtScoreFactor.EditorForeColor = System.Drawing.Color.Black
         Me.txtScoreFactor.EditorLocked = False

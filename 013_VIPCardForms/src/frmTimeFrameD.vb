@@ -86,19 +86,19 @@ Public Class frmTimeFrameD
 
         m_ProductTbl = New CProductTbl(g_App, Products.lbeProductType.套餐主题, False)
 
-        If m_CurAction = lbeEditStatus.eAppend Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->新增"
-            AC.ExecAction(lbeButtonType.NewRecord)
+            AC.ExecAction(lbeButtonType.btNew)
             ' An append starts with the times from the last successful append. They are stored in
             ' 484–485 and keyed by form name, so several slots can be entered in a row.
             txtStartTime.EditorValue = g_App.AppService.GlobalValue(Me.Name & "StartTime")
             txtEndTime.EditorValue = g_App.AppService.GlobalValue(Me.Name & "EndTime")
-        ElseIf m_CurAction = lbeEditStatus.eEdit Then
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->修改"
-            AC.ExecAction(lbeButtonType.OpenCurrent)
-        ElseIf m_CurAction = lbeEditStatus.eReadOnly Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esBrowse Then
             Me.Text = Me.Text & "->查询"
-            AC.ExecAction(lbeButtonType.Find)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
 
     End Sub
@@ -131,12 +131,12 @@ Public Class frmTimeFrameD
 
 #Region "资料层事件"
     Private Sub AC_AfterAction(ByVal sender As Object, ByVal e As DataAction.CDataActionParams) Handles AC.AfterAction
-        If Not (e.ClickButton = lbeButtonType.CancelEdit) Then
-            If e.EditStatus = lbeButtonType.OpenCurrent Then
+        If Not (e.ClickButton = lbeButtonType.btCancel) Then
+            If e.EditStatus = lbeButtonType.btModify Then
                 ' When an existing record is opened, only ProductID is bound, so the code and name
                 ' are looked up from it.
                 txtProductID_Validated(sender, Nothing)
-            ElseIf e.EditStatus = lbeButtonType.NewRecord Then
+            ElseIf e.EditStatus = lbeButtonType.btNew Then
                 lblProductName.Text = ""
             End If
         End If
@@ -144,7 +144,7 @@ Public Class frmTimeFrameD
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.eAppend
+            Case lbeEditStatus.esNew
                 ' The appended record is kept and DataChanged is raised so the caller can detect
                 ' the addition after the dialog closes.
                 m_OldTimeDRecord = CType(AC.TableOperater.CurrentRecord, CTimeFrameDTbl.CTimeFrameDRecord)
@@ -157,7 +157,7 @@ Public Class frmTimeFrameD
 
                 Me.Close()
 
-            Case lbeEditStatus.eEdit
+            Case lbeEditStatus.esModify
                 ' With no grid row, an edit still commits, but the form stays open and no message
                 ' is shown.
                 If Not m_GridRow Is Nothing Then
@@ -207,7 +207,7 @@ Public Class frmTimeFrameD
     End Sub
 
     Private Sub txtProductID_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProductID.Validated
-        Dim aRecord As Products.CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.eLoadRecord)
+        Dim aRecord As Products.CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
 
         aRecord.ProductID = CInt(TxtToNum(CStr(txtProductID.EditorValue)))
 
@@ -232,7 +232,7 @@ Public Class frmTimeFrameD
 
     Private Sub txtProductCode_TextBoxValidating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtProductCode.TextBoxValidating
         Dim ProductCode As String = txtProductCode.Text
-        Dim aRecord As Products.CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.eLoadRecord)
+        Dim aRecord As Products.CProductTbl.CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
 
         ' The lookup is by code. The typed text is replaced with the stored code, and the hidden
         ' ID is updated to match.

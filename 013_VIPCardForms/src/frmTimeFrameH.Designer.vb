@@ -57,7 +57,7 @@ Partial Class frmTimeFrameH
         Me.txtTFName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
         Me.txtTFName.EditorMultiLine = False
         Me.txtTFName.EditorText = ""
-        Me.txtTFName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Text
+        Me.txtTFName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTFName.EditorValue = ""
         Me.txtTFName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTFName.LabelForeColor = System.Drawing.Color.Black

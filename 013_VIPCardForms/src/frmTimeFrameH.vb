@@ -53,15 +53,15 @@ Public Class frmTimeFrameH
         AC.TabIndex = m_TimeFrameHTbl.Fields.Count + 1
 
         ' Any other status leaves the form with no action started.
-        If m_CurAction = lbeEditStatus.dsInsert Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->新增"
-            AC.ExecAction(lbeButtonType.btAdd)
-        ElseIf m_CurAction = lbeEditStatus.dsUpdate Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->修改"
             AC.ExecAction(lbeButtonType.btModify)
-        ElseIf m_CurAction = lbeEditStatus.dsBrowse Then
+        ElseIf m_CurAction = lbeEditStatus.esBrowse Then
             Me.Text = Me.Text & "->查询"
-            AC.ExecAction(lbeButtonType.btQuery)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
 
     End Sub
@@ -73,10 +73,10 @@ Public Class frmTimeFrameH
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As lbnDataAccess.DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.dsInsert
+            Case lbeEditStatus.esNew
                 m_TimeFrameHTbl.DataChanged = True
                 Me.Close()
-            Case lbeEditStatus.dsUpdate
+            Case lbeEditStatus.esModify
                 ' Update mode needs the grid row from the constructor, because its Grid is
                 ' dereferenced here. The refresh sits between BeginUpdate and EndUpdate.
                 m_GridRow.Grid.BeginUpdate()

@@ -31,7 +31,7 @@ Public Class frmTimeFrameList
 
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If grdDetail.CurrentCell.IsValid() Then
-            Dim frm As New frmTimeFrameD(m_TimeFrameDTbl, lbeEditStatus.Modify, grdDetail.CurrentCell.Row)
+            Dim frm As New frmTimeFrameD(m_TimeFrameDTbl, lbeEditStatus.esModify, grdDetail.CurrentCell.Row)
             frm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -195,7 +195,7 @@ CFuncTypeList.ToolStripMenuItem)
         LoadTimeFrameH()
 
         If m_TimeFrameHRecord Is Nothing Then
-            m_TimeFrameHRecord = DirectCast(m_TimeFrameHTbl.NewRecord(lbeRecordState.ntAtomic), CTimeFrameHTbl.CTimeFrameHTblRecord)
+            m_TimeFrameHRecord = DirectCast(m_TimeFrameHTbl.NewRecord(lbeRecordState.rsUnknown), CTimeFrameHTbl.CTimeFrameHTblRecord)
         End If
 
         grdDetail.GridID = "sdTimeFrameList"
@@ -240,7 +240,7 @@ CFuncTypeList.ToolStripMenuItem)
             ' header grid.
             m_TimeFrameHTbl.DataChanged = False
             m_TimeFrameHTbl.RelatedNetGrid = grdHeader
-            frm = New frmTimeFrameH(m_TimeFrameHTbl, lbeEditStatus.AddNew, Nothing)
+            frm = New frmTimeFrameH(m_TimeFrameHTbl, lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If m_TimeFrameHTbl.DataChanged Then
                 DataChanged = True
@@ -250,7 +250,7 @@ CFuncTypeList.ToolStripMenuItem)
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then '修改
             If grdHeader.CurrentCell.IsValid() Then
                 m_TimeFrameHTbl.RelatedNetGrid = grdHeader
-                frm = New frmTimeFrameH(m_TimeFrameHTbl, lbeEditStatus.Modify, grdHeader.CurrentCell.Row)
+                frm = New frmTimeFrameH(m_TimeFrameHTbl, lbeEditStatus.esModify, grdHeader.CurrentCell.Row)
                 frm.ShowDialog()
                 If m_TimeFrameHTbl.DataChanged Then
                     DataChanged = True
@@ -259,7 +259,7 @@ CFuncTypeList.ToolStripMenuItem)
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then '删除
             If grdHeader.CurrentCell.IsValid Then
                 If MsgBox("你确定要删除此时段吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                    oRecord = m_TimeFrameHTbl.NewRecord(lbeRecordState.Delete)
+                    oRecord = m_TimeFrameHTbl.NewRecord(lbeRecordState.rsDeleted)
                     oRecord.GetValuesFromGridRow(grdHeader.CurrentCell.Row, False)
                     ' The delete runs in a transaction. The grid row is removed only after the
                     ' commit succeeds. If the delete fails, it is rolled back and the grid is left
@@ -282,7 +282,7 @@ CFuncTypeList.ToolStripMenuItem)
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then '新增
             m_TimeFrameDTbl.DataChanged = False
             m_TimeFrameDTbl.RelatedNetGrid = grdDetail
-            frm = New frmTimeFrameD(m_TimeFrameDTbl, lbeEditStatus.AddNew, Nothing)
+            frm = New frmTimeFrameD(m_TimeFrameDTbl, lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If m_TimeFrameDTbl.DataChanged Then
                 ' After an add, the navigator reloads the current page rather than the new row
@@ -293,13 +293,13 @@ CFuncTypeList.ToolStripMenuItem)
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then '修改
             If grdDetail.CurrentCell.IsValid() Then
                 m_TimeFrameDTbl.RelatedNetGrid = grdDetail
-                frm = New frmTimeFrameD(m_TimeFrameDTbl, lbeEditStatus.Modify, grdDetail.CurrentCell.Row)
+                frm = New frmTimeFrameD(m_TimeFrameDTbl, lbeEditStatus.esModify, grdDetail.CurrentCell.Row)
                 frm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then '删除
             If grdDetail.CurrentCell.IsValid Then
                 If MsgBox("你确定要删除此用户吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                    oRecord = m_TimeFrameDTbl.NewRecord(lbeRecordState.Delete)
+                    oRecord = m_TimeFrameDTbl.NewRecord(lbeRecordState.rsDeleted)
                     oRecord.GetValuesFromGridRow(grdDetail.CurrentCell.Row, False)
                     oRecord.DB.BeginTransaction()
                     If oRecord.Delete Then
@@ -353,7 +353,7 @@ CFuncTypeList.ToolStripMenuItem)
             .EndUpdate(True)
             ' A fresh record always replaces the old one. It is filled only when a valid current
             ' row exists; otherwise it stays an empty record.
-            m_TimeFrameHRecord = DirectCast(m_TimeFrameHTbl.NewRecord(lbeRecordState.ntAtomic), CTimeFrameHTbl.CTimeFrameHTblRecord)
+            m_TimeFrameHRecord = DirectCast(m_TimeFrameHTbl.NewRecord(lbeRecordState.rsUnknown), CTimeFrameHTbl.CTimeFrameHTblRecord)
             If .RowIsValid(.CurrentRowIndex) AndAlso .Rows.Count > 0 Then
                 m_TimeFrameHRecord.GetValuesFromGridRow(.Rows.Item(.CurrentRowIndex), False)
             End If
@@ -377,7 +377,7 @@ CFuncTypeList.ToolStripMenuItem)
     ''' </summary>
     Private Sub grdH_AfterRowEnter(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.RowAfterArgs) Handles grdHeader.AfterRowEnter
         If (grdHeader.Rows.Count > 0) AndAlso (grdHeader.RowIsValid(e.RowIndex)) Then
-            m_TimeFrameHRecord = DirectCast(m_TimeFrameHTbl.NewRecord(lbeRecordState.ntAtomic), CTimeFrameHTbl.CTimeFrameHTblRecord)
+            m_TimeFrameHRecord = DirectCast(m_TimeFrameHTbl.NewRecord(lbeRecordState.rsUnknown), CTimeFrameHTbl.CTimeFrameHTblRecord)
             m_TimeFrameHRecord.GetValuesFromGridRow(grdHeader.Rows.Item(e.RowIndex), False)
             m_TimeFrameHTbl.CurRecord = m_TimeFrameHRecord
             LoadTimeFrameD(m_TimeFrameHRecord)

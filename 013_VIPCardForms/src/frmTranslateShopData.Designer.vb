@@ -51,9 +51,9 @@ Partial Class frmTranslateShopData
         '
         'txtAdjustData
         '
-        Me.txtAdjustData.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
+        Me.txtAdjustData.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAdjustData.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtAdjustData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoChange
+        Me.txtAdjustData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtAdjustData.ColumnSepWidth = CType(1, Byte)
         Me.txtAdjustData.EditorAutoSize = True
         Me.txtAdjustData.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -69,7 +69,7 @@ Partial Class frmTranslateShopData
         Me.txtAdjustData.EditorText = ""
         Me.txtAdjustData.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAdjustData.EditorValue = ""
-        Me.txtAdjustData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueTypeNumeric
+        Me.txtAdjustData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtAdjustData.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtAdjustData.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtAdjustData.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -101,9 +101,9 @@ Partial Class frmTranslateShopData
         '
         'txtShopData
         '
-        Me.txtShopData.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
+        Me.txtShopData.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopData.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtShopData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoChange
+        Me.txtShopData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopData.ColumnSepWidth = CType(1, Byte)
         Me.txtShopData.EditorAutoSize = True
         Me.txtShopData.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -119,7 +119,7 @@ Partial Class frmTranslateShopData
         Me.txtShopData.EditorText = ""
         Me.txtShopData.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShopData.EditorValue = ""
-        Me.txtShopData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueTypeString
+        Me.txtShopData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopData.Enabled = False
         Me.txtShopData.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopData.LabelBorderColor = System.Drawing.Color.Gray
@@ -208,9 +208,9 @@ Partial Class frmTranslateShopData
         '
         'txtShopName
         '
-        Me.txtShopName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
+        Me.txtShopName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtShopName.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtShopName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoChange
+        Me.txtShopName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopName.ColumnSepWidth = CType(1, Byte)
         Me.txtShopName.EditorAutoSize = True
         Me.txtShopName.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -226,7 +226,7 @@ Partial Class frmTranslateShopData
         Me.txtShopName.EditorText = ""
         Me.txtShopName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtShopName.EditorValue = ""
-        Me.txtShopName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueTypeString
+        Me.txtShopName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopName.Enabled = False
         Me.txtShopName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtShopName.LabelBorderColor = System.Drawing.Color.Gray
@@ -259,9 +259,9 @@ Partial Class frmTranslateShopData
         '
         'txtParentShopData
         '
-        Me.txtParentShopData.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
+        Me.txtParentShopData.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtParentShopData.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtParentShopData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoChange
+        Me.txtParentShopData.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtParentShopData.ColumnSepWidth = CType(1, Byte)
         Me.txtParentShopData.EditorAutoSize = True
         Me.txtParentShopData.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -277,7 +277,7 @@ Partial Class frmTranslateShopData
         Me.txtParentShopData.EditorText = ""
         Me.txtParentShopData.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtParentShopData.EditorValue = ""
-        Me.txtParentShopData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueTypeString
+        Me.txtParentShopData.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtParentShopData.Enabled = False
         Me.txtParentShopData.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtParentShopData.LabelBorderColor = System.Drawing.Color.Gray
@@ -310,9 +310,9 @@ Partial Class frmTranslateShopData
         '
         'txtParentShopName
         '
-        Me.txtParentShopName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
+        Me.txtParentShopName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtParentShopName.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtParentShopName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoChange
+        Me.txtParentShopName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtParentShopName.ColumnSepWidth = CType(1, Byte)
         Me.txtParentShopName.EditorAutoSize = True
         Me.txtParentShopName.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -328,7 +328,7 @@ Partial Class frmTranslateShopData
         Me.txtParentShopName.EditorText = ""
         Me.txtParentShopName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtParentShopName.EditorValue = ""
-        Me.txtParentShopName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueTypeString
+        Me.txtParentShopName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtParentShopName.Enabled = False
         Me.txtParentShopName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtParentShopName.LabelBorderColor = System.Drawing.Color.Gray
@@ -361,9 +361,9 @@ Partial Class frmTranslateShopData
         '
         'txtNote
         '
-        Me.txtNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.NoAutoSize
+        Me.txtNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtNote.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.NoChange
+        Me.txtNote.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtNote.ColumnSepWidth = CType(1, Byte)
         Me.txtNote.EditorAutoSize = True
         Me.txtNote.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -379,7 +379,7 @@ Partial Class frmTranslateShopData
         Me.txtNote.EditorText = ""
         Me.txtNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtNote.EditorValue = ""
-        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.ValueTypeString
+        Me.txtNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtNote.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtNote.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

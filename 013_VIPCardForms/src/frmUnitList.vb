@@ -28,7 +28,7 @@ Public Class frmUnitList
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As lbnCommon.PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         Dim frm As Form
         If grd.CurrentCell.IsValid Then
-            frm = New frmUnit(m_UnitTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.Modified, grd.CurrentCell.Row)
+            frm = New frmUnit(m_UnitTbl, lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
             frm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -251,7 +251,7 @@ Public Class frmUnitList
         ' branch wins.
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
             m_UnitTbl.RelatedNetGrid = grd
-            oForm = New frmUnit(m_UnitTbl, lbnDataAccess.lbeEditStatus.Inserted, Nothing)
+            oForm = New frmUnit(m_UnitTbl, lbnDataAccess.lbeEditStatus.esNew, Nothing)
             oForm.ShowDialog()
 
             ' Only a dialog that actually saved a unit causes the enquiry to be reloaded.
@@ -262,7 +262,7 @@ Public Class frmUnitList
 
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
-                oForm = New frmUnit(m_UnitTbl, lbnDataAccess.lbeEditStatus.Modified, grd.CurrentCell.Row)
+                oForm = New frmUnit(m_UnitTbl, lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
                 oForm.ShowDialog()
             End If
 
@@ -270,7 +270,7 @@ Public Class frmUnitList
             If grd.CurrentCell.IsValid Then
                 If MsgBox("你确定要删除此单位吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     '删除单位记录
-                    oNewRecord = CType(m_UnitTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.Deleted), CUnitTbl.CUnitRecord)
+                    oNewRecord = CType(m_UnitTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsDeleted), CUnitTbl.CUnitRecord)
                     oNewRecord.GetValuesFromGridRow(grd.CurrentCell.Row, False)
 
                     ' The unit is moved to the recycle bin inside a transaction, and the grid row

@@ -125,8 +125,8 @@ Partial Class frmUser
         '
         'txtConfirmPassword
         '
-        Me.txtConfirmPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtConfirmPassword.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtConfirmPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtConfirmPassword.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtConfirmPassword.ColumnSepWidth = CType(1, Byte)
         Me.txtConfirmPassword.EditorAutoSize = True
         Me.txtConfirmPassword.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -140,9 +140,9 @@ Partial Class frmUser
         Me.txtConfirmPassword.EditorLocked = False
         Me.txtConfirmPassword.EditorMultiLine = False
         Me.txtConfirmPassword.EditorText = ""
-        Me.txtConfirmPassword.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EDITBOX
+        Me.txtConfirmPassword.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtConfirmPassword.EditorValue = ""
-        Me.txtConfirmPassword.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtConfirmPassword.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtConfirmPassword.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtConfirmPassword.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtConfirmPassword.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -174,8 +174,8 @@ Partial Class frmUser
         '
         'txtWorkerNo
         '
-        Me.txtWorkerNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtWorkerNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtWorkerNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtWorkerNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWorkerNo.ColumnSepWidth = CType(1, Byte)
         Me.txtWorkerNo.EditorAutoSize = True
         Me.txtWorkerNo.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -189,9 +189,9 @@ Partial Class frmUser
         Me.txtWorkerNo.EditorLocked = False
         Me.txtWorkerNo.EditorMultiLine = False
         Me.txtWorkerNo.EditorText = ""
-        Me.txtWorkerNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EDITBOX
+        Me.txtWorkerNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtWorkerNo.EditorValue = ""
-        Me.txtWorkerNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtWorkerNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtWorkerNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtWorkerNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtWorkerNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -223,8 +223,8 @@ Partial Class frmUser
         '
         'txtMobilePhoneNo
         '
-        Me.txtMobilePhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtMobilePhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtMobilePhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtMobilePhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtMobilePhoneNo.ColumnSepWidth = CType(1, Byte)
         Me.txtMobilePhoneNo.EditorAutoSize = True
         Me.txtMobilePhoneNo.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -238,9 +238,9 @@ Partial Class frmUser
         Me.txtMobilePhoneNo.EditorLocked = False
         Me.txtMobilePhoneNo.EditorMultiLine = False
         Me.txtMobilePhoneNo.EditorText = ""
-        Me.txtMobilePhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EDITBOX
+        Me.txtMobilePhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMobilePhoneNo.EditorValue = ""
-        Me.txtMobilePhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtMobilePhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMobilePhoneNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtMobilePhoneNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtMobilePhoneNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -272,8 +272,8 @@ Partial Class frmUser
         '
         'txtName
         '
-        Me.txtName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtName.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtName.ColumnSepWidth = CType(1, Byte)
         Me.txtName.EditorAutoSize = True
         Me.txtName.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -287,9 +287,9 @@ Partial Class frmUser
         Me.txtName.EditorLocked = False
         Me.txtName.EditorMultiLine = False
         Me.txtName.EditorText = ""
-        Me.txtName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EDITBOX
+        Me.txtName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtName.EditorValue = ""
-        Me.txtName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtName.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtName.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -321,8 +321,8 @@ Partial Class frmUser
         '
         'txtPhoneNo
         '
-        Me.txtPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtPhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtPhoneNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPhoneNo.ColumnSepWidth = CType(1, Byte)
         Me.txtPhoneNo.EditorAutoSize = True
         Me.txtPhoneNo.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -336,9 +336,9 @@ Partial Class frmUser
         Me.txtPhoneNo.EditorLocked = False
         Me.txtPhoneNo.EditorMultiLine = False
         Me.txtPhoneNo.EditorText = ""
-        Me.txtPhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EDITBOX
+        Me.txtPhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPhoneNo.EditorValue = ""
-        Me.txtPhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtPhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPhoneNo.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPhoneNo.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPhoneNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -370,8 +370,8 @@ Partial Class frmUser
         '
         'txtGroupID
         '
-        Me.txtGroupID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtGroupID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtGroupID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtGroupID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtGroupID.ColumnSepWidth = CType(1, Byte)
         Me.txtGroupID.EditorAutoSize = True
         Me.txtGroupID.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -385,9 +385,9 @@ Partial Class frmUser
         Me.txtGroupID.EditorLocked = False
         Me.txtGroupID.EditorMultiLine = False
         Me.txtGroupID.EditorText = ""
-        Me.txtGroupID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LOOKUPBOX
+        Me.txtGroupID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtGroupID.EditorValue = ""
-        Me.txtGroupID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtGroupID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtGroupID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtGroupID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtGroupID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -419,8 +419,8 @@ Partial Class frmUser
         '
         'txtOpShopID
         '
-        Me.txtOpShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtOpShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtOpShopID.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtOpShopID.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOpShopID.ColumnSepWidth = CType(1, Byte)
         Me.txtOpShopID.EditorAutoSize = True
         Me.txtOpShopID.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -434,9 +434,9 @@ Partial Class frmUser
         Me.txtOpShopID.EditorLocked = False
         Me.txtOpShopID.EditorMultiLine = False
         Me.txtOpShopID.EditorText = ""
-        Me.txtOpShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LOOKUPBOX
+        Me.txtOpShopID.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtOpShopID.EditorValue = ""
-        Me.txtOpShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtOpShopID.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOpShopID.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtOpShopID.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtOpShopID.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -468,8 +468,8 @@ Partial Class frmUser
         '
         'txtPassword
         '
-        Me.txtPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtPassword.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtPassword.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPassword.ColumnSepWidth = CType(1, Byte)
         Me.txtPassword.EditorAutoSize = True
         Me.txtPassword.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -483,9 +483,9 @@ Partial Class frmUser
         Me.txtPassword.EditorLocked = False
         Me.txtPassword.EditorMultiLine = False
         Me.txtPassword.EditorText = ""
-        Me.txtPassword.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EDITBOX
+        Me.txtPassword.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPassword.EditorValue = ""
-        Me.txtPassword.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtPassword.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPassword.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPassword.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtPassword.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -602,8 +602,8 @@ Partial Class frmUser
         '
         'txtStartSafeLogon
         '
-        Me.txtStartSafeLogon.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeVertical
-        Me.txtStartSafeLogon.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtStartSafeLogon.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtStartSafeLogon.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStartSafeLogon.ColumnSepWidth = CType(1, Byte)
         Me.txtStartSafeLogon.EditorAutoSize = True
         Me.txtStartSafeLogon.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -617,9 +617,9 @@ Partial Class frmUser
         Me.txtStartSafeLogon.EditorLocked = False
         Me.txtStartSafeLogon.EditorMultiLine = False
         Me.txtStartSafeLogon.EditorText = ""
-        Me.txtStartSafeLogon.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LOOKUPBOX
+        Me.txtStartSafeLogon.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtStartSafeLogon.EditorValue = ""
-        Me.txtStartSafeLogon.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtStartSafeLogon.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStartSafeLogon.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStartSafeLogon.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStartSafeLogon.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -651,8 +651,8 @@ Partial Class frmUser
         '
         'txtStartCountTimeProduct
         '
-        Me.txtStartCountTimeProduct.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeVertical
-        Me.txtStartCountTimeProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtStartCountTimeProduct.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Height
+        Me.txtStartCountTimeProduct.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStartCountTimeProduct.ColumnSepWidth = CType(1, Byte)
         Me.txtStartCountTimeProduct.EditorAutoSize = True
         Me.txtStartCountTimeProduct.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -666,9 +666,9 @@ Partial Class frmUser
         Me.txtStartCountTimeProduct.EditorLocked = False
         Me.txtStartCountTimeProduct.EditorMultiLine = False
         Me.txtStartCountTimeProduct.EditorText = ""
-        Me.txtStartCountTimeProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LOOKUPBOX
+        Me.txtStartCountTimeProduct.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtStartCountTimeProduct.EditorValue = ""
-        Me.txtStartCountTimeProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtStartCountTimeProduct.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStartCountTimeProduct.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtStartCountTimeProduct.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtStartCountTimeProduct.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -700,11 +700,11 @@ Partial Class frmUser
         '
         'CtlShopSelected
         '
-        Me.CtlShopSelected.BtnMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeBtnMode.ByEx10_Grid
+        Me.CtlShopSelected.BtnMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeBtnMode.AddAndRemove
         Me.CtlShopSelected.DataChanged = False
         Me.CtlShopSelected.EditorValue = ""
         Me.CtlShopSelected.LabelHeight = 25
-        Me.CtlShopSelected.LabelHeightMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeLabelHeightMode.SameAsGrid
+        Me.CtlShopSelected.LabelHeightMode = lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList.lbeLabelHeightMode.SameAsList
         Me.CtlShopSelected.LabelText = "店面"
         Me.CtlShopSelected.Location = New System.Drawing.Point(26, 208)
         Me.CtlShopSelected.Name = "CtlShopSelected"
@@ -714,7 +714,7 @@ Partial Class frmUser
         'txtSetShopRange
         '
         Me.txtSetShopRange.AutoSizeOption = CType(2, lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption)
-        Me.txtSetShopRange.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtSetShopRange.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtSetShopRange.ColumnSepWidth = CType(1, Byte)
         Me.txtSetShopRange.EditorAutoSize = True
         Me.txtSetShopRange.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -730,7 +730,7 @@ Partial Class frmUser
         Me.txtSetShopRange.EditorText = "限定店面范围（不勾选表示所有店面)"
         Me.txtSetShopRange.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtSetShopRange.EditorValue = 0
-        Me.txtSetShopRange.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtSetShopRange.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtSetShopRange.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtSetShopRange.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtSetShopRange.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
@@ -763,8 +763,8 @@ Partial Class frmUser
         '
         'txtUserType
         '
-        Me.txtUserType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.AutoSizeNone
-        Me.txtUserType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.ecNormal
+        Me.txtUserType.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtUserType.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtUserType.ColumnSepWidth = CType(1, Byte)
         Me.txtUserType.EditorAutoSize = True
         Me.txtUserType.EditorBackColor = System.Drawing.SystemColors.ButtonFace
@@ -778,9 +778,9 @@ Partial Class frmUser
         Me.txtUserType.EditorLocked = False
         Me.txtUserType.EditorMultiLine = False
         Me.txtUserType.EditorText = "UserType"
-        Me.txtUserType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.LOOKUPBOX
+        Me.txtUserType.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtUserType.EditorValue = ""
-        Me.txtUserType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.dtpString
+        Me.txtUserType.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtUserType.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtUserType.LabelBorderColor = System.Drawing.Color.Gray
         Me.txtUserType.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None

@@ -75,15 +75,15 @@ Public Class frmUser
         AC.OnlyOneButtonMode = True
         AC.AttachTableOperater(m_UserTbl.TableOperater)
 
-        If m_CurAction = lbeEditStatus.ecsAddNew Then
+        If m_CurAction = lbeEditStatus.esNew Then
             Me.Text = Me.Text & "->新增"
-            AC.ExecAction(lbeButtonType.Add)
-        ElseIf m_CurAction = lbeEditStatus.ecsEdit Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf m_CurAction = lbeEditStatus.esModify Then
             Me.Text = Me.Text & "->修改"
-            AC.ExecAction(lbeButtonType.Edit)
-        ElseIf m_CurAction = lbeEditStatus.ecsQueryBack Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf m_CurAction = lbeEditStatus.esSearch Then
             Me.Text = Me.Text & "->查询"
-            AC.ExecAction(lbeButtonType.QueryBack)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
 
         CGridFormat.InitNetGrid(grdAuthorizeCode)
@@ -118,7 +118,7 @@ Public Class frmUser
         End If
 
         ' User type can be chosen only while adding a record.
-        txtUserType.Enabled = IIf(m_CurAction = lbeEditStatus.ecsAddNew, True, False)
+        txtUserType.Enabled = IIf(m_CurAction = lbeEditStatus.esNew, True, False)
 
         ' Guards the focus call, since txtWorkerNo may have been disabled above.
         If txtWorkerNo.CanSelect AndAlso txtWorkerNo.CanFocus Then
@@ -136,14 +136,14 @@ Public Class frmUser
 
     Private Sub AC_AfterUpdate(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterUpdate
         Select Case e.EditStatus
-            Case lbeEditStatus.ecsAddNew
-            Case lbeEditStatus.ecsEdit
+            Case lbeEditStatus.esNew
+            Case lbeEditStatus.esModify
         End Select
     End Sub
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.ecsAddNew
+            Case lbeEditStatus.esNew
                 m_UserTbl.DataChanged = True
                 g_App.gUserChanged = True
                 g_App.AddSysLog(CType(33, VIPCardLibrary.Enums.lbeLogOpType), AC.TableOperater.CurrentRecord.GetSysLogText)
@@ -154,7 +154,7 @@ Public Class frmUser
                     Close()
                 End If
 
-            Case lbeEditStatus.ecsEdit
+            Case lbeEditStatus.esModify
                 Dim ok As Boolean
                 ok = True
                 If ok Then
@@ -172,7 +172,7 @@ Public Class frmUser
         Dim oRecord As VIPCardLibrary.HumanResources.CUserTbl.CUserRecord
 
         oRecord = CType(oCurRecord, VIPCardLibrary.HumanResources.CUserTbl.CUserRecord)
-        If eEditStatus = lbeEditStatus.ecsAddNew Then
+        If eEditStatus = lbeEditStatus.esNew Then
             ' New records default to the shop and group held in the application's global values.
             oRecord.OpShopID = CInt(TxtToNum(CStr(g_App.AppService.GlobalValue("SelectedShopID"))))
             oRecord.GroupID = CInt(TxtToNum(CStr(g_App.AppService.GlobalValue("SelectedGroupID"))))
@@ -182,7 +182,7 @@ Public Class frmUser
             oRecord.FieldValue("ConfirmPassword") = ""
             oRecord.ConfirmPassword = ""
             txtConfirmPassword.EditorValue = ""
-        ElseIf eEditStatus = lbeEditStatus.ecsEdit Then
+        ElseIf eEditStatus = lbeEditStatus.esModify Then
             oRecord.FieldValue("ConfirmPassword") = oRecord.Password
             oRecord.ConfirmPassword = oRecord.Password
         End If
@@ -191,7 +191,7 @@ Public Class frmUser
     Private Sub AC_BeforeTransaction(ByRef bCancel As Boolean) Handles AC.BeforeTransaction
         ' The mismatch check applies only to add and edit saves. It runs before ValidateCtlsEmpty,
         ' so a mismatch is reported first and the save is cancelled.
-        If (AC.EditStatus = lbeButtonType.Add OrElse AC.EditStatus = lbeButtonType.Edit) _
+        If (AC.EditStatus = lbeButtonType.btNew OrElse AC.EditStatus = lbeButtonType.btModify) _
             AndAlso txtPassword.EditorValue <> txtConfirmPassword.EditorValue Then
             bCancel = True
             MsgBox("密码与密码确认不一致!", MsgBoxStyle.Critical)

@@ -80,15 +80,15 @@ Partial Class frmUserVerifyPwd
         '
         'txtPassword
         '
-        Me.txtPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixSize
+        Me.txtPassword.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPassword.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtPassword.EditorForeColor = System.Drawing.Color.Black
         Me.txtPassword.EditorLocked = False
         Me.txtPassword.EditorMultiLine = False
         Me.txtPassword.EditorText = ""
-        Me.txtPassword.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.txt
+        Me.txtPassword.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPassword.EditorValue = ""
-        Me.txtPassword.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbDbStr
+        Me.txtPassword.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPassword.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPassword.LabelForeColor = System.Drawing.Color.Black
         Me.txtPassword.LabelText = "用户密码："
@@ -116,15 +116,15 @@ Partial Class frmUserVerifyPwd
         '
         'txtWorkerNo
         '
-        Me.txtWorkerNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixSize
+        Me.txtWorkerNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtWorkerNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtWorkerNo.EditorForeColor = System.Drawing.Color.Black
         Me.txtWorkerNo.EditorLocked = False
         Me.txtWorkerNo.EditorMultiLine = False
         Me.txtWorkerNo.EditorText = ""
-        Me.txtWorkerNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.txt
+        Me.txtWorkerNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtWorkerNo.EditorValue = ""
-        Me.txtWorkerNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.lbDbStr
+        Me.txtWorkerNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtWorkerNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtWorkerNo.LabelForeColor = System.Drawing.Color.Black
         Me.txtWorkerNo.LabelText = "用户工号："

@@ -111,7 +111,7 @@ Public Class frmUserVerifyPwd
     Public Sub New(ByVal eVerifyArgs As CUserVerifyPwdArgs)
         m_VerifyArgs = eVerifyArgs
         Dim oUserTbl As New HumanResources.CUserTbl(g_App, False)
-        m_UserRecord = oUserTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.lbInsert)
+        m_UserRecord = oUserTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
         If Not eVerifyArgs.DefaultUserRecord Is Nothing Then
             m_UserRecord.UserID = eVerifyArgs.DefaultUserRecord.UserID : m_UserRecord.GetDetail()
         End If

@@ -88,14 +88,14 @@ Partial Class frmVendor
         '
         'txtTaxNumber
         '
-        Me.txtTaxNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtTaxNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtTaxNumber.EditorForeColor = System.Drawing.Color.Black
         Me.txtTaxNumber.EditorLocked = False
         Me.txtTaxNumber.EditorMultiLine = False
         Me.txtTaxNumber.EditorText = ""
-        Me.txtTaxNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtTaxNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTaxNumber.EditorValue = ""
-        Me.txtTaxNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtTaxNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTaxNumber.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTaxNumber.LabelForeColor = System.Drawing.Color.Black
         Me.txtTaxNumber.LabelText = "TaxNumber"
@@ -121,14 +121,14 @@ Partial Class frmVendor
         '
         'txtBankName
         '
-        Me.txtBankName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtBankName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtBankName.EditorForeColor = System.Drawing.Color.Black
         Me.txtBankName.EditorLocked = False
         Me.txtBankName.EditorMultiLine = False
         Me.txtBankName.EditorText = ""
-        Me.txtBankName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtBankName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtBankName.EditorValue = ""
-        Me.txtBankName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtBankName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtBankName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtBankName.LabelForeColor = System.Drawing.Color.Black
         Me.txtBankName.LabelText = "BankName"
@@ -154,14 +154,14 @@ Partial Class frmVendor
         '
         'txtVendorName
         '
-        Me.txtVendorName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtVendorName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtVendorName.EditorForeColor = System.Drawing.Color.Black
         Me.txtVendorName.EditorLocked = False
         Me.txtVendorName.EditorMultiLine = False
         Me.txtVendorName.EditorText = ""
-        Me.txtVendorName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtVendorName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtVendorName.EditorValue = ""
-        Me.txtVendorName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtVendorName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtVendorName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVendorName.LabelForeColor = System.Drawing.Color.Black
         Me.txtVendorName.LabelText = "txtVendorName"
@@ -187,14 +187,14 @@ Partial Class frmVendor
         '
         'txtAddressLine4
         '
-        Me.txtAddressLine4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtAddressLine4.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine4.EditorForeColor = System.Drawing.Color.Black
         Me.txtAddressLine4.EditorLocked = False
         Me.txtAddressLine4.EditorMultiLine = False
         Me.txtAddressLine4.EditorText = ""
-        Me.txtAddressLine4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtAddressLine4.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAddressLine4.EditorValue = ""
-        Me.txtAddressLine4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtAddressLine4.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAddressLine4.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAddressLine4.LabelForeColor = System.Drawing.Color.Black
         Me.txtAddressLine4.LabelText = "txtAddressLine4"
@@ -220,14 +220,14 @@ Partial Class frmVendor
         '
         'txtCreditRating
         '
-        Me.txtCreditRating.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtCreditRating.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtCreditRating.EditorForeColor = System.Drawing.Color.Black
         Me.txtCreditRating.EditorLocked = False
         Me.txtCreditRating.EditorMultiLine = False
         Me.txtCreditRating.EditorText = ""
-        Me.txtCreditRating.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxNumber
+        Me.txtCreditRating.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtCreditRating.EditorValue = ""
-        Me.txtCreditRating.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtCreditRating.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCreditRating.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCreditRating.LabelForeColor = System.Drawing.Color.Black
         Me.txtCreditRating.LabelText = "txtCreditRating"
@@ -253,14 +253,14 @@ Partial Class frmVendor
         '
         'txtPostalCode
         '
-        Me.txtPostalCode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtPostalCode.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPostalCode.EditorForeColor = System.Drawing.Color.Black
         Me.txtPostalCode.EditorLocked = False
         Me.txtPostalCode.EditorMultiLine = False
         Me.txtPostalCode.EditorText = ""
-        Me.txtPostalCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtPostalCode.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPostalCode.EditorValue = ""
-        Me.txtPostalCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtPostalCode.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPostalCode.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPostalCode.LabelForeColor = System.Drawing.Color.Black
         Me.txtPostalCode.LabelText = "txtPostalCode"
@@ -286,14 +286,14 @@ Partial Class frmVendor
         '
         'txtActiveFlag
         '
-        Me.txtActiveFlag.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtActiveFlag.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtActiveFlag.EditorForeColor = System.Drawing.Color.Black
         Me.txtActiveFlag.EditorLocked = False
         Me.txtActiveFlag.EditorMultiLine = False
         Me.txtActiveFlag.EditorText = ""
-        Me.txtActiveFlag.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxNumber
+        Me.txtActiveFlag.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtActiveFlag.EditorValue = ""
-        Me.txtActiveFlag.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtActiveFlag.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtActiveFlag.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtActiveFlag.LabelForeColor = System.Drawing.Color.Black
         Me.txtActiveFlag.LabelText = "txtActiveFlag"
@@ -319,14 +319,14 @@ Partial Class frmVendor
         '
         'txtVendorNote
         '
-        Me.txtVendorNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtVendorNote.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtVendorNote.EditorForeColor = System.Drawing.Color.Black
         Me.txtVendorNote.EditorLocked = False
         Me.txtVendorNote.EditorMultiLine = False
         Me.txtVendorNote.EditorText = ""
-        Me.txtVendorNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtVendorNote.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtVendorNote.EditorValue = ""
-        Me.txtVendorNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtVendorNote.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtVendorNote.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtVendorNote.LabelForeColor = System.Drawing.Color.Black
         Me.txtVendorNote.LabelText = "VendorNote"
@@ -352,14 +352,14 @@ Partial Class frmVendor
         '
         'txtdboWebServiceURL
         '
-        Me.txtdboWebServiceURL.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtdboWebServiceURL.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtdboWebServiceURL.EditorForeColor = System.Drawing.Color.Black
         Me.txtdboWebServiceURL.EditorLocked = False
         Me.txtdboWebServiceURL.EditorMultiLine = True
         Me.txtdboWebServiceURL.EditorText = ""
-        Me.txtdboWebServiceURL.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtdboWebServiceURL.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtdboWebServiceURL.EditorValue = ""
-        Me.txtdboWebServiceURL.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtdboWebServiceURL.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtdboWebServiceURL.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtdboWebServiceURL.LabelForeColor = System.Drawing.Color.Black
         Me.txtdboWebServiceURL.LabelText = "txtdboWebServiceURL"
@@ -385,14 +385,14 @@ Partial Class frmVendor
         '
         'txtAddressLine3
         '
-        Me.txtAddressLine3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtAddressLine3.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine3.EditorForeColor = System.Drawing.Color.Black
         Me.txtAddressLine3.EditorLocked = False
         Me.txtAddressLine3.EditorMultiLine = False
         Me.txtAddressLine3.EditorText = ""
-        Me.txtAddressLine3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtAddressLine3.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAddressLine3.EditorValue = ""
-        Me.txtAddressLine3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtAddressLine3.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAddressLine3.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAddressLine3.LabelForeColor = System.Drawing.Color.Black
         Me.txtAddressLine3.LabelText = "txtAddressLine3"
@@ -418,14 +418,14 @@ Partial Class frmVendor
         '
         'txtEmailAddress
         '
-        Me.txtEmailAddress.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtEmailAddress.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtEmailAddress.EditorForeColor = System.Drawing.Color.Black
         Me.txtEmailAddress.EditorLocked = False
         Me.txtEmailAddress.EditorMultiLine = False
         Me.txtEmailAddress.EditorText = ""
-        Me.txtEmailAddress.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtEmailAddress.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtEmailAddress.EditorValue = ""
-        Me.txtEmailAddress.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtEmailAddress.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtEmailAddress.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtEmailAddress.LabelForeColor = System.Drawing.Color.Black
         Me.txtEmailAddress.LabelText = "txtEmailAddress"
@@ -451,14 +451,14 @@ Partial Class frmVendor
         '
         'txtContactName
         '
-        Me.txtContactName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtContactName.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtContactName.EditorForeColor = System.Drawing.Color.Black
         Me.txtContactName.EditorLocked = False
         Me.txtContactName.EditorMultiLine = False
         Me.txtContactName.EditorText = ""
-        Me.txtContactName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtContactName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtContactName.EditorValue = ""
-        Me.txtContactName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtContactName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtContactName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtContactName.LabelForeColor = System.Drawing.Color.Black
         Me.txtContactName.LabelText = "txtContactName"
@@ -484,14 +484,14 @@ Partial Class frmVendor
         '
         'txtPhoneNo
         '
-        Me.txtPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtPhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPhoneNo.EditorForeColor = System.Drawing.Color.Black
         Me.txtPhoneNo.EditorLocked = False
         Me.txtPhoneNo.EditorMultiLine = False
         Me.txtPhoneNo.EditorText = ""
-        Me.txtPhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtPhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtPhoneNo.EditorValue = ""
-        Me.txtPhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtPhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtPhoneNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPhoneNo.LabelForeColor = System.Drawing.Color.Black
         Me.txtPhoneNo.LabelText = "txtPhoneNo"
@@ -517,14 +517,14 @@ Partial Class frmVendor
         '
         'txtAddressLine2
         '
-        Me.txtAddressLine2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtAddressLine2.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine2.EditorForeColor = System.Drawing.Color.Black
         Me.txtAddressLine2.EditorLocked = False
         Me.txtAddressLine2.EditorMultiLine = False
         Me.txtAddressLine2.EditorText = ""
-        Me.txtAddressLine2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtAddressLine2.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAddressLine2.EditorValue = ""
-        Me.txtAddressLine2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtAddressLine2.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAddressLine2.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAddressLine2.LabelForeColor = System.Drawing.Color.Black
         Me.txtAddressLine2.LabelText = "txtAddressLine2"
@@ -550,14 +550,14 @@ Partial Class frmVendor
         '
         'txtMobilePhoneNo
         '
-        Me.txtMobilePhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtMobilePhoneNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtMobilePhoneNo.EditorForeColor = System.Drawing.Color.Black
         Me.txtMobilePhoneNo.EditorLocked = False
         Me.txtMobilePhoneNo.EditorMultiLine = False
         Me.txtMobilePhoneNo.EditorText = ""
-        Me.txtMobilePhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtMobilePhoneNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMobilePhoneNo.EditorValue = ""
-        Me.txtMobilePhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtMobilePhoneNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMobilePhoneNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMobilePhoneNo.LabelForeColor = System.Drawing.Color.Black
         Me.txtMobilePhoneNo.LabelText = "txtMobilePhoneNo"
@@ -583,14 +583,14 @@ Partial Class frmVendor
         '
         'txtAccountNumber
         '
-        Me.txtAccountNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtAccountNumber.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAccountNumber.EditorForeColor = System.Drawing.Color.Black
         Me.txtAccountNumber.EditorLocked = False
         Me.txtAccountNumber.EditorMultiLine = False
         Me.txtAccountNumber.EditorText = ""
-        Me.txtAccountNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtAccountNumber.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAccountNumber.EditorValue = ""
-        Me.txtAccountNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtAccountNumber.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAccountNumber.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAccountNumber.LabelForeColor = System.Drawing.Color.Black
         Me.txtAccountNumber.LabelText = "txtAccountNumber"
@@ -616,14 +616,14 @@ Partial Class frmVendor
         '
         'txtQQ
         '
-        Me.txtQQ.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtQQ.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtQQ.EditorForeColor = System.Drawing.Color.Black
         Me.txtQQ.EditorLocked = False
         Me.txtQQ.EditorMultiLine = False
         Me.txtQQ.EditorText = ""
-        Me.txtQQ.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtQQ.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtQQ.EditorValue = ""
-        Me.txtQQ.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtQQ.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtQQ.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtQQ.LabelForeColor = System.Drawing.Color.Black
         Me.txtQQ.LabelText = "txtQQ"
@@ -649,14 +649,14 @@ Partial Class frmVendor
         '
         'txtAddressLine1
         '
-        Me.txtAddressLine1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.FixedSize
+        Me.txtAddressLine1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtAddressLine1.EditorForeColor = System.Drawing.Color.Black
         Me.txtAddressLine1.EditorLocked = False
         Me.txtAddressLine1.EditorMultiLine = False
         Me.txtAddressLine1.EditorText = ""
-        Me.txtAddressLine1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.atxString
+        Me.txtAddressLine1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAddressLine1.EditorValue = ""
-        Me.txtAddressLine1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.VariantValue
+        Me.txtAddressLine1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAddressLine1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAddressLine1.LabelForeColor = System.Drawing.Color.Black
         Me.txtAddressLine1.LabelText = "txtAddressLine1"

@@ -78,15 +78,15 @@ Public Class frmVendor
         AC.TabIndex = m_VendorTbl.Fields.Count + 1
         ' The action starts only after all fields and the table operator are attached; any other
         ' status leaves the title unchanged and starts nothing.
-        If (m_CurAction = lbeEditStatus.Adding) Then
+        If (m_CurAction = lbeEditStatus.esNew) Then
             Me.Text &= "->新增"
-            AC.ExecAction(lbeButtonType.Add)
-        ElseIf (m_CurAction = lbeEditStatus.Updateing) Then
+            AC.ExecAction(lbeButtonType.btNew)
+        ElseIf (m_CurAction = lbeEditStatus.esModify) Then
             Me.Text &= "->修改"
-            AC.ExecAction(lbeButtonType.Update)
-        ElseIf (m_CurAction = lbeEditStatus.Searching) Then
+            AC.ExecAction(lbeButtonType.btModify)
+        ElseIf (m_CurAction = lbeEditStatus.esSearch) Then
             Me.Text &= "->查询"
-            AC.ExecAction(lbeButtonType.FindRecords)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
     End Sub
 
@@ -96,13 +96,13 @@ Public Class frmVendor
 
     Private Sub AC_AfterCommitTransaction(ByVal sender As System.Object, ByVal e As DataAction.DataActionAfterUpdateArgs) Handles AC.AfterCommitTransaction
         Select Case e.EditStatus
-            Case lbeEditStatus.Adding
+            Case lbeEditStatus.esNew
                 m_VendorTbl.DataChanged = True
                 ' Any answer other than Yes closes the form; Yes keeps it open for another add.
                 If (MsgBox("是否继续新增记录吗？", vbQuestion Or vbYesNo) <> vbYes) Then
                     Me.Close()
                 End If
-            Case lbeEditStatus.Updateing
+            Case lbeEditStatus.esModify
                 If True Then    '更新数据成功后更新Grid绑定的数据表
                     ' The update path dereferences m_GridRow, so updating requires a grid row
                     ' passed to the first constructor.

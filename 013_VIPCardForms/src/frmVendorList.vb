@@ -32,7 +32,7 @@ Partial Public Class frmVendorList
         If grd.CurrentCell.IsValid() Then
             Dim frm As Form
 
-            frm = New frmVendor(Me.m_VendorTbl, lbeEditStatus.modify, Me.grd.CurrentCell.Row)
+            frm = New frmVendor(Me.m_VendorTbl, lbeEditStatus.esModify, Me.grd.CurrentCell.Row)
             frm.ShowDialog(g_App.MainForm)
 
         End If
@@ -223,7 +223,7 @@ Partial Public Class frmVendorList
         ' matching check wins; keep this order if new keys could contain one another.
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
             Me.m_VendorTbl.RelatedNetGrid = Me.grd
-            myfrm = New frmVendor(Me.m_VendorTbl, lbeEditStatus.addNew, Nothing)
+            myfrm = New frmVendor(Me.m_VendorTbl, lbeEditStatus.esNew, Nothing)
             myfrm.ShowDialog()
             ' The enquiry is refreshed only when the add dialog actually saved something, which
             ' avoids a needless requery on cancel.
@@ -237,7 +237,7 @@ Partial Public Class frmVendorList
 
         If InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If Me.grd.CurrentCell.IsValid() Then
-                myfrm = New frmVendor(Me.m_VendorTbl, lbeEditStatus.modify, Me.grd.CurrentCell.Row)
+                myfrm = New frmVendor(Me.m_VendorTbl, lbeEditStatus.esModify, Me.grd.CurrentCell.Row)
                 myfrm.ShowDialog()
             End If
             Exit Sub
@@ -247,7 +247,7 @@ Partial Public Class frmVendorList
             If Me.grd.CurrentCell.IsValid() Then
                 If MsgBox("你确定要删除此供应商吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 
-                    VendorRec = CType(Me.m_VendorTbl.NewRecord(lbeRecordState.delete), CVendorTbl.CVendorRecord)
+                    VendorRec = CType(Me.m_VendorTbl.NewRecord(lbeRecordState.rsDeleted), CVendorTbl.CVendorRecord)
                     VendorRec.GetValuesFromGridRow(Me.grd.CurrentCell.Row, False)
 
                     ' Recycling runs in a transaction; the grid row is removed only after a

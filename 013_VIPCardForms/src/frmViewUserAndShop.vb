@@ -25,7 +25,7 @@ Partial Public Class frmViewUserAndShop
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If grd.CurrentCell.IsValid Then
             Dim frm As Form
-            frm = New frmUser(m_UserTbl, lbeEditStatus.eEdit, grd.CurrentCell.Row)
+            frm = New frmUser(m_UserTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
             frm.ShowDialog(g_App.MainForm)
         End If
     End Sub
@@ -231,7 +231,7 @@ Partial Public Class frmViewUserAndShop
             ' Cleared before the dialog so that afterwards True means the dialog saved something,
             ' and only then is the enquiry re-run.
             m_UserTbl.DataChanged = False
-            frm = New frmUser(m_UserTbl, lbeEditStatus.eAdd, Nothing)
+            frm = New frmUser(m_UserTbl, lbeEditStatus.esNew, Nothing)
             frm.ShowDialog()
             If m_UserTbl.DataChanged Then
                 Me.CtlDataNavigate1.RefreshEnquiry()
@@ -240,13 +240,13 @@ Partial Public Class frmViewUserAndShop
 
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
-                frm = New frmUser(m_UserTbl, lbeEditStatus.eEdit, grd.CurrentCell.Row)
+                frm = New frmUser(m_UserTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
                 frm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid Then
                 If MsgBox("你确定要删除此用户吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                    record = m_UserTbl.NewRecord(lbeRecordState.eDelete)
+                    record = m_UserTbl.NewRecord(lbeRecordState.rsDeleted)
                     record.GetValuesFromGridRow(grd.CurrentCell.Row, False)
                     ' The grid row is removed only after the commit; a failed delete is rolled
                     ' back and leaves the row shown.
@@ -275,7 +275,7 @@ Partial Public Class frmViewUserAndShop
 
         grd.BeginUpdate()
         ' One record is reused for every selected row and is refilled from each row before use.
-        record = m_UserTbl.NewRecord(lbeRecordState.eEdit)
+        record = m_UserTbl.NewRecord(lbeRecordState.rsModified)
 
         For i As Integer = 0 To grd.Rows.UBound
             row = grd.Rows(i)

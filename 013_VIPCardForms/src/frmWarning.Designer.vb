@@ -138,8 +138,8 @@ Partial Class frmWarning
         '
         'txtDaysCount0
         '
-        Me.txtDaysCount0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ByTextWidth
-        Me.txtDaysCount0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.LeaveAsEnter
+        Me.txtDaysCount0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtDaysCount0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtDaysCount0.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtDaysCount0.EditorForeColor = System.Drawing.Color.Black
         Me.txtDaysCount0.EditorLocked = False
@@ -147,7 +147,7 @@ Partial Class frmWarning
         Me.txtDaysCount0.EditorText = ""
         Me.txtDaysCount0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtDaysCount0.EditorValue = ""
-        Me.txtDaysCount0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NotCare
+        Me.txtDaysCount0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtDaysCount0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtDaysCount0.LabelForeColor = System.Drawing.Color.Black
         Me.txtDaysCount0.LabelText = "离生日天数："
@@ -264,8 +264,8 @@ Partial Class frmWarning
         '
         'txtShopID1
         '
-        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.ByTextWidth
-        Me.txtShopID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.LeaveAsEnter
+        Me.txtShopID1.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
+        Me.txtShopID1.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtShopID1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtShopID1.EditorForeColor = System.Drawing.Color.Black
         Me.txtShopID1.EditorLocked = False
@@ -273,7 +273,7 @@ Partial Class frmWarning
         Me.txtShopID1.EditorText = ""
         Me.txtShopID1.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtShopID1.EditorValue = ""
-        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.NotCare
+        Me.txtShopID1.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtShopID1.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtShopID1.LabelForeColor = System.Drawing.Color.Black
         Me.txtShopID1.LabelText = "店铺："

@@ -242,7 +242,7 @@ Public Class frmWarning
         ' a time; assumes grd0 has a MemberID column.
         For nRow = 0 To oGrid.Rows.UBound
             oRow = CType(oGrid.Rows(nRow), ExportedRow)
-            oMember = CType(Me.m_MemberTbl.NewRecord(lbnDataAccess.lbeRecordState.cstReplica), CMemberRecord)
+            oMember = CType(Me.m_MemberTbl.NewRecord(lbnDataAccess.lbeRecordState.rsModified), CMemberRecord)
             oMember.MemberID = CInt(oRow.Item("MemberID").Value)
             oMember.GetDetail()
             oList.Add(oMember)
@@ -341,13 +341,13 @@ Public Class frmWarning
 
         GetDateFromToCtls(GetCurTabIndex, oDateFrom, oDateTo)
         If oDateFrom IsNot Nothing Then
-            If e.DateRangeIndex <> lbeRecentDateRange.cstCurDateRange Then
+            If e.DateRangeIndex <> lbeRecentDateRange.CustomRange Then
                 Dim oDate As Date = Now
                 oDateTo.EditorValue = CFormat.GetEnquiryEndDate(oDate)
                 oDateFrom.EditorValue = CFormat.GetEnquiryStartDate(e.CalcRecentDate(oDate))
             End If
-            oDateFrom.Enabled = IIf(e.DateRangeIndex = lbeRecentDateRange.cstCurDateRange, True, False)
-            oDateTo.Enabled = IIf(e.DateRangeIndex = lbeRecentDateRange.cstCurDateRange, True, False)
+            oDateFrom.Enabled = IIf(e.DateRangeIndex = lbeRecentDateRange.CustomRange, True, False)
+            oDateTo.Enabled = IIf(e.DateRangeIndex = lbeRecentDateRange.CustomRange, True, False)
         End If
     End Sub
     Private Sub OnClickMonthRangeButton(ByVal sender As System.Object, ByVal nYearID As Integer, ByVal nMonthID As Integer)

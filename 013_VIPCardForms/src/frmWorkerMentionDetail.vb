@@ -245,7 +245,7 @@ Public Class frmWorkerMentionDetail
 
         For i As Integer = 0 To grd.Rows.UBound
 
-            rec = m_ProductMentionTblWorker.NewRecord(lbnDataAccess.lbeRecordState.nNewRecord)
+            rec = m_ProductMentionTblWorker.NewRecord(lbnDataAccess.lbeRecordState.rsAdded)
             row = grd.Rows.Item(i)
             rec.GetValuesFromGridRow(row, False)
             ' The designated flag is copied separately from the grid's checkbox column.

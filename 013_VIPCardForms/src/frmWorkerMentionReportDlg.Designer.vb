@@ -72,7 +72,7 @@ Partial Class frmWorkerMentionReportDlg
     'CtlDateRange0
     '
     Me.CtlDateRange0.BackColor = System.Drawing.Color.White
-    Me.CtlDateRange0.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.Today_今天
+    Me.CtlDateRange0.CurDateRangeIndex = lbDataAccessHelper.lbnDataAccess.lbeRecentDateRange.CustomRange
     Me.CtlDateRange0.CurMonthKey = 0
     Me.CtlDateRange0.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
     Me.CtlDateRange0.Location = New System.Drawing.Point(0, 0)
@@ -85,16 +85,16 @@ Partial Class frmWorkerMentionReportDlg
     '
     'txtOrderDateFrom0
     '
-    Me.txtOrderDateFrom0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeBoth
+    Me.txtOrderDateFrom0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
     Me.txtOrderDateFrom0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtOrderDateFrom0.Dock = System.Windows.Forms.DockStyle.Fill
     Me.txtOrderDateFrom0.EditorForeColor = System.Drawing.Color.Black
     Me.txtOrderDateFrom0.EditorLocked = False
     Me.txtOrderDateFrom0.EditorMultiLine = False
     Me.txtOrderDateFrom0.EditorText = ""
-    Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditDate
+    Me.txtOrderDateFrom0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
     Me.txtOrderDateFrom0.EditorValue = New Date(2013, 2, 27, 9, 58, 22, 502)
-    Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Value_Integer
+    Me.txtOrderDateFrom0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
     Me.txtOrderDateFrom0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
     Me.txtOrderDateFrom0.LabelForeColor = System.Drawing.Color.Black
     Me.txtOrderDateFrom0.LabelText = "消费日期："
@@ -120,16 +120,16 @@ Partial Class frmWorkerMentionReportDlg
     '
     'txtGroupBy0
     '
-    Me.txtGroupBy0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeBoth
+    Me.txtGroupBy0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
     Me.txtGroupBy0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtGroupBy0.Dock = System.Windows.Forms.DockStyle.Fill
     Me.txtGroupBy0.EditorForeColor = System.Drawing.Color.Black
     Me.txtGroupBy0.EditorLocked = False
     Me.txtGroupBy0.EditorMultiLine = False
     Me.txtGroupBy0.EditorText = ""
-    Me.txtGroupBy0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditComboList
+    Me.txtGroupBy0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
     Me.txtGroupBy0.EditorValue = ""
-    Me.txtGroupBy0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Value_Integer
+    Me.txtGroupBy0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
     Me.txtGroupBy0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
     Me.txtGroupBy0.LabelForeColor = System.Drawing.Color.Black
     Me.txtGroupBy0.LabelText = "分组类型："
@@ -155,16 +155,16 @@ Partial Class frmWorkerMentionReportDlg
     '
     'txtOrderDateTo0
     '
-    Me.txtOrderDateTo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeBoth
+    Me.txtOrderDateTo0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
     Me.txtOrderDateTo0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtOrderDateTo0.Dock = System.Windows.Forms.DockStyle.Fill
     Me.txtOrderDateTo0.EditorForeColor = System.Drawing.Color.Black
     Me.txtOrderDateTo0.EditorLocked = False
     Me.txtOrderDateTo0.EditorMultiLine = False
     Me.txtOrderDateTo0.EditorText = ""
-    Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditDate
+    Me.txtOrderDateTo0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.DateTime
     Me.txtOrderDateTo0.EditorValue = New Date(2013, 2, 27, 9, 58, 29, 460)
-    Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Value_Integer
+    Me.txtOrderDateTo0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
     Me.txtOrderDateTo0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
     Me.txtOrderDateTo0.LabelForeColor = System.Drawing.Color.Black
     Me.txtOrderDateTo0.LabelText = "至："
@@ -190,16 +190,16 @@ Partial Class frmWorkerMentionReportDlg
     '
     'txtShopID0
     '
-    Me.txtShopID0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.SizeBoth
+    Me.txtShopID0.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
     Me.txtShopID0.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
     Me.txtShopID0.Dock = System.Windows.Forms.DockStyle.Fill
     Me.txtShopID0.EditorForeColor = System.Drawing.Color.Black
     Me.txtShopID0.EditorLocked = False
     Me.txtShopID0.EditorMultiLine = False
     Me.txtShopID0.EditorText = ""
-    Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.EditComboList
+    Me.txtShopID0.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
     Me.txtShopID0.EditorValue = ""
-    Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Value_Integer
+    Me.txtShopID0.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
     Me.txtShopID0.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
     Me.txtShopID0.LabelForeColor = System.Drawing.Color.Black
     Me.txtShopID0.LabelText = "店铺："

@@ -184,15 +184,15 @@ Partial Public Class frmWorkerMentionReportDlg
     Dim oTxtDateTo As CtlTextEditor = Nothing
     GetDateFromToCtls(GetCurTabIndex, oTxtDateFrom, oTxtDateTo)
     If oTxtDateFrom IsNot Nothing Then
-      ' The Today preset leaves the dates as they are and keeps them editable, so the user can
-      ' type a custom range. Every other preset fills both ends from the same moment and locks
+      ' The custom range leaves the dates as they are and keeps them editable, so the user can
+      ' type them. Every other preset fills both ends from the same moment and locks
       ' them.
-      If e.DateRangeIndex <> lbeRecentDateRange.Today_今天 Then
+      If e.DateRangeIndex <> lbeRecentDateRange.CustomRange Then
         Dim dtNow As Date = Now
         oTxtDateTo.EditorValue = CFormat.GetEnquiryEndDate(dtNow)
         oTxtDateFrom.EditorValue = CFormat.GetEnquiryStartDate(e.CalcRecentDate(dtNow))
       End If
-      Dim bEnabled As Boolean = IIf(e.DateRangeIndex = lbeRecentDateRange.Today_今天, True, False)
+      Dim bEnabled As Boolean = IIf(e.DateRangeIndex = lbeRecentDateRange.CustomRange, True, False)
       oTxtDateFrom.Enabled = bEnabled
       oTxtDateTo.Enabled = bEnabled
     End If

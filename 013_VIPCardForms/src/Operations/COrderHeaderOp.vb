@@ -15,13 +15,13 @@ Namespace Operations
             End If
             With oTxtTotalAmount
                 .Enabled = bEditable
-                .EditorValueType = lbeEditorValueType.DbValue
+                .EditorValueType = lbeEditorValueType.[String]
                 .EditorLocked = Not bEditable
             End With
 
             With oTxtTotalScore
                 .Enabled = bEditable
-                .EditorValueType = lbeEditorValueType.DbValue
+                .EditorValueType = lbeEditorValueType.[String]
                 .EditorLocked = Not bEditable
             End With
         End Sub

@@ -143,7 +143,7 @@ Public Class RptMemberTeamReport
             .Columns(0).Width = 200
             .Columns(0).FillColor = Color.LightYellow
             Dim oTotalMemberTeamRecord As CMemberTeamTbl.CMemberTeamRecord = _
-               CType(m_MemberTeamTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.CopySource), CMemberTeamTbl.CMemberTeamRecord)
+               CType(m_MemberTeamTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified), CMemberTeamTbl.CMemberTeamRecord)
             For i As Integer = 0 To .Rows.UBound
                 Dim oGridRow As ExportedRow
                 oGridRow = .Rows(i)

@@ -66,12 +66,12 @@ Partial Class frmMemberBatchOpParam
         '
         'txtSendValue
         '
-        Me.txtSendValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.lbStandard
+        Me.txtSendValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtSendValue.EditorForeColor = System.Drawing.Color.Black
         Me.txtSendValue.EditorLocked = False
         Me.txtSendValue.EditorMultiLine = False
         Me.txtSendValue.EditorText = ""
-        Me.txtSendValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.lbString
+        Me.txtSendValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtSendValue.EditorValue = ""
         Me.txtSendValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtSendValue.LabelForeColor = System.Drawing.Color.Black

@@ -87,13 +87,13 @@ Partial Class frmMemberBatchSendCountParam
         '
         'txtInitProductValue
         '
-        Me.txtInitProductValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.tAutoSize_None
+        Me.txtInitProductValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtInitProductValue.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtInitProductValue.EditorForeColor = System.Drawing.Color.Black
         Me.txtInitProductValue.EditorLocked = False
         Me.txtInitProductValue.EditorMultiLine = False
         Me.txtInitProductValue.EditorText = ""
-        Me.txtInitProductValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.tString
+        Me.txtInitProductValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtInitProductValue.EditorValue = ""
         Me.txtInitProductValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtInitProductValue.LabelForeColor = System.Drawing.Color.Black
@@ -119,13 +119,13 @@ Partial Class frmMemberBatchSendCountParam
         '
         'txtPeriodOfValidity_B
         '
-        Me.txtPeriodOfValidity_B.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.tAutoSize_None
+        Me.txtPeriodOfValidity_B.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtPeriodOfValidity_B.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtPeriodOfValidity_B.EditorForeColor = System.Drawing.Color.Black
         Me.txtPeriodOfValidity_B.EditorLocked = False
         Me.txtPeriodOfValidity_B.EditorMultiLine = False
         Me.txtPeriodOfValidity_B.EditorText = ""
-        Me.txtPeriodOfValidity_B.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.tNumber
+        Me.txtPeriodOfValidity_B.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.Numeric
         Me.txtPeriodOfValidity_B.EditorValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.txtPeriodOfValidity_B.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtPeriodOfValidity_B.LabelForeColor = System.Drawing.Color.Black
@@ -151,13 +151,13 @@ Partial Class frmMemberBatchSendCountParam
         '
         'txtValidityTypeB
         '
-        Me.txtValidityTypeB.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.tAutoSize_None
+        Me.txtValidityTypeB.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
         Me.txtValidityTypeB.Dock = System.Windows.Forms.DockStyle.Top
         Me.txtValidityTypeB.EditorForeColor = System.Drawing.Color.Black
         Me.txtValidityTypeB.EditorLocked = False
         Me.txtValidityTypeB.EditorMultiLine = False
         Me.txtValidityTypeB.EditorText = ""
-        Me.txtValidityTypeB.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.tComboBoxEx
+        Me.txtValidityTypeB.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.ComboBox
         Me.txtValidityTypeB.EditorValue = ""
         Me.txtValidityTypeB.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtValidityTypeB.LabelForeColor = System.Drawing.Color.Black

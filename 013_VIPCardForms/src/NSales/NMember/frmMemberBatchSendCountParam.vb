@@ -35,7 +35,7 @@ Public Class frmMemberBatchSendCountParam
         Dim dbDate As DateTime = CFormat.CurrentDate()
         For nR = 0 To grd2.Rows.UBound
 
-            oRcd = m_MemberGradeTbl.MemberGradeInitTbl.NewRecord(lbeRecordState.tState_New)
+            oRcd = m_MemberGradeTbl.MemberGradeInitTbl.NewRecord(lbeRecordState.rsAdded)
             oRcd.GetValuesFromGridRow(grd2.Rows(nR), False)
             oRcd.TempCut_Off_Date = oRcd.CalcCut_Off_Date(dbDate)
 
@@ -118,7 +118,7 @@ Public Class frmMemberBatchSendCountParam
 
     Private Sub m_ProductSearch_ExecUserFunc(sender As Object, e As Object) Handles m_ProductSearch.ExecUserFunc
         Dim nKey As Integer = CType(e, Integer)
-        Dim oRcd As CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.tState_Browse)
+        Dim oRcd As CProductRecord = m_ProductTbl.NewRecord(lbeRecordState.rsModified)
         oRcd.ProductID = nKey
         oRcd.GetDetail()
 
@@ -176,7 +176,7 @@ Public Class frmMemberBatchSendCountParam
                 oRow("InitProductValue").Value += 1
 
             Else
-                Dim oRcd As CMemberGradeInitTblRecord = m_MemberGradeTbl.MemberGradeInitTbl.NewRecord(lbeRecordState.tState_Edit_New)
+                Dim oRcd As CMemberGradeInitTblRecord = m_MemberGradeTbl.MemberGradeInitTbl.NewRecord(lbeRecordState.rsAdded)
                 oRcd.GetValuesFromControls()
                 ' This cut-off date is for display only; it is computed again from the date at
                 ' confirmation.

@@ -39,14 +39,14 @@ Partial Class frmMemberTranMoney
         'txtOldCardNo
         '
         Me.txtOldCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtOldCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtOldCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtOldCardNo.EditorForeColor = System.Drawing.Color.Black
         Me.txtOldCardNo.EditorLocked = True
         Me.txtOldCardNo.EditorMultiLine = False
         Me.txtOldCardNo.EditorText = ""
         Me.txtOldCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtOldCardNo.EditorValue = ""
-        Me.txtOldCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.CharValue
+        Me.txtOldCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtOldCardNo.Enabled = False
         Me.txtOldCardNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtOldCardNo.LabelForeColor = System.Drawing.Color.Black
@@ -85,14 +85,14 @@ Partial Class frmMemberTranMoney
         'txtTranCardNo
         '
         Me.txtTranCardNo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtTranCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtTranCardNo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTranCardNo.EditorForeColor = System.Drawing.Color.Black
         Me.txtTranCardNo.EditorLocked = False
         Me.txtTranCardNo.EditorMultiLine = False
         Me.txtTranCardNo.EditorText = ""
         Me.txtTranCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTranCardNo.EditorValue = ""
-        Me.txtTranCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.CharValue
+        Me.txtTranCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTranCardNo.Enabled = False
         Me.txtTranCardNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTranCardNo.LabelForeColor = System.Drawing.Color.Black
@@ -146,15 +146,15 @@ Partial Class frmMemberTranMoney
         '
         'txtStoredValue
         '
-        Me.txtStoredValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.GrowAndShrink
-        Me.txtStoredValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtStoredValue.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtStoredValue.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredValue.EditorForeColor = System.Drawing.Color.Black
         Me.txtStoredValue.EditorLocked = False
         Me.txtStoredValue.EditorMultiLine = False
         Me.txtStoredValue.EditorText = ""
         Me.txtStoredValue.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredValue.EditorValue = ""
-        Me.txtStoredValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.MoneyValue
+        Me.txtStoredValue.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtStoredValue.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtStoredValue.LabelForeColor = System.Drawing.Color.Black
         Me.txtStoredValue.LabelText = "转出储值数量："
@@ -182,15 +182,15 @@ Partial Class frmMemberTranMoney
         '
         'txtStoredScore
         '
-        Me.txtStoredScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.GrowAndShrink
-        Me.txtStoredScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtStoredScore.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.Both
+        Me.txtStoredScore.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtStoredScore.EditorForeColor = System.Drawing.Color.Black
         Me.txtStoredScore.EditorLocked = False
         Me.txtStoredScore.EditorMultiLine = False
         Me.txtStoredScore.EditorText = ""
         Me.txtStoredScore.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredScore.EditorValue = ""
-        Me.txtStoredScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.MoneyValue
+        Me.txtStoredScore.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.Number
         Me.txtStoredScore.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtStoredScore.LabelForeColor = System.Drawing.Color.Black
         Me.txtStoredScore.LabelText = "转出积分数量："
@@ -229,14 +229,14 @@ Partial Class frmMemberTranMoney
         'txtTranCardInfo
         '
         Me.txtTranCardInfo.AutoSizeOption = lbDataAccessHelper.lbnDataAccess.lbeAutoSizeOption.None
-        Me.txtTranCardInfo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.None
+        Me.txtTranCardInfo.CharCase = lbDataAccessHelper.lbnDataAccess.lbeCharCase.Normal
         Me.txtTranCardInfo.EditorForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.txtTranCardInfo.EditorLocked = True
         Me.txtTranCardInfo.EditorMultiLine = False
         Me.txtTranCardInfo.EditorText = ""
         Me.txtTranCardInfo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtTranCardInfo.EditorValue = ""
-        Me.txtTranCardInfo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.CharValue
+        Me.txtTranCardInfo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtTranCardInfo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtTranCardInfo.LabelForeColor = System.Drawing.Color.Black
         Me.txtTranCardInfo.LabelText = "转入卡信息："

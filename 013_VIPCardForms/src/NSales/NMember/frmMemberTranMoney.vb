@@ -75,7 +75,7 @@ Public Class frmMemberTranMoney
                 End If
                 ' The record is built as not-new with only MemberID set. MemberID must be assigned
                 ' before GetDetail, which loads the rest.
-                Me.m_TranMemberRecord = CType(m_MemberTbl.NewRecord(lbeRecordState.lbrsNotNew), CMemberTbl.CMemberRecord)
+                Me.m_TranMemberRecord = CType(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
                 Me.m_TranMemberRecord.MemberID = .MemberRecord.MemberID
                 Me.m_MemberTbl.CurRecord = m_TranMemberRecord
                 Me.m_TranMemberRecord.GetDetail()

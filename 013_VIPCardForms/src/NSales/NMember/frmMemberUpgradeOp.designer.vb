@@ -100,9 +100,9 @@ Partial Class frmMemberUpgradeOp
         Me.txtStoredScoreQty.EditorLocked = True
         Me.txtStoredScoreQty.EditorMultiLine = False
         Me.txtStoredScoreQty.EditorText = ""
-        Me.txtStoredScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtStoredScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtStoredScoreQty.EditorValue = ""
-        Me.txtStoredScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.AsString
+        Me.txtStoredScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtStoredScoreQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtStoredScoreQty.LabelForeColor = System.Drawing.Color.Black
         Me.txtStoredScoreQty.LabelText = "可用积分："
@@ -136,9 +136,9 @@ Partial Class frmMemberUpgradeOp
         Me.txtMemberName.EditorLocked = True
         Me.txtMemberName.EditorMultiLine = False
         Me.txtMemberName.EditorText = ""
-        Me.txtMemberName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtMemberName.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtMemberName.EditorValue = ""
-        Me.txtMemberName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.AsString
+        Me.txtMemberName.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtMemberName.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtMemberName.LabelForeColor = System.Drawing.Color.Black
         Me.txtMemberName.LabelText = "会员名称："
@@ -172,9 +172,9 @@ Partial Class frmMemberUpgradeOp
         Me.txtCardNo.EditorLocked = True
         Me.txtCardNo.EditorMultiLine = False
         Me.txtCardNo.EditorText = ""
-        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtCardNo.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtCardNo.EditorValue = ""
-        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.AsString
+        Me.txtCardNo.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtCardNo.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtCardNo.LabelForeColor = System.Drawing.Color.Black
         Me.txtCardNo.LabelText = "会员卡号："
@@ -208,9 +208,9 @@ Partial Class frmMemberUpgradeOp
         Me.txtAccTotalScoreQty.EditorLocked = True
         Me.txtAccTotalScoreQty.EditorMultiLine = False
         Me.txtAccTotalScoreQty.EditorText = ""
-        Me.txtAccTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextEditor
+        Me.txtAccTotalScoreQty.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.TextBox
         Me.txtAccTotalScoreQty.EditorValue = ""
-        Me.txtAccTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.AsString
+        Me.txtAccTotalScoreQty.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
         Me.txtAccTotalScoreQty.LabelBorderStyle = System.Windows.Forms.ButtonBorderStyle.None
         Me.txtAccTotalScoreQty.LabelForeColor = System.Drawing.Color.Black
         Me.txtAccTotalScoreQty.LabelText = "累计积分："

@@ -18,7 +18,7 @@ Public Class frmMemberUpgradeOp
             Exit Sub
         End If
         Dim oUpgradeRecord As Sales.CMemberUpgradeTbl.CMemberUpgradeTblRecord = Nothing
-        oUpgradeRecord = m_MemberUpgradeTbl.NewRecord(lbeRecordState.Unchanged)
+        oUpgradeRecord = m_MemberUpgradeTbl.NewRecord(lbeRecordState.rsModified)
         ' Only the first remaining row is used; pInitMe has already removed every rule whose
         ' starting grade differs from the member's.
         oUpgradeRecord.GetValuesFromGridRow(grd.Rows(0), False)
@@ -33,7 +33,7 @@ Public Class frmMemberUpgradeOp
             Exit Sub
         End If
         Dim StoredValHistoryTbl As Sales.CMemberStoredValHistoryTbl = New Sales.CMemberStoredValHistoryTbl(g_App, m_Memberrecord, Nothing)
-        Dim StoredValHistoryRecord As Sales.CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord = StoredValHistoryTbl.NewRecord(lbeRecordState.Added)
+        Dim StoredValHistoryRecord As Sales.CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord = StoredValHistoryTbl.NewRecord(lbeRecordState.rsAdded)
         ' The deduction is always stored as negative whatever sign the rule holds, e.g. 500 or
         ' -500 both become -500.
         StoredValHistoryRecord.StoredScoreQty = -Math.Abs(oUpgradeRecord.DeductScoreQty)
@@ -137,7 +137,7 @@ Public Class frmMemberUpgradeOp
         ' Walking from the last row down keeps indices of unvisited rows stable when a row is
         ' removed.
         For Row = grd.Rows.UBound To 0 Step -1
-            Dim UpgradeRecord As Sales.CMemberUpgradeTbl.CMemberUpgradeTblRecord = m_MemberUpgradeTbl.NewRecord(lbeRecordState.Unchanged)
+            Dim UpgradeRecord As Sales.CMemberUpgradeTbl.CMemberUpgradeTblRecord = m_MemberUpgradeTbl.NewRecord(lbeRecordState.rsModified)
             UpgradeRecord.GetValuesFromGridRow(grd.Rows(Row), False)
             ' Keeps only rules that start from the member's current grade, so the grid may end up
             ' empty.

@@ -18,7 +18,7 @@ Namespace Printing.Operations
         Public Sub New(ByVal oSalesOrderHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
             MyBase.New(oSalesOrderHeaderRecord)
             Dim oTble As New CMemberInvestHistoryTbl(oSalesOrderHeaderRecord.App)
-            m_MemberInvestHistoryRecord = oTble.NewRecord(lbeRecordState.Added)
+            m_MemberInvestHistoryRecord = oTble.NewRecord(lbeRecordState.rsAdded)
             m_MemberInvestHistoryRecord.GetDetailExtend(oSalesOrderHeaderRecord)
         End Sub
 

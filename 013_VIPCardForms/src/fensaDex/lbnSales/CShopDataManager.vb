@@ -81,7 +81,7 @@ Namespace fensaDex.lbnSales
 		Public Function CurShopDataViewRecord() As CShopDataView.CShopDataViewRecord
 			With m_Grid
 				If Not .RowIsValid(.CurrentRowIndex) Then Return Nothing
-				Dim oRecord As CShopDataView.CShopDataViewRecord = m_ShopDataView.NewRecord(lbeRecordState.lbrcStateSpace)
+				Dim oRecord As CShopDataView.CShopDataViewRecord = m_ShopDataView.NewRecord(lbeRecordState.rsModified)
 				oRecord.GetValuesFromGridRow(.Rows(.CurrentRowIndex), False)
 				Return oRecord
 			End With
@@ -214,11 +214,11 @@ Namespace fensaDex.lbnSales
 			With m_Grid
 				If Not .RowIsValid(e.RowIndex) Then Exit Sub
 				Dim oGrdRow As ExportedRow = .Rows(e.RowIndex)
-				Dim oShopDataViewRecord As CShopDataView.CShopDataViewRecord = m_ShopDataView.NewRecord(lbeRecordState.lbrcStateSpace)
+				Dim oShopDataViewRecord As CShopDataView.CShopDataViewRecord = m_ShopDataView.NewRecord(lbeRecordState.rsModified)
 				oShopDataViewRecord.GetValuesFromGridRow(oGrdRow, False)
 				Dim oApp As TVIPCardApplicationLib = m_ShopDataView.App
 				Try
-					Dim oShopDataRecord As CShopDataTbl.CShopDataRecord = ShopDataTbl.NewRecord(lbeRecordState.lbrcStateSpace)
+					Dim oShopDataRecord As CShopDataTbl.CShopDataRecord = ShopDataTbl.NewRecord(lbeRecordState.rsModified)
 					Dim oParentShopRecord As CShopDataTbl.CShopDataRecord = Nothing
 					' GetDetail reloads the stored figures; the name is set after it, so the
 					' view's name replaces whatever GetDetail loaded.
@@ -237,7 +237,7 @@ Namespace fensaDex.lbnSales
 							eDataType = lbeShopDataType.lbsdStoredMsgCount
 					End Select
 					If oShopDataViewRecord.ParentShopID > 0 Then
-						oParentShopRecord = ShopDataTbl.NewRecord(lbeRecordState.lbrcStateSpace)
+						oParentShopRecord = ShopDataTbl.NewRecord(lbeRecordState.rsModified)
 						oParentShopRecord.ShopID = oShopDataViewRecord.ParentShopID
 						oParentShopRecord.GetDetail()
 						oParentShopRecord.ShopName = GetShopNameFromGrd(oShopDataViewRecord.ParentShopID)
@@ -318,7 +318,7 @@ Namespace fensaDex.lbnSales
 					oField = m_ShopDataView.Fields(i)
 					If oField.ShowInGrid Then
 						oGrdCol = .Columns.Add(oField.Name, oField.Text, nColWidth)
-						If oField.MyDataCategory = MyDataCategory.lbdtNumeric Then
+						If oField.MyDataCategory = MyDataCategory.Numeric Then
 							oGrdCol.Width = nNumColWid
 							oGrdCol.DataType = NetGridDataType.lbdtDouble
 							oGrdCol.TextFormat = oField.TextFormat
@@ -365,7 +365,7 @@ Namespace fensaDex.lbnSales
 				Next
 				.Columns(0).Width = 250
 				.Columns(0).FillColor = Drawing.Color.LightYellow
-				Dim oTotalRecord As CShopDataView.CShopDataViewRecord = m_ShopDataView.NewRecord(lbeRecordState.lbrcStateSpace)
+				Dim oTotalRecord As CShopDataView.CShopDataViewRecord = m_ShopDataView.NewRecord(lbeRecordState.rsModified)
 				For iRow = 0 To .Rows.UBound
 					oGrdRow = .Rows(iRow)
 					If oGrdRow.HasTreeNode Then
@@ -411,7 +411,7 @@ Namespace fensaDex.lbnSales
 				Dim oGridRow As ExportedRow
 				Dim iRow As Integer
 				.BeginUpdate()
-				Dim oTotalRecord As CShopDataView.CShopDataViewRecord = m_ShopDataView.NewRecord(lbeRecordState.lbrcStateSpace)
+				Dim oTotalRecord As CShopDataView.CShopDataViewRecord = m_ShopDataView.NewRecord(lbeRecordState.rsModified)
 				For iRow = 0 To .Rows.UBound
 					oGridRow = .Rows(iRow)
 					pAddToTotal(oTotalRecord, oGridRow)
