@@ -407,12 +407,12 @@ Public Class frmLoginMulti
             If ConnectToServer(cboServers.Text, oRecord) Then
                 Select Case eUserType
 
-                    Case lbeUserType.eRegisteredCustomer
+                    Case lbeUserType.eRegAgentCatelog
                         bRet = True
                         g_App.LogonWithRegister(nRegisterID)
-                    ' An agent-catalogue user never logs on here. The agent functions dialog opens and False is
+                    ' A customer never logs on here. The agent functions dialog opens and False is
                     ' returned.
-                    Case lbeUserType.eRegAgentCatelog
+                    Case lbeUserType.eRegisteredCustomer
                         bRet = False
                         Dim oFormReg As New frmAgentFuncs(Me)
                         oFormReg.ShowDialog()
