@@ -30,7 +30,7 @@ Public Class frmEmployeeMentionList
     Private m_MenuManager As lbnMenu.CMenuManager
 
     Private m_bAddHandler As Boolean = False
-    Private WithEvents m_CategTreeViewMgr As TreeViewManager
+    Private WithEvents m_CategTreeViewMgr As lbDataAccessHelper.lbnDragTree.TreeViewManager
     Private WithEvents m_ShopComboBox0 As ToolStripComboBox
     Private WithEvents m_ShopComboBox1 As ToolStripComboBox
     Private WithEvents m_ShopComboBox2 As ToolStripComboBox

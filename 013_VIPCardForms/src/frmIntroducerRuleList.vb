@@ -15,7 +15,7 @@ Public Class frmIntroducerRuleList
     Dim m_IntroducerRuleTbl As VIPCardLibrary.Sales.CIntroducerRuleTbl
     Private m_MenuManager As CMenuManager
     Private m_bAddHandler As Boolean = False
-    Private WithEvents m_CategTreeViewMgr As TreeViewManager
+    Private WithEvents m_CategTreeViewMgr As lbDataAccessHelper.lbnDragTree.TreeViewManager
     Sub New()
 
         ' 此调用是设计器所必需的。

@@ -19,7 +19,7 @@ Public Class frmMemberInvestRuleList
     Private m_MemberInvestRuleTbl As CMemberInvestRuleTbl
     Private m_MenuManager As CMenuManager
     Private m_bAddHandler As Boolean = False
-    Private WithEvents m_CategTreeViewMgr As TreeViewManager
+    Private WithEvents m_CategTreeViewMgr As lbDataAccessHelper.lbnDragTree.TreeViewManager
     Public Function GetNetGrid() As Object Implements INetGridEnquiry.GetNetGrid
         Return grd
     End Function

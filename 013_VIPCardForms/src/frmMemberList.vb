@@ -692,7 +692,7 @@ Public Class frmMemberList
 
     Private Sub LoadTreeViews()
         Me.tvLeft.Nodes.Clear()
-        m_CategTreeViewMgr = New TreeViewManager(Me.tvLeft)
+        m_CategTreeViewMgr = New lbDataAccessHelper.lbnDragTree.TreeViewManager(Me.tvLeft)
         'TreeViews的初始化
         Dim oMemberGradeTbl As New CMemberGradeTbl(g_App)
         oMemberGradeTbl.LoadFromTable()
@@ -710,7 +710,7 @@ Public Class frmMemberList
     End Sub
     Private Sub LoadTreeViewsMbState()
         Me.tvMemberState.Nodes.Clear()
-        Dim oTreeViewManager As New TreeViewManager(Me.tvMemberState)
+        Dim oTreeViewManager As New lbDataAccessHelper.lbnDragTree.TreeViewManager(Me.tvMemberState)
         oTreeViewManager.AutoSelectNodeImage = False
         oTreeViewManager.ImageList = g_App.AppService.GetImageList(VIPCardLibrary.Enums.lbeMenuImgList.Card_imagelist)
 

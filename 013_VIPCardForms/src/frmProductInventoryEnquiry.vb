@@ -34,14 +34,14 @@ Public Class frmProductInventoryEnquiry
 
     Private m_ShopComboBoxItems As TIntKeyValueList
 
-    Private WithEvents m_CategTreeViewMgr As TreeViewManager
+    Private WithEvents m_CategTreeViewMgr As lbDataAccessHelper.lbnDragTree.TreeViewManager
 
 #Region "Tree Views"
     Private Sub LoadTreeViews()
         Dim oLoadArgs As CLoadProductTreeViewArgs
 
         'category tree view
-        m_CategTreeViewMgr = New TreeViewManager(Me.tvLeft)
+        m_CategTreeViewMgr = New lbDataAccessHelper.lbnDragTree.TreeViewManager(Me.tvLeft)
         oLoadArgs = New CLoadProductTreeViewArgs(tvLeft, m_CategTreeViewMgr, lbeLoadProductOption.Categories Or lbeLoadProductOption.SpecialProductsSet, True)
 
         TCommonOperation.gLoadProductTreeView(oLoadArgs)

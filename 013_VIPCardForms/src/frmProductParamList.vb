@@ -21,7 +21,7 @@ Public Class frmProductParamList
     Private m_ProductTbl As Products.CProductTbl
     Private m_MenuManager As CMenuManager
     Private m_bAddHandler As Boolean = False
-    Private WithEvents m_CategTreeViewMgr As TreeViewManager
+    Private WithEvents m_CategTreeViewMgr As lbDataAccessHelper.lbnDragTree.TreeViewManager
     Private m_ShopCategoryItems As TIntKeyValueList = Nothing
 
     'INetGridEnquiry Interfaces
@@ -261,7 +261,7 @@ Public Class frmProductParamList
         Me.OnFillGrid(e.EnquiryStartRowNbr, e.EnquiryEndRowNbr)
     End Sub
     Private Sub LoadShopTreeViews()
-        Dim MyDragTree As New TreeViewManager(Me.tvShop)
+        Dim MyDragTree As New lbDataAccessHelper.lbnDragTree.TreeViewManager(Me.tvShop)
         Dim sql As New CShopTbl(g_App, g_App.CurrentUser)
 
         sql.LoadFromTable()
@@ -291,7 +291,7 @@ Public Class frmProductParamList
         ' Each shop gets its own rule table, so filters set on the previous shop's table do not
         ' carry over.
         m_ProductParamTbl = New Products.CProductParamTbl(g_App, nShopID)
-        m_CategTreeViewMgr = New TreeViewManager(Me.tvLeft)
+        m_CategTreeViewMgr = New lbDataAccessHelper.lbnDragTree.TreeViewManager(Me.tvLeft)
         tvLeft.Nodes.Clear()
 
         Dim MyRec As CProductCategoryTbl.CProductCategoryRecord

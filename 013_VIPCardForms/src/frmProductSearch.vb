@@ -1,7 +1,7 @@
 Imports VIPCardLibrary
 Imports VIPCardLibrary.Products
 Imports VIPCardLibrary.Enums
-Imports lbDataAccessHelper.lbnDataAccess.IInsightWindow
+Imports lbDataAccessHelper.lbnDataAccess
 Imports System.Runtime.InteropServices
 Imports VIPCardLibrary.TServiceConsume
 

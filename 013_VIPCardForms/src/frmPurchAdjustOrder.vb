@@ -32,7 +32,7 @@ Public Class frmPurchAdjustOrder
 
     Private m_ProductTbl As CProductTbl
     Private m_ProductEnquiry As CProductEnquiry
-    Private WithEvents m_CategTreeViewMgr As TreeViewManager
+    Private WithEvents m_CategTreeViewMgr As lbDataAccessHelper.lbnDragTree.TreeViewManager
     Private m_WorkerTbl As CWorkerTbl
 
     Private m_VendorTbl As CVendorTbl
@@ -667,7 +667,7 @@ Public Class frmPurchAdjustOrder
 
 #Region "CategoryTreeView"
     Private Sub LoadTreeViews()
-        m_CategTreeViewMgr = New TreeViewManager(tvLeft)
+        m_CategTreeViewMgr = New lbDataAccessHelper.lbnDragTree.TreeViewManager(tvLeft)
 
         Dim tLoadProductTreeViewArgs As CLoadProductTreeViewArgs = New CLoadProductTreeViewArgs(tvLeft, m_CategTreeViewMgr, lbeLoadProductOption.All, True)
 

@@ -30,7 +30,7 @@ Public Class frmShopList
     ''' be attached again.
     ''' </summary>
     Private m_bAddHandler As Boolean = False
-    Private WithEvents m_CategTreeViewMgr As TreeViewManager
+    Private WithEvents m_CategTreeViewMgr As lbDataAccessHelper.lbnDragTree.TreeViewManager
 
     Public Sub New()
 
