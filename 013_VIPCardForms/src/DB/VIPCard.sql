@@ -1,0 +1,349 @@
+-- VIP card system: Firebird 3 schema and the least seed data of a fresh install.
+-- Plain statements, each ended by a semicolon, with none inside a statement or comment: a tool may
+-- split the file at each semicolon and run the parts. Create the database with character set UTF8.
+-- Tables are named <Area>_<Name>, every table carries RegisterID (tenant), and the data tables
+-- DeleteFlag (soft delete), ShopID, State and Modify_Date.
+
+-- Registration (tenant): one row per registered account, RegistryInfo reads its flags.
+CREATE TABLE Sys_Registry (
+    RegisterID INTEGER NOT NULL PRIMARY KEY,
+    RegAccountID VARCHAR(50) NOT NULL,
+    RegWorkNo VARCHAR(50),
+    RegPassword VARCHAR(50),
+    RegDatabase VARCHAR(255),
+    DatabaseType INTEGER DEFAULT 0,
+    ProfessionID INTEGER DEFAULT 0,
+    IsTesting SMALLINT DEFAULT 0,
+    RegState INTEGER DEFAULT 0,
+    Cut_Off_Date TIMESTAMP,
+    MaxShopCount INTEGER DEFAULT 1,
+    MaxConnectionCount INTEGER DEFAULT 1,
+    ContactPhoneNo VARCHAR(50),
+    MustMultiMention SMALLINT DEFAULT 0,
+    IsServiceProfession SMALLINT DEFAULT 0,
+    StopProductInventory SMALLINT DEFAULT 0,
+    AllowEmployeeMention SMALLINT DEFAULT 0,
+    AllowIntroducerFunc SMALLINT DEFAULT 0,
+    EnableMemberInvest SMALLINT DEFAULT 0,
+    AllowOtherJoinMe SMALLINT DEFAULT 0,
+    TotalMaxJoinedCount INTEGER DEFAULT 0,
+    MaxJoinedMeCount INTEGER DEFAULT 0,
+    MustUseCacheDB SMALLINT DEFAULT 0,
+    MustShareStoredValue SMALLINT DEFAULT 0,
+    MustShareStoredScore SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE UNIQUE INDEX UX_Sys_Registry_Account ON Sys_Registry (RegAccountID);
+
+-- Shops: a tree (ParentShopID 0 = top shop).
+CREATE TABLE Sales_Shop (
+    ShopID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopName VARCHAR(100) NOT NULL,
+    ParentShopID INTEGER DEFAULT 0,
+    ShopOwnerUserID INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- User groups and their rights (one row per function of the menu catalogue the group may run).
+CREATE TABLE HR_UGroup (
+    GroupID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    GroupName VARCHAR(50) NOT NULL,
+    GroupNote VARCHAR(255),
+    GroupType INTEGER DEFAULT 0,
+    MemberAccessRight INTEGER DEFAULT 0,
+    NavigateIDList VARCHAR(1000),
+    MinDiscountRate NUMERIC(9,4) DEFAULT 0,
+    EnableOrderLineDiscount SMALLINT DEFAULT 0,
+    EnableWholeOrderDiscount SMALLINT DEFAULT 0,
+    EnableOrderZeroAmount SMALLINT DEFAULT 0,
+    ZeroMoneyAmount NUMERIC(18,2) DEFAULT 0,
+    EnablePresentFunc SMALLINT DEFAULT 0,
+    AllowModifySalesPerson SMALLINT DEFAULT 0,
+    StopInputCardNoManually SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE HR_UGroupRight (
+    RegisterID INTEGER NOT NULL,
+    GroupID INTEGER NOT NULL,
+    FuncID INTEGER NOT NULL,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (GroupID, FuncID)
+);
+
+-- Users: WorkerNo is the account typed at logon, OpShopID the shop the user works for.
+CREATE TABLE HR_User (
+    UserID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    WorkerNo VARCHAR(50) NOT NULL,
+    Name VARCHAR(50),
+    Password VARCHAR(50) DEFAULT '',
+    GroupID INTEGER NOT NULL,
+    UserType INTEGER DEFAULT 0,
+    OpShopID INTEGER DEFAULT 0,
+    PhoneNo VARCHAR(50),
+    MobilePhoneNo VARCHAR(50),
+    SetShopRange SMALLINT DEFAULT 0,
+    StartSafeLogon SMALLINT DEFAULT 0,
+    StartCountTimeProduct SMALLINT DEFAULT 0,
+    GridAccessRuleID INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE UNIQUE INDEX UX_HR_User_WorkerNo ON HR_User (RegisterID, WorkerNo);
+
+-- Core parameters: one value per group (ConsumeParams, PasswordParams...) and name.
+CREATE TABLE Sys_CoreParameter (
+    RegisterID INTEGER NOT NULL,
+    ParamGroup VARCHAR(50) NOT NULL,
+    ParamName VARCHAR(50) NOT NULL,
+    ParamValue VARCHAR(255),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (RegisterID, ParamGroup, ParamName)
+);
+
+-- Operation log.
+CREATE TABLE Sys_SysLog (
+    LogID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    UserID INTEGER DEFAULT 0,
+    OpType INTEGER DEFAULT 0,
+    LogDate TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    Note VARCHAR(1000),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Accounting periods: a month without a row is the calendar month.
+CREATE TABLE Sys_Perio (
+    RegisterID INTEGER NOT NULL,
+    YearID INTEGER NOT NULL,
+    MonthID INTEGER NOT NULL,
+    PeriodStart DATE,
+    PeriodEnd DATE,
+    PeriodWorkDays INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (RegisterID, YearID, MonthID)
+);
+
+-- Pages of the navigation screen and steps of the first-use guide (NavContent: a drawn page).
+CREATE TABLE Sys_NavigateHeader (
+    NavigateID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    NavigateName VARCHAR(100),
+    RelatedFuncID INTEGER DEFAULT 0,
+    GroupIDList VARCHAR(1000),
+    NavContent BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sys_FirstNavNotice (
+    NavigateID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    NavigateName VARCHAR(100),
+    RelatedFuncID INTEGER DEFAULT 0,
+    GroupIDList VARCHAR(1000),
+    NavContent BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Page, title and footer of each kind of print (PrintCategoryID = lbePrinterCateg).
+CREATE TABLE Sys_PrinterSetup (
+    RegisterID INTEGER NOT NULL,
+    PrintCategoryID INTEGER NOT NULL,
+    PaperType INTEGER DEFAULT 0,
+    Orientation INTEGER DEFAULT 0,
+    PageWidth NUMERIC(9,2) DEFAULT 0,
+    PageHeight NUMERIC(9,2) DEFAULT 0,
+    MarginLeft NUMERIC(9,2) DEFAULT 0,
+    MarginTop NUMERIC(9,2) DEFAULT 0,
+    MarginRight NUMERIC(9,2) DEFAULT 0,
+    MarginBottom NUMERIC(9,2) DEFAULT 0,
+    TitleText VARCHAR(255),
+    FooterText VARCHAR(255),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (RegisterID, PrintCategoryID)
+);
+
+-- Highest ID issued per table (CIDGeneratorTbl).
+CREATE TABLE Sys_IDGenerator (
+    TableName VARCHAR(50) NOT NULL PRIMARY KEY,
+    KeyFieldName VARCHAR(50),
+    MaxID INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Seed: one registration, one shop, the administrator group and user, core parameters.
+INSERT INTO Sys_Registry (RegisterID, RegAccountID, RegWorkNo, IsTesting, RegState, MaxShopCount) VALUES (1, 'VIP00001', 'admin', 0, 0, 1);
+INSERT INTO Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID, ShopOwnerUserID) VALUES (1, 1, '总店', 0, 1);
+INSERT INTO HR_UGroup (GroupID, RegisterID, ShopID, GroupName, GroupType, MinDiscountRate, EnableOrderLineDiscount, EnableWholeOrderDiscount, EnableOrderZeroAmount, EnablePresentFunc, AllowModifySalesPerson) VALUES (1, 1, 1, '系统管理员', 1, 0, 1, 1, 1, 1, 1);
+INSERT INTO HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) VALUES (1, 1, 1, 'admin', '系统管理员', 'admin', 1, 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sales_Shop', 'ShopID', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('HR_UGroup', 'GroupID', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('HR_User', 'UserID', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_SysLog', 'LogID', 0);
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '积分抵现值', '100');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '储值兑现比例', '100');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '会员级别最低折扣', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '是否允许修改总金额', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '是否允许修改单价', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PasswordParams', '密码输入模式', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PasswordParams', '储值消费是否需要密码', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PasswordParams', '会员登记是否输入密码', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PasswordParams', '会员卡初始密码', '');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'PlaceParams', '结帐后是否设置为停用状态', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'AuthorizeParams', '员工提成', '1');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'AuthorizeParams', '单据撤消', '1');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'AuthorizeParams', '顾客退货', '1');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'OtherParams', '会员充值模式', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'Params', 'XF_CheckOutFormOption', '0');
+INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'Params', 'EnableSimplePayMode', '0');
+-- Rights of the administrator group: every function of Menus/FuncList.mnu.
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 12);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 13);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 14);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 15);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 101);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 103);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 104);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 105);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 106);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 107);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 108);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 109);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 110);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 111);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 112);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 200);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 201);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 202);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 203);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 204);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 205);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 206);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 300);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 301);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 302);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 303);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 304);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 305);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 306);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 307);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 308);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 309);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 310);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 311);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 312);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 313);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 400);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 401);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 402);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 403);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 404);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 405);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 406);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 407);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 408);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 409);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 410);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 500);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 501);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 502);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 503);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 504);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 505);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 506);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 507);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 508);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 509);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 510);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 600);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 601);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 602);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 603);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 604);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 700);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 701);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 702);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 703);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 800);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 801);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 802);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 803);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 804);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 805);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 806);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 807);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 808);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 809);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 810);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 811);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 812);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 813);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 814);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 815);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 900);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 901);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 902);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 903);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 904);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 905);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 906);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 907);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 908);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 909);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 910);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 911);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 912);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 913);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 914);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 915);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 916);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1000);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1001);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1002);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1003);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1004);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1005);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1006);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1007);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1008);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1009);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1010);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1011);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1012);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1013);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1014);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1015);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1016);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1017);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1018);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1019);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1020);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1021);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1022);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1023);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1024);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1100);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1101);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1102);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1103);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1104);

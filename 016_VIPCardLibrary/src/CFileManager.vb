@@ -1,0 +1,68 @@
+''' <summary>
+''' Files and folders of the program (g_App.FileManager): the program folder, the user settings
+''' file MySetting.ini (Ini) and the server settings file ServerInfo.ini.
+''' </summary>
+Public Class CFileManager
+    Public Const C_MySettingIni As String = "MySetting.ini"
+    Public Const C_ServerInfoIni As String = "ServerInfo.ini"
+    Private m_AppPath As String
+    Private m_Ini As CSettingIni
+
+    Public Sub New(ByVal sAppPath As String)
+        m_AppPath = lbBasicFunctions_V1.lbnFuncs.lbcIO.SafePath(sAppPath)
+        m_Ini = New CSettingIni(m_AppPath & C_MySettingIni)
+    End Sub
+
+    ''' <summary>The program folder, ending in a backslash.</summary>
+    Public ReadOnly Property AppPath() As String
+        Get
+            Return m_AppPath
+        End Get
+    End Property
+
+    ''' <summary>User settings (MySetting.ini): last values of forms, notices, company name.</summary>
+    Public ReadOnly Property Ini() As CSettingIni
+        Get
+            Return m_Ini
+        End Get
+    End Property
+
+    Public ReadOnly Property ServerInfoFile() As String
+        Get
+            Return m_AppPath & C_ServerInfoIni
+        End Get
+    End Property
+
+    ''' <summary>The help document (Help\Help.uml), a page file of the drawing engine.</summary>
+    Public ReadOnly Property HelpUmlFile() As String
+        Get
+            Return m_AppPath & "Help\Help.uml"
+        End Get
+    End Property
+
+    ''' <summary>Working files of the user (Doc beside the program), created on first use.</summary>
+    Public ReadOnly Property DocPath() As String
+        Get
+            Dim s As String = m_AppPath & "Doc\"
+            If Not IO.Directory.Exists(s) Then IO.Directory.CreateDirectory(s)
+            Return s
+        End Get
+    End Property
+
+    Public Function GetTempPath() As String
+        Return lbBasicFunctions_V1.lbnFuncs.lbcIO.SafePath(IO.Path.GetTempPath())
+    End Function
+End Class
+
+''' <summary>The user settings file; a value not yet written reads as "".</summary>
+Public Class CSettingIni
+    Inherits [LIB].[Lib].CIni
+
+    Public Sub New(ByVal sFileName As String)
+        MyBase.New(sFileName)
+    End Sub
+
+    Public Overloads Function ReadValue(ByVal sSection As String, ByVal sKey As String) As String
+        Return ReadValue(sSection, sKey, "")
+    End Function
+End Class

@@ -1,0 +1,96 @@
+Imports lbDataAccessHelper
+Imports lbDataAccessHelper.lbnDataAccess
+
+Namespace Sales
+    ''' <summary>Shops (Sales_Shop): a tree, ParentShopID 0 marks a top shop.</summary>
+    Public Class CShopTbl
+        Inherits TVIPCardTable
+
+        Public Sub New(ByVal oApp As TApplicationBase)
+            MyBase.New(oApp, "Sales_Shop", "店铺")
+            AddField("ShopID", "店铺编号", MyDataCategory.Identity, True)
+            AddField("RegisterID", "注册号", MyDataCategory.Integer)
+            AddField("ShopName", "店铺名称", MyDataCategory.General)
+            AddField("ParentShopID", "上级店铺", MyDataCategory.Integer)
+            AddField("ShopOwnerUserID", "店主", MyDataCategory.Integer)
+            AddField("DeleteFlag", "删除", MyDataCategory.Flag)
+            AddField("State", "状态", MyDataCategory.Integer)
+            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+        End Sub
+
+        Protected Overrides Function OnCreateRecord() As TRecordBase
+            Return New CShopRecord(Me)
+        End Function
+
+        ''' <summary>The tenant's shops (Nothing when it cannot be read).</summary>
+        Public Function GetTenantShops(ByVal nRegisterID As Integer) As DataTable
+            Dim oRec As TRecordBase = NewRecord()
+            oRec.FieldValue("RegisterID") = nRegisterID
+            Return GetDataTableByFields(oRec, "RegisterID")
+        End Function
+
+        ''' <summary>A table holding the shop nTopShopID and every shop under it, level by level.</summary>
+        Public Shared Function LoadShopTree(ByVal oApp As TApplicationBase, ByVal nRegisterID As Integer, ByVal nTopShopID As Integer) As CShopTbl
+            Dim oTbl As New CShopTbl(oApp)
+            Dim t As DataTable = oTbl.GetTenantShops(nRegisterID)
+            If t Is Nothing Then Return oTbl
+            Dim oIDs As New List(Of Integer) From {nTopShopID}
+            Dim i As Integer = 0
+            Do While i < oIDs.Count
+                For Each r As DataRow In t.Rows
+                    If CInt(r("ParentShopID")) = oIDs(i) AndAlso Not oIDs.Contains(CInt(r("ShopID"))) Then oIDs.Add(CInt(r("ShopID")))
+                Next
+                i += 1
+            Loop
+            For Each nID As Integer In oIDs
+                For Each r As DataRow In t.Rows
+                    If CInt(r("ShopID")) <> nID Then Continue For
+                    Dim oRec As TRecordBase = oTbl.NewRecord(lbeRecordState.rsModified)
+                    oRec.GetValuesFromDataRow(r)
+                    oTbl.Rows.AddObject(oRec)
+                Next
+            Next
+            Return oTbl
+        End Function
+
+        Public Class CShopRecord
+            Inherits TVIPCardRecord
+
+            Public Sub New(ByVal oTable As TTableBase)
+                MyBase.New(oTable)
+            End Sub
+
+            Public Property ShopID() As Integer
+                Get
+                    Return IntValue("ShopID")
+                End Get
+                Set(ByVal value As Integer)
+                    FieldValue("ShopID") = value
+                End Set
+            End Property
+            Public ReadOnly Property ShopName() As String
+                Get
+                    Return StrValue("ShopName")
+                End Get
+            End Property
+            Public ReadOnly Property ParentShopID() As Integer
+                Get
+                    Return IntValue("ParentShopID")
+                End Get
+            End Property
+            Public ReadOnly Property ShopOwnerUserID() As Integer
+                Get
+                    Return IntValue("ShopOwnerUserID")
+                End Get
+            End Property
+            Public ReadOnly Property State() As Integer
+                Get
+                    Return IntValue("State")
+                End Get
+            End Property
+            Public Function IsTopShop() As Boolean
+                Return ParentShopID = 0
+            End Function
+        End Class
+    End Class
+End Namespace
