@@ -152,6 +152,26 @@ Public Class StartAndLogonTests
     End Sub
 
     <Fact>
+    Public Sub RestoreSysRights_BringsBackTheBackedUpRights()
+        Assert.True(mdlMain.ConnectToServer(""))
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+        Dim oTask As New TAutoTaskBase(g_App)
+        Dim sBackup As String = oTask.SysRightsFile
+        Try
+            oTask.BackupSysRights()
+            Exec("delete from HR_UGroupRight where FuncID in (101, 102)")
+            oTask.RestoreSysRights()
+            Assert.True(g_App.Logon(1, "admin", "admin"))
+            Assert.True(g_App.CurrentUser.CheckRight(101) AndAlso g_App.CurrentUser.CheckRight(102))
+            Assert.Equal(134, g_App.CurrentUser.GetFuncDict().Count)
+        Finally
+            IO.File.Delete(sBackup)
+            Dim sDir As String = IO.Path.GetDirectoryName(sBackup)
+            If IO.Directory.Exists(sDir) AndAlso IO.Directory.GetFileSystemEntries(sDir).Length = 0 Then IO.Directory.Delete(sDir)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DongleStandIn_Refuses()
         Assert.Equal(CInt(lbnAppHelper.FileAuthoriseRes.eNoUDisk), New CUDiskAccess().CheckRight())
     End Sub

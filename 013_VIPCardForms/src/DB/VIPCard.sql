@@ -179,6 +179,25 @@ CREATE TABLE Sys_PrinterSetup (
     PRIMARY KEY (RegisterID, PrintCategoryID)
 );
 
+-- The tenant's company, and files kept in the database (pictures, documents).
+CREATE TABLE Sys_LtdInfo (
+    RegisterID INTEGER NOT NULL PRIMARY KEY,
+    LtdName VARCHAR(100),
+    LtdURL VARCHAR(255),
+    LtdPhoneNo VARCHAR(50),
+    LogoFileID INTEGER DEFAULT 0,
+    SmallIconFileID INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sys_File (
+    FileID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    FileTitle VARCHAR(255),
+    FileBody BLOB SUB_TYPE 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
 -- Highest ID issued per table (CIDGeneratorTbl).
 CREATE TABLE Sys_IDGenerator (
     TableName VARCHAR(50) NOT NULL PRIMARY KEY,
