@@ -49,6 +49,19 @@ Public Class CFileManager
         End Get
     End Property
 
+    ''' <summary>The folder of the upgrade tool (012 is built beside the program).</summary>
+    Public ReadOnly Property AutoUpgradePath() As String
+        Get
+            Return m_AppPath
+        End Get
+    End Property
+
+    Public ReadOnly Property AutoUpgradeExeFile() As String
+        Get
+            Return AutoUpgradePath & "VIPCardAutoUpgradeEx.exe"
+        End Get
+    End Property
+
     Public Function GetTempPath() As String
         Return lbBasicFunctions_V1.lbnFuncs.lbcIO.SafePath(IO.Path.GetTempPath())
     End Function
