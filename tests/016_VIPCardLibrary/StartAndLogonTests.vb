@@ -172,6 +172,26 @@ Public Class StartAndLogonTests
     End Sub
 
     <Fact>
+    Public Sub Script_HoldsEveryFieldOfTheLibrarysTables()
+        Assert.True(mdlMain.ConnectToServer(""))
+        Dim missing As New List(Of String)
+        Dim n As Integer = 0
+        For Each t As Type In GetType(TVIPCardTable).Assembly.GetTypes()
+            If t.IsAbstract OrElse Not GetType(TVIPCardTable).IsAssignableFrom(t) Then Continue For
+            If t.GetConstructor(New Type() {GetType(lbDataAccessHelper.TApplicationBase)}) Is Nothing Then Continue For
+            Dim oTbl As TVIPCardTable = CType(Activator.CreateInstance(t, g_App), TVIPCardTable)
+            Dim dt As DataTable = g_App.DB.GetDataTable("select * from " & oTbl.TableName & " where 1=0")
+            Assert.True(dt IsNot Nothing, oTbl.TableName)
+            For i As Integer = 0 To oTbl.Fields.UBound
+                If oTbl.Fields(i).IsTableField AndAlso Not dt.Columns.Contains(oTbl.Fields(i).Name) Then missing.Add(oTbl.TableName & "." & oTbl.Fields(i).Name)
+            Next
+            n += 1
+        Next
+        Assert.True(n >= 14)
+        Assert.Empty(missing)
+    End Sub
+
+    <Fact>
     Public Sub DongleStandIn_Refuses()
         Assert.Equal(CInt(lbnAppHelper.FileAuthoriseRes.eNoUDisk), New CUDiskAccess().CheckRight())
     End Sub
