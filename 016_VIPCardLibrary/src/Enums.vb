@@ -91,6 +91,7 @@ Namespace Enums
         NormalSize = Normal
         btMiddleIcon = Normal
         Large24X24Image = Normal
+        [Default] = Normal
         Large = 2
         ibSizeLarge = Large
         m28X28 = Large
@@ -386,6 +387,7 @@ Namespace Enums
         smMemberStoredValue = ChargePoint
         smSoldCard = SaleCard
         消费单 = Consume
+        smSalesOrder = Consume
         充值 = ChargePoint
         消费小票 = Consume
         会员充次小票 = smMemberStorePoint
