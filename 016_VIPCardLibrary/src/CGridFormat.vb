@@ -2,9 +2,7 @@ Imports beldeLio
 Imports beldeLio.Enums
 
 ''' <summary>
-''' The common set-up the forms give their grids (beldeLio NetGrid). The callers in 013 name it
-''' through VIPCardLibrary; beldeLio's class of the same name and behaviour makes the name
-''' ambiguous in files importing both.
+''' The common set-up the forms give their grids (beldeLio NetGrid).
 ''' </summary>
 Public Class CGridFormat
     ''' <summary>A list grid: whole rows selected, no empty row for adding, no row dragging.</summary>
