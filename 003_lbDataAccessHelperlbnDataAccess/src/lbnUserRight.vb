@@ -96,10 +96,16 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
         Public ParentID As Integer
         Public CheckRight As Boolean
         Public FuncTypes As New List(Of Integer)
+        ''' <summary>With a function dictionary, CheckRight limits the children to its keys.</summary>
+        Public FuncDict As IDictionary(Of Integer, Integer)
         Public Sub New(ByVal nParentID As Integer, ByVal bCheckRight As Boolean, ByVal nFuncType As Integer, Optional ByVal nFuncType2 As Integer = -1)
             ParentID = nParentID : CheckRight = bCheckRight
             If nFuncType >= 0 Then FuncTypes.Add(nFuncType)
             If nFuncType2 >= 0 Then FuncTypes.Add(nFuncType2)
+        End Sub
+        Public Sub New(ByVal nParentID As Integer, ByVal bCheckRight As Boolean, ByVal nFuncType As Integer, ByVal oFuncDict As IDictionary(Of Integer, Integer))
+            Me.New(nParentID, bCheckRight, nFuncType)
+            FuncDict = oFuncDict
         End Sub
         Public Sub SetExpandFuncTypes(ByVal ParamArray anFuncTypes() As Integer)
             For Each n As Integer In anFuncTypes
@@ -165,7 +171,13 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
             Dim c As New CFuncCollection(m_RightManager)
             For Each f As CFunc In ToSortedArray()
                 If f.ParentID = oArgs.ParentID AndAlso f.FuncID <> oArgs.ParentID AndAlso oArgs.Accepts(f) Then
-                    If Not oArgs.CheckRight OrElse m_RightManager Is Nothing OrElse m_RightManager.CheckUserRight(f.FuncID) Then c.Add(f)
+                    If Not oArgs.CheckRight Then
+                        c.Add(f)
+                    ElseIf oArgs.FuncDict IsNot Nothing Then
+                        If oArgs.FuncDict.ContainsKey(f.FuncID) Then c.Add(f)
+                    ElseIf m_RightManager Is Nothing OrElse m_RightManager.CheckUserRight(f.FuncID) Then
+                        c.Add(f)
+                    End If
                 End If
             Next
             Return c
@@ -245,6 +257,11 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
         ''' <summary>Whether the user's group holds the function; no rights loaded: none.</summary>
         Public Function CheckUserRight(ByVal nFuncID As Integer) As Boolean
             Return m_UserRights IsNot Nothing AndAlso m_UserRights.ContainsKey(nFuncID)
+        End Function
+        ''' <summary>The right of the function whose KeyValue is sKeyValue (a menu key such as "pdUnit").</summary>
+        Public Function CheckUserRight(ByVal sKeyValue As String) As Boolean
+            Dim oFunc As CFunc = Funcs.Find(sKeyValue)
+            Return oFunc IsNot Nothing AndAlso CheckUserRight(oFunc.FuncID)
         End Function
         Public Sub ExecFunc(ByVal oSender As Object, ByVal e As CFuncExecArgs)
             RaiseEvent ExecuteFunc(oSender, e)

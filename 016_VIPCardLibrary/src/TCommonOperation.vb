@@ -98,4 +98,9 @@ Public Module TCommonOperation
         oArgs.SetExpandFuncTypes(CFuncTypeList.ToolStripAndShortCutItem, CFuncTypeList.Seperator)
         oToolBar.AddButtons(oApp.UR.Funcs.GetSubFuncs(oArgs), New CAddButtonArgs)
     End Sub
+
+    ''' <summary>The date part of a value in the program's date format (forms call it without a prefix).</summary>
+    Public Function FormatDate(ByVal dValue As Date) As String
+        Return CFormat.FormatDate(dValue)
+    End Function
 End Module

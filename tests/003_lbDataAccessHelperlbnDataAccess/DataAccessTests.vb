@@ -180,5 +180,10 @@ Public Class DataAccessTests
         Dim subs As CFuncCollection = ur.Funcs.GetSubFuncs(New CGetSubFuncsArgs(1, True, 2))
         Assert.Equal(1, subs.Count)
         Assert.True(subs.ContainsKey(2))
+        ' by menu key, and limited to a given function dictionary (the main window's default item)
+        Assert.True(ur.CheckUserRight("frmMemberList"))
+        Assert.False(ur.CheckUserRight("frmGift"))
+        subs = ur.Funcs.GetSubFuncs(New CGetSubFuncsArgs(1, True, 2, New Dictionary(Of Integer, Integer) From {{3, 0}}))
+        Assert.Equal(3, subs.Values(0).FuncID)
     End Sub
 End Class
