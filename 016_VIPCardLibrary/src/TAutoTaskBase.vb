@@ -2,7 +2,7 @@
 ''' Tasks the application runs by itself (g_App.AutoTask): database backups. The zip work is the
 ''' program's (013's TAutoTask overrides OnMakeZipBackup / OnRestoreZipBackup).
 ''' </summary>
-Public Class TAutoTaskBase
+Partial Public Class TAutoTaskBase
     Private m_App As TCommonApplicationLib
 
     Public Sub New(ByVal oApp As TCommonApplicationLib)

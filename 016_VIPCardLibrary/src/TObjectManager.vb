@@ -1,5 +1,5 @@
 ''' <summary>Settings objects of the tenant (g_App.ObjectManager).</summary>
-Public Class TObjectManager
+Partial Public Class TObjectManager
     Private ReadOnly m_App As TVIPCardApplicationLib
 
     Public Sub New(ByVal oApp As TVIPCardApplicationLib)

@@ -8,7 +8,7 @@ Imports VIPCardLibrary.HumanResources
 ''' The VIP card application object: the tenant's licence (RegistryInfo), core parameters, the
 ''' shop the user works in, the log, and the program's service objects; Logon checks a user.
 ''' </summary>
-Public Class TVIPCardApplicationLib
+Partial Public Class TVIPCardApplicationLib
     Inherits TCommonApplicationLib
 
     Protected m_CoreParameter As Sys.CCoreParameter
