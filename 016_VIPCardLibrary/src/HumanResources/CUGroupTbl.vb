@@ -3,7 +3,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 
 Namespace HumanResources
     ''' <summary>User groups (HR_UGroup); a group holds the rights (HR_UGroupRight) of its users.</summary>
-    Public Class CUGroupTbl
+    Partial Public Class CUGroupTbl
         Inherits TVIPCardTable
 
         Public Sub New(ByVal oApp As TApplicationBase)
@@ -33,7 +33,7 @@ Namespace HumanResources
             Return New CUGroupRecord(Me)
         End Function
 
-        Public Class CUGroupRecord
+        Partial Public Class CUGroupRecord
             Inherits TVIPCardRecord
             Private m_FuncDict As Dictionary(Of Integer, Integer)
 

@@ -3,7 +3,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 
 Namespace HumanResources
     ''' <summary>Users (HR_User): WorkerNo is the account typed at logon.</summary>
-    Public Class CUserTbl
+    Partial Public Class CUserTbl
         Inherits TVIPCardTable
 
         Public Sub New(ByVal oApp As TApplicationBase)
@@ -32,7 +32,7 @@ Namespace HumanResources
             Return New CUserRecord(Me)
         End Function
 
-        Public Class CUserRecord
+        Partial Public Class CUserRecord
             Inherits TVIPCardRecord
             Private m_CurrentGroup As CUGroupTbl.CUGroupRecord
 
