@@ -366,3 +366,327 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1101);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1102);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1103);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1104);
+
+-- ==== Sys / Sys.Msg / HumanResources / AutoTasks (area Sys) ====
+-- Saved searches and sorts of the list forms, per main table (OwnerTableName).
+CREATE TABLE Sys_SearchHeader (
+    SearchID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    OwnerTableName VARCHAR(50) NOT NULL,
+    SearchName VARCHAR(100) NOT NULL,
+    SearchType INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_SearchDetail (
+    SearchID INTEGER NOT NULL,
+    SearchLineID INTEGER NOT NULL,
+    ConditionType INTEGER DEFAULT 0,
+    TableAlias VARCHAR(10),
+    FieldName VARCHAR(50),
+    ValueA VARCHAR(255),
+    ValueB VARCHAR(255),
+    RecentDateRangeVal INTEGER DEFAULT 0,
+    PRIMARY KEY (SearchID, SearchLineID)
+);
+CREATE TABLE Sys_SearchCtlValues (
+    SearchID INTEGER NOT NULL,
+    CtlName VARCHAR(100) NOT NULL,
+    CtlValue VARCHAR(255),
+    PRIMARY KEY (SearchID, CtlName)
+);
+CREATE TABLE Sys_SortHeader (
+    SortID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    OwnerTableName VARCHAR(50) NOT NULL,
+    SortName VARCHAR(100) NOT NULL,
+    SortType INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_SortDetail (
+    SortID INTEGER NOT NULL,
+    SortLineID INTEGER NOT NULL,
+    TableAlias VARCHAR(10),
+    FieldName VARCHAR(50),
+    SortType INTEGER DEFAULT 0,
+    PRIMARY KEY (SortID, SortLineID)
+);
+
+-- Expand tables the user defines and their fields (the physical tables are made at run time).
+CREATE TABLE Sys_SysTable (
+    TableID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    TableType INTEGER DEFAULT 0,
+    TableName VARCHAR(100),
+    TableCreated INTEGER DEFAULT 0,
+    EditorColumns INTEGER DEFAULT 2,
+    DefaultEditorHeight INTEGER DEFAULT 21,
+    EditorRowSep INTEGER DEFAULT 4,
+    EditorColumnSep INTEGER DEFAULT 8,
+    EditorLabelWidth INTEGER DEFAULT 80,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_SysField (
+    FieldID INTEGER NOT NULL PRIMARY KEY,
+    TableID INTEGER NOT NULL,
+    FieldText VARCHAR(50),
+    FieldType INTEGER DEFAULT 0,
+    DataLength INTEGER DEFAULT 50,
+    CanRepeated SMALLINT DEFAULT 1,
+    AllowNull SMALLINT DEFAULT 1,
+    ShowInGrid SMALLINT DEFAULT 1,
+    IsSearchField SMALLINT DEFAULT 0,
+    EditorType INTEGER DEFAULT 0,
+    EditorWidthMode INTEGER DEFAULT 0,
+    EditorWidth INTEGER DEFAULT 0,
+    EditorHeightMode INTEGER DEFAULT 0,
+    EditorHeight INTEGER DEFAULT 0,
+    ValueList VARCHAR(1000),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Help of the functions, template files, program tasks.
+CREATE TABLE Sys_HelpInfo (
+    VersionID INTEGER NOT NULL,
+    ProfessionID INTEGER NOT NULL,
+    FuncID INTEGER NOT NULL,
+    DevelopDoc BLOB SUB_TYPE 0,
+    UserDoc BLOB SUB_TYPE 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (VersionID, ProfessionID, FuncID)
+);
+CREATE TABLE Sys_TemplateFile (
+    RegisterID INTEGER NOT NULL,
+    VersionID INTEGER NOT NULL,
+    ProfessionID INTEGER NOT NULL,
+    FuncID INTEGER NOT NULL,
+    FileTitle VARCHAR(255),
+    TemplateFile BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (RegisterID, VersionID, ProfessionID, FuncID)
+);
+CREATE TABLE Sys_ProgramTaskType (
+    TaskTypeID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    TaskTypeText VARCHAR(100),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_ProgramTask (
+    TaskID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    TaskTypeID INTEGER DEFAULT 0,
+    TaskName VARCHAR(255),
+    SharedWithAll SMALLINT DEFAULT 0,
+    TaskState INTEGER DEFAULT 0,
+    TaskStartDate TIMESTAMP,
+    TaskDays INTEGER DEFAULT 0,
+    TaskNote VARCHAR(1000),
+    FileID INTEGER DEFAULT 0,
+    SovledFileID INTEGER DEFAULT 0,
+    UserID INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Devices per computer, logons, grid column setups, help notes of the forms.
+CREATE TABLE Sys_HardwareSetting (
+    RegisterID INTEGER NOT NULL,
+    ComputerName VARCHAR(100) NOT NULL,
+    MoneyBoxEnabled INTEGER DEFAULT 0,
+    MoneyBoxStartBy INTEGER DEFAULT 0,
+    MoneyBoxAutoPopup INTEGER DEFAULT 0,
+    MoneyBoxPrinterType INTEGER DEFAULT 0,
+    CustomerDisplayEnabled INTEGER DEFAULT 0,
+    CustomerDisplayPortNum INTEGER DEFAULT 1,
+    CustomerDisplayBaudRate INTEGER DEFAULT 2400,
+    ElectronicScaleMode INTEGER DEFAULT 0,
+    ElecScaleMarkCode VARCHAR(10),
+    ElecScaleProdCodeFrom INTEGER DEFAULT 0,
+    ElecScaleProdCodeTo INTEGER DEFAULT 0,
+    ElecScaleIntFrom INTEGER DEFAULT 0,
+    ElecScaleIntTo INTEGER DEFAULT 0,
+    ElecScaleDecimalFrom INTEGER DEFAULT 0,
+    ElecScaleDecimalTo INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (RegisterID, ComputerName)
+);
+CREATE TABLE Sys_LoginHistory (
+    LoginID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    UserID INTEGER DEFAULT 0,
+    ShopID INTEGER DEFAULT 0,
+    ComputerName VARCHAR(100),
+    LoginDate TIMESTAMP,
+    LogoutDate TIMESTAMP,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_GridControl (
+    GridID VARCHAR(100) NOT NULL,
+    GridAccessRuleID INTEGER NOT NULL,
+    FieldName VARCHAR(50) NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ShowInGrid SMALLINT DEFAULT 1,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (GridID, GridAccessRuleID, FieldName)
+);
+CREATE TABLE Sys_FormHelpNote (
+    FormName VARCHAR(100) NOT NULL,
+    CtlName VARCHAR(100) NOT NULL,
+    HelpNote VARCHAR(1000),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (FormName, CtlName)
+);
+
+-- SMS: settings, templates, credit bought, messages sent.
+CREATE TABLE Sys_MsgSetting (
+    RegisterID INTEGER NOT NULL PRIMARY KEY,
+    Enabled SMALLINT DEFAULT 0,
+    MsgSupplierID INTEGER DEFAULT 0,
+    MsgAccountNo VARCHAR(50),
+    MsgAccountPwd VARCHAR(50),
+    MsgUnitPrice NUMERIC(18,4) DEFAULT 0.1,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_MsgTemplate (
+    MsgTemplateID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    TemplateName VARCHAR(100),
+    TemplateType INTEGER DEFAULT 0,
+    TemplateContent VARCHAR(1000),
+    DefaultContent VARCHAR(1000),
+    ReleatedFuncID INTEGER DEFAULT 0,
+    Enabled SMALLINT DEFAULT 1,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_MsgCost (
+    CostID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    BuyDate TIMESTAMP,
+    MsgQty INTEGER DEFAULT 0,
+    Amount NUMERIC(18,2) DEFAULT 0,
+    Note VARCHAR(255),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_MsgSendHeader (
+    SendID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER DEFAULT 0,
+    ShopID INTEGER DEFAULT 0,
+    UserID INTEGER DEFAULT 0,
+    FuncKey VARCHAR(50),
+    MsgContent VARCHAR(1000),
+    ReceiverCount INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE Sys_MsgSendDetail (
+    SendID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    PhoneNo VARCHAR(50),
+    ReturnValue VARCHAR(100),
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (SendID, LineNumber)
+);
+
+-- Workers, their positions and the commission rule rows.
+CREATE TABLE HR_Worker (
+    WorkerID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    WorkerNo VARCHAR(50) NOT NULL,
+    WorkerName VARCHAR(50),
+    PosiID INTEGER DEFAULT 0,
+    Sex INTEGER DEFAULT 0,
+    MobilePhoneNo VARCHAR(50),
+    IsSalesWorker SMALLINT DEFAULT 1,
+    CanBePointed SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE HR_WKType (
+    PosiID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    PosiName VARCHAR(50) NOT NULL,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE HR_EmployeeConsumeMention (
+    MentionID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    MemberGradeID INTEGER DEFAULT 0,
+    CashMentionType INTEGER DEFAULT 0,
+    CashMentionValue NUMERIC(18,4) DEFAULT 0,
+    CashMentionValue2 NUMERIC(18,4) DEFAULT 0,
+    ApplyToOtherProduct SMALLINT DEFAULT 0,
+    ApplyToSameCategoryProduct SMALLINT DEFAULT 0,
+    PosiID INTEGER DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE HR_EmployeeCountConsumeMention (
+    MentionID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    MemberGradeID INTEGER DEFAULT 0,
+    CashMentionType INTEGER DEFAULT 0,
+    CashMentionValue NUMERIC(18,4) DEFAULT 0,
+    CashMentionValue2 NUMERIC(18,4) DEFAULT 0,
+    ApplyToOtherProduct SMALLINT DEFAULT 0,
+    ApplyToSameCategoryProduct SMALLINT DEFAULT 0,
+    PosiID INTEGER DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE HR_EmployeeStoreValMention (
+    MentionID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ReceiveMoneyFrom NUMERIC(18,2) DEFAULT 0,
+    ReceiveMoneyTo NUMERIC(18,2) DEFAULT 0,
+    MentionType INTEGER DEFAULT 0,
+    MentionValue NUMERIC(18,4) DEFAULT 0,
+    PosiID INTEGER DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE HR_EmployeeSaleCardMention (
+    MentionID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberGradeID INTEGER DEFAULT 0,
+    MentionType INTEGER DEFAULT 0,
+    MentionValue NUMERIC(18,4) DEFAULT 0,
+    PosiID INTEGER DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Times of the automatic tasks (one row per registration).
+CREATE TABLE AutoTasks_Time (
+    RegisterID INTEGER NOT NULL PRIMARY KEY,
+    RuleStoreValTime TIMESTAMP,
+    AutoStoreVal SMALLINT DEFAULT 0,
+    ServicePlanTime TIMESTAMP,
+    AutoServicePlan SMALLINT DEFAULT 0,
+    ManageFeeTime TIMESTAMP,
+    AutoManageFee SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Seed: SMS off, and the positions a fresh install offers.
+INSERT INTO Sys_MsgSetting (RegisterID, Enabled, MsgSupplierID, MsgUnitPrice) VALUES (1, 0, 0, 0.1);
+INSERT INTO HR_WKType (PosiID, RegisterID, ShopID, PosiName) VALUES (1, 1, 0, '店长');
+INSERT INTO HR_WKType (PosiID, RegisterID, ShopID, PosiName) VALUES (2, 1, 0, '收银员');
+INSERT INTO HR_WKType (PosiID, RegisterID, ShopID, PosiName) VALUES (3, 1, 0, '服务员');
