@@ -82,8 +82,8 @@ Public Class frmSelectMsgTemplate
                 Return CType(CByte(TxtToNum(pn.Name)), lbeMsgTemplateType)
             End If
         Else
-            ' With nothing selected, the type falls back to NormalMsgTemplate.
-            Return lbeMsgTemplateType.NormalMsgTemplate
+            ' With nothing selected, the type falls back to General (普通模板).
+            Return lbeMsgTemplateType.General
         End If
     End Function
     Private Sub LoadTreeViews()
@@ -93,9 +93,9 @@ Public Class frmSelectMsgTemplate
         Dim n As lbnDragTree.ITreeViewMgrTreeNode
         m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.List100)
 
-        n = New lbnDragTree.TreeViewMgrDefaultNode("会员模板", CByte(lbeMsgTemplateType.CardMsgTemplate), 0)
+        n = New lbnDragTree.TreeViewMgrDefaultNode("会员模板", CByte(lbeMsgTemplateType.Member), 0)
         m_CategTreeViewMgr.AddNode(n)
-        n = New lbnDragTree.TreeViewMgrDefaultNode("普通模板", CByte(lbeMsgTemplateType.NormalMsgTemplate), 0)
+        n = New lbnDragTree.TreeViewMgrDefaultNode("普通模板", CByte(lbeMsgTemplateType.General), 0)
         m_CategTreeViewMgr.AddNode(n)
         Dim i As Integer
         For i = 0 To tbl.Rows.UBound
