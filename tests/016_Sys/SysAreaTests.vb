@@ -216,7 +216,7 @@ Public Class SysAreaTests
             Assert.Equal("100", CStr(r.Cells(2).Value))
             r.Cells(2).Value = "50"
             grd.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells(1).Value) = "储值兑现比例").Cells(2).Value = "80"
-            Assert.True(f.SaveValues())
+            Assert.True(f.SaveParams())
         End Using
         Assert.Equal(50.0F, g_App.CoreParameter.ConsumeParams.积分抵现值)
         Assert.Equal(80.0F, g_App.CoreParameter.ConsumeParams.储值兑现比例)
