@@ -10,7 +10,8 @@ Namespace HumanResources
     ''' </summary>
     Public Class CWorkerTbl
         Inherits TVIPCardTable
-        Private ReadOnly m_BaseWhere As String
+        Private ReadOnly m_ShopIDs As New List(Of String)
+        Private ReadOnly m_OnlyActive As Boolean
 
         ''' <summary>How the grid shows the check box column of the workers.</summary>
         Public Class CGridOpArgs
@@ -41,18 +42,14 @@ Namespace HumanResources
             Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
             Fields("PosiID").ComboBoxFillItems = CWKTypeTbl.gPosiComboBoxFillItems(oApp, 0)
 
-            Dim sWhere As String = "RegisterID=" & VIPApp.RegisterID
             If Not bAllShops AndAlso oUser IsNot Nothing Then
-                Dim l As New List(Of String)
                 Dim oShops As Sales.CShopTbl = oUser.GetAllLevelShops()
                 For i As Integer = 0 To oShops.Rows.UBound
-                    l.Add(CStr(CType(oShops.Rows(i), Sales.CShopTbl.CShopRecord).ShopID))
+                    m_ShopIDs.Add(CStr(CType(oShops.Rows(i), Sales.CShopTbl.CShopRecord).ShopID))
                 Next
-                If l.Count = 0 Then l.Add(CStr(oUser.OpShopID))
-                sWhere = MergeWhere_And(sWhere, "ShopID in (" & String.Join(",", l.ToArray()) & ")")
+                If m_ShopIDs.Count = 0 Then m_ShopIDs.Add(CStr(oUser.OpShopID))
             End If
-            If bOnlyActive Then sWhere = MergeWhere_And(sWhere, "State=0")
-            m_BaseWhere = sWhere
+            m_OnlyActive = bOnlyActive
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase
@@ -61,8 +58,11 @@ Namespace HumanResources
 
         ''' <summary>The tenant, shop and state filter of the table (DeleteFlag too).</summary>
         Protected Overrides Function OnGetBaseWhere(ByVal sTableAlias As String) As String
-            Dim sPrefix As String = If(sTableAlias = "", "", sTableAlias & ".")
-            Return MergeWhere_And(MyBase.OnGetBaseWhere(sTableAlias), m_BaseWhere.Replace("RegisterID=", sPrefix & "RegisterID=").Replace("ShopID in", sPrefix & "ShopID in").Replace("State=0", sPrefix & "State=0"))
+            Dim p As String = If(sTableAlias = "", "", sTableAlias & ".")
+            Dim sWhere As String = MergeWhere_And(MyBase.OnGetBaseWhere(sTableAlias), p & "RegisterID=" & VIPApp.RegisterID)
+            If m_ShopIDs.Count > 0 Then sWhere = MergeWhere_And(sWhere, p & "ShopID in (" & String.Join(",", m_ShopIDs.ToArray()) & ")")
+            If m_OnlyActive Then sWhere = MergeWhere_And(sWhere, p & "State=0")
+            Return sWhere
         End Function
 
         ''' <summary>The workers an enquiry offers: sales workers, pointable workers, or all.</summary>

@@ -82,9 +82,21 @@ Namespace Sys.Msg
             Return oRec
         End Function
 
+        ''' <summary>A table of another part of the library by its class name (Nothing when there is none of that form).</summary>
+        Friend Shared Function CreateTable(ByVal oApp As TApplicationBase, ByVal sClassName As String, ByVal ParamArray aArgs() As Object) As TTableBase
+            Dim a As New List(Of Object)
+            a.Add(oApp)
+            a.AddRange(aArgs)
+            Try
+                Return TryCast(TCommonApplicationLib.CreateProgramObject(sClassName, a.ToArray()), TTableBase)
+            Catch ex As MissingMethodException
+                Return Nothing
+            End Try
+        End Function
+
         ''' <summary>The member (Sales.CMemberTbl) of this ID; Nothing when not found.</summary>
         Private Function LoadMember(ByVal nMemberID As Integer) As TRecordBase
-            Dim oTbl As TTableBase = TryCast(TCommonApplicationLib.CreateProgramObject("CMemberTbl", m_App, False, False), TTableBase)
+            Dim oTbl As TTableBase = CreateTable(m_App, "CMemberTbl", False, False)
             If oTbl Is Nothing Then Return Nothing
             Dim oRec As TRecordBase = oTbl.NewRecord(lbeRecordState.rsModified)
             oRec.FieldValue("MemberID") = nMemberID

@@ -32,12 +32,12 @@ Namespace Sys.Msg
 
         Public ReadOnly Property MsgKeyWordOwner_Member() As CMsgKeyWordOwner
             Get
-                Return New CMsgKeyWordOwner(TCommonApplicationLib.CreateProgramObject("CMemberTbl", App, False, False))
+                Return New CMsgKeyWordOwner(CMsgSender.CreateTable(App, "CMemberTbl", False, False))
             End Get
         End Property
         Public ReadOnly Property MsgKeyWordOwner_Sales() As CMsgKeyWordOwner
             Get
-                Return New CMsgKeyWordOwner(TCommonApplicationLib.CreateProgramObject("CSalesOrderHeaderTbl", App))
+                Return New CMsgKeyWordOwner(CMsgSender.CreateTable(App, "CSalesOrderHeaderTbl"))
             End Get
         End Property
         Public ReadOnly Property MsgKeyWordOwner_Shop() As CMsgKeyWordOwner
