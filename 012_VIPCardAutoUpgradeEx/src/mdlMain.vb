@@ -20,7 +20,7 @@ Module mdlMain
     Public C_ServerIPs() As String = {C_ServerName & ":本机", "203.0.113.10:电信", "203.0.113.11:联通"}
     Public C_ServerNames() As String = {"本机", "电信", "联通"}
 
-    Public Const C_ServerIP As String = "203.0.113.10"
+    Public C_ServerIP As String = New [LIB].[Lib].CIni(SafePath(Application.StartupPath) & TVIPCardSvrApplicationLib.C_SettingFile).ReadValue(TVIPCardSvrApplicationLib.C_SettingSection, "ServerIP", C_ServerName)
     Public g_UpgradeInfo As CUpgradeInfo
 
     <STAThread()>
@@ -40,7 +40,7 @@ Module mdlMain
             fm.ShowDialog()
             ' Runs only after the modal window closes.
             g_App.DB.Disconnect()
-            g_App.DB.Dispose()
+            g_App.DB.ReleaseResouce()
         Else
             Console.WriteLine("不能连接到升级服务器!!!")
         End If

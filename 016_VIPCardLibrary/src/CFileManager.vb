@@ -2,7 +2,7 @@
 ''' Files and folders of the program (g_App.FileManager): the program folder, the user settings
 ''' file MySetting.ini (Ini) and the server settings file ServerInfo.ini.
 ''' </summary>
-Public Class CFileManager
+Partial Public Class CFileManager
     Public Const C_MySettingIni As String = "MySetting.ini"
     Public Const C_ServerInfoIni As String = "ServerInfo.ini"
     Private m_AppPath As String

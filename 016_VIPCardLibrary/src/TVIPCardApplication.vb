@@ -7,7 +7,7 @@ Imports VIPCardLibrary.VIPServer.Registry
 ''' g_App of the main program: reads the settings beside the program (ServerInfo.ini), connects
 ''' to the database, finds the registration of an account and logs users on.
 ''' </summary>
-Public Class TVIPCardApplication
+Partial Public Class TVIPCardApplication
     Inherits TVIPCardApplicationLib
 
     Private m_AgentInfo As CAgentInfo

@@ -366,3 +366,62 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1101);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1102);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1103);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1104);
+
+-- ==== VIPServer (registry and upgrade server) ====
+-- The upgrade server's database is a VIP card database too (its Sys_Registry holds every
+-- registration), with these tables: the trades, the published versions and their files, and the
+-- database changes of each version. Text of the commands: statements split at semicolons, or a
+-- block between the markers BlockStart and BlockEnd in comment brackets.
+CREATE TABLE Svr_Profession (
+    ProfessionID INTEGER NOT NULL PRIMARY KEY,
+    ProfessionName VARCHAR(100),
+    TemplateRegisterID INTEGER DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Svr_VersionHeader (
+    VersionID INTEGER NOT NULL PRIMARY KEY,
+    ProfessionID INTEGER DEFAULT 0,
+    VersionNbr INTEGER DEFAULT 0,
+    SubVersionNbr INTEGER DEFAULT 0,
+    EffectDate TIMESTAMP,
+    VersionState SMALLINT DEFAULT 0,
+    UpdDatabaseObject SMALLINT DEFAULT 0,
+    UpdUserRegistry SMALLINT DEFAULT 0,
+    UpdFirstNavNotice SMALLINT DEFAULT 0,
+    UpdMsgTemplate SMALLINT DEFAULT 0,
+    UpdNavigate SMALLINT DEFAULT 0,
+    UpdProfessionRights SMALLINT DEFAULT 0,
+    UpdUserCoreParam SMALLINT DEFAULT 0,
+    CmdsForFirebird BLOB SUB_TYPE TEXT,
+    CmdsForMSSql BLOB SUB_TYPE TEXT,
+    CmdsForOracle BLOB SUB_TYPE TEXT,
+    Note VARCHAR(1000),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Svr_VersionDetail (
+    VersionID INTEGER NOT NULL,
+    FileID INTEGER NOT NULL,
+    FileName VARCHAR(255) NOT NULL,
+    FileBody BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (VersionID, FileID)
+);
+
+CREATE TABLE Svr_DBChangeHistory (
+    ChangeID INTEGER NOT NULL PRIMARY KEY,
+    ProfessionID INTEGER DEFAULT 0,
+    VersionNbr INTEGER DEFAULT 0,
+    SubVersionNbr INTEGER DEFAULT 0,
+    CmdsForFirebird BLOB SUB_TYPE TEXT,
+    CmdsForMSSql BLOB SUB_TYPE TEXT,
+    CmdsForOracle BLOB SUB_TYPE TEXT,
+    Note VARCHAR(1000),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);

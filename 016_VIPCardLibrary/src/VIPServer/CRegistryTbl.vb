@@ -7,7 +7,7 @@ Namespace VIPServer.Registry
     ''' Registrations (Sys_Registry): one row per tenant account, with its state, cut-off date and
     ''' the switches of its licence (g_App.RegistryInfo).
     ''' </summary>
-    Public Class CRegistryTbl
+    Partial Public Class CRegistryTbl
         Inherits TVIPCardTable
 
         Public Sub New(ByVal oApp As TApplicationBase)
@@ -51,7 +51,7 @@ Namespace VIPServer.Registry
             Return l
         End Function
 
-        Public Class CRegistryRecord
+        Partial Public Class CRegistryRecord
             Inherits TVIPCardRecord
 
             Public Sub New(ByVal oTable As TTableBase)

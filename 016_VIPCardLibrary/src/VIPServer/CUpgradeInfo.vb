@@ -3,7 +3,7 @@ Namespace VIPServer.Registry
     ''' What the program knows of its installed version and a pending upgrade, kept in
     ''' UpgradeInfo.ini beside the program (the upgrade tool 012 reads and writes it too).
     ''' </summary>
-    Public Class CUpgradeInfo
+    Partial Public Class CUpgradeInfo
         Public Const C_FileName As String = "UpgradeInfo.ini"
         Private m_AppPath As String
 
@@ -31,6 +31,8 @@ Namespace VIPServer.Registry
         End Sub
 
         Public Sub SaveToFile()
+            ' After an upgrade (012) the new version is the one installed.
+            If NewVersionNbr > 0 Then OldVersionNbr = NewVersionNbr : OldSubVersionNbr = NewSubVersionNbr
             Dim oIni As New [LIB].[Lib].CIni(GetUpgradeInfoFile(m_AppPath))
             oIni.WriteValue("Version", "OldVersionNbr", CStr(OldVersionNbr))
             oIni.WriteValue("Version", "OldSubVersionNbr", CStr(OldSubVersionNbr))

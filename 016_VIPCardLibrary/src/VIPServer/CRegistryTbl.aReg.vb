@@ -1,0 +1,50 @@
+Imports lbDataAccessHelper
+Imports lbDataAccessHelper.lbnDataAccess
+
+Namespace VIPServer.Registry
+    Partial Public Class CRegistryTbl
+        ''' <summary>Whether a registration (not deleted) already has this account.</summary>
+        Public Function CheckRegAccountIDExist(ByVal sRegAccountID As String) As Boolean
+            Dim oRec As CRegistryRecord = CType(NewRecord(), CRegistryRecord)
+            oRec.RegAccountID = Trim(sRegAccountID)
+            Dim t As DataTable = GetDataTableByFields(oRec, "RegAccountID")
+            Return t IsNot Nothing AndAlso t.Rows.Count > 0
+        End Function
+
+        Partial Public Class CRegistryRecord
+            ''' <summary>The engine of the registration's database (lbeDataBaseType: 0 Firebird, 1 MSSql, 2 Oracle).</summary>
+            Public Property DatabaseType() As Integer
+                Get
+                    Return IntValue("DatabaseType")
+                End Get
+                Set(ByVal value As Integer)
+                    FieldValue("DatabaseType") = value
+                End Set
+            End Property
+            Public Property RegDatabase() As String
+                Get
+                    Return StrValue("RegDatabase")
+                End Get
+                Set(ByVal value As String)
+                    FieldValue("RegDatabase") = value
+                End Set
+            End Property
+            Public Property MaxShopCount() As Integer
+                Get
+                    Return IntValue("MaxShopCount")
+                End Get
+                Set(ByVal value As Integer)
+                    FieldValue("MaxShopCount") = value
+                End Set
+            End Property
+            Public Property ContactPhoneNo() As String
+                Get
+                    Return StrValue("ContactPhoneNo")
+                End Get
+                Set(ByVal value As String)
+                    FieldValue("ContactPhoneNo") = value
+                End Set
+            End Property
+        End Class
+    End Class
+End Namespace
