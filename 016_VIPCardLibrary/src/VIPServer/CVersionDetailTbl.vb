@@ -14,7 +14,7 @@ Namespace VIPServer.Registry
             AddField("VersionID", "版本ID", MyDataCategory.Integer, True)
             AddField("FileID", "文件ID", MyDataCategory.Integer, True)
             AddField("FileName", "文件", MyDataCategory.General)
-            AddField("FileBody", "内容", MyDataCategory.Binary)
+            AddField("FileBody", "内容", MyDataCategory.Image)
             AddField("DeleteFlag", "删除", MyDataCategory.Flag)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
             UserFilterWhere = "VersionID=" & oVersionHeaderRecord.VersionID
