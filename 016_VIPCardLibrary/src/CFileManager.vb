@@ -2,7 +2,7 @@
 ''' Files and folders of the program (g_App.FileManager): the program folder, the user settings
 ''' file MySetting.ini (Ini) and the server settings file ServerInfo.ini.
 ''' </summary>
-Partial Public Class CFileManager
+Public Class CFileManager
     Public Const C_MySettingIni As String = "MySetting.ini"
     Public Const C_ServerInfoIni As String = "ServerInfo.ini"
     Private m_AppPath As String
@@ -46,6 +46,19 @@ Partial Public Class CFileManager
             Dim s As String = m_AppPath & "Doc\"
             If Not IO.Directory.Exists(s) Then IO.Directory.CreateDirectory(s)
             Return s
+        End Get
+    End Property
+
+    ''' <summary>The folder of the upgrade tool (012 is built in AutoUpgrade under the program; it restarts the program from the folder above).</summary>
+    Public ReadOnly Property AutoUpgradePath() As String
+        Get
+            Return m_AppPath & "AutoUpgrade\"
+        End Get
+    End Property
+
+    Public ReadOnly Property AutoUpgradeExeFile() As String
+        Get
+            Return AutoUpgradePath & "VIPCardAutoUpgradeEx.exe"
         End Get
     End Property
 
