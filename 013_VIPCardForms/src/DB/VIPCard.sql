@@ -425,3 +425,13 @@ CREATE TABLE Svr_DBChangeHistory (
     DeleteFlag SMALLINT DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
+
+-- What the applicant of a registration enters (frmRegistry).
+ALTER TABLE Sys_Registry ADD CompanyName VARCHAR(100), ADD AddressLine1 VARCHAR(100), ADD AddressLine2 VARCHAR(100),
+    ADD AddressLine3 VARCHAR(100), ADD AddressLine4 VARCHAR(100), ADD ContactPerson VARCHAR(50),
+    ADD ContactSexID INTEGER DEFAULT 0, ADD ContactQQ VARCHAR(50);
+
+-- A new registration takes the next RegisterID. The one trade of a fresh install has the seed
+-- registration's groups, rights and parameters as its templates.
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_Registry', 'RegisterID', 1);
+INSERT INTO Svr_Profession (ProfessionID, ProfessionName, TemplateRegisterID) VALUES (0, '通用', 1);

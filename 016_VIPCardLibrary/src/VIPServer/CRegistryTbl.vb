@@ -25,6 +25,7 @@ Namespace VIPServer.Registry
             AddField("MaxShopCount", "最多店铺数", MyDataCategory.Integer)
             AddField("MaxConnectionCount", "最多连接数", MyDataCategory.Integer)
             AddField("ContactPhoneNo", "联系电话", MyDataCategory.General)
+            AddApplicantFields()
             For Each s As String In New String() {"MustMultiMention", "IsServiceProfession", "StopProductInventory", "AllowEmployeeMention", "AllowIntroducerFunc", "EnableMemberInvest", "AllowOtherJoinMe", "MustUseCacheDB", "MustShareStoredValue", "MustShareStoredScore"}
                 AddField(s, s, MyDataCategory.Flag)
             Next
@@ -78,10 +79,13 @@ Namespace VIPServer.Registry
                     FieldValue("RegAccountID") = value
                 End Set
             End Property
-            Public ReadOnly Property RegState() As lbeRegState
+            Public Property RegState() As lbeRegState
                 Get
                     Return CType(IntValue("RegState"), lbeRegState)
                 End Get
+                Set(ByVal value As lbeRegState)
+                    FieldValue("RegState") = CInt(value)
+                End Set
             End Property
             Public ReadOnly Property RegWorkNo() As String
                 Get
@@ -102,10 +106,13 @@ Namespace VIPServer.Registry
                 End Get
             End Property
             ''' <summary>Above 0: a trial registration.</summary>
-            Public ReadOnly Property IsTesting() As Integer
+            Public Property IsTesting() As Integer
                 Get
                     Return IntValue("IsTesting")
                 End Get
+                Set(ByVal value As Integer)
+                    FieldValue("IsTesting") = value
+                End Set
             End Property
             Public ReadOnly Property ProfessionID() As Integer
                 Get

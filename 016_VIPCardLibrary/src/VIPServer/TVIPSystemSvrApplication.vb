@@ -128,10 +128,42 @@ End Class
 Public Class TVIPSystemSvrApplication
     Inherits TVIPCardSvrApplicationLib
 
-    ''' <summary>Stores a new registration on the server (in the caller's transaction); errors go to DB.Errors.</summary>
+    ''' <summary>
+    ''' Sets up a new registration on the server (in the caller's transaction), stored first if it
+    ''' is not yet: a top shop, an administrator group with the rights of the administrator groups
+    ''' of the trade's template, the registration's worker (RegWorkNo / RegPassword) as its
+    ''' administrator, and the trade's core parameters. Errors go to DB.Errors.
+    ''' </summary>
     Public Function Register(ByVal oRegistryRecord As CRegistryTbl.CRegistryRecord) As Boolean
-        Return oRegistryRecord.Submit()
+        If Not oRegistryRecord.CheckExist() AndAlso Not oRegistryRecord.SubmitExtend(False) Then Return False
+        Dim oIDs As New CIDGeneratorTbl(Me)
+        Dim sShopName As String = oRegistryRecord.StrValue("CompanyName")
+        Dim aValues() As TFieldBase = {
+            New TFieldBase("RegisterID", "", MyDataCategory.Integer) With {.Value = oRegistryRecord.RegisterID},
+            New TFieldBase("ShopID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("Sales_Shop")},
+            New TFieldBase("GroupID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("HR_UGroup")},
+            New TFieldBase("UserID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("HR_User")},
+            New TFieldBase("ShopName", "", MyDataCategory.General) With {.Value = If(sShopName = "", "总店", sShopName)},
+            New TFieldBase("WorkerNo", "", MyDataCategory.General) With {.Value = oRegistryRecord.RegWorkNo},
+            New TFieldBase("Password", "", MyDataCategory.General) With {.Value = oRegistryRecord.RegPassword},
+            New TFieldBase("TemplateID", "", MyDataCategory.Integer) With {.Value = GetTemplateRegisterID(oRegistryRecord.ProfessionID)}}
+        ExecWithValues("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID, ShopOwnerUserID) values (@ShopID, @RegisterID, @ShopName, 0, @UserID)", aValues)
+        ExecWithValues("insert into HR_UGroup (GroupID, RegisterID, ShopID, GroupName, GroupType) values (@GroupID, @RegisterID, @ShopID, '系统管理员', 1)", aValues)
+        ExecWithValues("insert into HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) values (@UserID, @RegisterID, @ShopID, @WorkerNo, '系统管理员', @Password, @GroupID, @ShopID)", aValues)
+        ExecWithValues("insert into HR_UGroupRight (RegisterID, GroupID, FuncID) select distinct cast(@RegisterID as integer), cast(@GroupID as integer), r.FuncID from HR_UGroupRight r join HR_UGroup g on g.GroupID=r.GroupID where g.RegisterID=@TemplateID and g.GroupType=1", aValues)
+        If DB.HasError Then Return False
+        Return CopyTemplateRows(oRegistryRecord, Me, "Sys_CoreParameter", False)
     End Function
+
+    ''' <summary>Runs a statement with those of the values its SQL names.</summary>
+    Private Sub ExecWithValues(ByVal sql As String, ByVal aValues() As TFieldBase)
+        If DB.HasError Then Return
+        Dim cmd As lbcCommandBase = DB.CreateUpdatingCmd(sql)
+        For Each f As TFieldBase In aValues
+            If sql.Contains(f.ParameterName) Then cmd.AddParameter(f)
+        Next
+        cmd.Execute()
+    End Sub
 
     ''' <summary>The client's registration row becomes the server's (licence switches, dates, limits).</summary>
     Public Function UpdateRegistry(ByVal oRegistryRecord As CRegistryTbl.CRegistryRecord, ByVal oClientApp As TApplicationBase) As Boolean
