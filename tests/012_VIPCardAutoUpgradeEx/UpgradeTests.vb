@@ -6,7 +6,7 @@ Imports VIPCardLibrary.VIPServer.Registry
 ''' The upgrade tool (012) as the main program starts it: the instruction file beside it, the
 ''' upgrade server from UpgradeServer.ini (a fresh database from the shipped script with a
 ''' published version), the client folder and database of the instruction file. Main opens the
-''' window; the test presses 升级 and answers the closing message.
+''' window; the test presses 升级 (and 停止) and answers the closing message.
 ''' </summary>
 Public Class UpgradeTests
     Implements IDisposable
@@ -39,12 +39,18 @@ Public Class UpgradeTests
         End Using
     End Function
 
-    ''' <summary>Publishes version 2.0 of trade 0 with the given commands and one file, writes the settings and the instruction file (installed 1.0), runs the tool.</summary>
-    Private Sub RunUpgrade(ByVal sHeaderCmds As String, ByVal sChangeCmds As String)
+    ''' <summary>
+    ''' Publishes version 2.0 of trade 0 with the given commands and its files, writes the settings
+    ''' and the instruction file (installed 1.0) and runs the tool. With bStopAndResume 停止 is
+    ''' pressed at once and 升级 again once the run has paused; returns whether the paused run had
+    ''' left the second file unwritten.
+    ''' </summary>
+    Private Function RunUpgrade(ByVal sHeaderCmds As String, ByVal sChangeCmds As String, Optional ByVal bStopAndResume As Boolean = False) As Boolean
         Exec(m_SvrDB, "update Sys_Registry set MaxShopCount=7 where RegisterID=1")
         Exec(m_SvrDB, "insert into Svr_VersionHeader (VersionID, ProfessionID, VersionNbr, SubVersionNbr, VersionState, UpdDatabaseObject, UpdUserRegistry, CmdsForFirebird) values (1, 0, 2, 0, 0, 1, 1, @p0)", sHeaderCmds)
         Exec(m_SvrDB, "insert into Svr_DBChangeHistory (ChangeID, ProfessionID, VersionNbr, SubVersionNbr, CmdsForFirebird) values (1, 0, 2, 0, @p0)", sChangeCmds)
         Exec(m_SvrDB, "insert into Svr_VersionDetail (VersionID, FileID, FileName, FileBody) values (1, 1, 'VIPCardForms.exe', @p0)", Text.Encoding.ASCII.GetBytes("new"))
+        If bStopAndResume Then Exec(m_SvrDB, "insert into Svr_VersionDetail (VersionID, FileID, FileName, FileBody) values (1, 2, 'Menus\FuncList.mnu', @p0)", Text.Encoding.ASCII.GetBytes("menu"))
         File.WriteAllBytes(Path.Combine(m_ClientDir, "VIPCard.exe"), Text.Encoding.ASCII.GetBytes("old"))
         File.WriteAllText(Path.Combine(StartupDir(), "UpgradeServer.ini"), "[UpgradeServer]" & vbLf & "ServerIP=127.0.0.1" & vbLf & "DBFile=" & m_SvrDB & vbLf)
         Dim oInfo As New CUpgradeInfo(m_ClientDir)
@@ -54,13 +60,19 @@ Public Class UpgradeTests
 
         Dim tMain As Type = m_Asm.GetType("VIPCardAutoUpgradeEx.mdlMain")
         tMain.GetField("g_App").SetValue(Nothing, Nothing)
-        Dim fm As Form = Nothing
+        Dim fm As Form = Nothing, bResumed As Boolean = False, bPausedBeforeSecond As Boolean = False
+        Dim fClick As Action(Of String) = Sub(sButton) CType(fm.Controls.Find(sButton, True)(0), Button).PerformClick()
         Using oTimer As New Timer With {.Interval = 300}, oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             AddHandler oTimer.Tick, Sub()
                                         For Each f As Form In Application.OpenForms
                                             If fm Is Nothing AndAlso f.Name = "frmUpgrade" AndAlso f.Visible Then
                                                 fm = f
-                                                CType(f.Controls.Find("btnStart", True)(0), Button).PerformClick()
+                                                fClick("btnStart")
+                                                If bStopAndResume Then fClick("btnStop")
+                                            ElseIf bStopAndResume AndAlso f Is fm AndAlso Not bResumed AndAlso fm.Controls.Find("btnStart", True)(0).Enabled Then
+                                                bResumed = True
+                                                bPausedBeforeSecond = Not File.Exists(Path.Combine(m_ClientDir, "Menus", "FuncList.mnu"))
+                                                fClick("btnStart")
                                             End If
                                         Next
                                     End Sub
@@ -70,7 +82,8 @@ Public Class UpgradeTests
         Assert.NotNull(fm)
         ' the tool leaves its connection to the client database to the end of the process
         CType(fm.GetType().GetField("m_ClientApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fm), VIPCardLibrary.TVIPCardApplication).DB.ReleaseResouce()
-    End Sub
+        Return bPausedBeforeSecond
+    End Function
 
     Private Function ClientTableExists(ByVal sTable As String) As Boolean
         Return CInt(Exec(m_ClientDB, "select count(*) from RDB$RELATIONS where RDB$RELATION_NAME=@p0", sTable)) > 0
@@ -94,10 +107,11 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
-    Public Sub Upgrade_FailingSqlIsLoggedAndTheRestStillRuns()
-        RunUpgrade("INSERT INTO NO_SUCH_TABLE VALUES (1);CREATE TABLE T_AFTER (A INTEGER)", "")
+    Public Sub Upgrade_FailingSqlIsLogged_StopPausesAfterAFile_StartResumesWithTheRest()
+        Assert.True(RunUpgrade("INSERT INTO NO_SUCH_TABLE VALUES (1);CREATE TABLE T_AFTER (A INTEGER)", "", True))
         Assert.True(ClientTableExists("T_AFTER"))
         Assert.Contains("NO_SUCH_TABLE", File.ReadAllText(Path.Combine(StartupDir(), "ErrorLog.txt")).ToUpper())
         Assert.Equal("new", File.ReadAllText(Path.Combine(m_ClientDir, "VIPCard.exe")))
+        Assert.Equal("menu", File.ReadAllText(Path.Combine(m_ClientDir, "Menus", "FuncList.mnu")))
     End Sub
 End Class
