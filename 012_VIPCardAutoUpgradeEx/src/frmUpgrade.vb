@@ -61,10 +61,10 @@ Public Class frmUpgrade
     Private Sub pCallBackExeApp()
         Dim sFullClientFileName, sPath, sFile, sAppFile As String
         sPath = Application.StartupPath
-        If Mid(sPath, Len(sPath), 1) = "\" Then
+        If Mid(sPath, Len(sPath), 1) = IO.Path.DirectorySeparatorChar Then
             sPath = Mid(sPath, 1, Len(sPath) - 1)
         End If
-        sFile = RightString(sPath, "\")
+        sFile = RightString(sPath, IO.Path.DirectorySeparatorChar)
         sPath = Mid(sPath, 1, Len(sPath) - Len(sFile))
         sAppFile = g_UpgradeInfo.VipCardExeFileName
         If InStr(sAppFile, ".exe", CompareMethod.Text) > 0 Then
