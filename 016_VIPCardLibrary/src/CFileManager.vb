@@ -49,10 +49,10 @@ Public Class CFileManager
         End Get
     End Property
 
-    ''' <summary>The folder of the upgrade tool (012 is built beside the program).</summary>
+    ''' <summary>The folder of the upgrade tool (012 is built in AutoUpgrade under the program; it restarts the program from the folder above).</summary>
     Public ReadOnly Property AutoUpgradePath() As String
         Get
-            Return m_AppPath
+            Return m_AppPath & "AutoUpgrade\"
         End Get
     End Property
 

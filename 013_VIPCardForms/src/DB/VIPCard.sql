@@ -690,3 +690,72 @@ INSERT INTO Sys_MsgSetting (RegisterID, Enabled, MsgSupplierID, MsgUnitPrice) VA
 INSERT INTO HR_WKType (PosiID, RegisterID, ShopID, PosiName) VALUES (1, 1, 0, '店长');
 INSERT INTO HR_WKType (PosiID, RegisterID, ShopID, PosiName) VALUES (2, 1, 0, '收银员');
 INSERT INTO HR_WKType (PosiID, RegisterID, ShopID, PosiName) VALUES (3, 1, 0, '服务员');
+
+-- ==== VIPServer (registry and upgrade server) ====
+-- The upgrade server's database is a VIP card database too (its Sys_Registry holds every
+-- registration), with these tables: the trades, the published versions and their files, and the
+-- database changes of each version. Text of the commands: statements split at semicolons, or a
+-- block between the markers BlockStart and BlockEnd in comment brackets.
+CREATE TABLE Svr_Profession (
+    ProfessionID INTEGER NOT NULL PRIMARY KEY,
+    ProfessionName VARCHAR(100),
+    TemplateRegisterID INTEGER DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Svr_VersionHeader (
+    VersionID INTEGER NOT NULL PRIMARY KEY,
+    ProfessionID INTEGER DEFAULT 0,
+    VersionNbr INTEGER DEFAULT 0,
+    SubVersionNbr INTEGER DEFAULT 0,
+    EffectDate TIMESTAMP,
+    VersionState SMALLINT DEFAULT 0,
+    UpdDatabaseObject SMALLINT DEFAULT 0,
+    UpdUserRegistry SMALLINT DEFAULT 0,
+    UpdFirstNavNotice SMALLINT DEFAULT 0,
+    UpdMsgTemplate SMALLINT DEFAULT 0,
+    UpdNavigate SMALLINT DEFAULT 0,
+    UpdProfessionRights SMALLINT DEFAULT 0,
+    UpdUserCoreParam SMALLINT DEFAULT 0,
+    CmdsForFirebird BLOB SUB_TYPE TEXT,
+    CmdsForMSSql BLOB SUB_TYPE TEXT,
+    CmdsForOracle BLOB SUB_TYPE TEXT,
+    Note VARCHAR(1000),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Svr_VersionDetail (
+    VersionID INTEGER NOT NULL,
+    FileID INTEGER NOT NULL,
+    FileName VARCHAR(255) NOT NULL,
+    FileBody BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (VersionID, FileID)
+);
+
+CREATE TABLE Svr_DBChangeHistory (
+    ChangeID INTEGER NOT NULL PRIMARY KEY,
+    ProfessionID INTEGER DEFAULT 0,
+    VersionNbr INTEGER DEFAULT 0,
+    SubVersionNbr INTEGER DEFAULT 0,
+    CmdsForFirebird BLOB SUB_TYPE TEXT,
+    CmdsForMSSql BLOB SUB_TYPE TEXT,
+    CmdsForOracle BLOB SUB_TYPE TEXT,
+    Note VARCHAR(1000),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- What the applicant of a registration enters (frmRegistry).
+ALTER TABLE Sys_Registry ADD CompanyName VARCHAR(100), ADD AddressLine1 VARCHAR(100), ADD AddressLine2 VARCHAR(100),
+    ADD AddressLine3 VARCHAR(100), ADD AddressLine4 VARCHAR(100), ADD ContactPerson VARCHAR(50),
+    ADD ContactSexID INTEGER DEFAULT 0, ADD ContactQQ VARCHAR(50);
+
+-- A new registration takes the next RegisterID. The one trade of a fresh install has the seed
+-- registration's groups, rights and parameters as its templates.
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_Registry', 'RegisterID', 1);
+INSERT INTO Svr_Profession (ProfessionID, ProfessionName, TemplateRegisterID) VALUES (0, '通用', 1);

@@ -52,8 +52,10 @@ Namespace VIPServer.Registry
             ReadVersion(New [LIB].[Lib].CIni(GetUpgradeInfoFile(m_AppPath)))
         End Sub
 
+        ''' <summary>Writes the installed version to the program's folder; after an upgrade (012) the new version is the installed one.</summary>
         Public Sub SaveToFile()
-            WriteVersion(New [LIB].[Lib].CIni(GetUpgradeInfoFile(m_AppPath)))
+            If NewVersionNbr > 0 Then OldVersionNbr = NewVersionNbr : OldSubVersionNbr = NewSubVersionNbr
+            WriteVersion(New [LIB].[Lib].CIni(GetUpgradeInfoFile(ClientAppPath)))
         End Sub
 
         ''' <summary>Writes the version and the upgrade instructions to sFile.</summary>
