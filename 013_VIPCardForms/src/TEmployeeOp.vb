@@ -41,7 +41,7 @@ Public Class TMemberGradeOp
                     beldeLio.Enums.HorizontalAlignment.Center
                 oeColumn = .Columns.Add("DeleteBtn", "删除", 80)
                 oeColumn.ColumnType = beldeLio.Enums.NetGridColumnType.PictureButton
-                With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.List16px)
+                With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
                     oeColumn.ButtonImage = _
                         .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
 
@@ -51,7 +51,7 @@ Public Class TMemberGradeOp
             Dim oeColumn As beldeLio.lbnCommon.ExportedColumn
             oeColumn = oGrid.Columns.Add("DeleteBtn", "删除", 80)
             oeColumn.ColumnType = beldeLio.Enums.NetGridColumnType.PictureButton
-            With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.List16px)
+            With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
                 oeColumn.ButtonImage = _
                     .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             End With

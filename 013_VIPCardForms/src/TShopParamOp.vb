@@ -63,14 +63,14 @@ Public Class TShopParamOp
                 col.Width = .Width - 80 - .Rows.DefaultRowHeight
                 col = .Columns.Add("DeleteBtn", "删除", 80)
                 col.ColumnType = Enums.NetGridColumnType.gctImage
-                Dim oImgLst As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.img16)
-                col.ButtonImage = oImgLst.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.itmDelete))
+                Dim oImgLst As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+                col.ButtonImage = oImgLst.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
                 oImgLst = Nothing
             Else
                 col = .Columns.Add("DeleteBtn", "删除", 80)
                 col.ColumnType = Enums.NetGridColumnType.gctImage
-                Dim oImgLst As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.img16)
-                col.ButtonImage = oImgLst.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.itmDelete))
+                Dim oImgLst As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+                col.ButtonImage = oImgLst.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
                 oImgLst = Nothing
             End If
 

@@ -74,7 +74,7 @@ Public Class frmGetAllLowerMembers
         ' those below.
         oTbl.Rows.AddObject(oMemberRecord, -1)
 
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.imgMemberType)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.UserIntroducer)
         For n As Integer = 0 To oTbl.Rows.UBound
             m_CategTreeViewMgr.AddNode(oTbl.Rows(n))
         Next
@@ -104,7 +104,7 @@ Public Class frmGetAllLowerMembers
             ' the tree includes the member alongside the chain above.
             oTbl.Rows.AddObject(oMemberRecord, -1)
 
-            m_IntroTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.imgMemberType)
+            m_IntroTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.UserIntroducer)
             For n As Integer = 0 To oTbl.Rows.UBound
                 m_IntroTreeViewMgr.AddNode(oTbl.Rows(n))
             Next

@@ -84,9 +84,9 @@ Public Class frmLoginMulti
                 ' This form implements IExecServerCmd and is handed to the socket, so commands
                 ' pushed by the server arrive through ExecServerCmd.
                 m_ClientSkt = New CDoubleSocket(Me)
-                m_SocketResult = New CSocketResult(lbeSocketResultID.Sucess, "")
+                m_SocketResult = New CSocketResult(lbeSocketResultID.OK, "")
 
-                Dim oCmd As New CUserCmd(g_App.RegisterID, g_App.CurrentUser.UserID, CUserCmd.lbeClientCmdType.CommandLogon)
+                Dim oCmd As New CUserCmd(g_App.RegisterID, g_App.CurrentUser.UserID, CUserCmd.lbeClientCmdType.Login)
 
                 m_HostName = PCInfo.GetHostHame()
                 oCmd.PCName = m_HostName
@@ -105,25 +105,25 @@ Public Class frmLoginMulti
                     Else
 
                         Select Case Result.ServerCmdType
-                            Case CUserCmd.lbeServerCmdType.CmdResultLogonOK
+                            Case CUserCmd.lbeServerCmdType.AllowLogin
                                 m_bLogin = True
                                 Exit While
-                            Case CUserCmd.lbeServerCmdType.CmdResultExceedLimits
+                            Case CUserCmd.lbeServerCmdType.MoreThanMaxConnCount
 
                                 MsgBox("超过最大连接数！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
                                 Return
-                            Case CUserCmd.lbeServerCmdType.CmdResultAlreadyLogOn
+                            Case CUserCmd.lbeServerCmdType.RejectIt
 
                                 If (Temp > 0) Then
 
                                     Return
                                 End If
 
-                                ' Yes sends a Kickout for this user and PC name, and the loop then
+                                ' Yes sends a LoginForce for this user and PC name, and the loop then
                                 ' re-checks the server's reply to it.
                                 If (MsgBox("当前用户已在其他地方登录，要强行进行系统吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, g_App.MsgBoxTitle) = vbYes) Then
 
-                                    oCmd = New CUserCmd(g_App.RegisterID, g_App.CurrentUser.UserID, CUserCmd.lbeClientCmdType.Kickout)
+                                    oCmd = New CUserCmd(g_App.RegisterID, g_App.CurrentUser.UserID, CUserCmd.lbeClientCmdType.LoginForce)
                                     oCmd.PCName = m_HostName
                                     Result = m_ClientSkt.SendCmd(cboServers.Text, 12998, oCmd)
                                 Else
@@ -139,7 +139,7 @@ Public Class frmLoginMulti
 
                 End While
 
-                If (m_SocketResult.ResultID <> lbeSocketResultID.Sucess) Then
+                If (m_SocketResult.ResultID <> lbeSocketResultID.OK) Then
                     If Not (BackgroundWorker1.IsBusy) Then
 
 
@@ -465,7 +465,7 @@ Public Class frmLoginMulti
 
 
             If (m_bLogin) Then
-                Dim oCmd As New CUserCmd(g_App.RegisterID, g_App.CurrentUser.UserID, CUserCmd.lbeClientCmdType.CommandLogout)
+                Dim oCmd As New CUserCmd(g_App.RegisterID, g_App.CurrentUser.UserID, CUserCmd.lbeClientCmdType.Logout)
                 oCmd.PCName = m_HostName
                 Dim Result As CUserCmd = m_ClientSkt.SendCmd(cboServers.Text, 12998, oCmd)
             End If
@@ -480,7 +480,7 @@ Public Class frmLoginMulti
         Select Case oUserCmd.ServerCmdType
             ' m_bLogin is cleared before Close, so SafeLogout in FormClosing sends no logout for a
             ' session the server has already handed to another PC.
-            Case CUserCmd.lbeServerCmdType.CmdResultKickOut
+            Case CUserCmd.lbeServerCmdType.ForceLogout
                 MsgBox("当前用户，已经在其它电脑登录了！程序自动退出")
 
                 m_bLogin = False
@@ -496,10 +496,10 @@ Public Class frmLoginMulti
                     BackgroundWorker1.CancelAsync()
                 End If
                 Me.Close()
-            Case CUserCmd.lbeServerCmdType.CmdResultExceedLimits
+            Case CUserCmd.lbeServerCmdType.MoreThanMaxConnCount
 
                 MsgBox("超过连接数量")
-            Case CUserCmd.lbeServerCmdType.CmdResultOK
+            Case CUserCmd.lbeServerCmdType.AllowIt
 
         End Select
     End Sub

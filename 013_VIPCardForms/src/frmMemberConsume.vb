@@ -250,7 +250,7 @@ Public Class frmMemberConsume
         Dim fAmount As Double = m_OrdHeaderFormula.SalesOrderHeaderRecord.TotalAmountDiscount
         ' The customer display shows the header's discounted total, the same value as
         ' txtTotalAmountDiscount.
-        TCommonOperation.gCustomerDisplay(VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.cdtPrice, CStr(fAmount))
+        TCommonOperation.gCustomerDisplay(VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.Price, CStr(fAmount))
     End Sub
 
     Public Function CurrentTable() As lbDataAccessHelper.lbnDataAccess.TTableBase
@@ -310,7 +310,7 @@ Public Class frmMemberConsume
 
             col = .Columns.Add("DeleteBtn", "删除", 50)
             col.ColumnType = beldeLio.Enums.NetGridColumnType.BtnCell
-            Dim oImgList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.iml20x20)
+            Dim oImgList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
             col.ButtonImage = oImgList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             oImgList = Nothing
             .AllowUserToAddRows = False
@@ -502,7 +502,7 @@ Public Class frmMemberConsume
 
         LoadTreeViews()
         If C_StartQickFindProduct Then
-            g_App.CacheContainer.ProductStkListItems.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.iml10x10)
+            g_App.CacheContainer.ProductStkListItems.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductTree)
             KList.Init(g_App.CacheContainer.ProductStkListItems)
         End If
         grdDetail.GridID = "opMemberConsumeList"
@@ -1048,8 +1048,8 @@ Public Class frmMemberConsume
         With ErrorProvider1
             ' ErrorProvider is used only to show a product icon beside the name label, with the
             ' name as its tooltip.
-            If .Icon IsNot g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Size16x16) Then .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Size16x16)
-            .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Size16x16)
+            If .Icon IsNot g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small) Then .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small)
+            .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small)
             .SetIconAlignment(lblProductName, ErrorIconAlignment.MiddleLeft)
             .SetError(Me.lblProductName, oDetailRecord.ProductName)
         End With
@@ -1113,7 +1113,7 @@ Public Class frmMemberConsume
             Else
                 sPortName = oHardwareSetting.GetCustomerDisplayPortNumName
                 nBaudRate = oHardwareSetting.CustomerDisplayBaudRate
-                VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.SendTestData(Nothing, VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.cdtOpenMoneyBox, "", sPortName, nBaudRate)
+                VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.SendTestData(Nothing, VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.OpenMoneyBox, "", sPortName, nBaudRate)
             End If
         End If
         oHardwareSetting = Nothing

@@ -250,11 +250,11 @@ Partial Public Class frmMemberConsumeEx
     Private Sub OnSetProductName(ByVal oDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord)
 
         With ErrorProvider1
-            If Not .Icon Is g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.i16X16) Then
-                .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.i16X16)
+            If Not .Icon Is g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small) Then
+                .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small)
             End If
 
-            .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.i16X16)
+            .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small)
             .SetIconAlignment(Me.lblProductName, ErrorIconAlignment.MiddleLeft)
             .SetError(Me.lblProductName, oDetailRecord.ProductName)
 
@@ -347,7 +347,7 @@ Partial Public Class frmMemberConsumeEx
         ' The customer display shows the total after discounts, the same value as the amount
         ' received box.
         nTotalSalesAmount = m_OrdHeaderFormula.SalesOrderHeaderRecord.TotalAmountDiscount
-        TCommonOperation.gCustomerDisplay(VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.ShowTotalCost, nTotalSalesAmount)
+        TCommonOperation.gCustomerDisplay(VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.Price, nTotalSalesAmount)
     End Sub
 
     Public Function CurrentTable() As lbDataAccessHelper.lbnDataAccess.TTableBase
@@ -416,9 +416,9 @@ Partial Public Class frmMemberConsumeEx
             ' grdDetail_CellButtonClick.
             oColumn = .Columns.Add("DeleteBtn", "删除", 50)
             oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.ColumnButton
-            Dim oImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.mMain)
+            Dim oImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
 
-            oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.miRecycleBin))
+            oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             oImageList = Nothing
 
             .AllowUserToAddRows = False
@@ -602,7 +602,7 @@ Partial Public Class frmMemberConsumeEx
         LoadTreeViews()
 
         If mdlConstVars.C_StartQickFindProduct Then
-            g_App.CacheContainer.ProductStkListItems.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.mProducts)
+            g_App.CacheContainer.ProductStkListItems.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductTree)
             KList.Init(g_App.CacheContainer.ProductStkListItems)
         End If
 

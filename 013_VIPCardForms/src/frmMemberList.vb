@@ -181,7 +181,7 @@ Public Class frmMemberList
             ' The context menu is built even when this form's function is missing from the user's
             ' rights. In that case it has no items from here.
             Me.grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-            Me.grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.MainForm_toolbar)
+            Me.grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         End If
     End Sub
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick
@@ -696,7 +696,7 @@ Public Class frmMemberList
         'TreeViews的初始化
         Dim oMemberGradeTbl As New CMemberGradeTbl(g_App)
         oMemberGradeTbl.LoadFromTable()
-        Me.m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.List16x16_1)
+        Me.m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.NormalTreeView)
         m_CategTreeViewMgr.AddNode(New TreeViewMgrDefaultNode("全部"))
         For i As Integer = 0 To oMemberGradeTbl.Rows.UBound
             m_CategTreeViewMgr.AddNode(oMemberGradeTbl.Rows(i))

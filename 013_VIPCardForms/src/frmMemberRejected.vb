@@ -700,7 +700,7 @@ Public Class frmMemberRejected
                 nDefBaud = oHardware.CustomerDisplayBaudRate
                 VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc _
                                                            .SendTestData(Nothing, _
-                                                                 VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.钱箱, _
+                                                                 VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.OpenMoneyBox, _
                                                                    "", _
                                                                    sPort, nDefBaud _
                                                                   )

@@ -584,7 +584,7 @@ Public Class frmMemberStoreValue
                 Else
                     sText = .GetCustomerDisplayPortNumName()
                     nBaudRate = .CustomerDisplayBaudRate
-                    VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.SendTestData(Nothing, VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.Display, "", sText, nBaudRate)
+                    VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.SendTestData(Nothing, VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.OpenMoneyBox, "", sText, nBaudRate)
                 End If
 
             End If

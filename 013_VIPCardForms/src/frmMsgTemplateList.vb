@@ -30,9 +30,9 @@ Public Class frmMsgTemplateList
 
     Public Sub OnCreateMenus()
         With m_MenuManager.Items
-            .AddMenuItem("prAddNew", "新增模板", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.prAddNew))
+            .AddMenuItem("prAddNew", "新增模板", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.AddNew))
             .AddSeperator()
-            .AddMenuItem("prDelete", "删除模板", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.prDelete))
+            .AddMenuItem("prDelete", "删除模板", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
         End With
     End Sub
 
@@ -55,7 +55,7 @@ Public Class frmMsgTemplateList
         OnCreateMenus()
         pInitMsgTemplateTbl()
         With Me.tvLeft
-            .ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.g16))
+            .ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons))
         End With
 
         With m_MsgTemplateTbl
@@ -250,7 +250,7 @@ Public Class frmMsgTemplateList
         m_CategTreeViewMgr = New TreeViewManager(tvLeft)
         Dim oMsgTemplateTbl As New CMsgTemplateTbl(g_App)
         oMsgTemplateTbl.LoadFromTable()
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.g32)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.NormalTreeView)
         ' Category nodes take the type value as their key and "0" as their parent, so template
         ' rows loaded next can hang under them.
         m_CategTreeViewMgr.AddNode(New TreeViewMgrDefaultNode("系统模板", CStr(lbeMsgTemplateType.Sys), CStr(0)))

@@ -308,7 +308,7 @@ Partial Public Class frmOrderManage
     Private Sub LoadTreeViews()
         m_CategTreeViewMgr = New lbDataAccessHelper.lbnDragTree.TreeViewManager(Me.tvLeft)
 
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.SmallIcons)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.NormalTreeView)
 
         ' The "全部" node is created without a type value or parent key.
         m_CategTreeViewMgr.AddNode(New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode("全部"))

@@ -276,7 +276,7 @@ Public Class frmPosConsume
 
         Dim nAmount As Double = m_OrdHeaderFormula.SalesOrderHeaderRecord.TotalAmountDiscount
         ' Sends the order total to the customer display after every change.
-        TCommonOperation.gCustomerDisplay(CustomerDispiayType.orderTotal, nAmount)
+        TCommonOperation.gCustomerDisplay(CustomerDispiayType.Price, nAmount)
     End Sub
 
     Public Function CurrentTable() As lbDataAccessHelper.lbnDataAccess.TTableBase
@@ -352,8 +352,8 @@ Public Class frmPosConsume
         oColumn = oNetGrid.Columns.Add("DeleteBtn", "删除", 50)
         oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
 
-        Dim oImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.Small)
-        oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.操作员管理))
+        Dim oImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+        oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
         oImageList = Nothing
 
         oNetGrid.AllowUserToAddRows = False

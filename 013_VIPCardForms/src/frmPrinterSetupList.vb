@@ -37,7 +37,7 @@ Public Class frmPrinterSetupList
         Me.m_CategTreeViewMgr.AddNode(New lbnDragTree.TreeViewMgrDefaultNode("采购单打印", Enums.lbePrinterCateg.PurchasePrinter, "0"))
         Me.m_CategTreeViewMgr.AddNode(New lbnDragTree.TreeViewMgrDefaultNode("销售单打印", Enums.lbePrinterCateg.SalePrinter, "0"))
         Me.m_CategTreeViewMgr.AddNode(New lbnDragTree.TreeViewMgrDefaultNode("图表打印机", Enums.lbePrinterCateg.ChartDocument, "0"))
-        Me.m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.IL16)
+        Me.m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.NormalTreeView)
         Me.m_CategTreeViewMgr.LoadTree(False, True)
 
         If Me.tvLeft.Nodes.Count > 0 Then

@@ -175,7 +175,7 @@ Partial Public Class frmProduct
         oCol = oGrid.Columns.Add("DeleteBtn", "删除", 80)
         oCol.ColumnType = beldeLio.Enums.NetGridColumnType.Button
 
-        Dim oImgList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.MenuImgList)
+        Dim oImgList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         oCol.ButtonImage = oImgList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
         oImgList = Nothing
 

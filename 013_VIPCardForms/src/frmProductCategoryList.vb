@@ -191,7 +191,7 @@ Public Class frmProductCategoryList
     Private Sub LoadTreeViews()
         If m_UnionShopTreeViewControler Is Nothing Then
             m_UnionShopTreeViewControler = New CUnionShopTreeViewControler(g_App, Me.tvShop)
-            m_UnionShopTreeViewControler.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.imgListMainForm)
+            m_UnionShopTreeViewControler.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ShopTree)
         End If
         m_UnionShopTreeViewControler.LoadTreeView()
     End Sub

@@ -309,7 +309,7 @@ Public Class frmProductList
             End If
 
             grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.Advanced16)
+            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         End If
     End Sub
 
@@ -447,7 +447,7 @@ Public Class frmProductList
 
         Me.OnCreateMenus()
 
-        grd.ImageList = g_App.AppService.GetImageList(lbeMenuImgList.Advanced16)
+        grd.ImageList = g_App.AppService.GetImageList(lbeMenuImgList.ProductTree)
 
 
         ' The combos are created above. LoadUserSearchs and LoadUserSorts do nothing when their
@@ -461,7 +461,7 @@ Public Class frmProductList
         If C_StartQickFindProduct Then
 
             g_App.CacheContainer.LoadProducts()
-            g_App.CacheContainer.ProductStkListItems.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.PriceStd24)
+            g_App.CacheContainer.ProductStkListItems.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductTree)
             KList.Init(g_App.CacheContainer.ProductStkListItems)
 
         End If

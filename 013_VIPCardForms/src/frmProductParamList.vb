@@ -133,7 +133,7 @@ Public Class frmProductParamList
                 m_MenuManager.AddFromFuncs(MyFuncs)
             End If
             grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.MenuItems)
+            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         End If
     End Sub
     Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick
@@ -265,7 +265,7 @@ Public Class frmProductParamList
         Dim sql As New CShopTbl(g_App, g_App.CurrentUser)
 
         sql.LoadFromTable()
-        MyDragTree.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.Stores)
+        MyDragTree.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ShopTree)
         Dim i As Integer
         For i = 0 To sql.Rows.UBound
             MyDragTree.AddNode(sql.Rows.Item(i))
@@ -297,7 +297,7 @@ Public Class frmProductParamList
         Dim MyRec As CProductCategoryTbl.CProductCategoryRecord
         Dim MyTbl As New CProductCategoryTbl(g_App, True)
         MyTbl.LoadFromTable()
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.Categories)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductCateg)
         Dim sql As New CProductCategoryTbl(g_App, True)
         m_ShopCategoryItems = sql.GetShopCategoryIDItems(nShopID)
 

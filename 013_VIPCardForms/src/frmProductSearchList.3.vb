@@ -126,18 +126,18 @@ Partial Public Class frmProductSearchList
 
             oColumn = .Columns.Add("btnModify", "修改", 50)
             oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
-            imgs = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.lbm16Image)
-            oColumn.ButtonImage = imgs.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.lbmItem_AddEx))
+            imgs = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = imgs.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.AddNew))
 
             oColumn = .Columns.Add("btnSearch", "搜索", 50)
             oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
-            imgs = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.lbm16Image)
-            oColumn.ButtonImage = imgs.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.lbmItem_Search))
+            imgs = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = imgs.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Enquiry))
 
             oColumn = .Columns.Add("btnDelete", "删除", 50)
             oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
-            imgs = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.lbm16Image)
-            oColumn.ButtonImage = imgs.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.lbmItem_DeleteEx))
+            imgs = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = imgs.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
 
 
             ' The three button columns take 3 x 50 = 150 pixels and another 50 is held back, so a

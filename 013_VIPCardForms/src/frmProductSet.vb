@@ -50,13 +50,13 @@ Partial Public Class frmProductSet
     Public Sub OnCreateMenus()
         '创建菜单项
         With Me.m_MenuManager.Items
-            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(lbeMenuItemIcon.mnFuncSet))
+            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(lbeMenuItemIcon.Config))
             .AddSeperator()
-            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(lbeMenuItemIcon.mnSystemSet))
+            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(lbeMenuItemIcon.Properties))
         End With
 
         Me.grdDetail.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        Me.grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.prMenuIcon)
+        Me.grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
     End Sub
 
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs)
@@ -293,8 +293,8 @@ Partial Public Class frmProductSet
                 col = .Columns.Add("DeleteBtn", "删除", 80)
                 col.ColumnType = beldeLio.Enums.NetGridColumnType.lgsButtonColumn
                 col.ReadOnly = True
-                Dim listImg As ImageList = TAppService.gGetImageList(lbeMenuImgList.prMenuIcon)
-                col.ButtonImage = listImg.Images(TAppService.gGetImageKey(lbeMenuItemIcon.mnDeleteItem))
+                Dim listImg As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
+                col.ButtonImage = listImg.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
                 listImg = Nothing
 
                 .ExpandLastColumnWidth = False

@@ -257,7 +257,7 @@ Public Class frmProgramTaskList
         Dim SC As Byte
         Me.tvLeft.Nodes.Clear()
         m_CategTreeViewMgr = New lbDataAccessHelper.lbnDragTree.TreeViewManager(Me.tvLeft)
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.Small16)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.NormalTreeView)
         OC = New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode("全部")
         m_CategTreeViewMgr.AddNode(OC)
         SC = 1

@@ -151,12 +151,12 @@ Public Class frmProgramTaskTypeList
     End Sub
     Public Sub OnCreateMenus() Implements IEnquiryForm.OnCreateMenus
         With Me.m_MenuManager.Items
-            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.lbmRightSetup))
+            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Config))
             .AddSeperator()
-            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.lbmParamSetup))
+            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
         End With
         Me.grd.ContextMenuStrip = Me.m_MenuManager.CreateContextMenuStrip(Nothing)
-        Me.grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.lbmSmallIcon)
+        Me.grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
 
     End Sub
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnMenu.CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick

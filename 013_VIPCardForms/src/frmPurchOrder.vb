@@ -135,8 +135,8 @@ Public Class frmPurchOrder
             oColumn.ReadOnly = True
 
             Dim il As ImageList
-            il = TAppService.gGetImageList(lbeMenuImgList.e16x16)
-            oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(lbeMenuItemIcon.rDeleteRecord))
+            il = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
             il = Nothing
 
             .SelectionManager.SelectionMode = NetGridSelectionMode.eFullRowSelect
@@ -469,8 +469,8 @@ Public Class frmPurchOrder
             oColumn.ColumnType = NetGridColumnType.eButtonColumn
 
             Dim il As ImageList
-            il = TAppService.gGetImageList(lbeMenuImgList.e16x16)
-            oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(lbeMenuItemIcon.rDeleteRecord))
+            il = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
             il = Nothing
 
             .AllowUserToAddRows = False

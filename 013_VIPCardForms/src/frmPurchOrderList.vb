@@ -134,10 +134,10 @@ Public Class frmPurchOrderList
         With Me.m_MenuManager.Items
             .AddMenuItem("prPrintOrder", "打印单据", TAppService.gGetImageKey(lbeMenuItemIcon.Print))
             .AddSeperator()
-            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(lbeMenuItemIcon.ParamSetup))
+            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(lbeMenuItemIcon.Properties))
         End With
         Me.grdHeader.ContextMenuStrip = Me.m_MenuManager.CreateContextMenuStrip(Nothing)
-        Me.grdHeader.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.SmallIcon)
+        Me.grdHeader.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
     End Sub
 
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnMenu.CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick

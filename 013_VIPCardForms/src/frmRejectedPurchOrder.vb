@@ -118,8 +118,8 @@ Public Class frmRejectedPurchOrder
             nCol.ColumnType = beldeLio.Enums.NetGridColumnType.ButtonCell
             nCol.Width = CInt(.Columns.DefaultColumnWidth / 2)
             nCol.ReadOnly = True
-            Dim ImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.MenuImageList32)
-            nCol.ButtonImage = ImageList.Images.Item(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.ddicCancel))
+            Dim ImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            nCol.ButtonImage = ImageList.Images.Item(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             ImageList = Nothing
 
             .SelectionManager.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Normal
@@ -407,8 +407,8 @@ Public Class frmRejectedPurchOrder
 
             oCol = .Columns.Add("DeleteBtn", "删除", 80)
             oCol.ColumnType = beldeLio.Enums.NetGridColumnType.ButtonCell
-            Dim ImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.MenuImageList32)
-            oCol.ButtonImage = ImageList.Images.Item(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.ddicCancel))
+            Dim ImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oCol.ButtonImage = ImageList.Images.Item(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             ImageList = Nothing
             .AllowUserToAddRows = False
             .ReadOnly = False

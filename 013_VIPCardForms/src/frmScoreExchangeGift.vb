@@ -202,8 +202,8 @@ Public Class frmScoreExchangeGift
 
             oCol = .Columns.Add("DeleteBtn", "删除", 80)
             oCol.ColumnType = beldeLio.Enums.NetGridColumnType.lbgrdButton
-            With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.menulittlebutton)
-                oCol.ButtonImage = .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.阅览细节))
+            With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+                oCol.ButtonImage = .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             End With
             .AllowUserToAddRows = False
             .ReadOnly = False

@@ -27,7 +27,7 @@ Public Class frmSelectMsgTemplate
         pInitMsgTemplateTbl()
 
         '上下文菜单
-        tvLeft.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.List16))
+        tvLeft.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons))
         ' LoadTreeViews selects the first node, which fires AfterSelect and reads
         ' m_MsgTemplateTbl, so pInitMsgTemplateTbl must run before it.
         LoadTreeViews()
@@ -91,7 +91,7 @@ Public Class frmSelectMsgTemplate
         Dim tbl As New CMsgTemplateTbl(g_App)
         tbl.LoadFromTable()
         Dim n As lbnDragTree.ITreeViewMgrTreeNode
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.List100)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.NormalTreeView)
 
         n = New lbnDragTree.TreeViewMgrDefaultNode("会员模板", CByte(lbeMsgTemplateType.CardMsgTemplate), 0)
         m_CategTreeViewMgr.AddNode(n)

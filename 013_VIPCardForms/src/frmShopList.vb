@@ -201,7 +201,7 @@ Public Class frmShopList
                 m_MenuManager.AddFromFuncs(subFuncs)
             End If
             grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.imlMenu32Bit)
+            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         End If
     End Sub
 

@@ -138,7 +138,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
                 m_MenuManager.AddFromFuncs(funcs)
             End If
             grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.SmallMenuIcon_Men)
+            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         End If
     End Sub
 

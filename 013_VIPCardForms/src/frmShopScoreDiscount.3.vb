@@ -45,7 +45,7 @@ Partial Public Class frmShopScoreDiscount
     Private Sub LoadTreeViews()
         If m_ShopTreeViewControler Is Nothing Then
             m_ShopTreeViewControler = New CShopTreeViewControler(g_App, tvShop)
-            m_ShopTreeViewControler.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.imgShop)
+            m_ShopTreeViewControler.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ShopTree)
             m_ShopTreeViewControler.HasAllNode = False
         End If
         m_ShopTreeViewControler.LoadTreeView()

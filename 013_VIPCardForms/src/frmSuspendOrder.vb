@@ -152,14 +152,14 @@ Public Class frmSuspendOrder
         Dim oItems As lbnMenu.CMenuItemList
 
         oItems = m_MenuManager.Items
-        oItems.AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.lbvmSetUpRights))
+        oItems.AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Config))
         oItems.AddSeperator()
-        oItems.AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.lbvmParamSetUp))
+        oItems.AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
 
         oItems = Nothing
 
         grdH.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing) '创建快捷菜单
-        grdH.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.lbvmFuncList_16)
+        grdH.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
 
     End Sub
 

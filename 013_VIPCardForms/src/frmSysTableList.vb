@@ -126,13 +126,13 @@ Public Class frmSysTableList
     End Sub
     Public Sub OnCreateMenus() Implements IEnquiryForm.OnCreateMenus
         With m_MenuManager.Items
-            .AddMenuItem("miTableProperty", "扩展表属性", TAppService.gGetImageKey(lbeMenuItemIcon.mnuToolsSetup))
+            .AddMenuItem("miTableProperty", "扩展表属性", TAppService.gGetImageKey(lbeMenuItemIcon.Properties))
             .AddSeperator()
-            .AddMenuItem("miDropExpandTable", "删除扩展实体表", TAppService.gGetImageKey(lbeMenuItemIcon.mnuDelTableDefine))
+            .AddMenuItem("miDropExpandTable", "删除扩展实体表", TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
 
         End With
         Me.tvLeft.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        Me.tvLeft.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.Main_24)
+        Me.tvLeft.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
     End Sub
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnMenu.CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick
         Dim frmSysTableProperty As frmSysTableProperty
@@ -369,7 +369,7 @@ Public Class frmSysTableList
         ' Reload after the inserts so every record, new ones included, is listed with its TableID.
         m_SysTableTbl.LoadFromTable()
 
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(lbeMenuImgList.Main_Tree_16)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(lbeMenuImgList.NormalTreeView)
         For i = 0 To m_SysTableTbl.Rows.UBound
             oRec = m_SysTableTbl.Rows(i)
             ' The node name holds the TableID as text; AfterSelect turns it back into a number

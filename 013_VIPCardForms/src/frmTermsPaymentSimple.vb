@@ -75,7 +75,7 @@ Public Class frmTermsPaymentSimple
         ' TmpMemberRemainMoney. It is reset here so the dialog opens with no change recorded.
         m_TermsPaymentArgs.OrderHeaderRecord.TmpMemberRemainMoney = 0
         Dim nActualPayAmount As Double = m_TermsPaymentArgs.OrdHeaderFormula.SalesOrderHeaderRecord.TotalAmountDiscount
-        TCommonOperation.gCustomerDisplay(CustomerDispiayType.PayBtnClick, nActualPayAmount)
+        TCommonOperation.gCustomerDisplay(CustomerDispiayType.Recive, nActualPayAmount)
     End Sub
 
     Private Sub pCalcMidPay()
@@ -354,7 +354,7 @@ Public Class frmTermsPaymentSimple
         pCalcMidPay()
         ' The customer display is updated with the change on every edit of the cash field.
         Dim nReMainMoney As Double = m_TermsPaymentArgs.OrderHeaderRecord.TmpMemberRemainMoney
-        TCommonOperation.gCustomerDisplay(CustomerDispiayType.ReMainMoney, nReMainMoney)
+        TCommonOperation.gCustomerDisplay(CustomerDispiayType.Change, nReMainMoney)
     End Sub
 
 End Class

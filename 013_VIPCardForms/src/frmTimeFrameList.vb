@@ -129,13 +129,13 @@ Public Class frmTimeFrameList
 
     Public Sub OnCreateMenus() Implements IEnquiryForm.OnCreateMenus
         With m_MenuManager.Items()
-            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.SystemSetup))
+            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Config))
             .AddSeperator()
-            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.MiscOperation))
+            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
         End With
 
         grdDetail.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.Image16)
+        grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
     End Sub
 
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick

@@ -192,7 +192,7 @@ Public Class frmUnitList
     Private Sub LoadTreeViews()
         If m_UnionShopTreeViewControler Is Nothing Then
             m_UnionShopTreeViewControler = New CUnionShopTreeViewControler(g_App, tvShop)
-            m_UnionShopTreeViewControler.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ilFinanceSub)
+            m_UnionShopTreeViewControler.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ShopTree)
         End If
         m_UnionShopTreeViewControler.LoadTreeView()
     End Sub

@@ -130,14 +130,14 @@ Partial Public Class frmViewUserAndShop
     Public Sub OnCreateMenus() Implements IEnquiryForm.OnCreateMenus
         Dim menu As CMenuItemList
         menu = m_MenuManager.Items
-        menu.AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.UserRights))
+        menu.AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Config))
         menu.AddSeperator()
-        menu.AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.ParameterSetter))
+        menu.AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
 
 
         ' Built after the items are added, since the strip is created from the current item list.
         grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.Product_Menu)
+        grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
     End Sub
 
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick
@@ -321,7 +321,7 @@ Partial Public Class frmViewUserAndShop
         'Shops
         shops = g_App.CurrentUser.GetAllLevelShops()
 
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.Folder_Menu)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.UserShopTree)
 
         For i As Integer = 0 To users.Rows.UBound
             m_CategTreeViewMgr.AddNode(users.Rows(i))

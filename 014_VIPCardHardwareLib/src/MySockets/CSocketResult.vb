@@ -6,6 +6,7 @@ End Enum
 Public Enum lbeSocketResultID As Byte
     OK
     PortUsed
+    None '还没有结果(监听未开始)
 End Enum
 Public Class CSocketResult
     Public ResultID As lbeSocketResultID

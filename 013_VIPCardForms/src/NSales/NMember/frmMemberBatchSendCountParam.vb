@@ -104,8 +104,8 @@ Public Class frmMemberBatchSendCountParam
             oColumn = .Columns.Add("DeleteBtn", "删除", 80)
 
             oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.tButton
-            Dim oImageList As ImageList = TAppService.gGetImageList(VipCardIcons.lbeMenuImgList.tMenuImg_16)
-            oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VipCardIcons.lbeMenuItemIcon.tMenuIcon_Delete))
+            Dim oImageList As ImageList = TAppService.gGetImageList(VipCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VipCardIcons.lbeMenuItemIcon.Delete))
             oImageList = Nothing
 
             .ExpandLastSecondColumnWidth = True

@@ -27,7 +27,7 @@ Namespace fensaDex.lbnSales
 			m_Grid = oGrid
 			m_Grid.ImageListManager.AddImageList(0, oImageList)
 			m_Grid.TreeViewManager.SetTreeImageList(oImageList)
-			m_Grid.ImageList = g_App.AppService.GetImageList(lbeMenuImgList.mnvNet_H18)
+			m_Grid.ImageList = g_App.AppService.GetImageList(lbeMenuImgList.ShopTree)
 			AddHandler m_Grid.CellButtonClick, AddressOf grd_CellButtonClick
 		End Sub
 		Private Sub SetDates(ByVal dStartDate As DateTime, ByVal dEndDate As DateTime)
