@@ -40,7 +40,7 @@ Public Class TMemberGradeOp
                 oGrid.ColumnHeaders(oeColumn.ColumnIndex).HorizontalAlignment = _
                     beldeLio.Enums.HorizontalAlignment.Center
                 oeColumn = .Columns.Add("DeleteBtn", "删除", 80)
-                oeColumn.ColumnType = beldeLio.Enums.NetGridColumnType.PictureButton
+                oeColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
                 With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
                     oeColumn.ButtonImage = _
                         .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
@@ -50,7 +50,7 @@ Public Class TMemberGradeOp
         Else
             Dim oeColumn As beldeLio.lbnCommon.ExportedColumn
             oeColumn = oGrid.Columns.Add("DeleteBtn", "删除", 80)
-            oeColumn.ColumnType = beldeLio.Enums.NetGridColumnType.PictureButton
+            oeColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
                 oeColumn.ButtonImage = _
                     .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))

@@ -74,7 +74,7 @@ Partial Class frmAutoTaskViewer
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.SingleCell
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"
         Me.grd1.ImageList = Nothing
@@ -219,7 +219,7 @@ Partial Class frmAutoTaskViewer
         Me.grd2.CurrentRowIndex = -1
         Me.grd2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.SingleCell
+        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd2.GridID = "NetGrid2"
         Me.grd2.ImageList = Nothing
@@ -306,7 +306,7 @@ Partial Class frmAutoTaskViewer
         Me.grd3.CurrentRowIndex = -1
         Me.grd3.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd3.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.SingleCell
+        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd3.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd3.GridID = "NetGrid2"
         Me.grd3.ImageList = Nothing

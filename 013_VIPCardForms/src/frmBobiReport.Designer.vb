@@ -67,7 +67,7 @@ Partial Class frmBobiReport
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.SameKeySameColumn
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"
         Me.grd1.ImageList = Nothing
@@ -76,7 +76,7 @@ Partial Class frmBobiReport
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd1.Size = New System.Drawing.Size(846, 504)
         Me.grd1.StopValidateGrid = False
         Me.grd1.TabIndex = 21

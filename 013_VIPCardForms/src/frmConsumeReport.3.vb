@@ -184,7 +184,7 @@ Partial Public Class frmConsumeReport
                         End If
                         ' Row selection with a medium black focus border is applied only inside
                         ' the same row limit.
-                        .SelectionManager.SelectionMode = beldeLio.Enums.NetGridSelectionMode.RowSelect
+                        .SelectionManager.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
                         .SelectionManager.Focus.Weight = beldeLio.elriRel.Border.LineWeight.Medium
                         .SelectionManager.Focus.Color = Color.Black
                     End If

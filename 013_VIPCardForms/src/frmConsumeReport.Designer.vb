@@ -120,7 +120,7 @@ Partial Class frmConsumeReport
         Me.grd0.CurrentRowIndex = -1
         Me.grd0.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.SingleClick
+        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd0.GridID = "NetGrid2"
         Me.grd0.ImageList = Nothing
@@ -129,7 +129,7 @@ Partial Class frmConsumeReport
         Me.grd0.Name = "grd0"
         Me.grd0.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd0.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectAll
+        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd0.Size = New System.Drawing.Size(936, 392)
         Me.grd0.StopValidateGrid = False
         Me.grd0.TabIndex = 14
@@ -422,7 +422,7 @@ Partial Class frmConsumeReport
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.SingleClick
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"
         Me.grd1.ImageList = Nothing
@@ -431,7 +431,7 @@ Partial Class frmConsumeReport
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectAll
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd1.Size = New System.Drawing.Size(938, 394)
         Me.grd1.StopValidateGrid = False
         Me.grd1.TabIndex = 17
@@ -726,7 +726,7 @@ Partial Class frmConsumeReport
         Me.grd2.CurrentRowIndex = -1
         Me.grd2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.SingleClick
+        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd2.GridID = "NetGrid2"
         Me.grd2.ImageList = Nothing
@@ -735,7 +735,7 @@ Partial Class frmConsumeReport
         Me.grd2.Name = "grd2"
         Me.grd2.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd2.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectAll
+        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd2.Size = New System.Drawing.Size(938, 394)
         Me.grd2.StopValidateGrid = False
         Me.grd2.TabIndex = 17
@@ -1031,7 +1031,7 @@ Partial Class frmConsumeReport
         Me.grd3.CurrentRowIndex = -1
         Me.grd3.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd3.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.SingleClick
+        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd3.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd3.GridID = "NetGrid2"
         Me.grd3.ImageList = Nothing
@@ -1040,7 +1040,7 @@ Partial Class frmConsumeReport
         Me.grd3.Name = "grd3"
         Me.grd3.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd3.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectAll
+        Me.grd3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd3.Size = New System.Drawing.Size(938, 394)
         Me.grd3.StopValidateGrid = False
         Me.grd3.TabIndex = 21
@@ -1336,7 +1336,7 @@ Partial Class frmConsumeReport
         Me.grd4.CurrentRowIndex = -1
         Me.grd4.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd4.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd4.EditMode = beldeLio.Enums.NetGridEditMode.SingleClick
+        Me.grd4.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd4.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd4.GridID = "NetGrid2"
         Me.grd4.ImageList = Nothing
@@ -1345,7 +1345,7 @@ Partial Class frmConsumeReport
         Me.grd4.Name = "grd4"
         Me.grd4.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd4.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd4.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectAll
+        Me.grd4.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd4.Size = New System.Drawing.Size(938, 394)
         Me.grd4.StopValidateGrid = False
         Me.grd4.TabIndex = 24

@@ -95,7 +95,7 @@ Partial Class frmDirectShopTotalReport
         Me.grd0.Name = "grd0"
         Me.grd0.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd0.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.RowSelect
+        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd0.ShowTreeLines = False
         Me.grd0.ShowTreeNodeImage = False
         Me.grd0.Size = New System.Drawing.Size(963, 460)
@@ -305,7 +305,7 @@ Partial Class frmDirectShopTotalReport
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.RowSelect
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd1.ShowTreeLines = False
         Me.grd1.ShowTreeNodeImage = False
         Me.grd1.Size = New System.Drawing.Size(963, 460)

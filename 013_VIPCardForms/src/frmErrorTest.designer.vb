@@ -77,7 +77,7 @@ Partial Class frmErrorTest
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Right
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Manual
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing

@@ -67,7 +67,7 @@ Partial Class frmIntroducerRuleList
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.ExtendedMultiSimple
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd.Size = New System.Drawing.Size(702, 392)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 9

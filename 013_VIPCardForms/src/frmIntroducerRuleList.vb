@@ -234,7 +234,7 @@ Public Class frmIntroducerRuleList
         OnFillGrid(e.EnquiryStartRowNbr, e.EnquiryEndRowNbr)
     End Sub
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderClick
-        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.Check Then
+        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 ' Every check cell is set to the opposite of the first row's value. On an empty
                 ' grid nothing changes.

@@ -309,7 +309,7 @@ Public Class frmMemberConsume
             .ColumnHeaders(col.Index).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.Left
 
             col = .Columns.Add("DeleteBtn", "删除", 50)
-            col.ColumnType = beldeLio.Enums.NetGridColumnType.BtnCell
+            col.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             Dim oImgList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
             col.ButtonImage = oImgList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             oImgList = Nothing
@@ -324,7 +324,7 @@ Public Class frmMemberConsume
             ' The worker picker button sits directly right of SalesWorkerID and is hidden together
             ' with it.
             col = .Columns.Insert("FindWorkerBtn", col.Index + 1)
-            col.ColumnType = beldeLio.Enums.NetGridColumnType.BtnCell
+            col.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             col.Text = "..."
             col.Width = CInt(.Columns.DefaultColumnWidth / 3)
 

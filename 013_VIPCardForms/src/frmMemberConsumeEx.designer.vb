@@ -721,7 +721,7 @@ Partial Class frmMemberConsumeEx
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.Normal
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdDetail.EnableTreeView = False
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grdDetail.GridID = "NetGrid2"

@@ -415,7 +415,7 @@ Partial Public Class frmMemberConsumeEx
             ' The column names DeleteBtn and FindWorkerBtn must match the names tested in
             ' grdDetail_CellButtonClick.
             oColumn = .Columns.Add("DeleteBtn", "删除", 50)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.ColumnButton
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             Dim oImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
 
             oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
@@ -434,7 +434,7 @@ Partial Public Class frmMemberConsumeEx
             ' The worker button is placed right after the SalesWorkerID column, which must already
             ' exist.
             oColumn = .Columns.Insert("FindWorkerBtn", oColumn.Index + 1)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.ColumnButton
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             oColumn.Text = "..."
 
             oColumn.Width = .Columns.DefaultColumnWidth / 3

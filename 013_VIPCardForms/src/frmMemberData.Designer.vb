@@ -555,7 +555,7 @@ Partial Class frmMemberData
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyPress
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyDownOrDblClick
         Me.grd.EnableTreeView = False
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"

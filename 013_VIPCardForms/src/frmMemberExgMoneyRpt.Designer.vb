@@ -88,7 +88,7 @@ Partial Class frmMemberExgMoneyRpt
         Me.grd0.CurrentRowIndex = -1
         Me.grd0.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.UpdateCurRowOnLeave
+        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd0.GridID = "NetGrid2"
         Me.grd0.ImageList = Nothing
@@ -97,7 +97,7 @@ Partial Class frmMemberExgMoneyRpt
         Me.grd0.Name = "grd0"
         Me.grd0.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd0.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SingleRows
+        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd0.Size = New System.Drawing.Size(1009, 525)
         Me.grd0.StopValidateGrid = False
         Me.grd0.TabIndex = 20
@@ -340,7 +340,7 @@ Partial Class frmMemberExgMoneyRpt
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.UpdateCurRowOnLeave
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"
         Me.grd1.ImageList = Nothing
@@ -349,7 +349,7 @@ Partial Class frmMemberExgMoneyRpt
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SingleRows
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd1.Size = New System.Drawing.Size(1009, 525)
         Me.grd1.StopValidateGrid = False
         Me.grd1.TabIndex = 20

@@ -586,14 +586,14 @@ Partial Public Class frmMemberExgMoneyRpt
                     grd.ColumnFooters.Text("StoredScoreQty") = CFormat.FormatNumber1(grd.Columns("StoredScoreQty").CalcTotalVal())
                     grd.ColumnFooters.Text("TotalAmountDiscount") = CFormat.FormatNumber1(grd.Columns("TotalAmountDiscount").CalcTotalVal())
 
-                    grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.SingleRows
+                    grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.FullRowSelect
                     grd.SelectionManager.Focus.Color = System.Drawing.Color.Black
                     grd.SelectionManager.Focus.Weight = elriRel.Border.LineWeight.Medium
                 Case 1
                     grd.ColumnFooters.Text("MemberName") = "合计："
                     grd.ColumnFooters.Text("StoredValueAmount") = CFormat.FormatNumber1(grd.Columns("StoredValueAmount").CalcTotalVal())
                     grd.ColumnFooters.Text("TotalAmountDiscount") = CFormat.FormatNumber1(grd.Columns("TotalAmountDiscount").CalcTotalVal())
-                    grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.SingleRows
+                    grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.FullRowSelect
                     grd.SelectionManager.Focus.Color = System.Drawing.Color.Black
                     grd.SelectionManager.Focus.Weight = elriRel.Border.LineWeight.Medium
             End Select

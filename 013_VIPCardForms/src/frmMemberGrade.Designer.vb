@@ -121,7 +121,7 @@ Partial Class frmMemberGrade
         Me.grdHeader.CurrentRowIndex = -1
         Me.grdHeader.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdHeader.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdHeader.EditMode = beldeLio.Enums.NetGridEditMode.Click
+        Me.grdHeader.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdHeader.EnableTreeView = False
         Me.grdHeader.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdHeader.GridID = "NetGrid2"
@@ -131,7 +131,7 @@ Partial Class frmMemberGrade
         Me.grdHeader.Name = "grdHeader"
         Me.grdHeader.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdHeader.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdHeader.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectSingleRow
+        Me.grdHeader.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grdHeader.ShowTreeLines = False
         Me.grdHeader.ShowTreeNodeImage = False
         Me.grdHeader.Size = New System.Drawing.Size(175, 443)
@@ -757,7 +757,7 @@ Partial Class frmMemberGrade
         Me.grd2.CurrentRowIndex = -1
         Me.grd2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.Click
+        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd2.EnableTreeView = False
         Me.grd2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd2.GridID = "NetGrid2"
@@ -767,7 +767,7 @@ Partial Class frmMemberGrade
         Me.grd2.Name = "grd2"
         Me.grd2.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd2.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectSingleRow
+        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd2.ShowTreeLines = False
         Me.grd2.ShowTreeNodeImage = False
         Me.grd2.Size = New System.Drawing.Size(816, 369)
@@ -1004,7 +1004,7 @@ Partial Class frmMemberGrade
         Me.grd3.CurrentRowIndex = -1
         Me.grd3.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd3.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.Click
+        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd3.EnableTreeView = False
         Me.grd3.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd3.GridID = "NetGrid2"
@@ -1014,7 +1014,7 @@ Partial Class frmMemberGrade
         Me.grd3.Name = "grd3"
         Me.grd3.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd3.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectSingleRow
+        Me.grd3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd3.ShowTreeLines = False
         Me.grd3.ShowTreeNodeImage = False
         Me.grd3.Size = New System.Drawing.Size(816, 332)
@@ -1378,7 +1378,7 @@ Partial Class frmMemberGrade
         Me.grd4.CurrentRowIndex = -1
         Me.grd4.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd4.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd4.EditMode = beldeLio.Enums.NetGridEditMode.Click
+        Me.grd4.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd4.EnableTreeView = False
         Me.grd4.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd4.GridID = "NetGrid2"
@@ -1388,7 +1388,7 @@ Partial Class frmMemberGrade
         Me.grd4.Name = "grd4"
         Me.grd4.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd4.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd4.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectSingleRow
+        Me.grd4.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd4.ShowTreeLines = False
         Me.grd4.ShowTreeNodeImage = False
         Me.grd4.Size = New System.Drawing.Size(816, 365)
@@ -1598,7 +1598,7 @@ Partial Class frmMemberGrade
         Me.grd5.CurrentRowIndex = -1
         Me.grd5.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd5.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd5.EditMode = beldeLio.Enums.NetGridEditMode.Click
+        Me.grd5.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd5.EnableTreeView = False
         Me.grd5.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd5.GridID = "NetGrid2"
@@ -1608,7 +1608,7 @@ Partial Class frmMemberGrade
         Me.grd5.Name = "grd5"
         Me.grd5.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd5.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd5.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectSingleRow
+        Me.grd5.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd5.ShowTreeLines = False
         Me.grd5.ShowTreeNodeImage = False
         Me.grd5.Size = New System.Drawing.Size(816, 332)

@@ -1638,7 +1638,7 @@ Partial Class frmMemberInfo
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd1.EnableTreeView = False
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"
@@ -1648,7 +1648,7 @@ Partial Class frmMemberInfo
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd1.ShowTreeLines = False
         Me.grd1.ShowTreeNodeImage = False
         Me.grd1.Size = New System.Drawing.Size(1022, 400)
@@ -1707,7 +1707,7 @@ Partial Class frmMemberInfo
         Me.grd2.CurrentRowIndex = -1
         Me.grd2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd2.EnableTreeView = False
         Me.grd2.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd2.GridID = "NetGrid2"
@@ -1717,7 +1717,7 @@ Partial Class frmMemberInfo
         Me.grd2.Name = "grd2"
         Me.grd2.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd2.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd2.ShowTreeLines = False
         Me.grd2.ShowTreeNodeImage = False
         Me.grd2.Size = New System.Drawing.Size(1022, 400)
@@ -1776,7 +1776,7 @@ Partial Class frmMemberInfo
         Me.grd3.CurrentRowIndex = -1
         Me.grd3.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd3.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd3.EnableTreeView = False
         Me.grd3.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd3.GridID = "NetGrid2"
@@ -1786,7 +1786,7 @@ Partial Class frmMemberInfo
         Me.grd3.Name = "grd3"
         Me.grd3.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd3.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd3.ShowTreeLines = False
         Me.grd3.ShowTreeNodeImage = False
         Me.grd3.Size = New System.Drawing.Size(1022, 400)
@@ -1845,7 +1845,7 @@ Partial Class frmMemberInfo
         Me.grd4.CurrentRowIndex = -1
         Me.grd4.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd4.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd4.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd4.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd4.EnableTreeView = False
         Me.grd4.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd4.GridID = "NetGrid2"
@@ -1855,7 +1855,7 @@ Partial Class frmMemberInfo
         Me.grd4.Name = "grd4"
         Me.grd4.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd4.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd4.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd4.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd4.ShowTreeLines = False
         Me.grd4.ShowTreeNodeImage = False
         Me.grd4.Size = New System.Drawing.Size(1022, 400)
@@ -1914,7 +1914,7 @@ Partial Class frmMemberInfo
         Me.grd5.CurrentRowIndex = -1
         Me.grd5.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd5.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd5.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd5.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd5.EnableTreeView = False
         Me.grd5.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd5.GridID = "NetGrid2"
@@ -1924,7 +1924,7 @@ Partial Class frmMemberInfo
         Me.grd5.Name = "grd5"
         Me.grd5.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd5.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd5.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd5.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd5.ShowTreeLines = False
         Me.grd5.ShowTreeNodeImage = False
         Me.grd5.Size = New System.Drawing.Size(1022, 400)
@@ -1983,7 +1983,7 @@ Partial Class frmMemberInfo
         Me.grd6.CurrentRowIndex = -1
         Me.grd6.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd6.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd6.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd6.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd6.EnableTreeView = False
         Me.grd6.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd6.GridID = "NetGrid2"
@@ -1993,7 +1993,7 @@ Partial Class frmMemberInfo
         Me.grd6.Name = "grd6"
         Me.grd6.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd6.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd6.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd6.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd6.ShowTreeLines = False
         Me.grd6.ShowTreeNodeImage = False
         Me.grd6.Size = New System.Drawing.Size(1022, 400)
@@ -2052,7 +2052,7 @@ Partial Class frmMemberInfo
         Me.grd7.CurrentRowIndex = -1
         Me.grd7.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd7.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd7.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd7.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd7.EnableTreeView = False
         Me.grd7.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd7.GridID = "NetGrid2"
@@ -2062,7 +2062,7 @@ Partial Class frmMemberInfo
         Me.grd7.Name = "grd7"
         Me.grd7.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd7.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd7.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd7.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd7.ShowTreeLines = False
         Me.grd7.ShowTreeNodeImage = False
         Me.grd7.Size = New System.Drawing.Size(1022, 404)
@@ -2233,7 +2233,7 @@ Partial Class frmMemberInfo
         Me.grd8.CurrentRowIndex = -1
         Me.grd8.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd8.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd8.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd8.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd8.EnableTreeView = False
         Me.grd8.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd8.GridID = "NetGrid2"
@@ -2243,7 +2243,7 @@ Partial Class frmMemberInfo
         Me.grd8.Name = "grd8"
         Me.grd8.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd8.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd8.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd8.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd8.ShowTreeLines = False
         Me.grd8.ShowTreeNodeImage = False
         Me.grd8.Size = New System.Drawing.Size(1022, 400)
@@ -2303,7 +2303,7 @@ Partial Class frmMemberInfo
         Me.grd9.CurrentRowIndex = -1
         Me.grd9.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd9.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd9.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd9.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd9.EnableTreeView = False
         Me.grd9.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd9.GridID = "NetGrid2"
@@ -2313,7 +2313,7 @@ Partial Class frmMemberInfo
         Me.grd9.Name = "grd9"
         Me.grd9.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd9.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd9.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd9.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd9.ShowTreeLines = False
         Me.grd9.ShowTreeNodeImage = False
         Me.grd9.Size = New System.Drawing.Size(1014, 394)
@@ -2372,7 +2372,7 @@ Partial Class frmMemberInfo
         Me.grd10.CurrentRowIndex = -1
         Me.grd10.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd10.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd10.EditMode = beldeLio.Enums.NetGridEditMode.DataEngine
+        Me.grd10.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd10.EnableTreeView = False
         Me.grd10.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd10.GridID = "NetGrid2"
@@ -2382,7 +2382,7 @@ Partial Class frmMemberInfo
         Me.grd10.Name = "grd10"
         Me.grd10.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd10.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd10.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd10.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd10.ShowTreeLines = False
         Me.grd10.ShowTreeNodeImage = False
         Me.grd10.Size = New System.Drawing.Size(1022, 400)

@@ -95,7 +95,7 @@ Partial Class frmMemberInvestReport
         Me.grd0.CurrentRowIndex = -1
         Me.grd0.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.allowNone
+        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd0.GridID = "NetGrid2"
         Me.grd0.ImageList = Nothing
@@ -104,7 +104,7 @@ Partial Class frmMemberInvestReport
         Me.grd0.Name = "grd0"
         Me.grd0.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd0.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.singleCells
+        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd0.Size = New System.Drawing.Size(888, 449)
         Me.grd0.StopValidateGrid = False
         Me.grd0.TabIndex = 20
@@ -400,7 +400,7 @@ Partial Class frmMemberInvestReport
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.allowNone
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"
         Me.grd1.ImageList = Nothing
@@ -409,7 +409,7 @@ Partial Class frmMemberInvestReport
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.singleCells
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd1.Size = New System.Drawing.Size(888, 449)
         Me.grd1.StopValidateGrid = False
         Me.grd1.TabIndex = 20

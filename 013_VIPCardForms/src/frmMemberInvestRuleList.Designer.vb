@@ -59,7 +59,7 @@ Partial Class frmMemberInvestRuleList
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.lbgEditOnKeyPress
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyDownOrDblClick
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -68,7 +68,7 @@ Partial Class frmMemberInvestRuleList
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.lbgRowSelect
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd.Size = New System.Drawing.Size(656, 340)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 9

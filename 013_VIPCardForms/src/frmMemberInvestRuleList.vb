@@ -206,7 +206,7 @@ Public Class frmMemberInvestRuleList
         OnFillGrid(e.EnquiryStartRowNbr, e.EnquiryEndRowNbr)
     End Sub
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderClick
-        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBoxColumn Then
+        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 ' The first row sets the toggle for the whole column. If row 0 is checked, every
                 ' row is unchecked, and the reverse.

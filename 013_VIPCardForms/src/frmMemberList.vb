@@ -117,7 +117,7 @@ Public Class frmMemberList
         grd.AllowUserToAddRows = False
         Me.m_MemberMainEnquiry.FillGrid(grd, CInt(nEnquiryStartRowNbr), CInt(nEnquiryEndRowNbr))
         If grd.Columns.Contains("State") Then
-            grd.Columns("State").ColumnType = NetGridColumnType.NGC_ImgList
+            grd.Columns("State").ColumnType = NetGridColumnType.Image
             grd.Columns("State").ValueIsImageIdx_Key = True
         End If
         ' The old position is restored only if that row index still exists in the newly filled
@@ -772,7 +772,7 @@ Public Class frmMemberList
         pUpdateButtonAndMenuState(e.RowIndex)
     End Sub
     Private Sub grd_ColumnHeaderDblClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderDblClick
-        If grd.Columns(e.ColumnIndex).ColumnType = NetGridColumnType.NGC_CheckBox Then
+        If grd.Columns(e.ColumnIndex).ColumnType = NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 ' Clicking the header toggles the whole check column from row 0's value. If row 0
                 ' is checked, every row is unchecked.

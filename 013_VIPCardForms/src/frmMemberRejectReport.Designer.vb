@@ -305,7 +305,7 @@ Partial Class frmMemberRejectReport
         Me.grd0.CurrentRowIndex = -1
         Me.grd0.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKey
+        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyDownOrDblClick
         Me.grd0.EnableTreeView = False
         Me.grd0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd0.GridID = "NetGrid2"

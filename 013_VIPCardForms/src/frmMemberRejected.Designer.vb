@@ -153,7 +153,7 @@ Partial Class frmMemberRejected
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.DataGridEdit
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdDetail.EnableTreeView = False
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdDetail.GridID = "NetGrid2"
@@ -180,7 +180,7 @@ Partial Class frmMemberRejected
         Me.grdOrderHead.CurrentRowIndex = -1
         Me.grdOrderHead.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdOrderHead.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdOrderHead.EditMode = beldeLio.Enums.NetGridEditMode.DataGridEdit
+        Me.grdOrderHead.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdOrderHead.EnableTreeView = False
         Me.grdOrderHead.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdOrderHead.GridID = "NetGrid2"

@@ -325,10 +325,10 @@ Public Class frmMemberRejected
                 hPrimaryColumn.Text = "退货数量"
                 hPrimaryColumn = .Columns.Insert("CurAmountRejected", hPrimaryColumn.Index() + 1)
                 hPrimaryColumn.Text = "退货金额"
-                hPrimaryColumn.DataType = beldeLio.Enums.NetGridDataType.DecimalType
+                hPrimaryColumn.DataType = beldeLio.Enums.NetGridDataType.DTNumeric
                 hPrimaryColumn.TextFormat = "0.00"
 
-                .EditorManager.EditMode = beldeLio.Enums.NetGridEditMode.DataGridController
+                .EditorManager.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
                 .AutoResizeColumns()
                 .ExpandLastColumnWidth = True
 

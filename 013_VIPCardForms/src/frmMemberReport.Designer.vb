@@ -174,7 +174,7 @@ Partial Class frmMemberReport
         Me.grd0.CurrentRowIndex = -1
         Me.grd0.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd0.EnableTreeView = False
         Me.grd0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd0.GridID = "NetGrid2"
@@ -184,7 +184,7 @@ Partial Class frmMemberReport
         Me.grd0.Name = "grd0"
         Me.grd0.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd0.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd0.ShowTreeLines = False
         Me.grd0.ShowTreeNodeImage = False
         Me.grd0.Size = New System.Drawing.Size(975, 422)
@@ -588,7 +588,7 @@ Partial Class frmMemberReport
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd1.EnableTreeView = False
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"
@@ -598,7 +598,7 @@ Partial Class frmMemberReport
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd1.ShowTreeLines = False
         Me.grd1.ShowTreeNodeImage = False
         Me.grd1.Size = New System.Drawing.Size(981, 428)
@@ -1001,7 +1001,7 @@ Partial Class frmMemberReport
         Me.grd2.CurrentRowIndex = -1
         Me.grd2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd2.EnableTreeView = False
         Me.grd2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd2.GridID = "NetGrid2"
@@ -1011,7 +1011,7 @@ Partial Class frmMemberReport
         Me.grd2.Name = "grd2"
         Me.grd2.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd2.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd2.ShowTreeLines = False
         Me.grd2.ShowTreeNodeImage = False
         Me.grd2.Size = New System.Drawing.Size(981, 466)
@@ -1195,7 +1195,7 @@ Partial Class frmMemberReport
         Me.grd3.CurrentRowIndex = -1
         Me.grd3.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd3.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd3.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd3.EnableTreeView = False
         Me.grd3.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd3.GridID = "NetGrid2"
@@ -1205,7 +1205,7 @@ Partial Class frmMemberReport
         Me.grd3.Name = "grd3"
         Me.grd3.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd3.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd3.ShowTreeLines = False
         Me.grd3.ShowTreeNodeImage = False
         Me.grd3.Size = New System.Drawing.Size(981, 464)
@@ -1388,7 +1388,7 @@ Partial Class frmMemberReport
         Me.grd4.CurrentRowIndex = -1
         Me.grd4.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd4.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd4.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd4.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd4.EnableTreeView = False
         Me.grd4.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd4.GridID = "NetGrid2"
@@ -1398,7 +1398,7 @@ Partial Class frmMemberReport
         Me.grd4.Name = "grd4"
         Me.grd4.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd4.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd4.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd4.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd4.ShowTreeLines = False
         Me.grd4.ShowTreeNodeImage = False
         Me.grd4.Size = New System.Drawing.Size(981, 463)
@@ -1581,7 +1581,7 @@ Partial Class frmMemberReport
         Me.grd5.CurrentRowIndex = -1
         Me.grd5.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd5.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd5.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd5.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd5.EnableTreeView = False
         Me.grd5.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd5.GridID = "NetGrid2"
@@ -1591,7 +1591,7 @@ Partial Class frmMemberReport
         Me.grd5.Name = "grd5"
         Me.grd5.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd5.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd5.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd5.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd5.ShowTreeLines = False
         Me.grd5.ShowTreeNodeImage = False
         Me.grd5.Size = New System.Drawing.Size(981, 428)
@@ -1891,7 +1891,7 @@ Partial Class frmMemberReport
         Me.grd6.CurrentRowIndex = -1
         Me.grd6.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd6.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd6.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd6.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd6.EnableTreeView = False
         Me.grd6.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd6.GridID = "NetGrid2"
@@ -1901,7 +1901,7 @@ Partial Class frmMemberReport
         Me.grd6.Name = "grd6"
         Me.grd6.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd6.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd6.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd6.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd6.ShowTreeLines = False
         Me.grd6.ShowTreeNodeImage = False
         Me.grd6.Size = New System.Drawing.Size(981, 428)
@@ -2252,7 +2252,7 @@ Partial Class frmMemberReport
         Me.grd7.CurrentRowIndex = -1
         Me.grd7.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd7.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd7.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd7.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd7.EnableTreeView = False
         Me.grd7.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd7.GridID = "NetGrid2"
@@ -2262,7 +2262,7 @@ Partial Class frmMemberReport
         Me.grd7.Name = "grd7"
         Me.grd7.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd7.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd7.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd7.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd7.ShowTreeLines = False
         Me.grd7.ShowTreeNodeImage = False
         Me.grd7.Size = New System.Drawing.Size(981, 462)
@@ -2343,7 +2343,7 @@ Partial Class frmMemberReport
         Me.grd8.CurrentRowIndex = -1
         Me.grd8.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd8.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd8.EditMode = beldeLio.Enums.NetGridEditMode.EditCurCell
+        Me.grd8.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd8.EnableTreeView = False
         Me.grd8.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd8.GridID = "NetGrid2"
@@ -2353,7 +2353,7 @@ Partial Class frmMemberReport
         Me.grd8.Name = "grd8"
         Me.grd8.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd8.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd8.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd8.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd8.ShowTreeLines = False
         Me.grd8.ShowTreeNodeImage = False
         Me.grd8.Size = New System.Drawing.Size(981, 428)

@@ -196,19 +196,19 @@ Partial Public Class frmMemberSearchList
             ' The column names btnModify, btnSearch and btnDelete are the keys CellButtonClick
             ' compares against, so renaming one here breaks its button.
             oColumn = .Columns.Add("btnModify", "修改", 50)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.eColumnType_Button
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             Dim oImgListModify As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
             oColumn.ButtonImage = oImgListModify.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Modify))
             oImgListModify = Nothing
 
             oColumn = .Columns.Add("btnSearch", "搜索", 50)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.eColumnType_Button
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             Dim oImgListSearch As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
             oColumn.ButtonImage = oImgListSearch.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Enquiry))
             oImgListSearch = Nothing
 
             oColumn = .Columns.Add("btnDelete", "删除", 50)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.eColumnType_Button
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             Dim oImgListDelete As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
             oColumn.ButtonImage = oImgListDelete.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
             oImgListDelete = Nothing

@@ -535,7 +535,7 @@ Public Class frmMemberStoreValue
         Dim oColumn As ExportedColumn
         oColumn = Me.grd3.Columns.Insert("Selected", 0)
         oColumn.Text = "选择"
-        oColumn.ColumnType = NetGridColumnType.CheckBoxColumn
+        oColumn.ColumnType = NetGridColumnType.CheckBox
         ' Half the default width. Example: a default of 100 gives 50.
         oColumn.Width = CType(Me.grd3.Columns.DefaultColumnWidth / 2, Integer)
         Me.grd3.EndUpdate(True)

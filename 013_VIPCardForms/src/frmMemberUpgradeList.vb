@@ -285,7 +285,7 @@ Public Class frmMemberUpgradeList
         Dim c As Boolean
         ' Clicking a checkbox column header sets every row to the opposite of the first row's
         ' value; an empty grid is left unchanged.
-        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBoxColumn Then
+        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 c = CBool(grd.Rows(0)(e.ColumnIndex).Value)
                 CheckColumn(grd, e.ColumnIndex <> 0, Not c)

@@ -350,7 +350,7 @@ Partial Class frmMsgSetting
         Me.grd2.CurrentRowIndex = CType(-1, Long)
         Me.grd2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.Default
+        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd2.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd2.GridID = "NetGrid2"
         Me.grd2.ImageList = Nothing

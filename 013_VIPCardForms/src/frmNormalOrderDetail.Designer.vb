@@ -83,7 +83,7 @@ Partial Class frmNormalOrderDetail
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.Grid
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdDetail.EnableTreeView = False
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grdDetail.GridID = "NetGrid2"
@@ -93,7 +93,7 @@ Partial Class frmNormalOrderDetail
         Me.grdDetail.Name = "grdDetail"
         Me.grdDetail.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdDetail.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Grid
+        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdDetail.ShowTreeLines = False
         Me.grdDetail.ShowTreeNodeImage = False
         Me.grdDetail.Size = New System.Drawing.Size(839, 230)
@@ -900,7 +900,7 @@ Partial Class frmNormalOrderDetail
         Me.grdIntroducer.CurrentRowIndex = -1
         Me.grdIntroducer.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdIntroducer.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdIntroducer.EditMode = beldeLio.Enums.NetGridEditMode.Grid
+        Me.grdIntroducer.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdIntroducer.EnableTreeView = False
         Me.grdIntroducer.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdIntroducer.GridID = "NetGrid2"
@@ -910,7 +910,7 @@ Partial Class frmNormalOrderDetail
         Me.grdIntroducer.Name = "grdIntroducer"
         Me.grdIntroducer.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdIntroducer.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdIntroducer.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Grid
+        Me.grdIntroducer.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdIntroducer.ShowTreeLines = False
         Me.grdIntroducer.ShowTreeNodeImage = False
         Me.grdIntroducer.Size = New System.Drawing.Size(802, 483)
@@ -937,7 +937,7 @@ Partial Class frmNormalOrderDetail
         Me.grdWorker.CurrentRowIndex = -1
         Me.grdWorker.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdWorker.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdWorker.EditMode = beldeLio.Enums.NetGridEditMode.Grid
+        Me.grdWorker.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdWorker.EnableTreeView = False
         Me.grdWorker.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdWorker.GridID = "NetGrid2"
@@ -947,7 +947,7 @@ Partial Class frmNormalOrderDetail
         Me.grdWorker.Name = "grdWorker"
         Me.grdWorker.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdWorker.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdWorker.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Grid
+        Me.grdWorker.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdWorker.ShowTreeLines = False
         Me.grdWorker.ShowTreeNodeImage = False
         Me.grdWorker.Size = New System.Drawing.Size(808, 489)

@@ -39,7 +39,7 @@ Partial Class frmNormalOrderEnquiry
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditModeDefault
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -48,7 +48,7 @@ Partial Class frmNormalOrderEnquiry
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectionModeRowHeader
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.RowHeaderSelect
         Me.grd.Size = New System.Drawing.Size(935, 388)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 9

@@ -73,7 +73,7 @@ Partial Class frmPeriodList
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.ColumnRow
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd.Size = New System.Drawing.Size(780, 389)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 9

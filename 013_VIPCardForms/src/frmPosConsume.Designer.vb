@@ -390,7 +390,7 @@ Partial Class frmPosConsume
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.lbgEditOnEnterKey
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyDownOrDblClick
         Me.grdDetail.EnableTreeView = false
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
         Me.grdDetail.GridID = "NetGrid2"

@@ -54,7 +54,7 @@ Partial Class frmProdSalesDetailEnquiry
         Me.grd.CurrentRowIndex = CType(-1, Long)
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Default
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -63,7 +63,7 @@ Partial Class frmProdSalesDetailEnquiry
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd.Size = New System.Drawing.Size(735, 360)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 9

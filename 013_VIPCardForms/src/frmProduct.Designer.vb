@@ -1175,7 +1175,7 @@ Partial Class frmProduct
         Me.grdOverTime.CurrentRowIndex = -1
         Me.grdOverTime.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdOverTime.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.grdOverTime.EditMode = beldeLio.Enums.NetGridEditMode.None
+        Me.grdOverTime.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grdOverTime.EnableTreeView = False
         Me.grdOverTime.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grdOverTime.GridID = "NetGrid2"
@@ -1506,7 +1506,7 @@ Partial Class frmProduct
         Me.grdProductMention.CurrentRowIndex = -1
         Me.grdProductMention.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdProductMention.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.grdProductMention.EditMode = beldeLio.Enums.NetGridEditMode.None
+        Me.grdProductMention.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grdProductMention.EnableTreeView = False
         Me.grdProductMention.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grdProductMention.GridID = "NetGrid2"

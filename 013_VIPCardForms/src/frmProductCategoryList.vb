@@ -301,7 +301,7 @@ Public Class frmProductCategoryList
     End Sub
 
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderClick
-        If Me.grd.Columns.Item(e.ColumnIndex).ColumnType = NetGridColumnType.Check Then
+        If Me.grd.Columns.Item(e.ColumnIndex).ColumnType = NetGridColumnType.CheckBox Then
             If Me.grd.Rows.Count > 0 Then
                 ' The first row decides the toggle. If it is checked, all rows are unchecked,
                 ' otherwise all rows are checked.

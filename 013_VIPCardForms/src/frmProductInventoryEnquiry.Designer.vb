@@ -399,7 +399,7 @@ Partial Class frmProductInventoryEnquiry
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditOnF2
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyDownOrDblClick
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9!)
         Me.grdDetail.GridID = "NetGrid2"
         Me.grdDetail.ImageList = Nothing
@@ -408,7 +408,7 @@ Partial Class frmProductInventoryEnquiry
         Me.grdDetail.Name = "grdDetail"
         Me.grdDetail.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdDetail.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.ExtendedFullRowSelect
+        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grdDetail.Size = New System.Drawing.Size(779, 395)
         Me.grdDetail.StopValidateGrid = false
         Me.grdDetail.TabIndex = 174

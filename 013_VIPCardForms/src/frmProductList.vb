@@ -221,7 +221,7 @@ Public Class frmProductList
         ' State values are drawn as icons by image index or key from grd.ImageList, which is set
         ' during load.
         If grd.Columns.Contains("State") Then
-            grd.Columns("State").ColumnType = beldeLio.Enums.NetGridColumnType.IconText
+            grd.Columns("State").ColumnType = beldeLio.Enums.NetGridColumnType.ImageAndText
             grd.Columns("State").ValueIsImageIdx_Key() = True
         End If
 
@@ -353,7 +353,7 @@ Public Class frmProductList
         ' keeps them from being attached twice and drops the previous table and menu manager.
         OnSafeRemoveHandlers()
 
-        grd.KeyPressManager.EnterKeyDirection = beldeLio.Enums.NetGridEnterDirection.DownRight
+        grd.KeyPressManager.EnterKeyDirection = beldeLio.Enums.NetGridEnterDirection.ToDown
 
         sPrevSplitterDistance = g_App.FileManager.Ini.FormSets(Me, 1)
         ' Only a non-empty numeric stored value is applied.
@@ -804,7 +804,7 @@ Public Class frmProductList
 
         ' Clicking the header of a checkbox column toggles every row. If the first row is ticked,
         ' all rows are unticked, otherwise all are ticked.
-        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.XCheckBox Then
+        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 bSelect = CBool(grd.Rows(0)(e.ColumnIndex).Value)
                 CGridFormat.CheckColumn(grd, e.ColumnIndex <> 0, Not bSelect)
@@ -844,7 +844,7 @@ Public Class frmProductList
 
         ' Clicking the header of a checkbox column toggles every row. If the first row is ticked,
         ' all rows are unticked, otherwise all are ticked.
-        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.XCheckBox Then
+        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 bSelect = CBool(grd.Rows(0)(e.ColumnIndex).Value)
                 CGridFormat.CheckColumn(grd, e.ColumnIndex <> 0, Not bSelect)

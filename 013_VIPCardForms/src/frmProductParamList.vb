@@ -326,7 +326,7 @@ Public Class frmProductParamList
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderClick
         ' Clicking a checkbox column header sets every row to the opposite of the first row's
         ' value.
-        If grd.Columns.Item(e.ColumnIndex).ColumnType = Enums.NetGridColumnType.CheckBoxColumn Then
+        If grd.Columns.Item(e.ColumnIndex).ColumnType = Enums.NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 Dim b As Boolean = CBool(grd.Rows.Item(0)(e.ColumnIndex).Value)
                 CGridFormat.CheckColumn(grd, e.ColumnIndex <> 0, Not b)

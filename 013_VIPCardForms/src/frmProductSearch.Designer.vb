@@ -125,7 +125,7 @@ Partial Class frmProductSearch
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Normal
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.EnableTreeView = False
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd.GridID = "NetGrid2"
@@ -135,7 +135,7 @@ Partial Class frmProductSearch
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectSingleRow
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd.ShowTreeLines = False
         Me.grd.ShowTreeNodeImage = False
         Me.grd.Size = New System.Drawing.Size(504, 349)
@@ -207,7 +207,7 @@ Partial Class frmProductSearch
         Me.grdInv.CurrentRowIndex = -1
         Me.grdInv.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdInv.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdInv.EditMode = beldeLio.Enums.NetGridEditMode.Normal
+        Me.grdInv.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdInv.EnableTreeView = False
         Me.grdInv.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdInv.GridID = "NetGrid2"
@@ -217,7 +217,7 @@ Partial Class frmProductSearch
         Me.grdInv.Name = "grdInv"
         Me.grdInv.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdInv.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdInv.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectSingleRow
+        Me.grdInv.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grdInv.ShowTreeLines = False
         Me.grdInv.ShowTreeNodeImage = False
         Me.grdInv.Size = New System.Drawing.Size(199, 193)
@@ -234,7 +234,7 @@ Partial Class frmProductSearch
         Me.grdSelected.CurrentRowIndex = -1
         Me.grdSelected.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdSelected.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdSelected.EditMode = beldeLio.Enums.NetGridEditMode.Normal
+        Me.grdSelected.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdSelected.EnableTreeView = False
         Me.grdSelected.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdSelected.GridID = "NetGrid2"
@@ -244,7 +244,7 @@ Partial Class frmProductSearch
         Me.grdSelected.Name = "grdSelected"
         Me.grdSelected.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdSelected.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdSelected.SelectionMode = beldeLio.Enums.NetGridSelectionMode.SelectSingleRow
+        Me.grdSelected.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grdSelected.ShowTreeLines = False
         Me.grdSelected.ShowTreeNodeImage = False
         Me.grdSelected.Size = New System.Drawing.Size(199, 191)

@@ -78,7 +78,7 @@ Partial Class frmProductSet
         Me.grdHeader.CurrentRowIndex = -1
         Me.grdHeader.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdHeader.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdHeader.EditMode = beldeLio.Enums.NetGridEditMode.lgsEditByProgramOnly
+        Me.grdHeader.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grdHeader.EnableTreeView = False
         Me.grdHeader.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdHeader.GridID = "NetGrid2"
@@ -88,7 +88,7 @@ Partial Class frmProductSet
         Me.grdHeader.Name = "grdHeader"
         Me.grdHeader.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdHeader.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdHeader.SelectionMode = beldeLio.Enums.NetGridSelectionMode.lgsRowSelect
+        Me.grdHeader.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grdHeader.ShowTreeLines = False
         Me.grdHeader.ShowTreeNodeImage = False
         Me.grdHeader.Size = New System.Drawing.Size(251, 583)
@@ -114,7 +114,7 @@ Partial Class frmProductSet
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.lgsEditByProgramOnly
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grdDetail.EnableTreeView = False
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdDetail.GridID = "NetGrid2"
@@ -124,7 +124,7 @@ Partial Class frmProductSet
         Me.grdDetail.Name = "grdDetail"
         Me.grdDetail.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdDetail.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.lgsRowSelect
+        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grdDetail.ShowTreeLines = False
         Me.grdDetail.ShowTreeNodeImage = False
         Me.grdDetail.Size = New System.Drawing.Size(734, 232)

@@ -271,10 +271,10 @@ Partial Public Class frmProductSet
                 col.Text = "..."
                 col.Width = CInt(.Columns.DefaultColumnWidth / 3)
                 col.ReadOnly = True
-                col.ColumnType = beldeLio.Enums.NetGridColumnType.lgsButtonColumn
+                col.ColumnType = beldeLio.Enums.NetGridColumnType.Button
 
                 .AllowUserToAddRows = False
-                .EditMode = beldeLio.Enums.NetGridEditMode.lgsEditByUser
+                .EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
 
                 With .Columns("ProductCode")
                     .Width = oGrdDetail.Columns.DefaultColumnWidth
@@ -291,7 +291,7 @@ Partial Public Class frmProductSet
 
                 ' The delete button column is added last, after the columns filled from the table.
                 col = .Columns.Add("DeleteBtn", "删除", 80)
-                col.ColumnType = beldeLio.Enums.NetGridColumnType.lgsButtonColumn
+                col.ColumnType = beldeLio.Enums.NetGridColumnType.Button
                 col.ReadOnly = True
                 Dim listImg As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
                 col.ButtonImage = listImg.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))

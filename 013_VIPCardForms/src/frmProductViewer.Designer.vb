@@ -440,7 +440,7 @@ Partial Class frmProductViewer
         Me.grdProductMention.CurrentRowIndex = -1
         Me.grdProductMention.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdProductMention.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.grdProductMention.EditMode = beldeLio.Enums.NetGridEditMode.Navigate
+        Me.grdProductMention.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdProductMention.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grdProductMention.GridID = "NetGrid2"
         Me.grdProductMention.ImageList = Nothing

@@ -133,7 +133,7 @@ Public Class frmPurchAdjustOrder
             oCol = .Columns.Insert("DeleteBtn", oCol.Index)
             With oCol
                 .Text = "删除"
-                .ColumnType = NetGridColumnType.ButtonColumn
+                .ColumnType = NetGridColumnType.Button
                 .Width = CInt(grdDetail.Columns.DefaultColumnWidth / 2)
                 .ReadOnly = True
                 Dim oImgList As ImageList = gGetImageList(lbeMenuImgList.AllIcons)
@@ -143,7 +143,7 @@ Public Class frmPurchAdjustOrder
 
 
             .SelectionManager.SelectionMode = NetGridSelectionMode.FullRowSelect
-            .EditMode = NetGridEditMode.EditOnEnter
+            .EditMode = NetGridEditMode.EditOnKeyDownOrDblClick
             .ColumnFooters.Visible = True
 
             .EndUpdate(True)
@@ -424,7 +424,7 @@ Public Class frmPurchAdjustOrder
             .ColumnHeaders.Item(oCol.Index).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.Center
 
             oCol = .Columns.Add("DeleteBtn", "删除", 80)
-            oCol.ColumnType = NetGridColumnType.ButtonColumn
+            oCol.ColumnType = NetGridColumnType.Button
             Dim oImgList As ImageList = gGetImageList(lbeMenuImgList.AllIcons)
             oCol.ButtonImage = oImgList.Images.Item(gGetImageKey(lbeMenuItemIcon.Delete))
             oImgList = Nothing

@@ -118,7 +118,7 @@ Partial Class frmPurchAdjustOrderEnquiry
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.Editable
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdDetail.GridID = "NetGrid2"
         Me.grdDetail.ImageList = Nothing

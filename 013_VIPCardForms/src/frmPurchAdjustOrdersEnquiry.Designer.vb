@@ -74,7 +74,7 @@ Partial Class frmPurchAdjustOrdersEnquiry
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditIsOff
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdDetail.GridID = "NetGrid2"
         Me.grdDetail.ImageList = Nothing

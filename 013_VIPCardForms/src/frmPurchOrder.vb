@@ -130,7 +130,7 @@ Public Class frmPurchOrder
             ' DeleteBtn is inserted just before LineTotal.
             oColumn = .Columns.Insert("DeleteBtn", oColumn.Index)
             oColumn.Text = "删除"
-            oColumn.ColumnType = NetGridColumnType.eButtonColumn
+            oColumn.ColumnType = NetGridColumnType.Button
             oColumn.Width = .Columns.DefaultColumnWidth / 2
             oColumn.ReadOnly = True
 
@@ -139,9 +139,9 @@ Public Class frmPurchOrder
             oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
             il = Nothing
 
-            .SelectionManager.SelectionMode = NetGridSelectionMode.eFullRowSelect
+            .SelectionManager.SelectionMode = NetGridSelectionMode.FullRowSelect
 
-            .EditMode = NetGridEditMode.eChecked
+            .EditMode = NetGridEditMode.AutoEdit
 
             .EndUpdate(True)
         End With
@@ -463,10 +463,10 @@ Public Class frmPurchOrder
 
             oColumn.Text = "产品名称"
             oColumn.Width = .Columns.DefaultColumnWidth * 1.5
-            .ColumnHeaders(oColumn.Index).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.eLeft
+            .ColumnHeaders(oColumn.Index).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.Left
 
             oColumn = .Columns.Add("DeleteBtn", "删除", 80)
-            oColumn.ColumnType = NetGridColumnType.eButtonColumn
+            oColumn.ColumnType = NetGridColumnType.Button
 
             Dim il As ImageList
             il = TAppService.gGetImageList(lbeMenuImgList.AllIcons)

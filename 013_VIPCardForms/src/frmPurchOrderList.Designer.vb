@@ -47,7 +47,7 @@ Partial Class frmPurchOrderList
         Me.grdHeader.CurrentRowIndex = -1
         Me.grdHeader.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdHeader.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdHeader.EditMode = beldeLio.Enums.NetGridEditMode.EditOff
+        Me.grdHeader.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grdHeader.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdHeader.GridID = "NetGrid2"
         Me.grdHeader.ImageList = Nothing
@@ -152,7 +152,7 @@ Partial Class frmPurchOrderList
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditOff
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdDetail.GridID = "NetGrid2"
         Me.grdDetail.ImageList = Nothing

@@ -146,7 +146,7 @@ Partial Class frmPurchPays
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Top
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.GridEdit
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -155,7 +155,7 @@ Partial Class frmPurchPays
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelection
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd.Size = New System.Drawing.Size(711, 410)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 174
@@ -283,7 +283,7 @@ Partial Class frmPurchPays
         Me.grdPay.CurrentColumnIndex = -1
         Me.grdPay.CurrentRowIndex = -1
         Me.grdPay.DefaultDateFormat = "yyyy-MM-dd"
-        Me.grdPay.EditMode = beldeLio.Enums.NetGridEditMode.GridEdit
+        Me.grdPay.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdPay.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdPay.GridID = "NetGrid2"
         Me.grdPay.ImageList = Nothing
@@ -292,7 +292,7 @@ Partial Class frmPurchPays
         Me.grdPay.Name = "grdPay"
         Me.grdPay.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdPay.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdPay.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelection
+        Me.grdPay.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdPay.Size = New System.Drawing.Size(711, 362)
         Me.grdPay.StopValidateGrid = False
         Me.grdPay.TabIndex = 179

@@ -236,7 +236,7 @@ Partial Class frmRejectedPurchOrder
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditOnF2
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyDownOrDblClick
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdDetail.GridID = "NetGrid2"
         Me.grdDetail.ImageList = Nothing
@@ -245,7 +245,7 @@ Partial Class frmRejectedPurchOrder
         Me.grdDetail.Name = "grdDetail"
         Me.grdDetail.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdDetail.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Normal
+        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdDetail.Size = New System.Drawing.Size(774, 334)
         Me.grdDetail.StopValidateGrid = False
         Me.grdDetail.TabIndex = 173

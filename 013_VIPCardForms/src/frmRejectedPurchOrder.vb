@@ -115,15 +115,15 @@ Public Class frmRejectedPurchOrder
             nCol.ReadOnly = True
             nCol = .Columns.Insert("DeleteBtn", nCol.Index)
             nCol.Text = "删除"
-            nCol.ColumnType = beldeLio.Enums.NetGridColumnType.ButtonCell
+            nCol.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             nCol.Width = CInt(.Columns.DefaultColumnWidth / 2)
             nCol.ReadOnly = True
             Dim ImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
             nCol.ButtonImage = ImageList.Images.Item(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             ImageList = Nothing
 
-            .SelectionManager.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Normal
-            .EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeystroke
+            .SelectionManager.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
+            .EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyDownOrDblClick
             .EndUpdate(True)
         End With
 
@@ -406,7 +406,7 @@ Public Class frmRejectedPurchOrder
             CType(.ColumnHeaders(oCol.Index), beldeLio.lbnCommon.ExportedBase).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.Left
 
             oCol = .Columns.Add("DeleteBtn", "删除", 80)
-            oCol.ColumnType = beldeLio.Enums.NetGridColumnType.ButtonCell
+            oCol.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             Dim ImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
             oCol.ButtonImage = ImageList.Images.Item(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             ImageList = Nothing

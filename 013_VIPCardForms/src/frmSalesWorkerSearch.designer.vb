@@ -34,7 +34,7 @@ Partial Class frmSalesWorkerSearch
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.neProtected
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -43,7 +43,7 @@ Partial Class frmSalesWorkerSearch
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.neSelectionByRow
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd.Size = New System.Drawing.Size(345, 176)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 16

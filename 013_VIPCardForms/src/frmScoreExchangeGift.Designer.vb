@@ -198,7 +198,7 @@ Partial Class frmScoreExchangeGift
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.lbgEditControls
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdDetail.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdDetail.GridID = "NetGrid2"
         Me.grdDetail.ImageList = Nothing
@@ -207,7 +207,7 @@ Partial Class frmScoreExchangeGift
         Me.grdDetail.Name = "grdDetail"
         Me.grdDetail.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdDetail.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.lbgrdCellSelect
+        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdDetail.Size = New System.Drawing.Size(720, 385)
         Me.grdDetail.StopValidateGrid = False
         Me.grdDetail.TabIndex = 12

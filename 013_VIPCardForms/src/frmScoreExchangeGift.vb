@@ -201,7 +201,7 @@ Public Class frmScoreExchangeGift
             Dim oCol As beldeLio.lbnCommon.ExportedColumn = .Columns("GiftID")
 
             oCol = .Columns.Add("DeleteBtn", "删除", 80)
-            oCol.ColumnType = beldeLio.Enums.NetGridColumnType.lbgrdButton
+            oCol.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
                 oCol.ButtonImage = .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             End With

@@ -26,7 +26,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
 
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         ' Double-clicking a category column does not open the shop editor.
-        If grd.Columns(e.ColumnIndex).ColumnType <> beldeLio.Enums.NetGridColumnType.CategColumn Then
+        If grd.Columns(e.ColumnIndex).ColumnType <> beldeLio.Enums.NetGridColumnType.TreeNode Then
             If grd.CurrentCell.IsValid Then
                 Dim frmMO As System.Windows.Forms.Form
                 frmMO = New frmShop(m_ShopTbl, lbnDataAccess.lbeEditStatus.esModify, grd.CurrentCell.Row)
@@ -346,7 +346,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
 
         ' Clicking a checkbox column header sets every row to the opposite of the first row's
         ' value. An empty grid is skipped.
-        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBoxColumn Then
+        If grd.Columns(e.ColumnIndex).ColumnType = beldeLio.Enums.NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 Dim bCheck As Boolean = CBool(grd.Rows(0).Item(e.ColumnIndex).Value)
                 CGridFormat.CheckColumn(grd, e.ColumnIndex <> 0, Not bCheck)

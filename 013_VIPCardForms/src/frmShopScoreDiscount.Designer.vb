@@ -218,7 +218,7 @@ Partial Class frmShopScoreDiscount
         Me.grdOrder.CurrentRowIndex = -1
         Me.grdOrder.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdOrder.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdOrder.EditMode = beldeLio.Enums.NetGridEditMode.Button
+        Me.grdOrder.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdOrder.EnableTreeView = False
         Me.grdOrder.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdOrder.GridID = "NetGrid2"
@@ -228,7 +228,7 @@ Partial Class frmShopScoreDiscount
         Me.grdOrder.Name = "grdOrder"
         Me.grdOrder.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdOrder.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdOrder.SelectionMode = beldeLio.Enums.NetGridSelectionMode.GridSettings
+        Me.grdOrder.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdOrder.ShowTreeLines = False
         Me.grdOrder.ShowTreeNodeImage = False
         Me.grdOrder.Size = New System.Drawing.Size(795, 121)
@@ -993,7 +993,7 @@ Partial Class frmShopScoreDiscount
         Me.grdTF1.CurrentRowIndex = -1
         Me.grdTF1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdTF1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdTF1.EditMode = beldeLio.Enums.NetGridEditMode.Button
+        Me.grdTF1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdTF1.EnableTreeView = False
         Me.grdTF1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdTF1.GridID = "NetGrid2"
@@ -1003,7 +1003,7 @@ Partial Class frmShopScoreDiscount
         Me.grdTF1.Name = "grdTF1"
         Me.grdTF1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdTF1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdTF1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.GridSettings
+        Me.grdTF1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdTF1.ShowTreeLines = False
         Me.grdTF1.ShowTreeNodeImage = False
         Me.grdTF1.Size = New System.Drawing.Size(775, 128)
@@ -1168,7 +1168,7 @@ Partial Class frmShopScoreDiscount
         Me.grdTF2.CurrentRowIndex = -1
         Me.grdTF2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdTF2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdTF2.EditMode = beldeLio.Enums.NetGridEditMode.Button
+        Me.grdTF2.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdTF2.EnableTreeView = False
         Me.grdTF2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdTF2.GridID = "NetGrid2"
@@ -1178,7 +1178,7 @@ Partial Class frmShopScoreDiscount
         Me.grdTF2.Name = "grdTF2"
         Me.grdTF2.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdTF2.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdTF2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.GridSettings
+        Me.grdTF2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdTF2.ShowTreeLines = False
         Me.grdTF2.ShowTreeNodeImage = False
         Me.grdTF2.Size = New System.Drawing.Size(831, 124)
@@ -1343,7 +1343,7 @@ Partial Class frmShopScoreDiscount
         Me.grdTF3.CurrentRowIndex = -1
         Me.grdTF3.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdTF3.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdTF3.EditMode = beldeLio.Enums.NetGridEditMode.Button
+        Me.grdTF3.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdTF3.EnableTreeView = False
         Me.grdTF3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdTF3.GridID = "NetGrid2"
@@ -1353,7 +1353,7 @@ Partial Class frmShopScoreDiscount
         Me.grdTF3.Name = "grdTF3"
         Me.grdTF3.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdTF3.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdTF3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.GridSettings
+        Me.grdTF3.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdTF3.ShowTreeLines = False
         Me.grdTF3.ShowTreeNodeImage = False
         Me.grdTF3.Size = New System.Drawing.Size(831, 125)

@@ -119,7 +119,7 @@ Partial Class frmSortList
         Me.grdExpand.CurrentRowIndex = -1
         Me.grdExpand.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdExpand.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdExpand.EditMode = beldeLio.Enums.NetGridEditMode.Immediate
+        Me.grdExpand.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdExpand.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdExpand.GridID = "NetGrid2"
         Me.grdExpand.ImageList = Nothing
@@ -128,7 +128,7 @@ Partial Class frmSortList
         Me.grdExpand.Name = "grdExpand"
         Me.grdExpand.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdExpand.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdExpand.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Free
+        Me.grdExpand.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdExpand.Size = New System.Drawing.Size(283, 229)
         Me.grdExpand.StopValidateGrid = False
         Me.grdExpand.TabIndex = 7
@@ -144,7 +144,7 @@ Partial Class frmSortList
         Me.grdMain.CurrentRowIndex = -1
         Me.grdMain.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdMain.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdMain.EditMode = beldeLio.Enums.NetGridEditMode.Immediate
+        Me.grdMain.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdMain.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdMain.GridID = "NetGrid2"
         Me.grdMain.ImageList = Nothing
@@ -153,7 +153,7 @@ Partial Class frmSortList
         Me.grdMain.Name = "grdMain"
         Me.grdMain.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdMain.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdMain.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Free
+        Me.grdMain.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdMain.Size = New System.Drawing.Size(283, 229)
         Me.grdMain.StopValidateGrid = False
         Me.grdMain.TabIndex = 6
@@ -255,7 +255,7 @@ Partial Class frmSortList
         Me.grdSelected.CurrentRowIndex = -1
         Me.grdSelected.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdSelected.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdSelected.EditMode = beldeLio.Enums.NetGridEditMode.Immediate
+        Me.grdSelected.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdSelected.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdSelected.GridID = "NetGrid2"
         Me.grdSelected.ImageList = Nothing
@@ -264,7 +264,7 @@ Partial Class frmSortList
         Me.grdSelected.Name = "grdSelected"
         Me.grdSelected.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdSelected.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdSelected.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Free
+        Me.grdSelected.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdSelected.Size = New System.Drawing.Size(289, 470)
         Me.grdSelected.StopValidateGrid = False
         Me.grdSelected.TabIndex = 6
@@ -291,7 +291,7 @@ Partial Class frmSortList
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Immediate
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -299,7 +299,7 @@ Partial Class frmSortList
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Free
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd.Size = New System.Drawing.Size(731, 476)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 5

@@ -224,15 +224,15 @@ Public Class frmSortList
             .BeginUpdate()
             .ExpandLastColumnWidth = False
             Dim pColumn As ExportedColumn = .Columns.Add("btnModify", "修改", 50)
-            pColumn.ColumnType = NetGridColumnType.ButtonTextBox
+            pColumn.ColumnType = NetGridColumnType.ButtonAndText
             pColumn.ButtonImage = gGetImageList(lbeMenuImgList.AllIcons).Images(gGetImageKey(lbeMenuItemIcon.Modify))
             pColumn = Nothing
             pColumn = .Columns.Add("btnSort", "搜索", 50)
-            pColumn.ColumnType = NetGridColumnType.ButtonTextBox
+            pColumn.ColumnType = NetGridColumnType.ButtonAndText
             pColumn.ButtonImage = gGetImageList(lbeMenuImgList.AllIcons).Images(gGetImageKey(lbeMenuItemIcon.SortAsc))
             pColumn = Nothing
             pColumn = .Columns.Add("btnDelete", "删除", 50)
-            pColumn.ColumnType = NetGridColumnType.ButtonTextBox
+            pColumn.ColumnType = NetGridColumnType.ButtonAndText
             pColumn.ButtonImage = gGetImageList(lbeMenuImgList.AllIcons).Images(gGetImageKey(lbeMenuItemIcon.Delete))
             pColumn = Nothing
             ' The three button columns are 50 pixels each, so the name column gets the rest minus

@@ -45,7 +45,7 @@ Partial Class frmSuspendOrder
         Me.grdH.CurrentRowIndex = -1
         Me.grdH.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdH.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdH.EditMode = beldeLio.Enums.NetGridEditMode.Cell
+        Me.grdH.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdH.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdH.GridID = "NetGrid2"
         Me.grdH.ImageList = Nothing
@@ -54,7 +54,7 @@ Partial Class frmSuspendOrder
         Me.grdH.Name = "grdH"
         Me.grdH.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdH.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdH.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grdH.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdH.Size = New System.Drawing.Size(856, 234)
         Me.grdH.StopValidateGrid = False
         Me.grdH.TabIndex = 9
@@ -125,7 +125,7 @@ Partial Class frmSuspendOrder
         Me.grdD.CurrentRowIndex = -1
         Me.grdD.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdD.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdD.EditMode = beldeLio.Enums.NetGridEditMode.Cell
+        Me.grdD.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdD.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdD.GridID = "NetGrid2"
         Me.grdD.ImageList = Nothing
@@ -134,7 +134,7 @@ Partial Class frmSuspendOrder
         Me.grdD.Name = "grdD"
         Me.grdD.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdD.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdD.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grdD.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdD.Size = New System.Drawing.Size(856, 234)
         Me.grdD.StopValidateGrid = False
         Me.grdD.TabIndex = 12

@@ -140,7 +140,7 @@ Partial Class frmSystemTables
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.DoubleClick
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditOnDblClick
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -164,7 +164,7 @@ Partial Class frmSystemTables
         Me.grdEnquiry.CurrentRowIndex = -1
         Me.grdEnquiry.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdEnquiry.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdEnquiry.EditMode = beldeLio.Enums.NetGridEditMode.DoubleClick
+        Me.grdEnquiry.EditMode = beldeLio.Enums.NetGridEditMode.EditOnDblClick
         Me.grdEnquiry.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdEnquiry.GridID = "NetGrid2"
         Me.grdEnquiry.ImageList = Nothing

@@ -222,7 +222,7 @@ Partial Public Class frmTableConvert
         Me.grd2.CurrentRowIndex = -1
         Me.grd2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.Inplace
+        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd2.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd2.GridID = "NetGrid2"
         Me.grd2.ImageList = Nothing
@@ -231,7 +231,7 @@ Partial Public Class frmTableConvert
         Me.grd2.Name = "grd2"
         Me.grd2.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd2.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Row
+        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd2.Size = New System.Drawing.Size(907, 72)
         Me.grd2.StopValidateGrid = False
         Me.grd2.TabIndex = 12
@@ -246,7 +246,7 @@ Partial Public Class frmTableConvert
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Inplace
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -255,7 +255,7 @@ Partial Public Class frmTableConvert
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Row
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd.Size = New System.Drawing.Size(907, 192)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 10
@@ -270,7 +270,7 @@ Partial Public Class frmTableConvert
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.Inplace
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd1.GridID = "NetGrid2"
         Me.grd1.ImageList = Nothing
@@ -279,7 +279,7 @@ Partial Public Class frmTableConvert
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Row
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd1.Size = New System.Drawing.Size(907, 83)
         Me.grd1.StopValidateGrid = False
         Me.grd1.TabIndex = 11

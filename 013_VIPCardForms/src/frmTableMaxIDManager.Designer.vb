@@ -34,7 +34,7 @@ Partial Class frmTableMaxIDManager
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.Edit
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing

@@ -100,7 +100,7 @@ Partial Class frmTimeFrameList
         Me.grdDetail.CurrentRowIndex = -1
         Me.grdDetail.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.StandardCell
+        Me.grdDetail.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdDetail.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdDetail.GridID = "NetGrid2"
         Me.grdDetail.ImageList = Nothing
@@ -109,7 +109,7 @@ Partial Class frmTimeFrameList
         Me.grdDetail.Name = "grdDetail"
         Me.grdDetail.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdDetail.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullSelect
+        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grdDetail.Size = New System.Drawing.Size(687, 373)
         Me.grdDetail.StopValidateGrid = False
         Me.grdDetail.TabIndex = 9
@@ -166,7 +166,7 @@ Partial Class frmTimeFrameList
         Me.grdHeader.CurrentRowIndex = -1
         Me.grdHeader.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdHeader.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdHeader.EditMode = beldeLio.Enums.NetGridEditMode.StandardCell
+        Me.grdHeader.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grdHeader.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.grdHeader.GridID = "NetGrid2"
         Me.grdHeader.ImageList = Nothing
@@ -175,7 +175,7 @@ Partial Class frmTimeFrameList
         Me.grdHeader.Name = "grdHeader"
         Me.grdHeader.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdHeader.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdHeader.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullSelect
+        Me.grdHeader.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grdHeader.Size = New System.Drawing.Size(201, 410)
         Me.grdHeader.StopValidateGrid = False
         Me.grdHeader.TabIndex = 10

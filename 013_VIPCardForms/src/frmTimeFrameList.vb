@@ -361,7 +361,7 @@ CFuncTypeList.ToolStripMenuItem)
     End Sub
 
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As ColumnAfterArgs) Handles grdDetail.ColumnHeaderClick
-        If grdDetail.Columns(e.ColumnIndex).ColumnType = NetGridColumnType.Check Then
+        If grdDetail.Columns(e.ColumnIndex).ColumnType = NetGridColumnType.CheckBox Then
             If grdDetail.Rows.Count > 0 Then
                 ' The first row decides the toggle. If row 0 is checked, every row is unchecked;
                 ' otherwise every row is checked.

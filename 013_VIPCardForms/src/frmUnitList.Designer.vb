@@ -47,7 +47,7 @@ Partial Class frmUnitList
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.None
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grd.EnableTreeView = False
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"
@@ -57,7 +57,7 @@ Partial Class frmUnitList
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Rows
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd.ShowTreeLines = False
         Me.grd.ShowTreeNodeImage = False
         Me.grd.Size = New System.Drawing.Size(666, 440)

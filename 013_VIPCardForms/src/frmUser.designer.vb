@@ -552,7 +552,7 @@ Partial Class frmUser
         Me.grdAuthorizeCode.CurrentRowIndex = -1
         Me.grdAuthorizeCode.DefaultDateFormat = "yyyy-MM-dd"
         Me.grdAuthorizeCode.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdAuthorizeCode.EditMode = beldeLio.Enums.NetGridEditMode.Forbidden
+        Me.grdAuthorizeCode.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grdAuthorizeCode.EnableTreeView = False
         Me.grdAuthorizeCode.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grdAuthorizeCode.GridID = "NetGrid2"
@@ -562,7 +562,7 @@ Partial Class frmUser
         Me.grdAuthorizeCode.Name = "grdAuthorizeCode"
         Me.grdAuthorizeCode.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdAuthorizeCode.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdAuthorizeCode.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Single
+        Me.grdAuthorizeCode.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdAuthorizeCode.ShowTreeLines = False
         Me.grdAuthorizeCode.ShowTreeNodeImage = False
         Me.grdAuthorizeCode.Size = New System.Drawing.Size(638, 87)

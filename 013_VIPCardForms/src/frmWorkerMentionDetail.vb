@@ -74,7 +74,7 @@ Public Class frmWorkerMentionDetail
 
         If g_App.RegistryInfo.IsServiceProfession Then
             Dim column As lbnCommon.ExportedColumn = grd.Columns.Add(C_Pointed, "指定", grd.Columns.DefaultColumnWidth / 2)
-            column.ColumnType = beldeLio.Enums.NetGridColumnType.nColumnCheckBox
+            column.ColumnType = beldeLio.Enums.NetGridColumnType.CheckBox
             grd.ReadOnly = False
             ' The loop also covers the new checkbox column, so that column is reopened for editing
             ' only after the loop.
@@ -87,11 +87,11 @@ Public Class frmWorkerMentionDetail
         Dim colSalesWorkerID As lbnCommon.ExportedColumn
         colSalesWorkerID = grd.Columns.Item(C_SalesWorkerID)
         colSalesWorkerID.Visible = True
-        grd.ColumnHeaders.Item(colSalesWorkerID.Index).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.nCenter
+        grd.ColumnHeaders.Item(colSalesWorkerID.Index).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.Center
 
         Dim col As lbnCommon.ExportedColumn '显示选择收银员按钮
         col = grd.Columns.Add("GetSalesWorkerID")
-        col.ColumnType = beldeLio.Enums.NetGridColumnType.nColumnButton
+        col.ColumnType = beldeLio.Enums.NetGridColumnType.Button
         col.Text = "... "
         col.ButtonText = "..."
         col.Width = grd.Columns.DefaultColumnWidth / 3

@@ -89,6 +89,12 @@ Public Class ExportedRow
             End With
         End Get
     End Property
+    ''' <summary>Cells under the name callers of the main program use.</summary>
+    Public ReadOnly Property Item(ByVal vColumnIndex As Object) As ExportedCell
+        Get
+            Return Cells(vColumnIndex)
+        End Get
+    End Property
     Public ReadOnly Property ColumnCount() As Integer
         Get
             Return m_ColumnsInfo.Count

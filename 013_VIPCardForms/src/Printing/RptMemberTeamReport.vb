@@ -90,7 +90,7 @@ Public Class RptMemberTeamReport
                     If oTField.MyDataCategory = MyDataCategory.Money Then
                         oColumn.Width = nButtonColumnWidth
                         oColumn.HorizontalAlignment = HorizontalAlignment.Center
-                        oColumn.DataType = beldeLio.Enums.NetGridDataType.Number
+                        oColumn.DataType = beldeLio.Enums.NetGridDataType.DTNumeric
                         oColumn.TextFormat = oTField.TextFormat
                     End If
                     ' Captions containing 团队 mark team columns, which get a yellow fill and a
@@ -98,7 +98,7 @@ Public Class RptMemberTeamReport
                     ' to the header.
                     If InStr(oTField.Text, "团队", CompareMethod.Text) > 0 Then
                         oColumn.FillColor = System.Drawing.Color.LightYellow
-                        .ColumnHeaders(oColumn.ColumnIndex).HorizontalAlignment = HorizontalAlignment.Near
+                        .ColumnHeaders(oColumn.ColumnIndex).HorizontalAlignment = HorizontalAlignment.Left
                     ElseIf (i > 0) Then
                         .ColumnHeaders(oColumn.ColumnIndex).HorizontalAlignment = oColumn.HorizontalAlignment
                     End If
@@ -111,7 +111,7 @@ Public Class RptMemberTeamReport
                 End If
             Next
             oColumn = .Columns.Add("MemberInfo", "会员信息", nButtonColumnWidth)
-            oColumn.ColumnType = NetGridColumnType.ButtonText
+            oColumn.ColumnType = NetGridColumnType.ButtonAndText
             oColumn.ButtonText = "会员信息"
             .Columns.RightFrozenCount = 1
             Dim oMemberTeamRecord, oCurMemberTeamRecord As CMemberTeamTbl.CMemberTeamRecord

@@ -199,7 +199,7 @@ Partial Class frmMemberBatchSendCountParam
         Me.grd2.CurrentRowIndex = -1
         Me.grd2.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd2.Dock = System.Windows.Forms.DockStyle.Top
-        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeystrokeOrF2
+        Me.grd2.EditMode = beldeLio.Enums.NetGridEditMode.EditOnKeyDownOrDblClick
         Me.grd2.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd2.GridID = "NetGrid2"
         Me.grd2.ImageList = Nothing
@@ -208,7 +208,7 @@ Partial Class frmMemberBatchSendCountParam
         Me.grd2.Name = "grd2"
         Me.grd2.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd2.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.Cell
+        Me.grd2.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd2.Size = New System.Drawing.Size(831, 239)
         Me.grd2.StopValidateGrid = False
         Me.grd2.TabIndex = 12

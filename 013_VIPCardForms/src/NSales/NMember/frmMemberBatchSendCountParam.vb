@@ -103,7 +103,7 @@ Public Class frmMemberBatchSendCountParam
             ' is matched in grd2_CellButtonClick.
             oColumn = .Columns.Add("DeleteBtn", "删除", 80)
 
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.tButton
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             Dim oImageList As ImageList = TAppService.gGetImageList(VipCardIcons.lbeMenuImgList.AllIcons)
             oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VipCardIcons.lbeMenuItemIcon.Delete))
             oImageList = Nothing

@@ -77,7 +77,7 @@ Partial Class frmMemberUpgradeOp
         Me.grd.CurrentColumnIndex = -1
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.ByControls
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -86,7 +86,7 @@ Partial Class frmMemberUpgradeOp
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRows
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd.Size = New System.Drawing.Size(557, 215)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 175

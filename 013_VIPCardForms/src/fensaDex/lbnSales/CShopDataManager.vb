@@ -320,11 +320,11 @@ Namespace fensaDex.lbnSales
 						oGrdCol = .Columns.Add(oField.Name, oField.Text, nColWidth)
 						If oField.MyDataCategory = MyDataCategory.Numeric Then
 							oGrdCol.Width = nNumColWid
-							oGrdCol.DataType = NetGridDataType.lbdtDouble
+							oGrdCol.DataType = NetGridDataType.DTNumeric
 							oGrdCol.TextFormat = oField.TextFormat
-							TGridOP.gSetColumnHAlign(oGrdCol, beldeLio.Enums.HorizontalAlignment.lbhaCenter)
+							TGridOP.gSetColumnHAlign(oGrdCol, beldeLio.Enums.HorizontalAlignment.Center)
 						Else
-							TGridOP.gSetColumnHAlign(oGrdCol, beldeLio.Enums.HorizontalAlignment.lbhaLeft)
+							TGridOP.gSetColumnHAlign(oGrdCol, beldeLio.Enums.HorizontalAlignment.Left)
 						End If
 					End If
 				Next
@@ -338,13 +338,13 @@ Namespace fensaDex.lbnSales
 					End If
 				Next
 				oGrdCol = .Columns.Add("StoredValManage", "储值管理", nNumColWid)
-				oGrdCol.ColumnType = NetGridColumnType.lbCtButton
+				oGrdCol.ColumnType = NetGridColumnType.Button
 				oGrdCol.ButtonText = "储值管理"
 				oGrdCol = .Columns.Add("StoredScoreManage", "积分管理", nNumColWid)
-				oGrdCol.ColumnType = NetGridColumnType.lbCtButton
+				oGrdCol.ColumnType = NetGridColumnType.Button
 				oGrdCol.ButtonText = "积分管理"
 				oGrdCol = .Columns.Add("MsgManage", "短信管理", nNumColWid)
-				oGrdCol.ColumnType = NetGridColumnType.lbCtButton
+				oGrdCol.ColumnType = NetGridColumnType.Button
 				oGrdCol.ButtonText = "短信管理"
 				oGrdCol.ReadOnly = True
 				' The three button columns are added last, so freezing three on the right pins
@@ -353,7 +353,7 @@ Namespace fensaDex.lbnSales
 
 				pFillGridTreeQuick(m_ShopDataView)
 				' The State cell value is used as the image index or key.
-				If .Columns.Contains("State") Then .Columns("State").ColumnType = NetGridColumnType.lbCtImg : .Columns("State").ValueIsImageIdx_Key = True
+				If .Columns.Contains("State") Then .Columns("State").ColumnType = NetGridColumnType.Image : .Columns("State").ValueIsImageIdx_Key = True
 				oShopDataViewRecord = Nothing
 				oLvlsChildren = Nothing
 				oCurTreeNode = Nothing
