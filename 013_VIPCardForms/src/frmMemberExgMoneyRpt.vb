@@ -246,7 +246,7 @@ Partial Public Class frmMemberExgMoneyRpt
         End If
     End Sub
 
-    Private Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As PositionEventArgs)
+    Private Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As lbnCommon.PositionEventArgs)
         Dim grd As NetGrid = CType(sender, NetGrid)
         Dim oSalesOrderDetail As frmNormalOrderDetail
         Dim oExportedRow As beldeLio.lbnCommon.ExportedRow
@@ -265,7 +265,7 @@ Partial Public Class frmMemberExgMoneyRpt
         oSalesOrderDetail.ShowDialog()
     End Sub
 
-    Private Sub OnGrd_CellPreviewKeyDown(ByVal sender As Object, ByVal e As PositionPreviewKeyDownArgs)
+    Private Sub OnGrd_CellPreviewKeyDown(ByVal sender As Object, ByVal e As lbnCommon.PositionPreviewKeyDownArgs)
         Dim grd As NetGrid
         Dim oOrderHeaderRec As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
         Dim oFrmSalesOrderDetail As frmSalesOrderDetail

@@ -120,3 +120,9 @@ Public Enum lbeFieldCategory
     Normal = 0
     OnlyWhereFiled = 1
 End Enum
+
+''' <summary>Order of one sort line: ascending or descending.</summary>
+Public Enum lbeSortType
+    Asc = 0
+    Desc = 1
+End Enum

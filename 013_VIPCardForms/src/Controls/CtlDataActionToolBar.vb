@@ -1,0 +1,6 @@
+''' <summary>
+''' 数据操作工具条（系统表维护窗体）。
+''' </summary>
+Public Class CtlDataActionToolBar
+    Inherits ToolStrip
+End Class
