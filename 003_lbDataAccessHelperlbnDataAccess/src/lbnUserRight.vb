@@ -72,6 +72,11 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
             If m_Owner Is Nothing Then Return New CFuncCollection(Nothing)
             Return m_Owner.GetSubFuncs(New CGetSubFuncsArgs(FuncID, bCheckRight, -1))
         End Function
+        ''' <summary>The functions under this one that the arguments select.</summary>
+        Public Function GetSubFuncs(ByVal oArgs As CGetSubFuncsArgs) As CFuncCollection
+            If m_Owner Is Nothing Then Return New CFuncCollection(Nothing)
+            Return m_Owner.GetSubFuncs(oArgs)
+        End Function
         ''' <summary>Hands the function to the program through CRightManager.ExecuteFunc.</summary>
         Public Sub Execute(ByVal oSender As Object, ByVal eMethod As lbeExecMethod, Optional ByVal vParam As Object = Nothing)
             If m_Owner Is Nothing OrElse m_Owner.RightManager Is Nothing Then Return
@@ -100,6 +105,12 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
             ParentID = nParentID : CheckRight = bCheckRight
             If nFuncType >= 0 Then FuncTypes.Add(nFuncType)
             If nFuncType2 >= 0 Then FuncTypes.Add(nFuncType2)
+        End Sub
+        ''' <summary>Rights to check against instead of the right manager's (FuncID keys).</summary>
+        Public FuncDict As Dictionary(Of Integer, Integer)
+        Public Sub New(ByVal nParentID As Integer, ByVal bCheckRight As Boolean, ByVal nFuncType As Integer, ByVal oFuncDict As Dictionary(Of Integer, Integer))
+            Me.New(nParentID, bCheckRight, nFuncType)
+            FuncDict = oFuncDict
         End Sub
         Public Sub SetExpandFuncTypes(ByVal ParamArray anFuncTypes() As Integer)
             For Each n As Integer In anFuncTypes
@@ -165,7 +176,13 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
             Dim c As New CFuncCollection(m_RightManager)
             For Each f As CFunc In ToSortedArray()
                 If f.ParentID = oArgs.ParentID AndAlso f.FuncID <> oArgs.ParentID AndAlso oArgs.Accepts(f) Then
-                    If Not oArgs.CheckRight OrElse m_RightManager Is Nothing OrElse m_RightManager.CheckUserRight(f.FuncID) Then c.Add(f)
+                    If Not oArgs.CheckRight Then
+                        c.Add(f)
+                    ElseIf oArgs.FuncDict IsNot Nothing Then
+                        If oArgs.FuncDict.ContainsKey(f.FuncID) Then c.Add(f)
+                    ElseIf m_RightManager Is Nothing OrElse m_RightManager.CheckUserRight(f.FuncID) Then
+                        c.Add(f)
+                    End If
                 End If
             Next
             Return c

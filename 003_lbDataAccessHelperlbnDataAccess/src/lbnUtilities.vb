@@ -77,6 +77,9 @@ Namespace Global.lbDataAccessHelper.lbnUtilities
         Public Shared Sub SaveToFile(ByVal sText As String, ByVal sFile As String)
             System.IO.File.WriteAllText(sFile, sText, System.Text.Encoding.UTF8)
         End Sub
+        Public Shared Sub SaveToFile(ByVal lstLines As List(Of String), ByVal sFile As String)
+            System.IO.File.WriteAllLines(sFile, lstLines, System.Text.Encoding.UTF8)
+        End Sub
         Public Shared Function ReadFromFile(ByVal sFile As String) As String
             If Not System.IO.File.Exists(sFile) Then Return ""
             Return System.IO.File.ReadAllText(sFile)

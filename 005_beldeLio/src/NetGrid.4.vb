@@ -524,6 +524,20 @@ Partial Public Class NetGrid
     Public Sub AutoResizeColumns()
         m_ColumnsInfo.AutoResizeColumns()
     End Sub
+
+    ''' <summary>
+    ''' Widens the given column so that the visible columns fill the header width; a column that
+    ''' is already wider keeps its width.
+    ''' </summary>
+    Public Sub ExpandPointedColumnWidth(ByVal vColumnIndex As Object)
+        Dim oColumn As lbnCommon.ExportedColumn = Me.Columns(vColumnIndex)
+        Dim nOthers As Integer = 0
+        For i As Integer = 0 To Me.Columns.Count - 1
+            If i <> oColumn.Index AndAlso Me.Columns(i).Visible Then nOthers += Me.Columns(i).Width
+        Next
+        Dim nWidth As Integer = CInt(m_AreaMgr.TopHeaderArea.ClipRect.Width / Me.Zoom) - nOthers - 1
+        If nWidth > oColumn.Width Then oColumn.Width = nWidth
+    End Sub
 #End Region
 
     Public Sub AutoAddLastEmptyRow()

@@ -17,7 +17,6 @@ Partial Public Class NetGrid
     Private m_Changed As Boolean
     Private m_UpdateCount As Integer
     Private m_ExpandLastSecondColumnWidth As Boolean
-    Private m_MergeColumnsAutomatically As Boolean
     Private m_PointedColumnWidth As Integer
     Private m_VScrollVisible As Boolean
     Private m_HScrollVisible As Boolean
@@ -253,14 +252,27 @@ Partial Public Class NetGrid
         End Set
     End Property
 
-    Public Property MergeColumnsAutomatically() As Boolean
-        Get
-            Return m_MergeColumnsAutomatically
-        End Get
-        Set(ByVal value As Boolean)
-            m_MergeColumnsAutomatically = value
-        End Set
-    End Property
+    ''' <summary>
+    ''' Merges, in each named column, the runs of rows with the same text; a run never crosses a
+    ''' run boundary of a column named before it. A name may also hold several, comma-separated.
+    ''' </summary>
+    Public Sub MergeColumnsAutomatically(ByVal ParamArray asColumnNames() As String)
+        Dim nRows As Integer = Me.Rows.Count
+        Dim bRunStarts(nRows) As Boolean
+        For Each sNames As String In asColumnNames
+            For Each sName As String In sNames.Split(","c)
+                Dim nCol As Integer = Me.Columns(Trim(sName)).Index
+                Dim nStart As Integer = 0
+                For r As Integer = 1 To nRows
+                    If r = nRows OrElse bRunStarts(r) OrElse Me.Cells(r, nCol).Text <> Me.Cells(nStart, nCol).Text Then
+                        bRunStarts(r) = True
+                        If r - nStart > 1 Then Me.Merge(nStart, nCol, r - nStart, 1)
+                        nStart = r
+                    End If
+                Next
+            Next
+        Next
+    End Sub
 
     Public Property PointedColumnWidth() As Integer
         Get

@@ -62,13 +62,13 @@ Public Class TShopParamOp
                 ' 80 - 20 = 400 wide.
                 col.Width = .Width - 80 - .Rows.DefaultRowHeight
                 col = .Columns.Add("DeleteBtn", "删除", 80)
-                col.ColumnType = Enums.NetGridColumnType.gctImage
+                col.ColumnType = Enums.NetGridColumnType.Button
                 Dim oImgLst As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
                 col.ButtonImage = oImgLst.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
                 oImgLst = Nothing
             Else
                 col = .Columns.Add("DeleteBtn", "删除", 80)
-                col.ColumnType = Enums.NetGridColumnType.gctImage
+                col.ColumnType = Enums.NetGridColumnType.Button
                 Dim oImgLst As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
                 col.ButtonImage = oImgLst.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
                 oImgLst = Nothing

@@ -5,7 +5,7 @@ Imports lbDataAccessHelper.lbnUserRight
 Imports VIPCardLibrary.TCommonApplication
 Imports beldeLio
 Imports beldeLio.lbnCommon
-Imports beldeLio.CGridFormat
+Imports VIPCardLibrary.CGridFormat
 Imports VIPCardLibrary.Enums
 Imports VIPCardLibrary
 Imports VIPCardLibrary.TVIPCard
@@ -127,7 +127,7 @@ Public Class frmAutoTaskViewer
                 End If
 
                 grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-                grd.ContextMenuStrip.ImageList = gGetImageList(MenuImage24BitImageList)
+                grd.ContextMenuStrip.ImageList = gGetImageList(AllIcons)
             End If
         End If
     End Sub

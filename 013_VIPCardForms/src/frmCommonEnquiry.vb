@@ -28,7 +28,7 @@ Partial Public Class frmCommonEnquiry
     End Sub
 
     Private Sub frmCommonEnquiry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        VIPCardControlLibrary.UI.CGridFormat.InitNetGrid(grd)
+        VIPCardLibrary.CGridFormat.InitNetGrid(grd)
 
         m_Enquiry.NewEnquiry()
         CtlDataNavigate1.AttachEnquiry(m_Enquiry, -1)
@@ -50,7 +50,7 @@ Partial Public Class frmCommonEnquiry
             .BeginUpdate()
 
             .Clear()
-            VIPCardControlLibrary.UI.CGridFormat.SetGridReadOnly(grd)
+            VIPCardLibrary.CGridFormat.SetGridReadOnly(grd)
             m_Enquiry.FillGrid(grd, nEnquiryStartRowNbr, nEnquiryEndRowNbr)
 
             ' The kept row is restored only if it exists on the newly filled page.

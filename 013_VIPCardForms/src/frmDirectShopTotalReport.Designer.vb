@@ -85,7 +85,7 @@ Partial Class frmDirectShopTotalReport
         Me.grd0.CurrentRowIndex = -1
         Me.grd0.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.[ReadOnly]
+        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grd0.EnableTreeView = False
         Me.grd0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd0.GridID = "NetGrid2"
@@ -295,7 +295,7 @@ Partial Class frmDirectShopTotalReport
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.[ReadOnly]
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grd1.EnableTreeView = False
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"

@@ -670,7 +670,7 @@ Public Class frmEmployeeMentionList
     Private Sub grd0_ColumnHeaderClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd0.ColumnHeaderClick
         ' Clicking the header of a check column sets every row to the opposite of row 0's current
         ' value. Column 0 and the other columns pass different flags to CheckColumn.
-        If grd0.Columns(e.ColumnIndex).ColumnType = Enums.NetGridColumnType.ncCheckColumn Then
+        If grd0.Columns(e.ColumnIndex).ColumnType = Enums.NetGridColumnType.CheckBox Then
             If grd0.Rows.Count > 0 Then
                 Dim ck As Boolean = CBool(grd0.Rows(0)(e.ColumnIndex).Value)
                 If e.ColumnIndex = 0 Then

@@ -70,13 +70,13 @@ Public Class frmEmployeeSaleCardMention
         ' the form idle.
         If m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew Then
             Text = Text & "->新增"
-            AC.ExecAction(rows_option_type.Add)
+            AC.ExecAction(lbeButtonType.btNew)
         ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esModify Then
             Text = Text & "->修改"
-            AC.ExecAction(rows_option_type.Modify)
+            AC.ExecAction(lbeButtonType.btModify)
         ElseIf m_CurAction = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esSearch Then
             Text = Text & "->查询"
-            AC.ExecAction(rows_option_type.Query)
+            AC.ExecAction(lbeButtonType.btSearch)
         End If
     End Sub
 #End Region

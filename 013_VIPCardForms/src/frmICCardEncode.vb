@@ -22,7 +22,7 @@ Public Class frmICCardEncode
                 End If
                 ' The default password is loaded because cards arrive unlocked; ChangePwds below
                 ' replaces it with the system password.
-                If .LoadKey(lbeKeyMode.Key0, lbeSecNbr.Sec1, .GetDefaultPwd()) = False Then
+                If .LoadKey(lbeKeyMode.PwdA, lbeSecNbr.Sec1, .GetDefaultPwd()) = False Then
                     Exit Sub
                 End If
             End If
@@ -30,7 +30,7 @@ Public Class frmICCardEncode
                 If .Connect(lbePort.Port0, lbeBaund.Baund115200) = False Then
                     Exit Sub
                 End If
-                If .LoadKey(lbeKeyMode.Key0, lbeSecNbr.Sec1, .GetDefaultPwd()) = False Then
+                If .LoadKey(lbeKeyMode.PwdA, lbeSecNbr.Sec1, .GetDefaultPwd()) = False Then
                     Exit Sub
                 End If
             End If

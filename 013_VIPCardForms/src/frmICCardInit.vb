@@ -21,7 +21,7 @@ Public Class frmICCardInit
                 End If
                 ' Unlike the encode dialog, this loads the system password, so it expects cards
                 ' already locked with it.
-                If .LoadKey(lbeKeyMode.Key0, lbeSecNbr.Sec1, oSysPwd) = False Then
+                If .LoadKey(lbeKeyMode.PwdA, lbeSecNbr.Sec1, oSysPwd) = False Then
                     Exit Sub
                 End If
             End If
@@ -29,7 +29,7 @@ Public Class frmICCardInit
                 If .Connect(lbePort.Port0, lbeBaund.Baund115200) = False Then
                     Exit Sub
                 End If
-                If .LoadKey(lbeKeyMode.Key0, lbeSecNbr.Sec1, oSysPwd) = False Then
+                If .LoadKey(lbeKeyMode.PwdA, lbeSecNbr.Sec1, oSysPwd) = False Then
                     Exit Sub
                 End If
             End If

@@ -731,7 +731,7 @@ Partial Class frmMemberConsumeEx
         Me.grdDetail.Name = "grdDetail"
         Me.grdDetail.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grdDetail.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.[Default]
+        Me.grdDetail.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grdDetail.ShowTreeLines = False
         Me.grdDetail.ShowTreeNodeImage = False
         Me.grdDetail.Size = New System.Drawing.Size(1004, 391)

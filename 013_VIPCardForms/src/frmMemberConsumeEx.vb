@@ -547,7 +547,7 @@ Partial Public Class frmMemberConsumeEx
             If nKey >= "A" And nKey <= "Z" _
              Or nKey >= "0" And nKey <= "9" Then
                 Select Case e.KeyChar
-                    Case CChar(vbBack), CChar(vbCr), CChar(vbEsc), "."
+                    Case CChar(vbBack), CChar(vbCr), ChrW(Keys.Escape), "."
                         Return
 
 
@@ -1309,7 +1309,7 @@ Partial Public Class frmMemberConsumeEx
         If InStr(sFuncKey, "opOrderLineDiscount", CompareMethod.Text) > 0 Then
             Dim oDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord = GetCurDetailRecord()
             If Not oDetailRecord Is Nothing Then
-                frmX = New frmMemberConsume_Val(oDetailRecord, frmUserVerifyPwd.lbeVerifyRightType.LineDiscount)
+                frmX = New frmMemberConsume_Val(oDetailRecord, frmUserVerifyPwd.lbeVerifyRightType.OrderLineDiscount)
                 If frmX.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' Copy the dialog's values into the row cells first. OnModifyRowQty reads the
                     ' row back into the record with GetValuesFromGridRow, so any value not written
@@ -1328,12 +1328,12 @@ Partial Public Class frmMemberConsumeEx
             End If
 
         ElseIf InStr(sFuncKey, "opWholeDiscount", CompareMethod.Text) > 0 Then
-            frmX = New frmMemberConsume_Val(m_CurSalesOrderHRecord, frmUserVerifyPwd.lbeVerifyRightType.Wholediscount)
+            frmX = New frmMemberConsume_Val(m_CurSalesOrderHRecord, frmUserVerifyPwd.lbeVerifyRightType.WholeOrderDiscount)
             If frmX.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 OnCalcTotal()
             End If
         ElseIf InStr(sFuncKey, "opRemoveZeroMoney", CompareMethod.Text) > 0 Then
-            frmX = New frmMemberConsume_Val(m_CurSalesOrderHRecord, frmUserVerifyPwd.lbeVerifyRightType.RemoveZeroMoney)
+            frmX = New frmMemberConsume_Val(m_CurSalesOrderHRecord, frmUserVerifyPwd.lbeVerifyRightType.ZeroMoneyAmount)
             If frmX.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 OnCalcTotal()
             End If

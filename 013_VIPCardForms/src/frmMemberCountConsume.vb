@@ -101,7 +101,7 @@ Partial Public Class frmMemberCountConsume
                 c = .Columns.Item("ProductID")
                 c = .Columns.Insert("ProductSelected", c.Index)
                 c.Text = "选择"
-                c.ColumnType = Enums.NetGridColumnType.ngctCheckBox
+                c.ColumnType = Enums.NetGridColumnType.CheckBox
                 c = .Columns.Item("Quantity")
                 c.Text = "可用次数"
                 c = .Columns.Insert("DeductQty", c.Index + 1)
@@ -114,7 +114,7 @@ Partial Public Class frmMemberCountConsume
                 c.Text = "指定"
 
                 c = grd.Columns.Insert("FindWorkerBtn", c.Index + 1)
-                c.ColumnType = Enums.NetGridColumnType.ngctButton
+                c.ColumnType = Enums.NetGridColumnType.Button
                 c.Text = "..."
                 c.Width = grd.Columns.DefaultColumnWidth / 3
 
@@ -122,7 +122,7 @@ Partial Public Class frmMemberCountConsume
                 c = .Columns.Insert("Note", c.Index + 1)
                 c.Text = "备注"
 
-                .EditorManager.EditMode = Enums.NetGridEditMode.ngeGridOnly
+                .EditorManager.EditMode = Enums.NetGridEditMode.AutoEdit
                 .AutoResizeColumns()
                 .ExpandLastColumnWidth = True
                 Dim i As Integer

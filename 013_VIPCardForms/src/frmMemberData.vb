@@ -79,25 +79,25 @@ Public Class frmMemberData
         txtStoredValueAmount.EditorValue = CFormat.FormatMoney(rec.MemberDataRecord.StoredValueAmount)
 
         grd.ColumnFooters.Visible = True
-        grd.ColumnFooters(0).Text = "汇总："
+        grd.ColumnFooters.Text(0) = "汇总："
         ' Footers are set only for columns the query returned. Absent ones are skipped without
         ' error.
         If grd.Columns.Contains("StoredValueAmount") Then
-            grd.ColumnFooters("StoredValueAmount").Text = CFormat.FormatNumber2(grd.Columns("StoredValueAmount").CalcTotalVal)
+            grd.ColumnFooters.Text("StoredValueAmount") = CFormat.FormatNumber2(grd.Columns("StoredValueAmount").CalcTotalVal)
         End If
         If grd.Columns.Contains("StoredScoreQty") Then
-            grd.ColumnFooters("StoredScoreQty").Text = CFormat.FormatScoreQty(grd.Columns("StoredScoreQty").CalcTotalVal)
+            grd.ColumnFooters.Text("StoredScoreQty") = CFormat.FormatScoreQty(grd.Columns("StoredScoreQty").CalcTotalVal)
         End If
         If grd.Columns.Contains("AccTotalScoreQty") Then
-            grd.ColumnFooters("AccTotalScoreQty").Text = CFormat.FormatScoreQty(grd.Columns("AccTotalScoreQty").CalcTotalVal)
+            grd.ColumnFooters.Text("AccTotalScoreQty") = CFormat.FormatScoreQty(grd.Columns("AccTotalScoreQty").CalcTotalVal)
         End If
 
         If grd.Columns.Contains("ConsumedCount") Then
-            grd.ColumnFooters("ConsumedCount").Text = CFormat.FormatScoreQty(grd.Columns("ConsumedCount").CalcTotalVal)
+            grd.ColumnFooters.Text("ConsumedCount") = CFormat.FormatScoreQty(grd.Columns("ConsumedCount").CalcTotalVal)
         End If
 
         If grd.Columns.Contains("ConsumedAmount") Then
-            grd.ColumnFooters("ConsumedAmount").Text = CFormat.FormatScoreQty(grd.Columns("ConsumedAmount").CalcTotalVal)
+            grd.ColumnFooters.Text("ConsumedAmount") = CFormat.FormatScoreQty(grd.Columns("ConsumedAmount").CalcTotalVal)
         End If
 
 

@@ -291,7 +291,7 @@ Partial Public Class frmMemberGrade
         ' txtScoreFactor stores 1/extend as a percentage. For example, an extend of 5 stores 20
         ' and an extend of 3 stores 33.33. This must run before SaveData, because only the bound
         ' field is written.
-        Me.txtScoreFactor.EditorValue = Math.Round(lbBasicFunctions.mdlFuncs.SafeDiv(1, txtScoreFactorExtend.EditorNumericValue) * 100, 2)
+        Me.txtScoreFactor.EditorValue = Math.Round(mdlFuncs.SafeDiv(1, txtScoreFactorExtend.EditorNumericValue) * 100, 2)
 
         Dim Rcd As CMemberGradeTbl.CMemberGradeRecord
 
@@ -359,7 +359,7 @@ Partial Public Class frmMemberGrade
             ' This is the reverse of pConvertScoreFactor, rounded to whole numbers. For example, a
             ' stored 33.33 gives 1/33.33*100 = 3.0003, shown as 3. It relies on txtScoreFactor
             ' already holding the loaded record's value.
-            Me.txtScoreFactorExtend.EditorValue = Math.Round(lbBasicFunctions.mdlFuncs.SafeDiv(1, Me.txtScoreFactor.EditorNumericValue) * 100, 0)
+            Me.txtScoreFactorExtend.EditorValue = Math.Round(mdlFuncs.SafeDiv(1, Me.txtScoreFactor.EditorNumericValue) * 100, 0)
             If Not Rcd Is Nothing Then
                 Me.chkAutoConsumeAfterReadCard.Checked = Rcd.AutoConsumeAfterReadCard
             Else

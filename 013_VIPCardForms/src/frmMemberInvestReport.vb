@@ -685,14 +685,14 @@ Public Class frmMemberInvestReport
                     ' not columns returned by the enquiry.
                     oColumn = .Columns.Insert("TempDueDays", oColumn.Index + 1)
                     oColumn.Text = "到期天数"
-                    oColumn.HorizontalAlignment = Enums.HorizontalAlignment.eCenter
+                    oColumn.HorizontalAlignment = Enums.HorizontalAlignment.Center
                     oColumn = .Columns("StoredValueAmount")
                     oColumn = .Columns.Insert("TempStoredDays", oColumn.Index + 1)
                     oColumn.Text = "储值天数"
-                    oColumn.HorizontalAlignment = Enums.HorizontalAlignment.eCenter
+                    oColumn.HorizontalAlignment = Enums.HorizontalAlignment.Center
                     oColumn = .Columns.Insert("TempInterestAmount", oColumn.Index + 1)
                     oColumn.Text = "利息金额"
-                    oColumn.HorizontalAlignment = Enums.HorizontalAlignment.eCenter
+                    oColumn.HorizontalAlignment = Enums.HorizontalAlignment.Center
 
                     ' One timestamp serves the whole page, so every row's days and interest are
                     ' measured from the same moment.

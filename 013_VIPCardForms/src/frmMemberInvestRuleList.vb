@@ -6,7 +6,7 @@ Imports beldeLio
 Imports beldeLio.lbnCommon
 Imports beldeLio.Enums
 Imports lbDataAccessHelper.lbnDragTree
-Imports VIPCardForms.CGridFormat
+Imports VIPCardLibrary.CGridFormat
 Imports VIPCardForms.CFormMgr
 Imports VIPCardLibrary
 Imports System.Data.SqlTypes

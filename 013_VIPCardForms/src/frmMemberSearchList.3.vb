@@ -197,20 +197,20 @@ Partial Public Class frmMemberSearchList
             ' compares against, so renaming one here breaks its button.
             oColumn = .Columns.Add("btnModify", "修改", 50)
             oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
-            Dim oImgListModify As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
-            oColumn.ButtonImage = oImgListModify.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Modify))
+            Dim oImgListModify As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = oImgListModify.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Modify))
             oImgListModify = Nothing
 
             oColumn = .Columns.Add("btnSearch", "搜索", 50)
             oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
-            Dim oImgListSearch As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
-            oColumn.ButtonImage = oImgListSearch.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Enquiry))
+            Dim oImgListSearch As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = oImgListSearch.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Enquiry))
             oImgListSearch = Nothing
 
             oColumn = .Columns.Add("btnDelete", "删除", 50)
             oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
-            Dim oImgListDelete As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
-            oColumn.ButtonImage = oImgListDelete.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
+            Dim oImgListDelete As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = oImgListDelete.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             oImgListDelete = Nothing
 
             ' Leaves room for the three 50-pixel button columns plus 50 more. For example, a

@@ -288,7 +288,7 @@ Partial Public Class frmMemberSearchList
    End Sub
 
    Private Sub txtIntroducerCardNo_TextBoxValidating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtIntroducerCardNo.TextBoxValidating
-      Dim txt As CtlTextEditor
+      Dim txt As CtlSearch
       Dim s As String
       Dim oMember As Sales.CMemberTbl.CMemberRecord
 

@@ -209,7 +209,7 @@ Partial Public Class frmProduct
             sFullSpell = CType(txtProductName.EditorValue, String)
             ' The shortcut is made from at most the first 50 characters of the name. The flag
             ' is cleared so that only the next key press regenerates it.
-            txtShortCut.Text = ChineseSpell.GetChsSpell(MyLeft(sFullSpell, 50))
+            txtShortCut.Text = beldeLio.lbnUtilities.ChineseSpell.Default.GetChsSpell(MyLeft(sFullSpell, 50))
             m_bProductText = False
         End If
     End Sub

@@ -50,13 +50,13 @@ Partial Public Class frmProductSet
     Public Sub OnCreateMenus()
         '创建菜单项
         With Me.m_MenuManager.Items
-            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(lbeMenuItemIcon.Config))
+            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Config))
             .AddSeperator()
-            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(lbeMenuItemIcon.Properties))
+            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
         End With
 
         Me.grdDetail.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        Me.grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
+        Me.grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
     End Sub
 
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs)
@@ -293,8 +293,8 @@ Partial Public Class frmProductSet
                 col = .Columns.Add("DeleteBtn", "删除", 80)
                 col.ColumnType = beldeLio.Enums.NetGridColumnType.Button
                 col.ReadOnly = True
-                Dim listImg As ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
-                col.ButtonImage = listImg.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
+                Dim listImg As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+                col.ButtonImage = listImg.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
                 listImg = Nothing
 
                 .ExpandLastColumnWidth = False
@@ -727,7 +727,7 @@ Partial Public Class frmProductSet
         If m_bProductText = True Then
             Dim strProduct As String = CStr(Me.txtProductName.EditorValue)
             ' Only the first 50 characters of the name are spelled into the shortcut.
-            txtShortCut.Text = ChineseSpell.GetChsSpell(MyLeft(strProduct, 50))
+            txtShortCut.Text = beldeLio.lbnUtilities.ChineseSpell.Default.GetChsSpell(MyLeft(strProduct, 50))
             m_bProductText = False
         End If
 

@@ -272,7 +272,7 @@ Public Class frmProgramTaskTypeList
     End Sub
 
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderClick
-        If Me.grd.Columns(e.ColumnIndex).ColumnType = lbeNetGridColumnType.cmBoolColumn Then
+        If Me.grd.Columns(e.ColumnIndex).ColumnType = lbeNetGridColumnType.CheckBox Then
             If Me.grd.Rows.Count > 0 Then
                 Dim bValue As Boolean
                 'row number equal 0

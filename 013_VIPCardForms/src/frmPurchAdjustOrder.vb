@@ -136,8 +136,8 @@ Public Class frmPurchAdjustOrder
                 .ColumnType = NetGridColumnType.Button
                 .Width = CInt(grdDetail.Columns.DefaultColumnWidth / 2)
                 .ReadOnly = True
-                Dim oImgList As ImageList = gGetImageList(lbeMenuImgList.AllIcons)
-                .ButtonImage = oImgList.Images.Item(gGetImageKey(lbeMenuItemIcon.Delete))
+                Dim oImgList As ImageList = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+                .ButtonImage = oImgList.Images.Item(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
                 oImgList = Nothing
             End With
 
@@ -425,8 +425,8 @@ Public Class frmPurchAdjustOrder
 
             oCol = .Columns.Add("DeleteBtn", "删除", 80)
             oCol.ColumnType = NetGridColumnType.Button
-            Dim oImgList As ImageList = gGetImageList(lbeMenuImgList.AllIcons)
-            oCol.ButtonImage = oImgList.Images.Item(gGetImageKey(lbeMenuItemIcon.Delete))
+            Dim oImgList As ImageList = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oCol.ButtonImage = oImgList.Images.Item(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             oImgList = Nothing
             .AllowUserToAddRows = False
             .ReadOnly = False

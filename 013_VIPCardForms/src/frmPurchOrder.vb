@@ -135,8 +135,8 @@ Public Class frmPurchOrder
             oColumn.ReadOnly = True
 
             Dim il As ImageList
-            il = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
-            oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
+            il = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             il = Nothing
 
             .SelectionManager.SelectionMode = NetGridSelectionMode.FullRowSelect
@@ -469,8 +469,8 @@ Public Class frmPurchOrder
             oColumn.ColumnType = NetGridColumnType.Button
 
             Dim il As ImageList
-            il = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
-            oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
+            il = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = il.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             il = Nothing
 
             .AllowUserToAddRows = False

@@ -16,7 +16,7 @@ Public Class frmPurchOrderEnquiry
 
     Public Sub CreateObjects() Implements IFormEnquiry.CreateObjects
         '-----------------------------------------------------------------------------
-        VIPCardForms.CGridFormat.InitNetGrid(Me.grdDetail)
+        VIPCardLibrary.CGridFormat.InitNetGrid(Me.grdDetail)
         '-----------------------------------------------------------------------------
         '单据类型
         Me.Text = "采购单明细"

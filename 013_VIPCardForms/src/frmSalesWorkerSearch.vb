@@ -154,7 +154,7 @@ Public Class frmSalesWorkerSearch
             If g_App.RegistryInfo.IsServiceProfession Then
                 '是客服行业
                 c = .Columns.Add(C_Pointed, "指定", .Columns.DefaultColumnWidth / 2)
-                c.ColumnType = Enums.NetGridColumnType.neCheckBox
+                c.ColumnType = Enums.NetGridColumnType.CheckBox
 
                 ' The grid must be editable for the Pointed checkbox to toggle. The loop below
                 ' then locks every column, including Pointed, so unlocking Pointed has to come
@@ -171,7 +171,7 @@ Public Class frmSalesWorkerSearch
             End If
 
             c = .Columns.Add(C_SelectWorker, "选择", .Columns.DefaultColumnWidth / 2)
-            c.ColumnType = Enums.NetGridColumnType.neButton
+            c.ColumnType = Enums.NetGridColumnType.Button
             c.ButtonText = "选择"
             c.Width = .Columns.DefaultColumnWidth / 2
 

@@ -614,7 +614,7 @@ Public Class frmScoreExchangeGift
         '------------------------------------------------- 表格记录树节点。start
         Dim oGiftCategoryTbl As New CGiftCategoryTbl(g_App)
         oGiftCategoryTbl.LoadFromTable()
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.容器)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductCateg)
 
         '------------------------------------------------- 装载树。start
         For I As Integer = 0 To oGiftCategoryTbl.Rows.UBound

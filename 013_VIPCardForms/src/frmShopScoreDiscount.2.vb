@@ -11,13 +11,13 @@ Partial Public Class frmShopScoreDiscount
 
     Public Sub OnCreateMenus()
         With m_MenuManager.Items
-            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(lbeMenuItemIcon.Config))
+            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Config))
             .AddSeperator()
-            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(lbeMenuItemIcon.Properties))
+            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
         End With
 
         grdOrder.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        grdOrder.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
+        grdOrder.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
     End Sub
 
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnMenu.CMenuItemArgs)

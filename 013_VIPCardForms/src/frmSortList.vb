@@ -225,15 +225,15 @@ Public Class frmSortList
             .ExpandLastColumnWidth = False
             Dim pColumn As ExportedColumn = .Columns.Add("btnModify", "修改", 50)
             pColumn.ColumnType = NetGridColumnType.ButtonAndText
-            pColumn.ButtonImage = gGetImageList(lbeMenuImgList.AllIcons).Images(gGetImageKey(lbeMenuItemIcon.Modify))
+            pColumn.ButtonImage = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons).Images(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Modify))
             pColumn = Nothing
             pColumn = .Columns.Add("btnSort", "搜索", 50)
             pColumn.ColumnType = NetGridColumnType.ButtonAndText
-            pColumn.ButtonImage = gGetImageList(lbeMenuImgList.AllIcons).Images(gGetImageKey(lbeMenuItemIcon.SortAsc))
+            pColumn.ButtonImage = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons).Images(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.SortAsc))
             pColumn = Nothing
             pColumn = .Columns.Add("btnDelete", "删除", 50)
             pColumn.ColumnType = NetGridColumnType.ButtonAndText
-            pColumn.ButtonImage = gGetImageList(lbeMenuImgList.AllIcons).Images(gGetImageKey(lbeMenuItemIcon.Delete))
+            pColumn.ButtonImage = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons).Images(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             pColumn = Nothing
             ' The three button columns are 50 pixels each, so the name column gets the rest minus
             ' 50 more. For example, a grid 731 pixels wide gives a name column of 531.

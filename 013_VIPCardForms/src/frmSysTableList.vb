@@ -126,13 +126,13 @@ Public Class frmSysTableList
     End Sub
     Public Sub OnCreateMenus() Implements IEnquiryForm.OnCreateMenus
         With m_MenuManager.Items
-            .AddMenuItem("miTableProperty", "扩展表属性", TAppService.gGetImageKey(lbeMenuItemIcon.Properties))
+            .AddMenuItem("miTableProperty", "扩展表属性", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
             .AddSeperator()
-            .AddMenuItem("miDropExpandTable", "删除扩展实体表", TAppService.gGetImageKey(lbeMenuItemIcon.Delete))
+            .AddMenuItem("miDropExpandTable", "删除扩展实体表", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
 
         End With
         Me.tvLeft.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        Me.tvLeft.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.AllIcons)
+        Me.tvLeft.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
     End Sub
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnMenu.CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick
         Dim frmSysTableProperty As frmSysTableProperty
@@ -369,7 +369,7 @@ Public Class frmSysTableList
         ' Reload after the inserts so every record, new ones included, is listed with its TableID.
         m_SysTableTbl.LoadFromTable()
 
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(lbeMenuImgList.NormalTreeView)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.NormalTreeView)
         For i = 0 To m_SysTableTbl.Rows.UBound
             oRec = m_SysTableTbl.Rows(i)
             ' The node name holds the TableID as text; AfterSelect turns it back into a number

@@ -120,7 +120,7 @@ Public Class frmUserVerifyPwd
         txtPassword.EditorValue = "" : If txtWorkerNo.HasValue Then txtPassword.EditorSelect()
     End Sub
     Class CUserVerifyPwdArgs
-        Public Sub New(ByVal eVerifyType As lbeVerifyRightType, ByVal oDefaultUserRecord As VIPCardLibrary.HumanResources.CUserTbl.CUserRecord, ByVal vVerifyValue As Double)
+        Public Sub New(ByVal eVerifyType As lbeVerifyRightType, Optional ByVal oDefaultUserRecord As VIPCardLibrary.HumanResources.CUserTbl.CUserRecord = Nothing, Optional ByVal vVerifyValue As Double = 0)
             m_VerifyType = eVerifyType : m_DefaultUserRecord = oDefaultUserRecord : m_VerifyValue = vVerifyValue
         End Sub
         Private m_VerifyType As lbeVerifyRightType

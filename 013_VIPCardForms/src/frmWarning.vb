@@ -125,7 +125,7 @@ Public Class frmWarning
         Try
             OnMyFormLoad()
         Catch ex As Exception
-            lbnDataAccess.TCommonOperation.EnabledFormControls(Me, False)
+            TCommonOperation.EnabledFormControls(Me, False)
             MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         Finally
             g_App.DB.EndTask()

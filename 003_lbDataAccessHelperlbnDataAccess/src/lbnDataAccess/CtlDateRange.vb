@@ -27,6 +27,18 @@ Public Class CDateRangeSelectedArgs
     End Function
 End Class
 
+''' <summary>The recent date ranges as combo items of a field (key: lbeRecentDateRange).</summary>
+Public Class TRecentDateRange
+    Public Shared Function gComboBoxFillItems() As TIntKeyValueList
+        Dim oItems As New TIntKeyValueList()
+        oItems.Add(lbeRecentDateRange.Today, "今天")
+        oItems.Add(lbeRecentDateRange.ThisMonth, "本月")
+        oItems.Add(lbeRecentDateRange.LastMonth, "上月")
+        oItems.Add(lbeRecentDateRange.LastDays_30, "近30天")
+        Return oItems
+    End Function
+End Class
+
 ''' <summary>
 ''' Tool strip of date range buttons (today, this month, last month, 30 days, all) and a month
 ''' drop-down; the form runs its enquiry in ClickDateRangeButton / ClickMonthRangeButton.

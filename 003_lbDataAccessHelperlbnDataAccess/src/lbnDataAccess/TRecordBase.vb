@@ -49,6 +49,9 @@ Partial Public Class TRecordBase
     Public Sub SetModified()
         RecordState = lbeRecordState.rsModified
     End Sub
+    Public Sub SetNone()
+        RecordState = lbeRecordState.rsUnknown
+    End Sub
     Public Overridable Sub EmptyValues()
         For i As Integer = 0 To m_Fields.UBound
             m_Fields(i).Value = m_Fields(i).EmptyValue()

@@ -303,8 +303,9 @@ Public Class TRecordList
     Public Function UBound() As Integer
         Return m_List.Count - 1
     End Function
-    Public Sub AddObject(ByVal oRecord As TRecordBase)
-        m_List.Add(oRecord)
+    ''' <summary>Adds the record at the end, or inserts it at nIndex (-1: at the end).</summary>
+    Public Sub AddObject(ByVal oRecord As TRecordBase, Optional ByVal nIndex As Integer = -1)
+        If nIndex < 0 Then m_List.Add(oRecord) Else m_List.Insert(nIndex, oRecord)
     End Sub
     Public Sub Clear()
         m_List.Clear()

@@ -603,7 +603,8 @@ Namespace lbnReport
             Return AddGridRow(oStringList, oFormatColumns)
         End Function
 
-        Public Function AddTable(ByVal sLine As String, ByVal sColsFormat As String, ByVal sColsBorder As String) As Shapes.TGridRow
+        ''' <summary>One line as a table row; by default one full-width left-aligned column, no borders.</summary>
+        Public Function AddTable(ByVal sLine As String, Optional ByVal sColsFormat As String = "<1/1", Optional ByVal sColsBorder As String = "000000") As Shapes.TGridRow
             Dim oStringList As TStringList = New TStringList(sLine)
             Return AddTable(oStringList, sColsFormat, sColsBorder)
         End Function

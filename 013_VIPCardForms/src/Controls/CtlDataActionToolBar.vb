@@ -3,4 +3,8 @@
 ''' </summary>
 Public Class CtlDataActionToolBar
     Inherits ToolStrip
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
 End Class

@@ -80,7 +80,7 @@ Public Class CtlDataNavigate
         End Get
     End Property
     ''' <summary>nOption: reserved for the caller's open mode (-1 none).</summary>
-    Public Sub AttachEnquiry(ByVal oEnquiry As IEnquiryNavigate, ByVal nOption As Integer)
+    Public Sub AttachEnquiry(ByVal oEnquiry As IEnquiryNavigate, Optional ByVal nOption As Integer = -1)
         m_Enquiry = oEnquiry
         m_CurPage = 1
     End Sub
