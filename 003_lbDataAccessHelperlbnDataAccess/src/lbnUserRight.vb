@@ -38,6 +38,8 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
         Public MiddleIcon As String = ""
         Public Param As String = ""
         Public IsDefault As Boolean = False
+        ''' <summary>Whether lists of functions show it (the menu file holds no such flag: all are shown).</summary>
+        Public Visible As Boolean = True
         Private m_Owner As CFuncCollection
         Private m_FillItems As TIntKeyValueList
 

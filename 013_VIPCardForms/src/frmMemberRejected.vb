@@ -483,7 +483,7 @@ Public Class frmMemberRejected
         If m_RefSalesOrderHeaderTbl IsNot Nothing Then
             Dim hDetailField As TField = Nothing
 
-            If DirectCast(m_RefSalesOrderHeaderTbl.OrderDetailTbl.Fields, MyCollectionUcaseKey(Of TField)) _
+            If DirectCast(m_RefSalesOrderHeaderTbl.OrderDetailTbl.Fields, TFieldList) _
                       .TryGetValue(e.Cell.Column.Name, hDetailField) Then
                 If hDetailField.HasComboBoxFillItems Then
                     e.Value = hDetailField.ComboBoxFillItems.GetValue(CInt(e.Value))
@@ -507,7 +507,7 @@ Public Class frmMemberRejected
         Dim hField As TField = Nothing
         ' There is no Nothing check here. This method is only attached by OnSafeAddHandlers when
         ' the order header table is set, and it is detached before that table is cleared.
-        If DirectCast(m_RefSalesOrderHeaderTbl.Fields, MyCollectionUcaseKey(Of TField)) _
+        If DirectCast(m_RefSalesOrderHeaderTbl.Fields, TFieldList) _
                               .TryGetValue(e.Cell.Column.Name, hField) Then
             If hField.HasComboBoxFillItems Then
                 e.Value = hField.ComboBoxFillItems.GetValue(CInt(e.Value))
@@ -607,7 +607,7 @@ Public Class frmMemberRejected
     Private Sub grdOrderHead_CellFormatting(ByVal sender As System.Object, ByVal e As beldeLio.lbnCommon.NetGridCellFormattingArgs) Handles grdOrderHead.CellFormatting
         If m_RefSalesOrderHeaderTbl IsNot Nothing Then
             Dim oField As TField = Nothing
-            If DirectCast(m_RefSalesOrderHeaderTbl.Fields, MyCollectionUcaseKey(Of TField)) _
+            If DirectCast(m_RefSalesOrderHeaderTbl.Fields, TFieldList) _
                                  .TryGetValue(e.Cell.Column.Name, oField) _
             Then
                 If oField.Name = "ShopID" Then

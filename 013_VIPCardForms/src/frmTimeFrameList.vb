@@ -365,7 +365,7 @@ CFuncTypeList.ToolStripMenuItem)
             If grdDetail.Rows.Count > 0 Then
                 ' The first row decides the toggle. If row 0 is checked, every row is unchecked;
                 ' otherwise every row is checked.
-                Dim boSelected As Boolean = CType(grdDetail.Rows.Item(0).Items(e.ColumnIndex).Value, Boolean)
+                Dim boSelected As Boolean = CType(grdDetail.Rows.Item(0).Cells(e.ColumnIndex).Value, Boolean)
                 CGridFormat.CheckColumn(grdDetail, e.ColumnIndex <> 0, Not (boSelected))
             End If
         End If

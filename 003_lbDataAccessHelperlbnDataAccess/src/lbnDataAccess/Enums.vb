@@ -126,3 +126,15 @@ Public Enum lbeSortType
     Asc = 0
     Desc = 1
 End Enum
+
+''' <summary>How a field's editor width is set: by its text, or the fixed width given.</summary>
+Public Enum lbeEditorWidthMode
+    lbeAutoWidth = 0
+    lbeFixWidth = 1
+End Enum
+
+''' <summary>How a field's editor height is set: one line, or the fixed height given.</summary>
+Public Enum lbeEditorHeightMode
+    lbeAutoHeight = 0
+    lbeFixHeight = 1
+End Enum
