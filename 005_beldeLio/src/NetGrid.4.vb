@@ -530,6 +530,7 @@ Partial Public Class NetGrid
     ''' is already wider keeps its width.
     ''' </summary>
     Public Sub ExpandPointedColumnWidth(ByVal vColumnIndex As Object)
+        CalcAreaRects()
         Dim oColumn As lbnCommon.ExportedColumn = Me.Columns(vColumnIndex)
         Dim nOthers As Integer = 0
         For i As Integer = 0 To Me.Columns.Count - 1
