@@ -1,0 +1,124 @@
+Imports lbDataAccessHelper.lbnDataAccess
+Imports VIPCardLibrary
+Imports VIPCardLibrary.Purchase
+
+Namespace Printing
+	''' <summary>
+	''' Prints a table's grid fields row by row under a title, after the given lines (the order
+	''' header) and before the closing lines; the purchase prints below are made of it.
+	''' </summary>
+	Public Class RptTablePrint : Inherits CPrintBase
+		Protected m_Title As String
+		Protected m_Table As TTableBase
+		Protected m_HeaderLines As New List(Of String)
+		Protected m_FooterLines As New List(Of String)
+		Private ReadOnly m_Fields As New List(Of TField)
+
+		Public Sub New(ByVal sTitle As String, ByVal oTable As TTableBase, ByVal ePrinterCateg As VIPCardLibrary.Enums.lbePrinterCateg)
+			MyBase.New(g_App, ePrinterCateg)
+			m_Title = sTitle
+			m_Table = oTable
+		End Sub
+
+		''' <summary>The record's grid fields as "名称：值" lines above the table.</summary>
+		Protected Sub AddRecordLines(ByVal oRecord As TRecordBase)
+			For i As Integer = 0 To oRecord.Fields.UBound
+				If oRecord.Fields(i).ShowInGrid Then m_HeaderLines.Add(oRecord.Fields(i).Text & "：" & GetFieldText(oRecord.Fields(i)))
+			Next
+		End Sub
+
+		''' <summary>The shown text of a value: its combo item text where the field has them.</summary>
+		Protected Shared Function GetFieldText(ByVal oField As TField) As String
+			If oField.HasComboBoxFillItems AndAlso IsNumeric(oField.Value) Then Return oField.ComboBoxFillItems.GetValue(CInt(oField.Value))
+			Return oField.FormatedText()
+		End Function
+
+		Public Overrides Sub OnBeforeDocs()
+			m_Fields.Clear()
+			For i As Integer = 0 To m_Table.Fields.UBound
+				If m_Table.Fields(i).ShowInGrid Then m_Fields.Add(m_Table.Fields(i))
+			Next
+			For Each oField As TField In m_Fields
+				vp.Columns.Add(oField.Name, oField.Text, "<1/" & m_Fields.Count, "<1/1")
+			Next
+		End Sub
+
+		Public Overrides Sub OnPrintReportHeader(ByVal oHeader As NetPreview.lbnReport.lbcHeader)
+			oHeader.Height = CSng(oHeader.GetRowHeight * 2.2)
+			vp.Drawer.AddReportTitle(m_Title, "", 0)
+		End Sub
+
+		Public Overrides Sub OnPrintBody(ByVal oDrawer As NetPreview.lbnReport.lbcReportDrawer)
+			If m_vp Is Nothing Then Exit Sub
+			For Each sLine As String In m_HeaderLines
+				oDrawer.AddTable(sLine)
+			Next
+			Me.BoldReportRow(vp.Columns.Print(NetPreview.lbnReport.lbePrintOption.poPrintText, Nothing))
+			For r As Integer = 0 To m_Table.Rows.UBound
+				Dim oRecord As TRecordBase = m_Table.Rows(r)
+				For Each oField As TField In m_Fields
+					vp.Columns(oField.Name).Value = GetFieldText(oRecord.Fields(oField.Name))
+				Next
+				vp.Columns.Print()
+			Next
+			For Each sLine As String In m_FooterLines
+				oDrawer.AddTable(sLine)
+			Next
+		End Sub
+	End Class
+
+	''' <summary>The purchase orders of the enquiry.</summary>
+	Public Class RptPurchOrdersEnquiry : Inherits RptTablePrint
+		Public Sub New(ByVal oTable As CPurchOrderHeaderTbl, ByVal oForm As frmPurchOrdersEnquiry)
+			MyBase.New("采购单查询", oTable, VIPCardLibrary.Enums.lbePrinterCateg.表格打印)
+		End Sub
+	End Class
+
+	''' <summary>The transfer orders of the enquiry.</summary>
+	Public Class RptPurchAdjustOrdersEnquiry : Inherits RptTablePrint
+		Public Sub New(ByVal oTable As CPurchOrderHeaderTbl, ByVal oForm As frmPurchAdjustOrdersEnquiry)
+			MyBase.New("调拨单查询", oTable, VIPCardLibrary.Enums.lbePrinterCateg.表格打印)
+		End Sub
+	End Class
+
+	''' <summary>
+	''' A purchase order: its header fields, its lines, and after saving with a payment the payment
+	''' and the vendor's balance. bFromEnquiry: printed again from an enquiry screen.
+	''' </summary>
+	Public Class RptPurchOrder : Inherits RptTablePrint
+		Public Sub New(ByVal oRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord, ByVal bFromEnquiry As Boolean)
+			MyBase.New("采购单", oRecord.PurchOrderDetailTbl, VIPCardLibrary.Enums.lbePrinterCateg.PurchasePrinter)
+			AddRecordLines(oRecord)
+		End Sub
+		''' <summary>dVendorPayAmount: the vendor's balance before this order and payment.</summary>
+		Public Sub New(ByVal oRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord, ByVal dVendorPayAmount As Double, ByVal dCurPayment As Double)
+			Me.New(oRecord, False)
+			m_FooterLines.Add("本次付款：" & CFormat.FormatMoney(dCurPayment))
+			m_FooterLines.Add("应付余额：" & CFormat.FormatMoney(dVendorPayAmount + oRecord.TotalDue - dCurPayment))
+		End Sub
+	End Class
+
+	''' <summary>A transfer order: its header fields and its lines.</summary>
+	Public Class RptPurchAdjustOrder : Inherits RptTablePrint
+		Public Sub New(ByVal oRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord, ByVal bFromEnquiry As Boolean)
+			MyBase.New("调拨单", oRecord.PurchOrderDetailTbl, VIPCardLibrary.Enums.lbePrinterCateg.PurchasePrinter)
+			AddRecordLines(oRecord)
+		End Sub
+	End Class
+End Namespace
+
+Namespace Printing.Purch
+	''' <summary>What is owed to each vendor, as the payments screen lists it.</summary>
+	Public Class RptPurchPays : Inherits RptTablePrint
+		Public Sub New(ByVal oTable As CVendorPayEnquiryTbl, ByVal oForm As frmPurchPays)
+			MyBase.New("供应商应付款", oTable, VIPCardLibrary.Enums.lbePrinterCateg.表格打印)
+		End Sub
+	End Class
+
+	''' <summary>The payments made to vendors, as the payments screen lists them.</summary>
+	Public Class RptPurchPay : Inherits RptTablePrint
+		Public Sub New(ByVal oTable As CPurchPayTbl, ByVal oForm As frmPurchPays)
+			MyBase.New("付款记录", oTable, VIPCardLibrary.Enums.lbePrinterCateg.表格打印)
+		End Sub
+	End Class
+End Namespace
