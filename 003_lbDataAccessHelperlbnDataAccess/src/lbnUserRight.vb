@@ -38,6 +38,8 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
         Public MiddleIcon As String = ""
         Public Param As String = ""
         Public IsDefault As Boolean = False
+        ''' <summary>Whether lists of functions show it (the menu file holds no such flag: all are shown).</summary>
+        Public Visible As Boolean = True
         Private m_Owner As CFuncCollection
         Private m_FillItems As TIntKeyValueList
 
@@ -71,6 +73,11 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
         Public Function GetSubFuncs(ByVal bCheckRight As Boolean) As CFuncCollection
             If m_Owner Is Nothing Then Return New CFuncCollection(Nothing)
             Return m_Owner.GetSubFuncs(New CGetSubFuncsArgs(FuncID, bCheckRight, -1))
+        End Function
+        ''' <summary>The functions under this one that the arguments select.</summary>
+        Public Function GetSubFuncs(ByVal oArgs As CGetSubFuncsArgs) As CFuncCollection
+            If m_Owner Is Nothing Then Return New CFuncCollection(Nothing)
+            Return m_Owner.GetSubFuncs(oArgs)
         End Function
         ''' <summary>Hands the function to the program through CRightManager.ExecuteFunc.</summary>
         Public Sub Execute(ByVal oSender As Object, ByVal eMethod As lbeExecMethod, Optional ByVal vParam As Object = Nothing)

@@ -85,7 +85,7 @@ Partial Class frmDirectShopTotalReport
         Me.grd0.CurrentRowIndex = -1
         Me.grd0.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.[ReadOnly]
+        Me.grd0.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grd0.EnableTreeView = False
         Me.grd0.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd0.GridID = "NetGrid2"
@@ -95,7 +95,7 @@ Partial Class frmDirectShopTotalReport
         Me.grd0.Name = "grd0"
         Me.grd0.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd0.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.RowSelect
+        Me.grd0.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd0.ShowTreeLines = False
         Me.grd0.ShowTreeNodeImage = False
         Me.grd0.Size = New System.Drawing.Size(963, 460)
@@ -295,7 +295,7 @@ Partial Class frmDirectShopTotalReport
         Me.grd1.CurrentRowIndex = -1
         Me.grd1.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.[ReadOnly]
+        Me.grd1.EditMode = beldeLio.Enums.NetGridEditMode.EditProgrammatically
         Me.grd1.EnableTreeView = False
         Me.grd1.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grd1.GridID = "NetGrid2"
@@ -305,7 +305,7 @@ Partial Class frmDirectShopTotalReport
         Me.grd1.Name = "grd1"
         Me.grd1.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd1.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.RowSelect
+        Me.grd1.SelectionMode = beldeLio.Enums.NetGridSelectionMode.FullRowSelect
         Me.grd1.ShowTreeLines = False
         Me.grd1.ShowTreeNodeImage = False
         Me.grd1.Size = New System.Drawing.Size(963, 460)

@@ -250,11 +250,11 @@ Partial Public Class frmMemberConsumeEx
     Private Sub OnSetProductName(ByVal oDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord)
 
         With ErrorProvider1
-            If Not .Icon Is g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.i16X16) Then
-                .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.i16X16)
+            If Not .Icon Is g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small) Then
+                .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small)
             End If
 
-            .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.i16X16)
+            .Icon = g_App.IconManager.ProductIcon(VIPCardIcons.lbeIconSize.Small)
             .SetIconAlignment(Me.lblProductName, ErrorIconAlignment.MiddleLeft)
             .SetError(Me.lblProductName, oDetailRecord.ProductName)
 
@@ -347,7 +347,7 @@ Partial Public Class frmMemberConsumeEx
         ' The customer display shows the total after discounts, the same value as the amount
         ' received box.
         nTotalSalesAmount = m_OrdHeaderFormula.SalesOrderHeaderRecord.TotalAmountDiscount
-        TCommonOperation.gCustomerDisplay(VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.ShowTotalCost, nTotalSalesAmount)
+        TCommonOperation.gCustomerDisplay(VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType.Price, nTotalSalesAmount)
     End Sub
 
     Public Function CurrentTable() As lbDataAccessHelper.lbnDataAccess.TTableBase
@@ -415,10 +415,10 @@ Partial Public Class frmMemberConsumeEx
             ' The column names DeleteBtn and FindWorkerBtn must match the names tested in
             ' grdDetail_CellButtonClick.
             oColumn = .Columns.Add("DeleteBtn", "删除", 50)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.ColumnButton
-            Dim oImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.mMain)
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
+            Dim oImageList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
 
-            oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.miRecycleBin))
+            oColumn.ButtonImage = oImageList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             oImageList = Nothing
 
             .AllowUserToAddRows = False
@@ -434,7 +434,7 @@ Partial Public Class frmMemberConsumeEx
             ' The worker button is placed right after the SalesWorkerID column, which must already
             ' exist.
             oColumn = .Columns.Insert("FindWorkerBtn", oColumn.Index + 1)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.ColumnButton
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
             oColumn.Text = "..."
 
             oColumn.Width = .Columns.DefaultColumnWidth / 3
@@ -547,7 +547,7 @@ Partial Public Class frmMemberConsumeEx
             If nKey >= "A" And nKey <= "Z" _
              Or nKey >= "0" And nKey <= "9" Then
                 Select Case e.KeyChar
-                    Case CChar(vbBack), CChar(vbCr), CChar(vbEsc), "."
+                    Case CChar(vbBack), CChar(vbCr), ChrW(Keys.Escape), "."
                         Return
 
 
@@ -602,7 +602,7 @@ Partial Public Class frmMemberConsumeEx
         LoadTreeViews()
 
         If mdlConstVars.C_StartQickFindProduct Then
-            g_App.CacheContainer.ProductStkListItems.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.mProducts)
+            g_App.CacheContainer.ProductStkListItems.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductTree)
             KList.Init(g_App.CacheContainer.ProductStkListItems)
         End If
 
@@ -1309,7 +1309,7 @@ Partial Public Class frmMemberConsumeEx
         If InStr(sFuncKey, "opOrderLineDiscount", CompareMethod.Text) > 0 Then
             Dim oDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord = GetCurDetailRecord()
             If Not oDetailRecord Is Nothing Then
-                frmX = New frmMemberConsume_Val(oDetailRecord, frmUserVerifyPwd.lbeVerifyRightType.LineDiscount)
+                frmX = New frmMemberConsume_Val(oDetailRecord, frmUserVerifyPwd.lbeVerifyRightType.OrderLineDiscount)
                 If frmX.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' Copy the dialog's values into the row cells first. OnModifyRowQty reads the
                     ' row back into the record with GetValuesFromGridRow, so any value not written
@@ -1328,12 +1328,12 @@ Partial Public Class frmMemberConsumeEx
             End If
 
         ElseIf InStr(sFuncKey, "opWholeDiscount", CompareMethod.Text) > 0 Then
-            frmX = New frmMemberConsume_Val(m_CurSalesOrderHRecord, frmUserVerifyPwd.lbeVerifyRightType.Wholediscount)
+            frmX = New frmMemberConsume_Val(m_CurSalesOrderHRecord, frmUserVerifyPwd.lbeVerifyRightType.WholeOrderDiscount)
             If frmX.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 OnCalcTotal()
             End If
         ElseIf InStr(sFuncKey, "opRemoveZeroMoney", CompareMethod.Text) > 0 Then
-            frmX = New frmMemberConsume_Val(m_CurSalesOrderHRecord, frmUserVerifyPwd.lbeVerifyRightType.RemoveZeroMoney)
+            frmX = New frmMemberConsume_Val(m_CurSalesOrderHRecord, frmUserVerifyPwd.lbeVerifyRightType.ZeroMoneyAmount)
             If frmX.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 OnCalcTotal()
             End If

@@ -246,7 +246,7 @@ Partial Public Class frmMemberExgMoneyRpt
         End If
     End Sub
 
-    Private Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As PositionEventArgs)
+    Private Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As lbnCommon.PositionEventArgs)
         Dim grd As NetGrid = CType(sender, NetGrid)
         Dim oSalesOrderDetail As frmNormalOrderDetail
         Dim oExportedRow As beldeLio.lbnCommon.ExportedRow
@@ -265,7 +265,7 @@ Partial Public Class frmMemberExgMoneyRpt
         oSalesOrderDetail.ShowDialog()
     End Sub
 
-    Private Sub OnGrd_CellPreviewKeyDown(ByVal sender As Object, ByVal e As PositionPreviewKeyDownArgs)
+    Private Sub OnGrd_CellPreviewKeyDown(ByVal sender As Object, ByVal e As lbnCommon.PositionPreviewKeyDownArgs)
         Dim grd As NetGrid
         Dim oOrderHeaderRec As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
         Dim oFrmSalesOrderDetail As frmSalesOrderDetail
@@ -586,14 +586,14 @@ Partial Public Class frmMemberExgMoneyRpt
                     grd.ColumnFooters.Text("StoredScoreQty") = CFormat.FormatNumber1(grd.Columns("StoredScoreQty").CalcTotalVal())
                     grd.ColumnFooters.Text("TotalAmountDiscount") = CFormat.FormatNumber1(grd.Columns("TotalAmountDiscount").CalcTotalVal())
 
-                    grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.SingleRows
+                    grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.FullRowSelect
                     grd.SelectionManager.Focus.Color = System.Drawing.Color.Black
                     grd.SelectionManager.Focus.Weight = elriRel.Border.LineWeight.Medium
                 Case 1
                     grd.ColumnFooters.Text("MemberName") = "合计："
                     grd.ColumnFooters.Text("StoredValueAmount") = CFormat.FormatNumber1(grd.Columns("StoredValueAmount").CalcTotalVal())
                     grd.ColumnFooters.Text("TotalAmountDiscount") = CFormat.FormatNumber1(grd.Columns("TotalAmountDiscount").CalcTotalVal())
-                    grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.SingleRows
+                    grd.SelectionManager.SelectionMode = Enums.NetGridSelectionMode.FullRowSelect
                     grd.SelectionManager.Focus.Color = System.Drawing.Color.Black
                     grd.SelectionManager.Focus.Weight = elriRel.Border.LineWeight.Medium
             End Select

@@ -117,7 +117,7 @@ Public Class frmMemberList
         grd.AllowUserToAddRows = False
         Me.m_MemberMainEnquiry.FillGrid(grd, CInt(nEnquiryStartRowNbr), CInt(nEnquiryEndRowNbr))
         If grd.Columns.Contains("State") Then
-            grd.Columns("State").ColumnType = NetGridColumnType.NGC_ImgList
+            grd.Columns("State").ColumnType = NetGridColumnType.Image
             grd.Columns("State").ValueIsImageIdx_Key = True
         End If
         ' The old position is restored only if that row index still exists in the newly filled
@@ -181,7 +181,7 @@ Public Class frmMemberList
             ' The context menu is built even when this form's function is missing from the user's
             ' rights. In that case it has no items from here.
             Me.grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-            Me.grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.MainForm_toolbar)
+            Me.grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         End If
     End Sub
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick
@@ -696,7 +696,7 @@ Public Class frmMemberList
         'TreeViews的初始化
         Dim oMemberGradeTbl As New CMemberGradeTbl(g_App)
         oMemberGradeTbl.LoadFromTable()
-        Me.m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.List16x16_1)
+        Me.m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.NormalTreeView)
         m_CategTreeViewMgr.AddNode(New TreeViewMgrDefaultNode("全部"))
         For i As Integer = 0 To oMemberGradeTbl.Rows.UBound
             m_CategTreeViewMgr.AddNode(oMemberGradeTbl.Rows(i))
@@ -772,7 +772,7 @@ Public Class frmMemberList
         pUpdateButtonAndMenuState(e.RowIndex)
     End Sub
     Private Sub grd_ColumnHeaderDblClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderDblClick
-        If grd.Columns(e.ColumnIndex).ColumnType = NetGridColumnType.NGC_CheckBox Then
+        If grd.Columns(e.ColumnIndex).ColumnType = NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 ' Clicking the header toggles the whole check column from row 0's value. If row 0
                 ' is checked, every row is unchecked.

@@ -196,21 +196,21 @@ Partial Public Class frmMemberSearchList
             ' The column names btnModify, btnSearch and btnDelete are the keys CellButtonClick
             ' compares against, so renaming one here breaks its button.
             oColumn = .Columns.Add("btnModify", "修改", 50)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.eColumnType_Button
-            Dim oImgListModify As ImageList = TAppService.gGetImageList(lbeMenuImgList.ee16x16)
-            oColumn.ButtonImage = oImgListModify.Images(TAppService.gGetImageKey(lbeMenuItemIcon.eEdit))
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
+            Dim oImgListModify As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = oImgListModify.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Modify))
             oImgListModify = Nothing
 
             oColumn = .Columns.Add("btnSearch", "搜索", 50)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.eColumnType_Button
-            Dim oImgListSearch As ImageList = TAppService.gGetImageList(lbeMenuImgList.ee16x16)
-            oColumn.ButtonImage = oImgListSearch.Images(TAppService.gGetImageKey(lbeMenuItemIcon.eSearch))
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
+            Dim oImgListSearch As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = oImgListSearch.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Enquiry))
             oImgListSearch = Nothing
 
             oColumn = .Columns.Add("btnDelete", "删除", 50)
-            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.eColumnType_Button
-            Dim oImgListDelete As ImageList = TAppService.gGetImageList(lbeMenuImgList.ee16x16)
-            oColumn.ButtonImage = oImgListDelete.Images(TAppService.gGetImageKey(lbeMenuItemIcon.eDelete))
+            oColumn.ColumnType = beldeLio.Enums.NetGridColumnType.Button
+            Dim oImgListDelete As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oColumn.ButtonImage = oImgListDelete.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             oImgListDelete = Nothing
 
             ' Leaves room for the three 50-pixel button columns plus 50 more. For example, a

@@ -64,7 +64,7 @@ Partial Class frmPeriodList
         Me.grd.CurrentRowIndex = -1
         Me.grd.DefaultDateFormat = "yyyy-MM-dd"
         Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.[Default]
+        Me.grd.EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
         Me.grd.Font = New System.Drawing.Font("Verdana", 9.0!)
         Me.grd.GridID = "NetGrid2"
         Me.grd.ImageList = Nothing
@@ -73,7 +73,7 @@ Partial Class frmPeriodList
         Me.grd.Name = "grd"
         Me.grd.PrimaryColumnBackColor = System.Drawing.Color.LightCyan
         Me.grd.ReadOnlyColumnBackColor = System.Drawing.Color.LightGray
-        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.ColumnRow
+        Me.grd.SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
         Me.grd.Size = New System.Drawing.Size(780, 389)
         Me.grd.StopValidateGrid = False
         Me.grd.TabIndex = 9

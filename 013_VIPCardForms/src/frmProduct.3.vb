@@ -175,7 +175,7 @@ Partial Public Class frmProduct
         oCol = oGrid.Columns.Add("DeleteBtn", "删除", 80)
         oCol.ColumnType = beldeLio.Enums.NetGridColumnType.Button
 
-        Dim oImgList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.MenuImgList)
+        Dim oImgList As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         oCol.ButtonImage = oImgList.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
         oImgList = Nothing
 
@@ -209,7 +209,7 @@ Partial Public Class frmProduct
             sFullSpell = CType(txtProductName.EditorValue, String)
             ' The shortcut is made from at most the first 50 characters of the name. The flag
             ' is cleared so that only the next key press regenerates it.
-            txtShortCut.Text = ChineseSpell.GetChsSpell(MyLeft(sFullSpell, 50))
+            txtShortCut.Text = beldeLio.lbnUtilities.ChineseSpell.Default.GetChsSpell(MyLeft(sFullSpell, 50))
             m_bProductText = False
         End If
     End Sub

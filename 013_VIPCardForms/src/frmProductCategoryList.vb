@@ -191,7 +191,7 @@ Public Class frmProductCategoryList
     Private Sub LoadTreeViews()
         If m_UnionShopTreeViewControler Is Nothing Then
             m_UnionShopTreeViewControler = New CUnionShopTreeViewControler(g_App, Me.tvShop)
-            m_UnionShopTreeViewControler.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.imgListMainForm)
+            m_UnionShopTreeViewControler.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ShopTree)
         End If
         m_UnionShopTreeViewControler.LoadTreeView()
     End Sub
@@ -301,7 +301,7 @@ Public Class frmProductCategoryList
     End Sub
 
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderClick
-        If Me.grd.Columns.Item(e.ColumnIndex).ColumnType = NetGridColumnType.Check Then
+        If Me.grd.Columns.Item(e.ColumnIndex).ColumnType = NetGridColumnType.CheckBox Then
             If Me.grd.Rows.Count > 0 Then
                 ' The first row decides the toggle. If it is checked, all rows are unchecked,
                 ' otherwise all rows are checked.

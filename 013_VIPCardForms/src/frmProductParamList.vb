@@ -133,7 +133,7 @@ Public Class frmProductParamList
                 m_MenuManager.AddFromFuncs(MyFuncs)
             End If
             grd.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.MenuItems)
+            grd.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
         End If
     End Sub
     Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick
@@ -265,7 +265,7 @@ Public Class frmProductParamList
         Dim sql As New CShopTbl(g_App, g_App.CurrentUser)
 
         sql.LoadFromTable()
-        MyDragTree.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.Stores)
+        MyDragTree.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ShopTree)
         Dim i As Integer
         For i = 0 To sql.Rows.UBound
             MyDragTree.AddNode(sql.Rows.Item(i))
@@ -297,7 +297,7 @@ Public Class frmProductParamList
         Dim MyRec As CProductCategoryTbl.CProductCategoryRecord
         Dim MyTbl As New CProductCategoryTbl(g_App, True)
         MyTbl.LoadFromTable()
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.Categories)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductCateg)
         Dim sql As New CProductCategoryTbl(g_App, True)
         m_ShopCategoryItems = sql.GetShopCategoryIDItems(nShopID)
 
@@ -326,7 +326,7 @@ Public Class frmProductParamList
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.ColumnAfterArgs) Handles grd.ColumnHeaderClick
         ' Clicking a checkbox column header sets every row to the opposite of the first row's
         ' value.
-        If grd.Columns.Item(e.ColumnIndex).ColumnType = Enums.NetGridColumnType.CheckBoxColumn Then
+        If grd.Columns.Item(e.ColumnIndex).ColumnType = Enums.NetGridColumnType.CheckBox Then
             If grd.Rows.Count > 0 Then
                 Dim b As Boolean = CBool(grd.Rows.Item(0)(e.ColumnIndex).Value)
                 CGridFormat.CheckColumn(grd, e.ColumnIndex <> 0, Not b)

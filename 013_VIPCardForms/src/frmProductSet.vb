@@ -50,13 +50,13 @@ Partial Public Class frmProductSet
     Public Sub OnCreateMenus()
         '创建菜单项
         With Me.m_MenuManager.Items
-            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(lbeMenuItemIcon.mnFuncSet))
+            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Config))
             .AddSeperator()
-            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(lbeMenuItemIcon.mnSystemSet))
+            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
         End With
 
         Me.grdDetail.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        Me.grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(lbeMenuImgList.prMenuIcon)
+        Me.grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
     End Sub
 
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs)
@@ -271,10 +271,10 @@ Partial Public Class frmProductSet
                 col.Text = "..."
                 col.Width = CInt(.Columns.DefaultColumnWidth / 3)
                 col.ReadOnly = True
-                col.ColumnType = beldeLio.Enums.NetGridColumnType.lgsButtonColumn
+                col.ColumnType = beldeLio.Enums.NetGridColumnType.Button
 
                 .AllowUserToAddRows = False
-                .EditMode = beldeLio.Enums.NetGridEditMode.lgsEditByUser
+                .EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
 
                 With .Columns("ProductCode")
                     .Width = oGrdDetail.Columns.DefaultColumnWidth
@@ -291,10 +291,10 @@ Partial Public Class frmProductSet
 
                 ' The delete button column is added last, after the columns filled from the table.
                 col = .Columns.Add("DeleteBtn", "删除", 80)
-                col.ColumnType = beldeLio.Enums.NetGridColumnType.lgsButtonColumn
+                col.ColumnType = beldeLio.Enums.NetGridColumnType.Button
                 col.ReadOnly = True
-                Dim listImg As ImageList = TAppService.gGetImageList(lbeMenuImgList.prMenuIcon)
-                col.ButtonImage = listImg.Images(TAppService.gGetImageKey(lbeMenuItemIcon.mnDeleteItem))
+                Dim listImg As ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+                col.ButtonImage = listImg.Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
                 listImg = Nothing
 
                 .ExpandLastColumnWidth = False
@@ -727,7 +727,7 @@ Partial Public Class frmProductSet
         If m_bProductText = True Then
             Dim strProduct As String = CStr(Me.txtProductName.EditorValue)
             ' Only the first 50 characters of the name are spelled into the shortcut.
-            txtShortCut.Text = ChineseSpell.GetChsSpell(MyLeft(strProduct, 50))
+            txtShortCut.Text = beldeLio.lbnUtilities.ChineseSpell.Default.GetChsSpell(MyLeft(strProduct, 50))
             m_bProductText = False
         End If
 

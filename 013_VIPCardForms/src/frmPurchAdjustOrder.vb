@@ -133,17 +133,17 @@ Public Class frmPurchAdjustOrder
             oCol = .Columns.Insert("DeleteBtn", oCol.Index)
             With oCol
                 .Text = "删除"
-                .ColumnType = NetGridColumnType.ButtonColumn
+                .ColumnType = NetGridColumnType.Button
                 .Width = CInt(grdDetail.Columns.DefaultColumnWidth / 2)
                 .ReadOnly = True
-                Dim oImgList As ImageList = gGetImageList(lbeMenuImgList.icoSmallIcons)
-                .ButtonImage = oImgList.Images.Item(gGetImageKey(lbeMenuItemIcon.Remove))
+                Dim oImgList As ImageList = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+                .ButtonImage = oImgList.Images.Item(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
                 oImgList = Nothing
             End With
 
 
             .SelectionManager.SelectionMode = NetGridSelectionMode.FullRowSelect
-            .EditMode = NetGridEditMode.EditOnEnter
+            .EditMode = NetGridEditMode.EditOnKeyDownOrDblClick
             .ColumnFooters.Visible = True
 
             .EndUpdate(True)
@@ -424,9 +424,9 @@ Public Class frmPurchAdjustOrder
             .ColumnHeaders.Item(oCol.Index).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.Center
 
             oCol = .Columns.Add("DeleteBtn", "删除", 80)
-            oCol.ColumnType = NetGridColumnType.ButtonColumn
-            Dim oImgList As ImageList = gGetImageList(lbeMenuImgList.icoSmallIcons)
-            oCol.ButtonImage = oImgList.Images.Item(gGetImageKey(lbeMenuItemIcon.Remove))
+            oCol.ColumnType = NetGridColumnType.Button
+            Dim oImgList As ImageList = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+            oCol.ButtonImage = oImgList.Images.Item(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             oImgList = Nothing
             .AllowUserToAddRows = False
             .ReadOnly = False

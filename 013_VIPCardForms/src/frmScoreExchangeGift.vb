@@ -201,9 +201,9 @@ Public Class frmScoreExchangeGift
             Dim oCol As beldeLio.lbnCommon.ExportedColumn = .Columns("GiftID")
 
             oCol = .Columns.Add("DeleteBtn", "删除", 80)
-            oCol.ColumnType = beldeLio.Enums.NetGridColumnType.lbgrdButton
-            With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.menulittlebutton)
-                oCol.ButtonImage = .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.阅览细节))
+            oCol.ColumnType = beldeLio.Enums.NetGridColumnType.Button
+            With TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
+                oCol.ButtonImage = .Images(TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             End With
             .AllowUserToAddRows = False
             .ReadOnly = False
@@ -614,7 +614,7 @@ Public Class frmScoreExchangeGift
         '------------------------------------------------- 表格记录树节点。start
         Dim oGiftCategoryTbl As New CGiftCategoryTbl(g_App)
         oGiftCategoryTbl.LoadFromTable()
-        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.容器)
+        m_CategTreeViewMgr.ImageList = g_App.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductCateg)
 
         '------------------------------------------------- 装载树。start
         For I As Integer = 0 To oGiftCategoryTbl.Rows.UBound

@@ -224,16 +224,16 @@ Public Class frmSortList
             .BeginUpdate()
             .ExpandLastColumnWidth = False
             Dim pColumn As ExportedColumn = .Columns.Add("btnModify", "修改", 50)
-            pColumn.ColumnType = NetGridColumnType.ButtonTextBox
-            pColumn.ButtonImage = gGetImageList(lbeMenuImgList.IconImgList16).Images(gGetImageKey(lbeMenuItemIcon.Modify))
+            pColumn.ColumnType = NetGridColumnType.ButtonAndText
+            pColumn.ButtonImage = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons).Images(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Modify))
             pColumn = Nothing
             pColumn = .Columns.Add("btnSort", "搜索", 50)
-            pColumn.ColumnType = NetGridColumnType.ButtonTextBox
-            pColumn.ButtonImage = gGetImageList(lbeMenuImgList.IconImgList16).Images(gGetImageKey(lbeMenuItemIcon.Sort))
+            pColumn.ColumnType = NetGridColumnType.ButtonAndText
+            pColumn.ButtonImage = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons).Images(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.SortAsc))
             pColumn = Nothing
             pColumn = .Columns.Add("btnDelete", "删除", 50)
-            pColumn.ColumnType = NetGridColumnType.ButtonTextBox
-            pColumn.ButtonImage = gGetImageList(lbeMenuImgList.IconImgList16).Images(gGetImageKey(lbeMenuItemIcon.Delete))
+            pColumn.ColumnType = NetGridColumnType.ButtonAndText
+            pColumn.ButtonImage = gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons).Images(gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Delete))
             pColumn = Nothing
             ' The three button columns are 50 pixels each, so the name column gets the rest minus
             ' 50 more. For example, a grid 731 pixels wide gives a name column of 531.

@@ -129,13 +129,13 @@ Public Class frmTimeFrameList
 
     Public Sub OnCreateMenus() Implements IEnquiryForm.OnCreateMenus
         With m_MenuManager.Items()
-            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.SystemSetup))
+            .AddMenuItem("prRightsSetup", "行业菜单功能设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Config))
             .AddSeperator()
-            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.MiscOperation))
+            .AddMenuItem("prParamSetup", "行业参数设置", TAppService.gGetImageKey(VIPCardIcons.lbeMenuItemIcon.Properties))
         End With
 
         grdDetail.ContextMenuStrip = m_MenuManager.CreateContextMenuStrip(Nothing)
-        grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.Image16)
+        grdDetail.ContextMenuStrip.ImageList = TAppService.gGetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)
     End Sub
 
     Public Sub OnMenuManager_MenuItemClick(ByVal sender As Object, ByVal e As CMenuItemArgs) Implements IEnquiryForm.OnMenuManager_MenuItemClick
@@ -361,11 +361,11 @@ CFuncTypeList.ToolStripMenuItem)
     End Sub
 
     Private Sub grd_ColumnHeaderClick(ByVal sender As Object, ByVal e As ColumnAfterArgs) Handles grdDetail.ColumnHeaderClick
-        If grdDetail.Columns(e.ColumnIndex).ColumnType = NetGridColumnType.Check Then
+        If grdDetail.Columns(e.ColumnIndex).ColumnType = NetGridColumnType.CheckBox Then
             If grdDetail.Rows.Count > 0 Then
                 ' The first row decides the toggle. If row 0 is checked, every row is unchecked;
                 ' otherwise every row is checked.
-                Dim boSelected As Boolean = CType(grdDetail.Rows.Item(0).Items(e.ColumnIndex).Value, Boolean)
+                Dim boSelected As Boolean = CType(grdDetail.Rows.Item(0).Cells(e.ColumnIndex).Value, Boolean)
                 CGridFormat.CheckColumn(grdDetail, e.ColumnIndex <> 0, Not (boSelected))
             End If
         End If
