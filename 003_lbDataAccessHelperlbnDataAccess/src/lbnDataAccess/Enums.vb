@@ -121,12 +121,6 @@ Public Enum lbeFieldCategory
     OnlyWhereFiled = 1
 End Enum
 
-''' <summary>Order of one sort line: ascending or descending.</summary>
-Public Enum lbeSortType
-    Asc = 0
-    Desc = 1
-End Enum
-
 ''' <summary>How a field's editor width is set: by its text, or the fixed width given.</summary>
 Public Enum lbeEditorWidthMode
     lbeAutoWidth = 0
