@@ -134,7 +134,7 @@ Public Class frmInvCheckOut
                 sWhere2 = "a.SP_IsSpecialProduct>0"
             ElseIf categID = specialCategId Then
                 ' VB turns the enum into its number when concatenating, giving "a.ProductType=1".
-                sWhere2 = "a.ProductType=" & CType(1, CProductTbl.lbeProductType)
+                sWhere2 = "a.ProductType=" & CType(1, VIPCardLibrary.Products.lbeProductType)
             ElseIf categID > 0 Then
                 sWhere2 = "a.CategoryID=" & categID
             Else

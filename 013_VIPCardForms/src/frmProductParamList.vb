@@ -353,7 +353,7 @@ Public Class frmProductParamList
             If nGroupID = nSpecialGroupID - 1 Then
                 m_ProductParamTbl.UserFilterWhere = "b.SP_IsSpecialProduct>0"
             ElseIf nGroupID = nSpecialGroupID Then
-                m_ProductParamTbl.UserFilterWhere = "b.ProductType=" & CProductTbl.lbeProductType.ProductSet
+                m_ProductParamTbl.UserFilterWhere = "b.ProductType=" & VIPCardLibrary.Products.lbeProductType.ProductSet
             ElseIf nGroupID > 0 Then
                 m_ProductParamTbl.UserFilterWhere = "b.CategoryID=" & nGroupID
             Else
