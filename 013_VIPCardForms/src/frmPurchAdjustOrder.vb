@@ -548,12 +548,12 @@ Public Class frmPurchAdjustOrder
             Exit Sub
         End If
 
-        ' The outgoing order is typed AdjustOut and takes AdjustInShopID as its ShopID. The
+        ' The outgoing order is typed Adjust (the order the enquiries list) and takes AdjustInShopID as its ShopID. The
         ' incoming copy below takes AdjustOutShopID, so the two orders cross-reference the two
         ' shops.
         With m_PurchOrderHeaderRecord
             .GetValuesFromControls()
-            .OrderType = lbePurchOrderType.AdjustOut
+            .OrderType = lbePurchOrderType.Adjust
             .ShopID = .AdjustInShopID
             ' The saved date is the moment of saving, whatever txtOrderDate shows.
             .OrderDate = Now

@@ -80,11 +80,11 @@ Public Class frmPurchOrdersEnquiry
         ' The "all" choice covers exactly the two order types that the other two buttons filter on
         ' singly.
         If Me.rdo1.Checked = True Then
-            sUW = "(OrderType=" & ePurchOrderType.PurchOrder & " or OrderType=" & ePurchOrderType.PurchReceipt & ")"
+            sUW = "(OrderType=" & CByte(Enums.lbePurchOrderType.Order) & " or OrderType=" & CByte(Enums.lbePurchOrderType.Returnment) & ")"
         ElseIf Me.rdo2.Checked = True Then
-            sUW = "OrderType=" & ePurchOrderType.PurchOrder
+            sUW = "OrderType=" & CByte(Enums.lbePurchOrderType.Order)
         ElseIf Me.rdo3.Checked = True Then
-            sUW = "OrderType=" & ePurchOrderType.PurchReceipt
+            sUW = "OrderType=" & CByte(Enums.lbePurchOrderType.Returnment)
         End If
         ' Must run before the ShopID, VendorID and WorkerID checks below, or they read stale
         ' values.
