@@ -366,3 +366,256 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1101);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1102);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1103);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1104);
+
+-- ==== Products and Purchase ====
+-- Products (ProductType 1 = product set), their categories, units, commission steps, overtime
+-- rules, the products and shops of a set, the shops of a category and the description. Child
+-- tables are keyed by their owner (ProductID, CategoryID, OrderNumber).
+CREATE TABLE Prod_Product (
+    ProductID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(200),
+    ProductType SMALLINT DEFAULT 0,
+    CategoryID INTEGER DEFAULT 0,
+    UnitID INTEGER DEFAULT 0,
+    Specification VARCHAR(100),
+    ShortCut VARCHAR(50),
+    ABC VARCHAR(10),
+    PurchasePrice NUMERIC(18,2) DEFAULT 0,
+    SalePrice NUMERIC(18,2) DEFAULT 0,
+    SalePrice1 NUMERIC(18,2) DEFAULT 0,
+    SalePrice2 NUMERIC(18,2) DEFAULT 0,
+    SafetyStockLevel NUMERIC(18,4) DEFAULT 0,
+    AllowDiscount SMALLINT DEFAULT 1,
+    AllowScore SMALLINT DEFAULT 1,
+    AllowLimitShop SMALLINT DEFAULT 0,
+    SP_IsSpecialProduct SMALLINT DEFAULT 0,
+    SP_SpecialPrice NUMERIC(18,2) DEFAULT 0,
+    CT_ChargeUnit INTEGER DEFAULT 0,
+    CT_FirstPeriodTakeAll SMALLINT DEFAULT 0,
+    PhotoFileID INTEGER DEFAULT 0,
+    ProductNote VARCHAR(500),
+    Insert_DateRecent TIMESTAMP,
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE INDEX IX_Prod_Product_Code ON Prod_Product (RegisterID, ProductCode);
+
+CREATE TABLE Prod_ProductCategory (
+    CategoryID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopOwnerUserID INTEGER DEFAULT 0,
+    CategoryName VARCHAR(100),
+    CategoryType SMALLINT DEFAULT 0,
+    SafetyStockLevel NUMERIC(18,4) DEFAULT 0,
+    AllowShopLimited SMALLINT DEFAULT 0,
+    CategoryNote VARCHAR(200),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Prod_CategoryShop (
+    CategoryID INTEGER NOT NULL,
+    ShopID INTEGER NOT NULL,
+    PRIMARY KEY (CategoryID, ShopID)
+);
+
+CREATE TABLE Prod_Unit (
+    UnitID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopOwnerUserID INTEGER DEFAULT 0,
+    UnitName VARCHAR(50),
+    UnitNote VARCHAR(200),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Prod_ProductMention (
+    MentionID INTEGER NOT NULL PRIMARY KEY,
+    ProductID INTEGER NOT NULL,
+    LineNumber INTEGER DEFAULT 0,
+    MentionName VARCHAR(100),
+    MentionType SMALLINT DEFAULT 0,
+    MentionValue NUMERIC(18,4) DEFAULT 0,
+    MentionValue2 NUMERIC(18,4) DEFAULT 0,
+    DeductFromTotal SMALLINT DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Prod_ProductOverTimeRule (
+    RuleID INTEGER NOT NULL PRIMARY KEY,
+    ProductID INTEGER NOT NULL,
+    LineNumber INTEGER DEFAULT 0,
+    LessThanTimePeriod NUMERIC(18,4) DEFAULT 0,
+    ChargeTimePeriod NUMERIC(18,4) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Prod_ProductSetProduct (
+    SetProductID INTEGER NOT NULL,
+    ProductID INTEGER NOT NULL,
+    Qty NUMERIC(18,4) DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (SetProductID, ProductID)
+);
+
+CREATE TABLE Prod_ProductSetShop (
+    ProductID INTEGER NOT NULL,
+    ShopID INTEGER NOT NULL,
+    PRIMARY KEY (ProductID, ShopID)
+);
+
+CREATE TABLE Prod_ProductDocument (
+    ProductID INTEGER NOT NULL PRIMARY KEY,
+    Document BLOB SUB_TYPE 1,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Stock per product and shop, and the stocktaking corrections.
+CREATE TABLE Prod_ProductInventory (
+    ProductID INTEGER NOT NULL,
+    ShopID INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    Quantity NUMERIC(18,4) DEFAULT 0,
+    OpUserID INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (ProductID, ShopID)
+);
+
+CREATE TABLE Prod_InventoryAdjustHistory (
+    AdjustID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ProductID INTEGER NOT NULL,
+    ShopID INTEGER NOT NULL,
+    QtyBeforeAdjust NUMERIC(18,4) DEFAULT 0,
+    QtyAfterAdjust NUMERIC(18,4) DEFAULT 0,
+    QtyAdjusted NUMERIC(18,4) DEFAULT 0,
+    AdjustNote VARCHAR(200),
+    OpUserID INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Gifts exchanged for points, and how many of each a member exchanged.
+CREATE TABLE Prod_GiftCategory (
+    GiftCategoryID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    CategoryName VARCHAR(100),
+    CategoryNote VARCHAR(200),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Prod_Gift (
+    GiftID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    GiftCategoryID INTEGER DEFAULT 0,
+    GiftName VARCHAR(100),
+    NeedScoreQty NUMERIC(18,2) DEFAULT 0,
+    MaxExchangeQty NUMERIC(18,2) DEFAULT 0,
+    Quantity NUMERIC(18,2) DEFAULT 0,
+    CutOffDate DATE,
+    PhotoFileID INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Prod_MemberGiftQty (
+    MemberID INTEGER NOT NULL,
+    GiftID INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    CurrentQty NUMERIC(18,2) DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (MemberID, GiftID)
+);
+
+CREATE TABLE Prod_MemberProductQty (
+    MemberID INTEGER NOT NULL,
+    ProductID INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    CurrentQty NUMERIC(18,4) DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (MemberID, ProductID)
+);
+
+-- Vendors (PayAmount: owed to the vendor), purchase orders and their lines, payments.
+CREATE TABLE Purch_Vendor (
+    VendorID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    VendorName VARCHAR(100),
+    ContactName VARCHAR(50),
+    PhoneNo VARCHAR(50),
+    MobilePhoneNo VARCHAR(50),
+    EmailAddress VARCHAR(100),
+    QQ VARCHAR(50),
+    AddressLine1 VARCHAR(200),
+    AddressLine2 VARCHAR(200),
+    AddressLine3 VARCHAR(200),
+    AddressLine4 VARCHAR(200),
+    PostalCode VARCHAR(20),
+    BankName VARCHAR(100),
+    AccountNumber VARCHAR(50),
+    TaxNumber VARCHAR(50),
+    CreditRating SMALLINT DEFAULT 0,
+    ActiveFlag SMALLINT DEFAULT 1,
+    dboWebServiceURL VARCHAR(200),
+    VendorNote VARCHAR(500),
+    PayAmount NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Purch_OrderHeader (
+    OrderNumber INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    OrderType SMALLINT DEFAULT 0,
+    OrderDate TIMESTAMP,
+    ShopID INTEGER DEFAULT 0,
+    VendorID INTEGER DEFAULT 0,
+    WorkerID INTEGER DEFAULT 0,
+    AdjustOutShopID INTEGER DEFAULT 0,
+    AdjustInShopID INTEGER DEFAULT 0,
+    RefOrderNumber INTEGER DEFAULT 0,
+    TotalQtyOrdered NUMERIC(18,4) DEFAULT 0,
+    SubTotal NUMERIC(18,2) DEFAULT 0,
+    TotalDue NUMERIC(18,2) DEFAULT 0,
+    OrderNote VARCHAR(500),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Purch_OrderDetail (
+    OrderNumber INTEGER NOT NULL,
+    PurchaseOrderLineID INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(200),
+    UnitPrice NUMERIC(18,2) DEFAULT 0,
+    QtyOrdered NUMERIC(18,4) DEFAULT 0,
+    LineTotal NUMERIC(18,2) DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (OrderNumber, PurchaseOrderLineID)
+);
+
+CREATE TABLE Purch_Pay (
+    PayID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    VendorID INTEGER DEFAULT 0,
+    WorkerID INTEGER DEFAULT 0,
+    PayDate TIMESTAMP,
+    PayType SMALLINT DEFAULT 0,
+    PayAmount NUMERIC(18,2) DEFAULT 0,
+    PayNote VARCHAR(200),
+    AdjustAmount NUMERIC(18,2) DEFAULT 0,
+    AdjustNote VARCHAR(200),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);

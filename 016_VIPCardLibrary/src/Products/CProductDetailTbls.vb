@@ -64,7 +64,7 @@ Namespace Products
         Inherits TProdDetailTable
 
         Public Sub New(ByVal oApp As TApplicationBase, ByVal oOwner As TTableBase)
-            MyBase.New(oApp, oOwner, "SetProductID", "Prod_ProductSetProduct", "套餐商品")
+            MyBase.New(oApp, oOwner, "SetProductID", "Prod_ProductSetProduct", "套餐商品", "ProductID")
             AddField("SetProductID", "套餐", MyDataCategory.Integer, True).ShowInGrid = False
             AddField("ProductID", "商品", MyDataCategory.Integer, True)
             AddField("Qty", "数量", MyDataCategory.Numeric)
@@ -151,7 +151,7 @@ Namespace Products
         Public Sub New(ByVal oApp As TApplicationBase, ByVal oOwner As TTableBase)
             MyBase.New(oApp, oOwner, "ProductID", "Prod_ProductDocument", "商品说明")
             AddField("ProductID", "商品", MyDataCategory.Integer, True)
-            AddField("Document", "说明", MyDataCategory.CDC_str_Compress)
+            AddField("Document", "说明", MyDataCategory.General)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
         End Sub
 

@@ -11,17 +11,20 @@ Namespace Products
 
         Private ReadOnly m_Owner As TTableBase
         Private ReadOnly m_OwnerKey As String
+        Private ReadOnly m_OwnerField As String
 
-        Public Sub New(ByVal oApp As TApplicationBase, ByVal oOwner As TTableBase, ByVal sOwnerKey As String, ByVal sTableName As String, Optional ByVal sTableText As String = "")
+        ''' <summary>sOwnerKey: the column here holding the owner's key; sOwnerField: the owner's key field (default the same name).</summary>
+        Public Sub New(ByVal oApp As TApplicationBase, ByVal oOwner As TTableBase, ByVal sOwnerKey As String, ByVal sTableName As String, Optional ByVal sTableText As String = "", Optional ByVal sOwnerField As String = "")
             MyBase.New(oApp, sTableName, sTableText)
             m_Owner = oOwner
             m_OwnerKey = sOwnerKey
+            m_OwnerField = If(sOwnerField = "", sOwnerKey, sOwnerField)
         End Sub
 
         ''' <summary>The owner's current key (0 when it has no current record).</summary>
         Friend Function OwnerKeyValue() As Long
             If m_Owner Is Nothing OrElse m_Owner.CurRecord Is Nothing Then Return 0
-            Return CLng(Val(m_Owner.CurRecord.FieldValue(m_OwnerKey) & ""))
+            Return CLng(Val(m_Owner.CurRecord.FieldValue(m_OwnerField) & ""))
         End Function
         Friend ReadOnly Property Owner() As TTableBase
             Get

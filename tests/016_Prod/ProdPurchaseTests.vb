@@ -1,0 +1,196 @@
+Imports FirebirdSql.Data.FirebirdClient
+Imports VIPCardLibrary
+Imports VIPCardLibrary.Enums
+Imports VIPCardLibrary.Products
+Imports VIPCardLibrary.Purchase
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>
+''' Stock, vendor balance and gift rules of the Products and Purchase tables, on a fresh database
+''' from the shipped script, logged on as the seeded administrator (shop 1).
+''' </summary>
+Public Class ProdPurchaseTests
+    Implements IDisposable
+
+    Private ReadOnly m_DBFile As String
+    Private ReadOnly m_Ini As String
+
+    Public Sub New()
+        m_DBFile = TestDB.CreateFreshDB()
+        m_Ini = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(m_Ini, "[DBInfo]" & vbLf & "Server=127.0.0.1" & vbLf & "DBFile=" & m_DBFile & vbLf)
+        g_App = Nothing
+        InitApp()
+        g_App.ReadDBPath(m_Ini)
+        Exec("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID) values (2, 1, 'B', 1)")
+        Assert.True(mdlMain.ConnectToServer(""))
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If g_App IsNot Nothing AndAlso g_App.DB IsNot Nothing Then g_App.DB.Close()
+        g_App = Nothing
+        TestDB.DropDB(m_DBFile)
+        IO.File.Delete(m_Ini)
+    End Sub
+
+    Private Sub Exec(ByVal sql As String)
+        Using cn As New FbConnection(TestDB.ConnectionString(m_DBFile))
+            cn.Open()
+            Using cmd As New FbCommand(sql, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Private Function NewProduct(ByVal sCode As String, ByVal dPrice As Double, Optional ByVal eType As lbeProductType = lbeProductType.Product) As Integer
+        Dim oTbl As New CProductTbl(g_App, eType, False)
+        Dim r As CProductTbl.CProductRecord = oTbl.NewRecord()
+        r.ProductCode = sCode
+        r.ProductName = sCode
+        r.PurchasePrice = dPrice
+        Assert.True(r.SubmitExtend(False))
+        Return r.ProductID
+    End Function
+
+    Private Function Stock(ByVal nProductID As Integer, ByVal nShopID As Integer) As Double
+        Dim r As CProductInventoryTbl.CProductInventoryRecord = New CProductInventoryTbl(g_App).NewRecord(lbeRecordState.rsModified)
+        r.ProductID = nProductID
+        r.ShopID = nShopID
+        r.GetDetail()
+        Return r.Quantity
+    End Function
+
+    ''' <summary>An order as the purchase forms save it: header, then its lines, in one transaction.</summary>
+    Private Function SaveOrder(ByVal eType As lbePurchOrderType, ByVal nShopID As Integer, ByVal nVendorID As Integer, ByVal nProductID As Integer, ByVal dQty As Double) As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord
+        Dim oTbl As New CPurchOrderHeaderTbl(g_App, True)
+        Dim h As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord = oTbl.NewRecord()
+        oTbl.CurRecord = h
+        h.OrderType = eType
+        h.ShopID = nShopID
+        h.VendorID = nVendorID
+        Dim p As CProductTbl.CProductRecord = New CProductTbl(g_App).NewRecord(lbeRecordState.rsModified)
+        p.ProductID = nProductID
+        Assert.True(p.GetDetail())
+        Dim d As CPurchOrderDetailTbl.CPurchOrderDetailRecord = oTbl.PurchOrderDetailTbl.NewRecord()
+        d.CopyDataFromProduct(p)
+        d.QtyOrdered = dQty
+        d.PurchaseOrderLineID = 1
+        d.CalculateFts()
+        oTbl.PurchOrderDetailTbl.Rows.AddObject(d)
+        h.CalcTotal()
+        g_App.DB.BeginTransaction()
+        h.SubmitExtend(False)
+        oTbl.PurchOrderDetailTbl.SaveAllRecords()
+        Assert.Equal(0, g_App.DB.Errors.Count)
+        g_App.DB.CommitTransaction()
+        Return h
+    End Function
+
+    <Fact>
+    Public Sub PurchaseInReturnAndTransfer_MoveStockOfTheOrdersShop_VendorOwesTheTotals()
+        Dim nA As Integer = NewProduct("A01", 2.5)
+        Dim oVendors As New CVendorTbl(g_App, lbeVendorType.Supplier, True)
+        Dim v As CVendorTbl.CVendorRecord = oVendors.NewRecord()
+        v.FieldValue("VendorName") = "V"
+        Assert.True(v.SubmitExtend(False))
+
+        Dim h As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord = SaveOrder(lbePurchOrderType.Order, 1, v.VendorID, nA, 10)
+        Assert.Equal(25.0, h.TotalDue)
+        g_App.DB.BeginTransaction()
+        Assert.True(v.UpdateCoreData(h.TotalDue))
+        Assert.True(v.UpdateCoreData(-5))
+        g_App.DB.CommitTransaction()
+        Assert.Equal(10.0, Stock(nA, 1))
+
+        SaveOrder(lbePurchOrderType.Returnment, 1, v.VendorID, nA, -3)
+        Assert.Equal(7.0, Stock(nA, 1))
+
+        ' A transfer of 2 from shop 1 to shop 2: the Adjust order on the receiving shop, the
+        ' AdjustIn copy with the negative quantity on the sending shop.
+        SaveOrder(lbePurchOrderType.Adjust, 2, 0, nA, 2)
+        SaveOrder(lbePurchOrderType.AdjustIn, 1, 0, nA, -2)
+        Assert.Equal(5.0, Stock(nA, 1))
+        Assert.Equal(2.0, Stock(nA, 2))
+
+        Dim v2 As CVendorTbl.CVendorRecord = oVendors.NewRecord(lbeRecordState.rsModified)
+        v2.VendorID = v.VendorID
+        Assert.True(v2.GetDetail())
+        Assert.Equal(20.0, v2.PayAmount)
+
+        ' The purchase enquiries read the stored lines: the adjustment list sees the one Adjust order.
+        Dim oAdjust As New CPurchOrderHeaderTbl(g_App, lbePurchOrderType.PurchAdjustment, False)
+        oAdjust.LoadFromTable()
+        Assert.Equal(1, oAdjust.Rows.Count)
+        Dim oSum As New CPurchToalEnquiry(New CPurchOrderHeaderTbl(g_App, lbePurchOrderType.Order, False), CPurchToalEnquiry.lbeGroupByOption.ProductSum)
+        oSum.UserFilterWhere = "c.ProductCode='A01'"
+        Dim t As DataTable = oSum.GetDataTable()
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(10.0, CDbl(t.Rows(0)("QtyOrdered")))
+    End Sub
+
+    <Fact>
+    Public Sub ConsumeQuantity_LowersStockAndSetComponents_NotWhenInventoryIsStopped()
+        Dim nA As Integer = NewProduct("A01", 1)
+        Dim nB As Integer = NewProduct("B01", 1)
+        Dim nSet As Integer = NewProduct("S01", 0, lbeProductType.SetProduct)
+        Dim oSets As New CProductTbl(g_App, lbeProductType.SetProduct, False)
+        oSets.CurRecord = oSets.NewRecord(lbeRecordState.rsModified)
+        oSets.CurRecord.FieldValue("ProductID") = nSet
+        For Each x As Integer() In {New Integer() {nA, 2}, New Integer() {nB, 1}}
+            Dim r As CProductSetProductTbl.CProductSetProductRecord = oSets.ProductSetProductTbl.NewRecord()
+            r.ProductID = x(0)
+            r.Qty = x(1)
+            oSets.ProductSetProductTbl.Rows.AddObject(r)
+        Next
+        Assert.True(oSets.ProductSetProductTbl.SaveAllRecords())
+
+        Dim oInv As New CProductInventoryTbl(g_App)
+        Assert.True(oInv.ConsumeQuantity(nA, 1, 1))
+        Assert.True(oInv.ConsumeQuantity(nSet, 1, 3))
+        Assert.Equal(-7.0, Stock(nA, 1))
+        Assert.Equal(-3.0, Stock(nB, 1))
+
+        Exec("update Sys_Registry set StopProductInventory=1 where RegisterID=1")
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+        Assert.True(New CProductInventoryTbl(g_App).ConsumeQuantity(nA, 1, 5))
+        Assert.Equal(-7.0, Stock(nA, 1))
+    End Sub
+
+    <Fact>
+    Public Sub GiftExchange_TakesStockAndCountsPerMember_RefusesMoreThanTheStock()
+        Dim oGifts As New CGiftTbl(g_App, True)
+        Dim g As CGiftTbl.CGiftRecord = oGifts.NewRecord()
+        g.FieldValue("GiftName") = "Cup"
+        g.FieldValue("NeedScoreQty") = 100
+        g.FieldValue("MaxExchangeQty") = 5
+        g.FieldValue("Quantity") = 3
+        Assert.True(g.SubmitExtend(False))
+        Assert.Equal(g.GiftID, oGifts.GetGiftID(g.GiftID))
+        Assert.Equal(0, oGifts.GetGiftID(g.GiftID + 1))
+
+        Dim oQty As New CMemberGiftQtyTbl(g_App, False)
+        g_App.DB.BeginTransaction()
+        Assert.True(g.UpdateCoreData(2))
+        Assert.True(CType(oQty.NewRecord(lbeRecordState.rsUnknown), CMemberGiftQtyTbl.CMemberGiftQtyRecord).AddConsumedQty(7, g.GiftID, 2))
+        Assert.True(CType(oQty.NewRecord(lbeRecordState.rsUnknown), CMemberGiftQtyTbl.CMemberGiftQtyRecord).AddConsumedQty(7, g.GiftID, 1))
+        g_App.DB.CommitTransaction()
+        Assert.Equal(1.0, g.Quantity)
+        Dim q As CMemberGiftQtyTbl.CMemberGiftQtyRecord = oQty.NewRecord(lbeRecordState.rsModified)
+        q.MemberID = 7
+        q.GiftID = g.GiftID
+        Assert.True(q.GetDetail())
+        Assert.Equal(3.0, q.CurrentQty)
+        q.MemberID = 8
+        Assert.False(q.GetDetail())
+        Assert.Equal(0.0, q.CurrentQty)
+
+        g_App.DB.BeginTransaction()
+        Assert.False(g.UpdateCoreData(2))
+        Assert.True(g_App.DB.HasError)
+        Assert.Equal(2102, g_App.DB.Errors(0).ID)
+        g_App.DB.RollbackTransaction()
+        Assert.True(g.GetDetail())
+        Assert.Equal(1.0, g.Quantity)
+    End Sub
+End Class
