@@ -476,6 +476,22 @@ CREATE TABLE Prod_ProductDocument (
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
 
+-- Discount and points rules of single products per shop and member grades ("1,3").
+CREATE TABLE Prod_ProductParam (
+    ParamID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductID INTEGER DEFAULT 0,
+    DiscountFactor NUMERIC(9,4) DEFAULT 0,
+    ScoreFactorType SMALLINT DEFAULT 0,
+    ScoreFactor NUMERIC(18,4) DEFAULT 0,
+    OnlyProductScore SMALLINT DEFAULT 0,
+    ApplyToSameCategoryProduct SMALLINT DEFAULT 0,
+    MemberGradeIDList VARCHAR(500),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
 -- Stock per product and shop, and the stocktaking corrections.
 CREATE TABLE Prod_ProductInventory (
     ProductID INTEGER NOT NULL,

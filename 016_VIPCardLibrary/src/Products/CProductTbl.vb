@@ -115,6 +115,10 @@ Namespace Products
             Return s
         End Function
 
+        Friend Function BaseWhereOf(ByVal sTableAlias As String) As String
+            Return OnGetBaseWhere(sTableAlias)
+        End Function
+
         ''' <summary>One table per application, for single look-ups.</summary>
         Public Shared Function DefaultTbl(ByVal oApp As TApplicationBase) As CProductTbl
             If s_DefaultTbl Is Nothing OrElse s_DefaultTbl.App IsNot oApp Then s_DefaultTbl = New CProductTbl(oApp)
