@@ -131,15 +131,23 @@ Namespace Products
         End Function
     End Class
 
-    ''' <summary>Products whose stock in the operator's shop is below their safety stock level.</summary>
+    ''' <summary>Products (a) whose stock in a shop (c) is below their safety stock level.</summary>
     Public Class CProductWarningEnquiry
         Inherits TProductListEnquiry
 
         Public Sub New(ByVal oProductTbl As CProductTbl)
-            MyBase.New(oProductTbl, True, "库存预警")
+            MyBase.New(oProductTbl, False, "库存预警")
+            Fields("ShopID").ComboBoxFillItems = CType(App, TVIPCardApplicationLib).AllShopComboBoxFillItems
+            AddField("Quantity", "库存数量", MyDataCategory.Numeric).TableFieldType = lbeTableFieldType.None
         End Sub
+        Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
+            Return MyBase.OnGetSelectFieldsSegment(sTableAlias).Replace(sTableAlias & ".ShopID", "c.ShopID") & ",c.Quantity"
+        End Function
+        Protected Overrides Function OnGetFromSegment(ByVal sTableAlias As String) As String
+            Return MyBase.OnGetFromSegment(sTableAlias) & " join Prod_ProductInventory c on c.ProductID=" & sTableAlias & ".ProductID"
+        End Function
         Protected Overrides Function OnGetBaseWhere(ByVal sTableAlias As String) As String
-            Return MergeWhere_And(MyBase.OnGetBaseWhere(sTableAlias), StockColumn(sTableAlias) & "<" & sTableAlias & ".SafetyStockLevel")
+            Return MergeWhere_And(MyBase.OnGetBaseWhere(sTableAlias), "c.Quantity<" & sTableAlias & ".SafetyStockLevel")
         End Function
     End Class
 

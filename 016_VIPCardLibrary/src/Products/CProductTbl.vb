@@ -115,6 +115,13 @@ Namespace Products
             Return s
         End Function
 
+        ''' <summary>The alias prefix of the columns in the enquiries ("a.").</summary>
+        Public ReadOnly Property FdPrefix() As String
+            Get
+                Return TableAlias & "."
+            End Get
+        End Property
+
         Friend Function BaseWhereOf(ByVal sTableAlias As String) As String
             Return OnGetBaseWhere(sTableAlias)
         End Function
