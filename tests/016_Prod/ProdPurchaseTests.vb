@@ -158,6 +158,45 @@ Public Class ProdPurchaseTests
     End Sub
 
     <Fact>
+    Public Sub Stocktaking_ListsTheShopsStock_AdjustWritesHistoryAndStock_WarningBelowSafetyLevel()
+        Dim nA As Integer = NewProduct("A01", 1)
+        Dim nB As Integer = NewProduct("B01", 1)
+        Exec("update Prod_Product set SafetyStockLevel=5 where ProductID=" & nA)
+        Assert.True(New CProductInventoryTbl(g_App).AddQuantity(nA, 2, 9))
+
+        Dim oView As New CProductWithCategoryView(g_App)
+        Dim oList As New CProductInvEnquiryForAdjust(oView, 2)
+        oList.UserFilterWhere = oList.GetProductFilterWhere("A0")
+        Dim t As DataTable = g_App.DB.GetDataTable(oList.GetSelectAllSql())
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(9.0, CDbl(t.Rows(0)("Quantity")))
+        Assert.Equal(2, CInt(t.Rows(0)("ShopID")))
+
+        ' As frmInvCheckOutAdjust saves a count of 4: history first, then the stock row.
+        Dim oInv As CProductInventoryTbl.CProductInventoryRecord = New CProductInventoryTbl(g_App, True).NewRecord(lbeRecordState.rsModified)
+        oInv.ProductID = nA
+        oInv.ShopID = 2
+        Dim h As CInventoryAdjustHistoryTbl.CInventoryAdjustHistoryRecord = New CInventoryAdjustHistoryTbl(g_App, False).NewRecord()
+        h.ProductID = nA
+        h.ShopID = 2
+        h.QtyBeforeAdjust = 9
+        h.QtyAfterAdjust = 4
+        h.QtyAdjusted = h.QtyAfterAdjust - h.QtyBeforeAdjust
+        If oInv.GetDetail() Then oInv.SetModified() Else oInv.SetAdded()
+        oInv.Quantity = h.QtyAfterAdjust
+        Assert.True(h.SubmitExtend(False))
+        Assert.True(oInv.SubmitExtend(False))
+        Assert.Equal(4.0, Stock(nA, 2))
+        Assert.Equal(-5.0, CDbl(g_App.DB.GetDataTable("select QtyAdjusted from Prod_InventoryAdjustHistory").Rows(0)(0)))
+
+        Dim oWarn As New CProductWarningEnquiry(New CProductTbl(g_App, lbeProductType.Product, False))
+        oWarn.UserFilterWhere = "c.ShopID=2"
+        t = g_App.DB.GetDataTable(oWarn.GetSelectAllSql())
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal("A01", CStr(t.Rows(0)("ProductCode")))
+    End Sub
+
+    <Fact>
     Public Sub GiftExchange_TakesStockAndCountsPerMember_RefusesMoreThanTheStock()
         Dim oGifts As New CGiftTbl(g_App, True)
         Dim g As CGiftTbl.CGiftRecord = oGifts.NewRecord()

@@ -40,10 +40,13 @@ Namespace Products
             Return f
         End Function
 
+        ''' <summary>What UserFilterWhere holds once its filter went inside the select.</summary>
+        Private Const C_Moved As String = "0=0"
+
         Protected Overrides Function OnGetFromSegment(ByVal sTableAlias As String) As String
-            If Trim(UserFilterWhere) <> "" Then
+            If UserFilterWhere <> C_Moved Then
                 m_InnerWhere = UserFilterWhere
-                UserFilterWhere = ""
+                UserFilterWhere = C_Moved
             End If
             Return "(" & OnGetInnerSql(m_InnerWhere) & ") " & sTableAlias
         End Function

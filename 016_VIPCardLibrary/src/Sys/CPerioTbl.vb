@@ -6,7 +6,7 @@ Namespace Sys
     ''' Accounting periods (Sys_Perio): a year and month with its own first and last day. A month
     ''' without a row is the calendar month.
     ''' </summary>
-    Public Class CPerioTbl
+    Partial Public Class CPerioTbl
         Inherits TVIPCardTable
 
         Public Sub New(ByVal oApp As TApplicationBase)
