@@ -197,6 +197,48 @@ Public Class ProdPurchaseTests
     End Sub
 
     <Fact>
+    Public Sub ShopLimits_CategoryShopsAndSetShopsAreSavedPerOwner_SpecialPriceSells()
+        Dim oCats As New CProductCategoryTbl(g_App, True)
+        Dim ids As New List(Of Integer)
+        For Each bLimited As Boolean In {False, True, True}
+            Dim c As CProductCategoryTbl.CProductCategoryRecord = oCats.NewRecord()
+            c.FieldValue("CategoryName") = "C" & ids.Count
+            c.FieldValue("AllowShopLimited") = If(bLimited, 1, 0)
+            Assert.True(c.SubmitExtend(False))
+            ids.Add(c.CategoryID)
+        Next
+        Dim oLimited As CProductCategoryTbl.CProductCategoryRecord = oCats.NewRecord(lbeRecordState.rsModified)
+        oLimited.CategoryID = ids(1)
+        oLimited.CategoryShopTbl.LoadFromSortedList(New SortedList(Of Integer, String) From {{2, "B"}})
+        oLimited.CategoryShopTbl.EmptyByOwner()
+        Assert.True(oLimited.CategoryShopTbl.SaveAllRecords())
+        Dim oShop2 As TIntKeyValueList = oCats.GetShopCategoryIDItems(2)
+        Assert.True(oShop2.ContainsKey(ids(0)) AndAlso oShop2.ContainsKey(ids(1)) AndAlso Not oShop2.ContainsKey(ids(2)))
+        Assert.Equal(1, oCats.GetShopCategoryIDItems(1).Count)
+
+        Dim nSet As Integer = NewProduct("S01", 0, lbeProductType.SetProduct)
+        Dim oSets As New CProductTbl(g_App, lbeProductType.SetProduct, False)
+        oSets.CurRecord = oSets.NewRecord(lbeRecordState.rsModified)
+        oSets.CurRecord.FieldValue("ProductID") = nSet
+        oSets.ProductSetShopTbl.LoadFromSortedList(New SortedList(Of Integer, String) From {{1, "A"}, {2, "B"}})
+        Assert.True(oSets.ProductSetShopTbl.SaveAllRecords())
+        Assert.Equal(New Integer() {1, 2}, oSets.ProductSetShopTbl.GetShopIDSortedList().Keys.ToArray())
+        Assert.Equal("B", oSets.ProductSetShopTbl.GetShopIDSortedList()(2))
+        oSets.LoadFromTable()
+        Assert.Equal(1, oSets.Rows.Count)
+
+        Dim p As CProductTbl.CProductRecord = New CProductTbl(g_App).NewRecord()
+        p.ProductCode = "P1"
+        p.SalePrice = 10
+        p.FieldValue("SP_SpecialPrice") = 7.5
+        p.AdjustSpecialProductSalesPrice()
+        Assert.Equal(10.0, p.SalePrice)
+        p.FieldValue("SP_IsSpecialProduct") = 1
+        p.AdjustSpecialProductSalesPrice()
+        Assert.Equal(7.5, p.SalePrice)
+    End Sub
+
+    <Fact>
     Public Sub GiftExchange_TakesStockAndCountsPerMember_RefusesMoreThanTheStock()
         Dim oGifts As New CGiftTbl(g_App, True)
         Dim g As CGiftTbl.CGiftRecord = oGifts.NewRecord()
