@@ -239,6 +239,27 @@ Public Class ProdPurchaseTests
     End Sub
 
     <Fact>
+    Public Sub ProductMentionSteps_SavedAgainFromTheGrid_ReplaceTheStoredSteps()
+        Dim oTbl As New CProductTbl(g_App)
+        oTbl.CurRecord = oTbl.NewRecord(lbeRecordState.rsModified)
+        oTbl.CurRecord.FieldValue("ProductID") = NewProduct("A01", 1)
+        Dim grd As New beldeLio.NetGrid
+        For n As Integer = 1 To 2
+            oTbl.ProductMentionTbl.FillGrid(grd)
+            Dim r As TRecordBase = oTbl.ProductMentionTbl.NewRecord()
+            r.FieldValue("MentionName") = "M" & n
+            r.SetValuesToGridRow(grd.Rows.Add())
+            ' As frmProduct saves: the grid's rows replace the stored ones.
+            oTbl.ProductMentionTbl.LoadFromGrid(grd)
+            oTbl.ProductMentionTbl.SetLineNumbers()
+            Assert.True(oTbl.ProductMentionTbl.PutToRecycleByOwner())
+            Assert.True(oTbl.ProductMentionTbl.SaveAllRecords())
+        Next
+        Dim oSteps As CProductMentionTblEx = New CProductMentionDict(oTbl).SafeAdd(CInt(oTbl.CurRecord.FieldValue("ProductID")))
+        Assert.Equal(New String() {"M1", "M2"}, Enumerable.Range(0, oSteps.Rows.Count).Select(Function(i) CStr(oSteps.Rows(i).FieldValue("MentionName"))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub GiftExchange_TakesStockAndCountsPerMember_RefusesMoreThanTheStock()
         Dim oGifts As New CGiftTbl(g_App, True)
         Dim g As CGiftTbl.CGiftRecord = oGifts.NewRecord()

@@ -66,8 +66,14 @@ Namespace Products
         Public Overloads Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal t As DataTable)
             MyBase.FillGrid(grd, False)
         End Sub
+        ''' <summary>The grid's rows as new rows (new IDs: they replace the owner's stored rows).</summary>
         Public Overloads Sub LoadFromGrid(ByVal grd As beldeLio.NetGrid)
             MyBase.LoadFromGrid(grd, False, lbeRecordState.rsAdded)
+            For i As Integer = 0 To Rows.UBound
+                For Each f As TField In Rows(i).Fields.KeyFields
+                    If f.IsIdentity Then f.Value = 0
+                Next
+            Next
         End Sub
         ''' <summary>An empty table with one column per field.</summary>
         Public ReadOnly Property CreateDataTable() As DataTable
