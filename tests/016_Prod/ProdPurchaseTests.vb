@@ -127,6 +127,11 @@ Public Class ProdPurchaseTests
         Dim t As DataTable = oSum.GetDataTable()
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal(10.0, CDbl(t.Rows(0)("QtyOrdered")))
+        Dim oFlow As New CPurchFlowEnquiry(New CPurchOrderHeaderTbl(g_App, lbePurchOrderType.Order, True), 1)
+        oFlow.UserFilterWhere = "a.TotalQtyOrdered>=5"
+        t = oFlow.GetDataTable()
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal("V", CStr(t.Rows(0)("VendorName")))
     End Sub
 
     <Fact>

@@ -51,29 +51,14 @@ Namespace Purchase
         End Function
     End Class
 
-    ''' <summary>Every order line with its order (date, type, shop, vendor) and product.</summary>
+    ''' <summary>The orders of the header table's type (transfers, purchases) with their vendor's name; the report's tabs filter on the order (a).</summary>
     Public Class CPurchFlowEnquiry
-        Inherits TPurchLineEnquiry
+        Inherits CPurchOrderEnquiry
 
         Public Sub New(ByVal oHeaderTbl As CPurchOrderHeaderTbl, ByVal nTabIndex As Integer)
-            MyBase.New(oHeaderTbl, "采购流水")
-            AddColumn("OrderNumber", "单号", MyDataCategory.Integer)
-            AddColumn("OrderDate", "日期", MyDataCategory.DateTime)
-            AddColumn("OrderType", "单据类型", MyDataCategory.Integer)
-            AddColumn("ShopID", "店铺", MyDataCategory.Integer)
-            AddColumn("VendorID", "供应商", MyDataCategory.Integer)
-            AddColumn("ProductCode", "商品代码", MyDataCategory.General)
-            AddColumn("ProductName", "商品名称", MyDataCategory.General)
-            AddColumn("UnitPrice", "单价", MyDataCategory.Money)
-            AddColumn("QtyOrdered", "数量", MyDataCategory.Numeric)
-            AddColumn("LineTotal", "金额", MyDataCategory.Money)
+            MyBase.New(oHeaderTbl)
+            TableText = "采购流水"
         End Sub
-        Protected Overrides Function OnGetInnerSql(ByVal sWhere As String) As String
-            Return "select a.OrderNumber,a.OrderDate,a.OrderType,a.ShopID,a.VendorID,b.PurchaseOrderLineID,c.ProductCode,c.ProductName,b.UnitPrice,b.QtyOrdered,b.LineTotal" & LinesFrom() & WhereOf(HeaderWhere(), sWhere)
-        End Function
-        Protected Overrides Function OnGetOrderColumns() As String
-            Return "OrderDate,OrderNumber,PurchaseOrderLineID"
-        End Function
     End Class
 
     ''' <summary>Purchase totals: by product (ProductSum), by product and month (ProductDetail) or by order (None).</summary>
