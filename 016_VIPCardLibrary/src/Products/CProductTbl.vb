@@ -59,6 +59,13 @@ Namespace Products
         Private m_ExpandTable As CProductExpandTbl
         Private Shared s_DefaultTbl As CProductTbl
 
+        ''' <summary>How the grid shows the check box column of the products.</summary>
+        Public Class CGridOpArgs
+            Public Property InsertCheckedColumnAtFirst As Boolean = True
+            Public Property EditableCheckedColumn As Boolean = True
+        End Class
+        Public ReadOnly Property GridOpArgs As New CGridOpArgs
+
         Public Sub New(ByVal oApp As TApplicationBase)
             Me.New(oApp, lbeProductType.None, False)
         End Sub
