@@ -135,7 +135,7 @@ Public Class ProdPurchaseTests
     End Sub
 
     <Fact>
-    Public Sub ConsumeQuantity_LowersStockAndSetComponents_NotWhenInventoryIsStopped()
+    Public Sub ConsumeQuantity_LowersStockAndSetComponents_OnlyWhenTheStockIsKept()
         Dim nA As Integer = NewProduct("A01", 1)
         Dim nB As Integer = NewProduct("B01", 1)
         Dim nSet As Integer = NewProduct("S01", 0, lbeProductType.SetProduct)
@@ -150,13 +150,15 @@ Public Class ProdPurchaseTests
         Next
         Assert.True(oSets.ProductSetProductTbl.SaveAllRecords())
 
+        Exec("update Sys_Registry set StopProductInventory=1 where RegisterID=1")
+        Assert.True(g_App.Logon(1, "admin", "admin"))
         Dim oInv As New CProductInventoryTbl(g_App)
         Assert.True(oInv.ConsumeQuantity(nA, 1, 1))
         Assert.True(oInv.ConsumeQuantity(nSet, 1, 3))
         Assert.Equal(-7.0, Stock(nA, 1))
         Assert.Equal(-3.0, Stock(nB, 1))
 
-        Exec("update Sys_Registry set StopProductInventory=1 where RegisterID=1")
+        Exec("update Sys_Registry set StopProductInventory=0 where RegisterID=1")
         Assert.True(g_App.Logon(1, "admin", "admin"))
         Assert.True(New CProductInventoryTbl(g_App).ConsumeQuantity(nA, 1, 5))
         Assert.Equal(-7.0, Stock(nA, 1))

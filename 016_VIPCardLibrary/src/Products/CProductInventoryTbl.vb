@@ -48,12 +48,13 @@ Namespace Products
 
         ''' <summary>
         ''' A sale of dQty of the product in the shop lowers the stock (a product set: the stock of
-        ''' each of its products by its quantity in the set), unless the registration stops the
-        ''' inventory. A sale's return passes a negative quantity.
+        ''' each of its products by its quantity in the set) when the registration keeps the stock
+        ''' (StopProductInventory above zero, as the product forms read it). A sale's return passes
+        ''' a negative quantity.
         ''' </summary>
         Public Function ConsumeQuantity(ByVal nProductID As Integer, ByVal nShopID As Integer, ByVal dQty As Double) As Boolean
             Dim oReg As VIPServer.Registry.CRegistryTbl.CRegistryRecord = VIPApp.RegistryInfo
-            If oReg IsNot Nothing AndAlso oReg.StopProductInventory Then Return True
+            If oReg Is Nothing OrElse oReg.StopProductInventory <= 0 Then Return True
             Dim oProducts As New CProductTbl(App, lbeProductType.SetProduct, False)
             Dim oSet As TRecordBase = oProducts.NewRecord(lbeRecordState.rsModified)
             oSet.FieldValue("ProductID") = nProductID

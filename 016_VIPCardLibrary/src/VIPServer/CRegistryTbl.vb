@@ -129,9 +129,10 @@ Namespace VIPServer.Registry
                     Return Flag("IsServiceProfession")
                 End Get
             End Property
-            Public ReadOnly Property StopProductInventory() As Boolean
+            ''' <summary>Above zero the product stock is kept (the forms show and update it).</summary>
+            Public ReadOnly Property StopProductInventory() As Integer
                 Get
-                    Return Flag("StopProductInventory")
+                    Return IntValue("StopProductInventory")
                 End Get
             End Property
             Public ReadOnly Property AllowEmployeeMention() As Boolean
