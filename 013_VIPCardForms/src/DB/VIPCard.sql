@@ -366,3 +366,152 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1101);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1102);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1103);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1104);
+
+-- ==== Sales (members, grades, balances, shop parameters) ====
+-- Members, their balances are in Sales_MemberData (one row per member).
+CREATE TABLE Sales_Member (
+    MemberID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    CardNo VARCHAR(50) NOT NULL,
+    SubCardNo VARCHAR(50),
+    MemberName VARCHAR(100),
+    MemberGradeID INTEGER DEFAULT 0,
+    Sex SMALLINT DEFAULT 0,
+    Birthday DATE,
+    BirthdayType SMALLINT DEFAULT 0,
+    wkidno VARCHAR(50),
+    PasswordHash VARCHAR(100),
+    IntroducerID INTEGER DEFAULT 0,
+    SalesPersonWorkerID INTEGER DEFAULT 0,
+    MobilePhoneNo VARCHAR(50),
+    PhoneNo VARCHAR(50),
+    AddressLine1 VARCHAR(200),
+    AddressLine2 VARCHAR(200),
+    AddressLine3 VARCHAR(200),
+    AddressLine4 VARCHAR(200),
+    PostalCode VARCHAR(20),
+    EmailAddress VARCHAR(100),
+    QQ VARCHAR(50),
+    UnitID INTEGER DEFAULT 0,
+    PeriodOfValidity INTEGER DEFAULT 0,
+    ValidityType SMALLINT DEFAULT 0,
+    Cut_Off_Date DATE,
+    RegisterDate TIMESTAMP,
+    PhotoFileID INTEGER DEFAULT 0,
+    MemberNote VARCHAR(500),
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE INDEX IX_Sales_Member_CardNo ON Sales_Member (RegisterID, CardNo);
+
+CREATE TABLE Sales_MemberData (
+    MemberID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0 NOT NULL,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0 NOT NULL,
+    AccTotalScoreQty NUMERIC(18,2) DEFAULT 0 NOT NULL,
+    ConsumedCount INTEGER DEFAULT 0 NOT NULL,
+    ConsumedAmount NUMERIC(18,2) DEFAULT 0 NOT NULL,
+    LastConsumedDate TIMESTAMP,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Every change of a member's balances, with its reason (lbeStoredValReasonID / order type).
+CREATE TABLE Sales_MemberStoredValHistory (
+    HistoryID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberID INTEGER NOT NULL,
+    OrderID INTEGER DEFAULT 0,
+    ReasonID INTEGER DEFAULT 0,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    Note VARCHAR(255),
+    OpUserID INTEGER DEFAULT 0,
+    StoredDate TIMESTAMP,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE INDEX IX_Sales_MemberSVH_Member ON Sales_MemberStoredValHistory (MemberID);
+
+-- Member grades and their detail rows (initial product counts, rule top-ups, quick top-ups, management fees).
+CREATE TABLE Sales_MemberGrade (
+    MemberGradeID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    GradeName VARCHAR(50) NOT NULL,
+    DiccountFactor NUMERIC(9,2) DEFAULT 100,
+    ScoreFactor NUMERIC(9,2) DEFAULT 0,
+    InitStoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    InitStoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    CardSalePrice NUMERIC(18,2) DEFAULT 0,
+    PeriodOfValidity INTEGER DEFAULT 0,
+    ValidityType SMALLINT DEFAULT 0,
+    BitArrayVal INTEGER DEFAULT 0,
+    GradeNote VARCHAR(255),
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+INSERT INTO Sales_MemberGrade (MemberGradeID, RegisterID, GradeName, DiccountFactor, ScoreFactor) VALUES (1, 1, '普通会员', 100, 100);
+
+CREATE TABLE Sales_MemberGradeInit (
+    MemberGradeID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    InitProductValue NUMERIC(18,2) DEFAULT 0,
+    PeriodOfValidity INTEGER DEFAULT 0,
+    ValidityType SMALLINT DEFAULT 0,
+    PRIMARY KEY (MemberGradeID, LineNumber)
+);
+
+CREATE TABLE Sales_MemberGradeStoreValueRule (
+    MemberGradeID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    FirstGiveAmount NUMERIC(18,2) DEFAULT 0,
+    FirstGiveScoreQty NUMERIC(18,2) DEFAULT 0,
+    SeperateDays INTEGER DEFAULT 0,
+    GiveAmountEveryTime NUMERIC(18,2) DEFAULT 0,
+    GiveTotalCount INTEGER DEFAULT 0,
+    PRIMARY KEY (MemberGradeID, LineNumber)
+);
+
+CREATE TABLE Sales_MemberGradeQuickStore (
+    MemberGradeID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    StoredValueAmountFrom NUMERIC(18,2) DEFAULT 0,
+    StoredValueAmountTo NUMERIC(18,2) DEFAULT 0,
+    GivePercent NUMERIC(9,2) DEFAULT 0,
+    PRIMARY KEY (MemberGradeID, LineNumber)
+);
+
+CREATE TABLE Sales_MemberManagementFee (
+    MemberGradeID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    DeductType SMALLINT DEFAULT 0,
+    DayOfWeek SMALLINT DEFAULT 0,
+    DeductDateTime TIMESTAMP,
+    DeductActionType SMALLINT DEFAULT 0,
+    DeductValue NUMERIC(18,2) DEFAULT 0,
+    PRIMARY KEY (MemberGradeID, LineNumber)
+);
+
+-- Grade upgrade rules: accumulated points StoredScoreQty lead from one grade to the next, costing DeductScoreQty.
+CREATE TABLE Sales_MemberUpgrade (
+    UpgradeID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    MemberGradeIDBefore INTEGER NOT NULL,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    MemberGradeIDAfter INTEGER NOT NULL,
+    DeductScoreQty NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
