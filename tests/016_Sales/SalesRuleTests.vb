@@ -132,4 +132,107 @@ Public Class SalesRuleTests
         ' Grade 2 has no rule: no second upgrade.
         Assert.False(oOp.AutoUpgrade(oRules, oMember, sMsg))
     End Sub
+    <Fact>
+    Public Sub Investment_InterestByTermRuleAndClosingDate()
+        Dim oTbl As New CMemberInvestHistoryTbl(g_App)
+        Dim oRec As CMemberInvestHistoryTbl.CMemberInvestHistoryRecord = oTbl.NewRecord(lbeRecordState.rsAdded)
+        oRec.FieldValue("StoredValueAmount") = 10000
+        oRec.FieldValue("IncomeRatePerYear") = 3.65
+        oRec.FieldValue("StoreTime") = #1/1/2020#
+        oRec.FieldValue("CutOffDate") = #1/1/2021#
+        oRec.FieldValue("PeriodOperation") = CMemberInvestRuleTbl.C_PayAtEndOfTerm
+        oRec.CalcTempInterest(#3/1/2020#, True)
+        Assert.Equal(New Double() {60, 306, 0, 10000}, New Double() {oRec.TempStoredDays, oRec.TempDueDays, oRec.TempInterestAmount, oRec.TempClosedAmount})
+        Assert.True(oRec.IsAHeadOfTime)
+        oRec.FieldValue("PeriodOperation") = CMemberInvestRuleTbl.C_PayPerDay
+        oRec.CalcTempInterest(#3/1/2020#, True)
+        Assert.Equal(60.0, oRec.TempInterestAmount)
+        ' After the cut-off the interest stops at the term's 366 days.
+        oRec.CalcTempInterest(#6/1/2021#, True)
+        Assert.Equal(366.0, oRec.TempInterestAmount)
+        Assert.False(oRec.IsAHeadOfTime)
+        Assert.Equal(3.65, oRec.ClosedIncomeRatePerYear)
+    End Sub
+
+    <Fact>
+    Public Sub IntroducerTree_LowerMembersAndIntroducerChain_TeamSumsPeriod()
+        Dim a As CMemberTbl.CMemberRecord = NewMember("T1", 10, 10)
+        Dim b As CMemberTbl.CMemberRecord = NewMember("T2", 20, 20)
+        Dim c As CMemberTbl.CMemberRecord = NewMember("T3", 30, 30)
+        g_App.DB.ExecSql("update Sales_Member set IntroducerID=" & a.MemberID & " where MemberID=" & b.MemberID)
+        g_App.DB.ExecSql("update Sales_Member set IntroducerID=" & b.MemberID & " where MemberID=" & c.MemberID)
+        Dim oTree As New CMemberTreeNodeTbl(g_App)
+        oTree.LoadAllLowerMembers(a.MemberID, 1)
+        Assert.Equal(1, oTree.Rows.Count)
+        oTree.Rows.Clear()
+        oTree.LoadAllLowerMembers(a.MemberID, 20)
+        Assert.True(oTree.Rows.ContainsKey(c.MemberID) AndAlso oTree.Rows.Count = 2)
+        Dim oUp As New CMemberTreeNodeTbl(g_App)
+        oUp.LoadAllIntroducersExtend(c.MemberID, 9)
+        Assert.Equal(New String() {CStr(b.MemberID), CStr(a.MemberID)}, New String() {CType(oUp.Rows(0), CMemberTreeNodeTbl.CMemberTreeNodeRecord).GetNodeKey(), CType(oUp.Rows(1), CMemberTreeNodeTbl.CMemberTreeNodeRecord).GetNodeKey()})
+        Assert.Equal(CStr(a.MemberID), CType(oUp.Rows(0), CMemberTreeNodeTbl.CMemberTreeNodeRecord).GetParentNodeKey())
+
+        g_App.DB.ExecSql("insert into Sales_MemberStoredValHistory (HistoryID, RegisterID, MemberID, StoredValueAmount, StoredScoreQty, StoredDate, DeleteFlag) values (1, 1, " & c.MemberID & ", 50, 5, '2020-05-01', 0)")
+        Dim oTeam As New CMemberTeamTbl(g_App)
+        oTeam.LoadAllLowerMembers(a.MemberID, 9)
+        Assert.Equal(3, oTeam.Rows.Count)
+        oTeam.FillPeriodData(#1/1/2020#, #12/31/2020#)
+        oTeam.Rows.HasKeyList = True
+        Dim oTop As CMemberTeamTbl.CMemberTeamRecord = oTeam.Rows.FindByKey(a.MemberID)
+        oTop.EmptyTeamValues()
+        For i As Integer = 0 To oTeam.Rows.UBound
+            oTop.IncreaseTeamValues(oTeam.Rows(i))
+        Next
+        Assert.Equal(New Double() {60, 60, 50, 5}, New Double() {oTop.TeamStoredScoreQty, oTop.TeamAccTotalScoreQty, oTop.TeamPdStoredValueAmount, oTop.TeamPdStoredScoreQty})
+    End Sub
+
+    <Fact>
+    Public Sub GradeDetailRows_BelongToTheSavedGradeAndComeBackWithIt()
+        Dim oGrades As New CMemberGradeTbl(g_App)
+        Dim oGrade As CMemberGradeTbl.CMemberGradeRecord = oGrades.NewRecord(lbeRecordState.rsAdded)
+        oGrade.FieldValue("GradeName") = "Silver"
+        oGrades.CurRecord = oGrade
+        Dim oRule As TRecordBase = oGrades.MemberGradeQuickStoreValueTbl.NewRecord(lbeRecordState.rsAdded)
+        oRule.FieldValue("StoredValueAmountFrom") = 100
+        oRule.FieldValue("GivePercent") = 10
+        oGrades.MemberGradeQuickStoreValueTbl.Rows.AddObject(oRule)
+        g_App.DB.BeginTransaction()
+        Assert.True(oGrade.SubmitExtend(False))
+        oGrades.MemberGradeQuickStoreValueTbl.SetLineNumbers()
+        Assert.True(oGrades.MemberGradeQuickStoreValueTbl.SaveAllRecords())
+        g_App.DB.CommitTransaction()
+        Assert.Equal(oGrade.MemberGradeID, CInt(Scalar("select MemberGradeID from Sales_MemberGradeQuickStore")))
+
+        Dim oOther As New CMemberGradeTbl(g_App)
+        Dim oRead As CMemberGradeTbl.CMemberGradeRecord = oOther.NewRecord(lbeRecordState.rsModified)
+        oRead.MemberGradeID = 1
+        oRead.SetValuesToControls()
+        Assert.Equal(0, oOther.MemberGradeQuickStoreValueTbl.Rows.Count)
+        oRead.MemberGradeID = oGrade.MemberGradeID
+        oRead.SetValuesToControls()
+        Assert.Equal(10.0, CType(oOther.MemberGradeQuickStoreValueTbl.Rows(0), CMemberGradeQuickStoreValueTbl.CMemberGradeQuickStoreValueRecord).GivePercent)
+        Assert.Contains("Silver", oOther.GradeIDComboBoxFillItems().GetValue(oGrade.MemberGradeID))
+    End Sub
+
+    <Fact>
+    Public Sub ShopTotalEnquiry_SumsTheFilteredChangesByShop()
+        g_App.DB.ExecSql("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID) values (2, 1, 'A', 1)")
+        Dim i As Integer = 0
+        For Each v As String In {"1,0,100,'2020-01-05'", "1,2,30,'2020-01-06'", "2,0,7,'2020-01-07'", "1,0,1000,'2019-01-01'"}
+            i += 1
+            g_App.DB.ExecSql("insert into Sales_ShopStoredValHistory (HistoryID, RegisterID, ShopID, OpType, StoredValue, StoredDate, DeleteFlag) values (" & i & ", 1, " & v & ", 0)")
+        Next
+        Dim oView As New CShopStoredValHistoryView(g_App, Enums.lbeShopDataType.AllShop, False)
+        Dim oEnq As New CShopTotalEnquiy(oView, CShopTotalEnquiy.lbeGroupByOption.Shop)
+        oEnq.UserFilterWhere = "(StoredDate between '2020-01-01' and '2020-12-31')"
+        oEnq.NewEnquiry()
+        Assert.Equal(2, oEnq.EnquiryRecordCount)
+        Dim grd As New beldeLio.NetGrid
+        oEnq.FillGrid(grd, 1, 10)
+        Assert.Equal(New Object() {70D, 7D}, New Object() {grd.Rows(0)("TotalValue").Value, grd.Rows(1)("TotalValue").Value})
+        oView.UserFilterWhere = oView.FdPrefix & "ParentShopID<1"
+        oEnq = New CShopTotalEnquiy(oView, CShopTotalEnquiy.lbeGroupByOption.Shop)
+        oEnq.NewEnquiry()
+        Assert.Equal(1, oEnq.EnquiryRecordCount)
+    End Sub
 End Class

@@ -515,3 +515,158 @@ CREATE TABLE Sales_MemberUpgrade (
     DeleteFlag SMALLINT DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
+
+-- Investment (理财) rules and the members' investments.
+CREATE TABLE Sales_MemberInvestRule (
+    RuleID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    RuleName VARCHAR(100) NOT NULL,
+    PeriodOperation SMALLINT DEFAULT 0,
+    PeriodValue INTEGER DEFAULT 0,
+    PeriodType SMALLINT DEFAULT 2,
+    IncomeRatePerYear NUMERIC(9,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sales_MemberInvestHistory (
+    InvestID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberID INTEGER NOT NULL,
+    OrderID INTEGER DEFAULT 0,
+    RuleID INTEGER DEFAULT 0,
+    RuleName VARCHAR(100),
+    PeriodOperation SMALLINT DEFAULT 0,
+    PeriodValue INTEGER DEFAULT 0,
+    PeriodType SMALLINT DEFAULT 2,
+    IncomeRatePerYear NUMERIC(9,2) DEFAULT 0,
+    StoreTime TIMESTAMP,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    CutOffDate DATE,
+    SalesWorkerID INTEGER DEFAULT 0,
+    Completed SMALLINT DEFAULT 0,
+    ClosedOrderID INTEGER DEFAULT 0,
+    ClosedTime TIMESTAMP,
+    ClosedIncomeRatePerYear NUMERIC(9,2) DEFAULT 0,
+    IsAHeadOfTime SMALLINT DEFAULT 0,
+    InterestAmount NUMERIC(18,2) DEFAULT 0,
+    ClosedAmount NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Introducer bonus rules by level below the introducer.
+CREATE TABLE Sales_IntroducerRule (
+    RuleID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    Lvl INTEGER DEFAULT 1,
+    MinSalesAmountLtd NUMERIC(18,2) DEFAULT 0,
+    MemtionType SMALLINT DEFAULT 0,
+    MemtionValue NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Gifts taken for points, the lines of an exchange order.
+CREATE TABLE Sales_MemberExchangeGift (
+    ExchangeID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    OrderID INTEGER DEFAULT 0,
+    LineNumber INTEGER DEFAULT 0,
+    MemberID INTEGER NOT NULL,
+    GiftID INTEGER NOT NULL,
+    QtyOrdered NUMERIC(18,2) DEFAULT 0,
+    NeedScoreQty NUMERIC(18,2) DEFAULT 0,
+    CostedScoreQty NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Shop parameters (one row per shop) and their time-section and whole-order rules.
+CREATE TABLE Sales_ShopParameter (
+    ShopID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    InheritsFromHomeShop SMALLINT DEFAULT 0,
+    AllowMemberGradeScore SMALLINT DEFAULT 1,
+    AllowProductScore SMALLINT DEFAULT 1,
+    ShopScoreFactor NUMERIC(9,2) DEFAULT 100,
+    BirthdayScoreFactor NUMERIC(9,2) DEFAULT 100,
+    AllowMemberGradeDiscount SMALLINT DEFAULT 1,
+    AllowProductDiscount SMALLINT DEFAULT 1,
+    ShopDiscountFactor NUMERIC(9,2) DEFAULT 100,
+    BirthdayDiscountFactor NUMERIC(9,2) DEFAULT 100,
+    AllowTimeSectionRule SMALLINT DEFAULT 0,
+    AllowWholeOrderRule SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+INSERT INTO Sales_ShopParameter (ShopID, RegisterID) VALUES (1, 1);
+
+CREATE TABLE Sales_ShopParamTimeRule (
+    ShopID INTEGER NOT NULL,
+    RuleType SMALLINT NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    StartDate DATE,
+    EndDate DATE,
+    DayOfWeek SMALLINT DEFAULT 0,
+    TimeFrameID INTEGER DEFAULT 0,
+    PRIMARY KEY (ShopID, RuleType, LineNumber)
+);
+
+CREATE TABLE Sales_ShopParamOrderRule (
+    ShopID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    OrderAmountFrom NUMERIC(18,2) DEFAULT 0,
+    OrderAmountTo NUMERIC(18,2) DEFAULT 0,
+    DiscountSpecialFavour NUMERIC(9,2) DEFAULT 100,
+    ScoreSpecialFavour NUMERIC(9,2) DEFAULT 100,
+    PRIMARY KEY (ShopID, LineNumber)
+);
+
+-- Time frame types and their sections.
+CREATE TABLE Sales_TimeFrameH (
+    TimeFrameID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    TFName VARCHAR(50) NOT NULL,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sales_TimeFrameD (
+    LineID INTEGER NOT NULL PRIMARY KEY,
+    TimeFrameID INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    StartTime TIMESTAMP,
+    EndTime TIMESTAMP,
+    DiscountFactor NUMERIC(9,2) DEFAULT 100,
+    ScoreFactor NUMERIC(9,2) DEFAULT 100,
+    ProductID INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0
+);
+
+-- Quotas of the shops (stored value, points, SMS count) and their changes.
+CREATE TABLE Sales_ShopData (
+    ShopID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    StoredMsgCount INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sales_ShopStoredValHistory (
+    HistoryID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER NOT NULL,
+    RelatedShopID INTEGER DEFAULT 0,
+    StoredType SMALLINT DEFAULT 0,
+    OpType SMALLINT DEFAULT 0,
+    StoredValue NUMERIC(18,2) DEFAULT 0,
+    Note VARCHAR(255),
+    OpUserID INTEGER DEFAULT 0,
+    StoredDate TIMESTAMP,
+    DeleteFlag SMALLINT DEFAULT 0
+);
