@@ -235,4 +235,29 @@ Public Class SalesRuleTests
         oEnq.NewEnquiry()
         Assert.Equal(1, oEnq.EnquiryRecordCount)
     End Sub
+    <Fact>
+    Public Sub BirthdayEnquiry_TakesTheNextDaysAcrossTheYearEnd()
+        For Each v As String() In {New String() {"B1", "1990-12-31"}, New String() {"B2", "1985-01-02"}, New String() {"B3", "1985-01-05"}}
+            Dim oMember As CMemberTbl.CMemberRecord = NewMember(v(0), 0, 0)
+            g_App.DB.ExecSql("update Sales_Member set Birthday='" & v(1) & "' where MemberID=" & oMember.MemberID)
+        Next
+        Dim oEnq As New CMemberBirthdayTbl(g_App)
+        oEnq.UserFilterWhere = oEnq.GenUserFilterWhere(#12/30/2021#, 3)
+        oEnq.NewEnquiry()
+        Assert.Equal(2, oEnq.EnquiryRecordCount)
+        Dim t As DataTable = oEnq.GetDataTable()
+        Assert.Equal(New Object() {"B1", "B2"}, New Object() {t.Rows(0)("CardNo"), t.Rows(1)("CardNo")})
+    End Sub
+
+    <Fact>
+    Public Sub ImportedMember_KeepsTheSheetsBalancesInItsMemberData()
+        Dim oTbl As New CMemberTblImport(g_App, True, False)
+        oTbl.AddImportMustFields()
+        Dim oRec As CMemberTbl.CMemberRecord = oTbl.NewRecord(lbeRecordState.rsAdded)
+        oRec.CardNo = "IMP1"
+        oRec.FieldValue("StoredValueAmount") = 88.5
+        oRec.FieldValue("StoredScoreQty") = 12
+        Assert.True(oRec.SubmitExtend(False))
+        Assert.Equal(New Object() {88.5D, 12D, 12D}, g_App.DB.GetDataTable("select StoredValueAmount, StoredScoreQty, AccTotalScoreQty from Sales_MemberData where MemberID=" & oRec.MemberID).Rows(0).ItemArray)
+    End Sub
 End Class

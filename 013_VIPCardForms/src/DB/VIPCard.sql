@@ -670,3 +670,26 @@ CREATE TABLE Sales_ShopStoredValHistory (
     StoredDate TIMESTAMP,
     DeleteFlag SMALLINT DEFAULT 0
 );
+
+-- Calls received from members, and files kept for a member.
+CREATE TABLE Sales_MemberCallInHistory (
+    CallInID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberID INTEGER DEFAULT 0,
+    CallInPhoneNo VARCHAR(50),
+    CallInDateTime TIMESTAMP,
+    UserReceived SMALLINT DEFAULT 0,
+    ShopPhoneNo VARCHAR(50),
+    DeleteFlag SMALLINT DEFAULT 0
+);
+
+CREATE TABLE Sales_MemberFile (
+    MemberFileID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    MemberID INTEGER NOT NULL,
+    FileTitle VARCHAR(255),
+    FileBody BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);

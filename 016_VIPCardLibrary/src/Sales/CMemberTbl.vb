@@ -219,6 +219,11 @@ Namespace Sales
                     Return CType(MyBase.Table, CMemberTbl)
                 End Get
             End Property
+            Public Shadows ReadOnly Property App() As TVIPCardApplicationLib
+                Get
+                    Return VIPApp
+                End Get
+            End Property
 
             Public Property MemberID() As Integer
                 Get

@@ -381,7 +381,7 @@ Namespace Sales
     Public Class CIntroducerRuleTbl
         Inherits TSalesTable
 
-        Public Sub New(ByVal oApp As TApplicationBase)
+        Public Sub New(ByVal oApp As TApplicationBase, ByVal bLoadFillItems As Boolean)
             MyBase.New(oApp, "Sales_IntroducerRule", "介绍人奖励规则")
             AddField("RuleID", "编号", MyDataCategory.Identity, True).ShowInGrid = False
             AddField("RegisterID", "注册号", MyDataCategory.Integer).ShowInGrid = False
@@ -395,10 +395,18 @@ Namespace Sales
                 .Add(0, "固定积分")
                 .Add(1, "按消费金额比例(%)")
             End With
+            If bLoadFillItems Then
+                For i As Integer = 1 To 9
+                    Fields("Lvl").ComboBoxFillItems.Add(i, "第" & i & "级下线")
+                Next
+            End If
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase
             Return New CIntroducerRuleRecord(Me)
+        End Function
+        Public Overrides Function NewTable() As TTableBase
+            Return New CIntroducerRuleTbl(App, Fields("Lvl").HasComboBoxFillItems())
         End Function
 
         Public Class CIntroducerRuleRecord
