@@ -15,8 +15,9 @@ Public Class TExpandTableTbl
     ''' <summary>Reads the columns of sTableName; sKeyField is the key shared with the main table.</summary>
     Public Sub New(ByVal oApp As TApplicationBase, ByVal sTableName As String, ByVal sKeyField As String, Optional ByVal sTableText As String = "")
         MyBase.New(oApp, sTableName, sTableText)
+        Dim nErr As Integer = DB.Errors.Count
         Dim t As DataTable = DB.GetDataTable("select trim(rf.RDB$FIELD_NAME) as FName, f.RDB$FIELD_TYPE as FType from RDB$RELATION_FIELDS rf join RDB$FIELDS f on f.RDB$FIELD_NAME=rf.RDB$FIELD_SOURCE where rf.RDB$RELATION_NAME='" & UCase(sTableName) & "' order by rf.RDB$FIELD_POSITION")
-        DB.Errors.Clear()
+        If nErr = 0 Then DB.Errors.Clear()
         If t Is Nothing Then Return
         For Each r As DataRow In t.Rows
             Dim sName As String = CStr(r("FName"))

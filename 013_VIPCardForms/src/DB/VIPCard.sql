@@ -693,3 +693,8 @@ CREATE TABLE Sales_MemberFile (
     DeleteFlag SMALLINT DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
+
+-- The members' expand table: only its key until fields are added to it through the system table and field forms.
+CREATE TABLE Sales_MemberExpand (
+    MemberID INTEGER NOT NULL PRIMARY KEY
+);

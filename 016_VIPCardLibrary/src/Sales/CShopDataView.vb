@@ -82,7 +82,7 @@ Namespace Sales
         Private ReadOnly m_Rows As TKeyedRecordList
 
         Public Sub New(ByVal oApp As TApplicationBase)
-            MyBase.New(oApp, "Sales_ShopData", "店铺数据")
+            MyBase.New(oApp, "Sales_Shop", "店铺数据")
             AddField("ShopID", "店铺编号", MyDataCategory.Integer, True).ShowInGrid = False
             AddField("RegisterID", "注册号", MyDataCategory.Integer).ShowInGrid = False
             AddField("ShopName", "店铺名称", MyDataCategory.General)
@@ -110,7 +110,7 @@ Namespace Sales
             Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",coalesce(b.StoredValueAmount,0) as StoredValueAmount,coalesce(b.StoredScoreQty,0) as StoredScoreQty,coalesce(b.StoredMsgCount,0) as StoredMsgCount"
         End Function
         Protected Overrides Function OnGetFromSegment(ByVal sTableAlias As String) As String
-            Return "Sales_Shop " & sTableAlias & " left join Sales_ShopData b on b.ShopID=" & sTableAlias & ".ShopID"
+            Return TableName & " " & sTableAlias & " left join Sales_ShopData b on b.ShopID=" & sTableAlias & ".ShopID"
         End Function
         Protected Overrides Function OnGetOrderBySegment(ByVal oFields As TFieldList, ByVal sTableAlias As String) As String
             Return sTableAlias & ".ParentShopID," & sTableAlias & ".ShopID"
