@@ -124,6 +124,16 @@ Public Class SalesRuleTests
         Assert.Equal(0, CInt(Scalar("select count(*) from Sales_MemberStoredValHistory")))
 
         Dim oMember As CMemberTbl.CMemberRecord = NewMember("C005", 300, 600)
+        ' A balance update that fails takes the history row and the new grade back with it.
+        g_App.DB.ExecSql("CREATE EXCEPTION E_SALES_TEST 'no update'")
+        g_App.DB.ExecSql("CREATE TRIGGER T_SALES_TEST FOR Sales_MemberData BEFORE UPDATE AS BEGIN EXCEPTION E_SALES_TEST; END")
+        Assert.False(oOp.AutoUpgrade(oRules, oMember, sMsg))
+        Assert.NotEqual("", sMsg)
+        Assert.Equal(1, oMember.MemberGradeID)
+        Assert.Equal(0, CInt(Scalar("select count(*) from Sales_MemberStoredValHistory")))
+        Assert.Equal(1, CInt(Scalar("select MemberGradeID from Sales_Member where MemberID=" & oMember.MemberID)))
+        g_App.DB.Errors.Clear()
+        g_App.DB.ExecSql("DROP TRIGGER T_SALES_TEST")
         Assert.True(oOp.AutoUpgrade(oRules, oMember, sMsg))
         Assert.Contains("Gold", sMsg)
         Assert.Equal(2, CInt(Scalar("select MemberGradeID from Sales_Member where MemberID=" & oMember.MemberID)))

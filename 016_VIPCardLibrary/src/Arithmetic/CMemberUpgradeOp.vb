@@ -53,10 +53,10 @@ Namespace Arithmetic
             oMemberRecord.SubmitExtendFields("MemberGradeID,Modify_Date")
             oData.OnUpdateCoreData(oData.IncreaseData)
             If oDB.Errors.Count > nErr Then
+                rtMsg = oDB.Errors.LastError.Message
                 If bOwn Then oDB.RollbackTransaction()
                 oMemberRecord.MemberGradeID = nOldGradeID
                 oData.GetDetail()
-                rtMsg = oDB.Errors.LastError.Message
                 Return False
             End If
             If bOwn Then oDB.CommitTransaction()

@@ -542,12 +542,12 @@ Namespace Sales
                 Return False
             End Function
 
-            ''' <summary>Writes the zero balances of a new member.</summary>
+            ''' <summary>Writes the zero balances of a new member (nothing when it has a row).</summary>
             Public Sub SaveZeroData()
+                If CheckExist(True) Then Return
                 Dim nID As Integer = MemberID
                 EmptyValues()
                 MemberID = nID
-                If CheckExist(True) Then Return
                 RecordState = lbeRecordState.rsAdded
                 Submit()
                 RecordState = lbeRecordState.rsModified
