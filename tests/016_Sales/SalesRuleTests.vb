@@ -212,6 +212,13 @@ Public Class SalesRuleTests
         Assert.True(oGrades.MemberGradeQuickStoreValueTbl.SaveAllRecords())
         g_App.DB.CommitTransaction()
         Assert.Equal(oGrade.MemberGradeID, CInt(Scalar("select MemberGradeID from Sales_MemberGradeQuickStore")))
+        ' Saving again (as the master/detail form does) replaces the grade's stored rows by those held.
+        With oGrades.MemberGradeQuickStoreValueTbl
+            .Rows(0).SetAdded()
+            Assert.True(.PutToRecycleByOwner())
+            Assert.True(.SaveAllRecords())
+        End With
+        Assert.Equal(1, CInt(Scalar("select count(*) from Sales_MemberGradeQuickStore")))
 
         Dim oOther As New CMemberGradeTbl(g_App)
         Dim oRead As CMemberGradeTbl.CMemberGradeRecord = oOther.NewRecord(lbeRecordState.rsModified)

@@ -328,13 +328,9 @@ Namespace Sales
                     Return m_MemberDataRecord
                 End Get
             End Property
-            ''' <summary>Makes the balance record (empty) when the member has none yet.</summary>
+            ''' <summary>Makes the balance record of this member and reads its balances (zero when it has no row yet).</summary>
             Public Sub SafeCreateMemberData()
-                If m_MemberDataRecord Is Nothing Then
-                    m_MemberDataRecord = CType(Table.MemberDataTbl.NewRecord(lbeRecordState.rsAdded), CMemberDataTbl.CMemberDataRecord)
-                    m_MemberDataRecord.EmptyValues()
-                End If
-                m_MemberDataRecord.MemberID = MemberID
+                MemberDataRecord.GetDetail()
             End Sub
 
             ''' <summary>The member's row of the expand table (Nothing without one).</summary>
@@ -540,6 +536,12 @@ Namespace Sales
                 EmptyValues()
                 MemberID = nID
                 Return False
+            End Function
+
+            ''' <summary>Writes the balances: an update when the member has a row, else an insert.</summary>
+            Public Overrides Function SubmitExtend(Optional ByVal bShowErrMsg As Boolean = True) As Boolean
+                If CheckExist(True) Then SetModified() Else SetAdded()
+                Return MyBase.SubmitExtend(bShowErrMsg)
             End Function
 
             ''' <summary>Writes the zero balances of a new member (nothing when it has a row).</summary>

@@ -30,6 +30,16 @@ Namespace Sales
             Return TSalesRecord.TenantWhere(Me, MyBase.OnGetBaseWhere(sTableAlias), sTableAlias)
         End Function
 
+        ''' <summary>
+        ''' Deletes the owner's stored rows; the rows held stay, for the master/detail save writes
+        ''' them again right after (PutToRecycleByOwner, then SaveAllRecords).
+        ''' </summary>
+        Public Overrides Function EmptyByOwner() As Boolean
+            If Trim(UserFilterWhere) = "" Then Return False
+            DB.ExecSql(DB.DeleteHead() & " " & TableName & " where " & UserFilterWhere)
+            Return Not DB.HasError
+        End Function
+
         ''' <summary>The rows of the owner whose key field sOwnerKey holds nOwnerID (also set on the rows held).</summary>
         Friend Sub SetOwner(ByVal sOwnerKey As String, ByVal nOwnerID As Integer)
             UserFilterWhere = sOwnerKey & "=" & CStr(nOwnerID)
