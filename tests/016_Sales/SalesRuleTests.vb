@@ -277,4 +277,20 @@ Public Class SalesRuleTests
         Assert.True(oRec.SubmitExtend(False))
         Assert.Equal(New Object() {88.5D, 12D, 12D}, g_App.DB.GetDataTable("select StoredValueAmount, StoredScoreQty, AccTotalScoreQty from Sales_MemberData where MemberID=" & oRec.MemberID).Rows(0).ItemArray)
     End Sub
+    <Fact>
+    Public Sub ExpandTable_FieldsAddedToItAreWrittenAndListed()
+        Assert.False(New CMemberTbl(g_App, False, False).HasExpandTable())
+        g_App.DB.ExecSql("ALTER TABLE Sales_MemberExpand ADD Hobby VARCHAR(50)")
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("E1", 0, 0)
+        Dim oTbl As New CMemberTbl(g_App, True, False)
+        Assert.True(oTbl.HasExpandTable())
+        Dim oRec As CMemberTbl.CMemberRecord = oTbl.NewRecord(lbeRecordState.rsModified)
+        oRec.MemberID = oMember.MemberID
+        oRec.MemberExpandRecord.FieldValue("HOBBY") = "chess"
+        Assert.True(oRec.MemberExpandRecord.SubmitExtend(False))
+        oRec.MemberExpandRecord.FieldValue("HOBBY") = "go"
+        Assert.True(oRec.MemberExpandRecord.SubmitExtend(False))
+        Dim oEnq As New CMemberMainEnquiry(oTbl)
+        Assert.Equal("go", oEnq.GetDataTable().Rows(0)("HOBBY"))
+    End Sub
 End Class

@@ -23,7 +23,16 @@ Namespace Sales
             For Each sName As String In New String() {"StoredValueAmount", "StoredScoreQty", "AccTotalScoreQty", "ConsumedCount", "ConsumedAmount", "LastConsumedDate"}
                 CopyField(oMemberTbl.MemberDataTbl.Fields(sName)).TableFieldType = lbeTableFieldType.None
             Next
+            If oMemberTbl.HasExpandTable() Then
+                For i As Integer = 0 To oMemberTbl.ExpandTbl.Fields.UBound
+                    Dim f As TField = oMemberTbl.ExpandTbl.Fields(i)
+                    If f.IsKey OrElse Fields.ContainsKey(f.Name) Then Continue For
+                    CopyField(f).TableFieldType = lbeTableFieldType.None
+                    m_ExpandColumns.Add(f.Name)
+                Next
+            End If
         End Sub
+        Private ReadOnly m_ExpandColumns As New List(Of String)
 
         Private Function CopyField(ByVal f As TField) As TField
             Dim g As TField = AddField(f.Name, f.Text, f.MyDataCategory, f.IsKey)
@@ -35,10 +44,14 @@ Namespace Sales
 
         Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
             Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",coalesce(b.StoredValueAmount,0) as StoredValueAmount,coalesce(b.StoredScoreQty,0) as StoredScoreQty," &
-                "coalesce(b.AccTotalScoreQty,0) as AccTotalScoreQty,coalesce(b.ConsumedCount,0) as ConsumedCount,coalesce(b.ConsumedAmount,0) as ConsumedAmount,b.LastConsumedDate"
+                "coalesce(b.AccTotalScoreQty,0) as AccTotalScoreQty,coalesce(b.ConsumedCount,0) as ConsumedCount,coalesce(b.ConsumedAmount,0) as ConsumedAmount,b.LastConsumedDate" &
+                String.Concat(m_ExpandColumns.ConvertAll(Function(n) ",c." & n))
         End Function
+        ''' <summary>Members a, balances b and, when the user added fields to it, the expand table c.</summary>
         Protected Overrides Function OnGetFromSegment(ByVal sTableAlias As String) As String
-            Return m_MemberTbl.TableName & " " & sTableAlias & " left join Sales_MemberData b on b.MemberID=" & sTableAlias & ".MemberID"
+            Dim s As String = m_MemberTbl.TableName & " " & sTableAlias & " left join Sales_MemberData b on b.MemberID=" & sTableAlias & ".MemberID"
+            If m_MemberTbl.HasExpandTable() Then s &= " left join " & m_MemberTbl.ExpandTbl.TableName & " c on c.MemberID=" & sTableAlias & ".MemberID"
+            Return s
         End Function
         Protected Overrides Function OnGetBaseWhere(ByVal sTableAlias As String) As String
             Return TSalesRecord.TenantWhere(m_MemberTbl, sTableAlias & ".DeleteFlag=0", sTableAlias)
