@@ -293,4 +293,27 @@ Public Class SalesRuleTests
         Dim oEnq As New CMemberMainEnquiry(oTbl)
         Assert.Equal("go", oEnq.GetDataTable().Rows(0)("HOBBY"))
     End Sub
+    <Fact>
+    Public Sub ShopParameters_RuleTablesHoldTheShopsRulesOfTheirKind()
+        g_App.DB.ExecSql("insert into Sales_TimeFrameH (TimeFrameID, RegisterID, TFName, DeleteFlag) values (1, 1, 'Happy hour', 0)")
+        Dim oTbl As New CShopParameterTbl(g_App, True, 1)
+        Dim oRec As CShopParameterTbl.CShopParameterRecord = oTbl.NewRecord(lbeRecordState.rsModified)
+        Assert.True(oRec.GetDetail())
+        Assert.True(oRec.IsTopShop)
+        Dim oWeek As CShopParamTimeRuleTbl = oRec.EveryWeekTimeRuleTbl
+        Dim oRule As CShopParamTimeRuleTbl.CShopParamTimeRuleRecord = oWeek.NewRecord()
+        oRule.DayOfWeek = 3
+        oRule.TimeFrameID = oWeek.Fields("TimeFrameID").ComboBoxFillItems.GetKey("Happy hour")
+        oWeek.Rows.AddObject(oRule, -1)
+        Assert.True(oRec.SubmitExtend(False))
+        oWeek.SetLineNumbers()
+        Assert.True(oWeek.PutToRecycleByOwner() AndAlso oWeek.SaveAllRecords())
+
+        Dim oRead As New CShopParameterTbl(g_App, True, 1)
+        Dim oRec2 As CShopParameterTbl.CShopParameterRecord = oRead.NewRecord(lbeRecordState.rsModified)
+        oRec2.SetValuesToControls()
+        Assert.Equal(0, oRead.EveryWeekTimeRuleTbl.FindByWeekDay(3))
+        Assert.Equal(1, CType(oRead.EveryWeekTimeRuleTbl.Rows(0), CShopParamTimeRuleTbl.CShopParamTimeRuleRecord).TimeFrameID)
+        Assert.Equal(0, oRead.SpecialDateTimeRuleTbl.Rows.Count)
+    End Sub
 End Class
