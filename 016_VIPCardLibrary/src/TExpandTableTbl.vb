@@ -16,7 +16,7 @@ Public Class TExpandTableTbl
     Public Sub New(ByVal oApp As TApplicationBase, ByVal sTableName As String, ByVal sKeyField As String, Optional ByVal sTableText As String = "")
         MyBase.New(oApp, sTableName, sTableText)
         Dim nErr As Integer = DB.Errors.Count
-        Dim t As DataTable = DB.GetDataTable("select trim(rf.RDB$FIELD_NAME) as FName, f.RDB$FIELD_TYPE as FType from RDB$RELATION_FIELDS rf join RDB$FIELDS f on f.RDB$FIELD_NAME=rf.RDB$FIELD_SOURCE where rf.RDB$RELATION_NAME='" & UCase(sTableName) & "' order by rf.RDB$FIELD_POSITION")
+        Dim t As DataTable = DB.GetDataTable("select trim(rf.RDB$FIELD_NAME) as FName, f.RDB$FIELD_TYPE as FType from RDB$RELATION_FIELDS rf join RDB$FIELDS f on f.RDB$FIELD_NAME=rf.RDB$FIELD_SOURCE where rf.RDB$RELATION_NAME=@RelName order by rf.RDB$FIELD_POSITION", New TFieldBase() {New TFieldBase("RelName", "", MyDataCategory.General) With {.Value = UCase(sTableName)}})
         If nErr = 0 Then DB.Errors.Clear()
         If t Is Nothing Then Return
         For Each r As DataRow In t.Rows

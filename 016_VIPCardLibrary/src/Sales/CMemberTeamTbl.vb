@@ -261,7 +261,8 @@ Namespace Sales
         Public Sub FillPeriodData(ByVal dStart As Date, ByVal dEnd As Date)
             Dim p1 As New TFieldBase("dStart", "", MyDataCategory.DateTime) With {.Value = dStart}
             Dim p2 As New TFieldBase("dEnd", "", MyDataCategory.DateTime) With {.Value = dEnd}
-            Dim t As DataTable = DB.GetDataTable("select MemberID, sum(StoredValueAmount) as V, sum(StoredScoreQty) as S from Sales_MemberStoredValHistory where DeleteFlag=0 and RegisterID=" & CStr(VIPApp.RegisterID) & " and StoredDate between @dStart and @dEnd group by MemberID", New TFieldBase() {p1, p2})
+            Dim p3 As New TFieldBase("nRegisterID", "", MyDataCategory.Integer) With {.Value = VIPApp.RegisterID}
+            Dim t As DataTable = DB.GetDataTable("select MemberID, sum(StoredValueAmount) as V, sum(StoredScoreQty) as S from Sales_MemberStoredValHistory where DeleteFlag=0 and RegisterID=@nRegisterID and StoredDate between @dStart and @dEnd group by MemberID", New TFieldBase() {p3, p1, p2})
             Dim d As New Dictionary(Of Integer, DataRow)
             If t IsNot Nothing Then
                 For Each r As DataRow In t.Rows
