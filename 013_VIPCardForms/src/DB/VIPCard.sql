@@ -1028,3 +1028,335 @@ CREATE TABLE Purch_Pay (
     DeleteFlag SMALLINT DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
+
+-- ==== Sales (members, grades, balances, shop parameters) ====
+-- Members, their balances are in Sales_MemberData (one row per member).
+CREATE TABLE Sales_Member (
+    MemberID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    CardNo VARCHAR(50) NOT NULL,
+    SubCardNo VARCHAR(50),
+    MemberName VARCHAR(100),
+    MemberGradeID INTEGER DEFAULT 0,
+    Sex SMALLINT DEFAULT 0,
+    Birthday DATE,
+    BirthdayType SMALLINT DEFAULT 0,
+    wkidno VARCHAR(50),
+    PasswordHash VARCHAR(100),
+    IntroducerID INTEGER DEFAULT 0,
+    SalesPersonWorkerID INTEGER DEFAULT 0,
+    MobilePhoneNo VARCHAR(50),
+    PhoneNo VARCHAR(50),
+    AddressLine1 VARCHAR(200),
+    AddressLine2 VARCHAR(200),
+    AddressLine3 VARCHAR(200),
+    AddressLine4 VARCHAR(200),
+    PostalCode VARCHAR(20),
+    EmailAddress VARCHAR(100),
+    QQ VARCHAR(50),
+    UnitID INTEGER DEFAULT 0,
+    PeriodOfValidity INTEGER DEFAULT 0,
+    ValidityType SMALLINT DEFAULT 0,
+    Cut_Off_Date DATE,
+    RegisterDate TIMESTAMP,
+    PhotoFileID INTEGER DEFAULT 0,
+    MemberNote VARCHAR(500),
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE INDEX IX_Sales_Member_CardNo ON Sales_Member (RegisterID, CardNo);
+
+CREATE TABLE Sales_MemberData (
+    MemberID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0 NOT NULL,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0 NOT NULL,
+    AccTotalScoreQty NUMERIC(18,2) DEFAULT 0 NOT NULL,
+    ConsumedCount INTEGER DEFAULT 0 NOT NULL,
+    ConsumedAmount NUMERIC(18,2) DEFAULT 0 NOT NULL,
+    LastConsumedDate TIMESTAMP,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Every change of a member's balances, with its reason (lbeStoredValReasonID / order type).
+CREATE TABLE Sales_MemberStoredValHistory (
+    HistoryID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberID INTEGER NOT NULL,
+    OrderID INTEGER DEFAULT 0,
+    ReasonID INTEGER DEFAULT 0,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    Note VARCHAR(255),
+    OpUserID INTEGER DEFAULT 0,
+    StoredDate TIMESTAMP,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE INDEX IX_Sales_MemberSVH_Member ON Sales_MemberStoredValHistory (MemberID);
+
+-- Member grades and their detail rows (initial product counts, rule top-ups, quick top-ups, management fees).
+CREATE TABLE Sales_MemberGrade (
+    MemberGradeID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    GradeName VARCHAR(50) NOT NULL,
+    DiccountFactor NUMERIC(9,2) DEFAULT 100,
+    ScoreFactor NUMERIC(9,2) DEFAULT 0,
+    InitStoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    InitStoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    CardSalePrice NUMERIC(18,2) DEFAULT 0,
+    PeriodOfValidity INTEGER DEFAULT 0,
+    ValidityType SMALLINT DEFAULT 0,
+    BitArrayVal INTEGER DEFAULT 0,
+    GradeNote VARCHAR(255),
+    DeleteFlag SMALLINT DEFAULT 0,
+    State SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+INSERT INTO Sales_MemberGrade (MemberGradeID, RegisterID, GradeName, DiccountFactor, ScoreFactor) VALUES (1, 1, '普通会员', 100, 100);
+
+CREATE TABLE Sales_MemberGradeInit (
+    MemberGradeID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    InitProductValue NUMERIC(18,2) DEFAULT 0,
+    PeriodOfValidity INTEGER DEFAULT 0,
+    ValidityType SMALLINT DEFAULT 0,
+    PRIMARY KEY (MemberGradeID, LineNumber)
+);
+
+CREATE TABLE Sales_MemberGradeStoreValueRule (
+    MemberGradeID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    FirstGiveAmount NUMERIC(18,2) DEFAULT 0,
+    FirstGiveScoreQty NUMERIC(18,2) DEFAULT 0,
+    SeperateDays INTEGER DEFAULT 0,
+    GiveAmountEveryTime NUMERIC(18,2) DEFAULT 0,
+    GiveTotalCount INTEGER DEFAULT 0,
+    PRIMARY KEY (MemberGradeID, LineNumber)
+);
+
+CREATE TABLE Sales_MemberGradeQuickStore (
+    MemberGradeID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    StoredValueAmountFrom NUMERIC(18,2) DEFAULT 0,
+    StoredValueAmountTo NUMERIC(18,2) DEFAULT 0,
+    GivePercent NUMERIC(9,2) DEFAULT 0,
+    PRIMARY KEY (MemberGradeID, LineNumber)
+);
+
+CREATE TABLE Sales_MemberManagementFee (
+    MemberGradeID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    DeductType SMALLINT DEFAULT 0,
+    DayOfWeek SMALLINT DEFAULT 0,
+    DeductDateTime TIMESTAMP,
+    DeductActionType SMALLINT DEFAULT 0,
+    DeductValue NUMERIC(18,2) DEFAULT 0,
+    PRIMARY KEY (MemberGradeID, LineNumber)
+);
+
+-- Grade upgrade rules: accumulated points StoredScoreQty lead from one grade to the next, costing DeductScoreQty.
+CREATE TABLE Sales_MemberUpgrade (
+    UpgradeID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    MemberGradeIDBefore INTEGER NOT NULL,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    MemberGradeIDAfter INTEGER NOT NULL,
+    DeductScoreQty NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Investment (理财) rules and the members' investments.
+CREATE TABLE Sales_MemberInvestRule (
+    RuleID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    RuleName VARCHAR(100) NOT NULL,
+    PeriodOperation SMALLINT DEFAULT 0,
+    PeriodValue INTEGER DEFAULT 0,
+    PeriodType SMALLINT DEFAULT 2,
+    IncomeRatePerYear NUMERIC(9,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sales_MemberInvestHistory (
+    InvestID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberID INTEGER NOT NULL,
+    OrderID INTEGER DEFAULT 0,
+    RuleID INTEGER DEFAULT 0,
+    RuleName VARCHAR(100),
+    PeriodOperation SMALLINT DEFAULT 0,
+    PeriodValue INTEGER DEFAULT 0,
+    PeriodType SMALLINT DEFAULT 2,
+    IncomeRatePerYear NUMERIC(9,2) DEFAULT 0,
+    StoreTime TIMESTAMP,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    CutOffDate DATE,
+    SalesWorkerID INTEGER DEFAULT 0,
+    Completed SMALLINT DEFAULT 0,
+    ClosedOrderID INTEGER DEFAULT 0,
+    ClosedTime TIMESTAMP,
+    ClosedIncomeRatePerYear NUMERIC(9,2) DEFAULT 0,
+    IsAHeadOfTime SMALLINT DEFAULT 0,
+    InterestAmount NUMERIC(18,2) DEFAULT 0,
+    ClosedAmount NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Introducer bonus rules by level below the introducer.
+CREATE TABLE Sales_IntroducerRule (
+    RuleID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    Lvl INTEGER DEFAULT 1,
+    MinSalesAmountLtd NUMERIC(18,2) DEFAULT 0,
+    MemtionType SMALLINT DEFAULT 0,
+    MemtionValue NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Gifts taken for points, the lines of an exchange order.
+CREATE TABLE Sales_MemberExchangeGift (
+    ExchangeID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    OrderID INTEGER DEFAULT 0,
+    LineNumber INTEGER DEFAULT 0,
+    MemberID INTEGER NOT NULL,
+    GiftID INTEGER NOT NULL,
+    QtyOrdered NUMERIC(18,2) DEFAULT 0,
+    NeedScoreQty NUMERIC(18,2) DEFAULT 0,
+    CostedScoreQty NUMERIC(18,2) DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Shop parameters (one row per shop) and their time-section and whole-order rules.
+CREATE TABLE Sales_ShopParameter (
+    ShopID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    InheritsFromHomeShop SMALLINT DEFAULT 0,
+    AllowMemberGradeScore SMALLINT DEFAULT 1,
+    AllowProductScore SMALLINT DEFAULT 1,
+    ShopScoreFactor NUMERIC(9,2) DEFAULT 100,
+    BirthdayScoreFactor NUMERIC(9,2) DEFAULT 100,
+    AllowMemberGradeDiscount SMALLINT DEFAULT 1,
+    AllowProductDiscount SMALLINT DEFAULT 1,
+    ShopDiscountFactor NUMERIC(9,2) DEFAULT 100,
+    BirthdayDiscountFactor NUMERIC(9,2) DEFAULT 100,
+    AllowTimeSectionRule SMALLINT DEFAULT 0,
+    AllowWholeOrderRule SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+INSERT INTO Sales_ShopParameter (ShopID, RegisterID) VALUES (1, 1);
+
+CREATE TABLE Sales_ShopParamTimeRule (
+    ShopID INTEGER NOT NULL,
+    RuleType SMALLINT NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    StartDate DATE,
+    EndDate DATE,
+    DayOfWeek SMALLINT DEFAULT 0,
+    TimeFrameID INTEGER DEFAULT 0,
+    PRIMARY KEY (ShopID, RuleType, LineNumber)
+);
+
+CREATE TABLE Sales_ShopParamOrderRule (
+    ShopID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    OrderAmountFrom NUMERIC(18,2) DEFAULT 0,
+    OrderAmountTo NUMERIC(18,2) DEFAULT 0,
+    DiscountSpecialFavour NUMERIC(9,2) DEFAULT 100,
+    ScoreSpecialFavour NUMERIC(9,2) DEFAULT 100,
+    PRIMARY KEY (ShopID, LineNumber)
+);
+
+-- Time frame types and their sections.
+CREATE TABLE Sales_TimeFrameH (
+    TimeFrameID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    TFName VARCHAR(50) NOT NULL,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sales_TimeFrameD (
+    LineID INTEGER NOT NULL PRIMARY KEY,
+    TimeFrameID INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    StartTime TIMESTAMP,
+    EndTime TIMESTAMP,
+    DiscountFactor NUMERIC(9,2) DEFAULT 100,
+    ScoreFactor NUMERIC(9,2) DEFAULT 100,
+    ProductID INTEGER DEFAULT 0,
+    DeleteFlag SMALLINT DEFAULT 0
+);
+
+-- Quotas of the shops (stored value, points, SMS count) and their changes.
+CREATE TABLE Sales_ShopData (
+    ShopID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    StoredMsgCount INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sales_ShopStoredValHistory (
+    HistoryID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER NOT NULL,
+    RelatedShopID INTEGER DEFAULT 0,
+    StoredType SMALLINT DEFAULT 0,
+    OpType SMALLINT DEFAULT 0,
+    StoredValue NUMERIC(18,2) DEFAULT 0,
+    Note VARCHAR(255),
+    OpUserID INTEGER DEFAULT 0,
+    StoredDate TIMESTAMP,
+    DeleteFlag SMALLINT DEFAULT 0
+);
+
+-- Calls received from members, and files kept for a member.
+CREATE TABLE Sales_MemberCallInHistory (
+    CallInID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberID INTEGER DEFAULT 0,
+    CallInPhoneNo VARCHAR(50),
+    CallInDateTime TIMESTAMP,
+    UserReceived SMALLINT DEFAULT 0,
+    ShopPhoneNo VARCHAR(50),
+    DeleteFlag SMALLINT DEFAULT 0
+);
+
+CREATE TABLE Sales_MemberFile (
+    MemberFileID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    MemberID INTEGER NOT NULL,
+    FileTitle VARCHAR(255),
+    FileBody BLOB SUB_TYPE 0,
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+-- The members' expand table: only its key until fields are added to it through the system table and field forms.
+CREATE TABLE Sales_MemberExpand (
+    MemberID INTEGER NOT NULL PRIMARY KEY
+);
