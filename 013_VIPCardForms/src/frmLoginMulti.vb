@@ -66,7 +66,7 @@ Public Class frmLoginMulti
             Me.Cursor = Cursors.WaitCursor
             ' The user type decides which branch Logon takes: agent, customer, or an ordinary
             ' worker logon.
-            Dim eUserType As lbeUserType = oDisk.GetUserType(txtWorkerNo.Text, txtPassword.Text)
+            Dim eUserType As Security.lbeUserType = oDisk.GetUserType(txtWorkerNo.Text, txtPassword.Text)
             bRet = Logon(eUserType)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
@@ -345,7 +345,7 @@ Public Class frmLoginMulti
     ''' Returns True only for an agent, or when the worker logon succeeds. The database is closed
     ''' when it fails after the registry lookup.
     ''' </summary>
-    Function Logon(ByVal eUserType As lbeUserType) As Boolean
+    Function Logon(ByVal eUserType As Security.lbeUserType) As Boolean
         Dim bRet As Boolean = False
 
         g_App.Errors.Clear()
@@ -407,12 +407,12 @@ Public Class frmLoginMulti
             If ConnectToServer(cboServers.Text, oRecord) Then
                 Select Case eUserType
 
-                    Case lbeUserType.eRegAgentCatelog
+                    Case Security.lbeUserType.eRegAgentCatelog
                         bRet = True
                         g_App.LogonWithRegister(nRegisterID)
                     ' A customer never logs on here. The agent functions dialog opens and False is
                     ' returned.
-                    Case lbeUserType.eRegisteredCustomer
+                    Case Security.lbeUserType.eRegisteredCustomer
                         bRet = False
                         Dim oFormReg As New frmAgentFuncs(Me)
                         oFormReg.ShowDialog()

@@ -20,6 +20,8 @@ Public MustInherit Class TAppServiceBase
     Public MustOverride Function GetImageList(ByVal e As Enums.lbeMenuImgList) As ImageList
     Public MustOverride Function CreateImageList(ByVal ParamArray eArray() As Enums.lbeMenuItemIcon) As ImageList
     Public MustOverride Function ImgKeyToImageIdx(ByVal eImageList As Enums.lbeMenuImgList, ByVal sImgKey As String) As Integer
+    ''' <summary>The member the operator picks (the program shows its member-pick dialog).</summary>
+    Public MustOverride Function GetMemberRecord() As Sales.CMemberTbl.CMemberRecord
 
     ''' <summary>A value shared by the forms under a key; Nothing when not set.</summary>
     Default Public Overridable Property GlobalValue(ByVal sKey As String) As Object
