@@ -80,6 +80,14 @@ Public Class TDetailTable
         Return Not DB.HasError
     End Function
 
+    ''' <summary>The owner's stored rows (UserFilterWhere); with no owner set there are none to show.</summary>
+    Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+        If Trim(UserFilterWhere) <> "" Then MyBase.FillGrid(grd, nStartRow, nEndRow) : Return
+        RelatedNetGrid = grd
+        EnsureGridColumns(grd)
+        grd.Rows.Clear()
+    End Sub
+
     ''' <summary>Numbers the rows 1, 2, 3… in their current order (field LineNumber).</summary>
     Public Sub SetLineNumbers()
         If Not Fields.ContainsKey("LineNumber") Then Return

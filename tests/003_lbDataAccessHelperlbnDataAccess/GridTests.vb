@@ -105,4 +105,30 @@ Public Class GridTests
         Assert.Equal(50, grd.Rows.Count)
         Assert.Equal("P250", CStr(grd.Rows(49)("ItemName").Value))
     End Sub
+    <Fact>
+    Public Sub FillGridShowsTheFilteredStoredRowsOrTheRowsHeld()
+        Dim src As New CItemTbl(m_Db.App)
+        For Each n As String In {"F甲", "F乙", "F丙"}
+            Dim r As CItemTbl.CItemRecord = src.NewRecord(lbeRecordState.rsAdded)
+            r.ItemName = n : r.FieldValue("CategID") = If(n = "F丙", 2, 1)
+            src.Rows.AddObject(r)
+        Next
+        Assert.True(src.SaveAllRecords())
+        Dim tbl As New CItemTbl(m_Db.App) With {.UserFilterWhere = "a.ItemName like 'F%' and a.CategID=1"}
+        Dim grd As New NetGrid
+        tbl.FillGrid(grd, False)
+        Assert.Equal(2, grd.Rows.Count)
+        grd.Columns.Add("btnDelete", "删除", 50)
+        tbl.UserFilterWhere = "a.ItemName like 'F%' and a.CategID=2"
+        tbl.FillGrid(grd, False)
+        Assert.Equal("F丙", CStr(grd.Rows(0)("ItemName").Value))
+        Assert.Equal(1, grd.Rows.Count)
+        tbl.Rows.AddObject(src.Rows(0), -1)
+        tbl.Rows.AddObject(src.Rows(1), 0)
+        tbl.FillGrid(grd, False)
+        Assert.Equal("F乙", CStr(grd.Rows(0)("ItemName").Value))
+        Assert.Equal(2, grd.Rows.Count)
+        tbl.FillGrid(grd, True)
+        Assert.Equal(1, grd.Rows.Count)
+    End Sub
 End Class

@@ -152,6 +152,11 @@ Public Class TField
         If m_Table IsNot Nothing Then m_Table.OnRefreshComboBoxFillItems(Me)
         FillEditorItems()
     End Sub
+    ''' <summary>Takes the given list as the field's list and refills the attached combo.</summary>
+    Public Sub RefreshComboBoxFillItems(ByVal oItems As TIntKeyValueList)
+        m_ComboBoxFillItems = oItems
+        FillEditorItems()
+    End Sub
     Private Sub FillEditorItems()
         If m_BindedControl IsNot Nothing AndAlso TypeOf m_BindedControl.FormControl Is CtlTextEditor AndAlso m_ComboBoxFillItems IsNot Nothing Then
             m_ComboBoxFillItems.FillComboBox(CType(m_BindedControl.FormControl, CtlTextEditor))

@@ -49,6 +49,13 @@ Partial Public Class TRecordBase
     Public Sub SetModified()
         RecordState = lbeRecordState.rsModified
     End Sub
+    ''' <summary>A new record again (its identity key cleared): saved again it becomes a new row.</summary>
+    Public Sub SetNone()
+        RecordState = lbeRecordState.rsAdded
+        For Each f As TField In m_Fields.KeyFields
+            If f.IsIdentity Then f.Value = 0
+        Next
+    End Sub
     Public Overridable Sub EmptyValues()
         For i As Integer = 0 To m_Fields.UBound
             m_Fields(i).Value = m_Fields(i).EmptyValue()

@@ -148,8 +148,9 @@ Partial Public Class TTableBase
     Public Function GetSelectAllSqlNoRows() As String
         Return BuildSelect("", False)
     End Function
-    ''' <summary>Rows nStart to nEnd (1-based, inclusive) of the ordered select.</summary>
+    ''' <summary>Rows nStart to nEnd (1-based, inclusive) of the ordered select; nEnd 0: all rows.</summary>
     Public Function GetSelectPageSql(ByVal nStartRow As Integer, ByVal nEndRow As Integer) As String
+        If nEndRow <= 0 Then Return GetSelectAllSql()
         Return GetSelectAllSql() & " " & DB.RowsInPageKeyWords(nStartRow, nEndRow)
     End Function
     Public Function GetDataTable() As DataTable
@@ -306,9 +307,21 @@ Public Class TRecordList
     Public Sub AddObject(ByVal oRecord As TRecordBase)
         m_List.Add(oRecord)
     End Sub
+    ''' <summary>Inserts the record at nIndex (-1 or past the end: appends).</summary>
+    Public Sub AddObject(ByVal oRecord As TRecordBase, ByVal nIndex As Integer)
+        If nIndex < 0 OrElse nIndex >= m_List.Count Then m_List.Add(oRecord) Else m_List.Insert(nIndex, oRecord)
+    End Sub
     Public Sub Clear()
         m_List.Clear()
     End Sub
+    ''' <summary>Set by callers that look records up by key (ContainsKey).</summary>
+    Public Property HasKeyList As Boolean = False
+    ''' <summary>Whether a record held has this value in its (first) key field.</summary>
+    Public Function ContainsKey(ByVal vKey As Object) As Boolean
+        Dim k As List(Of TField) = m_Table.Fields.KeyFields
+        If k.Count = 0 Then Return False
+        Return m_List.Exists(Function(r) CStr(r.FieldValue(k(0).Name) & "") = CStr(vKey & ""))
+    End Function
     Public Sub Remove(ByVal nIndex As Integer)
         m_List.RemoveAt(nIndex)
     End Sub

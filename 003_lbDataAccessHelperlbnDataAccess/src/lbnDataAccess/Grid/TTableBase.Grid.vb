@@ -33,7 +33,7 @@ Partial Public Class TTableBase
             End If
         Next
     End Sub
-    ''' <summary>Rows nStartRow..nEndRow (1-based) of the current enquiry, replacing the grid's rows.</summary>
+    ''' <summary>Rows nStartRow..nEndRow (1-based; 0, 0: all) of the current enquiry, replacing the grid's rows.</summary>
     Public Overridable Sub FillGrid(ByVal grd As NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
         RelatedNetGrid = grd
         EnsureGridColumns(grd)
@@ -46,14 +46,25 @@ Partial Public Class TTableBase
             r.SetValuesToGridRow(grd.Rows.Add())
         Next
     End Sub
-    ''' <summary>The records in Rows into the grid; bAppend keeps the rows it has.</summary>
-    Public Overridable Sub FillGrid(ByVal grd As NetGrid, ByVal bAppend As Boolean)
+    ''' <summary>
+    ''' The table's rows into the grid, rebuilt from the fields (callers add their button columns after):
+    ''' the records held in Rows, or, when it holds none, the rows the current filter selects in the
+    ''' database. bReload (list refreshes, a master's detail grids) drops the records held first.
+    ''' </summary>
+    Public Overridable Sub FillGrid(ByVal grd As NetGrid, ByVal bReload As Boolean)
+        grd.Columns.Clear()
+        If bReload Then Rows.Clear()
+        If Rows.Count = 0 Then FillGrid(grd, 0, 0) : Return
         RelatedNetGrid = grd
         EnsureGridColumns(grd)
-        If Not bAppend Then grd.Rows.Clear()
+        grd.Rows.Clear()
         For i As Integer = 0 To Rows.UBound
             Rows(i).SetValuesToGridRow(grd.Rows.Add())
         Next
+    End Sub
+    ''' <summary>The table's rows into the grid (see FillGrid(grd, bReload)), read again from the database.</summary>
+    Public Sub FillGrid(ByVal grd As NetGrid)
+        FillGrid(grd, True)
     End Sub
     ''' <summary>Rows from the grid's rows (those not empty); bAppend keeps the records it has.</summary>
     Public Overridable Sub LoadFromGrid(ByVal grd As NetGrid, ByVal bAppend As Boolean, ByVal eState As lbeRecordState)
