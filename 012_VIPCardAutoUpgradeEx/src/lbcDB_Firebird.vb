@@ -19,13 +19,13 @@ Public Class lbcDB_Firebird
     Public Overrides Function CreateParameter(ByVal oField As lbDataAccessHelper.lbnDataAccess.TFieldBase) As Object
         Dim oRet As FbParameter = Nothing
         Select Case oField.MyDataCategory
-            Case lbDataAccessHelper.lbnDataAccess.MyDataCategory.CDC_str_Compress
+            Case lbDataAccessHelper.lbnDataAccess.MyDataCategory.Binary
                 oRet = New FbParameter(oField.Name, FbDbType.Binary, 0)
                 ' IIf is an ordinary function, so Compress runs even when Value is Nothing.
                 ' This relies on Compress returning Nothing for Nothing input.
                 oRet.Value = IIf(oField.Value Is Nothing, DBNull.Value, Compress(oField.Value))
                 Return oRet
-            Case lbDataAccessHelper.lbnDataAccess.MyDataCategory.CDC_str_DESEncrypto
+            Case lbDataAccessHelper.lbnDataAccess.MyDataCategory.Image
                 oRet = New FbParameter(oField.Name, FbDbType.Binary, 0)
                 ' The null test is on Value, while the compressed bytes come from
                 ' SqlParamValue. Both arguments are evaluated because IIf is a function.

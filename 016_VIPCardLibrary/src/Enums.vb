@@ -282,7 +282,7 @@ Namespace Enums
     End Enum
 
     Public Enum lbeMsgTemplateType
-        Sys = 0
+        Sys = 5
         NormalMsgTemplate = 1
         General = 2
         CardMsgTemplate = 3

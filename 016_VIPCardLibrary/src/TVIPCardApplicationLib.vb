@@ -73,14 +73,21 @@ Partial Public Class TVIPCardApplicationLib
         Return m_IconManager.CompanyImage
     End Function
 
-    ''' <summary>After logon, on the main window's background worker: the logon goes into the log.</summary>
+    ''' <summary>The logon's Sys_LoginHistory row (its LogoutDate is set at exit).</summary>
+    Private m_LoginRecord As TRecordBase
+    ''' <summary>After logon, on the main window's background worker: the logon goes into the log and the login history.</summary>
     Public Overridable Sub OnAfterUserLogon()
         AddSysLog(lbeLogOpType.Other, "用户登录")
+        m_LoginRecord = New Sys.CLoginHistoryTbl(Me).AddLogin()
     End Sub
 
     ''' <summary>When the main window closes, before the backup question: the exit goes into the log.</summary>
     Public Overridable Sub OnBeforeExitApplication()
         If m_CurrentUser IsNot Nothing AndAlso DB IsNot Nothing AndAlso DB.IsOpen Then AddSysLog(lbeLogOpType.Other, "退出系统")
+        If m_LoginRecord IsNot Nothing AndAlso DB IsNot Nothing AndAlso DB.IsOpen Then
+            m_LoginRecord.FieldValue("LogoutDate") = Now
+            m_LoginRecord.SubmitFields("LogoutDate")
+        End If
     End Sub
 
     ''' <summary>After the main window closed: the cache database is closed.</summary>

@@ -13,7 +13,7 @@ Public Class FbTestDatabase
         FbConnection.CreateDatabase(cs, 16384, True, False)
         Using c As New FbConnection(cs)
             c.Open()
-            For Each sql As String In {"create table T_Item (ItemID integer not null primary key, ItemName varchar(50), CategID integer, Price numeric(12,2) check (Price >= 0), DeleteFlag smallint default 0)"}
+            For Each sql As String In {"create table T_Item (ItemID integer not null primary key, ItemName varchar(50), CategID integer, Price numeric(12,2) check (Price >= 0), DeleteFlag smallint default 0)", "create table T_Doc (DocID integer not null primary key, Doc blob)"}
                 Using cmd As New FbCommand(sql, c)
                     cmd.ExecuteNonQuery()
                 End Using
@@ -117,6 +117,20 @@ Public Class DataAccessTests
     End Sub
 
     <Fact>
+    Public Sub BinaryFieldIsStoredCompressedAndReadBack()
+        Dim tbl As New CDocTbl(m_Db.App)
+        Dim body() As Byte = Text.Encoding.UTF8.GetBytes(New String("帮"c, 500))
+        Dim r As TRecordBase = tbl.NewRecord(lbeRecordState.rsAdded)
+        r.FieldValue("Doc") = body
+        Assert.True(r.Submit())
+        Assert.True(CType(m_Db.Scalar("select Doc from T_Doc"), Byte()).Length < body.Length)
+        Dim r2 As TRecordBase = tbl.NewRecord(lbeRecordState.rsModified)
+        r2.FieldValue("DocID") = r.FieldValue("DocID")
+        Assert.True(r2.GetDetail())
+        Assert.Equal(body, CType(r2.FieldValue("Doc"), Byte()))
+    End Sub
+
+    <Fact>
     Public Sub SoftDeleteHidesTheRowFromTheTable()
         Dim tbl As New CItemTbl(m_Db.App)
         Dim r As CItemTbl.CItemRecord = tbl.NewRecord(lbeRecordState.rsAdded)
@@ -185,5 +199,14 @@ Public Class DataAccessTests
         Assert.False(ur.CheckUserRight("frmGift"))
         subs = ur.Funcs.GetSubFuncs(New CGetSubFuncsArgs(1, True, 2, New Dictionary(Of Integer, Integer) From {{3, 0}}))
         Assert.Equal(3, subs.Values(0).FuncID)
+    End Sub
+End Class
+
+Public Class CDocTbl
+    Inherits TTableBase
+    Public Sub New(ByVal oApp As TApplicationBase)
+        MyBase.New(oApp, "T_Doc", "文档")
+        AddField("DocID", "编号", MyDataCategory.Identity, True)
+        AddField("Doc", "文档", MyDataCategory.Binary)
     End Sub
 End Class

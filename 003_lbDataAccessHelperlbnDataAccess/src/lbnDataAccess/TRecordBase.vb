@@ -95,7 +95,7 @@ Partial Public Class TRecordBase
             Dim f As TField = m_Fields(i)
             If dr.Table.Columns.Contains(f.Name) Then
                 Dim v As Object = dr(f.Name)
-                If (f.MyDataCategory = MyDataCategory.Binary OrElse f.MyDataCategory = MyDataCategory.CDC_str_Compress OrElse f.MyDataCategory = MyDataCategory.CDC_str_DESEncrypto) AndAlso TypeOf v Is Byte() Then
+                If (f.MyDataCategory = MyDataCategory.Binary OrElse f.MyDataCategory = MyDataCategory.Image) AndAlso TypeOf v Is Byte() Then
                     v = DB.Decompress(CType(v, Byte()))
                 End If
                 f.SetDbValue(v)

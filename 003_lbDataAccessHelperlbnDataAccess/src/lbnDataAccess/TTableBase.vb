@@ -129,6 +129,12 @@ Partial Public Class TTableBase
         Next
         Return s
     End Function
+    ''' <summary>The alias prefix of the columns in where-clauses ("a."; "" without an alias).</summary>
+    Public ReadOnly Property FdPrefix() As String
+        Get
+            Return If(TableAlias = "", "", TableAlias & ".")
+        End Get
+    End Property
     Public Function GetWhere() As String
         Return MergeWhere_And(OnGetBaseWhere(TableAlias), UserFilterWhere)
     End Function

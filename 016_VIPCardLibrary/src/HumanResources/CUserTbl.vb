@@ -40,10 +40,13 @@ Namespace HumanResources
                 MyBase.New(oTable)
             End Sub
 
-            Public ReadOnly Property UserID() As Integer
+            Public Property UserID() As Integer
                 Get
                     Return IntValue("UserID")
                 End Get
+                Set(ByVal value As Integer)
+                    FieldValue("UserID") = value
+                End Set
             End Property
             Public Property WorkerNo() As String
                 Get
@@ -63,20 +66,29 @@ Namespace HumanResources
                     Return StrValue("Password")
                 End Get
             End Property
-            Public ReadOnly Property GroupID() As Integer
+            Public Property GroupID() As Integer
                 Get
                     Return IntValue("GroupID")
                 End Get
+                Set(ByVal value As Integer)
+                    FieldValue("GroupID") = value
+                End Set
             End Property
-            Public ReadOnly Property OpShopID() As Integer
+            Public Property OpShopID() As Integer
                 Get
                     Return IntValue("OpShopID")
                 End Get
+                Set(ByVal value As Integer)
+                    FieldValue("OpShopID") = value
+                End Set
             End Property
-            Public ReadOnly Property State() As Integer
+            Public Property State() As Integer
                 Get
                     Return IntValue("State")
                 End Get
+                Set(ByVal value As Integer)
+                    FieldValue("State") = value
+                End Set
             End Property
             Public ReadOnly Property GridAccessRuleID() As Integer
                 Get

@@ -18,6 +18,20 @@ Namespace Sys
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
         End Sub
 
+        ''' <summary>Writes the current user's logon (shop, computer, time); the row, for the logout time later.</summary>
+        Public Function AddLogin() As TRecordBase
+            Dim oRec As TRecordBase = NewRecord()
+            oRec.FieldValue("LoginID") = New CIDGeneratorTbl(App).GetNewID(TableName)
+            oRec.FieldValue("RegisterID") = VIPApp.RegisterID
+            oRec.FieldValue("UserID") = VIPApp.CurrentUser.UserID
+            oRec.FieldValue("ShopID") = VIPApp.OpShopID
+            oRec.FieldValue("ComputerName") = GetHostHame()
+            oRec.FieldValue("LoginDate") = Now
+            oRec.FieldValue("Modify_Date") = Now
+            If oRec.Submit() Then Return oRec
+            Return Nothing
+        End Function
+
         ''' <summary>The rows of the logons in the range (LoginDate) go.</summary>
         Protected Overrides Function OnGetDateRangeFieldName() As String
             Return "LoginDate"
