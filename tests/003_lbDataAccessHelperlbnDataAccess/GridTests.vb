@@ -130,5 +130,9 @@ Public Class GridTests
         Assert.Equal(2, grd.Rows.Count)
         tbl.FillGrid(grd, True)
         Assert.Equal(1, grd.Rows.Count)
+        grd.Columns.Add("btnDelete", "删除", 50)
+        tbl.FillGrid(grd, tbl.GetDataTable())
+        Assert.Equal("F丙", CStr(grd.Rows(0)("ItemName").Value))
+        grd.Columns.Add("btnDelete", "删除", 50)
     End Sub
 End Class

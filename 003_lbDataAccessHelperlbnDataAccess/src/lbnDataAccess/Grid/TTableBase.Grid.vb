@@ -35,10 +35,17 @@ Partial Public Class TTableBase
     End Sub
     ''' <summary>Rows nStartRow..nEndRow (1-based; 0, 0: all) of the current enquiry, replacing the grid's rows.</summary>
     Public Overridable Sub FillGrid(ByVal grd As NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+        FillGridRows(grd, GetDataTable(nStartRow, nEndRow))
+    End Sub
+    ''' <summary>The rows of t (CreateDataTable: none) into the grid, rebuilt from the fields as by FillGrid(grd, bReload).</summary>
+    Public Overridable Sub FillGrid(ByVal grd As NetGrid, ByVal t As DataTable)
+        grd.Columns.Clear()
+        FillGridRows(grd, t)
+    End Sub
+    Private Sub FillGridRows(ByVal grd As NetGrid, ByVal t As DataTable)
         RelatedNetGrid = grd
         EnsureGridColumns(grd)
         grd.Rows.Clear()
-        Dim t As DataTable = GetDataTable(nStartRow, nEndRow)
         If t Is Nothing Then Return
         For Each dr As DataRow In t.Rows
             Dim r As TRecordBase = NewRecord(lbeRecordState.rsModified)
