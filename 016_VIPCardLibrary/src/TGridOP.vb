@@ -20,9 +20,9 @@ Public Class TGridOP
         oColumn.HorizontalAlignment = eAlign
     End Sub
 
-    ''' <summary>Fills the grid with the table's rows (all rows).</summary>
+    ''' <summary>Fills the grid, rebuilt, with the table's rows: those it holds, or else its stored ones.</summary>
     Public Shared Sub gFillGridFromTable(ByVal grd As NetGrid, ByVal oTable As TTableBase)
-        oTable.FillGrid(grd, 0, 0)
+        oTable.FillGrid(grd, False)
     End Sub
 
     ''' <summary>Gives each grid column the text format of the table field of the same name.</summary>
