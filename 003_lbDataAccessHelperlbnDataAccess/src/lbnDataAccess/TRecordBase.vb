@@ -49,8 +49,12 @@ Partial Public Class TRecordBase
     Public Sub SetModified()
         RecordState = lbeRecordState.rsModified
     End Sub
+    ''' <summary>A new record again (its identity key cleared): saved again it becomes a new row.</summary>
     Public Sub SetNone()
-        RecordState = lbeRecordState.rsUnknown
+        RecordState = lbeRecordState.rsAdded
+        For Each f As TField In m_Fields.KeyFields
+            If f.IsIdentity Then f.Value = 0
+        Next
     End Sub
     Public Overridable Sub EmptyValues()
         For i As Integer = 0 To m_Fields.UBound
@@ -91,7 +95,7 @@ Partial Public Class TRecordBase
             Dim f As TField = m_Fields(i)
             If dr.Table.Columns.Contains(f.Name) Then
                 Dim v As Object = dr(f.Name)
-                If (f.MyDataCategory = MyDataCategory.Binary OrElse f.MyDataCategory = MyDataCategory.CDC_str_Compress OrElse f.MyDataCategory = MyDataCategory.CDC_str_DESEncrypto) AndAlso TypeOf v Is Byte() Then
+                If (f.MyDataCategory = MyDataCategory.Binary OrElse f.MyDataCategory = MyDataCategory.Image) AndAlso TypeOf v Is Byte() Then
                     v = DB.Decompress(CType(v, Byte()))
                 End If
                 f.SetDbValue(v)
