@@ -311,11 +311,8 @@ Public Class TRecordList
         Return m_List.Count - 1
     End Function
     ''' <summary>Adds the record at the end, or inserts it at nIndex (-1: at the end).</summary>
-    Public Sub AddObject(ByVal oRecord As TRecordBase, Optional ByVal nIndex As Integer = -1)
-        If nIndex < 0 Then m_List.Add(oRecord) Else m_List.Insert(nIndex, oRecord)
-    End Sub
     ''' <summary>Inserts the record at nIndex (-1 or past the end: appends).</summary>
-    Public Sub AddObject(ByVal oRecord As TRecordBase, ByVal nIndex As Integer)
+    Public Sub AddObject(ByVal oRecord As TRecordBase, Optional ByVal nIndex As Integer = -1)
         If nIndex < 0 OrElse nIndex >= m_List.Count Then m_List.Add(oRecord) Else m_List.Insert(nIndex, oRecord)
     End Sub
     Public Sub Clear()
