@@ -62,10 +62,6 @@ Namespace Products
             LoadFromTable()
             MyBase.FillGrid(grd, False)
         End Sub
-        ''' <summary>The rows the table holds (a new owner: none yet) into the grid.</summary>
-        Public Overloads Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal t As DataTable)
-            MyBase.FillGrid(grd, False)
-        End Sub
         ''' <summary>The grid's rows as new rows (new IDs: they replace the owner's stored rows).</summary>
         Public Overloads Sub LoadFromGrid(ByVal grd As beldeLio.NetGrid)
             MyBase.LoadFromGrid(grd, False, lbeRecordState.rsAdded)

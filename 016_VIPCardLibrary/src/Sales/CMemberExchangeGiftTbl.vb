@@ -43,18 +43,6 @@ Namespace Sales
                 Return t
             End Get
         End Property
-        ''' <summary>The grid gets the table's columns and its rows.</summary>
-        Public Overloads Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal t As DataTable)
-            EnsureGridColumns(grd)
-            RelatedNetGrid = grd
-            grd.Rows.Clear()
-            If t Is Nothing Then Return
-            For Each dr As DataRow In t.Rows
-                Dim r As TRecordBase = NewRecord(lbeRecordState.rsModified)
-                r.GetValuesFromDataRow(dr)
-                r.SetValuesToGridRow(grd.Rows.Add())
-            Next
-        End Sub
 
         Public Class CMemberExchangeGiftRecord
             Inherits TSalesRecord
