@@ -115,4 +115,19 @@ Public Class TCommonApplicationLib
         Next
         Return Nothing
     End Function
+
+    Private m_ObjectManager As TObjectManager
+    ''' <summary>The tenant's settings objects, one for the session (the forms' change flags live on it).</summary>
+    Public ReadOnly Property ObjectManager() As TObjectManager
+        Get
+            If m_ObjectManager Is Nothing Then m_ObjectManager = New TObjectManager(CType(Me, TVIPCardApplicationLib))
+            Return m_ObjectManager
+        End Get
+    End Property
+    ''' <summary>The accounting period of today for the tenant.</summary>
+    Public ReadOnly Property CurPerio() As Sys.CPerioTbl.CPerioRecord
+        Get
+            Return New Sys.CPerioTbl(Me).GetPeriodOf(RegisterID, Today)
+        End Get
+    End Property
 End Class

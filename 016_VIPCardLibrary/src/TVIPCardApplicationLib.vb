@@ -39,12 +39,6 @@ Partial Public Class TVIPCardApplicationLib
         RaiseEvent CoreParamChanged()
     End Sub
 
-    Public ReadOnly Property ObjectManager() As TObjectManager
-        Get
-            Return New TObjectManager(Me)
-        End Get
-    End Property
-
     Public ReadOnly Property FileLog() As CFileLog
         Get
             Return New CFileLog(AppPath)
@@ -114,12 +108,6 @@ Partial Public Class TVIPCardApplicationLib
         If m_OpShop Is Nothing Then Return 0
         Return m_OpShop.ShopID
     End Function
-    ''' <summary>The accounting period of today for the tenant.</summary>
-    Public ReadOnly Property CurPerio() As Sys.CPerioTbl.CPerioRecord
-        Get
-            Return New Sys.CPerioTbl(Me).GetPeriodOf(RegisterID, Today)
-        End Get
-    End Property
     Public Function OpParentShopID() As Integer
         If m_OpShop Is Nothing Then Return 0
         Return m_OpShop.ParentShopID

@@ -1360,3 +1360,24 @@ CREATE TABLE Sales_MemberFile (
 CREATE TABLE Sales_MemberExpand (
     MemberID INTEGER NOT NULL PRIMARY KEY
 );
+
+-- ==== Core2 (owner settings, shop contact fields) ====
+CREATE TABLE Sys_OwnerConfig (
+    RegisterID INTEGER NOT NULL PRIMARY KEY,
+    AllowICDevice SMALLINT DEFAULT 0,
+    ICDeviceType INTEGER DEFAULT 0,
+    ICCardType INTEGER DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+ALTER TABLE Sales_Shop ADD ContactPerson VARCHAR(50);
+ALTER TABLE Sales_Shop ADD PhoneNo VARCHAR(50);
+ALTER TABLE Sales_Shop ADD AddressLine1 VARCHAR(100);
+ALTER TABLE Sales_Shop ADD AddressLine2 VARCHAR(100);
+ALTER TABLE Sales_Shop ADD AddressLine3 VARCHAR(100);
+ALTER TABLE Sales_Shop ADD AddressLine4 VARCHAR(100);
+ALTER TABLE Sales_Shop ADD PostNo VARCHAR(20);
+ALTER TABLE Sales_Shop ADD Note VARCHAR(255);
+ALTER TABLE Sales_Shop ADD MentionRateForOtherShop NUMERIC(18,4) DEFAULT 0;
+ALTER TABLE Sales_Shop ADD StoredValConsumeModeIfNo INTEGER DEFAULT 0;
+ALTER TABLE Sales_Shop ADD ScoreConsumeModeIfNo INTEGER DEFAULT 0;
+ALTER TABLE Sales_Shop ADD AllowSendMsgIfNo INTEGER DEFAULT 0;

@@ -3,7 +3,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 
 Namespace Sales
     ''' <summary>Shops (Sales_Shop): a tree, ParentShopID 0 marks a top shop.</summary>
-    Public Class CShopTbl
+    Partial Public Class CShopTbl
         Inherits TVIPCardTable
 
         Public Sub New(ByVal oApp As TApplicationBase)
@@ -13,6 +13,18 @@ Namespace Sales
             AddField("ShopName", "店铺名称", MyDataCategory.General)
             AddField("ParentShopID", "上级店铺", MyDataCategory.Integer)
             AddField("ShopOwnerUserID", "店主", MyDataCategory.Integer)
+            AddField("ContactPerson", "联系人", MyDataCategory.General)
+            AddField("PhoneNo", "电话", MyDataCategory.General)
+            AddField("AddressLine1", "地址1", MyDataCategory.General)
+            AddField("AddressLine2", "地址2", MyDataCategory.General)
+            AddField("AddressLine3", "地址3", MyDataCategory.General)
+            AddField("AddressLine4", "地址4", MyDataCategory.General)
+            AddField("PostNo", "邮编", MyDataCategory.General)
+            AddField("Note", "备注", MyDataCategory.General)
+            AddField("MentionRateForOtherShop", "跨店提成率", MyDataCategory.Numeric)
+            AddField("StoredValConsumeModeIfNo", "储值消费方式", MyDataCategory.Integer)
+            AddField("ScoreConsumeModeIfNo", "积分消费方式", MyDataCategory.Integer)
+            AddField("AllowSendMsgIfNo", "允许发短信", MyDataCategory.Integer)
             AddField("DeleteFlag", "删除", MyDataCategory.Flag)
             AddField("State", "状态", MyDataCategory.Integer)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
@@ -53,7 +65,7 @@ Namespace Sales
             Return oTbl
         End Function
 
-        Public Class CShopRecord
+        Partial Public Class CShopRecord
             Inherits TVIPCardRecord
 
             Public Sub New(ByVal oTable As TTableBase)
