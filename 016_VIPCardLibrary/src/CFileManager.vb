@@ -78,4 +78,14 @@ Public Class CSettingIni
     Public Overloads Function ReadValue(ByVal sSection As String, ByVal sKey As String) As String
         Return ReadValue(sSection, sKey, "")
     End Function
+
+    ''' <summary>Setting nIndex of a form (splitter positions, options): section FormSets, key "form name_index".</summary>
+    Public Property FormSets(ByVal oForm As Form, ByVal nIndex As Integer) As String
+        Get
+            Return ReadValue("FormSets", oForm.Name & "_" & nIndex, "")
+        End Get
+        Set(ByVal value As String)
+            WriteValue("FormSets", oForm.Name & "_" & nIndex, value)
+        End Set
+    End Property
 End Class

@@ -99,6 +99,70 @@ Public Module TCommonOperation
         oToolBar.AddButtons(oApp.UR.Funcs.GetSubFuncs(oArgs), New CAddButtonArgs)
     End Sub
 
+    ''' <summary>The form's "send message" box is usable only while SMS is switched on; otherwise it is cleared.</summary>
+    Public Sub gSetAotoSendMsgControl(ByVal chk As CheckBox)
+        Dim bEnabled As Boolean = TVIPCardApplicationLib.gApp.MsgSupplier.MsgEnabled
+        If Not bEnabled Then chk.Checked = False
+        chk.Enabled = bEnabled
+    End Sub
+
+    ''' <summary>
+    ''' Fills a product category tree: "全部" (0) with the categories the user's shop carries under
+    ''' it (kept in LimitedCategIDItems), and with the Categories/SpecialProductsSet/All options the
+    ''' special-price and set-product nodes; the first node is selected when asked.
+    ''' </summary>
+    Public Sub gLoadProductTreeView(ByVal oArgs As CLoadProductTreeViewArgs)
+        Dim oApp As TVIPCardApplicationLib = TVIPCardApplicationLib.gApp
+        Dim oMgr As lbDataAccessHelper.lbnDragTree.TreeViewManager = oArgs.TreeViewManager
+        If oApp.IconManager IsNot Nothing Then oMgr.ImageList = oApp.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.ProductTree)
+        oMgr.Clear()
+        oMgr.AddNode(New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode("全部", "0", ""))
+        oArgs.LimitedCategIDItems = New Products.CProductCategoryTbl(oApp).GetShopCategoryIDItems(oApp.OpShopID())
+        For i As Integer = 0 To oArgs.LimitedCategIDItems.Count - 1
+            Dim o As lbDataAccessHelper.lbnDataAccess.TIntKeyValue = oArgs.LimitedCategIDItems(i)
+            oMgr.AddNode(New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode(o.Value, CStr(o.Key), "0"))
+        Next
+        Select Case oArgs.LoadProductOption
+            Case Enums.lbeLoadProductOption.Categories, Enums.lbeLoadProductOption.SpecialProductsSet, Enums.lbeLoadProductOption.All
+                oMgr.AddNode(New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode("特价商品", CStr(Products.CProductTbl.gSpecialProductCategID), "0"))
+                oMgr.AddNode(New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode("套餐", CStr(Products.CProductTbl.gProductSetCategID), "0"))
+        End Select
+        oMgr.LoadTree(True, oArgs.FireFirstTreeNode)
+    End Sub
+
+    ''' <summary>Shows an amount on the customer display when it is switched on for this computer.</summary>
+    Public Sub gCustomerDisplay(ByVal eType As VIPCardHardwareLib.lbnDevices.Display.CustomerDispiayType, ByVal vValue As Object)
+        With TVIPCardApplicationLib.gApp.Hardware.HardwareSettingRecord
+            If .IntValue("CustomerDisplayEnabled") <> Enums.lbeYesNo.Yes Then Return
+            VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.SendTestData(Nothing, eType, CStr(vValue), .GetCustomerDisplayPortNumName(), .CustomerDisplayBaudRate)
+        End With
+    End Sub
+
+    ''' <summary>Asks the member's password (walk-in customers have none); True when it is right.</summary>
+    Public Function gValidMemberPwd(ByVal oMember As Sales.CMemberTbl.CMemberRecord) As Boolean
+        If oMember.IsFIT() OrElse oMember.StrValue("PasswordHash") = "" Then Return True
+        Using f As New frmCommPwdValid(Function(s As String) CheckMemberPwd(oMember, s))
+            Return f.ShowDialog() = DialogResult.OK
+        End Using
+    End Function
+
+    ''' <summary>The typed password matches the member's stored password hash.</summary>
+    Public Function CheckMemberPwd(ByVal oMember As Sales.CMemberTbl.CMemberRecord, ByVal sPassword As String) As Boolean
+        Return String.Equals(Sales.CMemberTbl.CMemberRecord.HashPassword(sPassword), oMember.StrValue("PasswordHash"), StringComparison.OrdinalIgnoreCase)
+    End Function
+
+    ''' <summary>The grid's shortcut menu: the menu and shortcut functions under sFuncKey the user may run.</summary>
+    Public Sub gCreatePopupMenu(ByVal sFuncKey As String, ByVal oMenuManager As lbDataAccessHelper.lbnMenu.CMenuManager, ByVal grd As beldeLio.NetGrid)
+        Dim oApp As TVIPCardApplicationLib = TVIPCardApplicationLib.gApp
+        Dim oFunc As CFunc = oApp.UR.Funcs.Find(sFuncKey)
+        If oFunc IsNot Nothing Then
+            Dim oArgs As New CGetSubFuncsArgs(oFunc.FuncID, True, CFuncTypeList.ToolStripMenuItem)
+            oArgs.SetExpandFuncTypes(CFuncTypeList.ShortCutMenuItem, CFuncTypeList.Seperator)
+            oMenuManager.AddFromFuncs(oFunc.GetSubFuncs(oArgs))
+        End If
+        grd.ContextMenuStrip = oMenuManager.CreateContextMenuStrip(If(oApp.IconManager Is Nothing, Nothing, oApp.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)))
+    End Sub
+
     ''' <summary>The date part of a value in the program's date format (forms call it without a prefix).</summary>
     Public Function FormatDate(ByVal dValue As Date) As String
         Return CFormat.FormatDate(dValue)

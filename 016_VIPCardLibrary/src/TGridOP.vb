@@ -33,6 +33,51 @@ Public Class TGridOP
         Next
     End Sub
 
+    ''' <summary>Fills the grid, rebuilt, with the rows of the data table in the table's columns.</summary>
+    Public Sub OnFillGrid(ByVal oTable As TTableBase, ByVal grd As NetGrid, ByVal dt As DataTable)
+        oTable.FillGrid(grd, dt)
+    End Sub
+
+    ''' <summary>Saves the grid's visible columns and rows to an Excel file the user names; bOpenFile opens it afterwards.</summary>
+    Public Sub ExportGridToExcel(ByVal grd As NetGrid, Optional ByVal bOpenFile As Boolean = False)
+        Dim sFile As String
+        Using dlg As New SaveFileDialog With {.Filter = "Excel 文件 (*.xls)|*.xls", .FileName = grd.GridID & ".xls"}
+            If dlg.ShowDialog() <> DialogResult.OK Then Return
+            sFile = dlg.FileName
+        End Using
+        WriteGridToExcel(grd, sFile)
+        If bOpenFile Then
+            Try
+                Process.Start(sFile)
+            Catch ex As Exception
+                MsgBox("文件已保存：" & sFile, MsgBoxStyle.Information)
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>One sheet: the column captions, then each row's shown texts.</summary>
+    Public Shared Sub WriteGridToExcel(ByVal grd As NetGrid, ByVal sFile As String)
+        Dim wb As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim sh As NPOI.SS.UserModel.ISheet = wb.CreateSheet("Sheet1")
+        Dim oCols As New List(Of Integer)
+        For i As Integer = 0 To grd.Columns.Count - 1
+            If grd.Columns(i).Visible Then oCols.Add(i)
+        Next
+        Dim oHead As NPOI.SS.UserModel.IRow = sh.CreateRow(0)
+        For j As Integer = 0 To oCols.Count - 1
+            oHead.CreateCell(j).SetCellValue(grd.Columns(oCols(j)).Text)
+        Next
+        For r As Integer = 0 To grd.Rows.Count - 1
+            Dim oRow As NPOI.SS.UserModel.IRow = sh.CreateRow(r + 1)
+            For j As Integer = 0 To oCols.Count - 1
+                oRow.CreateCell(j).SetCellValue(grd.Rows(r)(oCols(j)).DisplayText)
+            Next
+        Next
+        Using fs As New IO.FileStream(sFile, IO.FileMode.Create)
+            wb.Write(fs)
+        End Using
+    End Sub
+
     ''' <summary>Copies row nRowIndex of the data table into the grid row, column by column name.</summary>
     Public Shared Sub gFillRowFromDataTbl(ByVal oRow As ExportedRow, ByVal dt As DataTable, ByVal nRowIndex As Integer)
         Dim grd As NetGrid = oRow.Grid

@@ -10,6 +10,13 @@ Public Class frmCommPwdValid
     Private WithEvents btnOK As New Button
     Private WithEvents btnCancel As New Button
 
+    Private ReadOnly m_Check As Func(Of String, Boolean)
+    ''' <summary>OK when oCheck accepts the typed password.</summary>
+    Public Sub New(ByVal oCheck As Func(Of String, Boolean))
+        Me.New(CStr(Nothing))
+        m_Check = oCheck
+    End Sub
+
     Public Sub New(ByVal sPassword As String)
         m_Password = sPassword
         Text = "密码验证"
@@ -31,7 +38,7 @@ Public Class frmCommPwdValid
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-        If txtPassword.Text = m_Password Then
+        If If(m_Check Is Nothing, txtPassword.Text = m_Password, m_Check(txtPassword.Text)) Then
             DialogResult = DialogResult.OK
         Else
             MsgBox("密码错误！", MsgBoxStyle.Critical, Text)

@@ -90,6 +90,13 @@ Namespace Cache
             If Not m_Manager.WasCopied(sTableName) Then m_Manager.CopyTable(sTableName)
         End Sub
 
+        ''' <summary>Brings the group's tables into the cache: all again (bForce) or those not copied yet.</summary>
+        Public Sub SyncVariableTables(ByVal bForce As Boolean)
+            For Each s As String In TableNames
+                If bForce Then m_Manager.CopyTable(s) Else AutoSynchronizeTable(s)
+            Next
+        End Sub
+
         ''' <summary>Forgets every copy, so the next Synchronize copies all again.</summary>
         Public Sub ClearCache()
             For Each s As String In TableNames

@@ -55,6 +55,11 @@ Namespace HumanResources
                     Return StrValue("GroupName")
                 End Get
             End Property
+            Public ReadOnly Property GroupType() As Enums.lbeUserGroupType
+                Get
+                    Return CType(IntValue("GroupType"), Enums.lbeUserGroupType)
+                End Get
+            End Property
 
             ''' <summary>The navigation pages the group sees (NavigateIDList "1,2,5"; key and value = NavigateID).</summary>
             Public Function GetNavIDDict() As Dictionary(Of Integer, Integer)

@@ -84,13 +84,14 @@ Namespace Sales
             Next
         End Sub
 
-        ''' <summary>The grades: MemberGradeID → name (bAddAllItem puts "全部" (0) first).</summary>
-        Public Function GradeIDComboBoxFillItems(Optional ByVal bAddAllItem As Boolean = False) As TIntKeyValueList
+        ''' <summary>The grades: MemberGradeID → name (bAddAllItem puts "全部" (0) first; bOnlyEnabled leaves out disabled grades).</summary>
+        Public Function GradeIDComboBoxFillItems(Optional ByVal bAddAllItem As Boolean = False, Optional ByVal bOnlyEnabled As Boolean = False) As TIntKeyValueList
             Dim l As New TIntKeyValueList
             If bAddAllItem Then l.Add(0, "全部")
             Dim t As DataTable = GetDataTable()
             If t IsNot Nothing Then
                 For Each r As DataRow In t.Rows
+                    If bOnlyEnabled AndAlso CInt(r("State")) <> lbeState.Enabled Then Continue For
                     l.Add(CInt(r("MemberGradeID")), CStr(r("GradeName")))
                 Next
             End If
