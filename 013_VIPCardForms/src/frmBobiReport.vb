@@ -235,7 +235,7 @@ Public Class frmBobiReport
         Return 0
     End Function
 
-    Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean Implements VIPCardLibrary.IFormEnquiryReport.ExecEnquiry
+    Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean
         Dim oCtlDataNav As CtlDataNavigate
         Dim oEnquiry As TEnquiryBase
         Dim oGrid As beldeLio.NetGrid
@@ -387,7 +387,7 @@ Public Class frmBobiReport
 
     End Sub
 
-    Public Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean
+    Public Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean Implements IFormEnquiryReport.ExportToExcel
     End Function
 
     Public Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object Implements VIPCardLibrary.IFormEnquiryReport.GetCtlDataRange

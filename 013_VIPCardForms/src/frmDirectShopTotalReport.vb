@@ -21,7 +21,7 @@ Public Class frmDirectShopTotalReport
     Private m_SalesOrderHeaderTbl As CSalesOrderHeaderTbl = Nothing
     Private m_MustUserWhere As String = ""
 
-    Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         m_BeginUpdating = True
         ' This view is used only for cell-value lookups and for MergeWhere_And. Each tab builds
         ' its own view in ExecEnquiry.
@@ -252,7 +252,7 @@ Public Class frmDirectShopTotalReport
         End Try
     End Sub
 
-    Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean Implements VIPCardLibrary.IFormEnquiryReport.ExecEnquiry
+    Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean
         ' A tag of "1" marks a tab whose enquiry is already attached, so each tab is built only
         ' once. Later reloads go through the refresh button, which rebuilds only the where clause.
         ' Indexes other than 0 and 1 map to TabPage0.
@@ -470,7 +470,7 @@ Public Class frmDirectShopTotalReport
     ''' Only the detail tab has a shop editor. On the summary tab l_ShopID stays 0 and no shop
     ''' filter is added.
     ''' </summary>
-    Public Function GetShopEditor(ByVal nTabIndex As Integer) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor Implements VIPCardLibrary.IFormEnquiryReport.GetShopEditor
+    Public Function GetShopEditor(ByVal nTabIndex As Integer) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
         Select Case nTabIndex
             Case 0
                 Return Nothing

@@ -414,7 +414,7 @@ Partial Public Class frmMemberExgMoneyRpt
         End Select
     End Function
 
-    Public Function GetTabPage(ByVal nTabIndex As Integer) As System.Windows.Forms.TabPage
+    Public Function GetTabPage(ByVal nTabIndex As Integer) As System.Windows.Forms.TabPage Implements IFormEnquiryReport.GetTabPage
         Select Case nTabIndex
             Case 0
                 Return Me.TabPage0
@@ -554,12 +554,12 @@ Partial Public Class frmMemberExgMoneyRpt
                " or a.MobilePhoneNo like " + g_App.DB.AddCLike(sCardNo) + ")"
     End Function
 
-    Public Function GetCurTabIndex() As Integer
+    Public Function GetCurTabIndex() As Integer Implements IFormEnquiryReport.GetCurTabIndex
 
         Return Me.TabControl1.SelectedIndex
     End Function
 
-    Public Function GetEnquiry(ByVal nTabIndex As Integer) As IEnquiry
+    Public Function GetEnquiry(ByVal nTabIndex As Integer) As IEnquiry Implements IFormEnquiryReport.GetEnquiry
         Dim oCtlDataNav As CtlDataNavigate = CType(GetCtlDataNavigate(nTabIndex), CtlDataNavigate)
 
         Return CType(oCtlDataNav.GetCurEnquiry(), IEnquiry)
@@ -569,7 +569,7 @@ Partial Public Class frmMemberExgMoneyRpt
     ''' Totals use only the rows now in the grid. OnFillGrid clears it and loads just the current
     ''' page's row range, so the footers show page totals, not totals for the whole result.
     ''' </summary>
-    Public Sub AfterFillGrid(ByVal nTabIndex As Integer)
+    Public Sub AfterFillGrid(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.AfterFillGrid
         Dim grd As NetGrid
         grd = CType(GetNetGrid(nTabIndex), NetGrid)
 

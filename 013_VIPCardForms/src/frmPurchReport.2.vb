@@ -15,7 +15,7 @@ Partial Public Class frmPurchReport
     Inherits WeifenLuo.WinFormsUI.Docking.DockContent
     Implements VIPCardLibrary.IFormEnquiryReport
 
-    Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         ' This stays True while the table and handlers are set up, and is cleared before the first
         ' enquiry runs.
         m_BeginUpdating = True

@@ -28,7 +28,7 @@ Partial Class frmScoreExchangeMoney
         Me.btnCheckOut = New System.Windows.Forms.Button
         Me.chkAutoSendMsg = New System.Windows.Forms.CheckBox
         Me.btnGetCard = New System.Windows.Forms.Button
-        Me.CtlMemberInfo1 = New VIPCardLibrary.CtlMemberInfo
+        Me.CtlMemberInfo1 = New VIPCardForms.CtlMemberInfo
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.lblExchangeMoney = New System.Windows.Forms.Label
         Me.lblCurRate = New System.Windows.Forms.Label
@@ -278,7 +278,7 @@ Partial Class frmScoreExchangeMoney
     Friend WithEvents btnCheckOut As System.Windows.Forms.Button
     Friend WithEvents chkAutoSendMsg As System.Windows.Forms.CheckBox
     Friend WithEvents btnGetCard As System.Windows.Forms.Button
-    Friend WithEvents CtlMemberInfo1 As VIPCardLibrary.CtlMemberInfo
+    Friend WithEvents CtlMemberInfo1 As VIPCardForms.CtlMemberInfo
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents txtCostScoreQty As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
     Friend WithEvents txtNote As lbDataAccessHelper.lbnDataAccess.CtlTextEditor

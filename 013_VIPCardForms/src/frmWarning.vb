@@ -258,7 +258,7 @@ Public Class frmWarning
         Return 0
     End Function
 
-    Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean Implements IFormEnquiryReport.ExecEnquiry
+    Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean
         Dim oCtlDateRange As CtlDataNavigate
         Dim oEnquiry As lbnDataAccess.TEnquiryBase
         Dim oGrid As NetGrid

@@ -13,14 +13,11 @@ Public Interface IFormEnquiryReport
     Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object
     Function GetCtlDataNavigate(ByVal nTabIndex As Integer) As Object
     Function GetCtlPrintButtons(ByVal nTabIndex As Integer) As Object
-    Function GetShopEditor(ByVal nTabIndex As Integer) As CtlTextEditor
-    Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean
     Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean
     Sub AfterFillGrid(ByVal nTabIndex As Integer)
     Sub ShowPreviewForm(ByVal nTabIndex As Integer)
     Sub ReadLastSettingValues(ByVal nTabIndex As Integer)
     Sub SaveSettingValues(ByVal nTabIndex As Integer)
-    Sub OnMyFormLoad()
 End Interface
 
 ''' <summary>A chart report form with one enquiry per tab page.</summary>
