@@ -38,7 +38,7 @@ Partial Public Class frmMemberGrade
                 If Not oParent Is Nothing Then
                     Dim oSubFuncArgs As New CGetSubFuncsArgs(oParent.FuncID, True, CFuncTypeList.ToolStripMenuItem)
                     Dim oSubFuncs As CFuncCollection = oParent.GetSubFuncs(True)
-                    .AddButtons(g_App.UR.Funcs.GetSubFuncs(oSubFuncArgs), New CAddButtonArgs(lbeCreateButtonMode.ModeAddAfterEachSeperator))
+                    .AddButtons(g_App.UR.Funcs.GetSubFuncs(oSubFuncArgs), New CAddButtonArgs(lbeCreateButtonMode.AddAll))
                 End If
             End If
         End With

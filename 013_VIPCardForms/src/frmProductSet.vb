@@ -93,7 +93,7 @@ Partial Public Class frmProductSet
             If oFunc IsNot Nothing Then
                 Dim args As New CGetSubFuncsArgs(oFunc.FuncID, True, CFuncTypeList.ToolStripMenuItem)
                 Dim oSubFuncs As CFuncCollection = oFunc.GetSubFuncs(True)
-                .AddButtons(g_App.UR.Funcs.GetSubFuncs(args), New CAddButtonArgs(lbeCreateButtonMode.prCreateCaseFuncButtons))
+                .AddButtons(g_App.UR.Funcs.GetSubFuncs(args), New CAddButtonArgs(lbeCreateButtonMode.AddAll))
             End If
         End With
         Me.grdDetail.GridID = C_FuncKey & "List"

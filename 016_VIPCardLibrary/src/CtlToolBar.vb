@@ -3,6 +3,11 @@ Imports VIPCardLibrary.Enums
 
 ''' <summary>Options of CtlToolBar.AddButtons.</summary>
 Public Class CAddButtonArgs
+    ''' <summary>AddAll: a button per function; SplitButtonSimpleStyle: a function with sub-functions drops them down.</summary>
+    Public ReadOnly Mode As lbeCreateButtonMode
+    Public Sub New(Optional ByVal eMode As lbeCreateButtonMode = lbeCreateButtonMode.AddAll)
+        Mode = eMode
+    End Sub
 End Class
 
 ''' <summary>
@@ -51,7 +56,7 @@ Public Class CtlToolBar
     End Sub
 
     ''' <summary>Adds a button per function (a separator for separator functions), in order.</summary>
-    Public Sub AddButtons(ByVal oFuncs As CFuncCollection, ByVal oArgs As CAddButtonArgs)
+    Public Sub AddButtons(ByVal oFuncs As CFuncCollection, Optional ByVal oArgs As CAddButtonArgs = Nothing)
         m_Updating += 1
         Try
             For Each oFunc As CFunc In oFuncs.ToSortedArray()
@@ -60,7 +65,16 @@ Public Class CtlToolBar
                     m_ToolStrip.Items.Add(New ToolStripSeparator)
                     Continue For
                 End If
-                Dim oButton As New ToolStripButton(oFunc.GetButtonText())
+                Dim oSubs As CFuncCollection = If(oArgs IsNot Nothing AndAlso oArgs.Mode = lbeCreateButtonMode.SplitButtonSimpleStyle, oFunc.GetSubFuncs(True), Nothing)
+                Dim oButton As ToolStripItem = If(oSubs IsNot Nothing AndAlso oSubs.Count > 0, New ToolStripSplitButton(oFunc.GetButtonText()), CType(New ToolStripButton(oFunc.GetButtonText()), ToolStripItem))
+                If TypeOf oButton Is ToolStripSplitButton Then
+                    For Each oSub As CFunc In oSubs.ToSortedArray()
+                        If m_UserRecord IsNot Nothing AndAlso Not m_UserRecord.CheckRight(oSub.FuncID) Then Continue For
+                        Dim oItem As New ToolStripMenuItem(oSub.GetButtonText()) With {.Name = oSub.KeyValue, .Tag = oSub}
+                        AddHandler oItem.Click, AddressOf OnButtonClick
+                        CType(oButton, ToolStripSplitButton).DropDownItems.Add(oItem)
+                    Next
+                End If
                 oButton.Name = oFunc.KeyValue
                 oButton.Tag = oFunc
                 oButton.Image = GetFuncImage(oFunc)

@@ -99,9 +99,7 @@ Namespace Enums
 
     Public Enum lbeCreateButtonMode
         AddAll = 0
-        ModeAddAfterEachSeperator = 1
         SplitButtonSimpleStyle = 2
-        prCreateCaseFuncButtons = 3
     End Enum
 
     Public Enum lbeLogOpType
@@ -197,6 +195,15 @@ Namespace Enums
 
     Public Enum lbeAutoStoreValRuleFilter
         CompletedRuleStoreVal = 0
+    End Enum
+
+    ''' <summary>Paper of a print category (Sys_PrinterSetup.PaperType); Custom takes the page width and height.</summary>
+    Public Enum lbePaperType
+        A4 = 0
+        A5 = 1
+        B5 = 2
+        Letter = 3
+        Custom = 4
     End Enum
 
     Public Enum lbeCategoryType

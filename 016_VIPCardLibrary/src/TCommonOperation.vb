@@ -24,6 +24,11 @@ Public Module TCommonOperation
         Next
     End Sub
 
+    ''' <summary>Enables or disables every control of a container.</summary>
+    Public Sub gEnableSubControls(ByVal oContainer As Control, ByVal bEnabled As Boolean)
+        gEnableSubControls(oContainer, Nothing, bEnabled)
+    End Sub
+
     ''' <summary>Enables or disables the controls of a container, except the switch that governs them.</summary>
     Public Sub gEnableSubControls(ByVal oContainer As Control, ByVal oSwitch As Control, ByVal bEnabled As Boolean)
         For Each c As Control In oContainer.Controls

@@ -21,6 +21,13 @@ Namespace Sys
             AddField("TitleText", "标题", MyDataCategory.General)
             AddField("FooterText", "页脚", MyDataCategory.General)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+            With Fields("PaperType").ComboBoxFillItems
+                .Add(Enums.lbePaperType.A4, "A4")
+                .Add(Enums.lbePaperType.A5, "A5")
+                .Add(Enums.lbePaperType.B5, "B5")
+                .Add(Enums.lbePaperType.Letter, "Letter")
+                .Add(Enums.lbePaperType.Custom, "自定义")
+            End With
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase
