@@ -156,12 +156,10 @@ Public Class frmCommonImport
             For i = 0 To oExcelColumnList.Count - 1
                 Dim oExcelColumn As CExcelColumn = oExcelColumnList(i)
                 sMsg = Me.m_ExcelReadWrite.CellText(k, oExcelColumn.ColIndex)
-                ' Every cell is stored as text; GetValuesFromFields converts them once all columns
-                ' are set.
+                ' Every cell is stored as text; each field converts it when the record is written.
                 oRec.FieldValue(oExcelColumn.ReleatedField.Name) = sMsg
                 If Len(sMsg) > 0 Then bIsAnyFieldValued = True
             Next 'I
-            oRec.GetValuesFromFields()
             Try
                 ' Rows that fail CheckImportValidated are skipped and not counted as errors.
                 If oRec.CheckImportValidated() Then

@@ -98,7 +98,7 @@ Public Class TDetailTable
 End Class
 
 ''' <summary>A record of a TVIPCardTable.</summary>
-Public Class TVIPCardRecord
+Partial Public Class TVIPCardRecord
     Inherits TRecordBase
 
     Public Sub New(ByVal oTable As TTableBase)

@@ -1,0 +1,26 @@
+Imports lbDataAccessHelper
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>Records read from an import sheet (area core2).</summary>
+Partial Public Class TVIPCardRecord
+    ''' <summary>
+    ''' A sheet row may be saved when it carries a value and every unique field (the row's
+    ''' business key, e.g. a product code) is filled; an empty row fails.
+    ''' </summary>
+    Public Overridable Function CheckImportValidated() As Boolean
+        Dim bAny As Boolean = False
+        For i As Integer = 0 To Fields.UBound
+            Dim f As TField = Fields(i)
+            If f.IsKey AndAlso f.MyDataCategory = MyDataCategory.Identity Then Continue For
+            Dim bEmpty As Boolean = f.Value Is Nothing OrElse IsDBNull(f.Value) OrElse Trim(CStr(f.Value)) = ""
+            If Table.Fields(f.Name).IsUnique AndAlso bEmpty Then Return False
+            If Not bEmpty AndAlso TypeOf f.Value Is String Then bAny = True
+        Next
+        Return bAny
+    End Function
+
+    ''' <summary>After an imported row was saved: the table's cache copy is renewed with the next read.</summary>
+    Public Overridable Sub OnAfterImportRecord()
+        If VIPApp.HasCacheApp() Then VIPApp.CacheApp.TableCacheManager.ResetTableUpdateTime(Table.TableName)
+    End Sub
+End Class
