@@ -256,7 +256,7 @@ Partial Public Class frmMemberSearchList
                 For i As Integer = 0 To oDetailTbl.Rows.UBound
                     oDetailRecord = oDetailTbl.Rows(i)
                     If (m_MemberTbl.Fields.ContainsKey(oDetailRecord.FieldName)) Then
-                        m_MemberRecord.set_FieldValue(oDetailRecord.FieldName, oDetailRecord.ValueA)
+                        m_MemberRecord.FieldValue(oDetailRecord.FieldName) = oDetailRecord.ValueA
                     ElseIf (m_MemberTbl.ExpandTbl.Fields.ContainsKey(oDetailRecord.FieldName)) Then
                         m_MemberExpandRecord.set_FieldValue(oDetailRecord.FieldName, oDetailRecord.ValueA)
                     End If

@@ -23,6 +23,13 @@ Public MustInherit Class TAppServiceBase
     ''' <summary>The member the operator picks (the program shows its member-pick dialog).</summary>
     Public MustOverride Function GetMemberRecord() As Sales.CMemberTbl.CMemberRecord
 
+    ''' <summary>The member table the forms share (members read by card).</summary>
+    Public ReadOnly Property MemberTbl() As Sales.CMemberTbl
+        Get
+            Return Sales.CMemberTbl.DefaultTbl(m_App)
+        End Get
+    End Property
+
     ''' <summary>A value shared by the forms under a key; Nothing when not set.</summary>
     Default Public Overridable Property GlobalValue(ByVal sKey As String) As Object
         Get

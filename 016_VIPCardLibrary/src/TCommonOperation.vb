@@ -168,6 +168,11 @@ Public Module TCommonOperation
         grd.ContextMenuStrip = oMenuManager.CreateContextMenuStrip(If(oApp.IconManager Is Nothing, Nothing, oApp.IconManager.MenuItemIcons.GetImageList(VIPCardIcons.lbeMenuImgList.AllIcons)))
     End Sub
 
+    ''' <summary>A number with two decimals (forms call it without a prefix).</summary>
+    Public Function FormatNumber2(ByVal oValue As Object) As String
+        Return CFormat.FormatNumber2(oValue)
+    End Function
+
     ''' <summary>The date part of a value in the program's date format (forms call it without a prefix).</summary>
     Public Function FormatDate(ByVal dValue As Date) As String
         Return CFormat.FormatDate(dValue)

@@ -200,11 +200,13 @@ Partial Public Class TVIPCardApplicationLib
         End Get
     End Property
 
-    ''' <summary>After a table was changed on the server: its copy in the cache database is renewed.</summary>
-    Public Sub AutoSynchronizeTable(ByVal sTableName As String)
+    ''' <summary>After tables were changed on the server: their copies in the cache database are renewed.</summary>
+    Public Sub AutoSynchronizeTable(ByVal ParamArray asTableNames() As String)
         If m_CacheApp Is Nothing Then Return
-        m_CacheApp.TableCacheManager.ResetTableUpdateTime(sTableName)
-        m_CacheApp.TableCacheManager.MustCacheGroup.AutoSynchronizeTable(sTableName)
+        For Each sTableName As String In asTableNames
+            m_CacheApp.TableCacheManager.ResetTableUpdateTime(sTableName)
+            m_CacheApp.TableCacheManager.MustCacheGroup.AutoSynchronizeTable(sTableName)
+        Next
     End Sub
 
     ''' <summary>Before a form reads a table again: its cache copy is brought up to date first.</summary>

@@ -345,6 +345,12 @@ End Namespace
 Public Class KPopList
     Inherits ListBox
     Public Event OK(ByVal oStkListBoxItemObject As PopupList.IStkListBoxItemObject)
+    ''' <summary>Raised once the list's window exists (as a user control's Load).</summary>
+    Public Event Load(ByVal sender As Object, ByVal e As EventArgs)
+    Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+        MyBase.OnHandleCreated(e)
+        RaiseEvent Load(Me, e)
+    End Sub
     Private m_Items As IEnumerable(Of PopupList.IStkListBoxItemObject)
     Private m_Filter As String = ""
     Public Sub New()

@@ -295,6 +295,12 @@ Public Class TFieldList
             f.TableFieldType = lbeTableFieldType.None
         End If
     End Sub
+    ''' <summary>Adds a field that is not a column (a search criterion of the table's forms), not usable in grids and SQL.</summary>
+    Public Function AddUnUsableField(ByVal sName As String, ByVal sText As String, ByVal eCategory As MyDataCategory) As TField
+        Dim f As TField = Add(New TField(If(m_List.Count > 0, m_List(0).Table, Nothing), sName, sText, eCategory))
+        AddUnUsableField(sName)
+        Return f
+    End Function
     Public Function KeyFields() As List(Of TField)
         Return m_List.FindAll(Function(f) f.IsKey)
     End Function

@@ -41,4 +41,10 @@ Public Class TRecordTreeNodeManager
         End If
         m_ByKey(sKey) = oNode
     End Sub
+
+    ''' <summary>Forgets the nodes added.</summary>
+    Public Sub Clear()
+        Nodes.Clear()
+        m_ByKey.Clear()
+    End Sub
 End Class

@@ -5,6 +5,15 @@ Namespace HumanResources
     ''' <summary>Users: the shops a user may see, the rights a user may hand on (area core2).</summary>
     Partial Public Class CUserTbl
         Partial Public Class CUserRecord
+            ''' <summary>Reads the tenant's user with the worker number sWorkerNo.</summary>
+            Public Overloads Function GetDetailExtend(ByVal sWorkerNo As String) As Boolean
+                sWorkerNo = Trim(sWorkerNo)
+                If sWorkerNo = "" Then Return False
+                FieldValue("RegisterID") = VIPApp.RegisterID
+                WorkerNo = sWorkerNo
+                Return CType(Table, TVIPCardTable).LoadRecordByFields(Me, "RegisterID", "WorkerNo")
+            End Function
+
             ''' <summary>The where-segment that limits rows (alias sAlias) to the shops the user works in.</summary>
             Public Function LoginUserWhereSegment(ByVal sAlias As String) As String
                 Dim s As String = ""

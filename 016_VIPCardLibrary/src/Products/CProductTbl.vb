@@ -43,7 +43,7 @@ Namespace Products
     ''' overtime charge rules, the products and shops of a product set, the document and the
     ''' user-defined expand columns.
     ''' </summary>
-    Public Class CProductTbl
+    Partial Public Class CProductTbl
         Inherits TVIPCardTable
 
         ''' <summary>Tree keys of the two virtual categories: special-price products and product sets.</summary>
@@ -225,7 +225,7 @@ Namespace Products
         End Sub
 
         ''' <summary>A product.</summary>
-        Public Class CProductRecord
+        Partial Public Class CProductRecord
             Inherits TVIPCardRecord
 
             Public Sub New(ByVal oTable As TTableBase)

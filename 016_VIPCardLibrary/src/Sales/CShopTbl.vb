@@ -85,20 +85,26 @@ Namespace Sales
                     Return StrValue("ShopName")
                 End Get
             End Property
-            Public ReadOnly Property ParentShopID() As Integer
+            Public Property ParentShopID() As Integer
                 Get
                     Return IntValue("ParentShopID")
                 End Get
+                Set(ByVal value As Integer)
+                    FieldValue("ParentShopID") = value
+                End Set
             End Property
             Public ReadOnly Property ShopOwnerUserID() As Integer
                 Get
                     Return IntValue("ShopOwnerUserID")
                 End Get
             End Property
-            Public ReadOnly Property State() As Integer
+            Public Property State() As Integer
                 Get
                     Return IntValue("State")
                 End Get
+                Set(ByVal value As Integer)
+                    FieldValue("State") = value
+                End Set
             End Property
             Public Function IsTopShop() As Boolean
                 Return ParentShopID = 0
