@@ -116,7 +116,7 @@ Public Class TCommonApplicationLib
         Return Nothing
     End Function
 
-    Private m_ObjectManager As TObjectManager
+    Protected m_ObjectManager As TObjectManager
     ''' <summary>The tenant's settings objects, one for the session (the forms' change flags live on it).</summary>
     Public ReadOnly Property ObjectManager() As TObjectManager
         Get

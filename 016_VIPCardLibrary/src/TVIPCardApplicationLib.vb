@@ -287,6 +287,7 @@ Partial Public Class TVIPCardApplicationLib
     Protected Function OnUserLoggedOn(ByVal nRegisterID As Integer, ByVal oUser As CUserTbl.CUserRecord) As Boolean
         m_RegisterID = nRegisterID
         m_CurrentUser = oUser
+        m_ObjectManager = Nothing
         UR.SetUserRights(oUser.GetFuncDict())
         m_RegistryInfo = LoadRegistry(nRegisterID)
         m_CoreParameter.Refresh()

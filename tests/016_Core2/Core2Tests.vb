@@ -68,6 +68,24 @@ Public Class Core2Tests
     End Sub
 
     <Fact>
+    Public Sub ProductTree_TheShopsCategoriesAndSpecialNodes()
+        g_App.DB.ExecSql("insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName, AllowShopLimited) values (11, 1, '饮料', 0)")
+        g_App.DB.ExecSql("insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName, AllowShopLimited) values (12, 1, '他店专供', 1)")
+        g_App.DB.ExecSql("insert into Prod_CategoryShop (CategoryID, ShopID) values (12, 9)")
+        Dim tv As New TreeView
+        Dim oArgs As New CLoadProductTreeViewArgs(tv, New lbDataAccessHelper.lbnDragTree.TreeViewManager(tv), Enums.lbeLoadProductOption.SpecialProductsSet, True)
+        TCommonOperation.gLoadProductTreeView(oArgs)
+        Assert.Equal("11", oArgs.LimitedCategIDItems.GetWhereKeyList())
+        Assert.Equal(1, tv.Nodes.Count)
+        Assert.Equal("0", tv.SelectedNode.Name)
+        Assert.Equal(New String() {"11", CStr(Products.CProductTbl.gSpecialProductCategID), CStr(Products.CProductTbl.gProductSetCategID)}, tv.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name).ToArray())
+        ' SMS is off in the seed: the form's auto-send box is cleared and locked
+        Dim chk As New CheckBox With {.Checked = True}
+        TCommonOperation.gSetAotoSendMsgControl(chk)
+        Assert.False(chk.Checked OrElse chk.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub MemberPassword_CheckedAgainstTheStoredHash()
         Dim oTbl As New CMemberTbl(g_App, True, False)
         Dim oMember As CMemberTbl.CMemberRecord = oTbl.NewRecord(lbeRecordState.rsAdded)
