@@ -13,6 +13,9 @@ Namespace Sys
             AddField("ICDeviceType", "IC卡设备", MyDataCategory.Integer)
             AddField("ICCardType", "IC卡类型", MyDataCategory.Integer)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+            ' the reader the program drives (ICCard.Mwrf32API) and the sector cards it reads
+            Fields("ICDeviceType").ComboBoxFillItems.Add(0, "明华RF读写器(Mwrf32)")
+            Fields("ICCardType").ComboBoxFillItems.Add(0, "M1卡")
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase
