@@ -1,0 +1,74 @@
+Imports beldeLio
+Imports beldeLio.lbnCommon
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>
+''' Grid column set-up of a list form: ticks which columns show and sets their width. The grid is the
+''' caller's (INetGridEnquiry.GetNetGrid, else the table's RelatedNetGrid); a table's fields keep the
+''' choice (ShowInGrid), so the next page filled keeps it too.
+''' </summary>
+Public Class frmGrid_Control
+
+    Private ReadOnly m_Grid As NetGrid
+    Private ReadOnly m_Table As TTableBase
+
+    Public Sub New(ByVal oCaller As Object, ByVal oEnquiry As Object)
+        InitializeComponent()
+        m_Table = TryCast(oEnquiry, TTableBase)
+        If TypeOf oCaller Is INetGridEnquiry Then m_Grid = TryCast(CType(oCaller, INetGridEnquiry).GetNetGrid(), NetGrid)
+        If m_Grid Is Nothing AndAlso m_Table IsNot Nothing Then m_Grid = m_Table.RelatedNetGrid
+    End Sub
+
+    Private Sub frmGrid_Control_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If m_Grid Is Nothing Then Return
+        For i As Integer = 0 To m_Grid.Columns.Count - 1
+            Dim c As ExportedColumn = m_Grid.Columns(i)
+            If m_Table IsNot Nothing AndAlso m_Table.Fields.ContainsKey(c.Name) AndAlso m_Table.Fields(c.Name).Hidden Then Continue For
+            lstColumns.Items.Add(New CColumnItem(c), c.Visible)
+        Next
+        If lstColumns.Items.Count > 0 Then lstColumns.SelectedIndex = 0
+    End Sub
+
+    Private Sub lstColumns_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstColumns.SelectedIndexChanged
+        Dim o As CColumnItem = TryCast(lstColumns.SelectedItem, CColumnItem)
+        If o IsNot Nothing Then numWidth.Value = Math.Max(numWidth.Minimum, Math.Min(numWidth.Maximum, o.Width))
+    End Sub
+
+    Private Sub numWidth_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numWidth.ValueChanged
+        Dim o As CColumnItem = TryCast(lstColumns.SelectedItem, CColumnItem)
+        If o IsNot Nothing Then o.Width = CInt(numWidth.Value)
+    End Sub
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        If m_Grid IsNot Nothing Then
+            m_Grid.BeginUpdate()
+            For i As Integer = 0 To lstColumns.Items.Count - 1
+                Dim o As CColumnItem = CType(lstColumns.Items(i), CColumnItem)
+                Dim bShow As Boolean = lstColumns.GetItemChecked(i)
+                o.Column.Visible = bShow
+                o.Column.Width = o.Width
+                If m_Table IsNot Nothing AndAlso m_Table.Fields.ContainsKey(o.Column.Name) Then m_Table.Fields(o.Column.Name).ShowInGrid = bShow
+            Next
+            m_Grid.EndUpdate(True)
+        End If
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    Private Class CColumnItem
+        Public ReadOnly Column As ExportedColumn
+        Public Width As Integer
+        Public Sub New(ByVal c As ExportedColumn)
+            Column = c
+            Width = c.Width
+        End Sub
+        Public Overrides Function ToString() As String
+            Return If(Column.Text = "", Column.Name, Column.Text)
+        End Function
+    End Class
+End Class
