@@ -50,9 +50,41 @@ Public Class frmGrid_Control
                 If m_Table IsNot Nothing AndAlso m_Table.Fields.ContainsKey(o.Column.Name) Then m_Table.Fields(o.Column.Name).ShowInGrid = bShow
             Next
             m_Grid.EndUpdate(True)
+            If m_Grid.GridID <> "" Then pSaveGridControl()
         End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
+    End Sub
+
+    ''' <summary>Keeps which columns show for the grid and the user's grid access rule (Sys_GridControl).</summary>
+    Private Sub pSaveGridControl()
+        Dim oTbl As TTableBase = TAppService.gGetGridControl(m_Grid.GridID)
+        oTbl.DB.BeginTransaction()
+        For i As Integer = 0 To lstColumns.Items.Count - 1
+            Dim sName As String = CType(lstColumns.Items(i), CColumnItem).Column.Name
+            Dim r As TRecordBase = Nothing
+            For j As Integer = 0 To oTbl.Rows.UBound
+                If CStr(oTbl.Rows(j).FieldValue("FieldName")) = sName Then r = oTbl.Rows(j)
+            Next
+            If r Is Nothing Then
+                r = oTbl.NewRecord(lbeRecordState.rsAdded)
+                r.FieldValue("GridID") = m_Grid.GridID
+                r.FieldValue("GridAccessRuleID") = g_App.CurrentUser.GridAccessRuleID
+                r.FieldValue("FieldName") = sName
+                r.FieldValue("RegisterID") = g_App.RegisterID
+                oTbl.Rows.AddObject(r)
+            End If
+            r.FieldValue("ShowInGrid") = If(lstColumns.GetItemChecked(i), 1, 0)
+            r.FieldValue("Modify_Date") = Now
+            r.Submit()
+            r.SetModified()
+        Next
+        If oTbl.DB.HasError() Then
+            oTbl.DB.RollbackTransaction()
+            oTbl.DB.DisplayErrorMsgIfExist()
+        Else
+            oTbl.DB.CommitTransaction()
+        End If
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
