@@ -528,5 +528,16 @@ Public Class frmBobiReport
     Public Sub AfterFillGrid(ByVal nTabIndex As Integer) Implements VIPCardLibrary.IFormEnquiryReport.AfterFillGrid
     End Sub
 
+    ''' <summary>
+    ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
+    ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
+    ''' </summary>
+    Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+        m_BeginUpdating = True
+        m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App)
+        SafeAddHandlers()
+        m_BeginUpdating = False
+        ExecEnquiry(0)
+    End Sub
 
 End Class

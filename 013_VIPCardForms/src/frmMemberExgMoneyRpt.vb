@@ -600,4 +600,18 @@ Partial Public Class frmMemberExgMoneyRpt
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
+    ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
+    ''' </summary>
+    Public Sub OnMyFormLoad() Implements IFormEnquiryReport.OnMyFormLoad
+        m_BeginUpdating = True
+        m_SalesOrderHeaderTbl = New VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl(g_App)
+        m_MemberTbl = New VIPCardLibrary.Sales.CMemberTbl(g_App, True, False)
+        SafeAddHandlers()
+        m_BeginUpdating = False
+        ExecEnquiry(0)
+    End Sub
+
 End Class

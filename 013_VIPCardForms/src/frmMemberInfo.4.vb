@@ -531,5 +531,24 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
 
 #End Region
 
+  ''' <summary>
+  ''' Builds the member table and the tables the tabs read, binds the editors (InitMe), hooks the
+  ''' tabs' grids and navigators, restores the last tab, then shows the member the form was opened
+  ''' for; m_BeginUpdating holds off events meanwhile.
+  ''' </summary>
+  Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+    m_BeginUpdating = True
+    TCommonOperation.gFillCtlToolBar(C_FuncKey, CtlToolBar0, True)
+    TCommonOperation.gFillCtlToolBar(C_FuncOperation, CtlToolBarTop, True)
+    m_TabPageManager = New CTabPageManager(g_App, TabControl1)
+    m_CheckMemberTbl = New CMemberTbl(g_App, False, False)
+    m_SalesOrderHeaderTbl = New VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl(g_App)
+    m_MemberStoredValHistoryTbl = New CMemberStoredValHistoryTbl(g_App, Nothing, Nothing)
+    InitMe()
+    SafeAddHandlers()
+    RestoreUserLastChoose()
+    m_BeginUpdating = False
+    If m_MemberID > 0 Then UpdateMemberRecord(m_MemberID)
+  End Sub
 
 End Class

@@ -761,4 +761,17 @@ Public Class frmMemberInvestReport
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
+    ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
+    ''' </summary>
+    Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+        m_BeginUpdating = True
+        m_SalesOrderHeaderTbl = New Sales.Order.CSalesOrderHeaderTbl(g_App)
+        m_MemberTbl = New Sales.CMemberTbl(g_App, True, False)
+        SafeAddHandlers()
+        m_BeginUpdating = False
+        ExecEnquiry(0)
+    End Sub
+
 End Class

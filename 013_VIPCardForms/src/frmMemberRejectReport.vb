@@ -478,4 +478,17 @@ Public Class frmMemberRejectReport
         End If
     End Sub
 
+    ''' <summary>
+    ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
+    ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
+    ''' </summary>
+    Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+        m_BeginUpdating = True
+        m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App)
+        m_MemberStoredValHistoryTbl = New CMemberStoredValHistoryTbl(g_App, Nothing, Nothing)
+        SafeAddHandlers()
+        m_BeginUpdating = False
+        ExecEnquiry(0)
+    End Sub
+
 End Class

@@ -391,4 +391,48 @@ Partial Public Class frmProductSearchList
 
     End Function
 
+    ''' <summary>
+    ''' Writes the conditions on the form into the current search's detail rows (as frmMemberSearchList
+    ''' does): each bound product field whose value differs from a blank product's, the price and stock
+    ''' ranges (editor and its "To" partner), and the recent entry-date range.
+    ''' </summary>
+    Private Sub pUpdateCurSearchFromForm()
+        Dim oField As TField
+        Dim oSearchDetailTbl As CSearchDetailTbl = m_SearchHeaderTbl.SearchDetailTbl
+        Dim sAlias As String = m_ProductTbl.TableAlias
+        Dim aRangeFields() As String = {"SalePrice", "PurchasePrice", "SafetyStockLevel"}
+        Dim aRangeTo() As CtlTextEditor = {txtSalePriceTo, txtPurchasePriceTo, txtSafetyStockLevelTo}
+
+        m_ProductRecord.GetValuesFromControls()
+        ' A blank product's field values are the baseline pFieldValueIsSet compares against.
+        Dim oBlankTbl As New CProductTbl(g_App, lbeProductType.lbProductType_All, False)
+        Dim oBlankRecord As TRecordBase = oBlankTbl.NewRecord(lbeRecordState.rsAdded)
+        oBlankRecord.SetValuesToFields()
+
+        oSearchDetailTbl.Rows.Clear()
+        Dim nSerial As Integer = 1
+        For i As Integer = 0 To m_ProductTbl.Fields.UBound
+            oField = m_ProductTbl.Fields(i)
+            If oField.HasBindedControl AndAlso oField.CanWhere AndAlso oField.Name <> "Insert_DateRecent" _
+               AndAlso Array.IndexOf(aRangeFields, oField.Name) < 0 AndAlso pFieldValueIsSet(oField, oBlankTbl) Then
+                pAddSearchDetailRecord(oSearchDetailTbl, sAlias, nSerial, oField, oField.Value)
+            End If
+            nSerial += 1
+        Next
+
+        For i As Integer = 0 To aRangeFields.Length - 1
+            Dim oFrom As CtlTextEditor = CType(m_ProductTbl.Fields(aRangeFields(i)).BindedControl.FormControl, CtlTextEditor)
+            If Len(oFrom.EditorValue) > 0 OrElse Len(aRangeTo(i).EditorValue) > 0 Then
+                pAddSearchDetailRecord(oSearchDetailTbl, sAlias, nSerial, m_ProductTbl.Fields(aRangeFields(i)), TxtToNum(oFrom.EditorValue), TxtToNum(aRangeTo(i).EditorValue))
+            End If
+            nSerial += 1
+        Next
+
+        If Not txtInsert_DateRecent.ValueIsEmpty Then
+            oField = m_ProductTbl.Fields("Insert_DateRecent")
+            Dim oDetailRecord As CSearchDetailTbl.CSearchDetailRecord = pAddSearchDetailRecord(oSearchDetailTbl, sAlias, nSerial, oField, CFormat.CurrentDate(), CFormat.CurrentDate())
+            oDetailRecord.RecentDateRangeVal = CType(oField.ComboBoxFillItems.GetKey(txtInsert_DateRecent.EditorValue), Byte)
+        End If
+    End Sub
+
 End Class

@@ -159,4 +159,16 @@ Partial Public Class frmWKMentionOrdersHeaderSub
 
     End Sub
 
+    ''' <summary>A double click opens the order of the row (by its OrderID).</summary>
+    Private Sub grd_CellDoubleClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs)
+        If Not grd.RowIsValid(e.RowIndex) OrElse Not grd.Columns.Contains("OrderID") Then Return
+        If m_SalesOrderHeaderTbl Is Nothing Then m_SalesOrderHeaderTbl = New Sales.Order.CSalesOrderHeaderTbl(g_App)
+        Dim oRecord As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = CType(m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsModified), Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        oRecord.OrderID = CInt(grd.Rows(e.RowIndex)("OrderID").Value)
+        If oRecord.GetDetail() Then
+            Dim frm As New frmNormalOrderDetail(oRecord, frmNormalOrderDetail.enmViewMode.ViewAll)
+            frm.ShowDialog(Me)
+        End If
+    End Sub
+
 End Class

@@ -372,4 +372,18 @@ Partial Public Class frmWorkerMentionReportDlg
     End Select
 
   End Sub
+
+    ''' <summary>
+    ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
+    ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
+    ''' </summary>
+    Private Sub OnMyFormLoad()
+        m_BeginUpdating = True
+        m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App)
+        m_MemberStoredValHistoryTbl = New CMemberStoredValHistoryTbl(g_App, Nothing, Nothing)
+        SafeAddHandlers()
+        m_BeginUpdating = False
+        ExecEnquiry(0)
+    End Sub
+
 End Class
