@@ -117,6 +117,15 @@ Public Class frmTableEdit
         End If
     End Sub
 
+    ''' <summary>A new row takes the tenant (RegisterID) when the table has one.</summary>
+    Protected Overridable Sub OnNewRecord(ByVal oRecord As TRecordBase)
+        If m_Tbl.Fields.ContainsKey("RegisterID") AndAlso Val(oRecord.FieldValue("RegisterID") & "") = 0 Then oRecord.FieldValue("RegisterID") = g_App.RegisterID
+    End Sub
+
+    Private Sub AC_AfterNewRecord(ByVal eEditStatus As lbeEditStatus, ByVal oCurRecord As TRecordBase) Handles AC.AfterNewRecord
+        If eEditStatus = lbeEditStatus.esNew Then OnNewRecord(oCurRecord)
+    End Sub
+
     Private Sub AC_GetBackRecordEvent(ByVal sender As Object, ByRef e As DataAction.DataActionGetBackRecordArgs) Handles AC.GetBackRecordEvent
         e.GetBackGridRow = m_GridRow
     End Sub

@@ -58,6 +58,7 @@ Public Class frmTableList
         grd.GridID = Name
         grd.RowHeaders.Visible = False
         m_Tbl = CreateTable()
+        TAppService.gGetGridControl(grd.GridID).ApplyToEnquiry(m_Tbl)
         CGridFormat.InitNetGrid(grd)
         CtlDataNavigate1.AttachEnquiry(m_Tbl, -1)
     End Sub

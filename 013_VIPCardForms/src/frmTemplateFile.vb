@@ -11,4 +11,11 @@ Public Class frmTemplateFile
         Text = "模板文件"
         FileFieldName = "TemplateFile"
     End Sub
+
+    ''' <summary>A new template is common to all tenants (RegisterID 0), of this trade and program version.</summary>
+    Protected Overrides Sub OnNewRecord(ByVal oRecord As TRecordBase)
+        oRecord.FieldValue("RegisterID") = 0
+        oRecord.FieldValue("ProfessionID") = g_App.RegistryInfo.ProfessionID
+        oRecord.FieldValue("VersionID") = g_App.VersionInfo.VersionNumber
+    End Sub
 End Class
