@@ -58,6 +58,14 @@ Public Class StartAndLogonTests
         Assert.Equal(IO.Path.Combine(Application.StartupPath, "DB", "VIPCARDCLIENTDB.FDB"), g_App.ReadDBPath(sIni))
         IO.File.Delete(sIni)
         Assert.Empty(keys.FindAll(Function(k) g_App.UR.Funcs.Find(k) Is Nothing))
+        ' Every key a form's tool-bar handler tests is held by a function of the file.
+        For Each f As String In IO.Directory.GetFiles(IO.Path.GetDirectoryName(TestDB.SourceFile("frmMain.Util.vb")), "*.vb")
+            For Each h As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(f), "Handles \w+\.ExecuteFunc(.*?)End Sub", Text.RegularExpressions.RegexOptions.Singleline)
+                For Each k As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(h.Value, "(?:InStr\([^,]+, |Case )""(\w+)""")
+                    Assert.True(Array.Exists(g_App.UR.Funcs.ToSortedArray(), Function(x) x.KeyValue.IndexOf(k.Groups(1).Value, StringComparison.OrdinalIgnoreCase) >= 0), f & ": " & k.Groups(1).Value)
+                Next
+            Next
+        Next
     End Sub
 
     <Fact>
@@ -86,6 +94,9 @@ Public Class StartAndLogonTests
         Assert.True(g_App.Logon(1, "admin", "admin"))
         Assert.True(g_App.CurrentUser.CheckRight(101))
         Assert.True(g_App.UR.CheckUserRight(101))
+        ' The seeded administrator group holds every function of the menu file.
+        Assert.True(g_App.UR.Funcs.LoadFromFile(TestDB.SourceFile("Menus", "FuncList.mnu"), True))
+        Assert.True(Array.TrueForAll(g_App.UR.Funcs.ToSortedArray(), Function(x) g_App.CurrentUser.CheckRight(x.FuncID)))
 
         Exec("delete from HR_UGroupRight where GroupID=1 and FuncID=101")
         Assert.True(g_App.Logon(1, "admin", "admin"))
@@ -166,7 +177,7 @@ Public Class StartAndLogonTests
             oTask.RestoreSysRights()
             Assert.True(g_App.Logon(1, "admin", "admin"))
             Assert.True(g_App.CurrentUser.CheckRight(101) AndAlso g_App.CurrentUser.CheckRight(102))
-            Assert.Equal(134, g_App.CurrentUser.GetFuncDict().Count)
+            Assert.Equal(310, g_App.CurrentUser.GetFuncDict().Count)
         Finally
             IO.File.Delete(sBackup)
             Dim sDir As String = IO.Path.GetDirectoryName(sBackup)
