@@ -451,6 +451,7 @@ Namespace Sales.Order
             AddField("QtyOrdered", "数量", MyDataCategory.Numeric)
             AddField("QtyPresent", "赠送数量", MyDataCategory.Numeric)
             AddField("QtyShipped", "出货数量", MyDataCategory.Numeric).ShowInGrid = False
+            AddField("QtyRejected", "已退数量", MyDataCategory.Numeric).ShowInGrid = False
             AddField("LineAmountDiscount", "金额", MyDataCategory.Money)
             AddField("StoredScoreQty", "积分", MyDataCategory.Numeric)
             AddField("SalesWorkerID", "服务员", MyDataCategory.Integer)
