@@ -1360,3 +1360,163 @@ CREATE TABLE Sales_MemberFile (
 CREATE TABLE Sales_MemberExpand (
     MemberID INTEGER NOT NULL PRIMARY KEY
 );
+
+-- ==== Sales.Order (orders, suspended orders, member counts, rule gift schedule, summary) ====
+-- Sales orders of every type (lbeSalesOrderType), StoredValueAmount/StoredScoreQty: the change to the member's balances.
+CREATE TABLE Sales_OrderHeader (
+    OrderID INTEGER NOT NULL PRIMARY KEY,
+    OrderNumber VARCHAR(30),
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    OrderType SMALLINT DEFAULT 0,
+    OrderType2 SMALLINT DEFAULT 0,
+    OrderDate TIMESTAMP,
+    MemberID INTEGER DEFAULT 0,
+    MemberSex SMALLINT DEFAULT 0,
+    SalesWorkerID INTEGER DEFAULT 0,
+    OpUserID INTEGER DEFAULT 0,
+    TotalAmount NUMERIC(18,2) DEFAULT 0,
+    TotalAmountPayable NUMERIC(18,2) DEFAULT 0,
+    OrderDiscountFactor NUMERIC(9,4) DEFAULT 1,
+    DiscountFactorPointed NUMERIC(9,4) DEFAULT 0,
+    DiscountUserID INTEGER DEFAULT 0,
+    WholeOrdDiscountAmount NUMERIC(18,2) DEFAULT 0,
+    RemoveZeroAmount NUMERIC(18,2) DEFAULT 0,
+    RemoveZeroUserID INTEGER DEFAULT 0,
+    TotalAmountDiscount NUMERIC(18,2) DEFAULT 0,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    Payment_Cash NUMERIC(18,2) DEFAULT 0,
+    Payment_StoredVal NUMERIC(18,2) DEFAULT 0,
+    Payment_BankCard NUMERIC(18,2) DEFAULT 0,
+    Payment_Other NUMERIC(18,2) DEFAULT 0,
+    Payment_ReplaceMoney NUMERIC(18,2) DEFAULT 0,
+    RefOrderID INTEGER DEFAULT 0,
+    OrderNote VARCHAR(255),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE INDEX IX_Sales_OrderHeader_Member ON Sales_OrderHeader (MemberID);
+CREATE INDEX IX_Sales_OrderHeader_Date ON Sales_OrderHeader (OrderDate);
+
+CREATE TABLE Sales_OrderDetail (
+    OrderID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    UnitPrice NUMERIC(18,2) DEFAULT 0,
+    DiscountFactor NUMERIC(9,4) DEFAULT 1,
+    UnitPriceDiscount NUMERIC(18,2) DEFAULT 0,
+    QtyOrdered NUMERIC(18,3) DEFAULT 0,
+    QtyPresent NUMERIC(18,3) DEFAULT 0,
+    QtyShipped NUMERIC(18,3) DEFAULT 0,
+    QtyRejected NUMERIC(18,3) DEFAULT 0,
+    LineAmountDiscount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    SalesWorkerID INTEGER DEFAULT 0,
+    SalesWorkerPointed SMALLINT DEFAULT 0,
+    MentionMoney NUMERIC(18,2) DEFAULT 0,
+    DiscountFactorPointed NUMERIC(9,4) DEFAULT 0,
+    DiscountUserID INTEGER DEFAULT 0,
+    PresentUserID INTEGER DEFAULT 0,
+    IsGift SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (OrderID, LineNumber)
+);
+
+-- Suspended (parked) orders, same columns.
+CREATE TABLE Sales_OrderHeaderCache (
+    OrderID INTEGER NOT NULL PRIMARY KEY,
+    OrderNumber VARCHAR(30),
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    OrderType SMALLINT DEFAULT 0,
+    OrderType2 SMALLINT DEFAULT 0,
+    OrderDate TIMESTAMP,
+    MemberID INTEGER DEFAULT 0,
+    MemberSex SMALLINT DEFAULT 0,
+    SalesWorkerID INTEGER DEFAULT 0,
+    OpUserID INTEGER DEFAULT 0,
+    TotalAmount NUMERIC(18,2) DEFAULT 0,
+    TotalAmountPayable NUMERIC(18,2) DEFAULT 0,
+    OrderDiscountFactor NUMERIC(9,4) DEFAULT 1,
+    DiscountFactorPointed NUMERIC(9,4) DEFAULT 0,
+    DiscountUserID INTEGER DEFAULT 0,
+    WholeOrdDiscountAmount NUMERIC(18,2) DEFAULT 0,
+    RemoveZeroAmount NUMERIC(18,2) DEFAULT 0,
+    RemoveZeroUserID INTEGER DEFAULT 0,
+    TotalAmountDiscount NUMERIC(18,2) DEFAULT 0,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    Payment_Cash NUMERIC(18,2) DEFAULT 0,
+    Payment_StoredVal NUMERIC(18,2) DEFAULT 0,
+    Payment_BankCard NUMERIC(18,2) DEFAULT 0,
+    Payment_Other NUMERIC(18,2) DEFAULT 0,
+    Payment_ReplaceMoney NUMERIC(18,2) DEFAULT 0,
+    RefOrderID INTEGER DEFAULT 0,
+    OrderNote VARCHAR(255),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sales_OrderDetailCache (
+    OrderID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    UnitPrice NUMERIC(18,2) DEFAULT 0,
+    DiscountFactor NUMERIC(9,4) DEFAULT 1,
+    UnitPriceDiscount NUMERIC(18,2) DEFAULT 0,
+    QtyOrdered NUMERIC(18,3) DEFAULT 0,
+    QtyPresent NUMERIC(18,3) DEFAULT 0,
+    QtyShipped NUMERIC(18,3) DEFAULT 0,
+    QtyRejected NUMERIC(18,3) DEFAULT 0,
+    LineAmountDiscount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    SalesWorkerID INTEGER DEFAULT 0,
+    SalesWorkerPointed SMALLINT DEFAULT 0,
+    MentionMoney NUMERIC(18,2) DEFAULT 0,
+    DiscountFactorPointed NUMERIC(9,4) DEFAULT 0,
+    DiscountUserID INTEGER DEFAULT 0,
+    PresentUserID INTEGER DEFAULT 0,
+    IsGift SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (OrderID, LineNumber)
+);
+
+-- The members' prepaid product counts.
+CREATE TABLE Sales_MemberProductInventory (
+    MemberID INTEGER NOT NULL,
+    ProductID INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    Quantity NUMERIC(18,3) DEFAULT 0,
+    Cut_Off_Date DATE,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (MemberID, ProductID)
+);
+
+-- Later gifts of rule top-ups (given by the timer task).
+CREATE TABLE Sales_RuleStoredValHistory (
+    HistoryID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberID INTEGER NOT NULL,
+    OrderID INTEGER DEFAULT 0,
+    StoreDate DATE,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    SeperateDays INTEGER DEFAULT 0,
+    GiveAmountEveryTime NUMERIC(18,2) DEFAULT 0,
+    GiveTotalCount INTEGER DEFAULT 0,
+    GaveCount INTEGER DEFAULT 0,
+    LastGiveDate DATE,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);

@@ -10,7 +10,7 @@ Namespace Formulas
         Public Name As String
         ''' <summary>Discount in percent (100 = none).</summary>
         Public DiscountFactor As Double = 100
-        ''' <summary>Points in percent of the amount.</summary>
+        ''' <summary>Points in percent of the amount (the factors multiply).</summary>
         Public ScoreFactor As Double = 0
         Public AllowDiscount As Integer
         Public AllowScore As Integer
@@ -39,9 +39,9 @@ Namespace Formulas
         Public Function GetScoreCalcFormulaDesc() As String
             Dim s As String = ""
             For Each f As CCalcFactor In Me
-                If f.AllowScore > 0 Then s &= If(s = "", "", " + ") & CStr(f.ScoreFactor) & "%"
+                If f.AllowScore > 0 Then s &= If(s = "", "", " × ") & CStr(f.ScoreFactor) & "%"
             Next
-            Return "积分 = 金额 × (" & If(s = "", "0%", s) & ")"
+            Return "积分 = 金额 × " & If(s = "", "0%", s)
         End Function
     End Class
 
@@ -96,8 +96,8 @@ Namespace Formulas
             m_Factors.Clear()
             Dim oGrade As CMemberGradeTbl.CMemberGradeRecord = m_HeaderFormula.GradeRecord
             Dim oParam As TRecordBase = m_HeaderFormula.ShopParamRecord
-            Dim bProductDiscount As Boolean = m_ProductRecord Is Nothing OrElse m_ProductRecord.IntValue("AllowDiscount") <> 0
-            Dim bProductScore As Boolean = m_ProductRecord Is Nothing OrElse m_ProductRecord.IntValue("AllowScore") <> 0
+            Dim bProductDiscount As Boolean = m_ProductRecord Is Nothing OrElse m_ProductRecord.IntValue("AllowDiscount") <> 0 OrElse Not ParamFlag(oParam, "AllowProductDiscount")
+            Dim bProductScore As Boolean = m_ProductRecord Is Nothing OrElse m_ProductRecord.IntValue("AllowScore") <> 0 OrElse Not ParamFlag(oParam, "AllowProductScore")
             Dim f As New CCalcFactor("会员级别")
             If oGrade IsNot Nothing Then
                 f.DiscountFactor = If(oGrade.DiccountFactor > 0, oGrade.DiccountFactor, 100)
@@ -142,7 +142,8 @@ Namespace Formulas
         ''' <summary>
         ''' DiscountFactor, UnitPriceDiscount, LineAmountDiscount, StoredScoreQty and MentionMoney of
         ''' the line. A pointed discount replaces the others; the product's AllowDiscount/AllowScore
-        ''' switch them off; the discount never goes below 会员级别最低折扣.
+        ''' switch them off; the discount never goes below 会员级别最低折扣. Points: the amount times
+        ''' the grade's, shop's and birthday's score factors (a walk-in customer earns none).
         ''' </summary>
         Public Overridable Sub CalculateFts()
             Dim dDiscount As Double = 1, dScore As Double = 0
@@ -157,9 +158,10 @@ Namespace Formulas
                 Dim dFloor As Double = m_HeaderFormula.App.CoreParameter.ConsumeParams.会员级别最低折扣
                 If dFloor > 0 AndAlso dDiscount * 100 < dFloor Then dDiscount = dFloor / 100
             End If
-            If bScore Then
+            If bScore AndAlso m_Factors(0).AllowScore > 0 Then
+                dScore = 1
                 For i As Integer = 0 To m_Factors.UBound
-                    If i <> 1 AndAlso m_Factors(i).AllowScore > 0 Then dScore += m_Factors(i).ScoreFactor / 100
+                    If i <> 1 AndAlso m_Factors(i).AllowScore > 0 Then dScore *= m_Factors(i).ScoreFactor / 100
                 Next
             End If
             With m_DetailRecord

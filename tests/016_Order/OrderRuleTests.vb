@@ -1,0 +1,256 @@
+Imports FirebirdSql.Data.FirebirdClient
+Imports VIPCardLibrary
+Imports VIPCardLibrary.Enums
+Imports VIPCardLibrary.Sales
+Imports VIPCardLibrary.Sales.Order
+Imports VIPCardLibrary.Formulas
+Imports VIPCardLibrary.Products
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>
+''' The order rules of Sales.Order and the formulas, on a fresh database from the shipped script,
+''' logged on as the seeded administrator (shop 1), run as the payment forms run them.
+''' </summary>
+Public Class OrderRuleTests
+    Implements IDisposable
+
+    Private ReadOnly m_DBFile As String
+    Private ReadOnly m_Ini As String
+
+    Public Sub New()
+        m_DBFile = TestDB.CreateFreshDB()
+        m_Ini = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(m_Ini, "[DBInfo]" & vbLf & "Server=127.0.0.1" & vbLf & "DBFile=" & m_DBFile & vbLf)
+        Exec("update Sys_Registry set StopProductInventory=1 where RegisterID=1")
+        Exec("update Sales_MemberGrade set DiccountFactor=90, ScoreFactor=10 where MemberGradeID=1")
+        g_App = Nothing
+        InitApp()
+        g_App.ReadDBPath(m_Ini)
+        Assert.True(mdlMain.ConnectToServer(""))
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If g_App IsNot Nothing AndAlso g_App.DB IsNot Nothing Then g_App.DB.Close()
+        g_App = Nothing
+        TestDB.DropDB(m_DBFile)
+        IO.File.Delete(m_Ini)
+    End Sub
+
+    Private Sub Exec(ByVal sql As String)
+        Using cn As New FbConnection(TestDB.ConnectionString(m_DBFile))
+            cn.Open()
+            Using cmd As New FbCommand(sql, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+    Private Function Scalar(ByVal sql As String) As Double
+        Return Val(g_App.DB.GetDataTable(sql).Rows(0)(0) & "")
+    End Function
+
+    Private Function NewMember(ByVal sCardNo As String, ByVal dValue As Double, ByVal dScore As Double) As CMemberTbl.CMemberRecord
+        Dim oRec As CMemberTbl.CMemberRecord = New CMemberTbl(g_App, False, False).NewRecord(lbeRecordState.rsAdded)
+        oRec.CardNo = sCardNo
+        oRec.MemberName = "M" & sCardNo
+        oRec.MemberGradeID = 1
+        Assert.True(oRec.SubmitExtend(False))
+        oRec.MemberDataRecord.SaveZeroData()
+        g_App.DB.ExecSql("update Sales_MemberData set StoredValueAmount=" & dValue & ", StoredScoreQty=" & dScore & " where MemberID=" & oRec.MemberID)
+        oRec.MemberDataRecord.GetDetail()
+        Return oRec
+    End Function
+
+    Private Function NewProduct(ByVal sCode As String, ByVal dPrice As Double) As CProductTbl.CProductRecord
+        Dim r As CProductTbl.CProductRecord = New CProductTbl(g_App).NewRecord(lbeRecordState.rsAdded)
+        r.ProductCode = sCode
+        r.ProductName = sCode
+        r.SalePrice = dPrice
+        r.FieldValue("AllowDiscount") = 1
+        r.FieldValue("AllowScore") = 1
+        Assert.True(r.SubmitExtend(False))
+        Return r
+    End Function
+
+    ''' <summary>A consumption order of nQty × product as frmMemberConsume builds it.</summary>
+    Private Function NewConsumption(ByVal oMember As CMemberTbl.CMemberRecord, ByVal oProduct As CProductTbl.CProductRecord, ByVal nQty As Integer) As CSalesOrderHeaderFormula
+        Dim oTbl As New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.Consume)
+        Dim h As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oTbl.NewRecord(lbeRecordState.rsAdded)
+        oTbl.CurRecord = h
+        Dim f As New CSalesOrderHeaderFormula(h, oMember)
+        Dim sdr As CSalesOrderDetailTbl.CSalesOrderDetailRecord = h.OrderDetailTbl.NewRecord(lbeRecordState.rsAdded)
+        h.OrderDetailTbl.Rows.AddObject(sdr, -1)
+        sdr.CopyDataFromProduct(oProduct)
+        sdr.QtyOrdered = nQty
+        Dim d As COrderDetailFormulaBase = f.Add(sdr, oProduct)
+        f.Add(d)
+        d.CalculateFts()
+        f.CalculateFts()
+        Return f
+    End Function
+
+    ''' <summary>The payment form's checkout: all paid by stored value; True when committed.</summary>
+    Private Function PayByStoredValue(ByVal f As COrderHeaderFormulaBase) As Boolean
+        f.Shipping()
+        f.CloseOrder()
+        Dim oInc As CIncreaseData = f.GenMemberIncreaseData()
+        With f.SalesOrderHeaderRecord
+            .ClearPayments()
+            .Payment_StoredVal = .TotalAmountDiscount
+            oInc.ConsumedAmount = .TotalAmountDiscount
+            oInc.ConsumedCount = 1
+            oInc.StoredValueAmount = -.Payment_StoredVal
+        End With
+        g_App.DB.BeginTransaction()
+        f.AddRecordsToBatchSubmit()
+        f.CheckOutOrder(oInc.StoredValueAmount)
+        If g_App.DB.HasError Then
+            g_App.DB.RollbackTransaction()
+            Return False
+        End If
+        g_App.DB.CommitTransaction()
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub Checkout_GradeDiscountAndPoints_WritesOrderHistoryBalanceAndStock_UndoReversesIt()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C1", 100, 0)
+        Dim oProduct As CProductTbl.CProductRecord = NewProduct("P1", 20)
+        Dim f As CSalesOrderHeaderFormula = NewConsumption(oMember, oProduct, 2)
+        Assert.Equal(36.0, f.SalesOrderHeaderRecord.TotalAmountDiscount)   ' 2 × 20 × 90%
+        Assert.Equal(4.0, f.SalesOrderHeaderRecord.StoredScoreQty)         ' 36 × 10%, rounded
+        Assert.True(PayByStoredValue(f))
+
+        Dim nOrderID As Integer = f.SalesOrderHeaderRecord.OrderID
+        Assert.Equal(36.0, Scalar("select Payment_StoredVal from Sales_OrderHeader where OrderID=" & nOrderID))
+        Assert.Equal(-36.0, Scalar("select StoredValueAmount from Sales_OrderHeader where OrderID=" & nOrderID))
+        Assert.Equal(18.0, Scalar("select UnitPriceDiscount from Sales_OrderDetail where OrderID=" & nOrderID))
+        Assert.Equal(-36.0, Scalar("select StoredValueAmount from Sales_MemberStoredValHistory where OrderID=" & nOrderID))
+        Assert.Equal(4.0, Scalar("select StoredScoreQty from Sales_MemberStoredValHistory where OrderID=" & nOrderID))
+        Assert.Equal(64.0, Scalar("select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(4.0, Scalar("select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(1.0, Scalar("select ConsumedCount from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(-2.0, Scalar("select Quantity from Prod_ProductInventory where ProductID=" & oProduct.ProductID))
+
+        ' undo as frmOrderManage does it: a record read back, then the undoer
+        Dim oTbl As New CSalesOrderHeaderTbl(g_App)
+        Dim rec As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oTbl.NewRecord(lbeRecordState.rsModified)
+        rec.OrderID = nOrderID
+        Assert.True(rec.CanDelete())
+        Assert.True(Undo.CUndoCreator.RunUndoer(Undo.CUndoCreator.gCreateUndoer(rec)))
+        Assert.Equal(100.0, Scalar("select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(0.0, Scalar("select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(0.0, Scalar("select AccTotalScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(0.0, Scalar("select Quantity from Prod_ProductInventory where ProductID=" & oProduct.ProductID))
+        Assert.Equal(1.0, Scalar("select DeleteFlag from Sales_OrderHeader where OrderID=" & nOrderID))
+        Assert.False(rec.CanDelete())
+    End Sub
+
+    <Fact>
+    Public Sub Checkout_StoredValueShort_IsRefusedAndRolledBack()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C2", 10, 0)
+        Dim oProduct As CProductTbl.CProductRecord = NewProduct("P2", 20)
+        Assert.False(PayByStoredValue(NewConsumption(oMember, oProduct, 2)))
+        Assert.Contains("储值余额不足", g_App.DB.Errors(0).Message)
+        Assert.Equal(0.0, Scalar("select count(*) from Sales_OrderHeader"))
+        Assert.Equal(10.0, Scalar("select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(0.0, Scalar("select count(*) from Prod_ProductInventory"))
+    End Sub
+
+    <Fact>
+    Public Sub Checkout_DiscountNotBelowTheGradeFloor()
+        Exec("update Sys_CoreParameter set ParamValue='95' where ParamName='会员级别最低折扣'")
+        Assert.True(g_App.Logon(1, "admin", "admin"))
+        Dim f As CSalesOrderHeaderFormula = NewConsumption(NewMember("C3", 0, 0), NewProduct("P3", 20), 1)
+        Assert.Equal(19.0, f.SalesOrderHeaderRecord.TotalAmountDiscount)
+    End Sub
+
+    <Fact>
+    Public Sub RuleTopUp_GivesItsBonus_AndSchedulesTheLaterGifts()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C4", 0, 0)
+        Exec("insert into Sales_MemberGradeStoreValueRule (MemberGradeID, LineNumber, RegisterID, StoredValueAmount, FirstGiveAmount, FirstGiveScoreQty, SeperateDays, GiveAmountEveryTime, GiveTotalCount) values (1, 1, 1, 100, 20, 5, 0, 10, 2)")
+        Dim h As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.ChargePoint).NewRecord(lbeRecordState.rsAdded)
+        Dim f As New CRuleStoreHeaderFormula(h, oMember)
+        f.SetStoredRule(f.MemberGradeTbl.MemberGradeStoreValueRuleTbl.Rows(0))
+        f.CalculateFts()
+        Assert.Equal(100.0, h.TotalAmountDiscount)
+        f.Shipping()
+        f.CloseOrder()
+        Dim oInc As CIncreaseData = f.GenMemberIncreaseData()
+        oInc.StoredValueAmount = 0                      ' the payment form: paid in cash
+        g_App.DB.BeginTransaction()
+        f.AddRecordsToBatchSubmit()
+        Assert.True(f.CheckOutOrder(oInc.StoredValueAmount))
+        g_App.DB.CommitTransaction()
+        Assert.Equal(120.0, Scalar("select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(5.0, Scalar("select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID))
+
+        Dim oSched As New CRuleStoredValHistoryTblEx(g_App)
+        oSched.TableAlias = "a"
+        oSched.LoadFromTable()
+        Dim r As CRuleStoredValHistoryTblEx.CRuleStoredValHistoryRecordEx = oSched.Rows(0)
+        Assert.True(r.IsTodayRun)
+        Assert.True(New CTimerStoreValueFormula(g_App, r).SubmitExtend())
+        Assert.Equal(130.0, Scalar("select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(1.0, Scalar("select GaveCount from Sales_RuleStoredValHistory"))
+    End Sub
+
+    <Fact>
+    Public Sub CountConsumption_SpendsPrepaidCounts_RefusedWhenShort()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C5", 0, 0)
+        Dim oProduct As CProductTbl.CProductRecord = NewProduct("S1", 50)
+        Exec("insert into Sales_MemberProductInventory (MemberID, ProductID, RegisterID, ProductName, Quantity) values (" & oMember.MemberID & "," & oProduct.ProductID & ", 1, 'S1', 5)")
+        For Each nQty As Integer In New Integer() {2, 4}
+            Dim h As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.计次消费单).NewRecord(lbeRecordState.rsAdded)
+            Dim f As New CCountConsumeHeaderFormula(h, oMember)
+            Dim sdr As CSalesOrderDetailTbl.CSalesOrderDetailRecord = h.OrderDetailTbl.NewRecord(lbeRecordState.rsAdded)
+            sdr.ProductID = oProduct.ProductID
+            sdr.UnitPriceDiscount = 50
+            sdr.QtyOrdered = nQty
+            h.OrderDetailTbl.Rows.AddObject(sdr, -1)
+            Dim d As New CCountConsumeDetailFormula(f, sdr, oProduct)
+            f.Add(d)
+            d.CalculateFts()
+            f.CalculateFts()
+            f.Shipping()
+            f.CloseOrder()
+            Dim oInc As CIncreaseData = f.GenMemberIncreaseData()
+            f.AddRecordsToBatchSubmit()
+            g_App.DB.BeginTransaction()
+            Dim bOk As Boolean = f.CheckOutOrder(oInc.StoredValueAmount)
+            If g_App.DB.HasError Then g_App.DB.RollbackTransaction() Else g_App.DB.CommitTransaction()
+            Assert.Equal(nQty = 2, bOk)
+        Next
+        Assert.Equal(3.0, Scalar("select Quantity from Sales_MemberProductInventory where MemberID=" & oMember.MemberID))
+        Assert.Equal(1.0, Scalar("select count(*) from Sales_OrderHeader where OrderType=" & CInt(lbeSalesOrderType.计次消费单)))
+    End Sub
+
+    <Fact>
+    Public Sub PointsToCash_ExchangeOrderWithNegativeCashAndPointsTakenOff()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C6", 0, 250)
+        ' as frmScoreExchangeMoney: 250 points at 100 points per yuan
+        Dim h As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.eMemberExchange).NewRecord(lbeRecordState.rsAdded)
+        Dim oHist As New CMemberStoredValHistoryTbl(g_App, oMember, h)
+        Dim hr As CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord = oHist.NewRecord(lbeRecordState.rsAdded)
+        hr.ReasonID = h.OrderType
+        hr.StoredScoreQty = -250
+        h.MemberID = oMember.MemberID
+        h.ClearPayments()
+        h.Payment_Cash = -Math.Round(250 / g_App.CoreParameter.ConsumeParams.积分抵现值, 2)
+        h.TotalAmount = h.Payment_Cash
+        h.TotalAmountDiscount = h.Payment_Cash
+        h.StoredScoreQty = hr.StoredScoreQty
+        g_App.DB.BeginTransaction()
+        h.SubmitExtend(False)
+        hr.SubmitExtend(False)
+        oMember.MemberDataRecord.IncreaseData.Clear()
+        oMember.MemberDataRecord.IncreaseData.StoredScoreQty = hr.StoredScoreQty
+        oMember.MemberDataRecord.OnUpdateCoreData(oMember.MemberDataRecord.IncreaseData)
+        Assert.False(g_App.DB.HasError)
+        g_App.DB.CommitTransaction()
+        Assert.Equal(-2.5, Scalar("select Payment_Cash from Sales_OrderHeader where OrderID=" & h.OrderID))
+        Assert.Equal(CDbl(h.OrderID), Scalar("select OrderID from Sales_MemberStoredValHistory where MemberID=" & oMember.MemberID))
+        Assert.False(String.IsNullOrEmpty(h.OrderNumber))
+        Assert.Equal(0.0, Scalar("select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID))
+    End Sub
+End Class
