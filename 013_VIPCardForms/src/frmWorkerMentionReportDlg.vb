@@ -312,11 +312,11 @@ Partial Public Class frmWorkerMentionReportDlg
   End Function
 #End Region
 
-  Public Function GetCurTabIndex() As Integer Implements VIPCardLibrary.Enquiry.IEnquiryReport.GetCurTabIndex
+  Public Function GetCurTabIndex() As Integer Implements IChartEnquiryReport.GetCurTabIndex
     Return TabControl1.SelectedIndex
   End Function
 
-  Public Function GetEnquiry(ByVal nTabIndex As Integer) As lbDataAccessHelper.lbnDataAccess.IEnquiry Implements VIPCardLibrary.Enquiry.IEnquiryReport.GetEnquiry
+  Public Function GetEnquiry(ByVal nTabIndex As Integer) As lbDataAccessHelper.lbnDataAccess.IEnquiry Implements IChartEnquiryReport.GetEnquiry
     Return Nothing
   End Function
 

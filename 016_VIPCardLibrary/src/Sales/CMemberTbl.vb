@@ -153,7 +153,7 @@ Namespace Sales
         ''' <summary>The members' prepaid product counts (Sales_MemberProductInventory).</summary>
         Public ReadOnly Property MemberProductInventoryTbl() As TVIPCardTable
             Get
-                If m_MemberProductInventoryTbl Is Nothing Then m_MemberProductInventoryTbl = New TVIPCardTable(App, "Sales_MemberProductInventory", "会员计次")
+                If m_MemberProductInventoryTbl Is Nothing Then m_MemberProductInventoryTbl = New Order.CMemberProductInventoryTbl(App, Nothing)
                 Return m_MemberProductInventoryTbl
             End Get
         End Property

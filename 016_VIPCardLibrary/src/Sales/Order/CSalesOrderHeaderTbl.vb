@@ -124,6 +124,12 @@ Namespace Sales.Order
                 If t.HasOrderType Then FieldValue("OrderType") = CInt(t.OrderType)
             End Sub
 
+            Public Shadows ReadOnly Property Table() As CSalesOrderHeaderTbl
+                Get
+                    Return CType(MyBase.Table, CSalesOrderHeaderTbl)
+                End Get
+            End Property
+
             ''' <summary>Amount the customer handed over beyond the total (shown as change, not stored).</summary>
             Public Property TmpMemberRemainMoney As Double
 
