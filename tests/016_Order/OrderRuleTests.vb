@@ -113,7 +113,7 @@ Public Class OrderRuleTests
     End Function
 
     <Fact>
-    Public Sub Checkout_GradeDiscountAndPoints_WritesOrderHistoryBalanceAndStock_UndoReversesIt()
+    Public Sub Checkout_GradeDiscountAndPoints_WritesOrderHistoryBalanceAndStock_SummedThenUndone()
         Dim oMember As CMemberTbl.CMemberRecord = NewMember("C1", 100, 0)
         Dim oProduct As CProductTbl.CProductRecord = NewProduct("P1", 20)
         Dim f As CSalesOrderHeaderFormula = NewConsumption(oMember, oProduct, 2)
@@ -132,6 +132,15 @@ Public Class OrderRuleTests
         Assert.Equal(1.0, Scalar("select ConsumedCount from Sales_MemberData where MemberID=" & oMember.MemberID))
         Assert.Equal(-2.0, Scalar("select Quantity from Prod_ProductInventory where ProductID=" & oProduct.ProductID))
 
+        ' the day's summary as frmSummaryReport reads it
+        Dim oSum As Summary.CSummaryReportTbl.CSummaryReportRecord = New Summary.CSummaryReportTbl(g_App).NewRecord(lbeRecordState.rsAdded)
+        oSum.StartTime = Today
+        oSum.EndTime = Today.AddDays(1)
+        oSum.GetSalesOrderHeaderDatas()
+        Assert.Equal(36.0, oSum.I_SalesNormalAmount.Result)
+        Assert.Equal(-36.0, oSum.I_StoredValDeducted.Result)
+        Assert.Equal(4.0, oSum.I_StoredScoreAdded.Result)
+
         ' undo as frmOrderManage does it: a record read back, then the undoer
         Dim oTbl As New CSalesOrderHeaderTbl(g_App)
         Dim rec As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oTbl.NewRecord(lbeRecordState.rsModified)
@@ -144,6 +153,9 @@ Public Class OrderRuleTests
         Assert.Equal(0.0, Scalar("select Quantity from Prod_ProductInventory where ProductID=" & oProduct.ProductID))
         Assert.Equal(1.0, Scalar("select DeleteFlag from Sales_OrderHeader where OrderID=" & nOrderID))
         Assert.False(rec.CanDelete())
+        oSum.GetSalesOrderHeaderDatas()
+        Assert.Equal(0.0, oSum.I_SalesNormalAmount.Result)
+        Assert.Equal(1.0, oSum.I_DeletedOrderCount.Result)
     End Sub
 
     <Fact>

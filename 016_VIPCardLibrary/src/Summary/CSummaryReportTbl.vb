@@ -66,7 +66,7 @@ Namespace Summary
     ''' new members, count consumptions.
     ''' </summary>
     Public Class CSummaryReportTbl
-        Inherits TVIPCardTable
+        Inherits TTableBase
 
         Public Sub New(ByVal oApp As TApplicationBase)
             MyBase.New(oApp, "Sales_SummaryReport", "营业汇总")

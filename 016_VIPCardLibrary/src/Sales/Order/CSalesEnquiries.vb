@@ -315,9 +315,9 @@ Namespace Sales.Order
         End Function
     End Class
 
-    ''' <summary>The columns of the 拨比 enquiry with their header texts.</summary>
+    ''' <summary>The columns of the 拨比 enquiry with their header texts (no table of its own).</summary>
     Public Class CBobiFormatTbl
-        Inherits TVIPCardTable
+        Inherits TTableBase
 
         Public Sub New(ByVal oApp As TApplicationBase)
             MyBase.New(oApp, "Sales_Bobi", "拨比")
@@ -329,9 +329,9 @@ Namespace Sales.Order
         End Sub
     End Class
 
-    ''' <summary>The total columns of the sales reports with their header texts and formats.</summary>
+    ''' <summary>The total columns of the sales reports with their header texts and formats (no table of its own).</summary>
     Public Class CSalesTotalFormatTbl
-        Inherits TVIPCardTable
+        Inherits TTableBase
 
         Public Sub New(ByVal oApp As TApplicationBase)
             MyBase.New(oApp, "Sales_TotalFormat", "销售汇总")
