@@ -265,4 +265,76 @@ Public Class OrderRuleTests
         Assert.False(String.IsNullOrEmpty(h.OrderNumber))
         Assert.Equal(0.0, Scalar("select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID))
     End Sub
+
+    <Fact>
+    Public Sub Return_GivesStockBackTakesPointsAndRefunds_CountsTheReturnedQuantity()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C7", 100, 0)
+        Dim oProduct As CProductTbl.CProductRecord = NewProduct("P7", 20)
+        Dim f As CSalesOrderHeaderFormula = NewConsumption(oMember, oProduct, 2)
+        Assert.True(PayByStoredValue(f))
+        Dim oRef As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = New CSalesOrderHeaderTbl(g_App).NewRecord(lbeRecordState.rsModified)
+        oRef.OrderID = f.SalesOrderHeaderRecord.OrderID
+        Assert.True(oRef.GetDetail())
+
+        ' one of the two units comes back, paid back to the stored value
+        Dim h As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.退货单).NewRecord(lbeRecordState.rsAdded)
+        Dim r As New CRejectedOrderHeaderFormula(h, oMember, oRef)
+        Dim sdr As CSalesOrderDetailTbl.CSalesOrderDetailRecord = h.OrderDetailTbl.NewRecord(lbeRecordState.rsAdded)
+        sdr.CopyFrom(oRef.OrderDetailTbl.Rows(0))
+        h.OrderDetailTbl.Rows.AddObject(sdr, -1)
+        Dim d As COrderDetailFormulaBase = r.Add(sdr, oProduct)
+        sdr.QtyOrdered = 1
+        r.Add(d)
+        d.CalculateFts()
+        r.CalculateFts()
+        Assert.Equal(-18.0, h.TotalAmountDiscount)
+        Assert.Equal(-2.0, h.StoredScoreQty)
+        r.Shipping()
+        r.CloseOrder()
+        r.GenMemberIncreaseData()
+        g_App.DB.BeginTransaction()
+        r.AddRecordsToBatchSubmit()
+        Assert.True(r.CheckOutOrder(18))
+        g_App.DB.CommitTransaction()
+        Assert.Equal(82.0, Scalar("select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(2.0, Scalar("select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(-1.0, Scalar("select Quantity from Prod_ProductInventory where ProductID=" & oProduct.ProductID))
+        Assert.Equal(1.0, Scalar("select QtyRejected from Sales_OrderDetail where OrderID=" & oRef.OrderID))
+    End Sub
+
+    <Fact>
+    Public Sub SuspendedOrder_ParkedListedAndTakenUp_MovesNothing()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C8", 100, 0)
+        Dim f As CSalesOrderHeaderFormula = NewConsumption(oMember, NewProduct("P8", 20), 3)
+        ' parked as frmMemberConsume.btnSuspend does it
+        Dim oHCache As New CSalesOrderHeaderCacheTbl(g_App, lbeSalesOrderType.Consume)
+        Dim oCache As CSalesOrderDetailCacheTbl = CType(oHCache.OrderDetailTbl, CSalesOrderDetailCacheTbl)
+        Dim oLister As New TBatchSubmit(g_App)
+        Dim pdr As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oHCache.NewRecord(lbeRecordState.rsAdded)
+        oHCache.CurRecord = pdr
+        f.SalesOrderHeaderRecord.OrderDetailTbl.SetLineNumbers()
+        pdr.CopyFrom(f.SalesOrderHeaderRecord)
+        oLister.Add(pdr)
+        Dim odr As CSalesOrderDetailTbl.CSalesOrderDetailRecord = oCache.NewRecord(lbeRecordState.rsAdded)
+        odr.CopyFrom(f.SalesOrderHeaderRecord.OrderDetailTbl.Rows(0))
+        oCache.Rows.AddObject(odr, -1)
+        oLister.Add(odr)
+        g_App.DB.BeginTransaction()
+        oLister.SubmitExtend(False)
+        Assert.False(g_App.DB.HasError)
+        g_App.DB.CommitTransaction()
+        Assert.Equal(100.0, Scalar("select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID))
+        Assert.Equal(0.0, Scalar("select count(*) from Prod_ProductInventory"))
+
+        ' listed and taken up as frmSuspendOrder does it
+        Dim oList As New CSalesOrderHeaderCacheTbl(g_App, lbeSalesOrderType.SingleSuspend)
+        oList.LoadFromTable()
+        Assert.Equal(1, oList.Rows.Count)
+        oList.CurOrderHeaderRecord = oList.Rows(0)
+        oList.OrderDetailTbl.LoadFromTable()
+        Assert.Equal(oMember.MemberID, oList.CurOrderHeaderRecord.MemberID)
+        Assert.Equal(3.0, CType(oList.OrderDetailTbl.Rows(0), CSalesOrderDetailTbl.CSalesOrderDetailRecord).QtyOrdered)
+        Assert.True(oList.CurOrderHeaderRecord.Delete())
+        Assert.Equal(0.0, Scalar("select count(*) from Sales_OrderHeaderCache") + Scalar("select count(*) from Sales_OrderDetailCache"))
+    End Sub
 End Class

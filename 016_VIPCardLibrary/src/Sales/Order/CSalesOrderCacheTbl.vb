@@ -11,8 +11,9 @@ Namespace Sales.Order
     Public Class CSalesOrderHeaderCacheTbl
         Inherits CSalesOrderHeaderTbl
 
+        ''' <summary>eOrderType: the type the parked orders keep; SingleSuspend: the list of all parked orders.</summary>
         Public Sub New(ByVal oApp As TApplicationBase, ByVal eOrderType As lbeSalesOrderType)
-            MyBase.New(oApp, "Sales_OrderHeaderCache", CInt(eOrderType))
+            MyBase.New(oApp, "Sales_OrderHeaderCache", If(eOrderType = lbeSalesOrderType.SingleSuspend, C_AllTypes, CInt(eOrderType)))
         End Sub
 
         Protected Friend Overrides Function CreateOrderDetailTbl(ByVal oOwner As CSalesOrderHeaderRecord) As CSalesOrderDetailTbl

@@ -398,6 +398,13 @@ Namespace Sales.Order
                 Return True
             End Function
 
+            ''' <summary>Deletes the order with its lines (a suspended order taken up again).</summary>
+            Public Overrides Function Delete() As Boolean
+                If Not MyBase.Delete() Then Return False
+                DB.ExecSql(DB.DeleteHead() & " " & OrderDetailTbl.TableName & " where OrderID=" & CStr(OrderID))
+                Return Not DB.HasError
+            End Function
+
             Public Overrides Function GetSysLogText() As String
                 Return "单号:" & OrderNumber & ",金额:" & CStr(TotalAmountDiscount) & ",积分:" & CStr(StoredScoreQty)
             End Function
