@@ -170,11 +170,23 @@ Public Class OrderRuleTests
     End Sub
 
     <Fact>
-    Public Sub Checkout_DiscountNotBelowTheGradeFloor()
-        Exec("update Sys_CoreParameter set ParamValue='95' where ParamName='会员级别最低折扣'")
+    Public Sub Checkout_TimeSectionAndWholeOrderRules_DiscountNotBelowTheGradeFloor()
+        ' today's weekday uses a time frame at 50% discount and 200% points; orders up to 1000 get 90% and 10% extra points
+        Exec("update Sales_ShopParameter set AllowTimeSectionRule=1, AllowWholeOrderRule=1 where ShopID=1")
+        Exec("insert into Sales_TimeFrameH (TimeFrameID, RegisterID, TFName) values (1, 1, 'T')")
+        Exec("insert into Sales_TimeFrameD (LineID, TimeFrameID, RegisterID, StartTime, EndTime, DiscountFactor, ScoreFactor) values (1, 1, 1, '2000-01-01 00:00:00', '2000-01-01 23:59:59', 50, 200)")
+        Dim nWeekDay As Integer = If(Today.DayOfWeek = DayOfWeek.Sunday, 7, CInt(Today.DayOfWeek))
+        Exec("insert into Sales_ShopParamTimeRule (ShopID, RuleType, LineNumber, RegisterID, DayOfWeek, TimeFrameID) values (1, 3, 1, 1, " & nWeekDay & ", 1)")
+        Exec("insert into Sales_ShopParamOrderRule (ShopID, LineNumber, RegisterID, OrderAmountFrom, OrderAmountTo, DiscountSpecialFavour, ScoreSpecialFavour) values (1, 1, 1, 0, 1000, 90, 10)")
+        Exec("update Sys_CoreParameter set ParamValue='50' where ParamName='会员级别最低折扣'")
         Assert.True(g_App.Logon(1, "admin", "admin"))
         Dim f As CSalesOrderHeaderFormula = NewConsumption(NewMember("C3", 0, 0), NewProduct("P3", 20), 1)
-        Assert.Equal(19.0, f.SalesOrderHeaderRecord.TotalAmountDiscount)
+        ' 90% grade × 50% time = 45%, raised to the 50% floor: 10.00; whole order 90%: 9.00
+        Assert.Equal(10.0, f.SalesOrderHeaderRecord.TotalAmountPayable)
+        Assert.Equal(9.0, f.SalesOrderHeaderRecord.TotalAmountDiscount)
+        ' points: 10.00 × 10% × 200% = 2, plus 10% of 10.00 for the whole order = 3
+        Assert.Equal(3.0, f.SalesOrderHeaderRecord.StoredScoreQty)
+        Assert.Contains("整单优惠90%", f.GetWholeOrderRuleDesc())
     End Sub
 
     <Fact>

@@ -91,7 +91,7 @@ Namespace Formulas
             End Get
         End Property
 
-        ''' <summary>Reads the factors of the line (grade, product, shop, birthday, pointed discount).</summary>
+        ''' <summary>Reads the factors of the line (grade, product, shop, birthday, time section, pointed discount).</summary>
         Public Overridable Sub LoadCalcParameters()
             m_Factors.Clear()
             Dim oGrade As CMemberGradeTbl.CMemberGradeRecord = m_HeaderFormula.GradeRecord
@@ -126,7 +126,15 @@ Namespace Formulas
                 f.AllowScore = If(f.ScoreFactor > 0, 1, 0)
             End If
             m_Factors.Add(f)
-            m_Factors.Add(New CCalcFactor("时段"))
+            f = New CCalcFactor("时段")
+            Dim oSection As TRecordBase = m_HeaderFormula.TimeSectionRow(m_DetailRecord.ProductID)
+            If oSection IsNot Nothing Then
+                f.DiscountFactor = Val(oSection.FieldValue("DiscountFactor") & "")
+                f.ScoreFactor = Val(oSection.FieldValue("ScoreFactor") & "")
+                f.AllowDiscount = If(f.DiscountFactor > 0, 1, 0)
+                f.AllowScore = If(f.ScoreFactor > 0, 1, 0)
+            End If
+            m_Factors.Add(f)
             f = New CCalcFactor("指定")
             If m_DetailRecord.DiscountFactorPointed > 0 Then
                 f.DiscountFactor = m_DetailRecord.DiscountFactorPointed * 100
@@ -244,6 +252,7 @@ Namespace Formulas
         Private m_ShopParamTbl As CShopParameterTbl
         Private m_ShopParamRecord As TRecordBase
         Private m_ConsumeMentionTbl As HumanResources.CEmployeeConsumeMentionTbl
+        Private m_Sections As List(Of TRecordBase)
 
         Public Sub New(ByVal oSalesOrderHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord, ByVal oMemberRecord As CMemberTbl.CMemberRecord)
             m_HeaderRecord = oSalesOrderHeaderRecord
@@ -306,6 +315,63 @@ Namespace Formulas
                 Return m_ConsumeMentionTbl
             End Get
         End Property
+        ''' <summary>
+        ''' The time section in force now for the product (a section of the product before one of
+        ''' all products), when the shop enables time rules: today's time frame comes from a special
+        ''' date, else a yearly date range, else a monthly day range, else the weekday (1 = Monday).
+        ''' </summary>
+        Friend Function TimeSectionRow(ByVal nProductID As Integer) As TRecordBase
+            If m_Sections Is Nothing Then
+                m_Sections = New List(Of TRecordBase)
+                Dim oParam As TRecordBase = ShopParamRecord
+                If oParam Is Nothing OrElse Val(oParam.FieldValue("AllowTimeSectionRule") & "") = 0 OrElse m_MemberRecord Is Nothing OrElse m_MemberRecord.IsFIT() Then Return Nothing
+                Dim nFrame As Integer = TodaysTimeFrame()
+                If nFrame <= 0 Then Return Nothing
+                Dim t As New CTimeFrameDTbl(App)
+                t.UserFilterWhere = "TimeFrameID=" & CStr(nFrame) & " and DeleteFlag=0"
+                t.LoadFromTable()
+                Dim tNow As TimeSpan = Now.TimeOfDay
+                For i As Integer = 0 To t.Rows.UBound
+                    Dim r As TRecordBase = t.Rows(i)
+                    If IsDate(r.FieldValue("StartTime")) AndAlso IsDate(r.FieldValue("EndTime")) AndAlso
+                        CDate(r.FieldValue("StartTime")).TimeOfDay <= tNow AndAlso tNow <= CDate(r.FieldValue("EndTime")).TimeOfDay Then m_Sections.Add(r)
+                Next
+            End If
+            Dim oAll As TRecordBase = Nothing
+            For Each r As TRecordBase In m_Sections
+                Dim n As Integer = CInt(Val(r.FieldValue("ProductID") & ""))
+                If n = nProductID AndAlso n > 0 Then Return r
+                If n = 0 AndAlso oAll Is Nothing Then oAll = r
+            Next
+            Return oAll
+        End Function
+        Private Function TodaysTimeFrame() As Integer
+            Dim d As Date = Today
+            For Each t As CShopParamTimeRuleTbl In New CShopParamTimeRuleTbl() {m_ShopParamTbl.SpecialDateTimeRuleTbl, m_ShopParamTbl.EverYearTimeRuleTbl, m_ShopParamTbl.EveryMonthTimeRuleTbl, m_ShopParamTbl.EveryWeekTimeRuleTbl}
+                t.LoadFromTable()
+                For i As Integer = 0 To t.Rows.UBound
+                    Dim r As CShopParamTimeRuleTbl.CShopParamTimeRuleRecord = CType(t.Rows(i), CShopParamTimeRuleTbl.CShopParamTimeRuleRecord)
+                    If r.TimeFrameID <= 0 Then Continue For
+                    Dim bIn As Boolean = False
+                    If t.RuleType = CShopParamTimeRuleTbl.C_EveryWeek Then
+                        bIn = r.DayOfWeek = If(d.DayOfWeek = System.DayOfWeek.Sunday, 7, CInt(d.DayOfWeek))
+                    ElseIf IsDate(r.FieldValue("StartDate")) AndAlso IsDate(r.FieldValue("EndDate")) Then
+                        Dim d1 As Date = CDate(r.FieldValue("StartDate")), d2 As Date = CDate(r.FieldValue("EndDate"))
+                        Select Case t.RuleType
+                            Case CShopParamTimeRuleTbl.C_EveryYear
+                                bIn = d.Month * 100 + d.Day >= d1.Month * 100 + d1.Day AndAlso d.Month * 100 + d.Day <= d2.Month * 100 + d2.Day
+                            Case CShopParamTimeRuleTbl.C_EveryMonth
+                                bIn = d.Day >= d1.Day AndAlso d.Day <= d2.Day
+                            Case Else
+                                bIn = d >= d1.Date AndAlso d <= d2.Date
+                        End Select
+                    End If
+                    If bIn Then Return r.TimeFrameID
+                Next
+            Next
+            Return 0
+        End Function
+
         Friend ReadOnly Property IsMemberBirthday() As Boolean
             Get
                 If m_MemberRecord Is Nothing OrElse m_MemberRecord.IsFIT() Then Return False
