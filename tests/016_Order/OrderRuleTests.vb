@@ -349,4 +349,30 @@ Public Class OrderRuleTests
         Assert.True(oList.CurOrderHeaderRecord.Delete())
         Assert.Equal(0.0, Scalar("select count(*) from Sales_OrderHeaderCache") + Scalar("select count(*) from Sales_OrderDetailCache"))
     End Sub
+
+    <Fact>
+    Public Sub Commission_ByTheConsumptionRule_OrSplitOverTheProductsSteps()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C9", 0, 0)
+        Dim oProduct As CProductTbl.CProductRecord = NewProduct("P9", 20)
+        Exec("insert into HR_EmployeeConsumeMention (MentionID, RegisterID, ShopID, ProductID, CashMentionType, CashMentionValue, CashMentionValue2) values (1, 1, 0, " & oProduct.ProductID & ", 0, 10, 20)")
+        Exec("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionType, MentionValue, MentionValue2) values (1, " & oProduct.ProductID & ", 1, 1, 2, 3)")
+        Exec("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionType, MentionValue, MentionValue2) values (2, " & oProduct.ProductID & ", 2, 0, 5, 5)")
+        Dim f As CSalesOrderHeaderFormula = NewConsumption(oMember, oProduct, 2)
+        Dim d As COrderDetailFormulaBase = f.ItemByProduct(oProduct.ProductID)
+        Dim sdr As CSalesOrderDetailTbl.CSalesOrderDetailRecord = d.DetailRecord
+        sdr.SalesWorkerID = 1
+        d.CalculateFts()
+        Assert.Equal(3.6, sdr.MentionMoney)                ' 10% of 36
+        sdr.SalesWorkerPointed = True
+        d.CalculateFts()
+        Assert.Equal(7.2, sdr.MentionMoney)                ' designated worker: 20%
+        ' split over the product's steps, the first one with a designated worker
+        d.ProductMentionTblWorker.LoadFromTable()
+        d.ProductMentionTblWorker.Rows(0).FieldValue("SalesWorkerID") = 1
+        d.ProductMentionTblWorker.Rows(0).FieldValue("SalesWorkerPointed") = 1
+        d.ProductMentionTblWorker.Rows(1).FieldValue("SalesWorkerID") = 1
+        sdr.SalesWorkerID = COrderDetailFormulaBase.C_MultiMentioned
+        d.CalculateFts()
+        Assert.Equal(7.8, sdr.MentionMoney)                ' 2 × 3 + 5% of 36
+    End Sub
 End Class
