@@ -50,6 +50,9 @@ Namespace Sales.Order
         Public Sub New(ByVal oHeaderTbl As CSalesOrderHeaderTbl)
             MyBase.New(oHeaderTbl, "销售单")
             AddHeaderColumns()
+            Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+            Fields("OpUserID").ComboBoxFillItems = VIPApp.AllUserComboBoxFillItems
+            Fields("SalesWorkerID").ComboBoxFillItems = Fields("OpUserID").ComboBoxFillItems
         End Sub
         Protected Overrides Function OnGetInnerSql(ByVal sWhere As String) As String
             Return HeadersSql(sWhere)

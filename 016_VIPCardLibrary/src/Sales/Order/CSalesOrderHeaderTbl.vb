@@ -57,6 +57,25 @@ Namespace Sales.Order
             AddField("OrderNote", "备注", MyDataCategory.General)
             AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
+            With Fields("MemberSex").ComboBoxFillItems
+                .Add(lbeSex.Male, "男")
+                .Add(lbeSex.Female, "女")
+            End With
+            With Fields("OrderType").ComboBoxFillItems
+                .Add(lbeSalesOrderType.Consume, "消费")
+                .Add(lbeSalesOrderType.ChargePoint, "充值")
+                .Add(lbeSalesOrderType.smMemberStorePoint, "充次")
+                .Add(lbeSalesOrderType.SaleCard, "售卡")
+                .Add(lbeSalesOrderType.计次消费单, "计次消费")
+                .Add(lbeSalesOrderType.退货单, "退货")
+                .Add(lbeSalesOrderType.退款单, "退款")
+                .Add(lbeSalesOrderType.eMemberExchange, "兑换")
+                .Add(lbeSalesOrderType.smInvestment, "理财")
+                .Add(lbeSalesOrderType.smClosingInvestment, "理财结算")
+                .Add(lbeSalesOrderType.simInitStock, "初始库存")
+                .Add(lbeSalesOrderType.smStockUpdate, "库存调整")
+                .Add(lbeSalesOrderType.eCardRenew, "续卡")
+            End With
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase
