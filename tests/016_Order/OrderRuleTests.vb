@@ -375,4 +375,27 @@ Public Class OrderRuleTests
         d.CalculateFts()
         Assert.Equal(7.8, sdr.MentionMoney)                ' 2 × 3 + 5% of 36
     End Sub
+
+    <Fact>
+    Public Sub Reports_SumTheOrdersLines_ByProductMemberAndWorker()
+        Dim oMember As CMemberTbl.CMemberRecord = NewMember("C10", 100, 0)
+        Dim oProduct As CProductTbl.CProductRecord = NewProduct("P10", 20)
+        For i As Integer = 1 To 2
+            Dim f As CSalesOrderHeaderFormula = NewConsumption(oMember, oProduct, i)
+            Assert.True(PayByStoredValue(f))
+        Next
+        Dim oTbl As New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.Consume)
+        Dim t As DataTable = New CSalesTotalEnquiry(oTbl, CSalesTotalEnquiry.lbeGroupByOption.eProduct).GetDataTable()
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(3.0, CDbl(t.Rows(0)("QtyOrdered")))
+        Assert.Equal(54.0, CDbl(t.Rows(0)("LineAmountDiscount")))
+        t = New CMemberTotalEnquiry(oTbl, CMemberTotalEnquiry.lbeGroupByOption.eMember).GetDataTable()
+        Assert.Equal(2, CInt(t.Rows(0)("OrderCount")))
+        Assert.Equal(-54.0, CDbl(t.Rows(0)("StoredValueAmount")))
+        Dim oRej As New CSalesRejectedHeadEnquiry(oTbl)
+        oRej.UserFilterWhere = "MemberID=" & oMember.MemberID
+        Assert.Equal(2, oRej.GetDataTable().Rows.Count)
+        t = New CCalcBobiEnquiry(oTbl, CCalcBobiEnquiry.lbeGroupByOption.Product).GetDataTable()
+        Assert.Equal(54.0, CDbl(t.Rows(0)("LineAmountDiscount")))
+    End Sub
 End Class

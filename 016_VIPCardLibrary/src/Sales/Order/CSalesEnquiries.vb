@@ -302,13 +302,12 @@ Namespace Sales.Order
         End Property
 
         Protected Overrides Function OnGetInnerSql(ByVal sWhere As String) As String
-            Dim sKey As String
+            Dim sKey As String, sGroup As String
             Select Case GroupByOption
-                Case lbeGroupByOption.SalesWorker : sKey = "'' as GroupKey,b.SalesWorkerID as SalesWorkerID"
-                Case lbeGroupByOption.Product : sKey = "b.ProductName as GroupKey,0 as SalesWorkerID"
-                Case Else : sKey = "a.OrderNumber as GroupKey,0 as SalesWorkerID"
+                Case lbeGroupByOption.SalesWorker : sKey = "'' as GroupKey,b.SalesWorkerID as SalesWorkerID" : sGroup = "b.SalesWorkerID"
+                Case lbeGroupByOption.Product : sKey = "b.ProductName as GroupKey,0 as SalesWorkerID" : sGroup = "b.ProductName"
+                Case Else : sKey = "a.OrderNumber as GroupKey,0 as SalesWorkerID" : sGroup = "a.OrderNumber"
             End Select
-            Dim sGroup As String = Split(Split(sKey, ",")(0), " as ")(0) & "," & Split(Split(sKey, ",")(1), " as ")(0)
             Return "select " & sKey & ",sum(b.LineAmountDiscount) as LineAmountDiscount,sum(b.MentionMoney) as MentionMoney," &
                 "case when sum(b.LineAmountDiscount)=0 then 0 else sum(b.MentionMoney)*100/sum(b.LineAmountDiscount) end as BobiRate" &
                 LinesFrom() & WhereOf(HeaderWhere(), sWhere) & " group by " & sGroup
