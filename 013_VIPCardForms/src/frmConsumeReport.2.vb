@@ -10,7 +10,7 @@ Partial Public Class frmConsumeReport
     ''' Built on first call and then reused, so every caller shares the same instance for the life
     ''' of the form.
     ''' </summary>
-    Public Function GetSalesTotalFormatTbl() As CSalesTotalFormatTbl Implements IFormEnquiryReport.GetSalesTotalFormatTbl
+    Public Function GetSalesTotalFormatTbl() As CSalesTotalFormatTbl
         If m_SalesTotalFormatTbl Is Nothing Then m_SalesTotalFormatTbl = New CSalesTotalFormatTbl(g_App)
         Return m_SalesTotalFormatTbl
     End Function
