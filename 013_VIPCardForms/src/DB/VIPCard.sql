@@ -241,18 +241,80 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 15);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 101);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10201);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10202);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10203);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10204);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10205);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10206);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10207);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10208);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10209);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10210);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 103);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10301);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 104);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10401);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10402);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10403);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10404);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10405);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10406);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10407);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10408);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10409);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10410);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10411);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10412);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10413);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10414);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10415);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10416);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10417);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10418);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10419);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10420);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10421);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10422);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10423);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10424);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 105);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10501);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10502);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10503);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10504);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10505);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10506);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 106);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 107);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10701);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10702);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10703);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 10704);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 108);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 109);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 110);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11001);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11002);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11003);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11004);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 111);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 112);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11201);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11202);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11203);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 11204);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 200);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 201);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 20101);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 20102);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 20103);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 20104);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 20105);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 20106);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 20107);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 2010701);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 2010702);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 202);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 203);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 204);
@@ -269,23 +331,77 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 307);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 308);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 309);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 310);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 31001);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 31002);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 3100201);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 3100202);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 3100203);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 311);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 312);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 313);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 31301);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 31302);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 31303);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 31304);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 400);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 401);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40101);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40102);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40103);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40104);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40105);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40106);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40107);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40108);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40109);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40110);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40111);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40112);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40113);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40114);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40115);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40116);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40117);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 402);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40201);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40202);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40203);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40204);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40205);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 403);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40301);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40302);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40303);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40304);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 404);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40401);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40402);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40403);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40404);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 405);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40501);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40502);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40503);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40504);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 406);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40601);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40602);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40603);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 40604);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 407);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 408);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 409);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 410);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 500);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 501);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 50101);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 50102);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 50103);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 50104);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 502);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 50201);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 50202);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 50203);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 503);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 504);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 505);
@@ -299,8 +415,16 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 601);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 602);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 603);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 604);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 60401);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 60402);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 60403);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 60404);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 60405);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 700);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 701);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 70101);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 70102);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 70103);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 702);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 703);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 800);
@@ -323,27 +447,67 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 900);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 901);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 902);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 903);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90301);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90302);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90303);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90304);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90305);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90306);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90307);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 904);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90401);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 9040101);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 9040102);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 9040103);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 9040104);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 9040105);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 9040106);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 905);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 906);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 907);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90701);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90702);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90703);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90704);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90705);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90706);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90707);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90708);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90709);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90710);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90711);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 908);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 909);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90901);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90902);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90903);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90904);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 910);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 911);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 91101);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 912);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 913);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 914);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 915);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 916);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 91601);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 91602);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1000);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1001);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1002);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1003);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100301);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100302);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100303);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100304);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1004);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1005);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1006);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1007);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100701);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100702);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100703);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 100704);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1008);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1009);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1010);
@@ -357,8 +521,18 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1017);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1018);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1019);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1020);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102001);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102002);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102003);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102004);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102005);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102006);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1021);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1022);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102201);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102202);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102203);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 102204);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1023);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1024);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1100);
@@ -366,6 +540,8 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1101);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1102);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1103);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1104);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1200);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1201);
 
 -- ==== Sys / Sys.Msg / HumanResources / AutoTasks (area Sys) ====
 -- Saved searches and sorts of the list forms, per main table (OwnerTableName).
@@ -1359,6 +1535,166 @@ CREATE TABLE Sales_MemberFile (
 -- The members' expand table: only its key until fields are added to it through the system table and field forms.
 CREATE TABLE Sales_MemberExpand (
     MemberID INTEGER NOT NULL PRIMARY KEY
+);
+
+-- ==== Sales.Order (orders, suspended orders, member counts, rule gift schedule, summary) ====
+-- Sales orders of every type (lbeSalesOrderType), StoredValueAmount/StoredScoreQty: the change to the member's balances.
+CREATE TABLE Sales_OrderHeader (
+    OrderID INTEGER NOT NULL PRIMARY KEY,
+    OrderNumber VARCHAR(30),
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    OrderType SMALLINT DEFAULT 0,
+    OrderType2 SMALLINT DEFAULT 0,
+    OrderDate TIMESTAMP,
+    MemberID INTEGER DEFAULT 0,
+    MemberSex SMALLINT DEFAULT 0,
+    SalesWorkerID INTEGER DEFAULT 0,
+    OpUserID INTEGER DEFAULT 0,
+    TotalAmount NUMERIC(18,2) DEFAULT 0,
+    TotalAmountPayable NUMERIC(18,2) DEFAULT 0,
+    OrderDiscountFactor NUMERIC(9,4) DEFAULT 1,
+    DiscountFactorPointed NUMERIC(9,4) DEFAULT 0,
+    DiscountUserID INTEGER DEFAULT 0,
+    WholeOrdDiscountAmount NUMERIC(18,2) DEFAULT 0,
+    RemoveZeroAmount NUMERIC(18,2) DEFAULT 0,
+    RemoveZeroUserID INTEGER DEFAULT 0,
+    TotalAmountDiscount NUMERIC(18,2) DEFAULT 0,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    Payment_Cash NUMERIC(18,2) DEFAULT 0,
+    Payment_StoredVal NUMERIC(18,2) DEFAULT 0,
+    Payment_BankCard NUMERIC(18,2) DEFAULT 0,
+    Payment_Other NUMERIC(18,2) DEFAULT 0,
+    Payment_ReplaceMoney NUMERIC(18,2) DEFAULT 0,
+    RefOrderID INTEGER DEFAULT 0,
+    OrderNote VARCHAR(255),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+CREATE INDEX IX_Sales_OrderHeader_Member ON Sales_OrderHeader (MemberID);
+CREATE INDEX IX_Sales_OrderHeader_Date ON Sales_OrderHeader (OrderDate);
+
+CREATE TABLE Sales_OrderDetail (
+    OrderID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    UnitPrice NUMERIC(18,2) DEFAULT 0,
+    DiscountFactor NUMERIC(9,4) DEFAULT 1,
+    UnitPriceDiscount NUMERIC(18,2) DEFAULT 0,
+    QtyOrdered NUMERIC(18,3) DEFAULT 0,
+    QtyPresent NUMERIC(18,3) DEFAULT 0,
+    QtyShipped NUMERIC(18,3) DEFAULT 0,
+    QtyRejected NUMERIC(18,3) DEFAULT 0,
+    LineAmountDiscount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    SalesWorkerID INTEGER DEFAULT 0,
+    SalesWorkerPointed SMALLINT DEFAULT 0,
+    MentionMoney NUMERIC(18,2) DEFAULT 0,
+    DiscountFactorPointed NUMERIC(9,4) DEFAULT 0,
+    DiscountUserID INTEGER DEFAULT 0,
+    PresentUserID INTEGER DEFAULT 0,
+    IsGift SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (OrderID, LineNumber)
+);
+
+-- Suspended (parked) orders, same columns.
+CREATE TABLE Sales_OrderHeaderCache (
+    OrderID INTEGER NOT NULL PRIMARY KEY,
+    OrderNumber VARCHAR(30),
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    OrderType SMALLINT DEFAULT 0,
+    OrderType2 SMALLINT DEFAULT 0,
+    OrderDate TIMESTAMP,
+    MemberID INTEGER DEFAULT 0,
+    MemberSex SMALLINT DEFAULT 0,
+    SalesWorkerID INTEGER DEFAULT 0,
+    OpUserID INTEGER DEFAULT 0,
+    TotalAmount NUMERIC(18,2) DEFAULT 0,
+    TotalAmountPayable NUMERIC(18,2) DEFAULT 0,
+    OrderDiscountFactor NUMERIC(9,4) DEFAULT 1,
+    DiscountFactorPointed NUMERIC(9,4) DEFAULT 0,
+    DiscountUserID INTEGER DEFAULT 0,
+    WholeOrdDiscountAmount NUMERIC(18,2) DEFAULT 0,
+    RemoveZeroAmount NUMERIC(18,2) DEFAULT 0,
+    RemoveZeroUserID INTEGER DEFAULT 0,
+    TotalAmountDiscount NUMERIC(18,2) DEFAULT 0,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    Payment_Cash NUMERIC(18,2) DEFAULT 0,
+    Payment_StoredVal NUMERIC(18,2) DEFAULT 0,
+    Payment_BankCard NUMERIC(18,2) DEFAULT 0,
+    Payment_Other NUMERIC(18,2) DEFAULT 0,
+    Payment_ReplaceMoney NUMERIC(18,2) DEFAULT 0,
+    RefOrderID INTEGER DEFAULT 0,
+    OrderNote VARCHAR(255),
+    DeleteFlag SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE Sales_OrderDetailCache (
+    OrderID INTEGER NOT NULL,
+    LineNumber INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    UnitPrice NUMERIC(18,2) DEFAULT 0,
+    DiscountFactor NUMERIC(9,4) DEFAULT 1,
+    UnitPriceDiscount NUMERIC(18,2) DEFAULT 0,
+    QtyOrdered NUMERIC(18,3) DEFAULT 0,
+    QtyPresent NUMERIC(18,3) DEFAULT 0,
+    QtyShipped NUMERIC(18,3) DEFAULT 0,
+    QtyRejected NUMERIC(18,3) DEFAULT 0,
+    LineAmountDiscount NUMERIC(18,2) DEFAULT 0,
+    StoredScoreQty NUMERIC(18,2) DEFAULT 0,
+    SalesWorkerID INTEGER DEFAULT 0,
+    SalesWorkerPointed SMALLINT DEFAULT 0,
+    MentionMoney NUMERIC(18,2) DEFAULT 0,
+    DiscountFactorPointed NUMERIC(9,4) DEFAULT 0,
+    DiscountUserID INTEGER DEFAULT 0,
+    PresentUserID INTEGER DEFAULT 0,
+    IsGift SMALLINT DEFAULT 0,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (OrderID, LineNumber)
+);
+
+-- The members' prepaid product counts.
+CREATE TABLE Sales_MemberProductInventory (
+    MemberID INTEGER NOT NULL,
+    ProductID INTEGER NOT NULL,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    ProductCode VARCHAR(50),
+    ProductName VARCHAR(100),
+    Quantity NUMERIC(18,3) DEFAULT 0,
+    Cut_Off_Date DATE,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
+    PRIMARY KEY (MemberID, ProductID)
+);
+
+-- Later gifts of rule top-ups (given by the timer task).
+CREATE TABLE Sales_RuleStoredValHistory (
+    HistoryID INTEGER NOT NULL PRIMARY KEY,
+    RegisterID INTEGER NOT NULL,
+    ShopID INTEGER DEFAULT 0,
+    MemberID INTEGER NOT NULL,
+    OrderID INTEGER DEFAULT 0,
+    StoreDate DATE,
+    StoredValueAmount NUMERIC(18,2) DEFAULT 0,
+    SeperateDays INTEGER DEFAULT 0,
+    GiveAmountEveryTime NUMERIC(18,2) DEFAULT 0,
+    GiveTotalCount INTEGER DEFAULT 0,
+    GaveCount INTEGER DEFAULT 0,
+    LastGiveDate DATE,
+    Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
 
 -- ==== Core2 (owner settings, shop contact fields) ====
