@@ -86,6 +86,25 @@ Public Class Core2Tests
     End Sub
 
     <Fact>
+    Public Sub QuickTopUp_BandOfTheAmountAndTheBounds()
+        g_App.DB.ExecSql("insert into Sales_MemberGradeQuickStore (MemberGradeID, LineNumber, RegisterID, StoredValueAmountFrom, StoredValueAmountTo, GivePercent) values (1, 1, 1, 100, 499.99, 5)")
+        g_App.DB.ExecSql("insert into Sales_MemberGradeQuickStore (MemberGradeID, LineNumber, RegisterID, StoredValueAmountFrom, StoredValueAmountTo, GivePercent) values (1, 2, 1, 500, 5000, 10)")
+        Dim oGrades As New CMemberGradeTbl(g_App)
+        Dim oGrade As CMemberGradeTbl.CMemberGradeRecord = oGrades.NewRecord(lbeRecordState.rsModified)
+        oGrade.MemberGradeID = 1
+        oGrades.CurRecord = oGrade
+        Dim oBands As CMemberGradeQuickStoreValueTbl = oGrades.MemberGradeQuickStoreValueTbl
+        Assert.Equal(10.0, oBands.FindByStoredValue(500).GivePercent)
+        Assert.Equal(5.0, oBands.FindByStoredValue(100).GivePercent)
+        Assert.Null(oBands.FindByStoredValue(99))
+        Assert.Null(oBands.FindByStoredValue(5001))
+        Dim fMin As Single, fMax As Single
+        oBands.GetMinMax(fMin, fMax)
+        Assert.Equal(100.0F, fMin)
+        Assert.Equal(5000.0F, fMax)
+    End Sub
+
+    <Fact>
     Public Sub MemberPassword_CheckedAgainstTheStoredHash()
         Dim oTbl As New CMemberTbl(g_App, True, False)
         Dim oMember As CMemberTbl.CMemberRecord = oTbl.NewRecord(lbeRecordState.rsAdded)

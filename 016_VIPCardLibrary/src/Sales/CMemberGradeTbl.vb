@@ -319,6 +319,31 @@ Namespace Sales
             Return New CMemberGradeQuickStoreValueRecord(Me)
         End Function
 
+        ''' <summary>The grade's bands (those held, else the stored ones of the grade).</summary>
+        Private Function Bands() As List(Of CMemberGradeQuickStoreValueRecord)
+            If Rows.Count = 0 AndAlso Trim(UserFilterWhere) <> "" Then LoadFromTable()
+            Dim l As New List(Of CMemberGradeQuickStoreValueRecord)
+            For i As Integer = 0 To Rows.UBound
+                l.Add(CType(Rows(i), CMemberGradeQuickStoreValueRecord))
+            Next
+            Return l
+        End Function
+
+        ''' <summary>The band the amount falls in (from ≤ amount ≤ to); Nothing when none.</summary>
+        Public Function FindByStoredValue(ByVal fAmount As Double) As CMemberGradeQuickStoreValueRecord
+            For Each r As CMemberGradeQuickStoreValueRecord In Bands()
+                If fAmount >= r.AmountFrom AndAlso fAmount <= r.AmountTo Then Return r
+            Next
+            Return Nothing
+        End Function
+
+        ''' <summary>The lowest and highest amount the bands take (0 and 0 without bands).</summary>
+        Public Sub GetMinMax(ByRef fMin As Single, ByRef fMax As Single)
+            Dim l As List(Of CMemberGradeQuickStoreValueRecord) = Bands()
+            fMin = If(l.Count = 0, 0, CSng(l.Min(Function(r) r.AmountFrom)))
+            fMax = If(l.Count = 0, 0, CSng(l.Max(Function(r) r.AmountTo)))
+        End Sub
+
         Public Class CMemberGradeQuickStoreValueRecord
             Inherits TSalesRecord
 
@@ -329,6 +354,16 @@ Namespace Sales
             Public ReadOnly Property GivePercent() As Double
                 Get
                     Return DblValue("GivePercent")
+                End Get
+            End Property
+            Public ReadOnly Property AmountFrom() As Double
+                Get
+                    Return DblValue("StoredValueAmountFrom")
+                End Get
+            End Property
+            Public ReadOnly Property AmountTo() As Double
+                Get
+                    Return DblValue("StoredValueAmountTo")
                 End Get
             End Property
             Public Overrides Function GetDescription() As String
