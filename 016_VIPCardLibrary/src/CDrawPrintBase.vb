@@ -9,7 +9,7 @@ Imports VIPCardLibrary.Enums
 ''' to OnMouseClickChartBarItem.
 ''' </summary>
 Public Class CDrawPrintBase
-    Private ReadOnly m_App As TVIPCardApplicationLib
+    Protected ReadOnly m_App As TVIPCardApplicationLib
     Private ReadOnly m_PrinterCateg As lbePrinterCateg
     Private WithEvents m_PageCtl As NetPageCtl
     Private ReadOnly m_Conditions As New List(Of String)
@@ -53,6 +53,18 @@ Public Class CDrawPrintBase
         OnPrintPage(oPage)
         Return oPage
     End Function
+
+    ''' <summary>
+    ''' Sizes the active page to its content: as wide as the content ending at ptLocation + szContent
+    ''' with the left margin again on the right, and at least as high as the content.
+    ''' </summary>
+    Public Sub AdjustCurPageSize(ByVal ptLocation As Point, ByVal szContent As Size)
+        Dim oPage As RptPage = ActivePage()
+        If oPage Is Nothing Then Return
+        Dim fWidth As Single = ptLocation.X + szContent.Width + MarginLeft
+        Dim fHeight As Single = Math.Max(oPage.Paper.PageSize.Height, ptLocation.Y + szContent.Height + MarginTop)
+        oPage.Paper.SetPaper(lbDrawEngine.dorteVel.Shapes.lbePaperType.USER, fWidth, fHeight)
+    End Sub
 
     Public Function NewBarChart(ByVal oPage As RptPage, ByVal sName As String) As RptHBarChart
         Dim oChart As New RptHBarChart(oPage, True, sName)

@@ -252,7 +252,7 @@ Namespace Printing
                         nTop = rxVBarChart.Bottom + MarginTop
 
                         '要求根据所给的信息，重新调整当前页面的内容宽度，以获得平衡的右边间距
-                        Me.vp.AdjustCurPageSize(rxVBarChart.Location, New Size(rxVBarChart.Width + nLeft, rxVBarChart.Height + MarginTop))
+                        AdjustCurPageSize(rxVBarChart.Location, New Size(rxVBarChart.Width + nLeft, rxVBarChart.Height + MarginTop))
                     End If
 
 					'设置新信息
@@ -295,7 +295,7 @@ Namespace Printing
                         nPrevProductID = nRowProductID
                         nPrevShopID1 = nPrevShopID
 
-                        Me.vp.AdjustCurPageSize(rxVBarChart.Location, New Size(rxVBarChart.Width + nLeft, rxVBarChart.Height + MarginTop))
+                        AdjustCurPageSize(rxVBarChart.Location, New Size(rxVBarChart.Width + nLeft, rxVBarChart.Height + MarginTop))
                     End If
 
 					'设置新信息
