@@ -25,7 +25,7 @@ Public Class frmMemberInvestRuleList
     End Function
     Public Sub OnGrd_CellDoubleClick(ByVal sender As Object, ByVal e As PositionEventArgs) Implements INetGridEnquiry.OnGrd_CellDoubleClick
         If grd.CurrentCell.IsValid() Then
-			Dim frm As Form = New frmMemberInvestRule(m_MemberInvestRuleTbl, eEditStatus.EDIT, grd.CurrentCell.Row)
+			Dim frm As Form = New frmMemberInvestRule(m_MemberInvestRuleTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
 			frm.ShowDialog(g_App.MainForm)
 		End If
     End Sub
@@ -166,7 +166,7 @@ Public Class frmMemberInvestRuleList
         m_MemberInvestRuleTbl.DataChanged = False
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
             m_MemberInvestRuleTbl.RelatedNetGrid = grd
-			frm = New frmMemberInvestRule(m_MemberInvestRuleTbl, eEditStatus.ADDNEW, Nothing)
+			frm = New frmMemberInvestRule(m_MemberInvestRuleTbl, lbeEditStatus.esNew, Nothing)
 			frm.ShowDialog()
             If m_MemberInvestRuleTbl.DataChanged Then
                 CtlDataNavigate1.RefreshEnquiry()
@@ -174,13 +174,13 @@ Public Class frmMemberInvestRuleList
             End If
         ElseIf InStr(e.Func.KeyValue, "Modify", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid() Then
-                frm = New frmMemberInvestRule(m_MemberInvestRuleTbl, eEditStatus.EDIT, grd.CurrentCell.Row)
+                frm = New frmMemberInvestRule(m_MemberInvestRuleTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
                 frm.ShowDialog()
             End If
         ElseIf InStr(e.Func.KeyValue, "Delete", CompareMethod.Text) > 0 Then
             If grd.CurrentCell.IsValid() Then
                 If MsgBox("你确定要删除此储值规则吗？", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo, MsgBoxStyle)) = MsgBoxResult.Yes Then
-                    Dim recInvestDef As CMemberInvestRuleRecord = CType(m_MemberInvestRuleTbl.NewRecord(eRecordState.DELETE), CMemberInvestRuleRecord)
+                    Dim recInvestDef As CMemberInvestRuleRecord = CType(m_MemberInvestRuleTbl.NewRecord(lbeRecordState.rsDeleted), CMemberInvestRuleRecord)
                     recInvestDef.GetValuesFromGridRow(grd.CurrentCell.Row, False)
                     ' The grid row is removed only after the commit, so the grid keeps the row
                     ' whenever PutToRecycle reports failure and the work is rolled back.
