@@ -851,6 +851,48 @@ Public Class frmMemberConsume
 
     End Sub
 
+    ''' <summary>
+    ''' A new empty consumption order for the member (0: walk-in customer): the member read, the
+    ''' order record and its formula made, the grid emptied, the stopped state left.
+    ''' </summary>
+    Private Sub CreateEmptySalesOrder(ByVal nMemberID As Integer)
+        grdDetail.Clear()
+        If m_IsStoppedState Then
+            pEnableControls(True)
+            m_IsStoppedState = False
+        End If
+        If nMemberID < 1 Then
+            m_MemberRecord = New CMemberTbl.CMemberFITRecord(m_MemberTbl)
+        Else
+            m_MemberRecord = CType(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
+            m_MemberRecord.MemberID = nMemberID
+            m_MemberRecord.GetDetail()
+            m_MemberRecord.SafeCreateMemberData()
+        End If
+        m_MemberTbl.CurRecord = m_MemberRecord
+
+        If m_SalesOrderHeaderTbl Is Nothing Then
+            m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.Consume)
+            m_SalesOrderHeaderTbl.Fields("MemberSex").AttachControl(txtMemberSex)
+        End If
+        m_CurSalesOrderHRecord = CType(m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        m_SalesOrderHeaderTbl.CurRecord = m_CurSalesOrderHRecord
+        m_CurSalesOrderHRecord.ShopID = g_App.OpShopID
+        m_CurSalesOrderHRecord.MemberID = m_MemberRecord.MemberID
+        m_CurSalesOrderHRecord.MemberSex = CType(m_MemberRecord.IntValue("Sex"), lbeSex)
+        m_CurSalesOrderHRecord.SetValuesToControls()
+        m_OrdHeaderFormula = New CSalesOrderHeaderFormula(m_CurSalesOrderHRecord, m_MemberRecord)
+
+        With m_CurSalesOrderHRecord.OrderDetailTbl
+            .Rows.Clear()
+            .FillGrid(grdDetail, CType(Nothing, DataTable))
+        End With
+        OnAfterFilledGrid()
+        CtlMemberInfo1.SetValuesToControl(m_MemberRecord)
+        OnCalcTotal()
+    End Sub
+
+
     Private Function OnUpdateOrderData() As Boolean
         Dim r As CSalesOrderDetailTbl.CSalesOrderDetailRecord
         Dim dr As beldeLio.lbnCommon.ExportedRow
