@@ -303,6 +303,21 @@ Partial Public Class frmMemberInvest
     ''' <summary>
     ''' Print is enabled exactly when the inputs are disabled.
     ''' </summary>
+    ''' <summary>
+    ''' A new investment order for the member (0: walk-in customer), leaving the stopped state;
+    ''' bUpdateFormControls shows them on the form.
+    ''' </summary>
+    Private Sub CreateEmptySalesOrder(ByVal nMemberID As Integer, ByVal bUpdateFormControls As Boolean)
+        If m_IsStoppedState Then
+            pEnableControls(True)
+            m_IsStoppedState = False
+        End If
+        m_MemberRecord = gGetMemberRecord(m_MemberTbl, nMemberID)
+        m_InvestStoreHeaderFormula = New CInvestStoreHeaderFormula(gNewOrderHeaderRecord(lbeSalesOrderType.smInvestment), m_MemberRecord)
+        If bUpdateFormControls Then pUpdateFormControls()
+    End Sub
+
+
     Private Sub pEnableControls(ByVal bEnabled As Boolean)
         txtStoredValueAmount.Enabled = bEnabled
         btnStore.Enabled = bEnabled

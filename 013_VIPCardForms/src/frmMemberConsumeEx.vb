@@ -1004,15 +1004,7 @@ Partial Public Class frmMemberConsumeEx
             pEnableControls(True)
             m_IsStoppedState = False
         End If
-        If nMemberID < 1 Then
-            m_MemberRecord = New CMemberTbl.CMemberFITRecord(m_MemberTbl)
-        Else
-            m_MemberRecord = CType(m_MemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
-            m_MemberRecord.MemberID = nMemberID
-            m_MemberRecord.GetDetail()
-            m_MemberRecord.SafeCreateMemberData()
-        End If
-        m_MemberTbl.CurRecord = m_MemberRecord
+        m_MemberRecord = gGetMemberRecord(m_MemberTbl, nMemberID)
 
         If m_SalesOrderHeaderTbl Is Nothing Then
             m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.Consume)

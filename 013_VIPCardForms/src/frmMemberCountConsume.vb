@@ -385,6 +385,24 @@ Partial Public Class frmMemberCountConsume
     ''' <summary>
     ''' Printing is enabled exactly when editing and checkout are disabled.
     ''' </summary>
+    ''' <summary>
+    ''' A new count-consumption order for the member (0: walk-in customer), leaving the stopped state;
+    ''' bUpdateFormControls shows them on the form.
+    ''' </summary>
+    Private Sub CreateEmptySalesOrder(ByVal nMemberID As Integer, ByVal bUpdateFormControls As Boolean)
+        If m_IsStoppedState Then
+            pEnableControls(True)
+            m_IsStoppedState = False
+        End If
+        m_MemberRecord = gGetMemberRecord(m_MemberTbl, nMemberID)
+        m_CountConsumeHeaderFormula = New CCountConsumeHeaderFormula(gNewOrderHeaderRecord(lbeSalesOrderType.计次消费单), m_MemberRecord)
+        If bUpdateFormControls Then
+            LoadExistProductCount()
+            pUpdateFormControls()
+        End If
+    End Sub
+
+
     Private Sub pEnableControls(ByVal bEnabled As Boolean)
         grd.Enabled = bEnabled
         btnPrint.Enabled = Not bEnabled

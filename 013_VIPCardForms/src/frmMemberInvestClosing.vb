@@ -300,6 +300,25 @@ Public Class frmMemberInvestClosing
         txtStoredValueAmount.EditorSelectAll()
     End Sub
 
+    ''' <summary>
+    ''' The closing order of the investment the form was opened with (none for another member) for the member (0: walk-in customer), leaving the stopped state;
+    ''' bUpdateFormControls shows them on the form.
+    ''' </summary>
+    Private Sub CreateEmptySalesOrder(ByVal nMemberID As Integer, ByVal bUpdateFormControls As Boolean)
+        If m_IsStoppedState Then
+            pEnableControls(True)
+            m_IsStoppedState = False
+        End If
+        m_MemberRecord = gGetMemberRecord(m_MemberTbl, nMemberID)
+        m_InvestClosingHeaderFormula = Nothing
+        If m_MemberInvestHistoryRecord IsNot Nothing AndAlso m_MemberInvestHistoryRecord.IntValue("MemberID") = nMemberID Then
+            m_InvestClosingHeaderFormula = New CInvestClosingHeaderFormula(gNewOrderHeaderRecord(lbeSalesOrderType.smClosingInvestment), m_MemberRecord, m_MemberInvestHistoryRecord)
+            txtStoredValueAmount.EditorValue = m_MemberInvestHistoryRecord.StoredValueAmount
+        End If
+        If bUpdateFormControls Then pUpdateFormControls()
+    End Sub
+
+
     Private Sub pEnableControls(ByVal bEnabled As Boolean)
         txtStoredValueAmount.Enabled = bEnabled
         btnStore.Enabled = bEnabled

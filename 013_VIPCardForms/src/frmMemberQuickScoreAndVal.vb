@@ -364,6 +364,21 @@ Public Class frmMemberQuickScoreAndVal
     ''' <summary>
     ''' Print is enabled exactly when input is disabled. Disabling also clears the entered values.
     ''' </summary>
+    ''' <summary>
+    ''' A new quick points / stored-value order for the member (0: walk-in customer), leaving the stopped state;
+    ''' bUpdateFormControls shows them on the form.
+    ''' </summary>
+    Private Sub CreateEmptySalesOrder(ByVal nMemberID As Integer, ByVal bUpdateFormControls As Boolean)
+        If m_IsStoppedState Then
+            pEnableControls(True)
+            m_IsStoppedState = False
+        End If
+        m_MemberRecord = gGetMemberRecord(m_MemberTbl, nMemberID)
+        m_QuickStoreHeaderFormula = New CQuickStoreHeaderFormula(gNewOrderHeaderRecord(Enums.lbeSalesOrderType.ChargePoint), m_MemberRecord)
+        If bUpdateFormControls Then pUpdateFormControls()
+    End Sub
+
+
     Private Sub pEnableControls(ByVal bEnabled As Boolean)
         txtQuickValue.Enabled = bEnabled
 

@@ -514,6 +514,23 @@ Public Class frmMemberStoreValue
 
     End Sub
 
+    ''' <summary>
+    ''' New top-up orders (by the grade's rules and quick) for the member (0: walk-in customer), leaving the stopped state;
+    ''' bUpdateFormControls shows them on the form.
+    ''' </summary>
+    Private Sub CreateEmptySalesOrder(ByVal nMemberID As Integer, ByVal bUpdateFormControls As Boolean)
+        If m_IsStoppedState Then
+            pEnableControls(True)
+            m_IsStoppedState = False
+        End If
+        m_MemberRecord = gGetMemberRecord(m_MemberTbl, nMemberID)
+        m_RuleStoreHeaderFormula = New CRuleStoreHeaderFormula(gNewOrderHeaderRecord(lbeSalesOrderType.ChargePoint), m_MemberRecord)
+        m_QuickStoreHeaderFormula = New CQuickStoreHeaderFormula(gNewOrderHeaderRecord(lbeSalesOrderType.ChargePoint), m_MemberRecord)
+        Me.txtStoredValueAmountFrom.EditorValue = ""
+        If bUpdateFormControls Then pUpdateFormControls()
+    End Sub
+
+
     Private Sub pEnableControls(ByVal bEnabled As Boolean)
         Me.grd3.Enabled = bEnabled
         Me.txtStoredValueAmountFrom.Enabled = bEnabled

@@ -228,4 +228,14 @@ Public Class frmStoredValExchangeMoney
         m_FormSetting.ReadlastValues()
         TCommonOperation.gSetAotoSendMsgControl(chkAutoSendMsg)
     End Sub
+
+    ''' <summary>A new exchange order, the current record of the form's order table (made once).</summary>
+    Private Function SafeCreateOrderHeaderRecord() As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
+        If m_SalesOrderHeaderTbl Is Nothing Then m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App, Enums.lbeSalesOrderType.eMemberExchange)
+        m_SalesOrderHeaderRecord = CType(m_SalesOrderHeaderTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        m_SalesOrderHeaderTbl.CurRecord = m_SalesOrderHeaderRecord
+        m_SalesOrderHeaderRecord.ShopID = g_App.OpShopID
+        Return m_SalesOrderHeaderRecord
+    End Function
+
 End Class

@@ -6,6 +6,30 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' <summary>Sales-counter steps the card-sale checkouts (frmMemberSign, the payment dialogs) share.</summary>
 Public Module mdlCounterOp
 
+    ''' <summary>The member of the ID, read, as the current record of oMemberTbl (below 1: a walk-in customer).</summary>
+    Public Function gGetMemberRecord(ByVal oMemberTbl As CMemberTbl, ByVal nMemberID As Integer) As CMemberTbl.CMemberRecord
+        Dim oRecord As CMemberTbl.CMemberRecord
+        If nMemberID < 1 Then
+            oRecord = New CMemberTbl.CMemberFITRecord(oMemberTbl)
+        Else
+            oRecord = CType(oMemberTbl.NewRecord(lbeRecordState.rsModified), CMemberTbl.CMemberRecord)
+            oRecord.MemberID = nMemberID
+            oRecord.GetDetail()
+            oRecord.SafeCreateMemberData()
+        End If
+        oMemberTbl.CurRecord = oRecord
+        Return oRecord
+    End Function
+
+    ''' <summary>A new order of the type in the operating shop, the current record of its own order table.</summary>
+    Public Function gNewOrderHeaderRecord(ByVal eOrderType As lbeSalesOrderType) As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
+        Dim oHeaderTbl As New CSalesOrderHeaderTbl(g_App, eOrderType)
+        Dim oRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = CType(oHeaderTbl.NewRecord(lbeRecordState.rsAdded), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        oHeaderTbl.CurRecord = oRecord
+        oRecord.ShopID = g_App.OpShopID
+        Return oRecord
+    End Function
+
     ''' <summary>
     ''' The product counts a new card of the member's grade starts with (the grade's init rows), as
     ''' the member's count table, and in oSalesOrderHeaderRecord the 充次 order that books them.
@@ -20,9 +44,7 @@ Public Module mdlCounterOp
         If oGradeTbl.MemberGradeInitTbl.Rows.Count < 1 Then Return Nothing
 
         Dim oInvTbl As New CMemberProductInventoryTbl(g_App, oMemberRecord)
-        Dim oHeaderTbl As New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.smMemberStorePoint)
-        oSalesOrderHeaderRecord = CType(oHeaderTbl.NewRecord(lbeRecordState.rsAdded), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
-        oHeaderTbl.CurRecord = oSalesOrderHeaderRecord
+        oSalesOrderHeaderRecord = gNewOrderHeaderRecord(lbeSalesOrderType.smMemberStorePoint)
         oSalesOrderHeaderRecord.MemberID = oMemberRecord.MemberID
         oSalesOrderHeaderRecord.OrderDate = Now
         With oGradeTbl.MemberGradeInitTbl
