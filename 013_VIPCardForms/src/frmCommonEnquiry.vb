@@ -125,4 +125,9 @@ Partial Public Class frmCommonEnquiry
     Private Sub grd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles grd.Load
 
     End Sub
+
+    ''' <summary>The order of the grid's current row (its OrderID column).</summary>
+    Private Function GetSalesOrderHeaderRecord() As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
+        Return gGetSalesOrderHeaderRecord(CInt(TxtToNum(CStr(grd.Rows(grd.CurrentRowIndex)("OrderID").Value))))
+    End Function
 End Class

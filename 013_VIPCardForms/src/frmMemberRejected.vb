@@ -84,6 +84,58 @@ Public Class frmMemberRejected
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' What the form works on, made before its controls: the member table, the consumption orders
+    ''' the member can return from and their list.
+    ''' </summary>
+    Private Sub CreateMustObjects(ByVal nMemberID As Integer)
+        m_InitMemberID = nMemberID
+        m_MemberTbl = New CMemberTbl(g_App, True, False)
+        m_RefSalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.Consume)
+        m_SalesRejectedHeadEnquiry = New CSalesRejectedHeadEnquiry(m_RefSalesOrderHeaderTbl)
+    End Sub
+
+    ''' <summary>
+    ''' The return order from the ticked lines of the chosen order, each with its return quantity
+    ''' (at most what is left of the line); False, with a message, when nothing is to be returned.
+    ''' </summary>
+    Private Function OnUpdateOrderData() As Boolean
+        If m_RefSalesOrderHRecord Is Nothing Then
+            MsgBox("请先选择要退货的单据！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Return False
+        End If
+        m_OrdHeaderFormula = New CRejectedOrderHeaderFormula(gNewOrderHeaderRecord(lbeSalesOrderType.退货单), m_MemberRecord, m_RefSalesOrderHRecord)
+        Dim oDetailTbl As CSalesOrderDetailTbl = m_OrdHeaderFormula.SalesOrderHeaderRecord.OrderDetailTbl
+        For i As Integer = 0 To grdDetail.Rows.UBound
+            Dim oRow As beldeLio.lbnCommon.ExportedRow = grdDetail.Rows(i)
+            Dim dQty As Double = TxtToNum(oRow("CurQtyRejected").Value)
+            If Not CBool(oRow("ProductSelected").Value) OrElse dQty <= 0 Then Continue For
+            If dQty > TxtToNum(oRow("QtyOrdered").Value) - TxtToNum(oRow("QtyRejected").Value) Then
+                MsgBox(oRow("ProductName").Value & " 退货数量超过可退数量！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+                Return False
+            End If
+            Dim sdr As CSalesOrderDetailTbl.CSalesOrderDetailRecord = DirectCast(oDetailTbl.NewRecord(lbeRecordState.rsAdded), CSalesOrderDetailTbl.CSalesOrderDetailRecord)
+            sdr.GetValuesFromGridRow(oRow, False)
+            oDetailTbl.Rows.AddObject(sdr, -1)
+            oRow.Tag = sdr
+            Dim pdr As CProductTbl.CProductRecord = DirectCast(m_ProductTbl.NewRecord(lbeRecordState.rsModified), CProductTbl.CProductRecord)
+            pdr.ProductID = sdr.ProductID
+            pdr.GetDetail()
+            Dim oDetailFormula As COrderDetailFormulaBase = m_OrdHeaderFormula.Add(sdr, pdr)
+            sdr.QtyOrdered = dQty
+            sdr.FieldValue("QtyRejected") = 0
+            m_OrdHeaderFormula.Add(oDetailFormula)
+            oDetailFormula.CalculateFts()
+        Next
+        If oDetailTbl.Rows.Count < 1 Then
+            MsgBox("请选择退货项目并输入退货数量！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Return False
+        End If
+        m_OrdHeaderFormula.CalculateFts()
+        Return True
+    End Function
+
+
     Public ReadOnly Property ProductEnquiry() As CProductEnquiry
         Get
             ' Built on first use and reused on later reads of the property.

@@ -310,6 +310,26 @@ Partial Public Class frmMemberSign
         End Try
     End Function
 
+    ''' <summary>
+    ''' The new member's card sale: a card with a price goes through the payment dialog (which
+    ''' saves the member, the grade's starting counts and the order); one without is saved with its
+    ''' opening stored value and points. True when saved.
+    ''' </summary>
+    Private Function CheckOut(ByVal oMemberRecord As CMemberTbl.CMemberRecord) As Boolean
+        m_SaleCardHeaderFormula = New CSaleCardHeaderFormula(gNewOrderHeaderRecord(lbeSalesOrderType.SaleCard), oMemberRecord)
+        m_SaleCardHeaderFormula.CalculateFts()
+        Dim oArgs As New CTermsPaymentArgs(m_SaleCardHeaderFormula, m_SaleCardHeaderFormula.SalesOrderHeaderRecord)
+        If m_SaleCardHeaderFormula.SalesOrderHeaderRecord.TotalAmountDiscount <= 0 Then Return SaveSalesCardRecordNoPrice(oArgs)
+        Dim frm As Form
+        If g_App.CoreParameter.EnableSimplePayMode Then
+            frm = New frmTermsPaymentSimple(oArgs)
+        Else
+            frm = New frmTermsPayment(oArgs)
+        End If
+        Return frm.ShowDialog() = DialogResult.OK
+    End Function
+
+
     Private Function SaveSalesCardRecordNoPrice(ByVal ePaymentArgs As CTermsPaymentArgs) As Boolean
         Try
             g_App.DB.BeginTask()

@@ -186,4 +186,9 @@ Public Class frmNormalOrderEnquiry
     End Sub
 
 
+
+    ''' <summary>The order of the grid's current row (its OrderID column).</summary>
+    Private Function GetSalesOrderHeaderRecord() As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
+        Return gGetSalesOrderHeaderRecord(CInt(TxtToNum(CStr(grd.Rows(grd.CurrentRowIndex)("OrderID").Value))))
+    End Function
 End Class

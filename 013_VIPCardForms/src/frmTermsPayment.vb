@@ -128,7 +128,7 @@ Public Class frmTermsPayment
     Private Function OnValidPwd() As Boolean
         If TxtToNum(txtStoredVal.Text) <= 0 OrElse g_App.CoreParameter.PasswordParams.储值消费是否需要密码 <> lbeYesNo.Yes Then Return True
         Dim frm As Form
-        If g_App.CoreParameter.PasswordParams.密码输入模式 = lbePwdMode.VerifyPwdExFrm Then
+        If g_App.CoreParameter.PasswordParams.密码输入模式 = lbePwdMode.VerifyPwdExFrm OrElse g_App.CoreParameter.PasswordParams.密码输入模式 = lbePwdMode.分级验证 Then
             frm = New frmMemberVerifyPwdEx(m_TermsPaymentArgs.MemberRecord)
         Else
             frm = New frmMemberVerifyPwd(m_TermsPaymentArgs.MemberRecord)

@@ -163,7 +163,7 @@ Public Class frmTermsPayment_Rejected
 
             g_App.DB.CommitTransaction()
 
-            If m_TermsPaymentArgs.OrderHeaderRecord.OrderType = 退款单 Then
+            If m_TermsPaymentArgs.OrderHeaderRecord.OrderType = lbeSalesOrderType.退款单 Then
                 MsgBox("结算成功")
             Else
                 MsgBox("退货成功")
@@ -193,7 +193,7 @@ Public Class frmTermsPayment_Rejected
         If m_TermsPaymentArgs.MemberRecord.IsFIT() Then Return True
 
         Dim bIsReject As Boolean = False
-        If m_TermsPaymentArgs.OrderHeaderRecord.OrderType = 退款单 Then
+        If m_TermsPaymentArgs.OrderHeaderRecord.OrderType = lbeSalesOrderType.退款单 Then
             bIsReject = True
         End If
 

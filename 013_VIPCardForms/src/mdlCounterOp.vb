@@ -30,6 +30,16 @@ Public Module mdlCounterOp
         Return oRecord
     End Function
 
+    ''' <summary>The order of the ID read back with its lines (the order lists open it on a double click).</summary>
+    Public Function gGetSalesOrderHeaderRecord(ByVal nOrderID As Integer) As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
+        Dim oHeaderTbl As New CSalesOrderHeaderTbl(g_App)
+        Dim oRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = CType(oHeaderTbl.NewRecord(lbeRecordState.rsModified), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        oRecord.OrderID = nOrderID
+        oHeaderTbl.CurRecord = oRecord
+        oRecord.GetDetail()
+        Return oRecord
+    End Function
+
     ''' <summary>
     ''' The product counts a new card of the member's grade starts with (the grade's init rows), as
     ''' the member's count table, and in oSalesOrderHeaderRecord the 充次 order that books them.

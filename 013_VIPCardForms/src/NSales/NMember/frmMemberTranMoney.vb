@@ -133,5 +133,85 @@ Public Class frmMemberTranMoney
         ' value.
         TCommonOperation.gSetAotoSendMsgControl(Me.chkAutoSendMsg)
     End Sub
+
+    ''' <summary>
+    ''' Books the transfer as two exchange orders in one transaction: one takes the stored value and
+    ''' points off this member, the other puts them on the member read, each with its history row.
+    ''' </summary>
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_TranMemberRecord Is Nothing OrElse m_TranMemberRecord.MemberID = m_Memberrecord.MemberID Then
+            MsgBox("请先读取转入会员卡(不能是本卡)！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Exit Sub
+        End If
+        Dim dValue As Double = Math.Abs(txtStoredValue.EditorNumericValue)
+        Dim dScore As Double = Math.Abs(txtStoredScore.EditorNumericValue)
+        If dValue = 0 AndAlso dScore = 0 Then
+            MsgBox("请输入转出储值或积分！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Exit Sub
+        End If
+        m_Memberrecord.MemberDataRecord.GetDetail()
+        If dValue > m_Memberrecord.MemberDataRecord.StoredValueAmount OrElse dScore > m_Memberrecord.MemberDataRecord.StoredScoreQty Then
+            MsgBox("转出储值或积分超过本卡余额！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Exit Sub
+        End If
+        Dim oOutRecord As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = pNewTranOrder(m_Memberrecord, -dValue, -dScore, "转出至" & GetMemberInfo(m_TranMemberRecord))
+        Dim oInRecord As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = pNewTranOrder(m_TranMemberRecord, dValue, dScore, "转入自" & GetMemberInfo(m_Memberrecord))
+        Try
+            g_App.DB.BeginTransaction()
+            pSubmitTranOrder(m_Memberrecord, oOutRecord)
+            pSubmitTranOrder(m_TranMemberRecord, oInRecord)
+            If g_App.DB.HasError Then
+                g_App.DB.RollbackTransaction()
+                g_App.DB.DisplayErrorMsgIfExist()
+                Exit Sub
+            End If
+            g_App.DB.CommitTransaction()
+        Catch ex As Exception
+            If g_App.DB.isTransacting Then g_App.DB.RollbackTransaction()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Exit Sub
+        End Try
+        If chkAutoSendMsg.Checked AndAlso g_App.MsgSupplier.MsgEnabled Then
+            pSendMemberMsg(C_FuncKey, oOutRecord)
+            pSendMemberMsg(C_FuncKeyIn, oInRecord)
+        End If
+        RefreshAfterSuccess()
+        MsgBox("转帐成功！", MsgBoxStyle.Information, g_App.MsgBoxTitle)
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Function pNewTranOrder(ByVal oMemberRecord As CMemberTbl.CMemberRecord, ByVal dValue As Double, ByVal dScore As Double, ByVal sNote As String) As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
+        Dim oRecord As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = gNewOrderHeaderRecord(VIPCardLibrary.Enums.lbeSalesOrderType.eMemberExchange)
+        With oRecord
+            .MemberID = oMemberRecord.MemberID
+            .ClearPayments()
+            .StoredValueAmount = dValue
+            .StoredScoreQty = dScore
+            .OrderNote = sNote
+        End With
+        Return oRecord
+    End Function
+
+    ''' <summary>The order, the member's history row and the new balances (inside the caller's transaction).</summary>
+    Private Sub pSubmitTranOrder(ByVal oMemberRecord As CMemberTbl.CMemberRecord, ByVal oRecord As VIPCardLibrary.Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        oRecord.SubmitExtend(False)
+        Dim oHistoryTbl As New CMemberStoredValHistoryTbl(g_App, oMemberRecord, oRecord)
+        Dim oHistoryRecord As CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord = CType(oHistoryTbl.NewRecord(lbeRecordState.rsAdded), CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord)
+        With oHistoryRecord
+            .ReasonID = oRecord.OrderType
+            .StoredValueAmount = oRecord.StoredValueAmount
+            .StoredScoreQty = oRecord.StoredScoreQty
+            .Note = oRecord.OrderNote
+            .SubmitExtend(False)
+        End With
+        With oMemberRecord.MemberDataRecord
+            .IncreaseData.Clear()
+            .IncreaseData.SalesOrderType = oRecord.OrderType
+            .IncreaseData.StoredValueAmount = oRecord.StoredValueAmount
+            .IncreaseData.StoredScoreQty = oRecord.StoredScoreQty
+            .OnUpdateCoreData(.IncreaseData)
+        End With
+    End Sub
 End Class
 End Namespace
