@@ -637,7 +637,7 @@ Public Class frmPosConsume
             Dim oSuspendDetailTbl As CSalesOrderDetailCacheTbl = oSuspendHeaderTbl.OrderDetailTbl
             Dim oDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord = Nothing
 
-            Dim oBatchSubmit As New lbDataAccessHelper.lbnDataAccess.TBatchSubmit(g_App)
+            Dim oBatchSubmit As New TBatchSubmit(g_App)
             Dim oSuspendHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord
 
             oSuspendHeaderRecord = oSuspendHeaderTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
