@@ -414,7 +414,7 @@ Partial Public Class frmMemberExgMoneyRpt
         End Select
     End Function
 
-    Public Function GetTabPage(ByVal nTabIndex As Integer) As System.Windows.Forms.TabPage
+    Public Function GetTabPage(ByVal nTabIndex As Integer) As System.Windows.Forms.TabPage Implements IFormEnquiryReport.GetTabPage
         Select Case nTabIndex
             Case 0
                 Return Me.TabPage0
@@ -533,6 +533,7 @@ Partial Public Class frmMemberExgMoneyRpt
                 ' A shop key of 0 or less adds no shop condition, so the query covers every shop.
                 nShopID = m_ShopComboBoxItems.GetKey(CStr(txtShopID0.EditorValue))
                 If nShopID > 0 Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.ShopID=" + CStr(nShopID))
+                sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.StoredScoreQty<>0")
             Case 1
                 sWhere = "(a.OrderDate between" + g_App.DB.AddC(CFormat.GetEnquiryStartDate(CType(oCtlDateFrom.EditorValue, Date))) + " and  " + _
                          g_App.DB.AddC(CFormat.GetEnquiryEndDate(CType(oCtlDateTo.EditorValue, Date))) + ")"
@@ -540,6 +541,7 @@ Partial Public Class frmMemberExgMoneyRpt
                 If txtCardNo1.ValueIsEmpty() = False Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, pGetCardNoUserWhere(txtCardNo1))
                 nShopID = m_ShopComboBoxItems.GetKey(CStr(txtShopID1.EditorValue))
                 If nShopID > 0 Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.ShopID=" + CStr(nShopID))
+                sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.StoredValueAmount<>0")
         End Select
 
         Return sWhere
@@ -554,12 +556,12 @@ Partial Public Class frmMemberExgMoneyRpt
                " or a.MobilePhoneNo like " + g_App.DB.AddCLike(sCardNo) + ")"
     End Function
 
-    Public Function GetCurTabIndex() As Integer
+    Public Function GetCurTabIndex() As Integer Implements IFormEnquiryReport.GetCurTabIndex
 
         Return Me.TabControl1.SelectedIndex
     End Function
 
-    Public Function GetEnquiry(ByVal nTabIndex As Integer) As IEnquiry
+    Public Function GetEnquiry(ByVal nTabIndex As Integer) As IEnquiry Implements IFormEnquiryReport.GetEnquiry
         Dim oCtlDataNav As CtlDataNavigate = CType(GetCtlDataNavigate(nTabIndex), CtlDataNavigate)
 
         Return CType(oCtlDataNav.GetCurEnquiry(), IEnquiry)
@@ -569,7 +571,7 @@ Partial Public Class frmMemberExgMoneyRpt
     ''' Totals use only the rows now in the grid. OnFillGrid clears it and loads just the current
     ''' page's row range, so the footers show page totals, not totals for the whole result.
     ''' </summary>
-    Public Sub AfterFillGrid(ByVal nTabIndex As Integer)
+    Public Sub AfterFillGrid(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.AfterFillGrid
         Dim grd As NetGrid
         grd = CType(GetNetGrid(nTabIndex), NetGrid)
 

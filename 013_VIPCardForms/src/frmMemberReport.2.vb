@@ -275,7 +275,7 @@ Partial Public Class frmMemberReport
             Case 1
                 Dim e1 As CMemberTotalByMonthEnquiry.lbeGroupByOption = 0
                 If Not Me.txtGroupBy1.ValueIsEmpty Then
-                    e1 = m_GroupByComboItems.GetKey(Me.txtGroupBy1.EditorValue)
+                    e1 = m_GroupByMonthComboItems.GetKey(Me.txtGroupBy1.EditorValue)
                 End If
                 Return e1
             Case Else
@@ -293,7 +293,7 @@ Partial Public Class frmMemberReport
                 Case 1  'Enquiry
                     Dim p As CtlDataNavigate = GetCtlDataNavigate(nTabIndex)
 
-                    Dim oEnquiry As TEnquiryBase = p.GetCurEnquiry
+                    Dim oEnquiry As TTableBase = p.GetCurEnquiry
 
                     ' The user filter is set before NewEnquiry starts the new enquiry.
                     oEnquiry.UserFilterWhere = GetUserFilterWhere(nTabIndex)
