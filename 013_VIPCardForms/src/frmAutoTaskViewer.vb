@@ -357,11 +357,11 @@ Public Class frmAutoTaskViewer
         End If
     End Function
 
-    Public Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean
+    Public Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean Implements IFormEnquiryReport.ExportToExcel
 
     End Function
 
-    Public Function GetCtlDataNavigate(ByVal nTabIndex As Integer) As Object
+    Public Function GetCtlDataNavigate(ByVal nTabIndex As Integer) As Object Implements IFormEnquiryReport.GetCtlDataNavigate
         Select Case nTabIndex
             Case 0
                 Return CtlDataNavigate1
@@ -374,7 +374,7 @@ Public Class frmAutoTaskViewer
         End Select
     End Function
 
-    Public Function GetNetGrid(ByVal nTabIndex As Integer) As Object
+    Public Function GetNetGrid(ByVal nTabIndex As Integer) As Object Implements IFormEnquiryReport.GetNetGrid
         Select Case nTabIndex
             Case 0
                 Return grd1
@@ -390,7 +390,7 @@ Public Class frmAutoTaskViewer
     ''' <summary>
     ''' An unknown index falls back to TabPage1, while the other lookups return Nothing or "".
     ''' </summary>
-    Public Function GetTabPage(ByVal nTabIndex As Integer) As TabPage
+    Public Function GetTabPage(ByVal nTabIndex As Integer) As TabPage Implements IFormEnquiryReport.GetTabPage
         Select Case nTabIndex
             Case 0
                 Return TabPage1
@@ -429,22 +429,22 @@ Public Class frmAutoTaskViewer
         End Select
     End Function
 
-    Public Function GetCtlPrintButtons(ByVal nTabIndex As Integer) As Object
+    Public Function GetCtlPrintButtons(ByVal nTabIndex As Integer) As Object Implements IFormEnquiryReport.GetCtlPrintButtons
         Return Nothing
     End Function
 
-    Public Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object
+    Public Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object Implements IFormEnquiryReport.GetCtlDataRange
         Return Nothing
     End Function
 
-    Public Sub ReadLastSettingValues(ByVal nTabIndex As Integer)
+    Public Sub ReadLastSettingValues(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ReadLastSettingValues
         Dim grd As NetGrid = GetNetGrid(nTabIndex)
     End Sub
 
-    Public Sub SaveSettingValues(ByVal nTabIndex As Integer)
+    Public Sub SaveSettingValues(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.SaveSettingValues
     End Sub
 
-    Public Sub ShowPreviewForm(ByVal nTabIndex As Integer)
+    Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ShowPreviewForm
     End Sub
 
     ''' <summary>
@@ -452,7 +452,7 @@ Public Class frmAutoTaskViewer
     ''' or more is completed. A row with GiveTotalCount 0 fits neither filter. The fragment uses
     ''' alias "a", which is set on the shared table here.
     ''' </summary>
-    Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String
+    Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String Implements IFormEnquiryReport.GetUserFilterWhere
         Select Case nTabIndex
             Case 0
                 Dim oTable As Sales.Order.CRuleStoredValHistoryTblEx = m_RuleStoredValHistoryTblEx
@@ -470,7 +470,7 @@ Public Class frmAutoTaskViewer
     ''' <summary>
     ''' Fails after FormClosed, because the tab page manager is then Nothing.
     ''' </summary>
-    Public Function GetCurTabIndex() As Integer
+    Public Function GetCurTabIndex() As Integer Implements IFormEnquiryReport.GetCurTabIndex
         Return m_TabPageManager.GetTabIndex(TabControl1.SelectedTab)
     End Function
 
@@ -484,7 +484,7 @@ Public Class frmAutoTaskViewer
     ''' button column exists only under the pending filter, since completed rules have nothing left
     ''' to run.
     ''' </summary>
-    Public Sub AfterFillGrid(ByVal nTabIndex As Integer)
+    Public Sub AfterFillGrid(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.AfterFillGrid
         Dim grd As NetGrid = GetNetGrid(nTabIndex)
         Select Case nTabIndex
             Case 0, 1
