@@ -50,8 +50,8 @@ Namespace Printing
 				' If the key matches no period, no date filter is applied. SQL "between" includes
 				' both ends.
 				If rxPerio IsNot Nothing Then
-					szWhere = "(a.OrderDate between " & m_app.DB.AddC(CFormat.GetEnquiryStartDate(rxPerio.PeriodStart)) & " and " & _
-						m_app.DB.AddC(CFormat.GetEnquiryEndDate(rxPerio.PeriodEnd)) & ")"
+					szWhere = "(a.OrderDate between " & App.DB.AddC(CFormat.GetEnquiryStartDate(rxPerio.PeriodStart)) & " and " & _
+						App.DB.AddC(CFormat.GetEnquiryEndDate(rxPerio.PeriodEnd)) & ")"
 				End If
 				' An empty key means the bar carries no shop, so no shop filter is added.
 				If Len(eItem.Key) > 0 Then
