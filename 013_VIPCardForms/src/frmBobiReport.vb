@@ -387,7 +387,7 @@ Public Class frmBobiReport
 
     End Sub
 
-    Public Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean
+    Public Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean Implements IFormEnquiryReport.ExportToExcel
     End Function
 
     Public Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object Implements VIPCardLibrary.IFormEnquiryReport.GetCtlDataRange

@@ -164,7 +164,7 @@ Partial Public Class frmMemberInfo
         oCFunc = g_App.UR.Funcs.FindQuick(C_ModifyKey)
         If Not oCFunc Is Nothing Then
             If Not g_App.CurrentUser.CheckRight(oCFunc.FuncID) Then
-                TCommonOperation.gEnableSubControls(TabPage0, False)
+                TCommonOperation.gEnableSubControls(TabPage0, Nothing, False)
             End If
         End If
 

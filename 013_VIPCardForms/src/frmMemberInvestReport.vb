@@ -443,7 +443,7 @@ Public Class frmMemberInvestReport
 #End Region
 
 #Region "IFormEnquiryReport接口定义..."
-    Public Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean
+    Public Function ExportToExcel(ByVal nTabIndex As Integer) As Boolean Implements IFormEnquiryReport.ExportToExcel
 
     End Function
 

@@ -267,7 +267,7 @@ Partial Public Class frmPurchReport
             ' The filter must be set before AttachEnquiry so the first open already uses the tab's
             ' criteria.
             oEnquiry.UserFilterWhere = GetUserFilterWhere(nTabIndex)
-            oCtlDataNav.AttachEnquiry(oEnquiry, lbeCheckOpenMode.CheckOpen)
+            oCtlDataNav.AttachEnquiry(oEnquiry, VIPCardLibrary.Enums.lbeCheckOpenMode.CheckOpen)
         End If
         GetTabPage(nTabIndex).Tag = "1"
 

@@ -257,7 +257,7 @@ Public Class frmSummaryReport
         End Select
     End Sub
 
-    Public Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object
+    Public Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object Implements IChartEnquiryReport.GetCtlDataRange
         Select Case nTabIndex
             Case 0
                 Return CtlDateRange0
@@ -396,7 +396,7 @@ Public Class frmSummaryReport
         Return Nothing
     End Function
 
-    Public Function GetEnquiryButton(ByVal nTabIndex As Integer) As Object
+    Public Function GetEnquiryButton(ByVal nTabIndex As Integer) As Object Implements IChartEnquiryReport.GetEnquiryButton
         Select Case nTabIndex
             Case 0
                 Return btnEnquiry0

@@ -162,7 +162,7 @@ Partial Public Class frmWorkerMentionReportDlg
     Return 0
   End Function
 
-  Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean
+  Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean Implements IChartEnquiryReport.ExecEnquiry
     ' A tag of "1" marks the tab as already loaded, so ReadLastSettingValues runs once per tab and
     ' later selections return False.
     If GetTabPage(nTabIndex).Tag = "1" Then
@@ -232,7 +232,7 @@ Partial Public Class frmWorkerMentionReportDlg
     End Select
   End Sub
 
-  Public Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object
+  Public Function GetCtlDataRange(ByVal nTabIndex As Integer) As Object Implements IChartEnquiryReport.GetCtlDataRange
     Select Case nTabIndex
       Case 0
         Return CtlDateRange0
@@ -240,7 +240,7 @@ Partial Public Class frmWorkerMentionReportDlg
         Return Nothing
     End Select
   End Function
-  Public Function GetTabPage(ByVal nTabIndex As Integer) As TabPage
+  Public Function GetTabPage(ByVal nTabIndex As Integer) As TabPage Implements IChartEnquiryReport.GetTabPage
     Select Case nTabIndex
       Case 0
         Return TabPage0
@@ -251,7 +251,7 @@ Partial Public Class frmWorkerMentionReportDlg
     End Select
 
   End Function
-  Public Sub ReadLastSettingValues(ByVal nTabIndex As Integer)
+  Public Sub ReadLastSettingValues(ByVal nTabIndex As Integer) Implements IChartEnquiryReport.ReadLastSettingValues
     ' Both lists are loaded on first use and kept for the life of the form.
     If m_ShopComboBoxItems Is Nothing Then
       m_ShopComboBoxItems = g_App.UserShopComboBoxFillItems(False)
@@ -271,7 +271,7 @@ Partial Public Class frmWorkerMentionReportDlg
         Me.m_ShopComboBoxItems.FillComboBox(Me.txtShopID0, True)
     End Select
   End Sub
-  Public Sub SaveSettingValues(ByVal nTabIndex As Integer)
+  Public Sub SaveSettingValues(ByVal nTabIndex As Integer) Implements IChartEnquiryReport.SaveSettingValues
 
   End Sub
 #End Region
@@ -282,7 +282,7 @@ Partial Public Class frmWorkerMentionReportDlg
   ''' </summary>
   ''' <returns></returns>
   ''' <remarks></remarks>
-  Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String
+  Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String Implements IChartEnquiryReport.GetUserFilterWhere
     Dim strFilterWhere As String = ""
     Dim nShopID As Integer = 0
     Dim bDifferent As Boolean = 0
@@ -320,7 +320,7 @@ Partial Public Class frmWorkerMentionReportDlg
     Return Nothing
   End Function
 
-  Public Function GetEnquiryButton(ByVal nTabIndex As Integer) As Object
+  Public Function GetEnquiryButton(ByVal nTabIndex As Integer) As Object Implements IChartEnquiryReport.GetEnquiryButton
     Select Case nTabIndex
       Case 0
         Return Me.btnEnquiry0
