@@ -235,7 +235,7 @@ Public Class frmBobiReport
         Return 0
     End Function
 
-    Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean Implements VIPCardLibrary.IFormEnquiryReport.ExecEnquiry
+    Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean
         Dim oCtlDataNav As CtlDataNavigate
         Dim oEnquiry As TEnquiryBase
         Dim oGrid As beldeLio.NetGrid
@@ -532,7 +532,7 @@ Public Class frmBobiReport
     ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
     ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
     ''' </summary>
-    Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         m_BeginUpdating = True
         m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App)
         SafeAddHandlers()

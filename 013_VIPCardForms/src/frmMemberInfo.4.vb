@@ -536,7 +536,7 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
   ''' tabs' grids and navigators, restores the last tab, then shows the member the form was opened
   ''' for; m_BeginUpdating holds off events meanwhile.
   ''' </summary>
-  Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+  Public Sub OnMyFormLoad()
     m_BeginUpdating = True
     TCommonOperation.gFillCtlToolBar(C_FuncKey, CtlToolBar0, True)
     TCommonOperation.gFillCtlToolBar(C_FuncOperation, CtlToolBarTop, True)

@@ -765,7 +765,7 @@ Public Class frmMemberInvestReport
     ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
     ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
     ''' </summary>
-    Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         m_BeginUpdating = True
         m_SalesOrderHeaderTbl = New Sales.Order.CSalesOrderHeaderTbl(g_App)
         m_MemberTbl = New Sales.CMemberTbl(g_App, True, False)

@@ -482,7 +482,7 @@ Public Class frmMemberRejectReport
     ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
     ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
     ''' </summary>
-    Public Sub OnMyFormLoad() Implements VIPCardLibrary.IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         m_BeginUpdating = True
         m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App)
         m_MemberStoredValHistoryTbl = New CMemberStoredValHistoryTbl(g_App, Nothing, Nothing)

@@ -357,7 +357,7 @@ Partial Public Class frmMemberReport
     ''' Builds the tables the tabs enquire on, hooks the tab controls' events, then queries the
     ''' first tab (as frmPurchReport does); m_BeginUpdating holds off events meanwhile.
     ''' </summary>
-    Public Sub OnMyFormLoad() Implements IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         m_BeginUpdating = True
         m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App)
         m_MemberTbl = New VIPCardLibrary.Sales.CMemberTbl(g_App, True, False)

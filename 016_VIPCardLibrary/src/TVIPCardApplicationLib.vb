@@ -39,12 +39,6 @@ Partial Public Class TVIPCardApplicationLib
         RaiseEvent CoreParamChanged()
     End Sub
 
-    Public ReadOnly Property ObjectManager() As TObjectManager
-        Get
-            Return New TObjectManager(Me)
-        End Get
-    End Property
-
     Public ReadOnly Property FileLog() As CFileLog
         Get
             Return New CFileLog(AppPath)
@@ -114,12 +108,6 @@ Partial Public Class TVIPCardApplicationLib
         If m_OpShop Is Nothing Then Return 0
         Return m_OpShop.ShopID
     End Function
-    ''' <summary>The accounting period of today for the tenant.</summary>
-    Public ReadOnly Property CurPerio() As Sys.CPerioTbl.CPerioRecord
-        Get
-            Return New Sys.CPerioTbl(Me).GetPeriodOf(RegisterID, Today)
-        End Get
-    End Property
     Public Function OpParentShopID() As Integer
         If m_OpShop Is Nothing Then Return 0
         Return m_OpShop.ParentShopID
@@ -212,11 +200,13 @@ Partial Public Class TVIPCardApplicationLib
         End Get
     End Property
 
-    ''' <summary>After a table was changed on the server: its copy in the cache database is renewed.</summary>
-    Public Sub AutoSynchronizeTable(ByVal sTableName As String)
+    ''' <summary>After tables were changed on the server: their copies in the cache database are renewed.</summary>
+    Public Sub AutoSynchronizeTable(ByVal ParamArray asTableNames() As String)
         If m_CacheApp Is Nothing Then Return
-        m_CacheApp.TableCacheManager.ResetTableUpdateTime(sTableName)
-        m_CacheApp.TableCacheManager.MustCacheGroup.AutoSynchronizeTable(sTableName)
+        For Each sTableName As String In asTableNames
+            m_CacheApp.TableCacheManager.ResetTableUpdateTime(sTableName)
+            m_CacheApp.TableCacheManager.MustCacheGroup.AutoSynchronizeTable(sTableName)
+        Next
     End Sub
 
     ''' <summary>Before a form reads a table again: its cache copy is brought up to date first.</summary>
@@ -297,6 +287,7 @@ Partial Public Class TVIPCardApplicationLib
     Protected Function OnUserLoggedOn(ByVal nRegisterID As Integer, ByVal oUser As CUserTbl.CUserRecord) As Boolean
         m_RegisterID = nRegisterID
         m_CurrentUser = oUser
+        m_ObjectManager = Nothing
         UR.SetUserRights(oUser.GetFuncDict())
         m_RegistryInfo = LoadRegistry(nRegisterID)
         m_CoreParameter.Refresh()
