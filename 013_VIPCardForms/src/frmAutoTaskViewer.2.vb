@@ -9,7 +9,7 @@ Partial Public Class frmAutoTaskViewer
     ''' Builds the tab page manager (tab rights), the tab tool bars and the grid menu, the tables the
     ''' tabs read, hooks the events, then queries the first tab (as frmMemberInfo does).
     ''' </summary>
-    Public Sub OnMyFormLoad() Implements IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         m_BeginUpdating = True
         m_TabPageManager = New CTabPageManager(g_App, TabControl1)
         pManageTabPages()

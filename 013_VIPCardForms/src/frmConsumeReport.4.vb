@@ -19,7 +19,7 @@ Partial Public Class frmConsumeReport
         InitializeComponent()
     End Sub
 
-    Public Sub OnMyFormLoad() Implements IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         m_BeginUpdating = True
         m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App, lbeSalesOrderType.Consume)
         SafeAddHandlers()

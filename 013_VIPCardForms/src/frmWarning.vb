@@ -27,7 +27,7 @@ Public Class frmWarning
     Private m_MonthKeyList As List(Of Integer)
     Private m_curTblIdx As Integer
 
-    Public Sub OnMyFormLoad() Implements IFormEnquiryReport.OnMyFormLoad
+    Public Sub OnMyFormLoad()
         m_BeginUpdating = True
         ' Must exist before the tab is selected, because the birthday query and the close-time
         ' cleanup both use this table.
