@@ -513,8 +513,8 @@ Partial Public Class frmMemberExgMoneyRpt
     End Sub
 
     ''' <summary>
-    ''' Tab 0 filters on date range and shop only; its card number box is not read here. Tab 1 adds
-    ''' the card number or name condition when that box is not empty.
+    ''' Tab 0 filters on date range and shop (orders that paid out score); its card number box is not read. Tab 1 adds
+    ''' the card number or name condition when that box is not empty (orders that paid out stored value).
     ''' </summary>
     Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String Implements IFormEnquiryReport.GetUserFilterWhere
         Dim sWhere As String = ""
