@@ -513,8 +513,8 @@ Partial Public Class frmMemberExgMoneyRpt
     End Sub
 
     ''' <summary>
-    ''' Tab 0 filters on date range and shop only; its card number box is not read here. Tab 1 adds
-    ''' the card number or name condition when that box is not empty.
+    ''' Tab 0 filters on date range and shop (orders that paid out score); its card number box is not read. Tab 1 adds
+    ''' the card number or name condition when that box is not empty (orders that paid out stored value).
     ''' </summary>
     Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String Implements IFormEnquiryReport.GetUserFilterWhere
         Dim sWhere As String = ""
@@ -533,6 +533,7 @@ Partial Public Class frmMemberExgMoneyRpt
                 ' A shop key of 0 or less adds no shop condition, so the query covers every shop.
                 nShopID = m_ShopComboBoxItems.GetKey(CStr(txtShopID0.EditorValue))
                 If nShopID > 0 Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.ShopID=" + CStr(nShopID))
+                sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.StoredScoreQty<>0")
             Case 1
                 sWhere = "(a.OrderDate between" + g_App.DB.AddC(CFormat.GetEnquiryStartDate(CType(oCtlDateFrom.EditorValue, Date))) + " and  " + _
                          g_App.DB.AddC(CFormat.GetEnquiryEndDate(CType(oCtlDateTo.EditorValue, Date))) + ")"
@@ -540,6 +541,7 @@ Partial Public Class frmMemberExgMoneyRpt
                 If txtCardNo1.ValueIsEmpty() = False Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, pGetCardNoUserWhere(txtCardNo1))
                 nShopID = m_ShopComboBoxItems.GetKey(CStr(txtShopID1.EditorValue))
                 If nShopID > 0 Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.ShopID=" + CStr(nShopID))
+                sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.StoredValueAmount<>0")
         End Select
 
         Return sWhere
