@@ -19,6 +19,13 @@ Public Class frmDirectShopTotalReport
     Private m_MonthKeyList As List(Of Integer) = Nothing
     Private m_ShopDataType As lbeShopDataType = lbeShopDataType.DirectShop
     Private m_SalesOrderHeaderTbl As CSalesOrderHeaderTbl = Nothing
+    ''' <summary>The order table a double-clicked row's order is read from, made on first use.</summary>
+    Private ReadOnly Property SalesOrderHeaderTbl() As CSalesOrderHeaderTbl
+        Get
+            If m_SalesOrderHeaderTbl Is Nothing Then m_SalesOrderHeaderTbl = New CSalesOrderHeaderTbl(g_App)
+            Return m_SalesOrderHeaderTbl
+        End Get
+    End Property
     Private m_MustUserWhere As String = ""
 
     Public Sub OnMyFormLoad()

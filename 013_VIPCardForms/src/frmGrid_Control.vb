@@ -11,12 +11,18 @@ Public Class frmGrid_Control
 
     Private ReadOnly m_Grid As NetGrid
     Private ReadOnly m_Table As TTableBase
+    Private ReadOnly m_MustSelect As New List(Of String)
 
     Public Sub New(ByVal oCaller As Object, ByVal oEnquiry As Object)
         InitializeComponent()
         m_Table = TryCast(oEnquiry, TTableBase)
         If TypeOf oCaller Is INetGridEnquiry Then m_Grid = TryCast(CType(oCaller, INetGridEnquiry).GetNetGrid(), NetGrid)
         If m_Grid Is Nothing AndAlso m_Table IsNot Nothing Then m_Grid = m_Table.RelatedNetGrid
+    End Sub
+
+    ''' <summary>Columns that stay shown whatever is unticked (those the list's own code reads).</summary>
+    Public Sub AddMustSelectFields(ByVal oFields As List(Of String))
+        m_MustSelect.AddRange(oFields)
     End Sub
 
     Private Sub frmGrid_Control_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -44,7 +50,7 @@ Public Class frmGrid_Control
             m_Grid.BeginUpdate()
             For i As Integer = 0 To lstColumns.Items.Count - 1
                 Dim o As CColumnItem = CType(lstColumns.Items(i), CColumnItem)
-                Dim bShow As Boolean = lstColumns.GetItemChecked(i)
+                Dim bShow As Boolean = lstColumns.GetItemChecked(i) OrElse m_MustSelect.Contains(o.Column.Name)
                 o.Column.Visible = bShow
                 o.Column.Width = o.Width
                 If m_Table IsNot Nothing AndAlso m_Table.Fields.ContainsKey(o.Column.Name) Then m_Table.Fields(o.Column.Name).ShowInGrid = bShow
