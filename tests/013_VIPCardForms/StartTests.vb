@@ -1,0 +1,79 @@
+Imports System.Linq
+Imports VIPCardLibrary
+Imports lbDataAccessHelper.lbnUtilities.Security
+
+''' <summary>
+''' VIPCardForms.exe's own start: mdlStart.Main (build flags, login window as the application's form)
+''' on a fresh database; behind the dongle check, what OK does after it: Logon, the main window with
+''' the menu of Menus\FuncList.mnu, and the main window's exit closing the login window (ending Main).
+''' </summary>
+Public Class StartTests
+    <Fact>
+    Public Sub Main_LogonOpensMainWindowWithItsMenu_ExitEndsTheProgram()
+        Dim oAsm As Reflection.Assembly = GetType(VIPCardForms.frmLoginSingle).Assembly
+        Dim fApp As Reflection.FieldInfo = oAsm.GetType("VIPCardForms.mdlMain").GetField("g_App")
+        Dim sDB As String = TestDB.CreateFreshDB()
+        ' The program reads its files from its folder, here the runner's: the shipped ServerInfo.ini on the fresh database, and the menu file.
+        Dim sIni As String = IO.Path.Combine(StartupDir(), "ServerInfo.ini"), sMenus As String = IO.Path.Combine(StartupDir(), "Menus")
+        Dim sSetting As String = IO.Path.Combine(StartupDir(), "MySetting.ini"), bSetting As Boolean = IO.File.Exists(sSetting)
+        IO.File.WriteAllText(sIni, IO.File.ReadAllText(TestDB.SourceFile("ServerInfo.ini")).Replace("DB\VIPCARDCLIENTDB.FDB", sDB))
+        IO.Directory.CreateDirectory(sMenus)
+        IO.File.Copy(TestDB.SourceFile("Menus", "FuncList.mnu"), IO.Path.Combine(sMenus, "FuncList.mnu"), True)
+        Dim oError As Exception = Nothing, bWrong As Boolean = True, bLogon As Boolean, nMenus As Integer, bShown As Boolean
+        fApp.SetValue(Nothing, Nothing)
+        Try
+            Using oTimer As New Timer With {.Interval = 300}, oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+                AddHandler oTimer.Tick,
+                    Sub()
+                        oTimer.Stop()
+                        Dim oLogin As VIPCardForms.frmLoginSingle = Application.OpenForms.OfType(Of VIPCardForms.frmLoginSingle)().First()
+                        Try
+                            Dim oApp As TVIPCardApplication = CType(fApp.GetValue(Nothing), TVIPCardApplication)
+                            oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                            oLogin.Controls.Find("txtPassword", True)(0).Text = "wrong"
+                            bWrong = oLogin.Logon(lbeUserType.eFreeVisitor)
+                            oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                            bLogon = oLogin.Logon(lbeUserType.eFreeVisitor)
+                            ' As OK_Click goes on after a successful Logon.
+                            oLogin.Hide()
+                            Dim oMain As New VIPCardForms.frmMainExtend
+                            oApp.MainForm = oMain
+                            oMain.frmLogin = oLogin
+                            oApp.MainForm.ShowMe()
+                            Application.DoEvents()
+                            bShown = oMain.Visible
+                            nMenus = CType(oMain.Controls.Find("MenuStrip", True)(0), MenuStrip).Items.Count
+                            oMain.ExitApp()
+                        Catch ex As Exception
+                            oError = ex
+                            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                If f IsNot oLogin Then f.Close()
+                            Next
+                            oLogin.Close()
+                        End Try
+                    End Sub
+                Dim hError As Threading.ThreadExceptionEventHandler = Sub(o, e) oError = e.Exception
+                AddHandler Application.ThreadException, hError
+                oTimer.Start()
+                oAsm.GetType("VIPCardForms.mdlStart").GetMethod("Main").Invoke(Nothing, Nothing)
+                RemoveHandler Application.ThreadException, hError
+                Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+                Assert.False(bWrong)
+                Assert.Equal({"密码错误！"}, oAnswerer.Texts)
+                Assert.True(bLogon)
+                Assert.True(bShown)
+                Assert.True(nMenus > 5, CStr(nMenus))
+                Assert.Equal(lbeSupportMode.SingleClient, TVersionInfo.gSupportMode)
+                Assert.Empty(Application.OpenForms.OfType(Of VIPCardForms.frmLoginSingle)())
+            End Using
+        Finally
+            Dim oApp As TVIPCardApplication = CType(fApp.GetValue(Nothing), TVIPCardApplication)
+            If oApp IsNot Nothing AndAlso oApp.DB IsNot Nothing Then oApp.DB.Close()
+            fApp.SetValue(Nothing, Nothing)
+            TestDB.DropDB(sDB)
+            IO.File.Delete(sIni)
+            IO.Directory.Delete(sMenus, True)
+            If Not bSetting Then IO.File.Delete(sSetting)
+        End Try
+    End Sub
+End Class
