@@ -425,16 +425,16 @@ Public Class CtlTextEditor
             Case lbeEditorType.ComboBox
                 Dim cb As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDown}
                 AddHandler cb.SelectedIndexChanged, Sub(s, e) RaiseEvent EditorSelectedIndexChanged(Me, e)
-                AddHandler cb.SelectedIndexChanged, Sub(s, e) RaiseEvent EditorValueChanged(Me, e)
+                AddHandler cb.SelectedIndexChanged, AddressOf OnEditorValueChanged
                 m_Editor = cb
             Case lbeEditorType.CheckBox
                 Dim ck As New CheckBox With {.Text = ""}
                 AddHandler ck.CheckedChanged, Sub(s, e) RaiseEvent EditorCheckedChanged(Me, e)
-                AddHandler ck.CheckedChanged, Sub(s, e) RaiseEvent EditorValueChanged(Me, e)
+                AddHandler ck.CheckedChanged, AddressOf OnEditorValueChanged
                 m_Editor = ck
             Case lbeEditorType.DateTime
                 Dim d As New DateTimePicker With {.ShowCheckBox = True, .Format = DateTimePickerFormat.Short}
-                AddHandler d.ValueChanged, Sub(s, e) RaiseEvent EditorValueChanged(Me, e)
+                AddHandler d.ValueChanged, AddressOf OnEditorValueChanged
                 m_Editor = d
             Case lbeEditorType.Label
                 m_Editor = New Label With {.AutoSize = False, .TextAlign = ContentAlignment.MiddleLeft}
@@ -444,7 +444,7 @@ Public Class CtlTextEditor
                 m_Editor = t
         End Select
         AddHandler m_Editor.TextChanged, Sub(s, e) RaiseEvent EditorTextChanged(Me, e)
-        If TypeOf m_Editor Is TextBox Then AddHandler m_Editor.TextChanged, Sub(s, e) RaiseEvent EditorValueChanged(Me, e)
+        If TypeOf m_Editor Is TextBox Then AddHandler m_Editor.TextChanged, AddressOf OnEditorValueChanged
         AddHandler m_Editor.KeyDown, Sub(s, e) RaiseEvent EditorKeyDown(Me, e)
         AddHandler m_Editor.KeyPress, AddressOf OnEditorKeyPress
         AddHandler m_Editor.Validating, Sub(s, e) RaiseEvent EditorValidating(Me, e)
@@ -453,6 +453,10 @@ Public Class CtlTextEditor
         If sOld <> "" AndAlso m_EditorType <> lbeEditorType.CheckBox AndAlso m_EditorType <> lbeEditorType.DateTime Then m_Editor.Text = sOld
         ApplyEditorSettings()
         LayoutMe()
+    End Sub
+    ''' <summary>A value set in the designer (before the control is created) is not a change of the value.</summary>
+    Private Sub OnEditorValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If Me.Created Then RaiseEvent EditorValueChanged(Me, e)
     End Sub
     Private Sub OnEditorKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         ' numeric editors take digits, sign, decimal point and control keys only
