@@ -240,12 +240,14 @@ Partial Public Class TTableBase
         m_Rows.Clear()
         Return Not DB.HasError
     End Function
-    ''' <summary>Deletes the rows of the current filter (a detail table's rows of its owner).</summary>
+    ''' <summary>
+    ''' Deletes the stored rows of the current filter (a detail table's rows of its owner); the rows
+    ''' held stay, for the callers save them again right after (delete, then SaveAllRecords).
+    ''' </summary>
     Public Overridable Function EmptyByOwner() As Boolean
         Dim s As String = DB.DeleteHead() & " " & TableName
         If Trim(UserFilterWhere) <> "" Then s &= " where " & UserFilterWhere
         DB.ExecSql(s)
-        m_Rows.Clear()
         Return Not DB.HasError
     End Function
     ''' <summary>Name of the date column DeleteByDateRange tests.</summary>

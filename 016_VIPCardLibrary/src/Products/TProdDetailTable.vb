@@ -42,11 +42,11 @@ Namespace Products
             SyncOwner()
             Return MyBase.PutToRecycleByOwner()
         End Function
-        ''' <summary>Deletes the owner's stored rows; the rows in memory stay (the forms save them next).</summary>
+        ''' <summary>Deletes the owner's stored rows.</summary>
         Public Overrides Function EmptyByOwner() As Boolean
             SyncOwner()
-            DB.ExecSql(DB.DeleteHead() & " " & TableName & " where " & UserFilterWhere)
-            Return Not DB.HasError
+            If Trim(UserFilterWhere) = "" Then Return False
+            Return MyBase.EmptyByOwner()
         End Function
         Public Overrides Function SaveAllRecords() As Boolean
             If m_Owner IsNot Nothing Then

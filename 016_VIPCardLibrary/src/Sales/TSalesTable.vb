@@ -30,14 +30,10 @@ Namespace Sales
             Return TSalesRecord.TenantWhere(Me, MyBase.OnGetBaseWhere(sTableAlias), sTableAlias)
         End Function
 
-        ''' <summary>
-        ''' Deletes the owner's stored rows; the rows held stay, for the master/detail save writes
-        ''' them again right after (PutToRecycleByOwner, then SaveAllRecords).
-        ''' </summary>
+        ''' <summary>Deletes the owner's stored rows; without an owner it deletes nothing.</summary>
         Public Overrides Function EmptyByOwner() As Boolean
             If Trim(UserFilterWhere) = "" Then Return False
-            DB.ExecSql(DB.DeleteHead() & " " & TableName & " where " & UserFilterWhere)
-            Return Not DB.HasError
+            Return MyBase.EmptyByOwner()
         End Function
 
         ''' <summary>The rows of the owner whose key field sOwnerKey holds nOwnerID (also set on the rows held).</summary>
