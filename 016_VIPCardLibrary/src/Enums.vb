@@ -257,10 +257,10 @@ Namespace Enums
     End Enum
 
     Public Enum lbeMemberState
-        LostMember = 0
+        LostMember = 2
         DisableMember = 1
-        lbnMSLocked = 2
-        lbnMSLost = 3
+        lbnMSLocked = 1
+        lbnMSLost = 2
     End Enum
 
     Public Enum lbeMemberStoreMode
@@ -318,8 +318,8 @@ Namespace Enums
 
     Public Enum lbeProductState
         Available = 0
-        [Using] = 1
-        psNormal = 2
+        [Using] = 0
+        psNormal = 0
     End Enum
 
     Public Enum lbeProductViewMode
