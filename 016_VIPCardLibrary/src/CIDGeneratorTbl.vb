@@ -17,8 +17,8 @@ Public Class CIDGeneratorTbl
         Return New CIDGeneratorTblRecord(Me)
     End Function
 
-    ''' <summary>Raises the table's MaxID by one and returns it (a new table starts at 1).</summary>
-    Public Function GetNewID(ByVal sTableName As String) As Integer
+    ''' <summary>Raises the table's MaxID by one and returns it (a new table starts at 1, its row naming the key column).</summary>
+    Public Function GetNewID(ByVal sTableName As String, ByVal sKeyFieldName As String) As Integer
         Dim oRec As TRecordBase = NewRecord()
         oRec.FieldValue("TableName") = sTableName
         Dim nID As Integer = 1
@@ -26,6 +26,7 @@ Public Class CIDGeneratorTbl
             nID = CInt(oRec.FieldValue("MaxID")) + 1
         Else
             oRec.RecordState = lbeRecordState.rsAdded
+            oRec.FieldValue("KeyFieldName") = sKeyFieldName
         End If
         oRec.FieldValue("MaxID") = nID
         oRec.FieldValue("Modify_Date") = Now

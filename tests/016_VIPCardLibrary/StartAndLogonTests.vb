@@ -139,7 +139,7 @@ Public Class StartAndLogonTests
         Assert.Equal(2, oRec.MaxID)
         Assert.Equal(2, oRec.GetActualMaxID)
         oGen.RestoreMaxIDToZero("Sys_SysLog")
-        Assert.Equal(1, oGen.GetNewID("Sys_SysLog"))
+        Assert.Equal(1, oGen.GetNewID("Sys_SysLog", "LogID"))
         g_App.OnBeforeExitApplication()
         t = g_App.DB.GetDataTable("select UserID, ShopID from Sys_LoginHistory where LogoutDate is not null")
         Assert.Equal(New Object() {1, 1}, Array.ConvertAll(t.Rows(0).ItemArray, Function(v) CObj(CInt(v))))

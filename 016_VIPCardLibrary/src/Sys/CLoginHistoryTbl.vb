@@ -21,7 +21,7 @@ Namespace Sys
         ''' <summary>Writes the current user's logon (shop, computer, time); the row, for the logout time later.</summary>
         Public Function AddLogin() As TRecordBase
             Dim oRec As TRecordBase = NewRecord()
-            oRec.FieldValue("LoginID") = New CIDGeneratorTbl(App).GetNewID(TableName)
+            oRec.FieldValue("LoginID") = New CIDGeneratorTbl(App).GetNewID(TableName, "LoginID")
             oRec.FieldValue("RegisterID") = VIPApp.RegisterID
             oRec.FieldValue("UserID") = VIPApp.CurrentUser.UserID
             oRec.FieldValue("ShopID") = VIPApp.OpShopID

@@ -22,7 +22,7 @@ Namespace Sys
         ''' <summary>Writes one log row for the current user, shop and tenant.</summary>
         Public Function AddSysLog(ByVal eOpType As lbeLogOpType, ByVal sNote As String) As Boolean
             Dim oRec As TRecordBase = NewRecord()
-            oRec.FieldValue("LogID") = New CIDGeneratorTbl(App).GetNewID(TableName)
+            oRec.FieldValue("LogID") = New CIDGeneratorTbl(App).GetNewID(TableName, "LogID")
             oRec.FieldValue("RegisterID") = VIPApp.RegisterID
             oRec.FieldValue("ShopID") = VIPApp.OpShopID
             If VIPApp.CurrentUser IsNot Nothing Then oRec.FieldValue("UserID") = VIPApp.CurrentUser.UserID

@@ -26,7 +26,7 @@ Namespace VIPServer.Registry
         Partial Public Class CRegistryRecord
             ''' <summary>A new registration gets the next RegisterID (Sys_IDGenerator) before it is stored.</summary>
             Public Overrides Function SubmitExtend(Optional ByVal bShowErrMsg As Boolean = True) As Boolean
-                If RecordState = lbeRecordState.rsAdded AndAlso RegisterID <= 0 Then RegisterID = New CIDGeneratorTbl(App).GetNewID(Table.TableName)
+                If RecordState = lbeRecordState.rsAdded AndAlso RegisterID <= 0 Then RegisterID = New CIDGeneratorTbl(App).GetNewID(Table.TableName, "RegisterID")
                 Return MyBase.SubmitExtend(bShowErrMsg)
             End Function
 

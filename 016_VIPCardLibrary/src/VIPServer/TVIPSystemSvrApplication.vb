@@ -140,9 +140,9 @@ Public Class TVIPSystemSvrApplication
         Dim sShopName As String = oRegistryRecord.StrValue("CompanyName")
         Dim aValues() As TFieldBase = {
             New TFieldBase("RegisterID", "", MyDataCategory.Integer) With {.Value = oRegistryRecord.RegisterID},
-            New TFieldBase("ShopID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("Sales_Shop")},
-            New TFieldBase("GroupID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("HR_UGroup")},
-            New TFieldBase("UserID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("HR_User")},
+            New TFieldBase("ShopID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("Sales_Shop", "ShopID")},
+            New TFieldBase("GroupID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("HR_UGroup", "GroupID")},
+            New TFieldBase("UserID", "", MyDataCategory.Integer) With {.Value = oIDs.GetNewID("HR_User", "UserID")},
             New TFieldBase("ShopName", "", MyDataCategory.General) With {.Value = If(sShopName = "", "总店", sShopName)},
             New TFieldBase("WorkerNo", "", MyDataCategory.General) With {.Value = oRegistryRecord.RegWorkNo},
             New TFieldBase("Password", "", MyDataCategory.General) With {.Value = oRegistryRecord.RegPassword},
