@@ -1,5 +1,6 @@
 Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
+Imports lbDataAccessHelper.lbnDragTree
 
 Namespace HumanResources
     ''' <summary>Users (HR_User): WorkerNo is the account typed at logon.</summary>
@@ -34,11 +35,26 @@ Namespace HumanResources
 
         Partial Public Class CUserRecord
             Inherits TVIPCardRecord
+            Implements ITreeViewMgrTreeNode
             Private m_CurrentGroup As CUGroupTbl.CUGroupRecord
 
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
             End Sub
+
+            ''' <summary>A node of the user and shop tree (urViewUserAndShop): the user under the shop it works for (keys "U" + ID, apart from the shops').</summary>
+            Public Function GetNodeText() As String Implements ITreeViewMgrTreeNode.GetNodeText
+                Return WorkerNo & " " & Name
+            End Function
+            Public Function GetNodeKey() As String Implements ITreeViewMgrTreeNode.GetNodeKey
+                Return "U" & CStr(UserID)
+            End Function
+            Public Function GetParentNodeKey() As String Implements ITreeViewMgrTreeNode.GetParentNodeKey
+                Return CStr(OpShopID)
+            End Function
+            Public Function GetNodeImageIndex() As Integer Implements ITreeViewMgrTreeNode.GetNodeImageIndex
+                Return 0
+            End Function
 
             Public Property UserID() As Integer
                 Get

@@ -1,5 +1,6 @@
 Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
+Imports lbDataAccessHelper.lbnDragTree
 
 Namespace Products
     ''' <summary>
@@ -54,9 +55,28 @@ Namespace Products
 
         Public Class CGiftRecord
             Inherits TVIPCardRecord
+            Implements ITreeViewMgrTreeNode
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
             End Sub
+
+            ''' <summary>
+            ''' A node of the gift tree (opScoreExchangeGift), named by the GiftID under its category:
+            ''' "name(points)", with 已过期 after the cut-off date, as the form's double click reads it.
+            ''' </summary>
+            Public Function GetNodeText() As String Implements ITreeViewMgrTreeNode.GetNodeText
+                Dim v As Object = FieldValue("CutOffDate")
+                Return GiftName & "(" & NeedScoreQty & ")" & If(IsDate(v) AndAlso CDate(v) < Today, "已过期", "")
+            End Function
+            Public Function GetNodeKey() As String Implements ITreeViewMgrTreeNode.GetNodeKey
+                Return CStr(GiftID)
+            End Function
+            Public Function GetParentNodeKey() As String Implements ITreeViewMgrTreeNode.GetParentNodeKey
+                Return "C" & CStr(GiftCategoryID)
+            End Function
+            Public Function GetNodeImageIndex() As Integer Implements ITreeViewMgrTreeNode.GetNodeImageIndex
+                Return 1
+            End Function
             Public Property GiftID() As Integer
                 Get
                     Return IntValue("GiftID")
@@ -156,9 +176,24 @@ Namespace Products
 
         Public Class CGiftCategoryRecord
             Inherits TVIPCardRecord
+            Implements ITreeViewMgrTreeNode
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
             End Sub
+
+            ''' <summary>A node of the gift tree (opScoreExchangeGift), keyed "C" + ID apart from the gifts' IDs.</summary>
+            Public Function GetNodeText() As String Implements ITreeViewMgrTreeNode.GetNodeText
+                Return StrValue("CategoryName")
+            End Function
+            Public Function GetNodeKey() As String Implements ITreeViewMgrTreeNode.GetNodeKey
+                Return "C" & IntValue("GiftCategoryID")
+            End Function
+            Public Function GetParentNodeKey() As String Implements ITreeViewMgrTreeNode.GetParentNodeKey
+                Return "0"
+            End Function
+            Public Function GetNodeImageIndex() As Integer Implements ITreeViewMgrTreeNode.GetNodeImageIndex
+                Return 0
+            End Function
             Public Overrides Function Submit() As Boolean
                 If RecordState = lbeRecordState.rsAdded Then FieldValue("RegisterID") = VIPApp.RegisterID
                 FieldValue("Modify_Date") = Now

@@ -1,5 +1,6 @@
 Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
+Imports lbDataAccessHelper.lbnDragTree
 
 Namespace Products
     ''' <summary>
@@ -58,11 +59,26 @@ Namespace Products
 
         Public Class CProductCategoryRecord
             Inherits TVIPCardRecord
+            Implements ITreeViewMgrTreeNode
             Private m_CategoryShopTbl As CProductSetShopTbl
 
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
             End Sub
+
+            ''' <summary>A node of the category tree (pdProductParamList): the name, keyed by the category's ID.</summary>
+            Public Function GetNodeText() As String Implements ITreeViewMgrTreeNode.GetNodeText
+                Return StrValue("CategoryName")
+            End Function
+            Public Function GetNodeKey() As String Implements ITreeViewMgrTreeNode.GetNodeKey
+                Return CStr(CategoryID)
+            End Function
+            Public Function GetParentNodeKey() As String Implements ITreeViewMgrTreeNode.GetParentNodeKey
+                Return "0"
+            End Function
+            Public Function GetNodeImageIndex() As Integer Implements ITreeViewMgrTreeNode.GetNodeImageIndex
+                Return 0
+            End Function
 
             Public Property CategoryID() As Integer
                 Get

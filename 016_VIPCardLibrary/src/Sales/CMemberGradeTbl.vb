@@ -1,5 +1,6 @@
 Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
+Imports lbDataAccessHelper.lbnDragTree
 Imports VIPCardLibrary.Enums
 
 Namespace Sales
@@ -100,10 +101,25 @@ Namespace Sales
 
         Public Class CMemberGradeRecord
             Inherits TSalesRecord
+            Implements ITreeViewMgrTreeNode
 
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
             End Sub
+
+            ''' <summary>A node of the grade tree (memMemberList): the grade's name, keyed by its ID.</summary>
+            Public Function GetNodeText() As String Implements ITreeViewMgrTreeNode.GetNodeText
+                Return GradeName
+            End Function
+            Public Function GetNodeKey() As String Implements ITreeViewMgrTreeNode.GetNodeKey
+                Return CStr(MemberGradeID)
+            End Function
+            Public Function GetParentNodeKey() As String Implements ITreeViewMgrTreeNode.GetParentNodeKey
+                Return "0"
+            End Function
+            Public Function GetNodeImageIndex() As Integer Implements ITreeViewMgrTreeNode.GetNodeImageIndex
+                Return 0
+            End Function
 
             Public Shadows ReadOnly Property Table() As CMemberGradeTbl
                 Get

@@ -1,5 +1,6 @@
 Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
+Imports lbDataAccessHelper.lbnDragTree
 Imports VIPCardLibrary.Enums
 
 Namespace Sales
@@ -122,10 +123,25 @@ Namespace Sales
 
         Public Class CShopDataViewRecord
             Inherits TSalesRecord
+            Implements ITreeViewMgrTreeNode
 
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
             End Sub
+
+            ''' <summary>A node of the shop tree (sysShopSetup): the shop under its parent shop.</summary>
+            Public Function GetNodeText() As String Implements ITreeViewMgrTreeNode.GetNodeText
+                Return ShopName
+            End Function
+            Public Function GetNodeKey() As String Implements ITreeViewMgrTreeNode.GetNodeKey
+                Return CStr(ShopID)
+            End Function
+            Public Function GetParentNodeKey() As String Implements ITreeViewMgrTreeNode.GetParentNodeKey
+                Return CStr(ParentShopID)
+            End Function
+            Public Function GetNodeImageIndex() As Integer Implements ITreeViewMgrTreeNode.GetNodeImageIndex
+                Return NodeImgIndex
+            End Function
 
             Public ReadOnly Property ShopID() As Integer
                 Get

@@ -1,5 +1,6 @@
 Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
+Imports lbDataAccessHelper.lbnDragTree
 
 Namespace Sales
     ''' <summary>Shops (Sales_Shop): a tree, ParentShopID 0 marks a top shop.</summary>
@@ -67,10 +68,25 @@ Namespace Sales
 
         Partial Public Class CShopRecord
             Inherits TVIPCardRecord
+            Implements ITreeViewMgrTreeNode
 
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
             End Sub
+
+            ''' <summary>A node of the shop trees (pdProductParamList, urViewUserAndShop): the shop under its parent shop.</summary>
+            Public Function GetNodeText() As String Implements ITreeViewMgrTreeNode.GetNodeText
+                Return ShopName
+            End Function
+            Public Function GetNodeKey() As String Implements ITreeViewMgrTreeNode.GetNodeKey
+                Return CStr(ShopID)
+            End Function
+            Public Function GetParentNodeKey() As String Implements ITreeViewMgrTreeNode.GetParentNodeKey
+                Return CStr(ParentShopID)
+            End Function
+            Public Function GetNodeImageIndex() As Integer Implements ITreeViewMgrTreeNode.GetNodeImageIndex
+                Return 1
+            End Function
 
             Public Property ShopID() As Integer
                 Get
