@@ -23,7 +23,10 @@ Partial Public Class TRecordBase
         If bGetDetail Then Return GetDetail()
         Return True
     End Function
-    ''' <summary>Writes the values into the row's cells named like the fields (combo fields: their text).</summary>
+    ''' <summary>
+    ''' Writes the values into the row's cells named like the fields. Combo fields keep their keys:
+    ''' the forms' CellFormatting handlers show the items' texts.
+    ''' </summary>
     Public Overridable Sub SetValuesToGridRow(ByVal row As ExportedRow)
         RelatedGridRow = row
         If row Is Nothing Then Return
@@ -31,12 +34,7 @@ Partial Public Class TRecordBase
         For i As Integer = 0 To Fields.UBound
             Dim f As TField = Fields(i)
             If TTableBase.GridColumnIndex(grd, f.Name) >= 0 Then
-                Dim v As Object = f.Value
-                Dim tf As TField = Table.Fields(f.Name)
-                If tf.HasComboBoxFillItems AndAlso v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso IsNumeric(v) AndAlso tf.ComboBoxFillItems.ContainsKey(CInt(v)) Then
-                    v = tf.ComboBoxFillItems.GetValue(CInt(v))
-                End If
-                row(f.Name).Value = v
+                row(f.Name).Value = f.Value
             End If
         Next
     End Sub
