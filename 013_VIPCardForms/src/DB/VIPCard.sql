@@ -1029,6 +1029,7 @@ CREATE TABLE Prod_ProductSetProduct (
     SetProductID INTEGER NOT NULL,
     ProductID INTEGER NOT NULL,
     Qty NUMERIC(18,4) DEFAULT 0,
+    SalesAmount NUMERIC(18,2) DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
     PRIMARY KEY (SetProductID, ProductID)
 );

@@ -67,7 +67,11 @@ Namespace Products
             MyBase.New(oApp, oOwner, "SetProductID", "Prod_ProductSetProduct", "套餐商品", "ProductID")
             AddField("SetProductID", "套餐", MyDataCategory.Integer, True).ShowInGrid = False
             AddField("ProductID", "商品", MyDataCategory.Integer, True)
+            AddField("ProductCode", "商品代码", MyDataCategory.General).TableFieldType = lbeTableFieldType.None
+            AddField("ProductName", "商品名称", MyDataCategory.General).TableFieldType = lbeTableFieldType.None
+            AddField("SalePrice", "售价", MyDataCategory.Money).TableFieldType = lbeTableFieldType.None
             AddField("Qty", "数量", MyDataCategory.Numeric)
+            AddField("SalesAmount", "金额", MyDataCategory.Money)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
         End Sub
 
@@ -75,9 +79,9 @@ Namespace Products
             Return New CProductSetProductRecord(Me)
         End Function
 
-        ''' <summary>The grid keeps the set's products with their code and name (from the product table).</summary>
+        ''' <summary>The grid keeps the set's products with their code, name and price (from the product table).</summary>
         Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
-            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",(select ProductCode from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as ProductCode,(select ProductName from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as ProductName"
+            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",(select ProductCode from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as ProductCode,(select ProductName from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as ProductName,(select SalePrice from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as SalePrice"
         End Function
 
         Public Class CProductSetProductRecord

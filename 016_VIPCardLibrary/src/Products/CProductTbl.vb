@@ -70,7 +70,7 @@ Namespace Products
             Me.New(oApp, lbeProductType.None, False)
         End Sub
 
-        ''' <summary>eProductType: the kinds listed (None: all); bLoadFillItems: fill the category and unit lists.</summary>
+        ''' <summary>eProductType: the kinds listed (None: all); the category and unit lists are filled either way.</summary>
         Public Sub New(ByVal oApp As TApplicationBase, ByVal eProductType As lbeProductType, ByVal bLoadFillItems As Boolean)
             MyBase.New(oApp, "Prod_Product", "商品")
             m_ProductType = eProductType
@@ -103,10 +103,9 @@ Namespace Products
             AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("State", "状态", MyDataCategory.Integer)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
-            If bLoadFillItems Then
-                Fields("CategoryID").ComboBoxFillItems = CategIDComboBoxFillItems
-                Fields("UnitID").ComboBoxFillItems = UnitIDComboBoxFillItems
-            End If
+            ' Every product form picks the category and unit from these lists, whatever it passes.
+            Fields("CategoryID").ComboBoxFillItems = CategIDComboBoxFillItems
+            Fields("UnitID").ComboBoxFillItems = UnitIDComboBoxFillItems
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase

@@ -1,0 +1,101 @@
+Imports System.Linq
+Imports VIPCardLibrary
+
+''' <summary>
+''' Issue 12's jobs (products, gifts, employees, messages) run from the logged-on main window by
+''' their menu keys, with two products on the fresh database; the forms' own buttons and methods.
+''' </summary>
+Public Class Issue12ProductJobTests
+    ''' <summary>Logs on, adds two products (P1 10.00, P2 5.50 in category 1), runs the menu key and, once its window of type sForm shows, oAct on it; returns the exception met.</summary>
+    Private Shared Function RunJob(ByVal sKey As String, ByVal sForm As String, ByVal oAct As Action(Of Form, TVIPCardApplication), Optional ByVal oBefore As Action(Of TVIPCardApplication) = Nothing) As Exception
+        Return StartTests.RunMain(
+            Sub(oLogin, oApp)
+                oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor)
+                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                Sql(oApp, "insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
+                Sql(oApp, "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, SafetyStockLevel) values (1, 1, 1, 'P1', '可乐', 1, 10, 5)")
+                Sql(oApp, "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, SafetyStockLevel) values (2, 1, 1, 'P2', '雪碧', 1, 5.5, 0)")
+                If oBefore IsNot Nothing Then oBefore(oApp)
+                Dim oError As Exception = Nothing, bDone As Boolean = False
+                Using oTimer As New Timer With {.Interval = 300}
+                    AddHandler oTimer.Tick,
+                        Sub()
+                            Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = sForm AndAlso x.Visible)
+                            If f Is Nothing Then Return
+                            oTimer.Stop()
+                            Try
+                                oAct(f, oApp)
+                            Catch ex As Exception
+                                oError = ex
+                            End Try
+                            f.Close()
+                            bDone = True
+                        End Sub
+                    oTimer.Start()
+                    oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+                    WaitFor(Function() bDone, 30)
+                End Using
+                oMain.ExitApp()
+                If oError IsNot Nothing Then Throw New Exception(sKey, oError)
+                If Not bDone Then Throw New Exception(sKey & ": no " & sForm)
+            End Sub)
+    End Function
+
+    Private Shared Sub Sql(ByVal oApp As TVIPCardApplication, ByVal s As String)
+        oApp.DB.ExecSql(s)
+    End Sub
+    Private Shared Function Rows(ByVal oApp As TVIPCardApplication, ByVal s As String) As DataTable
+        Return oApp.DB.GetDataTable(s)
+    End Function
+
+    ''' <summary>Clicks the tool bar button of the function key (the form's CtlToolBar of that name).</summary>
+    Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
+        Dim oBar As CtlToolBar = CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar)
+        Dim oItem As ToolStripItem = oBar.FindToolStripItem(sKey)
+        Assert.True(oItem IsNot Nothing, sToolBar & " has no " & sKey)
+        oItem.PerformClick()
+        Application.DoEvents()
+    End Sub
+    ''' <summary>Types the value into the grid's cell and leaves it, as its editor does.</summary>
+    Private Shared Sub TypeCell(ByVal g As beldeLio.NetGrid, ByVal nRow As Integer, ByVal sColumn As String, ByVal sValue As String)
+        Dim nCol As Integer = g.Columns(sColumn).ColumnIndex
+        g.OnCellValidating(New beldeLio.lbnCommon.ValidatingCellEventArgs(g, nRow, nCol, sValue))
+        g.OnCellValidated(New beldeLio.lbnCommon.CellEventArgs(g, nRow, nCol))
+    End Sub
+    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+        Return CType(f.Controls.Find(sName, True)(0), lbDataAccessHelper.lbnDataAccess.CtlTextEditor)
+    End Function
+
+    ''' <summary>pdSetList: a set of P1 and P2 (an unknown code refused) is saved with its products and amounts, its price their total, and listed.</summary>
+    <Fact>
+    Public Sub pdSetList_SetOfTwoProductsSavedAndListed()
+        Dim tSet As DataTable = Nothing, tItems As DataTable = Nothing, nListed As Integer, sShown As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdSetList", "frmProductSet",
+                Sub(f, oApp)
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grdDetail", True)(0), beldeLio.NetGrid)
+                    Editor(f, "txtProductCode").EditorValue = "S1"
+                    Editor(f, "txtProductName").EditorValue = "双饮套餐"
+                    TypeCell(g, 0, "ProductCode", "PX")
+                    TypeCell(g, 0, "ProductCode", "P1")
+                    TypeCell(g, 1, "ProductCode", "P2")
+                    ClickTool(f, "CtlToolBar1", "Save")
+                    tSet = Rows(oApp, "select ProductID, SalePrice from Prod_Product where ProductCode='S1'")
+                    tItems = Rows(oApp, "select ProductID, Qty, SalesAmount from Prod_ProductSetProduct order by ProductID")
+                    Dim gHeader As beldeLio.NetGrid = CType(f.Controls.Find("grdHeader", True)(0), beldeLio.NetGrid)
+                    nListed = gHeader.Rows.Count
+                    CType(f, VIPCardForms.frmProductSet).StartModify(gHeader.Rows(0))
+                    sShown = g.Rows(0)("ProductName").Text & "," & g.Rows(1)("ProductName").Text & "," & g.Rows(1)("SalesAmount").Text
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"产品编号：PX 不存在！"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal(1, tSet.Rows.Count)
+        Assert.Equal(15.5D, CDec(tSet.Rows(0)("SalePrice")))
+        Assert.Equal({"1:1:10", "2:1:5.5"}, tItems.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.##") & ":" & CDec(r(2)).ToString("0.##")).ToArray())
+        Assert.Equal(1, nListed)
+        Assert.Equal("可乐,雪碧,5.5", sShown)
+    End Sub
+End Class
