@@ -18,30 +18,38 @@ Public Class Issue12ProductJobTests
                 Sql(oApp, "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, SafetyStockLevel) values (1, 1, 1, 'P1', '可乐', 1, 10, 5)")
                 Sql(oApp, "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, SafetyStockLevel) values (2, 1, 1, 'P2', '雪碧', 1, 5.5, 0)")
                 If oBefore IsNot Nothing Then oBefore(oApp)
-                Dim oError As Exception = Nothing, bDone As Boolean = False
-                Using oTimer As New Timer With {.Interval = 300}
-                    AddHandler oTimer.Tick,
-                        Sub()
-                            Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = sForm AndAlso x.Visible)
-                            If f Is Nothing Then Return
-                            oTimer.Stop()
-                            Try
-                                oAct(f, oApp)
-                            Catch ex As Exception
-                                oError = ex
-                            End Try
-                            f.Close()
-                            bDone = True
-                        End Sub
-                    oTimer.Start()
-                    oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
-                    WaitFor(Function() bDone, 30)
-                End Using
-                oMain.ExitApp()
-                If oError IsNot Nothing Then Throw New Exception(sKey, oError)
-                If Not bDone Then Throw New Exception(sKey & ": no " & sForm)
+                Try
+                    OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
+                Finally
+                    oMain.ExitApp()
+                End Try
             End Sub)
     End Function
+
+    ''' <summary>Runs oOpen (which may show the window modally) and, once a window of type sForm shows, oAct on it, then closes it.</summary>
+    Private Shared Sub OnWindow(ByVal sForm As String, ByVal oAct As Action(Of Form), ByVal oOpen As Action)
+        Dim oError As Exception = Nothing, bDone As Boolean = False
+        Using oTimer As New Timer With {.Interval = 300}
+            AddHandler oTimer.Tick,
+                Sub()
+                    Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = sForm AndAlso x.Visible)
+                    If f Is Nothing Then Return
+                    oTimer.Stop()
+                    Try
+                        oAct(f)
+                    Catch ex As Exception
+                        oError = ex
+                    End Try
+                    If Not f.IsDisposed Then f.Close()
+                    bDone = True
+                End Sub
+            oTimer.Start()
+            oOpen()
+            WaitFor(Function() bDone, 30)
+        End Using
+        If oError IsNot Nothing Then Throw New Exception(sForm, oError)
+        If Not bDone Then Throw New Exception("no " & sForm)
+    End Sub
 
     Private Shared Sub Sql(ByVal oApp As TVIPCardApplication, ByVal s As String)
         oApp.DB.ExecSql(s)
@@ -97,5 +105,41 @@ Public Class Issue12ProductJobTests
         Assert.Equal({"1:1:10", "2:1:5.5"}, tItems.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.##") & ":" & CDec(r(2)).ToString("0.##")).ToArray())
         Assert.Equal(1, nListed)
         Assert.Equal("可乐,雪碧,5.5", sShown)
+    End Sub
+    ''' <summary>Types the text into a search box and leaves it (its Validating runs).</summary>
+    Private Shared Sub TypeSearch(ByVal f As Form, ByVal sName As String, ByVal sText As String)
+        f.Controls.Find(sName, True)(0).Text = sText
+        f.ValidateChildren()
+    End Sub
+
+    ''' <summary>wmMentionSetup: a commission rule for P1 (a rule without product refused) is saved with the product's category and listed.</summary>
+    <Fact>
+    Public Sub wmMentionSetup_RuleSavedWithItsCategoryAndListed()
+        Dim tRule As DataTable = Nothing, sListed As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("wmMentionSetup", "frmEmployeeMentionList",
+                Sub(f, oApp)
+                    OnWindow("frmEmployeeConsumeMention",
+                        Sub(d)
+                            Dim ac As lbDataAccessHelper.lbnDataAccess.DataAction = CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction)
+                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            TypeSearch(d, "txtProductCode", "P1")
+                            Editor(d, "txtMemberGradeID").SetEditorSelectedIndex(0)
+                            Editor(d, "txtPosiID").SetEditorSelectedIndex(0)
+                            Editor(d, "txtCashMentionType").SetEditorSelectedIndex(0)
+                            Editor(d, "txtCashMentionValue").EditorValue = "10"
+                            Editor(d, "txtApplyToSameCategoryProduct").EditorValue = 1
+                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                        End Sub,
+                        Sub() ClickTool(f, "CtlToolBar0", "AddNew"))
+                    tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd0", True)(0), beldeLio.NetGrid)
+                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & g.Rows(0)("CategoryID").Text
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"产品代码：不能为空！", "是否继续新增记录吗？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("1,P1,1,10,1", String.Join(",", tRule.Rows(0).ItemArray))
+        Assert.Equal("1:可乐:饮料", sListed)
     End Sub
 End Class

@@ -184,7 +184,7 @@ Namespace Formulas
         ''' <summary>
         ''' The commission of the line (when 员工提成 is on): a line split over several workers
         ''' (SalesWorkerID = C_MultiMentioned) sums the product's steps with a worker; else the
-        ''' worker's consumption rule for the product (or the product's steps). Type 0: percent of
+        ''' worker's consumption rule for the product, its category or any product (or the product's steps). Type 0: percent of
         ''' the amount, 1: fixed sum per unit; the second value applies to a designated worker.
         ''' </summary>
         Protected Overridable Function CalcMentionMoney() As Double
@@ -203,7 +203,8 @@ Namespace Formulas
                     Dim oRule As TRecordBase = Nothing
                     For i As Integer = 0 To t.Rows.UBound
                         Dim r As TRecordBase = t.Rows(i)
-                        If Val(r.FieldValue("ProductID") & "") = .ProductID OrElse Val(r.FieldValue("ApplyToOtherProduct") & "") <> 0 Then
+                        Dim bSameCategory As Boolean = m_ProductRecord IsNot Nothing AndAlso Val(r.FieldValue("ApplyToSameCategoryProduct") & "") <> 0 AndAlso Val(r.FieldValue("CategoryID") & "") = m_ProductRecord.CategoryID
+                        If Val(r.FieldValue("ProductID") & "") = .ProductID OrElse bSameCategory OrElse Val(r.FieldValue("ApplyToOtherProduct") & "") <> 0 Then
                             Dim nGrade As Integer = CInt(Val(r.FieldValue("MemberGradeID") & ""))
                             If nGrade = 0 OrElse nGrade = m_HeaderFormula.MemberRecord.MemberGradeID Then oRule = r : Exit For
                         End If

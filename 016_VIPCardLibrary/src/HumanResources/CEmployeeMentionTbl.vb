@@ -65,14 +65,16 @@ Namespace HumanResources
                 End Set
             End Property
 
+            ''' <summary>New rules are the tenant's (an edit form's new record comes blank).</summary>
             Public Overrides Function Submit() As Boolean
+                If RecordState = lbeRecordState.rsAdded Then FieldValue("RegisterID") = VIPApp.RegisterID
                 FieldValue("Modify_Date") = Now
                 Return MyBase.Submit()
             End Function
         End Class
     End Class
 
-    ''' <summary>Commission on consumption (HR_EmployeeConsumeMention): per product, member grade and position.</summary>
+    ''' <summary>Commission on consumption (HR_EmployeeConsumeMention): per product (and its category), member grade and position.</summary>
     Public Class CEmployeeConsumeMentionTbl
         Inherits CEmployeeMentionTblBase
 
@@ -84,6 +86,8 @@ Namespace HumanResources
             AddField("ProductID", "产品", MyDataCategory.Integer).ShowInGrid = False
             AddField("ProductCode", "产品代码", MyDataCategory.General)
             AddField("ProductName", "产品名称", MyDataCategory.General)
+            AddField("CategoryID", "产品类别", MyDataCategory.Integer)
+            Fields("CategoryID").ComboBoxFillItems = Products.CProductTbl.DefaultTbl(oApp).CategIDComboBoxFillItems
             AddField("MemberGradeID", "会员级别", MyDataCategory.Integer)
             AddField("CashMentionType", "提成方式", MyDataCategory.Integer)
             Fields("CashMentionType").ComboBoxFillItems = MentionTypeItems()
@@ -103,6 +107,14 @@ Namespace HumanResources
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
             End Sub
+
+            ''' <summary>The rule keeps its product's category (for 应用到同类产品).</summary>
+            Public Overrides Function Submit() As Boolean
+                Dim oProduct As Products.CProductTbl.CProductRecord = CType(Products.CProductTbl.DefaultTbl(App).NewRecord(lbeRecordState.rsModified), Products.CProductTbl.CProductRecord)
+                oProduct.ProductID = IntValue("ProductID")
+                If oProduct.GetDetail() Then FieldValue("CategoryID") = oProduct.CategoryID
+                Return MyBase.Submit()
+            End Function
         End Class
     End Class
 

@@ -24,6 +24,7 @@ Namespace Products
         PromotionProduct = None
         ptConsumptionProduct = None
         ptNormal = None
+        lbtPackage = None
         Goods = Product
         TangiblePrds = Product
         eProduct = Product
@@ -35,7 +36,6 @@ Namespace Products
         ProductSet = SetProduct
         prSet = SetProduct
         套餐主题 = SetProduct
-        lbtPackage = SetProduct
     End Enum
 
     ''' <summary>
