@@ -112,10 +112,10 @@ Public Class Issue12ProductJobTests
         f.ValidateChildren()
     End Sub
 
-    ''' <summary>wmMentionSetup: a commission rule for P1 (a rule without product refused) is saved with the product's category and listed.</summary>
+    ''' <summary>wmMentionSetup: a commission rule for P1 (a rule without product refused) is saved with the product's category, listed, and gives its commission to P2 of the same category.</summary>
     <Fact>
     Public Sub wmMentionSetup_RuleSavedWithItsCategoryAndListed()
-        Dim tRule As DataTable = Nothing, sListed As String = ""
+        Dim tRule As DataTable = Nothing, sListed As String = "", dMention As Double
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("wmMentionSetup", "frmEmployeeMentionList",
                 Sub(f, oApp)
@@ -135,11 +135,29 @@ Public Class Issue12ProductJobTests
                     tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
                     Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd0", True)(0), beldeLio.NetGrid)
                     sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & g.Rows(0)("CategoryID").Text
+                    ' the rule (10%, 同类产品) in a consumption of 2 × P2 (same category) sold by a worker
+                    Dim oOrders As New Sales.Order.CSalesOrderHeaderTbl(oApp, Enums.lbeSalesOrderType.Consume)
+                    Dim h As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oOrders.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
+                    oOrders.CurRecord = h
+                    Dim oMember As Sales.CMemberTbl.CMemberRecord = New Sales.CMemberTbl(oApp, False, False).NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
+                    oMember.MemberGradeID = 1
+                    Dim oProduct As Products.CProductTbl.CProductRecord = New Products.CProductTbl(oApp).NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
+                    oProduct.ProductID = 2
+                    oProduct.GetDetail()
+                    Dim sdr As Sales.Order.CSalesOrderDetailTbl.CSalesOrderDetailRecord = h.OrderDetailTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
+                    h.OrderDetailTbl.Rows.AddObject(sdr, -1)
+                    sdr.CopyDataFromProduct(oProduct)
+                    sdr.QtyOrdered = 2
+                    sdr.SalesWorkerID = 1
+                    Dim oLine As Formulas.COrderDetailFormulaBase = New Formulas.CSalesOrderHeaderFormula(h, oMember).Add(sdr, oProduct)
+                    oLine.CalculateFts()
+                    dMention = sdr.MentionMoney
                 End Sub)
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
             Assert.Equal({"产品代码：不能为空！", "是否继续新增记录吗？"}, oAnswerer.Texts)
         End Using
         Assert.Equal("1,P1,1,10,1", String.Join(",", tRule.Rows(0).ItemArray))
         Assert.Equal("1:可乐:饮料", sListed)
+        Assert.Equal(1.1, dMention)
     End Sub
 End Class
