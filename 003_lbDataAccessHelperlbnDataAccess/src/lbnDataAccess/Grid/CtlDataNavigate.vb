@@ -79,20 +79,22 @@ Public Class CtlDataNavigate
             Return CInt(Math.Ceiling(m_Enquiry.EnquiryRecordCount / m_RowsPerPage))
         End Get
     End Property
-    ''' <summary>nOption: reserved for the caller's open mode (-1 none).</summary>
+    ''' <summary>Attaches the enquiry and opens its first page: every open mode the callers give (nOption) opens it.</summary>
     Public Sub AttachEnquiry(ByVal oEnquiry As IEnquiryNavigate, Optional ByVal nOption As Integer = -1)
         m_Enquiry = oEnquiry
         m_CurPage = 1
+        RefreshEnquiry()
     End Sub
     Public Function GetCurEnquiry() As IEnquiryNavigate
         Return m_Enquiry
     End Function
-    ''' <summary>Shows the current page again (after NewEnquiry): asks the rows per page, then fills it.</summary>
+    ''' <summary>Shows the current page again: counts the enquiry's rows, asks the rows per page, then fills it.</summary>
     Public Sub RefreshEnquiry()
         If m_Enquiry Is Nothing Then
             RaiseEvent RaiseErrorEvent()
             Return
         End If
+        m_Enquiry.NewEnquiry()
         Dim a As New CEnquiryRowsPerPageArgs(m_RowsPerPage)
         RaiseEvent EnquiryGridRowsPerPage(Me, a)
         If a.GridRowsPerPage > 0 Then m_RowsPerPage = a.GridRowsPerPage
