@@ -5,11 +5,12 @@ Imports beldeLio.Enums
 ''' The common set-up the forms give their grids (beldeLio NetGrid).
 ''' </summary>
 Public Class CGridFormat
-    ''' <summary>A list grid: whole rows selected, no empty row for adding, no row dragging.</summary>
+    ''' <summary>A list grid: whole rows selected, no empty row for adding, no row dragging, the columns' captions in the header.</summary>
     Public Shared Sub InitNetGrid(ByVal grd As NetGrid)
         grd.AllowUserToAddRows = False
         grd.AllowUserToDragRow = False
         grd.SelectionManager.SelectionMode = NetGridSelectionMode.FullRowSelect
+        grd.ColumnHeaders.CaptionType = ColumnCaptionType.NormalCaption
     End Sub
 
     Public Shared Sub SetGridReadOnly(ByVal grd As NetGrid)

@@ -23,8 +23,9 @@ Partial Public Class TTableBase
             Return -1
         End Try
     End Function
-    ''' <summary>One grid column per field (named by the field); fields not shown get hidden columns.</summary>
+    ''' <summary>One grid column per field (named by the field, the field's text as its header); fields not shown get hidden columns.</summary>
     Public Sub EnsureGridColumns(ByVal grd As NetGrid)
+        grd.ColumnHeaders.CaptionType = beldeLio.Enums.ColumnCaptionType.NormalCaption
         For i As Integer = 0 To Fields.UBound
             Dim f As TField = Fields(i)
             If GridColumnIndex(grd, f.Name) < 0 Then

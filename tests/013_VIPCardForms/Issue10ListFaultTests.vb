@@ -1,0 +1,50 @@
+Imports System.Linq
+Imports VIPCardLibrary
+Imports lbDataAccessHelper.lbnDataAccess
+Imports lbDataAccessHelper.lbnUtilities.Security
+
+''' <summary>Shared faults of issue #10 (lists, grids, editors), met through the forms as the logged-on main window opens them.</summary>
+Public Class Issue10ListFaultTests
+    ''' <summary>Logs on and opens the main window, then does oJob on it; returns the exception met.</summary>
+    Private Shared Function RunLoggedOn(ByVal oJob As Action(Of VIPCardForms.frmMainExtend, TVIPCardApplication)) As Exception
+        Return StartTests.RunMain(
+            Sub(oLogin, oApp)
+                oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                oLogin.Logon(lbeUserType.eFreeVisitor)
+                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                Try
+                    oJob(oMain, oApp)
+                Finally
+                    oMain.ExitApp()
+                End Try
+            End Sub)
+    End Function
+
+    Private Shared Function FindGrid(ByVal oMain As Form, ByVal sForm As String, ByVal sGrid As String) As beldeLio.NetGrid
+        Return oMain.Controls.Find(sGrid, True).OfType(Of beldeLio.NetGrid)().First(Function(g) g.FindForm().GetType().Name = sForm)
+    End Function
+
+    ''' <summary>A list opens with all its rows and the fields' captions in its header (vendor list, two vendors).</summary>
+    <Fact>
+    Public Sub ListOpensWithAllRowsAndCaptions()
+        Dim nRows As Integer, sHeader As String = ""
+        Dim oError As Exception = RunLoggedOn(
+            Sub(oMain, oApp)
+                Dim t As New Purchase.CVendorTbl(oApp)
+                For Each s As String In {"甲", "乙"}
+                    Dim r As TRecordBase = t.NewRecord(lbeRecordState.rsAdded)
+                    r.FieldValue("VendorName") = s
+                    r.Submit()
+                Next
+                oApp.UR.Funcs.Find("VendorList").Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+                Application.DoEvents()
+                Dim grd As beldeLio.NetGrid = FindGrid(oMain, "frmVendorList", "grd")
+                nRows = grd.Rows.Count
+                sHeader = grd.ColumnHeaders(grd.Columns.IndexOf("VendorName")).Text
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal(2, nRows)
+        Assert.Equal("供应商名称", sHeader)
+    End Sub
+End Class
