@@ -47,4 +47,24 @@ Public Class Issue10ListFaultTests
         Assert.Equal(2, nRows)
         Assert.Equal("供应商名称", sHeader)
     End Sub
+
+    ''' <summary>A grade added in the grade window (its tool bar's 新增, a name, 保存) appears in its list.</summary>
+    <Fact>
+    Public Sub OneToManyFormListsTheRowItAdds()
+        Dim nBefore As Integer, nAfter As Integer
+        Dim oError As Exception = RunLoggedOn(
+            Sub(oMain, oApp)
+                oApp.UR.Funcs.Find("memMemberGrade").Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+                Application.DoEvents()
+                Dim grd As beldeLio.NetGrid = FindGrid(oMain, "frmMemberGrade", "grdHeader")
+                Dim oBar As CtlToolBar = CType(grd.FindForm().Controls.Find("CtlToolBar1", True)(0), CtlToolBar)
+                nBefore = grd.Rows.Count
+                oBar.FindToolStripItem("AddNew").PerformClick()
+                grd.FindForm().Controls.Find("txtGradeName", True)(0).Text = "金卡"
+                oBar.FindToolStripItem("Save").PerformClick()
+                nAfter = grd.Rows.Count
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal(nBefore + 1, nAfter)
+    End Sub
 End Class

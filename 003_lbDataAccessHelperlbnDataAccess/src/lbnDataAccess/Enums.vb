@@ -58,8 +58,8 @@ End Enum
 Public Enum lbeExpandEditStatus
     add = 1
     modify = 2
-    dsInsert = 3
-    dsDelete = 4
+    dsInsert = add
+    dsDelete = putToRecycle
     putToRecycle = 5
     restoreFromRecycle = 6
     deleteFromRecycle = 7
