@@ -107,7 +107,7 @@ Public Class DataAction
             Case lbeButtonType.btNew, lbeButtonType.btSearch
                 m_EditStatus = If(eButton = lbeButtonType.btNew, lbeEditStatus.esNew, lbeEditStatus.esSearch)
                 Dim r As TRecordBase = Table.NewRecord(lbeRecordState.rsAdded)
-                r.EmptyValues()
+                If eButton = lbeButtonType.btSearch Then r.EmptyValues()
                 SetCurrent(r)
                 RaiseEvent AfterNewRecord(m_EditStatus, r)
                 r.SetValuesToControls()
