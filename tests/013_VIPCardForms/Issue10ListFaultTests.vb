@@ -67,4 +67,41 @@ Public Class Issue10ListFaultTests
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Assert.Equal(nBefore + 1, nAfter)
     End Sub
+
+    ''' <summary>A new member file (frmMemberFile, new) keeps the member its table sets on the record it makes.</summary>
+    <Fact>
+    Public Sub NewRecordKeepsWhatItsTableSets()
+        Dim oMemberID As Object = Nothing
+        Dim oError As Exception = RunLoggedOn(
+            Sub(oMain, oApp)
+                Dim oMember As Sales.CMemberTbl.CMemberRecord = CType(New Sales.CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsModified), Sales.CMemberTbl.CMemberRecord)
+                oMember.MemberID = 7
+                Using f As New VIPCardForms.frmMemberFile(New Sales.CMemberFileTbl(oApp, oMember), lbeEditStatus.esNew)
+                    f.Show()
+                    oMemberID = CType(f.Controls.Find("AC", True)(0), DataAction).TableOperater.CurrentRecord.FieldValue("MemberID")
+                End Using
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal(7, CInt(oMemberID))
+    End Sub
+
+    ''' <summary>Ticking the whole-order switch of the score/discount window (ssScoreDicount) enables its add button.</summary>
+    <Fact>
+    Public Sub CheckBoxSwitchEnablesItsControls()
+        Dim bBefore As Boolean = True, bAfter As Boolean
+        Dim oError As Exception = RunLoggedOn(
+            Sub(oMain, oApp)
+                oApp.UR.Funcs.Find("ssScoreDicount").Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+                Application.DoEvents()
+                Dim oBtn As Control = oMain.Controls.Find("btnWholeOrderAdd", True)(0)
+                Dim ed As CtlTextEditor = CType(oBtn.FindForm().Controls.Find("txtAllowWholeOrderRule", True)(0), CtlTextEditor)
+                ed.EditorValue = 0
+                bBefore = oBtn.Enabled
+                ed.EditorValue = 1
+                bAfter = oBtn.Enabled
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.False(bBefore)
+        Assert.True(bAfter)
+    End Sub
 End Class

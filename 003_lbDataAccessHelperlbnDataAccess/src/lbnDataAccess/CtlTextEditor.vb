@@ -276,7 +276,7 @@ Public Class CtlTextEditor
         End Set
     End Property
     ''' <summary>
-    ''' The value by editor kind: text (text box, combo, label), Boolean (check box), Decimal
+    ''' The value by editor kind: text (text box, combo, label), 1 or 0 (check box, as the forms test it: > 0), Decimal
     ''' (numeric), Date or Nothing when empty (date).
     ''' </summary>
     <Browsable(True)>
@@ -284,7 +284,7 @@ Public Class CtlTextEditor
         Get
             Select Case m_EditorType
                 Case lbeEditorType.CheckBox
-                    Return CType(m_Editor, CheckBox).Checked
+                    Return If(CType(m_Editor, CheckBox).Checked, 1, 0)
                 Case lbeEditorType.Numeric
                     Return EditorNumericValue
                 Case lbeEditorType.DateTime
