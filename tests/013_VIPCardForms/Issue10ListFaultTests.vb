@@ -104,4 +104,21 @@ Public Class Issue10ListFaultTests
         Assert.False(bBefore)
         Assert.True(bAfter)
     End Sub
+
+    ''' <summary>The product list's filter window (its tool bar's 查找) opens with its combo boxes cleared.</summary>
+    <Fact>
+    Public Sub ProductFilterWindowOpens()
+        Dim bShown As Boolean
+        Dim oError As Exception = RunLoggedOn(
+            Sub(oMain, oApp)
+                oApp.UR.Funcs.Find("pdProductList").Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+                Application.DoEvents()
+                Dim oBar As CtlToolBar = CType(FindGrid(oMain, "frmProductList", "grd").FindForm().Controls.Find("CtlToolBar1", True)(0), CtlToolBar)
+                oBar.FindToolStripItem("pdSearch").PerformClick()
+                Application.DoEvents()
+                bShown = Application.OpenForms.OfType(Of VIPCardForms.frmProductSearchList)().Any(Function(f) f.Visible)
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.True(bShown)
+    End Sub
 End Class

@@ -181,7 +181,7 @@ Public Class TField
             Dim ed As CtlTextEditor = CType(c, CtlTextEditor)
             If HasComboBoxFillItems() AndAlso ed.EditorType = lbeEditorType.ComboBox Then
                 Dim nKey As Integer = 0
-                If Value IsNot Nothing AndAlso Not IsDBNull(Value) Then nKey = CInt(Value)
+                If Value IsNot Nothing AndAlso Not IsDBNull(Value) Then nKey = CInt(Val(Value))
                 ed.EditorValue = ComboBoxFillItems.GetValue(nKey)
             Else
                 ed.EditorValue = Value
