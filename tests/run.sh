@@ -5,8 +5,10 @@ cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
 out=$(mktemp)
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# The runner is copied beside the tests: the program reads its ini and menu files from the runner's folder.
+mkdir -p tests/bin/runner && cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/. tests/bin/runner/
 cd tests/bin
+runner=runner/xunit.console.exe
 mono "$runner" Tests.dll -noappdomain -parallel none 2>&1 | tee "$out"
 rc=$?
 line=$(grep -E 'Total: [0-9]+' "$out" | tail -1)
