@@ -160,4 +160,26 @@ Public Class Issue12ProductJobTests
         Assert.Equal("1:可乐:饮料", sListed)
         Assert.Equal(1.1, dMention)
     End Sub
+    ''' <summary>MsgSetting: 启用短信 offers its choices; switched on and saved, SMS is on in the database and for the program.</summary>
+    <Fact>
+    Public Sub MsgSetting_SmsSwitchedOnFromTheWindow()
+        Dim sChoices As String = "", tSetting As DataTable = Nothing, bEnabled As Boolean
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("MsgSetting", "frmMsgSetting",
+                Sub(f, oApp)
+                    Dim cb As ComboBox = f.Controls.Find("txtEnabled", True)(0).Controls.OfType(Of ComboBox)().First()
+                    sChoices = String.Join(",", cb.Items.Cast(Of Object)())
+                    Editor(f, "txtEnabled").EditorValue = "是"
+                    CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 1
+                    CType(f.Controls.Find("btnSave", True)(0), Button).PerformClick()
+                    tSetting = Rows(oApp, "select Enabled from Sys_MsgSetting where RegisterID=1")
+                    bEnabled = oApp.ObjectManager.MsgSettingRecord.Enabled
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"保存成功"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("否,是", sChoices)
+        Assert.Equal(1, CInt(tSetting.Rows(0)(0)))
+        Assert.True(bEnabled)
+    End Sub
 End Class

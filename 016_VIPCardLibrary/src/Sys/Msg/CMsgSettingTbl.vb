@@ -10,6 +10,8 @@ Namespace Sys.Msg
             MyBase.New(oApp, "Sys_MsgSetting", "短信设置")
             AddField("RegisterID", "注册号", MyDataCategory.Integer, True)
             AddField("Enabled", "启用短信", MyDataCategory.Flag)
+            Fields("Enabled").ComboBoxFillItems.Add(0, "否")
+            Fields("Enabled").ComboBoxFillItems.Add(1, "是")
             AddField("MsgSupplierID", "短信供应商", MyDataCategory.Integer)
             AddField("MsgAccountNo", "短信帐号", MyDataCategory.General)
             AddField("MsgAccountPwd", "短信密码", MyDataCategory.General)
