@@ -182,4 +182,24 @@ Public Class Issue12ProductJobTests
         Assert.Equal(1, CInt(tSetting.Rows(0)(0)))
         Assert.True(bEnabled)
     End Sub
+    ''' <summary>txProductWarning: the reminder opens on the stock tab listing P1 (2 in stock, level 5), not P2 (level 0).</summary>
+    <Fact>
+    Public Sub txProductWarning_ProductBelowItsLevelListed()
+        Dim sListed As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("txProductWarning", "frmWarning",
+                Sub(f, oApp)
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd1", True)(0), beldeLio.NetGrid)
+                    sListed = CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex & ":" & g.Rows.Count
+                    If g.Rows.Count > 0 Then sListed &= ":" & g.Rows(0)("ProductCode").Text & ":" & g.Rows(0)("Quantity").Text
+                End Sub,
+                Sub(oApp)
+                    Sql(oApp, "insert into Prod_ProductInventory (ProductID, ShopID, RegisterID, Quantity) values (1, 1, 1, 2)")
+                    Sql(oApp, "insert into Prod_ProductInventory (ProductID, ShopID, RegisterID, Quantity) values (2, 1, 1, 1)")
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Empty(oAnswerer.Texts)
+        End Using
+        Assert.Equal("1:1:P1:2", sListed)
+    End Sub
 End Class
