@@ -40,7 +40,7 @@ Public Class Issue12ProductJobTests
                     Catch ex As Exception
                         oError = ex
                     End Try
-                    If Not f.IsDisposed Then f.Close()
+                    If Not f.IsDisposed AndAlso f.Visible Then f.Close()
                     bDone = True
                 End Sub
             oTimer.Start()
@@ -201,5 +201,33 @@ Public Class Issue12ProductJobTests
             Assert.Empty(oAnswerer.Texts)
         End Using
         Assert.Equal("1:1:P1:2", sListed)
+    End Sub
+    ''' <summary>pdProductList: the list shows the two products when it opens; P1 is edited (an empty name refused) and saved.</summary>
+    <Fact>
+    Public Sub pdProductList_ListedOnOpen_ProductEditedAndSaved()
+        Dim nListed As Integer, tProduct As DataTable = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdProductList", "frmProductList",
+                Sub(f, oApp)
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                    nListed = g.Rows.Count
+                    g.CurrentRowIndex = g.Find("ProductCode", "P1")
+                    OnWindow("frmProduct",
+                        Sub(d)
+                            Dim ac As lbDataAccessHelper.lbnDataAccess.DataAction = CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction)
+                            Editor(d, "txtProductName").EditorValue = ""
+                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            Editor(d, "txtProductName").EditorValue = "可口可乐"
+                            Editor(d, "txtSalePrice").EditorValue = "12"
+                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                        End Sub,
+                        Sub() ClickTool(f, "CtlToolBar1", "Modify"))
+                    tProduct = Rows(oApp, "select ProductName, SalePrice, CategoryID from Prod_Product where ProductID=1")
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"产品名称不能为空！", "商品修改成功!"}, oAnswerer.Texts.Take(2))
+        End Using
+        Assert.Equal(2, nListed)
+        Assert.Equal("可口可乐,12,1", String.Join(",", tProduct.Rows(0).ItemArray))
     End Sub
 End Class
