@@ -196,9 +196,9 @@ Public Class frmStoredValExchangeMoney
         Dim fRate, fCurVal As Single
         fCurVal = TxtToNum(txtTakeOutMoney.EditorValue)
         fRate = g_App.CoreParameter.ConsumeParams.储值兑现比例
-        ' Stored value used is cash divided by the rate, rounded to a whole number, with halves
-        ' going to the even number. At rate 80, 100 cash uses 100 / 0.8 = 125 stored value.
-        pCalc = Math.Round(fCurVal / (fRate / 100), 0)
+        ' Stored value used is cash divided by the rate, to the fen as the cash. At rate 80, 100
+        ' cash uses 100 / 0.8 = 125 stored value.
+        pCalc = Math.Round(fCurVal / (fRate / 100), 2)
         lblUseStoredVal.Text = pCalc
     End Function
 

@@ -494,10 +494,18 @@ Namespace Sales.Order
             AddField("PresentUserID", "赠送授权人", MyDataCategory.Integer).ShowInGrid = False
             AddField("IsGift", "礼品", MyDataCategory.Flag).ShowInGrid = False
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
+            AddField(New TFormulaField(Me, "ActualConsumedQty", "实际数量", MyDataCategory.Numeric)).ShowInGrid = False
+            AddField(New TFormulaField(Me, "ActualConsumedAmount", "实际金额", MyDataCategory.Money)).ShowInGrid = False
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase
             Return New CSalesOrderDetailRecord(Me)
+        End Function
+        ''' <summary>What is left of each line after earlier returns: ActualConsumedQty, and its amount at the line's price.</summary>
+        Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
+            Dim p As String = If(sTableAlias = "", "", sTableAlias & ".")
+            Dim sQty As String = "(" & p & "QtyOrdered-" & DB.AddIsNull(p & "QtyRejected", 0) & ")"
+            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & "," & sQty & " as ActualConsumedQty," & sQty & "*" & p & "UnitPriceDiscount as ActualConsumedAmount"
         End Function
         Protected Overrides Function OnGetOrderBySegment(ByVal oFields As TFieldList, ByVal sTableAlias As String) As String
             Return If(sTableAlias = "", "", sTableAlias & ".") & "LineNumber"
@@ -522,6 +530,14 @@ Namespace Sales.Order
             End If
             Return MyBase.LoadFromTable()
         End Function
+        ''' <summary>The grid shows the lines of the owner order (those of the filter set among them).</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+            If OwnerRecord Is Nothing Then MyBase.FillGrid(grd, nStartRow, nEndRow) : Return
+            Dim sWhere As String = UserFilterWhere
+            UserFilterWhere = MergeWhere_And(sWhere, "OrderID=" & CStr(OwnerRecord.OrderID))
+            MyBase.FillGrid(grd, nStartRow, nEndRow)
+            UserFilterWhere = sWhere
+        End Sub
 
         ''' <summary>Writes the lines as the owner's (numbered 1, 2, 3… when unnumbered).</summary>
         Public Overrides Function SaveAllRecords() As Boolean
