@@ -10,7 +10,7 @@ Public Class Issue13CheckoutTests
     ''' <summary>opPosConsume: two goods parked with a reason (an unknown code refused first), listed with their lines, taken up with the member and lines.</summary>
     <Fact>
     Public Sub PosConsume_SuspendAndTakeUp()
-        Dim nListed, nListedLines, nBack, nParkedAfter As Integer, sMember As String = ""
+        Dim nListed, nListedLines, nBack As Integer, dQty As Double, sMember As String = "", sParked As String = ""
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("opPosConsume",
                 Sub(oApp)
@@ -37,7 +37,9 @@ Public Class Issue13CheckoutTests
                                 End Sub)
                             Click(f, "btnUndoSuspend")
                             nBack = Grid(f, "grdDetail").Rows.Count
-                            sMember = CStr(oApp.DB.GetDataTable("select count(*) from Sales_OrderHeaderCache").Rows(0)(0))
+                            dQty = Grid(f, "grdDetail").Columns("QtyOrdered").CalcTotalVal()
+                            sMember = MemberShown(f)
+                            sParked = Scalar(oApp, "select count(*) from Sales_OrderHeaderCache")
                             f.Close()
                         End Sub)
                 End Sub)
@@ -47,7 +49,75 @@ Public Class Issue13CheckoutTests
         Assert.Equal(1, nListed)
         Assert.Equal(2, nListedLines)
         Assert.Equal(2, nBack)
-        Assert.Equal("0", sMember)
+        Assert.Equal(3.0, dQty)
+        Assert.Contains("卡号：C01", sMember)
+        Assert.Equal("0", sParked)
+    End Sub
+
+    ''' <summary>opMemberRejected: of an order of 2 × P01 and 1 × P02, 3 × P01 refused, 1 × P01 returned to the card; the line keeps 1.</summary>
+    <Fact>
+    Public Sub MemberRejected_PartOfAnOrder()
+        Dim sBought As String = "", sLeft As String = "", sRejected As String = "", sValue As String = "", sOrder As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("opMemberRejected",
+                Sub(oApp)
+                    Dim oMember As CMemberTbl.CMemberRecord = NewMember(oApp, "C01", 100, 0)
+                    NewMember(oApp, "C02", 0, 0)
+                    NewConsumption(oApp, oMember, NewProduct(oApp, "P01", 10), 2, NewProduct(oApp, "P02", 20), 1)
+                    WhenShown(Of VIPCardForms.frmMemberRejected)(
+                        Sub(f)
+                            ReadCard(f, "C01")
+                            Dim g As beldeLio.NetGrid = Grid(f, "grdDetail")
+                            sBought = ColumnText(g, "ActualConsumedQty")
+                            g.Rows(0)("ProductSelected").Value = True
+                            g.Rows(0)("CurQtyRejected").Value = 3
+                            Click(f, "btnCheckOut")
+                            g.Rows(0)("CurQtyRejected").Value = 1
+                            WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) Click(d, "btnOK"))
+                            Click(f, "btnCheckOut")
+                            sLeft = ColumnText(Grid(f, "grdDetail"), "ActualConsumedQty")
+                            sRejected = Scalar(oApp, "select sum(QtyRejected) from Sales_OrderDetail")
+                            sValue = Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            sOrder = Scalar(oApp, "select TotalAmountDiscount from Sales_OrderHeader where OrderType=" & CInt(Enums.lbeSalesOrderType.退货单))
+                            f.Close()
+                        End Sub)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"品P01 退货数量超过可退数量！", "退货成功"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("2,1", sBought)
+        Assert.Equal("1,1", sLeft)
+        Assert.Equal(1.0, Val(sRejected))
+        Assert.Equal(-10.0, Val(sOrder))
+        Assert.Equal(70.0, Val(sValue))   ' 100 - 40 paid + 10 back
+    End Sub
+
+    ''' <summary>opStoredValExchangeMoney: 200 refused past the balance of 100; 50.5 paid out takes 50.5 stored value.</summary>
+    <Fact>
+    Public Sub StoredValExchangeMoney_KeepsTheFen()
+        Dim sValue As String = "", sOrder As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("opStoredValExchangeMoney",
+                Sub(oApp)
+                    Dim oMember As CMemberTbl.CMemberRecord = NewMember(oApp, "C01", 100, 0)
+                    NewMember(oApp, "C02", 0, 0)
+                    WhenShown(Of VIPCardForms.frmStoredValExchangeMoney)(
+                        Sub(f)
+                            ReadCard(f, "C01")
+                            Editor(f, "txtTakeOutMoney").EditorValue = "200"
+                            Click(f, "btnCheckOut")
+                            Editor(f, "txtTakeOutMoney").EditorValue = "50.5"
+                            Click(f, "btnCheckOut")
+                            sValue = Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            sOrder = Scalar(oApp, "select Payment_Cash || ',' || StoredValueAmount from Sales_OrderHeader")
+                            f.Close()
+                        End Sub)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"提现数量大于最大允许提现数量！", "真要进行兑换吗？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal(49.5, Val(sValue))
+        Assert.Equal("-50.50,-50.50", sOrder)
     End Sub
 
     ' ---------- what the jobs share ----------
@@ -72,6 +142,52 @@ Public Class Issue13CheckoutTests
         r.FieldValue("AllowScore") = 1
         Assert.True(r.SubmitExtend(False))
         Return r
+    End Function
+
+    ''' <summary>A paid consumption order of two products (stored value), as the payment dialog books it.</summary>
+    Private Shared Sub NewConsumption(ByVal oApp As TVIPCardApplication, ByVal oMember As CMemberTbl.CMemberRecord, ByVal oP1 As CProductTbl.CProductRecord, ByVal n1 As Integer, ByVal oP2 As CProductTbl.CProductRecord, ByVal n2 As Integer)
+        Dim oTbl As New Sales.Order.CSalesOrderHeaderTbl(oApp, Enums.lbeSalesOrderType.Consume)
+        Dim h As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oTbl.NewRecord(lbeRecordState.rsAdded)
+        oTbl.CurRecord = h
+        oMember.MemberDataRecord.GetDetail()
+        Dim f As New Formulas.CSalesOrderHeaderFormula(h, oMember)
+        For Each o As Tuple(Of CProductTbl.CProductRecord, Integer) In {Tuple.Create(oP1, n1), Tuple.Create(oP2, n2)}
+            Dim sdr As Sales.Order.CSalesOrderDetailTbl.CSalesOrderDetailRecord = h.OrderDetailTbl.NewRecord(lbeRecordState.rsAdded)
+            h.OrderDetailTbl.Rows.AddObject(sdr, -1)
+            sdr.CopyDataFromProduct(o.Item1)
+            sdr.QtyOrdered = o.Item2
+            Dim d As Formulas.COrderDetailFormulaBase = f.Add(sdr, o.Item1)
+            f.Add(d)
+            d.CalculateFts()
+        Next
+        f.CalculateFts()
+        f.Shipping()
+        f.CloseOrder()
+        Dim oInc As CIncreaseData = f.GenMemberIncreaseData()
+        h.ClearPayments()
+        h.Payment_StoredVal = h.TotalAmountDiscount
+        oInc.ConsumedAmount = h.TotalAmountDiscount
+        oInc.ConsumedCount = 1
+        oInc.StoredValueAmount = -h.Payment_StoredVal
+        oApp.DB.BeginTransaction()
+        f.AddRecordsToBatchSubmit()
+        f.CheckOutOrder(oInc.StoredValueAmount)
+        Assert.False(oApp.DB.HasError)
+        oApp.DB.CommitTransaction()
+    End Sub
+
+    Private Shared Function Scalar(ByVal oApp As TVIPCardApplication, ByVal sql As String) As String
+        Return CStr(oApp.DB.GetDataTable(sql).Rows(0)(0) & "")
+    End Function
+
+    ''' <summary>The member the form shows (its member panel's text).</summary>
+    Private Shared Function MemberShown(ByVal f As Form) As String
+        Return f.Controls.Find("CtlMemberInfo1", True)(0).Controls(0).Text
+    End Function
+
+    ''' <summary>A column's cells, as numbers, joined by commas.</summary>
+    Private Shared Function ColumnText(ByVal g As beldeLio.NetGrid, ByVal sColumn As String) As String
+        Return String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(Val(g.Rows(i)(sColumn).Value & ""))))
     End Function
 
     ''' <summary>The form's card reading: its button, the card dialog with the number and OK.</summary>
