@@ -132,6 +132,20 @@ Public Module TCommonOperation
                 oMgr.AddNode(New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode("特价商品", CStr(Products.CProductTbl.gSpecialProductCategID), "0"))
                 oMgr.AddNode(New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode("套餐", CStr(Products.CProductTbl.gProductSetCategID), "0"))
         End Select
+        ' The options with products: the enabled products under their categories, named by the
+        ' ProductID, text "name(code)", as the forms' double click adds them.
+        Select Case oArgs.LoadProductOption
+            Case Enums.lbeLoadProductOption.All, Enums.lbeLoadProductOption.AllProducedInStore, Enums.lbeLoadProductOption.AllWithGoodsMarkCountNominal, Enums.lbeLoadProductOption.ddicProductAndTherapy
+                Dim oProductTbl As New Products.CProductTbl(oApp)
+                oProductTbl.UserFilterWhere = oProductTbl.FdPrefix & "State=" & CInt(Enums.lbeProductState.psNormal)
+                oProductTbl.LoadFromTable()
+                For i As Integer = 0 To oProductTbl.Rows.UBound
+                    Dim r As Products.CProductTbl.CProductRecord = CType(oProductTbl.Rows(i), Products.CProductTbl.CProductRecord)
+                    If r.CategoryID = 0 OrElse oArgs.LimitedCategIDItems.ContainsKey(r.CategoryID) Then
+                        oMgr.AddNode(New lbDataAccessHelper.lbnDragTree.TreeViewMgrDefaultNode(r.ProductName & "(" & r.ProductCode & ")", CStr(r.ProductID), CStr(r.CategoryID)))
+                    End If
+                Next
+        End Select
         oMgr.LoadTree(True, oArgs.FireFirstTreeNode)
     End Sub
 

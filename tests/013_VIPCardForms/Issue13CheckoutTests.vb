@@ -120,6 +120,50 @@ Public Class Issue13CheckoutTests
         Assert.Equal("-50.50,-50.50", sOrder)
     End Sub
 
+    ''' <summary>opMemberConsume: P01 by its code (an unknown code refused), P02 from the category tree, P01 again from the search pop-up; paid by stored value.</summary>
+    <Fact>
+    Public Sub MemberConsume_CodeTreeAndSearch()
+        Dim nTree As Integer, sQty As String = "", sValue As String = "", sOrder As String = "", sStock As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("opMemberConsume",
+                Sub(oApp)
+                    Dim oMember As CMemberTbl.CMemberRecord = NewMember(oApp, "C01", 100, 0)
+                    NewMember(oApp, "C02", 0, 0)
+                    NewProduct(oApp, "P01", 10) : NewProduct(oApp, "P02", 20)
+                    WhenShown(Of VIPCardForms.frmMemberConsume)(
+                        Sub(f)
+                            ReadCard(f, "C01")
+                            TypeCode(f, "txtProductCode", "NONE")
+                            TypeCode(f, "txtProductCode", "P01")
+                            Dim tv As TreeView = CType(f.Controls.Find("tvLeft", True)(0), TreeView)
+                            Dim oNodes As TreeNode() = tv.Nodes.Find(CStr(Scalar(oApp, "select ProductID from Prod_Product where ProductCode='P02'")), True).Where(Function(n) n.Text = "品P02(P02)").ToArray()
+                            nTree = oNodes.Length
+                            tv.SelectedNode = oNodes(0)
+                            CallPrivate(f, "tvLeft_DoubleClick", tv, EventArgs.Empty)
+                            f.Controls.Find("txtProductCode", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = "…").PerformClick()
+                            Dim s As VIPCardForms.frmProductSearch = Application.OpenForms.OfType(Of VIPCardForms.frmProductSearch)().First()
+                            Dim g As beldeLio.NetGrid = Grid(s, "grd")
+                            g.CurrentCell = g.Cells(Enumerable.Range(0, g.Rows.Count).First(Function(i) CStr(g.Rows(i)("ProductCode").Value) = "P01"), 0)
+                            CallPrivate(s, "pSelectRow")
+                            sQty = ColumnText(Grid(f, "grdDetail"), "QtyOrdered")
+                            WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                            Click(f, "btnCheckOut")
+                            sValue = Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            sOrder = Scalar(oApp, "select Payment_StoredVal from Sales_OrderHeader")
+                            sStock = Scalar(oApp, "select sum(QtyOrdered) from Sales_OrderDetail")
+                            f.Close()
+                        End Sub)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"产品代码不存在!"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal(1, nTree)
+        Assert.Equal("2,1", sQty)
+        Assert.Equal(40.0, Val(sOrder))
+        Assert.Equal(60.0, Val(sValue))
+        Assert.Equal(3.0, Val(sStock))
+    End Sub
+
     ' ---------- what the jobs share ----------
     Private Shared Function NewMember(ByVal oApp As TVIPCardApplication, ByVal sCardNo As String, ByVal dValue As Double, ByVal dScore As Double) As CMemberTbl.CMemberRecord
         Dim oRec As CMemberTbl.CMemberRecord = New CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsAdded)
@@ -204,6 +248,11 @@ Public Class Issue13CheckoutTests
         Application.DoEvents()
     End Sub
 
+    Private Shared Sub CallPrivate(ByVal o As Object, ByVal sMethod As String, ByVal ParamArray args() As Object)
+        o.GetType().GetMethod(sMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o, args)
+        Application.DoEvents()
+    End Sub
+
     Private Shared Function Grid(ByVal f As Form, ByVal sName As String) As beldeLio.NetGrid
         Return CType(f.Controls.Find(sName, True)(0), beldeLio.NetGrid)
     End Function
@@ -228,14 +277,22 @@ Public Class Issue13CheckoutTests
                                     Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
                                     If f Is Nothing Then Return
                                     oTimer.Dispose()
-                                    oAct(f)
+                                    Try
+                                        oAct(f)
+                                    Catch ex As Exception
+                                        s_Error = If(s_Error, ex)
+                                        f.Close()
+                                    End Try
                                 End Sub
         oTimer.Start()
     End Sub
 
     ''' <summary>Logs on, runs oBefore (data, and what the job's windows get), runs the menu key, then exits.</summary>
+    Private Shared s_Error As Exception
+
     Private Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication)) As Exception
-        Return StartTests.RunMain(
+        s_Error = Nothing
+        Return If(StartTests.RunMain(
             Sub(oLogin, oApp)
                 oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
                 oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
@@ -245,6 +302,6 @@ Public Class Issue13CheckoutTests
                 oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
                 Application.DoEvents()
                 oMain.ExitApp()
-            End Sub)
+            End Sub), s_Error)
     End Function
 End Class
