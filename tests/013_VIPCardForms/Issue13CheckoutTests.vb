@@ -164,6 +164,44 @@ Public Class Issue13CheckoutTests
         Assert.Equal(3.0, Val(sStock))
     End Sub
 
+    ''' <summary>opStoreCount: the enabled service items listed; no count refused; 2 × S01, 1 × S02, 3 × S01 bought through the payment dialog.</summary>
+    <Fact>
+    Public Sub StoreCount_AddsTheCountsBought()
+        Dim sItems As String = "", sCounts As String = "", sValue As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("opStoreCount",
+                Sub(oApp)
+                    Dim oMember As CMemberTbl.CMemberRecord = NewMember(oApp, "C01", 200, 0)
+                    NewMember(oApp, "C02", 0, 0)
+                    NewProduct(oApp, "S01", 30) : NewProduct(oApp, "S02", 50)
+                    NewProduct(oApp, "S03", 10)
+                    oApp.DB.ExecSql("update Prod_Product set State=1 where ProductCode='S03'")
+                    WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
+                    WhenShown(Of VIPCardForms.frmMemberStoreCount)(
+                        Sub(f)
+                            Dim cbo As ComboBox = f.Controls.OfType(Of ComboBox)().First()
+                            sItems = String.Join(",", cbo.Items.Cast(Of CProductTbl.CProductRecord)().Select(Function(p) p.ProductCode))
+                            Dim btn As Button = f.Controls.OfType(Of Button)().First(Function(b) b.Text = "结算")
+                            btn.PerformClick()
+                            For Each o As Tuple(Of Integer, String) In {Tuple.Create(0, "2"), Tuple.Create(1, "1"), Tuple.Create(0, "3")}
+                                cbo.SelectedIndex = o.Item1
+                                f.Controls.OfType(Of TextBox)().First().Text = o.Item2
+                                WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                                btn.PerformClick()
+                            Next
+                            sCounts = Scalar(oApp, "select list(ProductCode || '=' || cast(Quantity as integer), ',') from (select ProductCode, Quantity from Sales_MemberProductInventory order by ProductCode)")
+                            sValue = Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            f.Close()
+                        End Sub, Function(f) Not Application.OpenForms.OfType(Of VIPCardForms.frmGetMemberRecord)().Any(Function(g) g.Visible))
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"请选择充次项目并输入次数！"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("S01,S02", sItems)
+        Assert.Equal("S01=5,S02=1", sCounts)
+        Assert.Equal(0.0, Val(sValue))   ' 200 - 5 × 30 - 50
+    End Sub
+
     ' ---------- what the jobs share ----------
     Private Shared Function NewMember(ByVal oApp As TVIPCardApplication, ByVal sCardNo As String, ByVal dValue As Double, ByVal dScore As Double) As CMemberTbl.CMemberRecord
         Dim oRec As CMemberTbl.CMemberRecord = New CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsAdded)
@@ -271,10 +309,10 @@ Public Class Issue13CheckoutTests
     End Sub
 
     ''' <summary>Once a window of type T shows, does oAct on it (from a timer, as a modal window blocks its caller).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal oAct As Action(Of T))
+    Private Shared Sub WhenShown(Of T As Form)(ByVal oAct As Action(Of T), Optional ByVal fReady As Func(Of T, Boolean) = Nothing)
         Dim oTimer As New Timer With {.Interval = 200}
         AddHandler oTimer.Tick, Sub()
-                                    Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                    Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (fReady Is Nothing OrElse fReady(x)))
                                     If f Is Nothing Then Return
                                     oTimer.Dispose()
                                     Try
