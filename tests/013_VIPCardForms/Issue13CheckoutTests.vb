@@ -202,6 +202,57 @@ Public Class Issue13CheckoutTests
         Assert.Equal(0.0, Val(sValue))   ' 200 - 5 × 30 - 50
     End Sub
 
+    ''' <summary>memInvestClosing: the key opens the investment form; a normal member's due investment is closed from the member info window's investments grid, paid out to the card.</summary>
+    <Fact>
+    Public Sub InvestClosing_FromTheMemberInfoGrid()
+        Dim bInvestForm As Boolean, nRows As Integer, sDone As String = "", sValue As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("memInvestClosing",
+                Sub(oApp)
+                    Dim oMember As CMemberTbl.CMemberRecord = NewMember(oApp, "C01", 0, 0)
+                    NewMember(oApp, "C02", 0, 0)
+                    Dim oRec As CMemberInvestHistoryTbl.CMemberInvestHistoryRecord = New CMemberInvestHistoryTbl(oApp).NewRecord(lbeRecordState.rsAdded)
+                    For Each o As Tuple(Of String, Object) In {Tuple.Create(Of String, Object)("MemberID", oMember.MemberID), Tuple.Create(Of String, Object)("RuleName", "一年"),
+                            Tuple.Create(Of String, Object)("StoredValueAmount", 1000), Tuple.Create(Of String, Object)("IncomeRatePerYear", 0), Tuple.Create(Of String, Object)("PeriodOperation", CMemberInvestRuleTbl.C_PayAtEndOfTerm),
+                            Tuple.Create(Of String, Object)("StoreTime", Today.AddYears(-1)), Tuple.Create(Of String, Object)("CutOffDate", Today.AddDays(-1)), Tuple.Create(Of String, Object)("Completed", 0)}
+                        oRec.FieldValue(o.Item1) = o.Item2
+                    Next
+                    Assert.True(oRec.SubmitExtend(False))
+                    WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
+                    WhenShown(Of VIPCardForms.frmMemberInvest)(
+                        Sub(f)
+                            bInvestForm = True
+                            f.Close()
+                            WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
+                        End Sub, Function(f) Not Application.OpenForms.OfType(Of VIPCardForms.frmGetMemberRecord)().Any(Function(g) g.Visible))
+                    WhenShown(Of VIPCardForms.frmMemberInfo)(
+                                Sub(m)
+                                    Dim tab As TabPage = CType(m.Controls.Find("TabPage9", True)(0), TabPage)
+                                    CType(tab.Parent, TabControl).SelectedTab = tab
+                                    Application.DoEvents()
+                                    Dim g9 As beldeLio.NetGrid = Grid(m, "grd9")
+                                    nRows = g9.Rows.Count
+                                    WhenShown(Of VIPCardForms.frmMemberInvestClosing)(
+                                        Sub(c)
+                                            WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) Click(d, "btnOK"))
+                                            Click(c, "btnStore")
+                                            c.Close()
+                                        End Sub, Function(c) Not Application.OpenForms.OfType(Of VIPCardForms.frmGetMemberRecord)().Any(Function(g) g.Visible))
+                                    CallPrivate(m, "grd9_CellButtonClick", g9, New beldeLio.lbnCommon.PositionEventArgs(0, g9.Columns("ClosingButton").Index))
+                                    sDone = Scalar(oApp, "select Completed || ',' || ClosedAmount from Sales_MemberInvestHistory")
+                                    sValue = Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
+                                    m.Close()
+                                End Sub, Function(m) Not Application.OpenForms.OfType(Of VIPCardForms.frmGetMemberRecord)().Any(Function(g) g.Visible))
+                End Sub, "memMemberInfo")
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"退货成功"}, oAnswerer.Texts)
+        End Using
+        Assert.True(bInvestForm)
+        Assert.Equal(1, nRows)
+        Assert.Equal("1,1000.00", sDone)
+        Assert.Equal(1000.0, Val(sValue))
+    End Sub
+
     ' ---------- what the jobs share ----------
     Private Shared Function NewMember(ByVal oApp As TVIPCardApplication, ByVal sCardNo As String, ByVal dValue As Double, ByVal dScore As Double) As CMemberTbl.CMemberRecord
         Dim oRec As CMemberTbl.CMemberRecord = New CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsAdded)
@@ -328,7 +379,7 @@ Public Class Issue13CheckoutTests
     ''' <summary>Logs on, runs oBefore (data, and what the job's windows get), runs the menu key, then exits.</summary>
     Private Shared s_Error As Exception
 
-    Private Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication)) As Exception
+    Private Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication), Optional ByVal sNextKey As String = "") As Exception
         s_Error = Nothing
         Return If(StartTests.RunMain(
             Sub(oLogin, oApp)
@@ -337,8 +388,10 @@ Public Class Issue13CheckoutTests
                 oLogin.Logon(lbeUserType.eFreeVisitor)
                 Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
                 oBefore(oApp)
-                oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
-                Application.DoEvents()
+                For Each k As String In {sKey, sNextKey}.Where(Function(x) x <> "")
+                    oApp.UR.Funcs.Find(k).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+                    Application.DoEvents()
+                Next
                 oMain.ExitApp()
             End Sub), s_Error)
     End Function
