@@ -102,7 +102,7 @@ Public Class frmProductInventoryEnquiry
 
 
     Public Sub FillGrid() Implements IFormEnquiry.FillGrid
-
+        ExecNewEnquiry()
     End Sub
 
     ''' <summary>

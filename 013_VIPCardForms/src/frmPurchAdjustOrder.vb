@@ -585,7 +585,7 @@ Public Class frmPurchAdjustOrder
         Next
         oPurchaseOrderDetailTbl = Nothing
         ' SubTotal is reset from the kept lines, replacing the footer value read above.
-        m_PurchOrderHeaderRecord.SubTotal = CSng(nSubTotal)
+        m_PurchOrderHeaderRecord.SubTotal = nSubTotal
 
         Dim oInShopPurchOrderHeaderTbl As CPurchOrderHeaderTbl = New CPurchOrderHeaderTbl(g_App, True)
         Dim oInShopPurchOrderHeaderRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord = DirectCast(oInShopPurchOrderHeaderTbl.NewRecord(lbeRecordState.rsAdded), CPurchOrderHeaderTbl.CPurchOrderHeaderRecord)
@@ -594,13 +594,14 @@ Public Class frmPurchAdjustOrder
         oInShopPurchOrderHeaderRecord.CopyFrom(m_PurchOrderHeaderRecord)
 
         ' The incoming order mirrors the outgoing one: type AdjustIn, ShopID taken from
-        ' AdjustOutShopID, and the subtotal sign flipped. An outgoing subtotal of 45.00 becomes
-        ' -45.00 here.
+        ' AdjustOutShopID, and the subtotal and total quantity signs flipped. An outgoing subtotal
+        ' of 45.00 becomes -45.00 here.
         With oInShopPurchOrderHeaderRecord
             .OrderType = lbePurchOrderType.AdjustIn
             .ShopID = .AdjustOutShopID
 
             .SubTotal = -.SubTotal
+            .TotalQtyOrdered = -.TotalQtyOrdered
 
 
             ' Lines are copied from the filtered detail table, not the grid, so only the lines

@@ -190,6 +190,7 @@ Public Class frmPurchOrderList
         ' The table, menu manager and enquiry must exist before OnSafeAddHandlers and
         ' OnCreateMenus, which skip or fail on Nothing.
         Me.m_PurchOrderHeaderTbl = New VIPCardLibrary.Purchase.CPurchOrderHeaderTbl(g_App, True)
+        Me.m_PurchOrderHeaderTbl.CurRecord = Me.m_PurchOrderHeaderTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
         Me.m_MenuManager = New TVIPMenuManager(g_App)
         Me.m_PurchOrderEnquiry = New VIPCardLibrary.Purchase.CPurchOrderEnquiry(Me.m_PurchOrderHeaderTbl)
         Me.OnSafeAddHandlers()
@@ -214,7 +215,7 @@ Public Class frmPurchOrderList
     End Sub
 
     Private Sub CtlToolBar1_ExecuteFunc(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnUserRight.CFuncExecArgs) Handles CtlToolBar1.ExecuteFunc
-        Dim objFrmUse As frmPurchOrder = Nothing
+        Dim objFrmUse As Windows.Forms.Form = Nothing
         ' Case-insensitive substring match on the function key. The first branch that matches
         ' wins, so a key containing both "AddNew" and "Modify" takes the AddNew path.
         If InStr(e.Func.KeyValue, "AddNew", CompareMethod.Text) > 0 Then
@@ -230,7 +231,7 @@ Public Class frmPurchOrderList
 
         ElseIf InStr(e.Func.KeyValue, "Rejected", CompareMethod.Text) > 0 Then
             Me.m_PurchOrderHeaderTbl.DataChanged = False
-            objFrmUse = New frmPurchOrder(VIPCardLibrary.Enums.lbePurchOrderType.Adjust)
+            objFrmUse = New frmRejectedPurchOrder(VIPCardLibrary.Enums.lbePurchOrderType.Adjust)
             If objFrmUse.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Me.CtlDataNavigate1.RefreshEnquiry()
                 Me.m_PurchOrderHeaderTbl.DataChanged = False

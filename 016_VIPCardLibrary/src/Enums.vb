@@ -342,7 +342,7 @@ Namespace Enums
     Public Enum lbePurchOrderType
         None = 0
         Order = 1
-        AddNew = 2
+        AddNew = Order
         Adjust = 3
         Returnment = 4
         AdjustOut = 5

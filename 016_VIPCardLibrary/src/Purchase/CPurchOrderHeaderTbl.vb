@@ -255,6 +255,12 @@ Namespace Purchase
             Return If(sTableAlias = "", "", sTableAlias & ".") & "PurchaseOrderLineID"
         End Function
 
+        ''' <summary>The lines of the owner's current order.</summary>
+        Public Overrides Function LoadFromTable() As Boolean
+            SyncOwner()
+            Return MyBase.LoadFromTable()
+        End Function
+
         ''' <summary>A stored order (the owner's CurRecord): its lines; a new one: the lines in Rows.</summary>
         Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal bAppend As Boolean)
             Dim r As TRecordBase = Owner.CurRecord

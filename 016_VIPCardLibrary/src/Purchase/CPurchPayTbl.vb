@@ -23,6 +23,7 @@ Namespace Purchase
             AddField("PayNote", "支付说明", MyDataCategory.General)
             AddField("AdjustAmount", "调整金额", MyDataCategory.Money)
             AddField("AdjustNote", "调整说明", MyDataCategory.General)
+            AddField("TotalPayAmount", "合计金额", MyDataCategory.Money).TableFieldType = lbeTableFieldType.None
             AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
             If bLoadFillItems Then
@@ -40,6 +41,11 @@ Namespace Purchase
         End Function
         Protected Overrides Function OnGetOrderBySegment(ByVal oFields As TFieldList, ByVal sTableAlias As String) As String
             Return If(sTableAlias = "", "", sTableAlias & ".") & "PayID desc"
+        End Function
+        ''' <summary>TotalPayAmount: the pay plus the adjustment.</summary>
+        Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
+            Dim p As String = If(sTableAlias = "", "", sTableAlias & ".")
+            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",(" & p & "PayAmount+" & p & "AdjustAmount) as TotalPayAmount"
         End Function
 
         ''' <summary>The payments of the current filter into Rows and the grid.</summary>
