@@ -366,4 +366,13 @@ Partial Public Class frmMemberReport
         ExecEnquiry(0)
     End Sub
 
+    ''' <summary>As the report forms' other number boxes: empty passes, a non-number is refused, cleared and cancelled.</summary>
+    Private Sub txtStoredAmount8_EditorValidating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtStoredAmount8.EditorValidating
+        If Len(Me.txtStoredAmount8.EditorValue) > 0 AndAlso Not IsNumeric(Me.txtStoredAmount8.EditorValue) Then
+            MsgBox("必须输入数字！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Me.txtStoredAmount8.EditorValue = ""
+            e.Cancel = True
+        End If
+    End Sub
+
 End Class

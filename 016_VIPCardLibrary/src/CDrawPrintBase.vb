@@ -50,6 +50,7 @@ Public Class CDrawPrintBase
 
     Public Function NewPage() As RptPage
         Dim oPage As RptPage = m_PageCtl.CreatePage()
+        m_PageCtl.AttachPage(oPage)
         OnPrintPage(oPage)
         Return oPage
     End Function

@@ -437,7 +437,7 @@ Namespace Enums
     End Enum
 
     Public Enum lbeStorePoint
-        SCSPT_VIPMsgCount = 0
+        SCSPT_VIPMsgCount = lbeShopDataType.lbsdStoredMsgCount
     End Enum
 
     Public Enum lbeStoredValReasonID

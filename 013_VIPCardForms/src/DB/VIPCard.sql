@@ -1234,7 +1234,7 @@ CREATE TABLE Sales_Member (
     UnitID INTEGER DEFAULT 0,
     PeriodOfValidity INTEGER DEFAULT 0,
     ValidityType SMALLINT DEFAULT 0,
-    Cut_Off_Date DATE,
+    Cut_Off_Date TIMESTAMP,
     RegisterDate TIMESTAMP,
     PhotoFileID INTEGER DEFAULT 0,
     MemberNote VARCHAR(500),

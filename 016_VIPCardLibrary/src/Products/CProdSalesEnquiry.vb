@@ -3,9 +3,9 @@ Imports lbDataAccessHelper.lbnDataAccess
 
 Namespace Products
     ''' <summary>
-    ''' Sales of products per month from the sales orders (a = the order header table given,
-    ''' d = its lines, table name with "Detail" for "Header", joined on the header's key): quantity
-    ''' and amount (LineAmountDiscount) per product and month, per shop too unless GroupByOption is 0.
+    ''' Sales of products per month from the sales orders (a = the order header table given, of
+    ''' its order type if it has one, d = its lines, table name with "Detail" for "Header", joined
+    ''' on the header's key): quantity and amount (LineAmountDiscount) per product and month, per shop too unless GroupByOption is 0.
     ''' </summary>
     Public Class CProdSalesTotalByMonthEnquiry
         Inherits TProdSqlEnquiry
@@ -87,11 +87,12 @@ Namespace Products
             Dim s As String = ""
             If oHeaderTbl.Fields.ContainsKey("RegisterID") Then s = "a.RegisterID=" & nRegisterID
             If oHeaderTbl.HasDeleteFlag() Then s = oHeaderTbl.MergeWhere_And(s, "a.DeleteFlag=0")
+            If TypeOf oHeaderTbl Is Sales.Order.CSalesOrderHeaderTbl AndAlso CType(oHeaderTbl, Sales.Order.CSalesOrderHeaderTbl).HasOrderType Then s = oHeaderTbl.MergeWhere_And(s, "a.OrderType=" & CInt(CType(oHeaderTbl, Sales.Order.CSalesOrderHeaderTbl).OrderType))
             Return s
         End Function
     End Class
 
-    ''' <summary>The sales order lines of one product (ProductRecord) with the order's date, shop and member.</summary>
+    ''' <summary>The sales order lines of one product (ProductRecord) with the order's date, shop and member (b).</summary>
     Public Class CProdSalesOrderDetailEnquiry
         Inherits TProdSqlEnquiry
 
@@ -111,8 +112,8 @@ Namespace Products
         Protected Overrides Function OnGetInnerSql(ByVal sWhere As String) As String
             Dim w As String = CProdSalesTotalByMonthEnquiry.SalesLinesWhere(MainTable, VIPApp.RegisterID)
             If ProductRecord IsNot Nothing Then w = MergeWhere_And(w, "d.ProductID=" & ProductRecord.ProductID)
-            Return "select a.OrderDate,a.ShopID,m.CardNo,m.MemberName,d.QtyOrdered,d.LineAmountDiscount" & CProdSalesTotalByMonthEnquiry.SalesLinesFrom(MainTable) &
-                " left join Sales_Member m on m.MemberID=a.MemberID" & WhereOf(w, sWhere)
+            Return "select a.OrderDate,a.ShopID,b.CardNo,b.MemberName,d.QtyOrdered,d.LineAmountDiscount" & CProdSalesTotalByMonthEnquiry.SalesLinesFrom(MainTable) &
+                " left join Sales_Member b on b.MemberID=a.MemberID" & WhereOf(w, sWhere)
         End Function
         Protected Overrides Function OnGetOrderColumns() As String
             Return "OrderDate"

@@ -290,10 +290,10 @@ Namespace Sales
         End Sub
 
         Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
-            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",m.CardNo,m.MemberName"
+            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",b.CardNo,b.MemberName"
         End Function
         Protected Overrides Function OnGetFromSegment(ByVal sTableAlias As String) As String
-            Return m_HistoryTbl.TableName & " " & sTableAlias & " left join Sales_Member m on m.MemberID=" & sTableAlias & ".MemberID"
+            Return m_HistoryTbl.TableName & " " & sTableAlias & " left join Sales_Member b on b.MemberID=" & sTableAlias & ".MemberID"
         End Function
         Protected Overrides Function OnGetBaseWhere(ByVal sTableAlias As String) As String
             Dim s As String = sTableAlias & ".DeleteFlag=0 and " & sTableAlias & ".Completed=" & If(m_bClosed, "1", "0")

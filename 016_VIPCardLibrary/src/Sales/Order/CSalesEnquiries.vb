@@ -28,7 +28,7 @@ Namespace Sales.Order
             If HeaderTbl.HasOrderType Then s &= " and a.OrderType=" & CInt(HeaderTbl.OrderType)
             Return s
         End Function
-        ''' <summary>The header's fields as columns, with the member's card and name.</summary>
+        ''' <summary>The header's fields as columns, with the member's card, name and grade and the order's quantity.</summary>
         Protected Sub AddHeaderColumns()
             For i As Integer = 0 To HeaderTbl.Fields.UBound
                 With HeaderTbl.Fields(i)
@@ -37,9 +37,13 @@ Namespace Sales.Order
             Next
             AddColumn("CardNo", "卡号", MyDataCategory.General)
             AddColumn("MemberName", "姓名", MyDataCategory.General)
+            AddColumn("MemberGradeID", "会员等级", MyDataCategory.Integer).ComboBoxFillItems = New CMemberGradeTbl(App).GradeIDComboBoxFillItems()
+            AddColumn("TotalQtyOrdered", "数量", MyDataCategory.Numeric)
         End Sub
+        ''' <summary>The orders as "a" with their member's card, name, phone and grade and their lines' quantity, and the member as "b" (the forms filter on either).</summary>
         Protected Function HeadersSql(ByVal sWhere As String) As String
-            Return "select a.*,m.CardNo,m.MemberName from Sales_OrderHeader a left join Sales_Member m on m.MemberID=a.MemberID" & WhereOf(HeaderWhere(), sWhere)
+            Return "select a.* from (select h.*,b.CardNo,b.MemberName,b.MobilePhoneNo,b.MemberGradeID,(select sum(l.QtyOrdered) from Sales_OrderDetail l where l.OrderID=h.OrderID) as TotalQtyOrdered" &
+                " from Sales_OrderHeader h left join Sales_Member b on b.MemberID=h.MemberID) a left join Sales_Member b on b.MemberID=a.MemberID" & WhereOf(HeaderWhere(), sWhere)
         End Function
     End Class
 
@@ -81,9 +85,8 @@ Namespace Sales.Order
             TableText = "可退货单据"
         End Sub
         Protected Overrides Function OnGetInnerSql(ByVal sWhere As String) As String
-            Return "select a.*,m.CardNo,m.MemberName from Sales_OrderHeader a left join Sales_Member m on m.MemberID=a.MemberID" &
-                WhereOf(HeaderWhere() & " and a.OrderType=" & CInt(lbeSalesOrderType.Consume) &
-                " and exists (select 1 from Sales_OrderDetail d where d.OrderID=a.OrderID and d.QtyOrdered>" & g_NullZero("d.QtyRejected") & ")", QualifyMember(sWhere))
+            Return HeadersSql(MergeWhere_And("a.OrderType=" & CInt(lbeSalesOrderType.Consume) &
+                " and exists (select 1 from Sales_OrderDetail d where d.OrderID=a.OrderID and d.QtyOrdered>" & g_NullZero("d.QtyRejected") & ")", QualifyMember(sWhere)))
         End Function
         ''' <summary>The form filters on MemberID: the order's.</summary>
         Private Shared Function QualifyMember(ByVal sWhere As String) As String
