@@ -31,11 +31,10 @@ Module Module1
 
     '返回主执行文件VIPCardForms.exe的真正的路径文字
     Public Function GetExeFileName() As String
-        'StartupPath返回的是exe文件所在的路径，最后没有“\”，SafePath可增加一个“\”
+        'StartupPath返回的是exe文件所在的路径，最后没有分隔符，由平台的路径拼接补上
         Dim sCurPath As String
         sCurPath = Application.StartupPath '得到当前路径
-        sCurPath = SafePath(sCurPath) '自动增加\符号
-        Return sCurPath & C_AppFile
+        Return System.IO.Path.Combine(sCurPath, C_AppFile)
     End Function
 
     '确保路径有\字符作为后缀

@@ -45,6 +45,25 @@ Public Class frmClearDataDetail
         Return False
     End Function
 
+#Region "历史销售记录清除"
+    Private Sub btnDeleteData0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteData0.Click
+        Dim stratDate, endDate As Date
+        Dim SalesOrder As Sales.Order.CSalesOrderHeaderTbl
+
+        If ValidUserRight() = False Then
+            Exit Sub
+        End If
+
+        ' The orders (their payments are the order's Payment_* columns) and their lines, with the same range.
+        stratDate = CFormat.FormatDate(CDate(txtStartDate0.EditorValue))
+        endDate = CFormat.FormatDate(CDate(txtEndDate0.EditorValue))
+        SalesOrder = New Sales.Order.CSalesOrderHeaderTbl(g_App)
+        SalesOrder.DeleteByDateRange(stratDate, endDate)
+        SalesOrder.OrderDetailTbl.DeleteByDateRange(stratDate, endDate)
+        MsgBox("清除完成！", MsgBoxStyle.OkOnly, g_App.MsgBoxTitle)
+    End Sub
+#End Region
+
 #Region "系统日志记录清除"
     Private Sub btnDeleteData1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteData1.Click
         Dim stratDate, endDate As Date

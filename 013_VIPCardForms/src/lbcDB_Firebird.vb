@@ -991,6 +991,7 @@ Public Class lbcDB_Firebird
         Try
             '创建备份文件
             lbnMustCls.CZipFuncs.ZipFile(sSourDBFile, sDestZipFile, lbnMustCls.zipLevel.Level6, 1024 * 6)
+            Return True
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "备份错误")
         End Try

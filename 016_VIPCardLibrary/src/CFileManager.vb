@@ -9,11 +9,11 @@ Public Class CFileManager
     Private m_Ini As CSettingIni
 
     Public Sub New(ByVal sAppPath As String)
-        m_AppPath = lbBasicFunctions_V1.lbnFuncs.lbcIO.SafePath(sAppPath)
+        m_AppPath = sAppPath.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
         m_Ini = New CSettingIni(m_AppPath & C_MySettingIni)
     End Sub
 
-    ''' <summary>The program folder, ending in a backslash.</summary>
+    ''' <summary>The program folder, ending in the platform's path separator.</summary>
     Public ReadOnly Property AppPath() As String
         Get
             Return m_AppPath
@@ -52,7 +52,7 @@ Public Class CFileManager
     ''' <summary>The folder of the upgrade tool (012 is built in AutoUpgrade under the program; it restarts the program from the folder above).</summary>
     Public ReadOnly Property AutoUpgradePath() As String
         Get
-            Return m_AppPath & "AutoUpgrade\"
+            Return IO.Path.Combine(m_AppPath, "AutoUpgrade") & IO.Path.DirectorySeparatorChar
         End Get
     End Property
 

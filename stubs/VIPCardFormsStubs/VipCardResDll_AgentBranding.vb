@@ -51,6 +51,16 @@ Public Class CtlLtdTitle
         AddHandler lnkName.LinkClicked, Sub(s, e) If m_URL <> "" Then Diagnostics.Process.Start(m_URL)
     End Sub
 
+    ''' <summary>
+    ''' The main window gives the title its tool bar's row less the buttons' width, as if the
+    ''' right-to-left tool bar stood at the right; Mono lays it out from the left, so the title
+    ''' takes that width at the right end and leaves the buttons visible.
+    ''' </summary>
+    Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+        If Parent IsNot Nothing Then x = Parent.ClientSize.Width - width
+        MyBase.SetBoundsCore(x, y, width, height, specified)
+    End Sub
+
     Public Property LtdImg() As Image
         Get
             Return picLtd.Image

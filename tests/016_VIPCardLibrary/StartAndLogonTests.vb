@@ -129,7 +129,7 @@ Public Class StartAndLogonTests
         Assert.True(g_App.Logon(1, "admin", "admin"))
         g_App.OnAfterUserLogon()
         g_App.OnAfterUserLogon()
-        Dim t As DataTable = g_App.DB.GetDataTable("select LogID, UserID, ShopID, RegisterID from Sys_SysLog order by LogID")
+        Dim t As DataTable = g_App.DB.GetDataTable("select LogID, OpUserID, ShopID, RegisterID from Sys_SysLog order by LogID")
         Assert.Equal(2, t.Rows.Count)
         Assert.Equal(New Object() {2, 1, 1, 1}, Array.ConvertAll(t.Rows(1).ItemArray, Function(v) CObj(CInt(v))))
         Dim oGen As New CIDGeneratorTbl(g_App)

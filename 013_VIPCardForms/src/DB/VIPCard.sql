@@ -118,10 +118,10 @@ CREATE TABLE Sys_SysLog (
     LogID INTEGER NOT NULL PRIMARY KEY,
     RegisterID INTEGER NOT NULL,
     ShopID INTEGER DEFAULT 0,
-    UserID INTEGER DEFAULT 0,
+    OpUserID INTEGER DEFAULT 0,
     OpType INTEGER DEFAULT 0,
     LogDate TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
-    Note VARCHAR(1000),
+    LogMsg VARCHAR(1000),
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
 
@@ -1536,6 +1536,9 @@ CREATE TABLE Sales_MemberFile (
 CREATE TABLE Sales_MemberExpand (
     MemberID INTEGER NOT NULL PRIMARY KEY
 );
+-- Its entry among the expand tables, marked as made.
+INSERT INTO Sys_SysTable (TableID, RegisterID, TableType, TableName, TableCreated) VALUES (1, 1, 0, '会员扩展表', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_SysTable', 'TableID', 1);
 
 -- ==== Sales.Order (orders, suspended orders, member counts, rule gift schedule, summary) ====
 -- Sales orders of every type (lbeSalesOrderType), StoredValueAmount/StoredScoreQty: the change to the member's balances.

@@ -48,6 +48,7 @@ Namespace Sys
 
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
+                FieldValue("RegisterID") = VIPApp.RegisterID
             End Sub
 
             Public Property PrintCategoryID() As Integer

@@ -12,10 +12,10 @@ Namespace Sys
             AddField("LogID", "编号", MyDataCategory.Identity, True)
             AddField("RegisterID", "注册号", MyDataCategory.Integer)
             AddField("ShopID", "店铺", MyDataCategory.Integer)
-            AddField("UserID", "用户", MyDataCategory.Integer)
+            AddField("OpUserID", "用户", MyDataCategory.Integer)
             AddField("OpType", "操作类型", MyDataCategory.Integer)
             AddField("LogDate", "时间", MyDataCategory.DateTime)
-            AddField("Note", "内容", MyDataCategory.General)
+            AddField("LogMsg", "内容", MyDataCategory.General)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
         End Sub
 
@@ -25,10 +25,10 @@ Namespace Sys
             oRec.FieldValue("LogID") = New CIDGeneratorTbl(App).GetNewID(TableName)
             oRec.FieldValue("RegisterID") = VIPApp.RegisterID
             oRec.FieldValue("ShopID") = VIPApp.OpShopID
-            If VIPApp.CurrentUser IsNot Nothing Then oRec.FieldValue("UserID") = VIPApp.CurrentUser.UserID
+            If VIPApp.CurrentUser IsNot Nothing Then oRec.FieldValue("OpUserID") = VIPApp.CurrentUser.UserID
             oRec.FieldValue("OpType") = CInt(eOpType)
             oRec.FieldValue("LogDate") = Now
-            oRec.FieldValue("Note") = sNote
+            oRec.FieldValue("LogMsg") = sNote
             oRec.FieldValue("Modify_Date") = Now
             Return oRec.Submit()
         End Function
