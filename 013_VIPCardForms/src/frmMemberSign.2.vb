@@ -6,7 +6,7 @@ Partial Public Class frmMemberSign
     '所有处理变量和子程序
     Private m_FormCommonOp As TFormCommonOp = New TFormCommonOp(g_App, Me)
     ';AC,通过对AC的操作完成数据库和缓冲中数据同步
-    Private m_CurAction As lbDataAccessHelper.lbnDataAccess.lbeEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNone
+    Private m_CurAction As lbDataAccessHelper.lbnDataAccess.lbeEditStatus = lbDataAccessHelper.lbnDataAccess.lbeEditStatus.esNew
     '表格
     Private m_MemberTbl As Sales.CMemberTbl = New Sales.CMemberTbl(g_App, True, True)
     Private m_CheckMemberTbl As Sales.CMemberTbl = New Sales.CMemberTbl(g_App, False, False)

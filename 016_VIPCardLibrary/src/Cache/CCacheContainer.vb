@@ -32,7 +32,7 @@ Namespace Cache
             Next
         End Sub
 
-        ''' <summary>The member grade (grades read once, again after g_App.gMemberGradeChanged); Nothing when unknown.</summary>
+        ''' <summary>The member grade (grades read once, again after g_App.gMemberGradeChanged); a blank grade when unknown (no grade chosen).</summary>
         Public Function GetMemberGradeRecord(ByVal nMemberGradeID As Integer) As Sales.CMemberGradeTbl.CMemberGradeRecord
             If m_Grades Is Nothing OrElse m_App.gMemberGradeChanged Then
                 m_Grades = New Dictionary(Of Integer, Sales.CMemberGradeTbl.CMemberGradeRecord)
@@ -45,7 +45,7 @@ Namespace Cache
                 m_App.gMemberGradeChanged = False
             End If
             Dim oRec As Sales.CMemberGradeTbl.CMemberGradeRecord = Nothing
-            m_Grades.TryGetValue(nMemberGradeID, oRec)
+            If Not m_Grades.TryGetValue(nMemberGradeID, oRec) Then oRec = CType(New Sales.CMemberGradeTbl(m_App).NewRecord(lbeRecordState.rsUnknown), Sales.CMemberGradeTbl.CMemberGradeRecord)
             Return oRec
         End Function
 
