@@ -37,6 +37,57 @@ Public Class Issue11MemberJobTests
         Assert.Equal({"A001|张三|1|20|5|1|1", "A002|李四|1|20|5|1|1"}, t.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is String, CStr(v), CStr(Val(v)))))).ToArray())
     End Sub
 
+    ''' <summary>memMemberData: the member picked by card shows the same stored value in its boxes and in the grid.</summary>
+    <Fact>
+    Public Sub MemberData_GridShowsTheStoredValue()
+        Dim sBox As String = "", sGrid As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("memMemberData",
+                Sub(oApp)
+                    AddMembers(oApp)
+                    PickMember("A002")
+                    WhenShown(Of VIPCardForms.frmMemberData)(
+                        Sub(f)
+                            Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                            sBox = Editor(f, "txtStoredValueAmount").EditorValue.ToString()
+                            sGrid = g(0, g.Columns("StoredValueAmount").Index)
+                            f.Close()
+                        End Sub)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Empty(oAnswerer.Texts)
+        End Using
+        Assert.Equal("20", sBox)
+        Assert.Equal("20.00", sGrid)
+    End Sub
+
+    ''' <summary>Two members as the sign-up saves them: A001, and A002 born today, introduced by A001, with 20 stored.</summary>
+    Private Shared Sub AddMembers(ByVal oApp As TVIPCardApplication)
+        Dim oTbl As New Sales.CMemberTbl(oApp, False, False), nFirst As Integer = 0
+        For Each sCard As String In {"A001", "A002"}
+            Dim r As Sales.CMemberTbl.CMemberRecord = CType(oTbl.NewRecord(lbeRecordState.rsAdded), Sales.CMemberTbl.CMemberRecord)
+            r.CardNo = sCard
+            r.FieldValue("MemberName") = If(nFirst = 0, "张三", "李四")
+            r.MemberGradeID = 1
+            r.IntroducerID = nFirst
+            If nFirst > 0 Then r.FieldValue("Birthday") = Today.AddYears(-30)
+            r.GenerateValuesForNewRecord()
+            r.SubmitExtend(False)
+            r.MemberDataRecord.SaveZeroData()
+            nFirst = r.MemberID
+        Next
+        oApp.DB.ExecSql("update Sales_MemberData set StoredValueAmount = 20 where MemberID = " & nFirst)
+    End Sub
+
+    ''' <summary>Picks the member in the member-picking dialog once it shows.</summary>
+    Private Shared Sub PickMember(ByVal sCard As String)
+        WhenShown(Of VIPCardForms.frmGetMemberRecord)(
+            Sub(o)
+                o.Controls.Find("txtCardNo", True)(0).Text = sCard
+                Click(o, "OK_Button")
+            End Sub)
+    End Sub
+
     Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As CtlTextEditor
         Return CType(f.Controls.Find(sName, True)(0), CtlTextEditor)
     End Function
