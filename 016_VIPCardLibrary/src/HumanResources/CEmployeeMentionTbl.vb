@@ -65,9 +65,7 @@ Namespace HumanResources
                 End Set
             End Property
 
-            ''' <summary>New rules are the tenant's (an edit form's new record comes blank).</summary>
             Public Overrides Function Submit() As Boolean
-                If RecordState = lbeRecordState.rsAdded Then FieldValue("RegisterID") = VIPApp.RegisterID
                 FieldValue("Modify_Date") = Now
                 Return MyBase.Submit()
             End Function
