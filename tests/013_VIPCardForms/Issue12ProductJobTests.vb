@@ -230,4 +230,31 @@ Public Class Issue12ProductJobTests
         Assert.Equal(2, nListed)
         Assert.Equal("可口可乐,12,1", String.Join(",", tProduct.Rows(0).ItemArray))
     End Sub
+    ''' <summary>pdProductParamList: a discount/score setting of P1 (one without member grade refused) is saved and listed.</summary>
+    <Fact>
+    Public Sub pdProductParamList_SettingSavedAndListed()
+        Dim tParam As DataTable = Nothing, nListed As Integer
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdProductParamList", "frmProductParamList",
+                Sub(f, oApp)
+                    OnWindow("frmProductParam",
+                        Sub(d)
+                            TypeSearch(d, "txtProductCode", "P1")
+                            Editor(d, "txtDiscountFactor").EditorValue = "90"
+                            Editor(d, "txtScoreFactorExtend").EditorValue = "2"
+                            Dim ac As lbDataAccessHelper.lbnDataAccess.DataAction = CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction)
+                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            CType(d.Controls.Find("txtMemberGradeIDList", True)(0), lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList).EditorValue = "1"
+                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                        End Sub,
+                        Sub() ClickTool(f, "CtlToolBar1", "AddNew"))
+                    tParam = Rows(oApp, "select ProductID, DiscountFactor, ScoreFactor, MemberGradeIDList from Prod_ProductParam")
+                    nListed = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid).Rows.Count
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"至少选择一种会员级别！", "是否继续新增记录吗？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("1,90,2,1", String.Join(",", tParam.Rows(0).ItemArray))
+        Assert.Equal(1, nListed)
+    End Sub
 End Class

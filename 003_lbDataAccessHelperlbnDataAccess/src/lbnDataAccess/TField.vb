@@ -162,7 +162,7 @@ Public Class TField
             m_ComboBoxFillItems.FillComboBox(CType(m_BindedControl.FormControl, CtlTextEditor))
         End If
     End Sub
-    ''' <summary>Binds the field to an editor: its caption becomes the label, a combo gets the list.</summary>
+    ''' <summary>Binds the field to an editor: its caption becomes the label, a combo or a multi-select list gets the list.</summary>
     Public Sub AttachControl(ByVal oControl As Control)
         m_BindedControl = New TBindedControl(oControl)
         If TypeOf oControl Is CtlTextEditor Then
@@ -170,6 +170,8 @@ Public Class TField
             If Len(Text) > 0 Then ed.LabelText = Text
             If Len(TextFormat) > 0 AndAlso Len(ed.TextFormat) = 0 Then ed.TextFormat = TextFormat
             FillEditorItems()
+        ElseIf TypeOf oControl Is CtlMultiSelectList AndAlso HasComboBoxFillItems() Then
+            CType(oControl, CtlMultiSelectList).Init(ComboBoxFillItems, Nothing)
         End If
     End Sub
 
