@@ -72,6 +72,10 @@ Public Class Issue12ProductJobTests
         g.OnCellValidating(New beldeLio.lbnCommon.ValidatingCellEventArgs(g, nRow, nCol, sValue))
         g.OnCellValidated(New beldeLio.lbnCommon.CellEventArgs(g, nRow, nCol))
     End Sub
+    ''' <summary>The edit form's save button (its DataAction AC).</summary>
+    Private Shared Sub Save(ByVal d As Form)
+        CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction).ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+    End Sub
     Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
         Return CType(f.Controls.Find(sName, True)(0), lbDataAccessHelper.lbnDataAccess.CtlTextEditor)
     End Function
@@ -121,15 +125,14 @@ Public Class Issue12ProductJobTests
                 Sub(f, oApp)
                     OnWindow("frmEmployeeConsumeMention",
                         Sub(d)
-                            Dim ac As lbDataAccessHelper.lbnDataAccess.DataAction = CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction)
-                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            Save(d)
                             TypeSearch(d, "txtProductCode", "P1")
                             Editor(d, "txtMemberGradeID").SetEditorSelectedIndex(0)
                             Editor(d, "txtPosiID").SetEditorSelectedIndex(0)
                             Editor(d, "txtCashMentionType").SetEditorSelectedIndex(0)
                             Editor(d, "txtCashMentionValue").EditorValue = "10"
                             Editor(d, "txtApplyToSameCategoryProduct").EditorValue = 1
-                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            Save(d)
                         End Sub,
                         Sub() ClickTool(f, "CtlToolBar0", "AddNew"))
                     tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
@@ -214,12 +217,11 @@ Public Class Issue12ProductJobTests
                     g.CurrentRowIndex = g.Find("ProductCode", "P1")
                     OnWindow("frmProduct",
                         Sub(d)
-                            Dim ac As lbDataAccessHelper.lbnDataAccess.DataAction = CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction)
                             Editor(d, "txtProductName").EditorValue = ""
-                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            Save(d)
                             Editor(d, "txtProductName").EditorValue = "可口可乐"
                             Editor(d, "txtSalePrice").EditorValue = "12"
-                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            Save(d)
                         End Sub,
                         Sub() ClickTool(f, "CtlToolBar1", "Modify"))
                     tProduct = Rows(oApp, "select ProductName, SalePrice, CategoryID from Prod_Product where ProductID=1")
@@ -242,10 +244,9 @@ Public Class Issue12ProductJobTests
                             TypeSearch(d, "txtProductCode", "P1")
                             Editor(d, "txtDiscountFactor").EditorValue = "90"
                             Editor(d, "txtScoreFactorExtend").EditorValue = "2"
-                            Dim ac As lbDataAccessHelper.lbnDataAccess.DataAction = CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction)
-                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            Save(d)
                             CType(d.Controls.Find("txtMemberGradeIDList", True)(0), lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList).EditorValue = "1"
-                            ac.ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+                            Save(d)
                         End Sub,
                         Sub() ClickTool(f, "CtlToolBar1", "AddNew"))
                     tParam = Rows(oApp, "select ProductID, DiscountFactor, ScoreFactor, MemberGradeIDList from Prod_ProductParam")
