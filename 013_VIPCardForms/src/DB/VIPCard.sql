@@ -118,10 +118,10 @@ CREATE TABLE Sys_SysLog (
     LogID INTEGER NOT NULL PRIMARY KEY,
     RegisterID INTEGER NOT NULL,
     ShopID INTEGER DEFAULT 0,
-    UserID INTEGER DEFAULT 0,
+    OpUserID INTEGER DEFAULT 0,
     OpType INTEGER DEFAULT 0,
     LogDate TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
-    Note VARCHAR(1000),
+    LogMsg VARCHAR(1000),
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
 
@@ -794,6 +794,7 @@ CREATE TABLE HR_EmployeeConsumeMention (
     ProductID INTEGER DEFAULT 0,
     ProductCode VARCHAR(50),
     ProductName VARCHAR(100),
+    CategoryID INTEGER DEFAULT 0,
     MemberGradeID INTEGER DEFAULT 0,
     CashMentionType INTEGER DEFAULT 0,
     CashMentionValue NUMERIC(18,4) DEFAULT 0,
@@ -812,6 +813,7 @@ CREATE TABLE HR_EmployeeCountConsumeMention (
     ProductID INTEGER DEFAULT 0,
     ProductCode VARCHAR(50),
     ProductName VARCHAR(100),
+    CategoryID INTEGER DEFAULT 0,
     MemberGradeID INTEGER DEFAULT 0,
     CashMentionType INTEGER DEFAULT 0,
     CashMentionValue NUMERIC(18,4) DEFAULT 0,
@@ -1029,6 +1031,7 @@ CREATE TABLE Prod_ProductSetProduct (
     SetProductID INTEGER NOT NULL,
     ProductID INTEGER NOT NULL,
     Qty NUMERIC(18,4) DEFAULT 0,
+    SalesAmount NUMERIC(18,2) DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
     PRIMARY KEY (SetProductID, ProductID)
 );
@@ -1234,7 +1237,7 @@ CREATE TABLE Sales_Member (
     UnitID INTEGER DEFAULT 0,
     PeriodOfValidity INTEGER DEFAULT 0,
     ValidityType SMALLINT DEFAULT 0,
-    Cut_Off_Date DATE,
+    Cut_Off_Date TIMESTAMP,
     RegisterDate TIMESTAMP,
     PhotoFileID INTEGER DEFAULT 0,
     MemberNote VARCHAR(500),
@@ -1536,6 +1539,9 @@ CREATE TABLE Sales_MemberFile (
 CREATE TABLE Sales_MemberExpand (
     MemberID INTEGER NOT NULL PRIMARY KEY
 );
+-- Its entry among the expand tables, marked as made.
+INSERT INTO Sys_SysTable (TableID, RegisterID, TableType, TableName, TableCreated) VALUES (1, 1, 0, '会员扩展表', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_SysTable', 'TableID', 1);
 
 -- ==== Sales.Order (orders, suspended orders, member counts, rule gift schedule, summary) ====
 -- Sales orders of every type (lbeSalesOrderType), StoredValueAmount/StoredScoreQty: the change to the member's balances.
