@@ -9,7 +9,7 @@ Imports VIPCardLibrary.Purchase
 ''' <summary>
 ''' The purchase and stock jobs run from the logged-on main window (as StartTests gets there), with two
 ''' products P01 and P02 (purchase price 2.85), two vendors V1 and V2 and a second shop; the dialogs are
-''' driven through their own buttons and grid events, message boxes answered (so no Yes).
+''' driven through their own buttons and grid events, message boxes answered (OK; Yes to the payment's question).
 ''' </summary>
 Public Class Issue14PurchaseStockTests
 
@@ -49,12 +49,12 @@ Public Class Issue14PurchaseStockTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Runs oAction on the next modal window shown (not a message box), then closes it if still open; what it throws fails the job.</summary>
+    ''' <summary>Runs oAction on the next modal window shown (the newest, not a message box), then closes it if still open; what it throws fails the job.</summary>
     Private Sub OnDialog(ByVal oAction As Action(Of Form))
         Dim oTimer As New Timer With {.Interval = 100}
         AddHandler oTimer.Tick,
             Sub()
-                Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.GetType().Name <> "MessageBoxForm")
+                Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.GetType().Name <> "MessageBoxForm")
                 If f Is Nothing Then Return
                 oTimer.Dispose()
                 Try
@@ -166,33 +166,37 @@ Public Class Issue14PurchaseStockTests
         Assert.Equal(3.0, dQty)
     End Sub
 
-    ''' <summary>finOutPayment: 付款 needs a vendor first; picking one lists its payments with pay + adjustment.</summary>
+    ''' <summary>finOutPayment: 付款 needs a vendor first; V1's payment (10 paid, 2.5 adjusted) is saved, listed with its total and lowers what is owed.</summary>
     <Fact>
-    Public Sub FinOutPayment_VendorShowsItsPaymentsWithTheirTotals()
-        Dim sTotals As String() = Nothing, sFooter As String = ""
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+    Public Sub FinOutPayment_PaysTheVendorAndListsThePaymentWithItsTotal()
+        Dim sTotals As String() = Nothing, sFooter As String = "", oOwed As Object = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.Yes)
             RunJob(
                 Sub(oMain, oApp, p)
-                    Dim nVendor As Integer = CInt(oApp.DB.GetDataTable("select VendorID from Purch_Vendor where VendorName='V1'").Rows(0)(0))
-                    For Each d As Double() In {New Double() {10, 2.5}, New Double() {5, 0}}
-                        Dim r As CPurchPayTbl.CPurchPayRecord = New CPurchPayTbl(oApp).NewRecord()
-                        r.VendorID = nVendor : r.PayAmount = d(0) : r.AdjustAmount = d(1)
-                        Assert.True(r.SubmitExtend(False))
-                    Next
+                    oApp.DB.ExecSql("update Purch_Vendor set PayAmount=20 where VendorName='V1'")
                     OnDialog(Sub(f)
                                  Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
                                  Ctl(Of Button)(f, "btnPay").PerformClick()
                                  Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+                                 OnDialog(Sub(d)
+                                              Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+                                              Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "10"
+                                              Ctl(Of CtlTextEditor)(d, "txtAdjustAmount").EditorValue = "2.5"
+                                              Ctl(Of Button)(d, "OK_Button").PerformClick()
+                                          End Sub)
+                                 Ctl(Of Button)(f, "btnPay").PerformClick()
                                  Dim g As NetGrid = Ctl(Of NetGrid)(f, "grdPay")
                                  sTotals = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CDbl(g.Rows(i)("TotalPayAmount").Value).ToString()).ToArray()
                                  sFooter = g.ColumnFooters.Text("TotalPayAmount")
                              End Sub)
                     RunKey(oApp, oMain, "finOutPayment")
+                    oOwed = oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)
                 End Sub)
-            Assert.Equal({"请选择供应商！"}, oAnswerer.Texts)
+            Assert.Equal({"请选择供应商！", "真要付款吗？"}, oAnswerer.Texts)
         End Using
-        Assert.Equal({"5", "12.5"}, sTotals)
-        Assert.Equal("17.50", sFooter)
+        Assert.Equal({"12.5"}, sTotals)
+        Assert.Equal("12.50", sFooter)
+        Assert.Equal(7.5D, CDec(oOwed))
     End Sub
 
     ''' <summary>
