@@ -19,4 +19,14 @@ Public Class frmGroupList
     Protected Overrides Function CreateEditForm(ByVal e As lbeEditStatus, ByVal oRow As ExportedRow) As Form
         Return New frmGroup(CType(m_Tbl, HumanResources.CUGroupTbl), e, oRow)
     End Function
+
+    ''' <summary>权限设置: the rights of the chosen group.</summary>
+    Private Sub CtlToolBar1_ExecuteRights(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnUserRight.CFuncExecArgs) Handles CtlToolBar1.ExecuteFunc
+        If e.Func.KeyValue <> "ugGroupRights" OrElse Not grd.CurrentCell.IsValid Then Return
+        Dim oGroup As HumanResources.CUGroupTbl.CUGroupRecord = CType(m_Tbl.NewRecord(lbeRecordState.rsModified), HumanResources.CUGroupTbl.CUGroupRecord)
+        oGroup.GetValuesFromGridRow(grd.CurrentCell.Row, False)
+        oGroup.GetDetail()
+        Dim frm As New frmGroupRights(oGroup)
+        frm.ShowDialog(Me)
+    End Sub
 End Class

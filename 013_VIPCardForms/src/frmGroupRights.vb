@@ -17,6 +17,12 @@ Public Class frmGroupRights
     Private m_GroupTbl As CUGroupTbl
     Private m_CurGroupRecord As CUGroupTbl.CUGroupRecord
     Private m_Changed As Boolean
+
+    ''' <summary>The rights of oGroupRecord (the group list's chosen group).</summary>
+    Public Sub New(ByVal oGroupRecord As CUGroupTbl.CUGroupRecord)
+        InitializeComponent()
+        m_CurGroupRecord = oGroupRecord
+    End Sub
     Public ReadOnly Property ImgList() As ImageList
         Get
             If m_ImgList Is Nothing Then
