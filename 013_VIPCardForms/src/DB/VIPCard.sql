@@ -801,6 +801,7 @@ CREATE TABLE HR_EmployeeConsumeMention (
     ProductID INTEGER DEFAULT 0,
     ProductCode VARCHAR(50),
     ProductName VARCHAR(100),
+    CategoryID INTEGER DEFAULT 0,
     MemberGradeID INTEGER DEFAULT 0,
     CashMentionType INTEGER DEFAULT 0,
     CashMentionValue NUMERIC(18,4) DEFAULT 0,
@@ -819,6 +820,7 @@ CREATE TABLE HR_EmployeeCountConsumeMention (
     ProductID INTEGER DEFAULT 0,
     ProductCode VARCHAR(50),
     ProductName VARCHAR(100),
+    CategoryID INTEGER DEFAULT 0,
     MemberGradeID INTEGER DEFAULT 0,
     CashMentionType INTEGER DEFAULT 0,
     CashMentionValue NUMERIC(18,4) DEFAULT 0,
@@ -1036,6 +1038,7 @@ CREATE TABLE Prod_ProductSetProduct (
     SetProductID INTEGER NOT NULL,
     ProductID INTEGER NOT NULL,
     Qty NUMERIC(18,4) DEFAULT 0,
+    SalesAmount NUMERIC(18,2) DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
     PRIMARY KEY (SetProductID, ProductID)
 );
@@ -1241,7 +1244,7 @@ CREATE TABLE Sales_Member (
     UnitID INTEGER DEFAULT 0,
     PeriodOfValidity INTEGER DEFAULT 0,
     ValidityType SMALLINT DEFAULT 0,
-    Cut_Off_Date DATE,
+    Cut_Off_Date TIMESTAMP,
     RegisterDate TIMESTAMP,
     PhotoFileID INTEGER DEFAULT 0,
     MemberNote VARCHAR(500),
