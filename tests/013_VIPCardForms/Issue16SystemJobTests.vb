@@ -4,6 +4,7 @@ Imports lbDataAccessHelper.lbnUserRight
 Imports lbDrawEngine
 Imports lbDrawEngine.dorteVel.Shapes
 Imports lbDataAccessHelper.lbnUtilities.Security
+Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
 ''' Issue 16: the system, user and data jobs and the start screens, each run from the logged-on main
@@ -11,8 +12,9 @@ Imports lbDataAccessHelper.lbnUtilities.Security
 ''' </summary>
 Public Class Issue16SystemJobTests
     ''' <summary>Logs admin on, shows the main window, runs oJob on it, exits; returns the error met.</summary>
-    Private Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend)) As Exception
+    Private Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend), Optional ByRef aTexts As String() = Nothing) As Exception
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+        Try
         Return StartTests.RunMain(
             Sub(oLogin, oApp)
                 ' A settings file left in the runner's folder must not hide the first-use notice.
@@ -27,6 +29,9 @@ Public Class Issue16SystemJobTests
                     oMain.ExitApp()
                 End Try
             End Sub)
+        Finally
+            aTexts = oAnswerer.Texts.ToArray()
+        End Try
         End Using
     End Function
 
@@ -41,6 +46,32 @@ Public Class Issue16SystemJobTests
 
     Private Shared Function Page(ByVal oForm As Control, ByVal sCtl As String) As RptPage
         Return CType(oForm.Controls.Find(sCtl, True)(0), NetPageCtl).ActivePage
+    End Function
+
+    ''' <summary>Runs oAction on the first visible form of type T once it is shown (a modal form opened next).</summary>
+    Private Shared Sub WhenShown(Of T As Form)(ByVal oAction As Action(Of T))
+        Dim oTimer As New Timer With {.Interval = 200}
+        AddHandler oTimer.Tick, Sub()
+                                    Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                    If f Is Nothing Then Return
+                                    oTimer.Stop()
+                                    oTimer.Dispose()
+                                    oAction(f)
+                                End Sub
+        oTimer.Start()
+    End Sub
+
+    ''' <summary>Hands the shift over to sUser from the main window (urExchangeShift); returns the main menu's keys after it.</summary>
+    Private Shared Function HandOver(ByVal oApp As TVIPCardApplication, ByVal oMain As VIPCardForms.frmMainExtend, ByVal sUser As String, ByVal sPassword As String) As String()
+        WhenShown(Of VIPCardForms.frmExchangeShift)(
+            Sub(f)
+                f.Controls.Find("txtUserKey", True)(0).Text = sUser
+                f.Controls.Find("txtPassword", True)(0).Text = sPassword
+                CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+            End Sub)
+        RunKey(oApp, oMain, "urExchangeShift")
+        Dim oStrip As MenuStrip = CType(oMain.Controls.Find("MenuStrip", True)(0), MenuStrip)
+        Return oStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripItem)()).Select(Function(i) i.Name).ToArray()
     End Function
 
     ''' <summary>
@@ -87,4 +118,85 @@ Public Class Issue16SystemJobTests
         Assert.Equal("True", sNotAppear)
         Assert.Equal("smHelpInfo:1", sHelp)
     End Sub
+
+    ''' <summary>
+    ''' 权限管理: 权限设置 of the chosen group opens its rights; 修改密码 taken away and saved is gone from the
+    ''' menu of the group's user at the next logon (the shift handed over to admin).
+    ''' </summary>
+    <Fact>
+    Public Sub GroupRights_RightTakenAwayHidesTheMenuKey()
+        Dim sGroup As String = "", aBefore As String() = {}, aAfter As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                aBefore = HandOver(oApp, oMain, "admin", "admin")
+                WhenShown(Of VIPCardForms.frmGroupList)(
+                    Sub(oList)
+                        WhenShown(Of VIPCardForms.frmGroupRights)(
+                            Sub(f)
+                                sGroup = f.Controls.Find("lblGroupName", True)(0).Text
+                                Dim oTree As TreeView = CType(f.Controls.Find("DTV", True)(0), DragDropFuncTree).TreeView
+                                FindNode(oTree.Nodes, "修改密码").Checked = False
+                                CType(f.Controls.Find("btnSave", True)(0), Button).PerformClick()
+                                f.Close()
+                            End Sub)
+                        Dim g As beldeLio.NetGrid = CType(oList.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                        g.CurrentCell = g.Cells(0, 0)
+                        CType(oList.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).FindToolStripItem("ugGroupRights").PerformClick()
+                        oList.Close()
+                    End Sub)
+                RunKey(oApp, oMain, "urUserGroupList")
+                aAfter = HandOver(oApp, oMain, "admin", "admin")
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal("系统管理员", sGroup)
+        Assert.Contains("urChangePwd", aBefore)
+        Assert.DoesNotContain("urChangePwd", aAfter)
+        Assert.Contains("urExchangeShift", aAfter)
+    End Sub
+
+    Private Shared Function FindNode(ByVal oNodes As TreeNodeCollection, ByVal sText As String) As TreeNode
+        For Each n As TreeNode In oNodes
+            If n.Text = sText Then Return n
+            Dim c As TreeNode = FindNode(n.Nodes, sText)
+            If c IsNot Nothing Then Return c
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' 用户列表: a user added in the user window (the password confirmation mistyped first) in the
+    ''' administrator group logs on.
+    ''' </summary>
+    <Fact>
+    Public Sub UserList_UserAddedInAGroupLogsOn()
+        Dim bLogon As Boolean, aTexts As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                RunKey(oApp, oMain, "urUserList")
+                Dim oList As Form = oMain.GetDockForm("frmUserList")
+                WhenShown(Of VIPCardForms.frmUser)(
+                    Sub(f)
+                        Editor(f, "txtWorkerNo").EditorValue = "u2"
+                        Editor(f, "txtName").EditorValue = "收银员甲"
+                        Editor(f, "txtGroupID").SetEditorSelectedIndex(0)
+                        Editor(f, "txtOpShopID").SetEditorSelectedIndex(0)
+                        Editor(f, "txtPassword").EditorValue = "pw"
+                        Editor(f, "txtConfirmPassword").EditorValue = "px"
+                        Dim ac As DataAction = CType(f.Controls.Find("AC", True)(0), DataAction)
+                        ac.ExecAction(lbeButtonType.btSave)
+                        Editor(f, "txtConfirmPassword").EditorValue = "pw"
+                        ac.ExecAction(lbeButtonType.btSave)
+                    End Sub)
+                ' As its AddNew button does.
+                oList.GetType().GetMethod("EditRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oList, {lbeEditStatus.esNew})
+                bLogon = oApp.Logon(1, "u2", "pw")
+            End Sub, aTexts)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal({"密码与密码确认不一致!", "是否继续新增记录吗？"}, aTexts)
+        Assert.True(bLogon)
+    End Sub
+
+    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As CtlTextEditor
+        Return CType(f.Controls.Find(sName, True)(0), CtlTextEditor)
+    End Function
 End Class

@@ -40,6 +40,7 @@ Namespace HumanResources
 
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
+                FieldValue("RegisterID") = VIPApp.RegisterID
             End Sub
 
             ''' <summary>A node of the user and shop tree (urViewUserAndShop): the user under the shop it works for (keys "U" + ID, apart from the shops').</summary>
