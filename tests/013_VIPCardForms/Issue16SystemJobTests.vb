@@ -199,4 +199,58 @@ Public Class Issue16SystemJobTests
     Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As CtlTextEditor
         Return CType(f.Controls.Find(sName, True)(0), CtlTextEditor)
     End Function
+
+    ''' <summary>
+    ''' 交接班: after a mistyped password the next operator, of a group holding only 会员登记, takes
+    ''' over; the main window's menu, tool bar and status line are then the new user's.
+    ''' </summary>
+    <Fact>
+    Public Sub ExchangeShift_MenuAndToolBarBecomeTheNewUsers()
+        Dim aMenu As String() = {}, aTools As String() = {}, sUser As String = "", aTexts As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                oApp.DB.ExecSql("insert into HR_UGroup (GroupID, RegisterID, GroupName) values (2, 1, '收银员')")
+                For Each n As Integer In {1, 11, 12, 15, 100, 101}
+                    oApp.DB.ExecSql("insert into HR_UGroupRight (RegisterID, GroupID, FuncID) values (1, 2, " & n & ")")
+                Next
+                oApp.DB.ExecSql("insert into HR_User (UserID, RegisterID, WorkerNo, Name, Password, GroupID, OpShopID) values (2, 1, 'c1', '收银员甲', 'pw', 2, 1)")
+                WhenShown(Of VIPCardForms.frmExchangeShift)(
+                    Sub(f)
+                        f.Controls.Find("txtUserKey", True)(0).Text = "c1"
+                        f.Controls.Find("txtPassword", True)(0).Text = "px"
+                        CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                        f.Controls.Find("txtPassword", True)(0).Text = "pw"
+                        CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                    End Sub)
+                RunKey(oApp, oMain, "urExchangeShift")
+                Dim oStrip As MenuStrip = CType(oMain.Controls.Find("MenuStrip", True)(0), MenuStrip)
+                aMenu = oStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripItem)()).Select(Function(i) i.Name).ToArray()
+                aTools = CType(oMain.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).ToolStripCtl.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Name).ToArray()
+                sUser = oMain.Controls.OfType(Of StatusStrip)().SelectMany(Function(b) b.Items.Cast(Of ToolStripItem)()).First(Function(i) i.Name = "lblUser").Text
+            End Sub, aTexts)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal({"密码错误！", "交接班完成，当前操作员：收银员甲"}, aTexts)
+        Assert.Equal({"ExitToolStripMenuItem", "memAddMember"}, aMenu)
+        Assert.Equal({"hpGoHome", "hpExchageShift", "hpExit"}, aTools)
+        Assert.Contains("工号：c1", sUser)
+    End Sub
+
+    ''' <summary>The main window's five tool bar buttons are visible beside the seller's title, none under it.</summary>
+    <Fact>
+    Public Sub MainWindow_ToolBarButtonsAreNotUnderTheSellerTitle()
+        Dim nButtons As Integer, aCovered As String() = {}, bTitle As Boolean
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                Dim oBar As CtlToolBar = CType(oMain.Controls.Find("CtlToolBar1", True)(0), CtlToolBar)
+                Dim oTitle As Control = oMain.Controls.OfType(Of CtlLtdTitle)().First()
+                bTitle = oTitle.Visible AndAlso oTitle.Width > 0
+                Dim aItems As ToolStripItem() = oBar.ToolStripCtl.Items.Cast(Of ToolStripItem)().Where(Function(i) i.Visible).ToArray()
+                nButtons = aItems.Length
+                aCovered = aItems.Where(Function(i) oTitle.Bounds.Contains(oMain.PointToClient(oBar.ToolStripCtl.PointToScreen(New Point(i.Bounds.Left + i.Width \ 2, i.Bounds.Top + i.Height \ 2))))).Select(Function(i) i.Name).ToArray()
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.True(bTitle)
+        Assert.Equal(5, nButtons)
+        Assert.Empty(aCovered)
+    End Sub
 End Class
