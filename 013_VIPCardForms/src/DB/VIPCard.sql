@@ -118,10 +118,10 @@ CREATE TABLE Sys_SysLog (
     LogID INTEGER NOT NULL PRIMARY KEY,
     RegisterID INTEGER NOT NULL,
     ShopID INTEGER DEFAULT 0,
-    UserID INTEGER DEFAULT 0,
+    OpUserID INTEGER DEFAULT 0,
     OpType INTEGER DEFAULT 0,
     LogDate TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
-    Note VARCHAR(1000),
+    LogMsg VARCHAR(1000),
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
 
@@ -209,12 +209,18 @@ CREATE TABLE Sys_IDGenerator (
 -- Seed: one registration, one shop, the administrator group and user, core parameters.
 INSERT INTO Sys_Registry (RegisterID, RegAccountID, RegWorkNo, IsTesting, RegState, MaxShopCount) VALUES (1, 'VIP00001', 'admin', 0, 0, 1);
 INSERT INTO Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID, ShopOwnerUserID) VALUES (1, 1, '总店', 0, 1);
-INSERT INTO HR_UGroup (GroupID, RegisterID, ShopID, GroupName, GroupType, MinDiscountRate, EnableOrderLineDiscount, EnableWholeOrderDiscount, EnableOrderZeroAmount, EnablePresentFunc, AllowModifySalesPerson) VALUES (1, 1, 1, '系统管理员', 1, 0, 1, 1, 1, 1, 1);
+INSERT INTO HR_UGroup (GroupID, RegisterID, ShopID, GroupName, GroupType, NavigateIDList, MinDiscountRate, EnableOrderLineDiscount, EnableWholeOrderDiscount, EnableOrderZeroAmount, EnablePresentFunc, AllowModifySalesPerson) VALUES (1, 1, 1, '系统管理员', 1, '1', 0, 1, 1, 1, 1, 1);
 INSERT INTO HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) VALUES (1, 1, 1, 'admin', '系统管理员', 'admin', 1, 1);
 INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sales_Shop', 'ShopID', 1);
 INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('HR_UGroup', 'GroupID', 1);
 INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('HR_User', 'UserID', 1);
 INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_SysLog', 'LogID', 0);
+-- One navigation page (seen by the administrator group) and one first-use step: pages drawn with lbDrawEngine
+-- (RptPage.Write, stored BZip2-compressed as the data layer keeps binary fields), a title and buttons named by the FuncID they open (101 会员登记, 104 会员列表, 901 用户列表).
+INSERT INTO Sys_NavigateHeader (NavigateID, RegisterID, NavigateName, RelatedFuncID, GroupIDList, NavContent) VALUES (1, 1, '会员', 100, '1', x'425A68313141592653595DD24D5D0000327FFDFEB40C11008966A41F205D003EE7DEE059767CF0A44144AE000607E08000B00158042144D1EA00340000000000000340D069A19A4381A0D321A68D0C206434304686993468064188000D048A4C89926D2026688DA268C9EA643D23134DA3D423101A6234032683639A328C890DA22A01076E133562AE3D11CD579577B3775630198EB4E942C94320D5D6883590C41FF04D7E3ABA4A0228698228189361A4D4188576FCAA517211F9C11099D62813EB91514104D5686481440E0A54811B9A5209D314D050F4482757E13CB598A843356F134C69BD4772303783703D416AFB96031C70441AC44EB0FCB06D061B02E5A5D556101CD7B181A3391896EA3782C0B614C1150501895B0C482C0D53C6A70DF0A031C3F5EC5E9DF5C2A947085817566058482F87942E229061AC6507782A5C4AA5505A2D19C026A2BCD4054279A41DC72E21825E9C4EE80889AD803B370FBDE17D0B4C587921ED7BA67945648882548C57F403141FC8BA29CFD910D2941690B2000278800F51113443F8BB9229C28482EE926AE8');
+INSERT INTO Sys_FirstNavNotice (NavigateID, RegisterID, NavigateName, RelatedFuncID, GroupIDList, NavContent) VALUES (1, 1, '第一步', 101, '1', x'425A68313141592653596E99BE8100001EFFFDFFF40C11008962A41F285D003EE7DEE0542E3C721607406E00060FE08000B00116B690D249B5329EA7E94193CA7A4C8F44D304C9EA60984D0C1184611A7A8CD34D03449EA53C44D3D2608F4469A34C09883262343464C004C130460928A9994620326434D0D19191881813C841A0C9A3462007A8A30CB28C9A1B0A0B19BC5307F0F516E671B739FD1E00211F19B444FC8C28DB3235180A00627F14333131809C18236D880D084D8423D9A359144D09DC110946E88C2E02107680174220073D02EE297EB41EFDA80536894194920D9A51A1798B02B050F390901701FC714CAE1CF608562E6E37004DA5C18982B965741708C446A883A3D14791707C9CE0F8E9A47BD9E37AEE72BA5B34754B61C4913C2E5C40C2408A190B5E5960A85435ACDFEE8F77F4BF3CEA634D579F283323492E02801DD8DB0E3604404EED280B23C5CFBD323198CBF28107F32F1BACB6F2BC9B6F8E7EC6FC816E7F3B078848496240D5FE2EE48A70A120DD337D02');
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_NavigateHeader', 'NavigateID', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_FirstNavNotice', 'NavigateID', 1);
 INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '积分抵现值', '100');
 INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '储值兑现比例', '100');
 INSERT INTO Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) VALUES (1, 'ConsumeParams', '会员级别最低折扣', '0');
@@ -474,6 +480,7 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90201);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90202);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90203);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90204);
+INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90210);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 903);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90301);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 90302);
@@ -829,6 +836,7 @@ CREATE TABLE HR_EmployeeConsumeMention (
     ProductID INTEGER DEFAULT 0,
     ProductCode VARCHAR(50),
     ProductName VARCHAR(100),
+    CategoryID INTEGER DEFAULT 0,
     MemberGradeID INTEGER DEFAULT 0,
     CashMentionType INTEGER DEFAULT 0,
     CashMentionValue NUMERIC(18,4) DEFAULT 0,
@@ -847,6 +855,7 @@ CREATE TABLE HR_EmployeeCountConsumeMention (
     ProductID INTEGER DEFAULT 0,
     ProductCode VARCHAR(50),
     ProductName VARCHAR(100),
+    CategoryID INTEGER DEFAULT 0,
     MemberGradeID INTEGER DEFAULT 0,
     CashMentionType INTEGER DEFAULT 0,
     CashMentionValue NUMERIC(18,4) DEFAULT 0,
@@ -1064,6 +1073,7 @@ CREATE TABLE Prod_ProductSetProduct (
     SetProductID INTEGER NOT NULL,
     ProductID INTEGER NOT NULL,
     Qty NUMERIC(18,4) DEFAULT 0,
+    SalesAmount NUMERIC(18,2) DEFAULT 0,
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP,
     PRIMARY KEY (SetProductID, ProductID)
 );
@@ -1269,7 +1279,7 @@ CREATE TABLE Sales_Member (
     UnitID INTEGER DEFAULT 0,
     PeriodOfValidity INTEGER DEFAULT 0,
     ValidityType SMALLINT DEFAULT 0,
-    Cut_Off_Date DATE,
+    Cut_Off_Date TIMESTAMP,
     RegisterDate TIMESTAMP,
     PhotoFileID INTEGER DEFAULT 0,
     MemberNote VARCHAR(500),
@@ -1571,6 +1581,9 @@ CREATE TABLE Sales_MemberFile (
 CREATE TABLE Sales_MemberExpand (
     MemberID INTEGER NOT NULL PRIMARY KEY
 );
+-- Its entry among the expand tables, marked as made.
+INSERT INTO Sys_SysTable (TableID, RegisterID, TableType, TableName, TableCreated) VALUES (1, 1, 0, '会员扩展表', 1);
+INSERT INTO Sys_IDGenerator (TableName, KeyFieldName, MaxID) VALUES ('Sys_SysTable', 'TableID', 1);
 
 -- ==== Sales.Order (orders, suspended orders, member counts, rule gift schedule, summary) ====
 -- Sales orders of every type (lbeSalesOrderType), StoredValueAmount/StoredScoreQty: the change to the member's balances.
