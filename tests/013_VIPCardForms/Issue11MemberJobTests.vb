@@ -61,6 +61,58 @@ Public Class Issue11MemberJobTests
         Assert.Equal("20.00", sGrid)
     End Sub
 
+    ''' <summary>memBirthdayNotify / txBirthdayNotify: the reminder lists the member born today as it opens.</summary>
+    <Fact>
+    Public Sub BirthdayNotify_ListsTodaysBirthdays()
+        For Each sKey As String In {"memBirthdayNotify", "txBirthdayNotify"}
+            Dim aCards As String() = Nothing
+            Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+                Dim oError As Exception = RunJob(sKey, AddressOf AddMembers,
+                    Sub(oApp)
+                        Dim g As beldeLio.NetGrid = CType(DockForm("frmWarning").Controls.Find("grd0", True)(0), beldeLio.NetGrid)
+                        CType(DockForm("frmWarning").Controls.Find("CtlDataNavigate0", True)(0), lbDataAccessHelper.lbnDataAccess.CtlDataNavigate).RefreshEnquiry() 'TEMP
+                        aCards = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("CardNo").Value)).ToArray()
+                    End Sub)
+                Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+                Assert.Empty(oAnswerer.Texts)
+            End Using
+            Assert.Equal({"A002"}, aCards)
+        Next
+    End Sub
+
+    ''' <summary>sysMemberCallIn: a call from a member's phone (the form's call handler) is logged in the grid and the database.</summary>
+    <Fact>
+    Public Sub MemberCallIn_CallIsLogged()
+        Dim sRow As String = "", sLog As String = "", nSaved As Integer
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("sysMemberCallIn",
+                Sub(oApp)
+                    AddMembers(oApp)
+                    oApp.DB.ExecSql("update Sales_Member set MobilePhoneNo = '13800000002' where CardNo = 'A002'")
+                End Sub,
+                Sub(oApp)
+                    Dim f As Form = DockForm("frmMemberCallIn")
+                    CType(f.Controls.Find("CtlDataNavigate1", True)(0), lbDataAccessHelper.lbnDataAccess.CtlDataNavigate).RefreshEnquiry() 'TEMP
+                    f.GetType().GetMethod("OnShowCallInMemberInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {"13800000002"})
+                    Application.DoEvents()
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                    sRow = g.Rows(0)("CardNo").Value & "|" & g.Rows(0)("CallInPhoneNo").Value
+                    sLog = String.Join("|", CType(f.Controls.Find("lstLog", True)(0), ListBox).Items.Cast(Of Object)())
+                    nSaved = CInt(oApp.DB.GetDataTable("select count(*) from Sales_MemberCallInHistory where CallInPhoneNo = '13800000002'").Rows(0)(0))
+                    Application.OpenForms.OfType(Of VIPCardForms.frmMemberInfo)().First().Close()
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Empty(oAnswerer.Texts)
+        End Using
+        Assert.Equal("", sLog)
+        Assert.Equal("A002|13800000002", sRow)
+        Assert.Equal(1, nSaved)
+    End Sub
+
+    Private Shared Function DockForm(ByVal sName As String) As Form
+        Return Application.OpenForms.Cast(Of Form)().First(Function(x) x.GetType().Name = sName)
+    End Function
+
     ''' <summary>Two members as the sign-up saves them: A001, and A002 born today, introduced by A001, with 20 stored.</summary>
     Private Shared Sub AddMembers(ByVal oApp As TVIPCardApplication)
         Dim oTbl As New Sales.CMemberTbl(oApp, False, False), nFirst As Integer = 0
@@ -134,7 +186,12 @@ Public Class Issue11MemberJobTests
                 oTr.Start()
                 oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
                 Application.DoEvents()
-                If oAfter IsNot Nothing Then oAfter(oApp)
+                Try
+                    If oAfter IsNot Nothing Then oAfter(oApp)
+                Catch ex As Exception
+                    s_Error = ex
+                End Try
+                oTr.Dispose()
                 oMain.ExitApp()
             End Sub)
         Return If(s_Error, oError)
