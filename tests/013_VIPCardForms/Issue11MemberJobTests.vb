@@ -61,6 +61,74 @@ Public Class Issue11MemberJobTests
         Assert.Equal("20.00", sGrid)
     End Sub
 
+    ''' <summary>memMemberInfo: 转户 from the toolbar moves stored value to another card (too much refused first).</summary>
+    <Fact>
+    Public Sub MemberInfo_TransferToAnotherCard()
+        Dim bEnabled As Boolean, t As DataTable = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("memMemberInfo",
+                Sub(oApp)
+                    AddMembers(oApp)
+                    PickMember("A002")
+                    WhenShown(Of VIPCardForms.frmMemberInfo)(
+                        Sub(f)
+                            Dim oItem As ToolStripItem = CType(f.Controls.Find("CtlToolBar0", True)(0), CtlToolBar).FindToolStripItem("mbiTranAccount")
+                            bEnabled = oItem.Enabled
+                            WhenShown(Of VIPCardForms.NSales.NMember.frmMemberTranMoney)(
+                                Sub(o)
+                                    PickMember("A001")
+                                    Click(o, "btnGetCard")
+                                    Editor(o, "txtStoredValue").EditorValue = 25
+                                    Click(o, "OK_Button")
+                                    Editor(o, "txtStoredValue").EditorValue = 15
+                                    Click(o, "OK_Button")
+                                End Sub)
+                            oItem.PerformClick()
+                            f.Close()
+                        End Sub)
+                End Sub,
+                Sub(oApp) t = oApp.DB.GetDataTable("select m.CardNo, d.StoredValueAmount from Sales_Member m join Sales_MemberData d on d.MemberID = m.MemberID order by m.CardNo"))
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"转出储值或积分超过本卡余额！", "转帐成功！"}, oAnswerer.Texts.Take(2))
+        End Using
+        Assert.True(bEnabled)
+        Assert.Equal({"A001|15", "A002|5"}, t.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "|" & Val(r(1))).ToArray())
+    End Sub
+
+    ''' <summary>memMemberInfo: the investments tab lists the member's investment; its 结算 button closes it through the closing window.</summary>
+    <Fact>
+    Public Sub MemberInfo_InvestmentsTabClosesAnInvestment()
+        Dim nRows As Integer, t As DataTable = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("memMemberInfo",
+                Sub(oApp)
+                    AddMembers(oApp)
+                    oApp.DB.ExecSql("insert into Sales_MemberInvestHistory (InvestID, RegisterID, ShopID, MemberID, RuleName, PeriodValue, PeriodType, IncomeRatePerYear, StoreTime, StoredValueAmount, CutOffDate) select 1, RegisterID, ShopID, MemberID, '一年', 1, 2, 5, current_timestamp, 100, current_date + 365 from Sales_Member where CardNo = 'A002'")
+                    PickMember("A002")
+                    WhenShown(Of VIPCardForms.frmMemberInfo)(
+                        Sub(f)
+                            CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab = CType(f.Controls.Find("TabPage9", True)(0), TabPage)
+                            CType(f.Controls.Find("CtlDataNavigate9", True)(0), lbDataAccessHelper.lbnDataAccess.CtlDataNavigate).RefreshEnquiry() 'TEMP
+                            Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd9", True)(0), beldeLio.NetGrid)
+                            nRows = g.Rows.Count
+                            WhenShown(Of VIPCardForms.frmMemberInvestClosing)(
+                                Sub(o)
+                                    WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(p) Click(p, "btnOK"))
+                                    Click(o, "btnStore")
+                                    o.Close()
+                                End Sub)
+                            g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(0, g.Columns("ClosingButton").Index))
+                            f.Close()
+                        End Sub)
+                End Sub,
+                Sub(oApp) t = oApp.DB.GetDataTable("select Completed from Sales_MemberInvestHistory"))
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"退货成功"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal(1, nRows)
+        Assert.Equal(1, CInt(t.Rows(0)(0)))
+    End Sub
+
     ''' <summary>memBirthdayNotify / txBirthdayNotify: the reminder lists the member born today as it opens.</summary>
     <Fact>
     Public Sub BirthdayNotify_ListsTodaysBirthdays()
