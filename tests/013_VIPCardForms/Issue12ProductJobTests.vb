@@ -1,0 +1,261 @@
+Imports System.Linq
+Imports VIPCardLibrary
+
+''' <summary>
+''' Issue 12's jobs (products, gifts, employees, messages) run from the logged-on main window by
+''' their menu keys, with two products on the fresh database; the forms' own buttons and methods.
+''' </summary>
+Public Class Issue12ProductJobTests
+    ''' <summary>Logs on, adds two products (P1 10.00, P2 5.50 in category 1), runs the menu key and, once its window of type sForm shows, oAct on it; returns the exception met.</summary>
+    Private Shared Function RunJob(ByVal sKey As String, ByVal sForm As String, ByVal oAct As Action(Of Form, TVIPCardApplication), Optional ByVal oBefore As Action(Of TVIPCardApplication) = Nothing) As Exception
+        Return StartTests.RunMain(
+            Sub(oLogin, oApp)
+                oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor)
+                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                Sql(oApp, "insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
+                Sql(oApp, "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, SafetyStockLevel) values (1, 1, 1, 'P1', '可乐', 1, 10, 5)")
+                Sql(oApp, "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, SafetyStockLevel) values (2, 1, 1, 'P2', '雪碧', 1, 5.5, 0)")
+                If oBefore IsNot Nothing Then oBefore(oApp)
+                Try
+                    OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
+                Finally
+                    oMain.ExitApp()
+                End Try
+            End Sub)
+    End Function
+
+    ''' <summary>Runs oOpen (which may show the window modally) and, once a window of type sForm shows, oAct on it, then closes it.</summary>
+    Private Shared Sub OnWindow(ByVal sForm As String, ByVal oAct As Action(Of Form), ByVal oOpen As Action)
+        Dim oError As Exception = Nothing, bDone As Boolean = False
+        Using oTimer As New Timer With {.Interval = 300}
+            AddHandler oTimer.Tick,
+                Sub()
+                    Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = sForm AndAlso x.Visible)
+                    If f Is Nothing Then Return
+                    oTimer.Stop()
+                    Try
+                        oAct(f)
+                    Catch ex As Exception
+                        oError = ex
+                    End Try
+                    If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                    bDone = True
+                End Sub
+            oTimer.Start()
+            oOpen()
+            WaitFor(Function() bDone, 30)
+        End Using
+        If oError IsNot Nothing Then Throw New Exception(sForm, oError)
+        If Not bDone Then Throw New Exception("no " & sForm)
+    End Sub
+
+    Private Shared Sub Sql(ByVal oApp As TVIPCardApplication, ByVal s As String)
+        oApp.DB.ExecSql(s)
+    End Sub
+    Private Shared Function Rows(ByVal oApp As TVIPCardApplication, ByVal s As String) As DataTable
+        Return oApp.DB.GetDataTable(s)
+    End Function
+
+    ''' <summary>Clicks the tool bar button of the function key (the form's CtlToolBar of that name).</summary>
+    Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
+        Dim oBar As CtlToolBar = CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar)
+        Dim oItem As ToolStripItem = oBar.FindToolStripItem(sKey)
+        Assert.True(oItem IsNot Nothing, sToolBar & " has no " & sKey)
+        oItem.PerformClick()
+        Application.DoEvents()
+    End Sub
+    ''' <summary>Types the value into the grid's cell and leaves it, as its editor does.</summary>
+    Private Shared Sub TypeCell(ByVal g As beldeLio.NetGrid, ByVal nRow As Integer, ByVal sColumn As String, ByVal sValue As String)
+        Dim nCol As Integer = g.Columns(sColumn).ColumnIndex
+        g.OnCellValidating(New beldeLio.lbnCommon.ValidatingCellEventArgs(g, nRow, nCol, sValue))
+        g.OnCellValidated(New beldeLio.lbnCommon.CellEventArgs(g, nRow, nCol))
+    End Sub
+    ''' <summary>The edit form's save button (its DataAction AC).</summary>
+    Private Shared Sub Save(ByVal d As Form)
+        CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction).ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+    End Sub
+    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+        Return CType(f.Controls.Find(sName, True)(0), lbDataAccessHelper.lbnDataAccess.CtlTextEditor)
+    End Function
+
+    ''' <summary>pdSetList: a set of P1 and P2 (an unknown code refused) is saved with its products and amounts, its price their total, and listed.</summary>
+    <Fact>
+    Public Sub pdSetList_SetOfTwoProductsSavedAndListed()
+        Dim tSet As DataTable = Nothing, tItems As DataTable = Nothing, nListed As Integer, sShown As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdSetList", "frmProductSet",
+                Sub(f, oApp)
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grdDetail", True)(0), beldeLio.NetGrid)
+                    Editor(f, "txtProductCode").EditorValue = "S1"
+                    Editor(f, "txtProductName").EditorValue = "双饮套餐"
+                    TypeCell(g, 0, "ProductCode", "PX")
+                    TypeCell(g, 0, "ProductCode", "P1")
+                    TypeCell(g, 1, "ProductCode", "P2")
+                    ClickTool(f, "CtlToolBar1", "Save")
+                    tSet = Rows(oApp, "select ProductID, SalePrice from Prod_Product where ProductCode='S1'")
+                    tItems = Rows(oApp, "select ProductID, Qty, SalesAmount from Prod_ProductSetProduct order by ProductID")
+                    Dim gHeader As beldeLio.NetGrid = CType(f.Controls.Find("grdHeader", True)(0), beldeLio.NetGrid)
+                    nListed = gHeader.Rows.Count
+                    CType(f, VIPCardForms.frmProductSet).StartModify(gHeader.Rows(0))
+                    sShown = g.Rows(0)("ProductName").Text & "," & g.Rows(1)("ProductName").Text & "," & g.Rows(1)("SalesAmount").Text
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"产品编号：PX 不存在！"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal(1, tSet.Rows.Count)
+        Assert.Equal(15.5D, CDec(tSet.Rows(0)("SalePrice")))
+        Assert.Equal({"1:1:10", "2:1:5.5"}, tItems.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.##") & ":" & CDec(r(2)).ToString("0.##")).ToArray())
+        Assert.Equal(1, nListed)
+        Assert.Equal("可乐,雪碧,5.5", sShown)
+    End Sub
+    ''' <summary>Types the text into a search box and leaves it (its Validating runs).</summary>
+    Private Shared Sub TypeSearch(ByVal f As Form, ByVal sName As String, ByVal sText As String)
+        f.Controls.Find(sName, True)(0).Text = sText
+        f.ValidateChildren()
+    End Sub
+
+    ''' <summary>wmMentionSetup: a commission rule for P1 (a rule without product refused) is saved with the product's category, listed, and gives its commission to P2 of the same category.</summary>
+    <Fact>
+    Public Sub wmMentionSetup_RuleSavedWithItsCategoryAndListed()
+        Dim tRule As DataTable = Nothing, sListed As String = "", dMention As Double
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("wmMentionSetup", "frmEmployeeMentionList",
+                Sub(f, oApp)
+                    OnWindow("frmEmployeeConsumeMention",
+                        Sub(d)
+                            Save(d)
+                            TypeSearch(d, "txtProductCode", "P1")
+                            Editor(d, "txtMemberGradeID").SetEditorSelectedIndex(0)
+                            Editor(d, "txtPosiID").SetEditorSelectedIndex(0)
+                            Editor(d, "txtCashMentionType").SetEditorSelectedIndex(0)
+                            Editor(d, "txtCashMentionValue").EditorValue = "10"
+                            Editor(d, "txtApplyToSameCategoryProduct").EditorValue = 1
+                            Save(d)
+                        End Sub,
+                        Sub() ClickTool(f, "CtlToolBar0", "AddNew"))
+                    tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd0", True)(0), beldeLio.NetGrid)
+                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & g.Rows(0)("CategoryID").Text
+                    ' the rule (10%, 同类产品) in a consumption of 2 × P2 (same category) sold by a worker
+                    Dim oOrders As New Sales.Order.CSalesOrderHeaderTbl(oApp, Enums.lbeSalesOrderType.Consume)
+                    Dim h As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oOrders.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
+                    oOrders.CurRecord = h
+                    Dim oMember As Sales.CMemberTbl.CMemberRecord = New Sales.CMemberTbl(oApp, False, False).NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
+                    oMember.MemberGradeID = 1
+                    Dim oProduct As Products.CProductTbl.CProductRecord = New Products.CProductTbl(oApp).NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
+                    oProduct.ProductID = 2
+                    oProduct.GetDetail()
+                    Dim sdr As Sales.Order.CSalesOrderDetailTbl.CSalesOrderDetailRecord = h.OrderDetailTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
+                    h.OrderDetailTbl.Rows.AddObject(sdr, -1)
+                    sdr.CopyDataFromProduct(oProduct)
+                    sdr.QtyOrdered = 2
+                    sdr.SalesWorkerID = 1
+                    Dim oLine As Formulas.COrderDetailFormulaBase = New Formulas.CSalesOrderHeaderFormula(h, oMember).Add(sdr, oProduct)
+                    oLine.CalculateFts()
+                    dMention = sdr.MentionMoney
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"产品代码：不能为空！", "是否继续新增记录吗？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("1,P1,1,10,1", String.Join(",", tRule.Rows(0).ItemArray))
+        Assert.Equal("1:可乐:饮料", sListed)
+        Assert.Equal(1.1, dMention)
+    End Sub
+    ''' <summary>MsgSetting: 启用短信 offers its choices; switched on and saved, SMS is on in the database and for the program.</summary>
+    <Fact>
+    Public Sub MsgSetting_SmsSwitchedOnFromTheWindow()
+        Dim sChoices As String = "", tSetting As DataTable = Nothing, bEnabled As Boolean
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("MsgSetting", "frmMsgSetting",
+                Sub(f, oApp)
+                    Dim cb As ComboBox = f.Controls.Find("txtEnabled", True)(0).Controls.OfType(Of ComboBox)().First()
+                    sChoices = String.Join(",", cb.Items.Cast(Of Object)())
+                    Editor(f, "txtEnabled").EditorValue = "是"
+                    CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 1
+                    CType(f.Controls.Find("btnSave", True)(0), Button).PerformClick()
+                    tSetting = Rows(oApp, "select Enabled from Sys_MsgSetting where RegisterID=1")
+                    bEnabled = oApp.ObjectManager.MsgSettingRecord.Enabled
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"保存成功"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("否,是", sChoices)
+        Assert.Equal(1, CInt(tSetting.Rows(0)(0)))
+        Assert.True(bEnabled)
+    End Sub
+    ''' <summary>txProductWarning: the reminder opens on the stock tab listing P1 (2 in stock, level 5), not P2 (level 0).</summary>
+    <Fact>
+    Public Sub txProductWarning_ProductBelowItsLevelListed()
+        Dim sListed As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("txProductWarning", "frmWarning",
+                Sub(f, oApp)
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd1", True)(0), beldeLio.NetGrid)
+                    sListed = CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex & ":" & g.Rows.Count
+                    If g.Rows.Count > 0 Then sListed &= ":" & g.Rows(0)("ProductCode").Text & ":" & g.Rows(0)("Quantity").Text
+                End Sub,
+                Sub(oApp)
+                    Sql(oApp, "insert into Prod_ProductInventory (ProductID, ShopID, RegisterID, Quantity) values (1, 1, 1, 2)")
+                    Sql(oApp, "insert into Prod_ProductInventory (ProductID, ShopID, RegisterID, Quantity) values (2, 1, 1, 1)")
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Empty(oAnswerer.Texts)
+        End Using
+        Assert.Equal("1:1:P1:2", sListed)
+    End Sub
+    ''' <summary>pdProductList: the list shows the two products when it opens; P1 is edited (an empty name refused) and saved.</summary>
+    <Fact>
+    Public Sub pdProductList_ListedOnOpen_ProductEditedAndSaved()
+        Dim nListed As Integer, tProduct As DataTable = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdProductList", "frmProductList",
+                Sub(f, oApp)
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                    nListed = g.Rows.Count
+                    g.CurrentRowIndex = g.Find("ProductCode", "P1")
+                    OnWindow("frmProduct",
+                        Sub(d)
+                            Editor(d, "txtProductName").EditorValue = ""
+                            Save(d)
+                            Editor(d, "txtProductName").EditorValue = "可口可乐"
+                            Editor(d, "txtSalePrice").EditorValue = "12"
+                            Save(d)
+                        End Sub,
+                        Sub() ClickTool(f, "CtlToolBar1", "Modify"))
+                    tProduct = Rows(oApp, "select ProductName, SalePrice, CategoryID from Prod_Product where ProductID=1")
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"产品名称不能为空！", "商品修改成功!"}, oAnswerer.Texts.Take(2))
+        End Using
+        Assert.Equal(2, nListed)
+        Assert.Equal("可口可乐,12,1", String.Join(",", tProduct.Rows(0).ItemArray))
+    End Sub
+    ''' <summary>pdProductParamList: a discount/score setting of P1 (one without member grade refused) is saved and listed.</summary>
+    <Fact>
+    Public Sub pdProductParamList_SettingSavedAndListed()
+        Dim tParam As DataTable = Nothing, nListed As Integer
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdProductParamList", "frmProductParamList",
+                Sub(f, oApp)
+                    OnWindow("frmProductParam",
+                        Sub(d)
+                            TypeSearch(d, "txtProductCode", "P1")
+                            Editor(d, "txtDiscountFactor").EditorValue = "90"
+                            Editor(d, "txtScoreFactorExtend").EditorValue = "2"
+                            Save(d)
+                            CType(d.Controls.Find("txtMemberGradeIDList", True)(0), lbDataAccessHelper.lbnDataAccess.CtlMultiSelectList).EditorValue = "1"
+                            Save(d)
+                        End Sub,
+                        Sub() ClickTool(f, "CtlToolBar1", "AddNew"))
+                    tParam = Rows(oApp, "select ProductID, DiscountFactor, ScoreFactor, MemberGradeIDList from Prod_ProductParam")
+                    nListed = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid).Rows.Count
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"至少选择一种会员级别！", "是否继续新增记录吗？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("1,90,2,1", String.Join(",", tParam.Rows(0).ItemArray))
+        Assert.Equal(1, nListed)
+    End Sub
+End Class

@@ -1,0 +1,256 @@
+Imports System.Linq
+Imports VIPCardLibrary
+Imports lbDataAccessHelper.lbnUserRight
+Imports lbDrawEngine
+Imports lbDrawEngine.dorteVel.Shapes
+Imports lbDataAccessHelper.lbnUtilities.Security
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>
+''' Issue 16: the system, user and data jobs and the start screens, each run from the logged-on main
+''' window as the menu runs it (StartTests.RunMain / ShowMain), message boxes answered OK.
+''' </summary>
+Public Class Issue16SystemJobTests
+    ''' <summary>Logs admin on, shows the main window, runs oJob on it, exits; returns the error met.</summary>
+    Private Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend), Optional ByRef aTexts As String() = Nothing) As Exception
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+        Try
+        Return StartTests.RunMain(
+            Sub(oLogin, oApp)
+                ' A settings file left in the runner's folder must not hide the first-use notice.
+                oApp.FileManager.Ini.WriteValue("FirstNavNotice", "NotAppear", "False")
+                oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                oLogin.Logon(lbeUserType.eFreeVisitor)
+                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                Try
+                    oJob(oApp, oMain)
+                Finally
+                    oMain.ExitApp()
+                End Try
+            End Sub)
+        Finally
+            aTexts = oAnswerer.Texts.ToArray()
+        End Try
+        End Using
+    End Function
+
+    Private Shared Sub RunKey(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String)
+        oApp.UR.Funcs.Find(sKey).Execute(oMain, lbeExecMethod.Normal)
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function OpenForm(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
+    End Function
+
+    Private Shared Function Page(ByVal oForm As Control, ByVal sCtl As String) As RptPage
+        Return CType(oForm.Controls.Find(sCtl, True)(0), NetPageCtl).ActivePage
+    End Function
+
+    ''' <summary>Runs oAction on the first visible form of type T once it is shown (a modal form opened next).</summary>
+    Private Shared Sub WhenShown(Of T As Form)(ByVal oAction As Action(Of T))
+        Dim oTimer As New Timer With {.Interval = 200}
+        AddHandler oTimer.Tick, Sub()
+                                    Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                    If f Is Nothing Then Return
+                                    oTimer.Stop()
+                                    oTimer.Dispose()
+                                    oAction(f)
+                                End Sub
+        oTimer.Start()
+    End Sub
+
+    ''' <summary>Hands the shift over to sUser from the main window (urExchangeShift); returns the main menu's keys after it.</summary>
+    Private Shared Function HandOver(ByVal oApp As TVIPCardApplication, ByVal oMain As VIPCardForms.frmMainExtend, ByVal sUser As String, ByVal sPassword As String) As String()
+        WhenShown(Of VIPCardForms.frmExchangeShift)(
+            Sub(f)
+                f.Controls.Find("txtUserKey", True)(0).Text = sUser
+                f.Controls.Find("txtPassword", True)(0).Text = sPassword
+                CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+            End Sub)
+        RunKey(oApp, oMain, "urExchangeShift")
+        Dim oStrip As MenuStrip = CType(oMain.Controls.Find("MenuStrip", True)(0), MenuStrip)
+        Return oStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripItem)()).Select(Function(i) i.Name).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The start screens show what the shipped database and help file hold: the navigation page
+    ''' (its 会员列表 button opens the member list), the first-use step with its 以后不再出现 kept in
+    ''' MySetting.ini, and the help page of smHelpInfo.
+    ''' </summary>
+    <Fact>
+    Public Sub StartScreens_ShowTheShippedNavigationPageFirstUseStepAndHelpPage()
+        Dim sNavButtons As String = "", bListOpened As Boolean, nSteps As Integer, sStep As String = "", sNotAppear As String = "", sHelp As String = ""
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                Dim oNav As VIPCardForms.frmNavigate_Read = OpenForm(Of VIPCardForms.frmNavigate_Read)()
+                WaitFor(Function() Page(oNav, "UmlEditor").ShapeList.Count > 0, 20)
+                Dim oShapes As RptShapeList = Page(oNav, "UmlEditor").ShapeList
+                sNavButtons = String.Join(",", Enumerable.Range(0, oShapes.Count).Select(Function(i) oShapes(i)).OfType(Of RptImageButton)().Select(Function(b) b.Name & If(b.Enabled, "", "-")))
+                Dim oList As RptShapeBase = Enumerable.Range(0, oShapes.Count).Select(Function(i) oShapes(i)).First(Function(s) s.Name = "104")
+                oNav.GetType().GetMethod("UmlEditor_ClickShape", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oNav, {Nothing, oList})
+                Application.DoEvents()
+                bListOpened = oMain.GetDockForm("frmMemberList") IsNot Nothing
+
+                Dim oNotice As VIPCardForms.frmFirstNavNotice = OpenForm(Of VIPCardForms.frmFirstNavNotice)()
+                nSteps = Page(oNotice, "UmlAllNavigates").ShapeList.Count
+                sStep = String.Join("|", Enumerable.Range(0, Page(oNotice, "UmlEditor").ShapeList.Count).Select(Function(i) Page(oNotice, "UmlEditor").ShapeList(i).Text))
+                CType(oNotice.Controls.Find("chkNotAppear", True)(0), CheckBox).Checked = True
+                oNotice.Close()
+                sNotAppear = oApp.FileManager.Ini.ReadValue("FirstNavNotice", "NotAppear")
+
+                ' The help file ships beside the program (here the runner).
+                IO.Directory.CreateDirectory(IO.Path.Combine(StartupDir(), "Help"))
+                IO.File.Copy(TestDB.SourceFile("Help", "Help.uml"), IO.Path.Combine(StartupDir(), "Help", "Help.uml"), True)
+                RunKey(oApp, oMain, "smHelpInfo")
+                Dim oHelp As VIPCardForms.frmHelpInfoViewer = OpenForm(Of VIPCardForms.frmHelpInfoViewer)()
+                Dim oHelpPage As RptPage = CType(oHelp.Controls.Find("NetPagesCtl1", True)(0), NetPagesCtl).NetPageCtl.ActivePage
+                sHelp = oHelpPage.Name & ":" & oHelpPage.ShapeList.Count
+                oHelp.Close()
+                IO.Directory.Delete(IO.Path.Combine(StartupDir(), "Help"), True)
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal("101,104,901", sNavButtons)
+        Assert.True(bListOpened)
+        Assert.Equal(1, nSteps)
+        Assert.Contains("会员登记", sStep)
+        Assert.Equal("True", sNotAppear)
+        Assert.Equal("smHelpInfo:1", sHelp)
+    End Sub
+
+    ''' <summary>
+    ''' 权限管理: 权限设置 of the chosen group opens its rights; 修改密码 taken away and saved is gone from the
+    ''' menu of the group's user at the next logon (the shift handed over to admin).
+    ''' </summary>
+    <Fact>
+    Public Sub GroupRights_RightTakenAwayHidesTheMenuKey()
+        Dim sGroup As String = "", aBefore As String() = {}, aAfter As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                aBefore = HandOver(oApp, oMain, "admin", "admin")
+                WhenShown(Of VIPCardForms.frmGroupList)(
+                    Sub(oList)
+                        WhenShown(Of VIPCardForms.frmGroupRights)(
+                            Sub(f)
+                                sGroup = f.Controls.Find("lblGroupName", True)(0).Text
+                                Dim oTree As TreeView = CType(f.Controls.Find("DTV", True)(0), DragDropFuncTree).TreeView
+                                FindNode(oTree.Nodes, "修改密码").Checked = False
+                                CType(f.Controls.Find("btnSave", True)(0), Button).PerformClick()
+                                f.Close()
+                            End Sub)
+                        Dim g As beldeLio.NetGrid = CType(oList.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                        g.CurrentCell = g.Cells(0, 0)
+                        CType(oList.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).FindToolStripItem("ugGroupRights").PerformClick()
+                        oList.Close()
+                    End Sub)
+                RunKey(oApp, oMain, "urUserGroupList")
+                aAfter = HandOver(oApp, oMain, "admin", "admin")
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal("系统管理员", sGroup)
+        Assert.Contains("urChangePwd", aBefore)
+        Assert.DoesNotContain("urChangePwd", aAfter)
+        Assert.Contains("urExchangeShift", aAfter)
+    End Sub
+
+    Private Shared Function FindNode(ByVal oNodes As TreeNodeCollection, ByVal sText As String) As TreeNode
+        For Each n As TreeNode In oNodes
+            If n.Text = sText Then Return n
+            Dim c As TreeNode = FindNode(n.Nodes, sText)
+            If c IsNot Nothing Then Return c
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' 用户列表: a user added in the user window (the password confirmation mistyped first) in the
+    ''' administrator group logs on.
+    ''' </summary>
+    <Fact>
+    Public Sub UserList_UserAddedInAGroupLogsOn()
+        Dim bLogon As Boolean, aTexts As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                RunKey(oApp, oMain, "urUserList")
+                Dim oList As Form = oMain.GetDockForm("frmUserList")
+                WhenShown(Of VIPCardForms.frmUser)(
+                    Sub(f)
+                        Editor(f, "txtWorkerNo").EditorValue = "u2"
+                        Editor(f, "txtName").EditorValue = "收银员甲"
+                        Editor(f, "txtGroupID").SetEditorSelectedIndex(0)
+                        Editor(f, "txtOpShopID").SetEditorSelectedIndex(0)
+                        Editor(f, "txtPassword").EditorValue = "pw"
+                        Editor(f, "txtConfirmPassword").EditorValue = "px"
+                        Dim ac As DataAction = CType(f.Controls.Find("AC", True)(0), DataAction)
+                        ac.ExecAction(lbeButtonType.btSave)
+                        Editor(f, "txtConfirmPassword").EditorValue = "pw"
+                        ac.ExecAction(lbeButtonType.btSave)
+                    End Sub)
+                ' As its AddNew button does.
+                oList.GetType().GetMethod("EditRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oList, {lbeEditStatus.esNew})
+                bLogon = oApp.Logon(1, "u2", "pw")
+            End Sub, aTexts)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal({"密码与密码确认不一致!", "是否继续新增记录吗？"}, aTexts)
+        Assert.True(bLogon)
+    End Sub
+
+    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As CtlTextEditor
+        Return CType(f.Controls.Find(sName, True)(0), CtlTextEditor)
+    End Function
+
+    ''' <summary>
+    ''' 交接班: after a mistyped password the next operator, of a group holding only 会员登记, takes
+    ''' over; the main window's menu, tool bar and status line are then the new user's.
+    ''' </summary>
+    <Fact>
+    Public Sub ExchangeShift_MenuAndToolBarBecomeTheNewUsers()
+        Dim aMenu As String() = {}, aTools As String() = {}, sUser As String = "", aTexts As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                oApp.DB.ExecSql("insert into HR_UGroup (GroupID, RegisterID, GroupName) values (2, 1, '收银员')")
+                For Each n As Integer In {1, 11, 12, 15, 100, 101}
+                    oApp.DB.ExecSql("insert into HR_UGroupRight (RegisterID, GroupID, FuncID) values (1, 2, " & n & ")")
+                Next
+                oApp.DB.ExecSql("insert into HR_User (UserID, RegisterID, WorkerNo, Name, Password, GroupID, OpShopID) values (2, 1, 'c1', '收银员甲', 'pw', 2, 1)")
+                WhenShown(Of VIPCardForms.frmExchangeShift)(
+                    Sub(f)
+                        f.Controls.Find("txtUserKey", True)(0).Text = "c1"
+                        f.Controls.Find("txtPassword", True)(0).Text = "px"
+                        CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                        f.Controls.Find("txtPassword", True)(0).Text = "pw"
+                        CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                    End Sub)
+                RunKey(oApp, oMain, "urExchangeShift")
+                Dim oStrip As MenuStrip = CType(oMain.Controls.Find("MenuStrip", True)(0), MenuStrip)
+                aMenu = oStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripItem)()).Select(Function(i) i.Name).ToArray()
+                aTools = CType(oMain.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).ToolStripCtl.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Name).ToArray()
+                sUser = oMain.Controls.OfType(Of StatusStrip)().SelectMany(Function(b) b.Items.Cast(Of ToolStripItem)()).First(Function(i) i.Name = "lblUser").Text
+            End Sub, aTexts)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal({"密码错误！", "交接班完成，当前操作员：收银员甲"}, aTexts)
+        Assert.Equal({"ExitToolStripMenuItem", "memAddMember"}, aMenu)
+        Assert.Equal({"hpGoHome", "hpExchageShift", "hpExit"}, aTools)
+        Assert.Contains("工号：c1", sUser)
+    End Sub
+
+    ''' <summary>The main window's five tool bar buttons are visible beside the seller's title, none under it.</summary>
+    <Fact>
+    Public Sub MainWindow_ToolBarButtonsAreNotUnderTheSellerTitle()
+        Dim nButtons As Integer, aCovered As String() = {}, bTitle As Boolean
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                Dim oBar As CtlToolBar = CType(oMain.Controls.Find("CtlToolBar1", True)(0), CtlToolBar)
+                Dim oTitle As Control = oMain.Controls.OfType(Of CtlLtdTitle)().First()
+                bTitle = oTitle.Visible AndAlso oTitle.Width > 0
+                Dim aItems As ToolStripItem() = oBar.ToolStripCtl.Items.Cast(Of ToolStripItem)().Where(Function(i) i.Visible).ToArray()
+                nButtons = aItems.Length
+                aCovered = aItems.Where(Function(i) oTitle.Bounds.Contains(oMain.PointToClient(oBar.ToolStripCtl.PointToScreen(New Point(i.Bounds.Left + i.Width \ 2, i.Bounds.Top + i.Height \ 2))))).Select(Function(i) i.Name).ToArray()
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.True(bTitle)
+        Assert.Equal(5, nButtons)
+        Assert.Empty(aCovered)
+    End Sub
+End Class
