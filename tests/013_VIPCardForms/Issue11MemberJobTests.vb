@@ -108,7 +108,6 @@ Public Class Issue11MemberJobTests
                     WhenShown(Of VIPCardForms.frmMemberInfo)(
                         Sub(f)
                             CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab = CType(f.Controls.Find("TabPage9", True)(0), TabPage)
-                            CType(f.Controls.Find("CtlDataNavigate9", True)(0), lbDataAccessHelper.lbnDataAccess.CtlDataNavigate).RefreshEnquiry() 'TEMP
                             Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd9", True)(0), beldeLio.NetGrid)
                             nRows = g.Rows.Count
                             WhenShown(Of VIPCardForms.frmMemberInvestClosing)(
@@ -138,7 +137,6 @@ Public Class Issue11MemberJobTests
                 Dim oError As Exception = RunJob(sKey, AddressOf AddMembers,
                     Sub(oApp)
                         Dim g As beldeLio.NetGrid = CType(DockForm("frmWarning").Controls.Find("grd0", True)(0), beldeLio.NetGrid)
-                        CType(DockForm("frmWarning").Controls.Find("CtlDataNavigate0", True)(0), lbDataAccessHelper.lbnDataAccess.CtlDataNavigate).RefreshEnquiry() 'TEMP
                         aCards = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("CardNo").Value)).ToArray()
                     End Sub)
                 Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
@@ -160,7 +158,6 @@ Public Class Issue11MemberJobTests
                 End Sub,
                 Sub(oApp)
                     Dim f As Form = DockForm("frmMemberCallIn")
-                    CType(f.Controls.Find("CtlDataNavigate1", True)(0), lbDataAccessHelper.lbnDataAccess.CtlDataNavigate).RefreshEnquiry() 'TEMP
                     f.GetType().GetMethod("OnShowCallInMemberInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {"13800000002"})
                     Application.DoEvents()
                     Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
