@@ -174,6 +174,39 @@ Public Class Issue11MemberJobTests
         Assert.Equal(1, nSaved)
     End Sub
 
+    ''' <summary>urShopManage: the list shows 总店; 新增 is refused in the single-client edition; 修改 saves the shop's phone.</summary>
+    <Fact>
+    Public Sub ShopManage_ListsHeadShop_RefusesAdd_SavesEdit()
+        Dim sName As String = "", sPhone As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("urShopManage", Sub(oApp) Return,
+                Sub(oApp)
+                    Dim f As Form = DockForm("frmShopList")
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                    sName = g(0, g.Columns("ShopName").Index)
+                    ClickTool(f, "CtlToolBar1", "AddNew")
+                    g.CurrentCell = g.Cells(0, 0)
+                    WhenShown(Of VIPCardForms.frmShop)(
+                        Sub(d)
+                            Editor(d, "txtPhoneNo").EditorValue = "021-1234"
+                            CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                            d.Close()
+                        End Sub)
+                    ClickTool(f, "CtlToolBar1", "Modify")
+                    sPhone = CStr(oApp.DB.GetDataTable("select PhoneNo from Sales_Shop").Rows(0)(0))
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"当前软件版本为单机版，不能创建分店！", "用户信息修改成功!"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("总店", sName)
+        Assert.Equal("021-1234", sPhone)
+    End Sub
+
+    Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
+        CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
+        Application.DoEvents()
+    End Sub
+
     Private Shared Function DockForm(ByVal sName As String) As Form
         Return Application.OpenForms.Cast(Of Form)().First(Function(x) x.GetType().Name = sName)
     End Function
