@@ -202,6 +202,67 @@ Public Class Issue11MemberJobTests
         Assert.Equal("021-1234", sPhone)
     End Sub
 
+    ''' <summary>sysShopSetup: the shop manager's tree grid lists 总店; 新增 is refused in the single-client edition; 修改 saves the shop's phone.</summary>
+    <Fact>
+    Public Sub ShopSetup_ListsHeadShop_RefusesAdd_SavesEdit()
+        Dim nRows As Integer, sPhone As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("sysShopSetup", Sub(oApp) Return,
+                Sub(oApp)
+                    Dim f As Form = DockForm("frmShopManager")
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                    nRows = Enumerable.Range(0, g.Rows.Count).Count(Function(i) CStr(g.Rows(i)("ShopName").Value) = "总店")
+                    ClickTool(f, "CtlToolBar1", "AddNew")
+                    g.CurrentCell = g.Cells(0, 0)
+                    WhenShown(Of VIPCardForms.frmShop)(
+                        Sub(d)
+                            Editor(d, "txtPhoneNo").EditorValue = "021-5678"
+                            CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                            d.Close()
+                        End Sub)
+                    ClickTool(f, "CtlToolBar1", "Modify")
+                    sPhone = CStr(oApp.DB.GetDataTable("select PhoneNo from Sales_Shop").Rows(0)(0))
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"当前软件版本为单机版，不能创建分店！", "用户信息修改成功!"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal(1, nRows)
+        Assert.Equal("021-5678", sPhone)
+    End Sub
+
+    ''' <summary>urViewUserAndShop: the tree shows the user and the shop, the grid the user; a double click edits and saves the user.</summary>
+    <Fact>
+    Public Sub ViewUserAndShop_TreeAndGrid_SavesUserEdit()
+        Dim aNodes As String() = Nothing, sUser As String = "", sPhone As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("urViewUserAndShop", Sub(oApp) Return,
+                Sub(oApp)
+                    Dim f As Form = DockForm("frmViewUserAndShop")
+                    Dim tv As TreeView = CType(f.Controls.Find("tvGroup", True)(0), TreeView)
+                    aNodes = AllNodes(tv.Nodes).Select(Function(n) n.Text).ToArray()
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                    sUser = CStr(g.Rows(0)("WorkerNo").Value)
+                    g.CurrentCell = g.Cells(0, 0)
+                    WhenShown(Of VIPCardForms.frmUser)(
+                        Sub(d)
+                            Editor(d, "txtMobilePhoneNo").EditorValue = "13900000001"
+                            CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                            d.Close()
+                        End Sub)
+                    g.OnCellDoubleClick(New beldeLio.lbnCommon.PositionEventArgs(0, 0))
+                    sPhone = CStr(oApp.DB.GetDataTable("select MobilePhoneNo from HR_User where WorkerNo = 'admin'").Rows(0)(0))
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        End Using
+        Assert.Contains("总店", aNodes)
+        Assert.Equal("admin", sUser)
+        Assert.Equal("13900000001", sPhone)
+    End Sub
+
+    Private Shared Function AllNodes(ByVal oNodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return oNodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
     Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
         CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
         Application.DoEvents()
