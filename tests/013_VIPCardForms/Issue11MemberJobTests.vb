@@ -128,6 +128,94 @@ Public Class Issue11MemberJobTests
         Assert.Equal(1, CInt(t.Rows(0)(0)))
     End Sub
 
+    ''' <summary>memMemberList: the grade tree and the members show; a search narrows the list; the member opened from it is edited and saved.</summary>
+    <Fact>
+    Public Sub MemberList_TreeSearchOpenEditSave()
+        Dim aNodes As String() = Nothing, nAll As Integer, aFound As String() = Nothing, sName As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("memMemberList", AddressOf AddMembers,
+                Sub(oApp)
+                    Dim f As VIPCardForms.frmMemberList = CType(DockForm("frmMemberList"), VIPCardForms.frmMemberList)
+                    aNodes = AllNodes(CType(f.Controls.Find("tvLeft", True)(0), TreeView).Nodes).Select(Function(n) n.Text).ToArray()
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                    nAll = g.Rows.Count
+                    f.SearchBy("", "a.CardNo = 'A002'")
+                    aFound = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("CardNo").Value)).ToArray()
+                    g.CurrentCell = g.Cells(0, 0)
+                    WhenShown(Of VIPCardForms.frmMemberInfo)(
+                        Sub(d)
+                            Editor(d, "txtMemberName").EditorValue = "李四四"
+                            ClickTool(d, "CtlToolBar0", "mbiSave")
+                            d.Close()
+                        End Sub)
+                    ClickTool(f, "CtlToolBar1", "Modify")
+                    sName = CStr(oApp.DB.GetDataTable("select MemberName from Sales_Member where CardNo = 'A002'").Rows(0)(0))
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        End Using
+        Assert.Contains("普通会员", aNodes)
+        Assert.Equal(2, nAll)
+        Assert.Equal({"A002"}, aFound)
+        Assert.Equal("李四四", sName)
+    End Sub
+
+    ''' <summary>memMemberGrade: a grade added and saved appears in the grade list and the database.</summary>
+    <Fact>
+    Public Sub MemberGrade_NewGradeListed()
+        Dim aGrades As String() = Nothing, nSaved As Integer
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("memMemberGrade", Sub(oApp) Return,
+                Sub(oApp)
+                    Dim f As Form = DockForm("frmMemberGrade")
+                    ClickTool(f, "CtlToolBar1", "AddNew")
+                    Editor(f, "txtGradeName").EditorValue = "金卡"
+                    ClickTool(f, "CtlToolBar1", "Save")
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grdHeader", True)(0), beldeLio.NetGrid)
+                    aGrades = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("GradeName").Value)).ToArray()
+                    nSaved = CInt(oApp.DB.GetDataTable("select count(*) from Sales_MemberGrade where GradeName = '金卡'").Rows(0)(0))
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        End Using
+        Assert.Equal({"普通会员", "金卡"}, aGrades)
+        Assert.Equal(1, nSaved)
+    End Sub
+
+    ''' <summary>mbrMemberFiles / opMemberFiles: a file saved for the picked member is listed for that member.</summary>
+    <Fact>
+    Public Sub MemberFiles_SavedUnderTheMemberAndListed()
+        For Each sKey As String In {"mbrMemberFiles", "opMemberFiles"}
+            Dim aTitles As String() = Nothing, sOwner As String = ""
+            Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+                Dim oError As Exception = RunJob(sKey,
+                    Sub(oApp)
+                        AddMembers(oApp)
+                        PickMember("A002")
+                        WhenShown(Of VIPCardForms.frmMemberFileList)(
+                            Sub(f)
+                                WhenShown(Of VIPCardForms.frmMemberFile)(
+                                    Sub(d)
+                                        Editor(d, "txtFileTitle").EditorValue = "合同"
+                                        CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                                        ' The file as its open-file dialog reads it.
+                                        GetType(VIPCardForms.frmTableEdit).GetField("m_FileBytes", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(d, New Byte() {1, 2, 3})
+                                        CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                                        d.Close()
+                                    End Sub)
+                                ClickTool(f, "CtlToolBar1", "AddNew")
+                                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                                aTitles = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("FileTitle").Value)).ToArray()
+                                f.Close()
+                            End Sub)
+                    End Sub,
+                    Sub(oApp) sOwner = CStr(oApp.DB.GetDataTable("select m.CardNo from Sales_MemberFile f join Sales_Member m on m.MemberID = f.MemberID").Rows(0)(0)))
+                Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+                Assert.Equal({"请选择文件！"}, oAnswerer.Texts)
+            End Using
+            Assert.Equal({"合同"}, aTitles)
+            Assert.Equal("A002", sOwner)
+        Next
+    End Sub
+
     ''' <summary>memBirthdayNotify / txBirthdayNotify: the reminder lists the member born today as it opens.</summary>
     <Fact>
     Public Sub BirthdayNotify_ListsTodaysBirthdays()
