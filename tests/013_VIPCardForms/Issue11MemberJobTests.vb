@@ -351,6 +351,37 @@ Public Class Issue11MemberJobTests
         Return oNodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
+    ''' <summary>ssScoreDicount: with their switches on, a whole-order rule and a time-section rule are added and saved.</summary>
+    <Fact>
+    Public Sub ScoreDiscount_WholeOrderAndTimeSectionRulesSaved()
+        Dim bOrderAdd As Boolean, bTimeTab As Boolean, nOrderRows As Integer, nTimeRows As Integer, t As DataTable = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("ssScoreDicount", Sub(oApp) Return,
+                Sub(oApp)
+                    Dim f As Form = DockForm("frmShopScoreDiscount")
+                    Editor(f, "txtAllowWholeOrderRule").EditorValue = True
+                    Editor(f, "txtAllowTimeSectionRule").EditorValue = True
+                    bOrderAdd = f.Controls.Find("btnWholeOrderAdd", True)(0).Enabled
+                    bTimeTab = f.Controls.Find("TabControlTimeSection", True)(0).Enabled
+                    Editor(f, "txtOrderAmountFrom").EditorValue = 100
+                    Editor(f, "txtOrderAmountTo").EditorValue = 500
+                    Editor(f, "txtDiscountSpecialFavour").EditorValue = 95
+                    Click(f, "btnWholeOrderAdd")
+                    Click(f, "Button1")
+                    nOrderRows = CType(f.Controls.Find("grdOrder", True)(0), beldeLio.NetGrid).Rows.Count
+                    nTimeRows = CType(f.Controls.Find("grdTF1", True)(0), beldeLio.NetGrid).Rows.Count
+                    ClickTool(f, "CtlToolBar1", "Save")
+                    t = oApp.DB.GetDataTable("select (select count(*) from Sales_ShopParamOrderRule where OrderAmountFrom = 100 and OrderAmountTo = 500), (select count(*) from Sales_ShopParamTimeRule), (select max(AllowWholeOrderRule) from Sales_ShopParameter) from RDB$DATABASE")
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        End Using
+        Assert.True(bOrderAdd)
+        Assert.True(bTimeTab)
+        Assert.Equal(1, nOrderRows)
+        Assert.Equal(1, nTimeRows)
+        Assert.Equal({1, 1, 1}, t.Rows(0).ItemArray.Select(Function(v) CInt(v)).ToArray())
+    End Sub
+
     Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
         CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
         Application.DoEvents()
