@@ -382,6 +382,68 @@ Public Class Issue11MemberJobTests
         Assert.Equal({1, 1, 1}, t.Rows(0).ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
 
+    ''' <summary>mgUpgrade: an upgrade rule saved in its window shows in the rule list.</summary>
+    <Fact>
+    Public Sub UpgradeRule_SavedAndListed()
+        AddRuleThroughList(Of VIPCardForms.frmMemberUpgradeList, VIPCardForms.frmMemberUpgrade)("mgUpgrade",
+            Sub(oApp) oApp.DB.ExecSql("insert into Sales_MemberGrade (MemberGradeID, RegisterID, GradeName, DiccountFactor, ScoreFactor) values (2, 1, '金卡', 90, 100)"),
+            Sub(d)
+                Editor(d, "txtMemberGradeIDBefore").SetComboxEditorKey(1)
+                Editor(d, "txtStoredScoreQty").EditorValue = 1000
+                Editor(d, "txtMemberGradeIDAfter").SetComboxEditorKey(2)
+            End Sub, "select count(*) from Sales_MemberUpgrade where MemberGradeIDBefore = 1 and MemberGradeIDAfter = 2 and StoredScoreQty = 1000")
+    End Sub
+
+    ''' <summary>sysIntroducerRule: an introducer rule saved in its window shows in the rule list.</summary>
+    <Fact>
+    Public Sub IntroducerRule_SavedAndListed()
+        AddRuleThroughList(Of VIPCardForms.frmIntroducerRuleList, VIPCardForms.frmIntroducerRule)("sysIntroducerRule", Nothing,
+            Sub(d)
+                Editor(d, "txtLvl").EditorValue = 1
+                Editor(d, "txtMemtionValue").EditorValue = 5
+            End Sub, "select count(*) from Sales_IntroducerRule where Lvl = 1 and MemtionValue = 5")
+    End Sub
+
+    ''' <summary>memInvestRule: an investment rule saved in its window shows in the rule list.</summary>
+    <Fact>
+    Public Sub InvestRule_SavedAndListed()
+        AddRuleThroughList(Of VIPCardForms.frmMemberInvestRuleList, VIPCardForms.frmMemberInvestRule)("memInvestRule", Nothing,
+            Sub(d)
+                Editor(d, "txtRuleName").EditorValue = "一年期"
+                Editor(d, "txtPeriodValue").EditorValue = 1
+                Editor(d, "txtIncomeRatePerYear").EditorValue = 5
+            End Sub, "select count(*) from Sales_MemberInvestRule where RuleName = '一年期'")
+    End Sub
+
+    ''' <summary>Runs the rule list's key, adds a rule through its 新增 window (oFill, then save), and checks the list's rows and the saved row.</summary>
+    Private Shared Sub AddRuleThroughList(Of TList As Form, TEdit As Form)(ByVal sKey As String, ByVal oArrange As Action(Of TVIPCardApplication), ByVal oFill As Action(Of TEdit), ByVal sSql As String)
+        Dim nRows As Integer, nSaved As Integer, bDone As Boolean
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob(sKey,
+                Sub(oApp)
+                    If oArrange IsNot Nothing Then oArrange(oApp)
+                    WhenShown(Of TList)(
+                        Sub(f)
+                            WhenShown(Of TEdit)(
+                                Sub(d)
+                                    oFill(d)
+                                    CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                                    d.Close()
+                                End Sub)
+                            ClickTool(f, "CtlToolBar1", "AddNew")
+                            nRows = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid).Rows.Count
+                            nSaved = CInt(oApp.DB.GetDataTable(sSql).Rows(0)(0))
+                            f.Close()
+                            bDone = True
+                        End Sub)
+                End Sub,
+                Sub(oApp) WaitFor(Function() bDone, 20))
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        End Using
+        Assert.Equal(1, nSaved)
+        Assert.Equal(1, nRows)
+    End Sub
+
     Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
         CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
         Application.DoEvents()
