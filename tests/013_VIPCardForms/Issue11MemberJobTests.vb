@@ -64,7 +64,7 @@ Public Class Issue11MemberJobTests
     ''' <summary>memMemberInfo: 转户 from the toolbar moves stored value to another card (too much refused first).</summary>
     <Fact>
     Public Sub MemberInfo_TransferToAnotherCard()
-        Dim bEnabled As Boolean, t As DataTable = Nothing
+        Dim bEnabled As Boolean, sTitle As String = "", t As DataTable = Nothing
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("memMemberInfo",
                 Sub(oApp)
@@ -74,6 +74,7 @@ Public Class Issue11MemberJobTests
                         Sub(f)
                             Dim oItem As ToolStripItem = CType(f.Controls.Find("CtlToolBar0", True)(0), CtlToolBar).FindToolStripItem("mbiTranAccount")
                             bEnabled = oItem.Enabled
+                            sTitle = f.Text
                             WhenShown(Of VIPCardForms.NSales.NMember.frmMemberTranMoney)(
                                 Sub(o)
                                     PickMember("A001")
@@ -92,6 +93,7 @@ Public Class Issue11MemberJobTests
             Assert.Equal({"转出储值或积分超过本卡余额！", "转帐成功！"}, oAnswerer.Texts.Take(2))
         End Using
         Assert.True(bEnabled)
+        Assert.DoesNotContain("挂失", sTitle)
         Assert.Equal({"A001|15", "A002|5"}, t.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "|" & Val(r(1))).ToArray())
     End Sub
 
@@ -214,6 +216,55 @@ Public Class Issue11MemberJobTests
             Assert.Equal({"合同"}, aTitles)
             Assert.Equal("A002", sOwner)
         Next
+    End Sub
+
+    ''' <summary>memChangePwd: the picked member's new password is saved once typed twice alike.</summary>
+    <Fact>
+    Public Sub ChangePwd_SavesTheNewPassword()
+        Dim sHash As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("memChangePwd",
+                Sub(oApp)
+                    AddMembers(oApp)
+                    PickMember("A002")
+                    WhenShown(Of VIPCardForms.frmSetPwd)(
+                        Sub(d)
+                            d.Controls.Find("txtNewPwd", True)(0).Text = "8888"
+                            d.Controls.Find("txtConfirmPwd", True)(0).Text = "8889"
+                            Click(d, "OK_Button")
+                            d.Controls.Find("txtConfirmPwd", True)(0).Text = "8888"
+                            Click(d, "OK_Button")
+                        End Sub)
+                End Sub,
+                Sub(oApp) sHash = CStr(oApp.DB.GetDataTable("select PasswordHash from Sales_Member where CardNo = 'A002'").Rows(0)(0)))
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"两次输入的新密码不一致！", "密码修改成功！"}, oAnswerer.Texts)
+        End Using
+        Using md5 As Security.Cryptography.MD5 = Security.Cryptography.MD5.Create()
+            Assert.Equal(BitConverter.ToString(md5.ComputeHash(Text.Encoding.UTF8.GetBytes("8888"))).Replace("-", ""), sHash)
+        End Using
+    End Sub
+
+    ''' <summary>memGetAllLowerMembers: the member read shows the member they introduced below them.</summary>
+    <Fact>
+    Public Sub GetAllLowerMembers_ShowsTheIntroducedMember()
+        Dim aNodes As String() = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("memGetAllLowerMembers",
+                Sub(oApp)
+                    AddMembers(oApp)
+                    WhenShown(Of VIPCardForms.frmGetAllLowerMembers)(
+                        Sub(d)
+                            PickMember("A001")
+                            Click(d, "Button1")
+                            aNodes = AllNodes(CType(d.Controls.Find("tvAllLowerMembers", True)(0), TreeView).Nodes).Select(Function(n) n.Text).ToArray()
+                            d.Close()
+                        End Sub)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        End Using
+        Assert.Contains(aNodes, Function(n) n.Contains("A001"))
+        Assert.Contains(aNodes, Function(n) n.Contains("A002"))
     End Sub
 
     ''' <summary>memBirthdayNotify / txBirthdayNotify: the reminder lists the member born today as it opens.</summary>
@@ -498,11 +549,8 @@ Public Class Issue11MemberJobTests
                                     If f Is Nothing Then Return
                                     oTimer.Dispose()
                                     Try
-                                        IO.File.AppendAllText("/tmp/i11/trace.txt", "act " & f.Name & vbLf)
                                         oAct(f)
-                                        IO.File.AppendAllText("/tmp/i11/trace.txt", "done " & f.Name & vbLf)
                                     Catch ex As Exception
-                                        IO.File.AppendAllText("/tmp/i11/trace.txt", "err " & ex.ToString() & vbLf)
                                         If s_Error Is Nothing Then s_Error = ex
                                         f.Close()
                                         If f.Visible Then f.Dispose()
@@ -521,9 +569,6 @@ Public Class Issue11MemberJobTests
                 oLogin.Logon(lbeUserType.eFreeVisitor)
                 Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
                 oBefore(oApp)
-                Dim oTr As New Timer With {.Interval = 1000}
-                AddHandler oTr.Tick, Sub() IO.File.AppendAllText("/tmp/i11/trace.txt", String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & ":" & x.Visible & ":" & x.Text)) & vbLf)
-                oTr.Start()
                 oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
                 Application.DoEvents()
                 Try
@@ -531,7 +576,6 @@ Public Class Issue11MemberJobTests
                 Catch ex As Exception
                     s_Error = ex
                 End Try
-                oTr.Dispose()
                 oMain.ExitApp()
             End Sub)
         Return If(s_Error, oError)
