@@ -135,9 +135,9 @@ Public Class Issue12ProductJobTests
                             Save(d)
                         End Sub,
                         Sub() ClickTool(f, "CtlToolBar0", "AddNew"))
-                    tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
+                    tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, MemberGradeID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
                     Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd0", True)(0), beldeLio.NetGrid)
-                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & g.Rows(0)("CategoryID").Text
+                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & g.Rows(0)("CategoryID").Text & ":" & g.Rows(0)("MemberGradeID").Text
                     ' the rule (10%, 同类产品) in a consumption of 2 × P2 (same category) sold by a worker
                     Dim oOrders As New Sales.Order.CSalesOrderHeaderTbl(oApp, Enums.lbeSalesOrderType.Consume)
                     Dim h As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oOrders.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
@@ -159,8 +159,8 @@ Public Class Issue12ProductJobTests
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
             Assert.Equal({"产品代码：不能为空！", "是否继续新增记录吗？"}, oAnswerer.Texts)
         End Using
-        Assert.Equal("1,P1,1,10,1", String.Join(",", tRule.Rows(0).ItemArray))
-        Assert.Equal("1:可乐:饮料", sListed)
+        Assert.Equal("1,P1,1,1,10,1", String.Join(",", tRule.Rows(0).ItemArray))
+        Assert.Equal("1:可乐:饮料:普通会员", sListed)
         Assert.Equal(1.1, dMention)
     End Sub
     ''' <summary>MsgSetting: 启用短信 offers its choices; switched on and saved, SMS is on in the database and for the program.</summary>

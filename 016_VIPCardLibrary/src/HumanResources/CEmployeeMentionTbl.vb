@@ -87,6 +87,7 @@ Namespace HumanResources
             AddField("CategoryID", "产品类别", MyDataCategory.Integer)
             Fields("CategoryID").ComboBoxFillItems = Products.CProductTbl.DefaultTbl(oApp).CategIDComboBoxFillItems
             AddField("MemberGradeID", "会员级别", MyDataCategory.Integer)
+            Fields("MemberGradeID").ComboBoxFillItems = New Sales.CMemberGradeTbl(oApp).GradeIDComboBoxFillItems()
             AddField("CashMentionType", "提成方式", MyDataCategory.Integer)
             Fields("CashMentionType").ComboBoxFillItems = MentionTypeItems()
             AddField("CashMentionValue", "提成值", MyDataCategory.Numeric)
@@ -158,6 +159,7 @@ Namespace HumanResources
         Public Sub New(ByVal oApp As TApplicationBase)
             MyBase.New(oApp, "HR_EmployeeSaleCardMention", "售卡提成")
             AddField("MemberGradeID", "会员级别", MyDataCategory.Integer)
+            Fields("MemberGradeID").ComboBoxFillItems = New Sales.CMemberGradeTbl(oApp).GradeIDComboBoxFillItems()
             AddField("MentionType", "提成方式", MyDataCategory.Integer)
             Fields("MentionType").ComboBoxFillItems = MentionTypeItems()
             AddField("MentionValue", "提成值", MyDataCategory.Numeric)
