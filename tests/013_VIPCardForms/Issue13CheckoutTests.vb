@@ -192,7 +192,7 @@ Public Class Issue13CheckoutTests
                             sCounts = Scalar(oApp, "select list(ProductCode || '=' || cast(Quantity as integer), ',') from (select ProductCode, Quantity from Sales_MemberProductInventory order by ProductCode)")
                             sValue = Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
                             f.Close()
-                        End Sub, Function(f) Not Application.OpenForms.OfType(Of VIPCardForms.frmGetMemberRecord)().Any(Function(g) g.Visible))
+                        End Sub, Function(f) f.Controls.OfType(Of Label)().First().Text <> "")
                 End Sub)
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
             Assert.Equal({"请选择充次项目并输入次数！"}, oAnswerer.Texts)
@@ -224,7 +224,7 @@ Public Class Issue13CheckoutTests
                             bInvestForm = True
                             f.Close()
                             WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
-                        End Sub, Function(f) Not Application.OpenForms.OfType(Of VIPCardForms.frmGetMemberRecord)().Any(Function(g) g.Visible))
+                        End Sub, Function(f) MemberShown(f).Contains("C01"))
                     WhenShown(Of VIPCardForms.frmMemberInfo)(
                                 Sub(m)
                                     Dim tab As TabPage = CType(m.Controls.Find("TabPage9", True)(0), TabPage)
@@ -362,6 +362,7 @@ Public Class Issue13CheckoutTests
     ''' <summary>Once a window of type T shows, does oAct on it (from a timer, as a modal window blocks its caller).</summary>
     Private Shared Sub WhenShown(Of T As Form)(ByVal oAct As Action(Of T), Optional ByVal fReady As Func(Of T, Boolean) = Nothing)
         Dim oTimer As New Timer With {.Interval = 200}
+        s_Timers.Add(oTimer)
         AddHandler oTimer.Tick, Sub()
                                     Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (fReady Is Nothing OrElse fReady(x)))
                                     If f Is Nothing Then Return
@@ -378,6 +379,7 @@ Public Class Issue13CheckoutTests
 
     ''' <summary>Logs on, runs oBefore (data, and what the job's windows get), runs the menu key, then exits.</summary>
     Private Shared s_Error As Exception
+    Private Shared ReadOnly s_Timers As New List(Of Timer)
 
     Private Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication), Optional ByVal sNextKey As String = "") As Exception
         s_Error = Nothing
@@ -393,6 +395,8 @@ Public Class Issue13CheckoutTests
                     Application.DoEvents()
                 Next
                 oMain.ExitApp()
+                s_Timers.ForEach(Sub(t) t.Dispose())
+                s_Timers.Clear()
             End Sub), s_Error)
     End Function
 End Class
