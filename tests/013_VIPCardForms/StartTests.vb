@@ -70,7 +70,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>As OK_Click goes on after a successful Logon.</summary>
-    Private Shared Function ShowMain(ByVal oLogin As VIPCardForms.frmLoginSingle, ByVal oApp As TVIPCardApplication) As VIPCardForms.frmMainExtend
+    Friend Shared Function ShowMain(ByVal oLogin As VIPCardForms.frmLoginSingle, ByVal oApp As TVIPCardApplication) As VIPCardForms.frmMainExtend
         oLogin.Hide()
         Dim oMain As New VIPCardForms.frmMainExtend
         oApp.MainForm = oMain
@@ -81,7 +81,7 @@ Public Class StartTests
     End Function
 
     ''' <summary>Runs mdlStart.Main on a fresh database, doing oOnLogin on the login window once shown; returns the exception met.</summary>
-    Private Shared Function RunMain(ByVal oOnLogin As Action(Of VIPCardForms.frmLoginSingle, TVIPCardApplication)) As Exception
+    Friend Shared Function RunMain(ByVal oOnLogin As Action(Of VIPCardForms.frmLoginSingle, TVIPCardApplication)) As Exception
         Dim oAsm As Reflection.Assembly = GetType(VIPCardForms.frmLoginSingle).Assembly
         Dim fApp As Reflection.FieldInfo = oAsm.GetType("VIPCardForms.mdlMain").GetField("g_App")
         Dim sDB As String = TestDB.CreateFreshDB()

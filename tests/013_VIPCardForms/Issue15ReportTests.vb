@@ -1,0 +1,149 @@
+Imports System.Linq
+Imports VIPCardLibrary
+Imports VIPCardLibrary.Enums
+Imports VIPCardLibrary.Sales
+Imports VIPCardLibrary.Sales.Order
+Imports lbDataAccessHelper.lbnDataAccess
+Imports beldeLio
+
+
+''' <summary>
+''' The reports (#15), each run by its menu key from the logged-on main window on December's data
+''' written through the library's tables: members 甲 (C001, 总店), 乙 (C002, 分店) and 丙 (C003, 分店,
+''' expired), sales, top-ups, a count sale, a return, two cash-outs, two investments, points and
+''' shop quota rows.
+''' </summary>
+Public Class Issue15ReportTests
+    Private Shared Function Put(ByVal t As TTableBase, ByVal ParamArray kv() As Object) As TRecordBase
+        Dim r As TRecordBase = t.NewRecord(lbeRecordState.rsAdded)
+        For i As Integer = 0 To kv.Length - 1 Step 2
+            r.FieldValue(CStr(kv(i))) = kv(i + 1)
+        Next
+        Assert.True(r.SubmitExtend(False), t.TableName & If(t.App.DB.Errors.Count > 0, t.App.DB.Errors(0).Message, ""))
+        Return r
+    End Function
+
+    Private Shared Function Dec(ByVal nDay As Integer) As Date
+        Return New Date(2026, 12, nDay, 10, 0, 0)
+    End Function
+
+    ''' <summary>An order of the type with its values (name, value…) and lines (product record, quantity, amount…).</summary>
+    Private Shared Sub Order(ByVal oApp As TVIPCardApplication, ByVal eType As lbeSalesOrderType, ByVal aValues() As Object, ByVal ParamArray aLines() As Object)
+        Dim t As New CSalesOrderHeaderTbl(oApp, eType)
+        Dim h As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = CType(Put(t, aValues), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
+        For i As Integer = 0 To aLines.Length - 1 Step 3
+            Dim p As TRecordBase = CType(aLines(i), TRecordBase)
+            Put(New CSalesOrderDetailTbl(oApp, t, h), "OrderID", h.OrderID, "LineNumber", i \ 3 + 1, "ShopID", h.ShopID, "ProductID", p.FieldValue("ProductID"),
+                "ProductCode", p.FieldValue("ProductCode"), "ProductName", p.FieldValue("ProductName"), "QtyOrdered", aLines(i + 1), "LineAmountDiscount", aLines(i + 2))
+        Next
+    End Sub
+
+    Private Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
+        Put(New CShopTbl(oApp), "ShopName", "分店", "ParentShopID", 1, "DeleteFlag", 0, "State", 0)
+        oApp.CurrentUser.GetAllLevelShops()
+        Dim m(2) As Integer
+        For i As Integer = 0 To 2
+            Dim r As CMemberTbl.CMemberRecord = CType(Put(New CMemberTbl(oApp, False, False), "CardNo", "C00" & (i + 1), "MemberName", "甲乙丙".Substring(i, 1), "MobilePhoneNo", "1390000000" & (i + 1),
+                "ShopID", If(i = 0, 1, 2), "MemberGradeID", 1, "Cut_Off_Date", If(i = 2, Dec(5).Date, #1/1/2028#)), CMemberTbl.CMemberRecord)
+            r.MemberDataRecord.SaveZeroData()
+            m(i) = r.MemberID
+        Next
+        Dim p1 As TRecordBase = Put(New Products.CProductTbl(oApp), "ProductCode", "P1", "ProductName", "P1", "SalePrice", 20)
+        Dim p2 As TRecordBase = Put(New Products.CProductTbl(oApp), "ProductCode", "P2", "ProductName", "P2", "SalePrice", 50)
+        Order(oApp, lbeSalesOrderType.Consume, {"OrderDate", Dec(1), "ShopID", 1, "MemberID", m(0), "TotalAmountDiscount", 90, "Payment_Cash", 90}, p1, 2, 40, p2, 1, 50)
+        Order(oApp, lbeSalesOrderType.Consume, {"OrderDate", Dec(2), "ShopID", 2, "MemberID", m(1), "TotalAmountDiscount", 20, "Payment_StoredVal", 20, "StoredValueAmount", -20}, p1, 1, 20)
+        Order(oApp, lbeSalesOrderType.ChargePoint, {"OrderDate", Dec(3), "ShopID", 1, "MemberID", m(0), "StoredValueAmount", 100})
+        Order(oApp, lbeSalesOrderType.ChargePoint, {"OrderDate", Dec(4), "ShopID", 2, "MemberID", m(1), "StoredValueAmount", 200})
+        Order(oApp, lbeSalesOrderType.计次消费单, {"OrderDate", Dec(5), "ShopID", 2, "MemberID", m(2)}, p2, 3, 0)
+        Order(oApp, lbeSalesOrderType.退货单, {"OrderDate", Dec(6), "ShopID", 2, "MemberID", m(1), "TotalAmountDiscount", -20, "StoredValueAmount", 20}, p1, -1, -20)
+        Order(oApp, lbeSalesOrderType.eMemberExchange, {"OrderDate", Dec(7), "ShopID", 1, "MemberID", m(0), "StoredScoreQty", -100, "Payment_Cash", -10})
+        Order(oApp, lbeSalesOrderType.eMemberExchange, {"OrderDate", Dec(8), "ShopID", 2, "MemberID", m(1), "StoredValueAmount", -30, "Payment_Cash", -30})
+        For Each a As Object() In {New Object() {m(0), 1, 4, 1}, New Object() {m(1), 2, 5, 2}, New Object() {m(0), 1, -100, 7}}
+            Put(New CMemberStoredValHistoryTbl(oApp, Nothing, Nothing), "MemberID", a(0), "ShopID", a(1), "StoredScoreQty", a(2), "StoredDate", Dec(CInt(a(3))))
+        Next
+        Put(New CMemberInvestHistoryTbl(oApp), "ShopID", 1, "MemberID", m(0), "RuleName", "一年", "StoreTime", Dec(3), "StoredValueAmount", 1000, "Completed", 0)
+        Put(New CMemberInvestHistoryTbl(oApp), "ShopID", 2, "MemberID", m(1), "RuleName", "一年", "StoreTime", Dec(4), "StoredValueAmount", 2000, "Completed", 1)
+        For Each a As Object() In {New Object() {1, lbeShopDataType.lbsdStoredMsgCount, 100}, New Object() {2, lbeShopDataType.lbsdStoredMsgCount, 50}, New Object() {1, lbeShopDataType.Score, 500}}
+            Put(New CShopStoredValHistoryView(oApp, lbeShopDataType.AllShop, False), "ShopID", a(0), "StoredType", CInt(a(1)), "OpType", CInt(lbeShopDataOpType.Increase), "StoredValue", a(2), "StoredDate", Dec(1))
+        Next
+    End Sub
+
+    ''' <summary>Starts the program on the data, runs the menu key from the main window, hands its window to oCheck; the message boxes' texts.</summary>
+    Private Shared Function RunReport(Of T As Form)(ByVal sKey As String, ByVal oCheck As Action(Of T)) As List(Of String)
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oFail As Exception = Nothing
+            Dim oError As Exception = StartTests.RunMain(
+                Sub(oLogin, oApp)
+                    oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                    oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                    Assert.True(oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor))
+                    Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                    Try
+                        MakeData(oApp)
+                        oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+                        Application.DoEvents()
+                        oCheck(Application.OpenForms.OfType(Of T)().First())
+                    Catch ex As Exception
+                        oFail = ex
+                    End Try
+                    oMain.ExitApp()
+                End Sub)
+            oError = If(oFail, oError)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString() & String.Join("|", oAnswerer.Texts)))
+            Return oAnswerer.Texts
+        End Using
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
+        Return CType(f.Controls.Find(sName, True)(0), T)
+    End Function
+    ''' <summary>Shows the tab (its enquiry is set up on the switch).</summary>
+    Private Shared Sub ShowTab(ByVal f As Form, ByVal nTab As Integer)
+        Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = nTab
+        Application.DoEvents()
+    End Sub
+    ''' <summary>Clicks the button of the tab's print strip (查询 / 导出Excel / 打印).</summary>
+    Private Shared Sub Click(ByVal f As Form, ByVal sStrip As String, ByVal sText As String)
+        Ctl(Of Control)(f, sStrip).Controls(0).Controls.OfType(Of Button)().First(Function(b) b.Text = sText).PerformClick()
+        Application.DoEvents()
+    End Sub
+    ''' <summary>The column's cells, as text.</summary>
+    Private Shared Function Col(ByVal f As Form, ByVal sGrid As String, ByVal sColumn As String) As String()
+        Dim g As NetGrid = Ctl(Of NetGrid)(f, sGrid)
+        Return Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)(sColumn).Value & "")).ToArray()
+    End Function
+    Private Shared Function Num(ByVal f As Form, ByVal sGrid As String, ByVal sColumn As String) As Double()
+        Return Col(f, sGrid, sColumn).Select(Function(s) Val(s.Replace(",", ""))).ToArray()
+    End Function
+    Private Shared Sub SetText(ByVal f As Form, ByVal sEditor As String, ByVal sValue As String)
+        Ctl(Of CtlTextEditor)(f, sEditor).EditorValue = sValue
+    End Sub
+
+    <Fact>
+    Public Sub ConsumeReport_OrdersCountSalesTotalsAndLines_WithTheCardFilterAndGrouping()
+        Dim aTexts As List(Of String) = RunReport(Of VIPCardForms.frmConsumeReport)("rptConsumeReport",
+            Sub(f)
+                Assert.Equal({"C002", "C001"}, Col(f, "grd0", "CardNo"))
+                Assert.Equal(CFormat.FormatNumber1(90), Ctl(Of NetGrid)(f, "grd0").ColumnFooters.Text("Payment_Cash"))
+                SetText(f, "txtCardNo", "13900000002")
+                Click(f, "CtlPrintButtons0", "查询")
+                Assert.Equal({"C002"}, Col(f, "grd0", "CardNo"))
+                ShowTab(f, 1)
+                Assert.Equal({"C003"}, Col(f, "grd1", "CardNo"))
+                Assert.Equal(CFormat.FormatNumber1(3), Ctl(Of NetGrid)(f, "grd1").ColumnFooters.Text("TotalQtyOrdered"))
+                ShowTab(f, 2)
+                SetText(f, "txtGroupBy2", "按商品汇总")
+                Click(f, "CtlPrintButtons2", "查询")
+                Assert.Equal({3.0, 1.0}, Num(f, "grd2", "QtyOrdered"))
+                SetText(f, "txtGroupBy2", "按单据")
+                Click(f, "CtlPrintButtons2", "查询")
+                Assert.Equal({2.0, 1.0, 1.0}, Num(f, "grd2", "QtyOrdered"))
+                ShowTab(f, 4)
+                Assert.Equal({40.0, 50.0, 20.0}, Num(f, "grd4", "LineAmountDiscount"))
+                SetText(f, "txtCardNo4", "C002")
+                Click(f, "CtlPrintButtons4", "查询")
+                Assert.Equal({20.0}, Num(f, "grd4", "LineAmountDiscount"))
+            End Sub)
+        Assert.Empty(aTexts)
+    End Sub
+End Class
