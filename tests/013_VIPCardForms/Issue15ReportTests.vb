@@ -39,8 +39,7 @@ Public Class Issue15ReportTests
     End Sub
 
     Private Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
-        Put(New CShopTbl(oApp), "ShopName", "分店", "ParentShopID", 1, "DeleteFlag", 0, "State", 0)
-        oApp.CurrentUser.GetAllLevelShops()
+        Put(New CShopTbl(oApp), "RegisterID", 1, "ShopName", "分店", "ParentShopID", 1, "DeleteFlag", 0, "State", 0)
         Dim m(2) As Integer
         For i As Integer = 0 To 2
             Dim r As CMemberTbl.CMemberRecord = CType(Put(New CMemberTbl(oApp, False, False), "CardNo", "C00" & (i + 1), "MemberName", "甲乙丙".Substring(i, 1), "MobilePhoneNo", "1390000000" & (i + 1),
@@ -150,5 +149,110 @@ Public Class Issue15ReportTests
                 Assert.Equal({20.0}, Num(f, "grd4", "LineAmountDiscount"))
             End Sub)
         Assert.Empty(aTexts)
+    End Sub
+
+    ''' <summary>The return orders (乙's), all shops, then by card.</summary>
+    <Fact>
+    Public Sub MemberRejectReport_ReturnOrders_WithTheCardFilter()
+        Assert.Empty(RunReport(Of VIPCardForms.frmMemberRejectReport)("rptMemberRejected",
+            Sub(f)
+                SetText(f, "txtShopID", "")
+                For Each c As Object() In {New Object() {"", New Double() {-20}}, New Object() {"C002", New Double() {-20}}, New Object() {"C001", New Double() {}}}
+                    SetText(f, "txtCardNo", CStr(c(0)))
+                    Click(f, "CtlPrintButtons0", "查询")
+                    Assert.Equal(CType(c(1), Double()), Num(f, "grd0", "TotalAmountDiscount"))
+                Next
+            End Sub))
+    End Sub
+
+    ''' <summary>The cash-outs: out of points (tab 0), out of stored value (tab 1, by name and card).</summary>
+    <Fact>
+    Public Sub MemberExgMoneyRpt_ScoreAndStoredValueCashOuts_WithTheCardFilter()
+        Assert.Empty(RunReport(Of VIPCardForms.frmMemberExgMoneyRpt)("rptMemberExgMoneyRpt",
+            Sub(f)
+                SetText(f, "txtShopID0", "")
+                Click(f, "CtlPrintButtons0", "查询")
+                Assert.Equal({-100.0}, Num(f, "grd0", "StoredScoreQty"))
+                ShowTab(f, 1)
+                SetText(f, "txtShopID1", "")
+                SetText(f, "txtCardNo1", "乙")
+                Click(f, "CtlPrintButtons1", "查询")
+                Assert.Equal({-30.0}, Num(f, "grd1", "StoredValueAmount"))
+                SetText(f, "txtCardNo1", "C001")
+                Click(f, "CtlPrintButtons1", "查询")
+                Assert.Empty(Num(f, "grd1", "StoredValueAmount"))
+            End Sub))
+    End Sub
+
+    ''' <summary>The investments: open ones by card (tab 0), closed ones (tab 1).</summary>
+    <Fact>
+    Public Sub MemberInvestReport_OpenAndClosedInvestments_WithTheCardFilter()
+        Assert.Empty(RunReport(Of VIPCardForms.frmMemberInvestReport)("rptMemberInvest",
+            Sub(f)
+                SetText(f, "txtShopID0", "")
+                SetText(f, "txtCardNo0", "C001")
+                Click(f, "CtlPrintButtons0", "查询")
+                Assert.Equal({1000.0}, Num(f, "grd0", "StoredValueAmount"))
+                SetText(f, "txtCardNo0", "C002")
+                Click(f, "CtlPrintButtons0", "查询")
+                Assert.Empty(Num(f, "grd0", "StoredValueAmount"))
+                ShowTab(f, 1)
+                SetText(f, "txtShopID1", "")
+                Click(f, "CtlPrintButtons1", "查询")
+                Assert.Equal({2000.0}, Num(f, "grd1", "StoredValueAmount"))
+            End Sub))
+    End Sub
+
+    ''' <summary>Members past their cut-off date (tab 4: 丙); a non-number in the stored amount box (tab 8) is refused.</summary>
+    <Fact>
+    Public Sub MemberReport_ExpiredMembers_StoredAmountMustBeANumber()
+        Dim aTexts As List(Of String) = RunReport(Of VIPCardForms.frmMemberReport)("rptMemberReport",
+            Sub(f)
+                ShowTab(f, 4)
+                SetText(f, "txtShopID4", "")
+                Click(f, "CtlPrintButtons4", "查询")
+                Assert.Equal({"C003"}, Col(f, "grd4", "CardNo"))
+                ShowTab(f, 8)
+                Dim t As CtlTextEditor = Ctl(Of CtlTextEditor)(f, "txtStoredAmount8")
+                t.EditorValue = "abc"
+                Dim e As New System.ComponentModel.CancelEventArgs
+                Dim oEditor As Control = CType(GetType(CtlTextEditor).GetField("m_Editor", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(t), Control)
+                GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oEditor, {e})
+                Assert.True(e.Cancel)
+                Assert.Equal("", CStr(t.EditorValue))
+            End Sub)
+        Assert.Equal({"必须输入数字！"}, aTexts)
+    End Sub
+
+    ''' <summary>The points chart on the page shown: points added per shop (总店 4, 分店 5), points deducted (总店 100).</summary>
+    <Fact>
+    Public Sub ScoreHistory_ChartsOnTheShownPage()
+        Assert.Empty(RunReport(Of VIPCardForms.frmCommonDrawPrint)("rptScoreHistory",
+            Sub(f)
+                Dim l As New List(Of lbDrawEngine.dorteVel.Shapes.RptShapeBase)
+                Ctl(Of lbDrawEngine.NetPageCtl)(f, "PageCtl").ActivePage.ListAllShapes(l)
+                Dim aCharts = l.OfType(Of lbDrawEngine.dorteVel.Shapes.RptHBarChart)().Select(Function(c) c.Text & ":" & String.Join(",", Enumerable.Range(0, c.Bars.Count).Select(Function(i) c.Bars(i).Name & "=" & c.Bars(i).Value))).ToArray()
+                Assert.Equal({"增加积分:总店=4,分店=5", "扣除积分:总店=100"}, aCharts)
+            End Sub))
+    End Sub
+
+    ''' <summary>The top shops' message counts (总店 100, not its 500 points; 分店 is under it).</summary>
+    <Fact>
+    Public Sub DirectShopTotal_MessageCountsOfTheTopShops()
+        Assert.Empty(RunReport(Of VIPCardForms.frmDirectShopTotalReport)("urDirectShopTotal",
+            Sub(f)
+                Assert.Equal({"总店"}, Col(f, "grd0", "ShopID"))
+                Assert.Equal({100.0}, Num(f, "grd0", "IncreaseValue"))
+            End Sub))
+    End Sub
+
+    ''' <summary>The shops' quota changes with their shop and type.</summary>
+    <Fact>
+    Public Sub ShopDataHistory_RowsWithShopAndType()
+        Assert.Empty(RunReport(Of VIPCardForms.frmShopDataHistoryReport)("urShopDataHistoryRpt",
+            Sub(f)
+                Dim s() As String = Col(f, "grdShopDataHistory", "ShopID"), t() As String = Col(f, "grdShopDataHistory", "StoredType"), v() As Double = Num(f, "grdShopDataHistory", "StoredValue")
+                Assert.Equal({"分店 短信 50", "总店 短信 100", "总店 积分 500"}, Enumerable.Range(0, s.Length).Select(Function(i) s(i) & " " & t(i) & " " & v(i)).OrderBy(Function(x) x).ToArray())
+            End Sub))
     End Sub
 End Class

@@ -263,6 +263,10 @@ Namespace Sales
         Protected Overrides Function OnGetFromSegment(ByVal sTableAlias As String) As String
             Return "(select h.*, coalesce(p.ParentShopID,0) as ParentShopID from " & TableName & " h left join Sales_Shop p on p.ShopID=h.ShopID) " & sTableAlias
         End Function
+        ''' <summary>Its rows are written as the tenant's (RegisterID), as the other Sales tables' rows.</summary>
+        Protected Overrides Function OnCreateRecord() As TRecordBase
+            Return New TSalesRecord(Me)
+        End Function
         Friend Function FromFor(ByVal sTableAlias As String) As String
             Return OnGetFromSegment(sTableAlias)
         End Function
