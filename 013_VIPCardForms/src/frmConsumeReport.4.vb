@@ -181,6 +181,8 @@ Partial Public Class frmConsumeReport
                     oNav.RefreshEnquiry()
                 Case 2
                     ExportToExcel(nTabIndex)
+                Case 3  'Print
+                    ShowPreviewForm(nTabIndex)
             End Select
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
@@ -219,7 +221,12 @@ Partial Public Class frmConsumeReport
         Return True
     End Function
 
+    ''' <summary>The rows shown in the tab's grid in the print preview, as the enquiry lists print theirs (frmPurchOrdersEnquiry).</summary>
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ShowPreviewForm
+        Dim oEnquiry As TEnquiryBase = CType(CType(GetCtlDataNavigate(nTabIndex), CtlDataNavigate).GetCurEnquiry, TEnquiryBase)
+        oEnquiry.LoadFromGrid(CType(GetNetGrid(nTabIndex), NetGrid), False, lbeRecordState.rsModified)
+        Dim f As New frmCommonPrint(New Printing.RptTablePrint(GetTabPage(nTabIndex).Text, oEnquiry, lbePrinterCateg.表格打印))
+        f.ShowDialog()
     End Sub
 
     Public Sub ReadLastSettingValues(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ReadLastSettingValues

@@ -128,6 +128,21 @@ Public Class Issue15ReportTests
                 SetText(f, "txtCardNo", "13900000002")
                 Click(f, "CtlPrintButtons0", "查询")
                 Assert.Equal({"C002"}, Col(f, "grd0", "CardNo"))
+                Dim sPrinted As String = ""      ' 打印: the rows shown go to the print preview
+                Using oTimer As New Timer With {.Interval = 300}
+                    AddHandler oTimer.Tick, Sub()
+                                                Dim p As Form = Application.OpenForms.OfType(Of VIPCardForms.frmCommonPrint)().FirstOrDefault()
+                                                If p Is Nothing OrElse Not p.Visible Then Return
+                                                oTimer.Stop()
+                                                Dim r As Object = p.GetType().GetField("m_PrintBase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p)
+                                                Dim tb As TTableBase = CType(r.GetType().GetField("m_Table", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(r), TTableBase)
+                                                sPrinted = String.Join(",", Enumerable.Range(0, tb.Rows.Count).Select(Function(i) CStr(tb.Rows(i).FieldValue("CardNo"))))
+                                                p.Close()
+                                            End Sub
+                    oTimer.Start()
+                    Click(f, "CtlPrintButtons0", "打印")
+                End Using
+                Assert.Equal("C002", sPrinted)
                 ShowTab(f, 1)
                 SetText(f, "txtShopID1", "")
                 Click(f, "CtlPrintButtons1", "查询")
