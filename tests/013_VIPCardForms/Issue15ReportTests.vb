@@ -49,6 +49,11 @@ Public Class Issue15ReportTests
         Next
         Dim p1 As TRecordBase = Put(New Products.CProductTbl(oApp), "ProductCode", "P1", "ProductName", "P1", "SalePrice", 20)
         Dim p2 As TRecordBase = Put(New Products.CProductTbl(oApp), "ProductCode", "P2", "ProductName", "P2", "SalePrice", 50)
+        For Each q As Integer In {10, 5}
+            Dim t As New Purchase.CPurchOrderHeaderTbl(oApp, lbePurchOrderType.Order, False)
+            Dim h As TRecordBase = Put(t, "RegisterID", 1, "OrderType", CInt(lbePurchOrderType.Order), "OrderDate", Dec(q), "ShopID", 1, "TotalQtyOrdered", q, "DeleteFlag", 0)
+            Put(New Purchase.CPurchOrderDetailTbl(oApp, t), "OrderNumber", h.FieldValue("OrderNumber"), "PurchaseOrderLineID", 1, "RegisterID", 1, "ShopID", 1, "ProductID", p1.FieldValue("ProductID"), "ProductCode", "P1", "ProductName", "P1", "QtyOrdered", q, "LineTotal", q * 10)
+        Next
         Order(oApp, lbeSalesOrderType.Consume, {"OrderDate", Dec(1), "ShopID", 1, "MemberID", m(0), "TotalAmountDiscount", 40, "Payment_Cash", 40}, p1, 2, 40)
         Order(oApp, lbeSalesOrderType.Consume, {"OrderDate", Dec(2), "ShopID", 2, "MemberID", m(1), "TotalAmountDiscount", 20, "Payment_StoredVal", 20, "StoredValueAmount", -20}, p1, 1, 20)
         Order(oApp, lbeSalesOrderType.ChargePoint, {"OrderDate", Dec(3), "ShopID", 1, "MemberID", m(0), "StoredValueAmount", 100})
@@ -268,6 +273,20 @@ Public Class Issue15ReportTests
             Sub(f)
                 Dim s() As String = Col(f, "grdShopDataHistory", "ShopID"), t() As String = Col(f, "grdShopDataHistory", "StoredType"), v() As Double = Num(f, "grdShopDataHistory", "StoredValue")
                 Assert.Equal({"分店 短信 50", "总店 短信 100", "总店 积分 500"}, Enumerable.Range(0, s.Length).Select(Function(i) s(i) & " " & t(i) & " " & v(i)).OrderBy(Function(x) x).ToArray())
+            End Sub))
+    End Sub
+    ''' <summary>The purchase totals (tab 2) by product, then by order again (15; 10 and 5).</summary>
+    <Fact>
+    Public Sub PurchReport_TotalsByTheGroupingChosen()
+        Assert.Empty(RunReport(Of VIPCardForms.frmPurchReport)("rptPurchReport",
+            Sub(f)
+                ShowTab(f, 2)
+                SetText(f, "txtShopID2", "")
+                For Each g As Object() In {New Object() {"按商品汇总", New Double() {15}}, New Object() {"按单据", New Double() {10, 5}}}
+                    SetText(f, "txtGroupBy2", CStr(g(0)))
+                    Click(f, "CtlPrintButtons2", "查询")
+                    Assert.Equal(CType(g(1), Double()), Num(f, "grd2", "QtyOrdered"))
+                Next
             End Sub))
     End Sub
 End Class
