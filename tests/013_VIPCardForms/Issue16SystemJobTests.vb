@@ -1,3 +1,4 @@
+Imports System.Data
 Imports System.Linq
 Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnUserRight
@@ -12,8 +13,8 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' </summary>
 Public Class Issue16SystemJobTests
     ''' <summary>Logs admin on, shows the main window, runs oJob on it, exits; returns the error met.</summary>
-    Private Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend), Optional ByRef aTexts As String() = Nothing) As Exception
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+    Private Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend), Optional ByRef aTexts As String() = Nothing, Optional ByVal eAnswer As DialogResult = DialogResult.OK) As Exception
+        Using oAnswerer As New MsgBoxAnswerer(eAnswer)
         Try
         Return StartTests.RunMain(
             Sub(oLogin, oApp)
@@ -56,7 +57,12 @@ Public Class Issue16SystemJobTests
                                     If f Is Nothing Then Return
                                     oTimer.Stop()
                                     oTimer.Dispose()
-                                    oAction(f)
+                                    Try
+                                        oAction(f)
+                                    Catch
+                                        f.Close()
+                                        Throw
+                                    End Try
                                 End Sub
         oTimer.Start()
     End Sub
@@ -252,5 +258,136 @@ Public Class Issue16SystemJobTests
         Assert.True(bTitle)
         Assert.Equal(5, nButtons)
         Assert.Empty(aCovered)
+    End Sub
+
+    Private Shared Sub ClickTool(ByVal f As Control, ByVal sKey As String)
+        CType(f.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Rows(ByVal oApp As TVIPCardApplication, ByVal sql As String) As String()
+        Return oApp.DB.GetDataTable(sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
+    End Function
+
+    ''' <summary>扩展字段: two fields added to the member extension table (made by the shipped script) become its columns.</summary>
+    <Fact>
+    Public Sub ExpendField_FieldsAddedToTheMemberExtensionTable()
+        Dim aTexts As String() = {}, aColumns As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                RunKey(oApp, oMain, "sysExpendField")
+                Dim oList As Form = oMain.GetDockForm("frmSysTableList")
+                For Each s As String In {"爱好", "职业"}
+                    WhenShown(Of VIPCardForms.frmSysField)(
+                        Sub(f)
+                            Editor(f, "txtFieldText").EditorValue = s
+                            Editor(f, "txtFieldType").SetEditorSelectedIndex(0)
+                            CType(f.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                        End Sub)
+                    ClickTool(oList, "AddNew")
+                Next
+                aColumns = Rows(oApp, "select trim(RDB$FIELD_NAME) from RDB$RELATION_FIELDS where RDB$RELATION_NAME='SALES_MEMBEREXPAND' order by RDB$FIELD_POSITION")
+            End Sub, aTexts)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Empty(aTexts)
+        Assert.Equal({"MEMBERID", "F1", "F2"}, aColumns)
+    End Sub
+
+    ''' <summary>打印机设置: the receipt printer's title saved (twice) is the one printing reads, under the tenant's RegisterID.</summary>
+    <Fact>
+    Public Sub PrinterSetup_SavedTitleIsWhatPrintingReads()
+        Dim sRead As String = "", aRows As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                RunKey(oApp, oMain, "sysPrinterSetup")
+                Dim f As Form = oMain.GetDockForm("frmPrinterSetupList")
+                For Each s As String In {"欢迎", "欢迎光临"}
+                    Editor(f, "txtTitleText").EditorValue = s
+                    ClickTool(f, "Save")
+                Next
+                sRead = New Sys.CPrinterSetupTbl(oApp).GetSetup(oApp.RegisterID, Enums.lbePrinterCateg.DefaultReceiptPrinter).StrValue("TitleText")
+                aRows = Rows(oApp, "select RegisterID, TitleText from Sys_PrinterSetup")
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal("欢迎光临", sRead)
+        Assert.Equal({"1,欢迎光临"}, aRows)
+    End Sub
+
+    ''' <summary>日志查看器: the keyword and user searches list the logon's log row; a keyword found nowhere lists none.</summary>
+    <Fact>
+    Public Sub LogViewer_KeywordAndUserSearchesListTheLog()
+        Dim nFound As Integer, nNone As Integer, aTexts As String() = {}
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                WaitFor(Function() Rows(oApp, "select LogMsg from Sys_SysLog").Length > 0, 10)
+                RunKey(oApp, oMain, "smLogViewer")
+                Dim f As Form = oMain.GetDockForm("frmLogViewer")
+                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                Editor(f, "txtOpUserID").SetEditorSelectedIndex(1)
+                Editor(f, "txtKeyWord").EditorValue = "登录"
+                CType(f.Controls.Find("btnSearch", True)(0), Button).PerformClick()
+                nFound = g.Rows.Count
+                Editor(f, "txtKeyWord").EditorValue = "不存在的字"
+                CType(f.Controls.Find("btnSearch", True)(0), Button).PerformClick()
+                nNone = g.Rows.Count
+            End Sub, aTexts)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Empty(aTexts)
+        Assert.Equal(1, nFound)
+        Assert.Equal(0, nNone)
+    End Sub
+
+    ''' <summary>
+    ''' 数据库备份设置, 立即备份 rests on lbcDB_Firebird.MakeZipBackup: True once the zip is written (备份完成),
+    ''' False for a database file that is not there (备份失败！).
+    ''' </summary>
+    <Fact>
+    Public Sub MakeZipBackup_TrueWhenTheZipIsWritten()
+        Dim sDB As String = TestDB.CreateFreshDB(), sZip As String = IO.Path.Combine(NewTempDir(), "b.zip")
+        Try
+            Dim oDB As New VIPCardForms.lbcDB_Firebird()
+            Assert.True(oDB.MakeZipBackup(sDB, sZip))
+            Assert.True(New IO.FileInfo(sZip).Length > 0)
+            Assert.False(oDB.MakeZipBackup(sDB & ".none", sZip & "2"))
+        Finally
+            TestDB.DropDB(sDB)
+            IO.Directory.Delete(IO.Path.GetDirectoryName(sZip), True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 清除过期数据, 历史销售记录 清除: past the confirmation and the password (mistyped first), the orders
+    ''' of the range (two years ago) go with their lines; today's order stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ClearDataDetail_DeletesTheSalesRecordsOfTheRange()
+        Dim aTexts As String() = {}, aOrders As String() = {}, aLines As String() = {}
+        Dim sOld As String = Format(Today.AddYears(-2), "yyyy") & "-06-01"
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                For Each o In {New With {.ID = 1, .D = sOld}, New With {.ID = 2, .D = Format(Today, "yyyy-MM-dd")}}
+                    oApp.DB.ExecSql("insert into Sales_OrderHeader (OrderID, OrderNumber, RegisterID, ShopID, OrderType, OrderDate, TotalAmount, Payment_Cash, Modify_Date) values (" & o.ID & ", 'S" & o.ID & "', 1, 1, 1, '" & o.D & "', 10, 10, '" & o.D & "')")
+                    oApp.DB.ExecSql("insert into Sales_OrderDetail (OrderID, LineNumber, RegisterID, ProductCode, QtyOrdered, Modify_Date) values (" & o.ID & ", 1, 1, 'P1', 1, '" & o.D & "')")
+                Next
+                WhenShown(Of VIPCardForms.frmClearDataDetail)(
+                    Sub(f)
+                        WhenShown(Of VIPCardForms.frmUserVerifyPwd)(
+                            Sub(d)
+                                Editor(d, "txtPassword").EditorValue = "wrong"
+                                CType(d.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                                Editor(d, "txtPassword").EditorValue = "admin"
+                                CType(d.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                            End Sub)
+                        CType(f.Controls.Find("btnDeleteData0", True)(0), Button).PerformClick()
+                        f.Close()
+                    End Sub)
+                RunKey(oApp, oMain, "smClearDataDetail")
+                aOrders = Rows(oApp, "select OrderID from Sales_OrderHeader")
+                aLines = Rows(oApp, "select OrderID from Sales_OrderDetail")
+            End Sub, aTexts, DialogResult.Yes)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal({"要执行清除操作吗（考虑清楚)？", "用户密码不正确！", "清除完成！"}, aTexts)
+        Assert.Equal({"2"}, aOrders)
+        Assert.Equal({"2"}, aLines)
     End Sub
 End Class
