@@ -390,4 +390,53 @@ Public Class Issue16SystemJobTests
         Assert.Equal({"2"}, aOrders)
         Assert.Equal({"2"}, aLines)
     End Sub
+
+    ''' <summary>单据管理: choosing another order kind in the tree lists that kind's orders.</summary>
+    <Fact>
+    Public Sub OrderManage_CategoryTreeChangesTheOrdersListed()
+        Dim sSales As String = "", sTopUps As String = ""
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                For Each o In {New With {.ID = 1, .T = CInt(Enums.lbeSalesOrderType.Consume)}, New With {.ID = 2, .T = CInt(Enums.lbeSalesOrderType.ChargePoint)}}
+                    oApp.DB.ExecSql("insert into Sales_OrderHeader (OrderID, OrderNumber, RegisterID, ShopID, OrderType, OrderDate, TotalAmount) values (" & o.ID & ", 'S" & o.ID & "', 1, 1, " & o.T & ", current_timestamp, 10)")
+                Next
+                RunKey(oApp, oMain, "smOrderManage")
+                Dim f As Form = oMain.GetDockForm("frmOrderManage")
+                Dim oTree As TreeView = CType(f.Controls.Find("tvLeft", True)(0), TreeView)
+                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                oTree.SelectedNode = FindNode(oTree.Nodes, "销售单")
+                Application.DoEvents()
+                sSales = String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)("OrderNumber").Text))
+                oTree.SelectedNode = FindNode(oTree.Nodes, "会员储值积分")
+                Application.DoEvents()
+                sTopUps = String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)("OrderNumber").Text))
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal("S1", sSales)
+        Assert.Equal("S2", sTopUps)
+    End Sub
+
+    ''' <summary>已注册帐号: the register list shows the registration rows under their captions.</summary>
+    <Fact>
+    Public Sub RegisterList_ShowsTheRowsWithCaptions()
+        Dim nRows As Integer, sHeader As String = "", sAccount As String = ""
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                oApp.DB.ExecSql("insert into Sys_Registry (RegisterID, RegAccountID, RegWorkNo) values (2, 'VIP00002', 'boss')")
+                WhenShown(Of VIPCardForms.frmUserRegisterList)(
+                    Sub(f)
+                        Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                        nRows = g.Rows.Count
+                        sHeader = g.ColumnHeaders(g.Columns.IndexOf("RegAccountID")).Text
+                        sAccount = g.Rows(1)("RegAccountID").Text
+                        f.Close()
+                    End Sub)
+                RunKey(oApp, oMain, "sysRegisterList")
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal(2, nRows)
+        Assert.Equal("VIP00002", sAccount)
+        Assert.NotEqual("", sHeader)
+        Assert.False(IsNumeric(sHeader), sHeader)
+    End Sub
 End Class
