@@ -205,8 +205,9 @@ Public MustInherit Class lbcOutputBase
         oSize1 = m_PreviewCtl.MeasureStringOnScreen("A")
         oSize2 = m_PreviewCtl.MeasureStringOnScreen("AA")
         ' Measuring "A" and "AA" cancels out the fixed padding the measurement adds. For example,
-        ' if "A" is 12 and "AA" is 20, one character is 8 wide.
-        m_CharWidth = oSize2.Width - oSize1.Width
+        ' if "A" is 12 and "AA" is 20, one character is 8 pixels wide, taken in the paper's unit as
+        ' the cells' widths are.
+        m_CharWidth = m_ReportDrawer.Paper.GetXFrom(oSize2.Width - oSize1.Width, lbePageUnit.smFont)
         ' The padding is split over both sides of the text. In the same example it is (12 - 8) / 2
         ' = 2 on each side.
         m_TextFixWidth = (oSize1.Width - m_CharWidth) / 2
