@@ -28,6 +28,10 @@ Public Class Issue16SystemJobTests
                     oJob(oApp, oMain)
                 Finally
                     oMain.ExitApp()
+                    ' The first-use notice outlives its owner under Mono; the next test opens its own.
+                    For Each f As Form In Application.OpenForms.OfType(Of VIPCardForms.frmFirstNavNotice)().ToArray()
+                        f.Close()
+                    Next
                 End Try
             End Sub)
         Finally
@@ -42,7 +46,7 @@ Public Class Issue16SystemJobTests
     End Sub
 
     Private Shared Function OpenForm(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
 
     Private Shared Function Page(ByVal oForm As Control, ByVal sCtl As String) As RptPage
@@ -438,5 +442,45 @@ Public Class Issue16SystemJobTests
         Assert.Equal("VIP00002", sAccount)
         Assert.NotEqual("", sHeader)
         Assert.False(IsNumeric(sHeader), sHeader)
+    End Sub
+
+    ''' <summary>
+    ''' 自动升级: the main window hands over to the upgrader in AutoUpgrade beside the program, which
+    ''' starts from there (its libraries found) and keeps running (its window, on the upgrade server).
+    ''' </summary>
+    <Fact>
+    Public Sub AutoUpgrade_StartsTheUpgraderThatKeepsRunning()
+        Dim sDir As String = IO.Path.Combine(StartupDir(), "AutoUpgrade"), sSvrDB As String = TestDB.CreateFreshDB()
+        Dim sExe As String = IO.Path.Combine(sDir, "VIPCardAutoUpgradeEx.exe"), nAlive As Integer = -1
+        Try
+            IO.Directory.CreateDirectory(sDir)
+            For Each s As String In IO.Directory.GetFiles(BinDir()).Where(Function(x) x.EndsWith(".dll") OrElse x.EndsWith("VIPCardAutoUpgradeEx.exe"))
+                IO.File.Copy(s, IO.Path.Combine(sDir, IO.Path.GetFileName(s)), True)
+            Next
+            IO.File.WriteAllText(IO.Path.Combine(sDir, "UpgradeServer.ini"), "[UpgradeServer]" & vbLf & "ServerIP=127.0.0.1" & vbLf & "DBFile=" & sSvrDB & vbLf)
+            Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+                Dim oError As Exception = StartTests.RunMain(
+                    Sub(oLogin, oApp)
+                        oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                        oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                        oLogin.Logon(lbeUserType.eFreeVisitor)
+                        oApp.FileManager.Ini.WriteValue("FirstNavNotice", "NotAppear", "True")
+                        oApp.UR.Funcs.Find("smAutoUpgrade").Execute(StartTests.ShowMain(oLogin, oApp), lbeExecMethod.Normal)
+                        ' The program is closing: waited for without pumping its messages, and checked
+                        ' before the program's database is dropped (the upgrader works on it).
+                        Threading.Thread.Sleep(8000)
+                        nAlive = Issue16LaunchTests.Started(sExe).Length
+                        For Each p As Process In Issue16LaunchTests.Started(sExe)
+                            p.Kill()
+                            p.WaitForExit()
+                        Next
+                    End Sub)
+                Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            End Using
+        Finally
+            IO.Directory.Delete(sDir, True)
+            TestDB.DropDB(sSvrDB)
+        End Try
+        Assert.Equal(1, nAlive)
     End Sub
 End Class
