@@ -173,28 +173,30 @@ Public Class SysAreaTests
     <Fact>
     Public Sub ExpandTable_IsCreatedWithItsFirstField_AndFieldsAreAddedAndDropped()
         Dim oTables As New CSysTableTbl(g_App)
-        Assert.True(oTables.FindByTableType(lbeTableType.Member) < 0)
+        ' The consumption items' table (the script makes the members' one, its entry marked made).
+        Assert.True(oTables.FindByTableType(lbeTableType.Consumption) < 0)
         Dim oTable As CSysTableTbl.CSysTableRecord = oTables.NewRecord()
-        oTable.TableType = lbeTableType.Member
-        oTable.TableName = "会员扩展表"
+        oTable.TableType = lbeTableType.Consumption
+        oTable.TableName = "消费项目扩展表"
         Assert.True(oTable.Submit(True))
-        Assert.Equal(0, oTables.FindByTableType(lbeTableType.Member))
+        Dim n As Integer = oTables.FindByTableType(lbeTableType.Consumption)
+        Assert.True(n >= 0)
 
-        Dim oFields As New CSysFieldTbl(g_App, oTables.Rows(0))
+        Dim oFields As New CSysFieldTbl(g_App, oTables.Rows(n))
         Dim oField As CSysFieldTbl.CSysFieldRecord = oFields.NewRecord()
         oField.FieldValue("FieldText") = "爱好"
         oField.FieldValue("DataLength") = 20
         Assert.True(oField.Submit())
-        Dim oSql As New CCreateTableSql(g_App, lbeTableType.Member, oTable.TableID)
+        Dim oSql As New CCreateTableSql(g_App, lbeTableType.Consumption, oTable.TableID)
         g_App.DB.ExecSql(oSql.GetCreateScript)
         g_App.DB.ExecSql(oSql.PrimaryKeyScript)
         g_App.DB.ExecSql(oSql.GetAddFieldScript(oField))
         Assert.Equal("", String.Join("|", Enumerable.Range(0, g_App.DB.Errors.Count).Select(Function(i) g_App.DB.Errors(i).Message)))
-        Exec("insert into Sales_MemberExpand (MemberID, " & CCreateTableSql.GetColumnName(oField.FieldID) & ") values (7, '钓鱼')")
-        Assert.Equal("钓鱼", CStr(Query("select * from Sales_MemberExpand").Rows(0)("F" & oField.FieldID)))
+        Exec("insert into Prod_ProductExpand (ProductID, " & CCreateTableSql.GetColumnName(oField.FieldID) & ") values (7, '钓鱼')")
+        Assert.Equal("钓鱼", CStr(Query("select * from Prod_ProductExpand").Rows(0)("F" & oField.FieldID)))
 
         g_App.DB.ExecSql(oSql.GetDeleteFieldScript(oField.FieldID))
-        Assert.False(Query("select * from Sales_MemberExpand").Columns.Contains("F" & oField.FieldID))
+        Assert.False(Query("select * from Prod_ProductExpand").Columns.Contains("F" & oField.FieldID))
         g_App.DB.ExecSql(New CCreateTableSql(oTable).GetDropTableScript())
         Assert.Equal("", String.Join("|", Enumerable.Range(0, g_App.DB.Errors.Count).Select(Function(i) g_App.DB.Errors(i).Message)))
     End Sub
