@@ -104,6 +104,7 @@ Public Class StartTests
                         Catch ex As Exception
                             oError = ex
                             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                If TypeOf f Is VIPCardForms.frmMainExtend Then f.Tag = "ExitApp" ' no logout dialog on the way out
                                 If f IsNot oLogin Then f.Close()
                             Next
                             oLogin.Close()
