@@ -9,30 +9,27 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub AddMember_SavesWithGradeBalances_ContinuesAndRefusesTakenCard()
         Dim bValid As Boolean = True, t As DataTable = Nothing
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("memAddMember",
-                Sub(oApp)
-                    oApp.DB.ExecSql("update Sales_MemberGrade set InitStoredValueAmount = 20, InitStoredScoreQty = 5")
-                    WhenShown(Of VIPCardForms.frmMemberSign)(
-                        Sub(f)
-                            Editor(f, "txtCardNo").EditorValue = "A001"
-                            Editor(f, "txtMemberName").EditorValue = "张三"
-                            Editor(f, "txtMemberGradeID").SetComboxEditorKey(1)
-                            WhenShown(Of VIPCardForms.frmMemberSignOption)(Sub(o) Click(o, "OK_Button"))
-                            Click(f, "btnSave")
-                            Editor(f, "txtCardNo").EditorValue = "A001"
-                            bValid = f.ValidateChildren()
-                            Editor(f, "txtCardNo").EditorValue = "A002"
-                            Editor(f, "txtMemberName").EditorValue = "李四"
-                            Editor(f, "txtMemberGradeID").SetComboxEditorKey(1)
-                            WhenShown(Of VIPCardForms.frmMemberSignOption)(Sub(o) Click(o, "Cancel_Button"))
-                            Click(f, "btnSave")
-                        End Sub)
-                End Sub,
-                Sub(oApp) t = oApp.DB.GetDataTable("select m.CardNo, m.MemberName, m.MemberGradeID, d.StoredValueAmount, d.StoredScoreQty, (select count(*) from Sales_OrderHeader o where o.MemberID = m.MemberID), (select count(*) from Sales_MemberStoredValHistory h where h.MemberID = m.MemberID) from Sales_Member m join Sales_MemberData d on d.MemberID = m.MemberID order by m.CardNo"))
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-            Assert.Equal({"卡号已经存在"}, oAnswerer.Texts)
-        End Using
+        Dim aTexts As List(Of String) = RunJob("memAddMember",
+            Sub(oApp)
+                oApp.DB.ExecSql("update Sales_MemberGrade set InitStoredValueAmount = 20, InitStoredScoreQty = 5")
+                WhenShown(Of VIPCardForms.frmMemberSign)(
+                    Sub(f)
+                        Editor(f, "txtCardNo").EditorValue = "A001"
+                        Editor(f, "txtMemberName").EditorValue = "张三"
+                        Editor(f, "txtMemberGradeID").SetComboxEditorKey(1)
+                        WhenShown(Of VIPCardForms.frmMemberSignOption)(Sub(o) Click(o, "OK_Button"))
+                        Click(f, "btnSave")
+                        Editor(f, "txtCardNo").EditorValue = "A001"
+                        bValid = f.ValidateChildren()
+                        Editor(f, "txtCardNo").EditorValue = "A002"
+                        Editor(f, "txtMemberName").EditorValue = "李四"
+                        Editor(f, "txtMemberGradeID").SetComboxEditorKey(1)
+                        WhenShown(Of VIPCardForms.frmMemberSignOption)(Sub(o) Click(o, "Cancel_Button"))
+                        Click(f, "btnSave")
+                    End Sub)
+            End Sub,
+            Sub(oApp) t = oApp.DB.GetDataTable("select m.CardNo, m.MemberName, m.MemberGradeID, d.StoredValueAmount, d.StoredScoreQty, (select count(*) from Sales_OrderHeader o where o.MemberID = m.MemberID), (select count(*) from Sales_MemberStoredValHistory h where h.MemberID = m.MemberID) from Sales_Member m join Sales_MemberData d on d.MemberID = m.MemberID order by m.CardNo"))
+        Assert.Equal({"卡号已经存在"}, aTexts)
         Assert.False(bValid)
         Assert.Equal({"A001|张三|1|20|5|1|1", "A002|李四|1|20|5|1|1"}, t.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is String, CStr(v), CStr(Val(v)))))).ToArray())
     End Sub
@@ -41,22 +38,19 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub MemberData_GridShowsTheStoredValue()
         Dim sBox As String = "", sGrid As String = ""
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("memMemberData",
-                Sub(oApp)
-                    AddMembers(oApp)
-                    PickMember("A002")
-                    WhenShown(Of VIPCardForms.frmMemberData)(
-                        Sub(f)
-                            Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
-                            sBox = Editor(f, "txtStoredValueAmount").EditorValue.ToString()
-                            sGrid = g(0, g.Columns("StoredValueAmount").Index)
-                            f.Close()
-                        End Sub)
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-            Assert.Empty(oAnswerer.Texts)
-        End Using
+        Dim aTexts As List(Of String) = RunJob("memMemberData",
+            Sub(oApp)
+                AddMembers(oApp)
+                PickMember("A002")
+                WhenShown(Of VIPCardForms.frmMemberData)(
+                    Sub(f)
+                        Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                        sBox = Editor(f, "txtStoredValueAmount").EditorValue.ToString()
+                        sGrid = g(0, g.Columns("StoredValueAmount").Index)
+                        f.Close()
+                    End Sub)
+            End Sub)
+        Assert.Empty(aTexts)
         Assert.Equal("20", sBox)
         Assert.Equal("20.00", sGrid)
     End Sub
@@ -65,33 +59,30 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub MemberInfo_TransferToAnotherCard()
         Dim bEnabled As Boolean, sTitle As String = "", t As DataTable = Nothing
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("memMemberInfo",
-                Sub(oApp)
-                    AddMembers(oApp)
-                    PickMember("A002")
-                    WhenShown(Of VIPCardForms.frmMemberInfo)(
-                        Sub(f)
-                            Dim oItem As ToolStripItem = CType(f.Controls.Find("CtlToolBar0", True)(0), CtlToolBar).FindToolStripItem("mbiTranAccount")
-                            bEnabled = oItem.Enabled
-                            sTitle = f.Text
-                            WhenShown(Of VIPCardForms.NSales.NMember.frmMemberTranMoney)(
-                                Sub(o)
-                                    PickMember("A001")
-                                    Click(o, "btnGetCard")
-                                    Editor(o, "txtStoredValue").EditorValue = 25
-                                    Click(o, "OK_Button")
-                                    Editor(o, "txtStoredValue").EditorValue = 15
-                                    Click(o, "OK_Button")
-                                End Sub)
-                            oItem.PerformClick()
-                            f.Close()
-                        End Sub)
-                End Sub,
-                Sub(oApp) t = oApp.DB.GetDataTable("select m.CardNo, d.StoredValueAmount from Sales_Member m join Sales_MemberData d on d.MemberID = m.MemberID order by m.CardNo"))
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-            Assert.Equal({"转出储值或积分超过本卡余额！", "转帐成功！"}, oAnswerer.Texts.Take(2))
-        End Using
+        Dim aTexts As List(Of String) = RunJob("memMemberInfo",
+            Sub(oApp)
+                AddMembers(oApp)
+                PickMember("A002")
+                WhenShown(Of VIPCardForms.frmMemberInfo)(
+                    Sub(f)
+                        Dim oItem As ToolStripItem = CType(f.Controls.Find("CtlToolBar0", True)(0), CtlToolBar).FindToolStripItem("mbiTranAccount")
+                        bEnabled = oItem.Enabled
+                        sTitle = f.Text
+                        WhenShown(Of VIPCardForms.NSales.NMember.frmMemberTranMoney)(
+                            Sub(o)
+                                PickMember("A001")
+                                Click(o, "btnGetCard")
+                                Editor(o, "txtStoredValue").EditorValue = 25
+                                Click(o, "OK_Button")
+                                Editor(o, "txtStoredValue").EditorValue = 15
+                                Click(o, "OK_Button")
+                            End Sub)
+                        oItem.PerformClick()
+                        f.Close()
+                    End Sub)
+            End Sub,
+            Sub(oApp) t = oApp.DB.GetDataTable("select m.CardNo, d.StoredValueAmount from Sales_Member m join Sales_MemberData d on d.MemberID = m.MemberID order by m.CardNo"))
+        Assert.Equal({"转出储值或积分超过本卡余额！", "转帐成功！"}, aTexts.Take(2))
         Assert.True(bEnabled)
         Assert.DoesNotContain("挂失", sTitle)
         Assert.Equal({"A001|15", "A002|5"}, t.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "|" & Val(r(1))).ToArray())
@@ -101,31 +92,28 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub MemberInfo_InvestmentsTabClosesAnInvestment()
         Dim nRows As Integer, t As DataTable = Nothing
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("memMemberInfo",
-                Sub(oApp)
-                    AddMembers(oApp)
-                    oApp.DB.ExecSql("insert into Sales_MemberInvestHistory (InvestID, RegisterID, ShopID, MemberID, RuleName, PeriodValue, PeriodType, IncomeRatePerYear, StoreTime, StoredValueAmount, CutOffDate) select 1, RegisterID, ShopID, MemberID, '一年', 1, 2, 5, current_timestamp, 100, current_date + 365 from Sales_Member where CardNo = 'A002'")
-                    PickMember("A002")
-                    WhenShown(Of VIPCardForms.frmMemberInfo)(
-                        Sub(f)
-                            CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab = CType(f.Controls.Find("TabPage9", True)(0), TabPage)
-                            Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd9", True)(0), beldeLio.NetGrid)
-                            nRows = g.Rows.Count
-                            WhenShown(Of VIPCardForms.frmMemberInvestClosing)(
-                                Sub(o)
-                                    WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(p) Click(p, "btnOK"))
-                                    Click(o, "btnStore")
-                                    o.Close()
-                                End Sub)
-                            g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(0, g.Columns("ClosingButton").Index))
-                            f.Close()
-                        End Sub)
-                End Sub,
-                Sub(oApp) t = oApp.DB.GetDataTable("select Completed from Sales_MemberInvestHistory"))
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-            Assert.Equal({"退货成功"}, oAnswerer.Texts)
-        End Using
+        Dim aTexts As List(Of String) = RunJob("memMemberInfo",
+            Sub(oApp)
+                AddMembers(oApp)
+                oApp.DB.ExecSql("insert into Sales_MemberInvestHistory (InvestID, RegisterID, ShopID, MemberID, RuleName, PeriodValue, PeriodType, IncomeRatePerYear, StoreTime, StoredValueAmount, CutOffDate) select 1, RegisterID, ShopID, MemberID, '一年', 1, 2, 5, current_timestamp, 100, current_date + 365 from Sales_Member where CardNo = 'A002'")
+                PickMember("A002")
+                WhenShown(Of VIPCardForms.frmMemberInfo)(
+                    Sub(f)
+                        CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab = CType(f.Controls.Find("TabPage9", True)(0), TabPage)
+                        Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd9", True)(0), beldeLio.NetGrid)
+                        nRows = g.Rows.Count
+                        WhenShown(Of VIPCardForms.frmMemberInvestClosing)(
+                            Sub(o)
+                                WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(p) Click(p, "btnOK"))
+                                Click(o, "btnStore")
+                                o.Close()
+                            End Sub)
+                        g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(0, g.Columns("ClosingButton").Index))
+                        f.Close()
+                    End Sub)
+            End Sub,
+            Sub(oApp) t = oApp.DB.GetDataTable("select Completed from Sales_MemberInvestHistory"))
+        Assert.Equal({"退货成功"}, aTexts)
         Assert.Equal(1, nRows)
         Assert.Equal(1, CInt(t.Rows(0)(0)))
     End Sub
@@ -134,27 +122,24 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub MemberList_TreeSearchOpenEditSave()
         Dim aNodes As String() = Nothing, nAll As Integer, aFound As String() = Nothing, sName As String = ""
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("memMemberList", AddressOf AddMembers,
-                Sub(oApp)
-                    Dim f As VIPCardForms.frmMemberList = CType(DockForm("frmMemberList"), VIPCardForms.frmMemberList)
-                    aNodes = AllNodes(CType(f.Controls.Find("tvLeft", True)(0), TreeView).Nodes).Select(Function(n) n.Text).ToArray()
-                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
-                    nAll = g.Rows.Count
-                    f.SearchBy("", "a.CardNo = 'A002'")
-                    aFound = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("CardNo").Value)).ToArray()
-                    g.CurrentCell = g.Cells(0, 0)
-                    WhenShown(Of VIPCardForms.frmMemberInfo)(
-                        Sub(d)
-                            Editor(d, "txtMemberName").EditorValue = "李四四"
-                            ClickTool(d, "CtlToolBar0", "mbiSave")
-                            d.Close()
-                        End Sub)
-                    ClickTool(f, "CtlToolBar1", "Modify")
-                    sName = CStr(oApp.DB.GetDataTable("select MemberName from Sales_Member where CardNo = 'A002'").Rows(0)(0))
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-        End Using
+        RunJob("memMemberList", AddressOf AddMembers,
+            Sub(oApp)
+                Dim f As VIPCardForms.frmMemberList = CType(DockForm("frmMemberList"), VIPCardForms.frmMemberList)
+                aNodes = AllNodes(CType(f.Controls.Find("tvLeft", True)(0), TreeView).Nodes).Select(Function(n) n.Text).ToArray()
+                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                nAll = g.Rows.Count
+                f.SearchBy("", "a.CardNo = 'A002'")
+                aFound = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("CardNo").Value)).ToArray()
+                g.CurrentCell = g.Cells(0, 0)
+                WhenShown(Of VIPCardForms.frmMemberInfo)(
+                    Sub(d)
+                        Editor(d, "txtMemberName").EditorValue = "李四四"
+                        ClickTool(d, "CtlToolBar0", "mbiSave")
+                        d.Close()
+                    End Sub)
+                ClickTool(f, "CtlToolBar1", "Modify")
+                sName = CStr(oApp.DB.GetDataTable("select MemberName from Sales_Member where CardNo = 'A002'").Rows(0)(0))
+            End Sub)
         Assert.Contains("普通会员", aNodes)
         Assert.Equal(2, nAll)
         Assert.Equal({"A002"}, aFound)
@@ -165,19 +150,16 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub MemberGrade_NewGradeListed()
         Dim aGrades As String() = Nothing, nSaved As Integer
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("memMemberGrade", Sub(oApp) Return,
-                Sub(oApp)
-                    Dim f As Form = DockForm("frmMemberGrade")
-                    ClickTool(f, "CtlToolBar1", "AddNew")
-                    Editor(f, "txtGradeName").EditorValue = "金卡"
-                    ClickTool(f, "CtlToolBar1", "Save")
-                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grdHeader", True)(0), beldeLio.NetGrid)
-                    aGrades = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("GradeName").Value)).ToArray()
-                    nSaved = CInt(oApp.DB.GetDataTable("select count(*) from Sales_MemberGrade where GradeName = '金卡'").Rows(0)(0))
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-        End Using
+        RunJob("memMemberGrade", Sub(oApp) Return,
+            Sub(oApp)
+                Dim f As Form = DockForm("frmMemberGrade")
+                ClickTool(f, "CtlToolBar1", "AddNew")
+                Editor(f, "txtGradeName").EditorValue = "金卡"
+                ClickTool(f, "CtlToolBar1", "Save")
+                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grdHeader", True)(0), beldeLio.NetGrid)
+                aGrades = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("GradeName").Value)).ToArray()
+                nSaved = CInt(oApp.DB.GetDataTable("select count(*) from Sales_MemberGrade where GradeName = '金卡'").Rows(0)(0))
+            End Sub)
         Assert.Equal({"普通会员", "金卡"}, aGrades)
         Assert.Equal(1, nSaved)
     End Sub
@@ -187,32 +169,29 @@ Public Class Issue11MemberJobTests
     Public Sub MemberFiles_SavedUnderTheMemberAndListed()
         For Each sKey As String In {"mbrMemberFiles", "opMemberFiles"}
             Dim aTitles As String() = Nothing, sOwner As String = ""
-            Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-                Dim oError As Exception = RunJob(sKey,
-                    Sub(oApp)
-                        AddMembers(oApp)
-                        PickMember("A002")
-                        WhenShown(Of VIPCardForms.frmMemberFileList)(
-                            Sub(f)
-                                WhenShown(Of VIPCardForms.frmMemberFile)(
-                                    Sub(d)
-                                        Editor(d, "txtFileTitle").EditorValue = "合同"
-                                        CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
-                                        ' The file as its open-file dialog reads it.
-                                        GetType(VIPCardForms.frmTableEdit).GetField("m_FileBytes", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(d, New Byte() {1, 2, 3})
-                                        CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
-                                        d.Close()
-                                    End Sub)
-                                ClickTool(f, "CtlToolBar1", "AddNew")
-                                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
-                                aTitles = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("FileTitle").Value)).ToArray()
-                                f.Close()
-                            End Sub)
-                    End Sub,
-                    Sub(oApp) sOwner = CStr(oApp.DB.GetDataTable("select m.CardNo from Sales_MemberFile f join Sales_Member m on m.MemberID = f.MemberID").Rows(0)(0)))
-                Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-                Assert.Equal({"请选择文件！"}, oAnswerer.Texts)
-            End Using
+            Dim aTexts As List(Of String) = RunJob(sKey,
+                Sub(oApp)
+                    AddMembers(oApp)
+                    PickMember("A002")
+                    WhenShown(Of VIPCardForms.frmMemberFileList)(
+                        Sub(f)
+                            WhenShown(Of VIPCardForms.frmMemberFile)(
+                                Sub(d)
+                                    Editor(d, "txtFileTitle").EditorValue = "合同"
+                                    CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                                    ' The file as its open-file dialog reads it.
+                                    GetType(VIPCardForms.frmTableEdit).GetField("m_FileBytes", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(d, New Byte() {1, 2, 3})
+                                    CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                                    d.Close()
+                                End Sub)
+                            ClickTool(f, "CtlToolBar1", "AddNew")
+                            Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                            aTitles = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("FileTitle").Value)).ToArray()
+                            f.Close()
+                        End Sub)
+                End Sub,
+                Sub(oApp) sOwner = CStr(oApp.DB.GetDataTable("select m.CardNo from Sales_MemberFile f join Sales_Member m on m.MemberID = f.MemberID").Rows(0)(0)))
+            Assert.Equal({"请选择文件！"}, aTexts)
             Assert.Equal({"合同"}, aTitles)
             Assert.Equal("A002", sOwner)
         Next
@@ -222,24 +201,21 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub ChangePwd_SavesTheNewPassword()
         Dim sHash As String = ""
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("memChangePwd",
-                Sub(oApp)
-                    AddMembers(oApp)
-                    PickMember("A002")
-                    WhenShown(Of VIPCardForms.frmSetPwd)(
-                        Sub(d)
-                            d.Controls.Find("txtNewPwd", True)(0).Text = "8888"
-                            d.Controls.Find("txtConfirmPwd", True)(0).Text = "8889"
-                            Click(d, "OK_Button")
-                            d.Controls.Find("txtConfirmPwd", True)(0).Text = "8888"
-                            Click(d, "OK_Button")
-                        End Sub)
-                End Sub,
-                Sub(oApp) sHash = CStr(oApp.DB.GetDataTable("select PasswordHash from Sales_Member where CardNo = 'A002'").Rows(0)(0)))
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-            Assert.Equal({"两次输入的新密码不一致！", "密码修改成功！"}, oAnswerer.Texts)
-        End Using
+        Dim aTexts As List(Of String) = RunJob("memChangePwd",
+            Sub(oApp)
+                AddMembers(oApp)
+                PickMember("A002")
+                WhenShown(Of VIPCardForms.frmSetPwd)(
+                    Sub(d)
+                        d.Controls.Find("txtNewPwd", True)(0).Text = "8888"
+                        d.Controls.Find("txtConfirmPwd", True)(0).Text = "8889"
+                        Click(d, "OK_Button")
+                        d.Controls.Find("txtConfirmPwd", True)(0).Text = "8888"
+                        Click(d, "OK_Button")
+                    End Sub)
+            End Sub,
+            Sub(oApp) sHash = CStr(oApp.DB.GetDataTable("select PasswordHash from Sales_Member where CardNo = 'A002'").Rows(0)(0)))
+        Assert.Equal({"两次输入的新密码不一致！", "密码修改成功！"}, aTexts)
         Using md5 As Security.Cryptography.MD5 = Security.Cryptography.MD5.Create()
             Assert.Equal(BitConverter.ToString(md5.ComputeHash(Text.Encoding.UTF8.GetBytes("8888"))).Replace("-", ""), sHash)
         End Using
@@ -249,20 +225,17 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub GetAllLowerMembers_ShowsTheIntroducedMember()
         Dim aNodes As String() = Nothing
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("memGetAllLowerMembers",
-                Sub(oApp)
-                    AddMembers(oApp)
-                    WhenShown(Of VIPCardForms.frmGetAllLowerMembers)(
-                        Sub(d)
-                            PickMember("A001")
-                            Click(d, "Button1")
-                            aNodes = AllNodes(CType(d.Controls.Find("tvAllLowerMembers", True)(0), TreeView).Nodes).Select(Function(n) n.Text).ToArray()
-                            d.Close()
-                        End Sub)
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-        End Using
+        RunJob("memGetAllLowerMembers",
+            Sub(oApp)
+                AddMembers(oApp)
+                WhenShown(Of VIPCardForms.frmGetAllLowerMembers)(
+                    Sub(d)
+                        PickMember("A001")
+                        Click(d, "Button1")
+                        aNodes = AllNodes(CType(d.Controls.Find("tvAllLowerMembers", True)(0), TreeView).Nodes).Select(Function(n) n.Text).ToArray()
+                        d.Close()
+                    End Sub)
+            End Sub)
         Assert.Contains(aNodes, Function(n) n.Contains("A001"))
         Assert.Contains(aNodes, Function(n) n.Contains("A002"))
     End Sub
@@ -272,15 +245,12 @@ Public Class Issue11MemberJobTests
     Public Sub BirthdayNotify_ListsTodaysBirthdays()
         For Each sKey As String In {"memBirthdayNotify", "txBirthdayNotify"}
             Dim aCards As String() = Nothing
-            Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-                Dim oError As Exception = RunJob(sKey, AddressOf AddMembers,
-                    Sub(oApp)
-                        Dim g As beldeLio.NetGrid = CType(DockForm("frmWarning").Controls.Find("grd0", True)(0), beldeLio.NetGrid)
-                        aCards = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("CardNo").Value)).ToArray()
-                    End Sub)
-                Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-                Assert.Empty(oAnswerer.Texts)
-            End Using
+            Dim aTexts As List(Of String) = RunJob(sKey, AddressOf AddMembers,
+                Sub(oApp)
+                    Dim g As beldeLio.NetGrid = CType(DockForm("frmWarning").Controls.Find("grd0", True)(0), beldeLio.NetGrid)
+                    aCards = Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("CardNo").Value)).ToArray()
+                End Sub)
+            Assert.Empty(aTexts)
             Assert.Equal({"A002"}, aCards)
         Next
     End Sub
@@ -289,25 +259,22 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub MemberCallIn_CallIsLogged()
         Dim sRow As String = "", sLog As String = "", nSaved As Integer
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("sysMemberCallIn",
-                Sub(oApp)
-                    AddMembers(oApp)
-                    oApp.DB.ExecSql("update Sales_Member set MobilePhoneNo = '13800000002' where CardNo = 'A002'")
-                End Sub,
-                Sub(oApp)
-                    Dim f As Form = DockForm("frmMemberCallIn")
-                    f.GetType().GetMethod("OnShowCallInMemberInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {"13800000002"})
-                    Application.DoEvents()
-                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
-                    sRow = g.Rows(0)("CardNo").Value & "|" & g.Rows(0)("CallInPhoneNo").Value
-                    sLog = String.Join("|", CType(f.Controls.Find("lstLog", True)(0), ListBox).Items.Cast(Of Object)())
-                    nSaved = CInt(oApp.DB.GetDataTable("select count(*) from Sales_MemberCallInHistory where CallInPhoneNo = '13800000002'").Rows(0)(0))
-                    Application.OpenForms.OfType(Of VIPCardForms.frmMemberInfo)().First().Close()
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-            Assert.Empty(oAnswerer.Texts)
-        End Using
+        Dim aTexts As List(Of String) = RunJob("sysMemberCallIn",
+            Sub(oApp)
+                AddMembers(oApp)
+                oApp.DB.ExecSql("update Sales_Member set MobilePhoneNo = '13800000002' where CardNo = 'A002'")
+            End Sub,
+            Sub(oApp)
+                Dim f As Form = DockForm("frmMemberCallIn")
+                f.GetType().GetMethod("OnShowCallInMemberInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {"13800000002"})
+                Application.DoEvents()
+                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                sRow = g.Rows(0)("CardNo").Value & "|" & g.Rows(0)("CallInPhoneNo").Value
+                sLog = String.Join("|", CType(f.Controls.Find("lstLog", True)(0), ListBox).Items.Cast(Of Object)())
+                nSaved = CInt(oApp.DB.GetDataTable("select count(*) from Sales_MemberCallInHistory where CallInPhoneNo = '13800000002'").Rows(0)(0))
+                Application.OpenForms.OfType(Of VIPCardForms.frmMemberInfo)().First().Close()
+            End Sub)
+        Assert.Empty(aTexts)
         Assert.Equal("", sLog)
         Assert.Equal("A002|13800000002", sRow)
         Assert.Equal(1, nSaved)
@@ -317,26 +284,23 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub ShopManage_ListsHeadShop_RefusesAdd_SavesEdit()
         Dim sName As String = "", sPhone As String = ""
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("urShopManage", Sub(oApp) Return,
-                Sub(oApp)
-                    Dim f As Form = DockForm("frmShopList")
-                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
-                    sName = g(0, g.Columns("ShopName").Index)
-                    ClickTool(f, "CtlToolBar1", "AddNew")
-                    g.CurrentCell = g.Cells(0, 0)
-                    WhenShown(Of VIPCardForms.frmShop)(
-                        Sub(d)
-                            Editor(d, "txtPhoneNo").EditorValue = "021-1234"
-                            CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
-                            d.Close()
-                        End Sub)
-                    ClickTool(f, "CtlToolBar1", "Modify")
-                    sPhone = CStr(oApp.DB.GetDataTable("select PhoneNo from Sales_Shop").Rows(0)(0))
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-            Assert.Equal({"当前软件版本为单机版，不能创建分店！", "用户信息修改成功!"}, oAnswerer.Texts)
-        End Using
+        Dim aTexts As List(Of String) = RunJob("urShopManage", Sub(oApp) Return,
+            Sub(oApp)
+                Dim f As Form = DockForm("frmShopList")
+                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                sName = g(0, g.Columns("ShopName").Index)
+                ClickTool(f, "CtlToolBar1", "AddNew")
+                g.CurrentCell = g.Cells(0, 0)
+                WhenShown(Of VIPCardForms.frmShop)(
+                    Sub(d)
+                        Editor(d, "txtPhoneNo").EditorValue = "021-1234"
+                        CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                        d.Close()
+                    End Sub)
+                ClickTool(f, "CtlToolBar1", "Modify")
+                sPhone = CStr(oApp.DB.GetDataTable("select PhoneNo from Sales_Shop").Rows(0)(0))
+            End Sub)
+        Assert.Equal({"当前软件版本为单机版，不能创建分店！", "用户信息修改成功!"}, aTexts)
         Assert.Equal("总店", sName)
         Assert.Equal("021-1234", sPhone)
     End Sub
@@ -345,26 +309,23 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub ShopSetup_ListsHeadShop_RefusesAdd_SavesEdit()
         Dim nRows As Integer, sPhone As String = ""
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("sysShopSetup", Sub(oApp) Return,
-                Sub(oApp)
-                    Dim f As Form = DockForm("frmShopManager")
-                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
-                    nRows = Enumerable.Range(0, g.Rows.Count).Count(Function(i) CStr(g.Rows(i)("ShopName").Value) = "总店")
-                    ClickTool(f, "CtlToolBar1", "AddNew")
-                    g.CurrentCell = g.Cells(0, 0)
-                    WhenShown(Of VIPCardForms.frmShop)(
-                        Sub(d)
-                            Editor(d, "txtPhoneNo").EditorValue = "021-5678"
-                            CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
-                            d.Close()
-                        End Sub)
-                    ClickTool(f, "CtlToolBar1", "Modify")
-                    sPhone = CStr(oApp.DB.GetDataTable("select PhoneNo from Sales_Shop").Rows(0)(0))
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-            Assert.Equal({"当前软件版本为单机版，不能创建分店！", "用户信息修改成功!"}, oAnswerer.Texts)
-        End Using
+        Dim aTexts As List(Of String) = RunJob("sysShopSetup", Sub(oApp) Return,
+            Sub(oApp)
+                Dim f As Form = DockForm("frmShopManager")
+                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                nRows = Enumerable.Range(0, g.Rows.Count).Count(Function(i) CStr(g.Rows(i)("ShopName").Value) = "总店")
+                ClickTool(f, "CtlToolBar1", "AddNew")
+                g.CurrentCell = g.Cells(0, 0)
+                WhenShown(Of VIPCardForms.frmShop)(
+                    Sub(d)
+                        Editor(d, "txtPhoneNo").EditorValue = "021-5678"
+                        CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                        d.Close()
+                    End Sub)
+                ClickTool(f, "CtlToolBar1", "Modify")
+                sPhone = CStr(oApp.DB.GetDataTable("select PhoneNo from Sales_Shop").Rows(0)(0))
+            End Sub)
+        Assert.Equal({"当前软件版本为单机版，不能创建分店！", "用户信息修改成功!"}, aTexts)
         Assert.Equal(1, nRows)
         Assert.Equal("021-5678", sPhone)
     End Sub
@@ -373,26 +334,23 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub ViewUserAndShop_TreeAndGrid_SavesUserEdit()
         Dim aNodes As String() = Nothing, sUser As String = "", sPhone As String = ""
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("urViewUserAndShop", Sub(oApp) Return,
-                Sub(oApp)
-                    Dim f As Form = DockForm("frmViewUserAndShop")
-                    Dim tv As TreeView = CType(f.Controls.Find("tvGroup", True)(0), TreeView)
-                    aNodes = AllNodes(tv.Nodes).Select(Function(n) n.Text).ToArray()
-                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
-                    sUser = CStr(g.Rows(0)("WorkerNo").Value)
-                    g.CurrentCell = g.Cells(0, 0)
-                    WhenShown(Of VIPCardForms.frmUser)(
-                        Sub(d)
-                            Editor(d, "txtMobilePhoneNo").EditorValue = "13900000001"
-                            CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
-                            d.Close()
-                        End Sub)
-                    g.OnCellDoubleClick(New beldeLio.lbnCommon.PositionEventArgs(0, 0))
-                    sPhone = CStr(oApp.DB.GetDataTable("select MobilePhoneNo from HR_User where WorkerNo = 'admin'").Rows(0)(0))
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-        End Using
+        RunJob("urViewUserAndShop", Sub(oApp) Return,
+            Sub(oApp)
+                Dim f As Form = DockForm("frmViewUserAndShop")
+                Dim tv As TreeView = CType(f.Controls.Find("tvGroup", True)(0), TreeView)
+                aNodes = AllNodes(tv.Nodes).Select(Function(n) n.Text).ToArray()
+                Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                sUser = CStr(g.Rows(0)("WorkerNo").Value)
+                g.CurrentCell = g.Cells(0, 0)
+                WhenShown(Of VIPCardForms.frmUser)(
+                    Sub(d)
+                        Editor(d, "txtMobilePhoneNo").EditorValue = "13900000001"
+                        CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                        d.Close()
+                    End Sub)
+                g.OnCellDoubleClick(New beldeLio.lbnCommon.PositionEventArgs(0, 0))
+                sPhone = CStr(oApp.DB.GetDataTable("select MobilePhoneNo from HR_User where WorkerNo = 'admin'").Rows(0)(0))
+            End Sub)
         Assert.Contains("总店", aNodes)
         Assert.Equal("admin", sUser)
         Assert.Equal("13900000001", sPhone)
@@ -406,26 +364,23 @@ Public Class Issue11MemberJobTests
     <Fact>
     Public Sub ScoreDiscount_WholeOrderAndTimeSectionRulesSaved()
         Dim bOrderAdd As Boolean, bTimeTab As Boolean, nOrderRows As Integer, nTimeRows As Integer, t As DataTable = Nothing
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob("ssScoreDicount", Sub(oApp) Return,
-                Sub(oApp)
-                    Dim f As Form = DockForm("frmShopScoreDiscount")
-                    Editor(f, "txtAllowWholeOrderRule").EditorValue = True
-                    Editor(f, "txtAllowTimeSectionRule").EditorValue = True
-                    bOrderAdd = f.Controls.Find("btnWholeOrderAdd", True)(0).Enabled
-                    bTimeTab = f.Controls.Find("TabControlTimeSection", True)(0).Enabled
-                    Editor(f, "txtOrderAmountFrom").EditorValue = 100
-                    Editor(f, "txtOrderAmountTo").EditorValue = 500
-                    Editor(f, "txtDiscountSpecialFavour").EditorValue = 95
-                    Click(f, "btnWholeOrderAdd")
-                    Click(f, "Button1")
-                    nOrderRows = CType(f.Controls.Find("grdOrder", True)(0), beldeLio.NetGrid).Rows.Count
-                    nTimeRows = CType(f.Controls.Find("grdTF1", True)(0), beldeLio.NetGrid).Rows.Count
-                    ClickTool(f, "CtlToolBar1", "Save")
-                    t = oApp.DB.GetDataTable("select (select count(*) from Sales_ShopParamOrderRule where OrderAmountFrom = 100 and OrderAmountTo = 500), (select count(*) from Sales_ShopParamTimeRule), (select max(AllowWholeOrderRule) from Sales_ShopParameter) from RDB$DATABASE")
-                End Sub)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-        End Using
+        RunJob("ssScoreDicount", Sub(oApp) Return,
+            Sub(oApp)
+                Dim f As Form = DockForm("frmShopScoreDiscount")
+                Editor(f, "txtAllowWholeOrderRule").EditorValue = True
+                Editor(f, "txtAllowTimeSectionRule").EditorValue = True
+                bOrderAdd = f.Controls.Find("btnWholeOrderAdd", True)(0).Enabled
+                bTimeTab = f.Controls.Find("TabControlTimeSection", True)(0).Enabled
+                Editor(f, "txtOrderAmountFrom").EditorValue = 100
+                Editor(f, "txtOrderAmountTo").EditorValue = 500
+                Editor(f, "txtDiscountSpecialFavour").EditorValue = 95
+                Click(f, "btnWholeOrderAdd")
+                Click(f, "Button1")
+                nOrderRows = CType(f.Controls.Find("grdOrder", True)(0), beldeLio.NetGrid).Rows.Count
+                nTimeRows = CType(f.Controls.Find("grdTF1", True)(0), beldeLio.NetGrid).Rows.Count
+                ClickTool(f, "CtlToolBar1", "Save")
+                t = oApp.DB.GetDataTable("select (select count(*) from Sales_ShopParamOrderRule where OrderAmountFrom = 100 and OrderAmountTo = 500), (select count(*) from Sales_ShopParamTimeRule), (select max(AllowWholeOrderRule) from Sales_ShopParameter) from RDB$DATABASE")
+            End Sub)
         Assert.True(bOrderAdd)
         Assert.True(bTimeTab)
         Assert.Equal(1, nOrderRows)
@@ -469,28 +424,25 @@ Public Class Issue11MemberJobTests
     ''' <summary>Runs the rule list's key, adds a rule through its 新增 window (oFill, then save), and checks the list's rows and the saved row.</summary>
     Private Shared Sub AddRuleThroughList(Of TList As Form, TEdit As Form)(ByVal sKey As String, ByVal oArrange As Action(Of TVIPCardApplication), ByVal oFill As Action(Of TEdit), ByVal sSql As String)
         Dim nRows As Integer, nSaved As Integer, bDone As Boolean
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = RunJob(sKey,
-                Sub(oApp)
-                    If oArrange IsNot Nothing Then oArrange(oApp)
-                    WhenShown(Of TList)(
-                        Sub(f)
-                            WhenShown(Of TEdit)(
-                                Sub(d)
-                                    oFill(d)
-                                    CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
-                                    d.Close()
-                                End Sub)
-                            ClickTool(f, "CtlToolBar1", "AddNew")
-                            nRows = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid).Rows.Count
-                            nSaved = CInt(oApp.DB.GetDataTable(sSql).Rows(0)(0))
-                            f.Close()
-                            bDone = True
-                        End Sub)
-                End Sub,
-                Sub(oApp) WaitFor(Function() bDone, 20))
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-        End Using
+        RunJob(sKey,
+            Sub(oApp)
+                If oArrange IsNot Nothing Then oArrange(oApp)
+                WhenShown(Of TList)(
+                    Sub(f)
+                        WhenShown(Of TEdit)(
+                            Sub(d)
+                                oFill(d)
+                                CType(d.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
+                                d.Close()
+                            End Sub)
+                        ClickTool(f, "CtlToolBar1", "AddNew")
+                        nRows = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid).Rows.Count
+                        nSaved = CInt(oApp.DB.GetDataTable(sSql).Rows(0)(0))
+                        f.Close()
+                        bDone = True
+                    End Sub)
+            End Sub,
+            Sub(oApp) WaitFor(Function() bDone, 20))
         Assert.Equal(1, nSaved)
         Assert.Equal(1, nRows)
     End Sub
@@ -559,25 +511,32 @@ Public Class Issue11MemberJobTests
         oTimer.Start()
     End Sub
 
-    ''' <summary>Logs on, runs oBefore (which queues what the job's windows get), runs the menu key, then exits.</summary>
-    Private Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication), Optional ByVal oAfter As Action(Of TVIPCardApplication) = Nothing) As Exception
+    ''' <summary>
+    ''' Logs on, runs oBefore (which queues what the job's windows get), runs the menu key, then oAfter, then
+    ''' exits; message boxes are answered OK. Asserts that nothing failed; the message boxes' texts.
+    ''' </summary>
+    Private Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication), Optional ByVal oAfter As Action(Of TVIPCardApplication) = Nothing) As List(Of String)
         s_Error = Nothing
-        Dim oError As Exception = StartTests.RunMain(
-            Sub(oLogin, oApp)
-                oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
-                oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
-                oLogin.Logon(lbeUserType.eFreeVisitor)
-                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
-                oBefore(oApp)
-                oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
-                Application.DoEvents()
-                Try
-                    If oAfter IsNot Nothing Then oAfter(oApp)
-                Catch ex As Exception
-                    s_Error = ex
-                End Try
-                oMain.ExitApp()
-            End Sub)
-        Return If(s_Error, oError)
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = StartTests.RunMain(
+                Sub(oLogin, oApp)
+                    oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                    oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                    oLogin.Logon(lbeUserType.eFreeVisitor)
+                    Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                    oBefore(oApp)
+                    oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+                    Application.DoEvents()
+                    Try
+                        If oAfter IsNot Nothing Then oAfter(oApp)
+                    Catch ex As Exception
+                        s_Error = ex
+                    End Try
+                    oMain.ExitApp()
+                End Sub)
+            oError = If(s_Error, oError)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Return oAnswerer.Texts
+        End Using
     End Function
 End Class
