@@ -172,13 +172,10 @@ Public Class SysAreaTests
 
     <Fact>
     Public Sub ExpandTable_IsCreatedWithItsFirstField_AndFieldsAreAddedAndDropped()
+        ' The member expand table ships with the script, its entry marked as made.
         Dim oTables As New CSysTableTbl(g_App)
-        Assert.True(oTables.FindByTableType(lbeTableType.Member) < 0)
-        Dim oTable As CSysTableTbl.CSysTableRecord = oTables.NewRecord()
-        oTable.TableType = lbeTableType.Member
-        oTable.TableName = "会员扩展表"
-        Assert.True(oTable.Submit(True))
         Assert.Equal(0, oTables.FindByTableType(lbeTableType.Member))
+        Dim oTable As CSysTableTbl.CSysTableRecord = oTables.Rows(0)
 
         Dim oFields As New CSysFieldTbl(g_App, oTables.Rows(0))
         Dim oField As CSysFieldTbl.CSysFieldRecord = oFields.NewRecord()
@@ -186,8 +183,6 @@ Public Class SysAreaTests
         oField.FieldValue("DataLength") = 20
         Assert.True(oField.Submit())
         Dim oSql As New CCreateTableSql(g_App, lbeTableType.Member, oTable.TableID)
-        g_App.DB.ExecSql(oSql.GetCreateScript)
-        g_App.DB.ExecSql(oSql.PrimaryKeyScript)
         g_App.DB.ExecSql(oSql.GetAddFieldScript(oField))
         Assert.Equal("", String.Join("|", Enumerable.Range(0, g_App.DB.Errors.Count).Select(Function(i) g_App.DB.Errors(i).Message)))
         Exec("insert into Sales_MemberExpand (MemberID, " & CCreateTableSql.GetColumnName(oField.FieldID) & ") values (7, '钓鱼')")

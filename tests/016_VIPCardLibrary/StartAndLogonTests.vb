@@ -170,14 +170,14 @@ Public Class StartAndLogonTests
         Assert.True(mdlMain.ConnectToServer(""))
         Assert.True(g_App.Logon(1, "admin", "admin"))
         Dim oTask As New TAutoTaskBase(g_App)
-        Dim sBackup As String = oTask.SysRightsFile
+        Dim sBackup As String = oTask.SysRightsFile, nRights As Integer = g_App.CurrentUser.GetFuncDict().Count
         Try
             oTask.BackupSysRights()
             Exec("delete from HR_UGroupRight where FuncID in (101, 102)")
             oTask.RestoreSysRights()
             Assert.True(g_App.Logon(1, "admin", "admin"))
             Assert.True(g_App.CurrentUser.CheckRight(101) AndAlso g_App.CurrentUser.CheckRight(102))
-            Assert.Equal(345, g_App.CurrentUser.GetFuncDict().Count)
+            Assert.Equal(nRights, g_App.CurrentUser.GetFuncDict().Count)
         Finally
             IO.File.Delete(sBackup)
             Dim sDir As String = IO.Path.GetDirectoryName(sBackup)

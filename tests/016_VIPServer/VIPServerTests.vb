@@ -63,8 +63,8 @@ Public Class VIPServerTests
         Try
             Scalar(m_SvrDB, "insert into Sys_CoreParameter (RegisterID, ParamGroup, ParamName, ParamValue) values (1, 'Params', 'NewParam', '5')")
             Scalar(m_SvrDB, "update Sys_CoreParameter set ParamValue='1' where RegisterID=1 and ParamName='XF_CheckOutFormOption'")
-            Scalar(m_SvrDB, "insert into Sys_NavigateHeader (NavigateID, RegisterID, NavigateName) values (1, 1, 'NewPage')")
-            Scalar(sClientDB, "insert into Sys_NavigateHeader (NavigateID, RegisterID, NavigateName) values (1, 1, 'OldPage')")
+            Scalar(m_SvrDB, "insert into Sys_NavigateHeader (NavigateID, RegisterID, NavigateName) values (2, 1, 'NewPage')")
+            Scalar(sClientDB, "insert into Sys_NavigateHeader (NavigateID, RegisterID, NavigateName) values (2, 1, 'OldPage')")
             Dim oClient As TVIPCardApplication = ClientApp(sClientDB)
             Dim oReg As CRegistryTbl.CRegistryRecord = oClient.LoadRegistry(1)
 
@@ -73,7 +73,7 @@ Public Class VIPServerTests
             oClient.DB.ReleaseResouce()
             Assert.Equal("5", Scalar(sClientDB, "select ParamValue from Sys_CoreParameter where RegisterID=1 and ParamName='NewParam'"))
             Assert.Equal("0", Scalar(sClientDB, "select ParamValue from Sys_CoreParameter where RegisterID=1 and ParamName='XF_CheckOutFormOption'"))
-            Assert.Equal("NewPage", Scalar(sClientDB, "select NavigateName from Sys_NavigateHeader where NavigateID=1"))
+            Assert.Equal("NewPage", Scalar(sClientDB, "select NavigateName from Sys_NavigateHeader where NavigateID=2"))
         Finally
             TestDB.DropDB(sClientDB)
         End Try
