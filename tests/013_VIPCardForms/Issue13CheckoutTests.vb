@@ -253,6 +253,50 @@ Public Class Issue13CheckoutTests
         Assert.Equal(1000.0, Val(sValue))
     End Sub
 
+    ''' <summary>opScoreExchangeGift: gifts from the tree, 杯子 twice and a third time refused past its maximum, 雨伞 once; booked: points and gift stock down.</summary>
+    <Fact>
+    Public Sub ScoreExchangeGift_FromTheTree()
+        Dim nNodes As Integer, sLines As String = "", sScore As String = "", sStock As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("opScoreExchangeGift",
+                Sub(oApp)
+                    Dim oMember As CMemberTbl.CMemberRecord = NewMember(oApp, "C01", 0, 500)
+                    NewMember(oApp, "C02", 0, 0)
+                    Dim oCateg As TRecordBase = New CGiftCategoryTbl(oApp).NewRecord(lbeRecordState.rsAdded)
+                    oCateg.FieldValue("CategoryName") = "日用"
+                    Assert.True(oCateg.SubmitExtend(False))
+                    For Each o As Tuple(Of String, Integer, Integer) In {Tuple.Create("杯子", 100, 2), Tuple.Create("雨伞", 150, 5)}
+                        Dim g As TRecordBase = New CGiftTbl(oApp, False).NewRecord(lbeRecordState.rsAdded)
+                        g.FieldValue("ShopID") = oApp.OpShopID : g.FieldValue("GiftCategoryID") = oCateg.FieldValue("GiftCategoryID") : g.FieldValue("GiftName") = o.Item1
+                        g.FieldValue("NeedScoreQty") = o.Item2 : g.FieldValue("MaxExchangeQty") = o.Item3 : g.FieldValue("Quantity") = 10
+                        Assert.True(g.SubmitExtend(False))
+                    Next
+                    WhenShown(Of VIPCardForms.frmScoreExchangeGift)(
+                        Sub(f)
+                            ReadCard(f, "C01")
+                            Dim tv As TreeView = CType(f.Controls.Find("tvLeft", True)(0), TreeView)
+                            Dim oGifts As TreeNode() = tv.Nodes.Cast(Of TreeNode)().Where(Function(n) n.Text = "日用").SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).ToArray()
+                            nNodes = oGifts.Length
+                            For Each i As Integer In {0, 0, 0, 1}
+                                tv.SelectedNode = oGifts(i)
+                                CallPrivate(f, "tvLeft_DoubleClick", tv, EventArgs.Empty)
+                            Next
+                            sLines = ColumnText(Grid(f, "grdDetail"), "QtyOrdered")
+                            Click(f, "btnCheckOut")
+                            sScore = Scalar(oApp, "select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            sStock = Scalar(oApp, "select list(cast(Quantity as integer), ',') from (select Quantity from Prod_Gift order by GiftID)")
+                            f.Close()
+                        End Sub)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"兑换数量超过最大允许兑换量2 ！", "要进行兑换吗？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal(2, nNodes)
+        Assert.Equal("2,1", sLines)
+        Assert.Equal(150.0, Val(sScore))   ' 500 - 2 × 100 - 150
+        Assert.Equal("8,9", sStock)
+    End Sub
+
     ' ---------- what the jobs share ----------
     Private Shared Function NewMember(ByVal oApp As TVIPCardApplication, ByVal sCardNo As String, ByVal dValue As Double, ByVal dScore As Double) As CMemberTbl.CMemberRecord
         Dim oRec As CMemberTbl.CMemberRecord = New CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsAdded)
