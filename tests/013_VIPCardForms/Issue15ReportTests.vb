@@ -111,10 +111,14 @@ Public Class Issue15ReportTests
         Ctl(Of Control)(f, sStrip).Controls(0).Controls.OfType(Of Button)().First(Function(b) b.Text = sText).PerformClick()
         Application.DoEvents()
     End Sub
-    ''' <summary>The column's cells, as text.</summary>
+    ''' <summary>The column's cells as painted (through the grid's CellFormatting).</summary>
     Private Shared Function Col(ByVal f As Form, ByVal sGrid As String, ByVal sColumn As String) As String()
         Dim g As NetGrid = Ctl(Of NetGrid)(f, sGrid)
-        Return Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)(sColumn).Value & "")).ToArray()
+        Return Enumerable.Range(0, g.Rows.Count).Select(Function(i)
+                                                             Dim e As New beldeLio.lbnCommon.NetGridCellFormattingArgs(g.Rows(i)(sColumn), g.Rows(i)(sColumn).Value)
+                                                             g.OnCellFormatting(g, e)
+                                                             Return CStr(e.Value & "")
+                                                         End Function).ToArray()
     End Function
     Private Shared Function Num(ByVal f As Form, ByVal sGrid As String, ByVal sColumn As String) As Double()
         Return Col(f, sGrid, sColumn).Select(Function(s) Val(s.Replace(",", ""))).ToArray()
