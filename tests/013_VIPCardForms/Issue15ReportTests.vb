@@ -6,9 +6,8 @@ Imports VIPCardLibrary.Sales.Order
 Imports lbDataAccessHelper.lbnDataAccess
 Imports beldeLio
 
-
 ''' <summary>
-''' The reports (#15), each run by its menu key from the logged-on main window on December's data
+''' The reports (#15), each run by its menu key from the logged-on main window on this month's data
 ''' written through the library's tables: members 甲 (C001, 总店), 乙 (C002, 分店) and 丙 (C003, 分店,
 ''' expired), sales, top-ups, a count sale, a return, two cash-outs, two investments, points and
 ''' shop quota rows.
@@ -24,7 +23,7 @@ Public Class Issue15ReportTests
     End Function
 
     Private Shared Function Dec(ByVal nDay As Integer) As Date
-        Return New Date(2026, 12, nDay, 10, 0, 0)
+        Return New Date(Today.Year, Today.Month, nDay, 10, 0, 0)
     End Function
 
     ''' <summary>An order of the type with its values (name, value…) and lines (product record, quantity, amount…).</summary>
@@ -43,7 +42,7 @@ Public Class Issue15ReportTests
         Dim m(2) As Integer
         For i As Integer = 0 To 2
             Dim r As CMemberTbl.CMemberRecord = CType(Put(New CMemberTbl(oApp, False, False), "CardNo", "C00" & (i + 1), "MemberName", "甲乙丙".Substring(i, 1), "MobilePhoneNo", "1390000000" & (i + 1),
-                "ShopID", If(i = 0, 1, 2), "MemberGradeID", 1, "Cut_Off_Date", If(i = 2, Dec(5).Date, #1/1/2028#)), CMemberTbl.CMemberRecord)
+                "ShopID", If(i = 0, 1, 2), "MemberGradeID", 1, "Cut_Off_Date", If(i = 2, Today.AddDays(-1), Today.AddYears(1))), CMemberTbl.CMemberRecord)
             r.MemberDataRecord.SaveZeroData()
             m(i) = r.MemberID
         Next
