@@ -197,8 +197,7 @@ Public Class Issue16SystemJobTests
                         Editor(f, "txtConfirmPassword").EditorValue = "pw"
                         ac.ExecAction(lbeButtonType.btSave)
                     End Sub)
-                ' As its AddNew button does.
-                oList.GetType().GetMethod("EditRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oList, {lbeEditStatus.esNew})
+                ClickTool(oList, "AddNew")
                 bLogon = oApp.Logon(1, "u2", "pw")
             End Sub, aTexts)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
