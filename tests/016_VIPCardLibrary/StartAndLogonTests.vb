@@ -177,7 +177,7 @@ Public Class StartAndLogonTests
             oTask.RestoreSysRights()
             Assert.True(g_App.Logon(1, "admin", "admin"))
             Assert.True(g_App.CurrentUser.CheckRight(101) AndAlso g_App.CurrentUser.CheckRight(102))
-            Assert.Equal(345, g_App.CurrentUser.GetFuncDict().Count)
+            Assert.Equal(346, g_App.CurrentUser.GetFuncDict().Count)
         Finally
             IO.File.Delete(sBackup)
             Dim sDir As String = IO.Path.GetDirectoryName(sBackup)
