@@ -137,7 +137,9 @@ Public Class Issue12ProductJobTests
                         Sub() ClickTool(f, "CtlToolBar0", "AddNew"))
                     tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
                     Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd0", True)(0), beldeLio.NetGrid)
-                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & g.Rows(0)("CategoryID").Text
+                    Dim eCateg As New beldeLio.lbnCommon.NetGridCellFormattingArgs(g.Rows(0)("CategoryID"), g.Rows(0)("CategoryID").Value)
+                    g.OnCellFormatting(g, eCateg) ' the category as the form paints it
+                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & CStr(eCateg.Value)
                     ' the rule (10%, 同类产品) in a consumption of 2 × P2 (same category) sold by a worker
                     Dim oOrders As New Sales.Order.CSalesOrderHeaderTbl(oApp, Enums.lbeSalesOrderType.Consume)
                     Dim h As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oOrders.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
@@ -223,7 +225,7 @@ Public Class Issue12ProductJobTests
                             Editor(d, "txtSalePrice").EditorValue = "12"
                             Save(d)
                         End Sub,
-                        Sub() ClickTool(f, "CtlToolBar1", "Modify"))
+                        Sub() ClickTool(f, "CtlToolBar1", "pdModify"))
                     tProduct = Rows(oApp, "select ProductName, SalePrice, CategoryID from Prod_Product where ProductID=1")
                 End Sub)
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
