@@ -192,7 +192,7 @@ Public Class Issue13CheckoutTests
                             sCounts = Scalar(oApp, "select list(ProductCode || '=' || cast(Quantity as integer), ',') from (select ProductCode, Quantity from Sales_MemberProductInventory order by ProductCode)")
                             sValue = Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
                             f.Close()
-                        End Sub, Function(f) Not Application.OpenForms.OfType(Of VIPCardForms.frmGetMemberRecord)().Any(Function(g) g.Visible))
+                        End Sub, Function(f) f.Controls.OfType(Of Label)().First().Text <> "")
                 End Sub)
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
             Assert.Equal({"请选择充次项目并输入次数！"}, oAnswerer.Texts)
@@ -224,7 +224,7 @@ Public Class Issue13CheckoutTests
                             bInvestForm = True
                             f.Close()
                             WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
-                        End Sub, Function(f) Not Application.OpenForms.OfType(Of VIPCardForms.frmGetMemberRecord)().Any(Function(g) g.Visible))
+                        End Sub, Function(f) MemberShown(f).Contains("C01"))
                     WhenShown(Of VIPCardForms.frmMemberInfo)(
                                 Sub(m)
                                     Dim tab As TabPage = CType(m.Controls.Find("TabPage9", True)(0), TabPage)
@@ -251,6 +251,50 @@ Public Class Issue13CheckoutTests
         Assert.Equal(1, nRows)
         Assert.Equal("1,1000.00", sDone)
         Assert.Equal(1000.0, Val(sValue))
+    End Sub
+
+    ''' <summary>opScoreExchangeGift: gifts from the tree, 杯子 twice and a third time refused past its maximum, 雨伞 once; booked: points and gift stock down.</summary>
+    <Fact>
+    Public Sub ScoreExchangeGift_FromTheTree()
+        Dim nNodes As Integer, sLines As String = "", sScore As String = "", sStock As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("opScoreExchangeGift",
+                Sub(oApp)
+                    Dim oMember As CMemberTbl.CMemberRecord = NewMember(oApp, "C01", 0, 500)
+                    NewMember(oApp, "C02", 0, 0)
+                    Dim oCateg As TRecordBase = New CGiftCategoryTbl(oApp).NewRecord(lbeRecordState.rsAdded)
+                    oCateg.FieldValue("CategoryName") = "日用"
+                    Assert.True(oCateg.SubmitExtend(False))
+                    For Each o As Tuple(Of String, Integer, Integer) In {Tuple.Create("杯子", 100, 2), Tuple.Create("雨伞", 150, 5)}
+                        Dim g As TRecordBase = New CGiftTbl(oApp, False).NewRecord(lbeRecordState.rsAdded)
+                        g.FieldValue("ShopID") = oApp.OpShopID : g.FieldValue("GiftCategoryID") = oCateg.FieldValue("GiftCategoryID") : g.FieldValue("GiftName") = o.Item1
+                        g.FieldValue("NeedScoreQty") = o.Item2 : g.FieldValue("MaxExchangeQty") = o.Item3 : g.FieldValue("Quantity") = 10
+                        Assert.True(g.SubmitExtend(False))
+                    Next
+                    WhenShown(Of VIPCardForms.frmScoreExchangeGift)(
+                        Sub(f)
+                            ReadCard(f, "C01")
+                            Dim tv As TreeView = CType(f.Controls.Find("tvLeft", True)(0), TreeView)
+                            Dim oGifts As TreeNode() = tv.Nodes.Cast(Of TreeNode)().Where(Function(n) n.Text = "日用").SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).ToArray()
+                            nNodes = oGifts.Length
+                            For Each i As Integer In {0, 0, 0, 1}
+                                tv.SelectedNode = oGifts(i)
+                                CallPrivate(f, "tvLeft_DoubleClick", tv, EventArgs.Empty)
+                            Next
+                            sLines = ColumnText(Grid(f, "grdDetail"), "QtyOrdered")
+                            Click(f, "btnCheckOut")
+                            sScore = Scalar(oApp, "select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            sStock = Scalar(oApp, "select list(cast(Quantity as integer), ',') from (select Quantity from Prod_Gift order by GiftID)")
+                            f.Close()
+                        End Sub)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"兑换数量超过最大允许兑换量2 ！", "要进行兑换吗？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal(2, nNodes)
+        Assert.Equal("2,1", sLines)
+        Assert.Equal(150.0, Val(sScore))   ' 500 - 2 × 100 - 150
+        Assert.Equal("8,9", sStock)
     End Sub
 
     ' ---------- what the jobs share ----------
@@ -362,6 +406,7 @@ Public Class Issue13CheckoutTests
     ''' <summary>Once a window of type T shows, does oAct on it (from a timer, as a modal window blocks its caller).</summary>
     Private Shared Sub WhenShown(Of T As Form)(ByVal oAct As Action(Of T), Optional ByVal fReady As Func(Of T, Boolean) = Nothing)
         Dim oTimer As New Timer With {.Interval = 200}
+        s_Timers.Add(oTimer)
         AddHandler oTimer.Tick, Sub()
                                     Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (fReady Is Nothing OrElse fReady(x)))
                                     If f Is Nothing Then Return
@@ -378,6 +423,7 @@ Public Class Issue13CheckoutTests
 
     ''' <summary>Logs on, runs oBefore (data, and what the job's windows get), runs the menu key, then exits.</summary>
     Private Shared s_Error As Exception
+    Private Shared ReadOnly s_Timers As New List(Of Timer)
 
     Private Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication), Optional ByVal sNextKey As String = "") As Exception
         s_Error = Nothing
@@ -393,6 +439,8 @@ Public Class Issue13CheckoutTests
                     Application.DoEvents()
                 Next
                 oMain.ExitApp()
+                s_Timers.ForEach(Sub(t) t.Dispose())
+                s_Timers.Clear()
             End Sub), s_Error)
     End Function
 End Class
