@@ -137,7 +137,13 @@ Public Class Issue12ProductJobTests
                         Sub() ClickTool(f, "CtlToolBar0", "AddNew"))
                     tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, MemberGradeID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
                     Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd0", True)(0), beldeLio.NetGrid)
-                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & g.Rows(0)("CategoryID").Text & ":" & g.Rows(0)("MemberGradeID").Text
+                    ' the key columns as the form paints them (its CellFormatting)
+                    Dim aShown As String() = {"CategoryID", "MemberGradeID"}.Select(Function(c)
+                                                                                        Dim e As New beldeLio.lbnCommon.NetGridCellFormattingArgs(g.Rows(0)(c), g.Rows(0)(c).Value)
+                                                                                        g.OnCellFormatting(g, e)
+                                                                                        Return CStr(e.Value)
+                                                                                    End Function).ToArray()
+                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & String.Join(":", aShown)
                     ' the rule (10%, 同类产品) in a consumption of 2 × P2 (same category) sold by a worker
                     Dim oOrders As New Sales.Order.CSalesOrderHeaderTbl(oApp, Enums.lbeSalesOrderType.Consume)
                     Dim h As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oOrders.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
@@ -223,7 +229,7 @@ Public Class Issue12ProductJobTests
                             Editor(d, "txtSalePrice").EditorValue = "12"
                             Save(d)
                         End Sub,
-                        Sub() ClickTool(f, "CtlToolBar1", "Modify"))
+                        Sub() ClickTool(f, "CtlToolBar1", "pdModify"))
                     tProduct = Rows(oApp, "select ProductName, SalePrice, CategoryID from Prod_Product where ProductID=1")
                 End Sub)
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
