@@ -43,9 +43,17 @@ Public Module TestDB
         Return sFile
     End Function
 
+    ''' <summary>Drops the file; a connection of the program's background work may still be closing, so a few tries, then the file is left in /tmp.</summary>
     Public Sub DropDB(ByVal sFile As String)
         FbConnection.ClearAllPools()
-        FbConnection.DropDatabase(ConnectionString(sFile))
+        For i As Integer = 1 To 5
+            Try
+                FbConnection.DropDatabase(ConnectionString(sFile))
+                Return
+            Catch ex As FbException
+                Threading.Thread.Sleep(1000)
+            End Try
+        Next
     End Sub
 
     Private Function StripComments(ByVal sPart As String) As String
