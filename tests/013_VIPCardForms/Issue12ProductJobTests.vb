@@ -137,7 +137,13 @@ Public Class Issue12ProductJobTests
                         Sub() ClickTool(f, "CtlToolBar0", "AddNew"))
                     tRule = Rows(oApp, "select ProductID, ProductCode, CategoryID, MemberGradeID, CashMentionValue, ApplyToSameCategoryProduct from HR_EmployeeConsumeMention")
                     Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd0", True)(0), beldeLio.NetGrid)
-                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & g.Rows(0)("CategoryID").Text & ":" & g.Rows(0)("MemberGradeID").Text
+                    ' the key columns as the list paints them (its CellFormatting)
+                    Dim fShown As Func(Of String, String) = Function(c)
+                                                                Dim e As New beldeLio.lbnCommon.NetGridCellFormattingArgs(g.Cells(0, g.Columns(c).ColumnIndex), g.Rows(0)(c).Value)
+                                                                CType(f, VIPCardForms.frmEmployeeMentionList).OnGrd_CellFormatting(g, e)
+                                                                Return CStr(e.Value)
+                                                            End Function
+                    sListed = g.Rows.Count & ":" & g.Rows(0)("ProductName").Text & ":" & fShown("CategoryID") & ":" & fShown("MemberGradeID")
                     ' the rule (10%, 同类产品) in a consumption of 2 × P2 (same category) sold by a worker
                     Dim oOrders As New Sales.Order.CSalesOrderHeaderTbl(oApp, Enums.lbeSalesOrderType.Consume)
                     Dim h As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oOrders.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
@@ -223,7 +229,7 @@ Public Class Issue12ProductJobTests
                             Editor(d, "txtSalePrice").EditorValue = "12"
                             Save(d)
                         End Sub,
-                        Sub() ClickTool(f, "CtlToolBar1", "Modify"))
+                        Sub() ClickTool(f, "CtlToolBar1", "pdModify"))
                     tProduct = Rows(oApp, "select ProductName, SalePrice, CategoryID from Prod_Product where ProductID=1")
                 End Sub)
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
@@ -257,5 +263,118 @@ Public Class Issue12ProductJobTests
         End Using
         Assert.Equal("1,90,2,1", String.Join(",", tParam.Rows(0).ItemArray))
         Assert.Equal(1, nListed)
+    End Sub
+
+    ''' <summary>Answers each message box as a user would: Yes to a delete question (by its button), OK or No to the others; keeps the texts.</summary>
+    Private Class YesToDelete
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Private WithEvents m_Timer As New Timer With {.Interval = 200}
+        Public Sub New()
+            m_Timer.Start()
+        End Sub
+        Private Sub m_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_Timer.Tick
+            Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Visible)
+            If f Is Nothing Then Return
+            Dim s As String = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+            Texts.Add(s)
+            Dim oYes As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Contains("Yes"))
+            If s.StartsWith("你确定要删除") AndAlso oYes IsNot Nothing Then oYes.PerformClick() Else f.DialogResult = DialogResult.OK
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_Timer.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' A list job of frmTableList: from its tool bar adds two rows (oFill(edit form, n) fills row n =
+    ''' 1, 2; a first save of row 1 may be refused by the form), changes the first (n = 3) and deletes
+    ''' the second (rows nFirst, nFirst + 1 of the list); returns sSql's rows joined by "|" and the messages; sListed: the rows listed (sSql's first column).
+    ''' </summary>
+    Private Shared Function ListJob(ByVal sKey As String, ByVal sList As String, ByVal sEdit As String, ByVal sSql As String, ByVal oFill As Action(Of Form, Integer), ByRef sListed As String, Optional ByVal sSetup As String = "", Optional ByVal nFirst As Integer = 0) As String()
+        Dim sRows As String = "", sShown As String = ""
+        Using oAnswerer As New YesToDelete
+            Dim oError As Exception = RunJob(sKey, sList,
+                Sub(f, oApp)
+                    Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                    For n As Integer = 1 To 3
+                        Dim k As Integer = n
+                        If n = 3 Then g.CurrentCell = g.Cells(nFirst, 0)
+                        OnWindow(sEdit,
+                            Sub(d)
+                                oFill(d, k)
+                                Save(d)
+                            End Sub,
+                            Sub() ClickTool(f, "CtlToolBar1", If(k = 3, "Modify", "AddNew")))
+                    Next
+                    g.CurrentCell = g.Cells(nFirst + 1, 0)
+                    ClickTool(f, "CtlToolBar1", "Delete")
+                    Dim t As DataTable = Rows(oApp, sSql)
+                    sRows = String.Join("|", t.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray)))
+                    sShown = g.Rows.Count & ":" & String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)(t.Columns(0).ColumnName).Text))
+                End Sub,
+                Sub(oApp)
+                    If sSetup <> "" Then Sql(oApp, sSetup)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            sListed = sShown
+            Return {sRows, String.Join("|", oAnswerer.Texts)}
+        End Using
+    End Function
+
+    ''' <summary>GiftCategoryList: two categories added, the first renamed, the second deleted, from the tool bar.</summary>
+    <Fact>
+    Public Sub GiftCategoryList_AddEditDeleteFromTheToolBar()
+        Dim sListed As String = ""
+        Dim s As String() = ListJob("GiftCategoryList", "frmGiftCategoryList", "frmGiftCategory", "select CategoryName, DeleteFlag from Prod_GiftCategory order by GiftCategoryID",
+            Sub(d, n)
+                Editor(d, "txtCategoryName").EditorValue = If(n = 3, "日用品", "食品" & n)
+            End Sub, sListed)
+        Assert.Equal("日用品,0|食品2,1", s(0))
+        Assert.Equal("礼品类别修改成功!|你确定要删除此礼品类别吗？", s(1))
+        Assert.Equal("1:日用品", sListed)
+    End Sub
+
+    ''' <summary>GiftList: two gifts added, the first changed, the second deleted, from the tool bar.</summary>
+    <Fact>
+    Public Sub GiftList_AddEditDeleteFromTheToolBar()
+        Dim sListed As String = ""
+        Dim s As String() = ListJob("GiftList", "frmGiftList", "frmGift", "select GiftName, ShopID, GiftCategoryID, NeedScoreQty, DeleteFlag from Prod_Gift order by GiftID",
+            Sub(d, n)
+                Editor(d, "txtGiftName").EditorValue = If(n = 3, "保温杯", "雨伞" & n)
+                Editor(d, "txtGiftCategoryID").SetEditorSelectedIndex(0)
+                Editor(d, "txtNeedScoreQty").EditorValue = CStr(n * 100)
+            End Sub, sListed, "insert into Prod_GiftCategory (GiftCategoryID, RegisterID, CategoryName) values (1, 1, '日用品')")
+        Assert.Equal("保温杯,1,1,300,0|雨伞2,1,1,200,1", s(0))
+        Assert.Equal("是否继续新增记录吗？|是否继续新增记录吗？|礼品信息修改成功!|你确定要删除此礼品吗？", s(1))
+        Assert.Equal("1:保温杯", sListed)
+    End Sub
+    ''' <summary>wmWorkerList: two workers added, the first renamed, the second deleted, from the tool bar.</summary>
+    <Fact>
+    Public Sub wmWorkerList_AddEditDeleteFromTheToolBar()
+        Dim sListed As String = ""
+        Dim s As String() = ListJob("wmWorkerList", "frmWorkerList", "frmWorker", "select WorkerName, WorkerNo, ShopID, PosiID, DeleteFlag from HR_Worker order by WorkerID",
+            Sub(d, n)
+                If n < 3 Then Editor(d, "txtWorkerNo").EditorValue = "W" & n
+                Editor(d, "txtWorkerName").EditorValue = If(n = 3, "张三丰", "张" & n)
+                Editor(d, "txtShopID").SetEditorSelectedIndex(0)
+                Editor(d, "txtPosiID").SetEditorSelectedIndex(1)
+            End Sub, sListed)
+        Assert.Equal("张三丰,W1,1,2,0|张2,W2,1,2,1", s(0))
+        Assert.Equal("职员修改成功!|你确定要删除此职员吗？", s(1))
+        Assert.Equal("1:张三丰", sListed)
+    End Sub
+
+    ''' <summary>wmWKType (and wkWkType, the same list): two positions added, the first renamed, the second deleted, from the tool bar.</summary>
+    <Fact>
+    Public Sub wmWKType_AddEditDeleteFromTheToolBar()
+        Dim sListed As String = ""
+        Dim s As String() = ListJob("wkWkType", "frmWKTypeList", "frmTableEdit", "select PosiName, DeleteFlag from HR_WKType where PosiID>3 order by PosiID",
+            Sub(d, n)
+                Editor(d, "txtPosiName").EditorValue = If(n = 3, "技师", "学徒" & n)
+            End Sub, sListed, nFirst:=3)
+        Assert.Equal("技师,0|学徒2,1", s(0))
+        Assert.Equal("职位修改成功!|你确定要删除此职位吗？", s(1))
+        Assert.Equal("4:店长,收银员,服务员,技师", sListed)
     End Sub
 End Class
