@@ -13,11 +13,12 @@ Public Class Issue12ProductJobTests
                 oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
                 oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
                 oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor)
-                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                ' the rows go in before the main window starts its background work on the same connection
                 Sql(oApp, "insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
                 Sql(oApp, "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, SafetyStockLevel) values (1, 1, 1, 'P1', '可乐', 1, 10, 5)")
                 Sql(oApp, "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, SafetyStockLevel) values (2, 1, 1, 'P2', '雪碧', 1, 5.5, 0)")
                 If oBefore IsNot Nothing Then oBefore(oApp)
+                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
                 Try
                     OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
                 Finally
