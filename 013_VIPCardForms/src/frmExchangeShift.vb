@@ -41,9 +41,7 @@ Public Class frmExchangeShift
             For i As Integer = oMain.MenuStrip.Items.Count - 1 To 0 Step -1
                 If TypeOf oMain.MenuStrip.Items(i).Tag Is lbDataAccessHelper.lbnUserRight.CFunc Then oMain.MenuStrip.Items.RemoveAt(i)
             Next
-            Dim oMenus As New CMainMenuCreator(g_App, oMain.MenuStrip, g_App.AppService.GetImageList(Enums.lbeMenuImgList.ImagesList_24))
-            AddHandler oMenus.ExecuteFunc, AddressOf oMain.OnExecMenuItemFunc
-            oMenus.AddMenus(g_App.UR.Funcs, New CMainMenuCreatorArgs(lbeMainMenuCreateOption.ExcludeShortCut))
+            oMain.MainMenuCreator.AddMenus(g_App.UR.Funcs, New CMainMenuCreatorArgs(lbeMainMenuCreateOption.ExcludeShortCut))
             oMain.CtlToolBar1.ToolStripCtl.Items.Clear()
             TCommonOperation.gFillCtlToolBar("mnuHomePage", oMain.CtlToolBar1, True)
         End If
