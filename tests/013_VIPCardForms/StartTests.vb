@@ -76,6 +76,12 @@ Public Class StartTests
         oApp.MainForm = oMain
         oMain.frmLogin = oLogin
         oApp.MainForm.ShowMe()
+        ' As a user would, the job starts once the main window's post-logon work (on the shared connection) is done.
+        Dim dEnd As Date = Now.AddSeconds(30)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While oMain.BackgroupIsBusy() AndAlso Now < dEnd
         Application.DoEvents()
         Return oMain
     End Function
