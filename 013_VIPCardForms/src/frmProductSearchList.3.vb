@@ -413,8 +413,10 @@ Partial Public Class frmProductSearchList
         Dim nSerial As Integer = 1
         For i As Integer = 0 To m_ProductTbl.Fields.UBound
             oField = m_ProductTbl.Fields(i)
+            ' A list showing 请选择... (key 0) is no criterion.
             If oField.HasBindedControl AndAlso oField.CanWhere AndAlso oField.Name <> "Insert_DateRecent" _
-               AndAlso Array.IndexOf(aRangeFields, oField.Name) < 0 AndAlso pFieldValueIsSet(oField, oBlankTbl) Then
+               AndAlso Array.IndexOf(aRangeFields, oField.Name) < 0 AndAlso pFieldValueIsSet(oField, oBlankTbl) _
+               AndAlso Not (oField.HasComboBoxFillItems AndAlso CStr(oField.Value) = "0") Then
                 pAddSearchDetailRecord(oSearchDetailTbl, sAlias, nSerial, oField, oField.Value)
             End If
             nSerial += 1
@@ -422,7 +424,8 @@ Partial Public Class frmProductSearchList
 
         For i As Integer = 0 To aRangeFields.Length - 1
             Dim oFrom As CtlTextEditor = CType(m_ProductTbl.Fields(aRangeFields(i)).BindedControl.FormControl, CtlTextEditor)
-            If Len(oFrom.EditorValue) > 0 OrElse Len(aRangeTo(i).EditorValue) > 0 Then
+            ' A from-box showing its field's empty 0 with an empty "To" is no criterion.
+            If TxtToNum(oFrom.EditorValue) <> 0 OrElse Len(aRangeTo(i).EditorValue) > 0 Then
                 pAddSearchDetailRecord(oSearchDetailTbl, sAlias, nSerial, m_ProductTbl.Fields(aRangeFields(i)), TxtToNum(oFrom.EditorValue), TxtToNum(aRangeTo(i).EditorValue))
             End If
             nSerial += 1

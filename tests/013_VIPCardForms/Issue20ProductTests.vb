@@ -1,0 +1,91 @@
+Imports System.Linq
+Imports VIPCardLibrary
+
+''' <summary>
+''' Issue 20's product and position jobs (items 1, 2, 3, 8) run from the logged-on main window by their
+''' menu keys, with two products on the fresh database; the forms' own buttons.
+''' </summary>
+Public Class Issue20ProductTests
+    ''' <summary>Logs on, adds two products (P1 可乐, P2 雪碧 in category 1), runs the menu key and, once its window of type sForm shows, oAct on it; returns the exception met.</summary>
+    Private Shared Function RunJob(ByVal sKey As String, ByVal sForm As String, ByVal oAct As Action(Of Form, TVIPCardApplication)) As Exception
+        Return StartTests.RunMain(
+            Sub(oLogin, oApp)
+                oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor)
+                oApp.DB.ExecSql("insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
+                oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice) values (1, 1, 1, 'P1', '可乐', 1, 10)")
+                oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice) values (2, 1, 1, 'P2', '雪碧', 1, 5.5)")
+                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                Try
+                    OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
+                Finally
+                    oMain.ExitApp()
+                End Try
+            End Sub)
+    End Function
+
+    ''' <summary>Runs oOpen (which may show the window modally) and, once a window of type sForm shows, oAct on it, then closes it.</summary>
+    Private Shared Sub OnWindow(ByVal sForm As String, ByVal oAct As Action(Of Form), ByVal oOpen As Action)
+        Dim oError As Exception = Nothing, bDone As Boolean = False
+        Using oTimer As New Timer With {.Interval = 300}
+            AddHandler oTimer.Tick,
+                Sub()
+                    Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = sForm AndAlso x.Visible)
+                    If f Is Nothing Then Return
+                    oTimer.Stop()
+                    Try
+                        oAct(f)
+                    Catch ex As Exception
+                        oError = ex
+                    End Try
+                    If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                    bDone = True
+                End Sub
+            oTimer.Start()
+            oOpen()
+            WaitFor(Function() bDone, 30)
+        End Using
+        If oError IsNot Nothing Then Throw New Exception(sForm, oError)
+        If Not bDone Then Throw New Exception("no " & sForm)
+    End Sub
+
+    Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
+        CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
+        Application.DoEvents()
+    End Sub
+    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+        Return CType(f.Controls.Find(sName, True)(0), lbDataAccessHelper.lbnDataAccess.CtlTextEditor)
+    End Function
+    Private Shared Function Grid(ByVal f As Form, ByVal sName As String) As beldeLio.NetGrid
+        Return CType(f.Controls.Find(sName, True)(0), beldeLio.NetGrid)
+    End Function
+    ''' <summary>The column's cells as shown, joined by ",".</summary>
+    Private Shared Function Shown(ByVal g As beldeLio.NetGrid, ByVal sColumn As String) As String
+        Return String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)(sColumn).Text))
+    End Function
+
+    ''' <summary>pdProductList 查询: the filter window with a name alone (other boxes as they open) finds that product; an unknown name finds none.</summary>
+    <Fact>
+    Public Sub pdProductList_SearchByNameAlone()
+        Dim sFound As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdProductList", "frmProductList",
+                Sub(f, oApp)
+                    Dim g As beldeLio.NetGrid = Grid(f, "grd")
+                    For Each sName As String In {"芬达", "雪碧"}
+                        OnWindow("frmProductSearchList",
+                            Sub(d)
+                                Editor(d, "txtProductName").EditorValue = sName
+                                CType(d.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                            End Sub,
+                            Sub() ClickTool(f, "CtlToolBar1", "pdSearch"))
+                        sFound &= g.Rows.Count & ":" & Shown(g, "ProductCode") & ";"
+                    Next
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Empty(oAnswerer.Texts)
+        End Using
+        Assert.Equal("0:;1:P2;", sFound)
+    End Sub
+End Class
