@@ -206,8 +206,10 @@ Namespace Enums
         Custom = 4
     End Enum
 
+    ''' <summary>Type of a product category (Prod_ProductCategory.CategoryType): normal (the data's 0) or timed (计时项目, billed by its rules, no stock).</summary>
     Public Enum lbeCategoryType
-        OverTime = 0
+        Normal = 0
+        OverTime = 1
     End Enum
 
     Public Enum lbeCheckOpenMode

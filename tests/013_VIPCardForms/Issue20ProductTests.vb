@@ -88,4 +88,56 @@ Public Class Issue20ProductTests
         End Using
         Assert.Equal("0:;1:P2;", sFound)
     End Sub
+
+    ''' <summary>The edit form's save button (its DataAction AC).</summary>
+    Private Shared Sub Save(ByVal d As Form)
+        CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction).ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
+    End Sub
+
+    ''' <summary>pdCategory offers the category types; a 计时项目 category is saved as such. In pdProductList's edit window P1 (饮料, a normal category) takes 安全库存 8 (an empty name refused), and the box is shut for 计时项目.</summary>
+    <Fact>
+    Public Sub pdCategory_TypesOffered_StockTypedForANormalCategory()
+        Dim sChoices As String = "", tCategory As DataTable = Nothing, sEnabled As String = "", tProduct As DataTable = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdCategory", "frmProductCategoryList",
+                Sub(f, oApp)
+                    OnWindow("frmProductCategory",
+                        Sub(d)
+                            Dim cb As ComboBox = d.Controls.Find("txtCategoryType", True)(0).Controls.OfType(Of ComboBox)().First()
+                            sChoices = String.Join(",", cb.Items.Cast(Of Object)())
+                            Editor(d, "txtCategoryName").EditorValue = "钟点房"
+                            Editor(d, "txtCategoryType").EditorValue = "计时项目"
+                            Save(d)
+                        End Sub,
+                        Sub() ClickTool(f, "CtlToolBar1", "AddNew"))
+                    tCategory = oApp.DB.GetDataTable("select CategoryName, CategoryType from Prod_ProductCategory order by CategoryID")
+                    OnWindow("frmProductList",
+                        Sub(l)
+                            Dim g As beldeLio.NetGrid = Grid(l, "grd")
+                            g.CurrentRowIndex = g.Find("ProductCode", "P1")
+                            OnWindow("frmProduct",
+                                Sub(d)
+                                    sEnabled = Editor(d, "txtSafetyStockLevel").Enabled & "," & Editor(d, "txtProductInventory").Enabled
+                                    Editor(d, "txtCategoryID").EditorValue = "钟点房"
+                                    sEnabled &= "," & Editor(d, "txtSafetyStockLevel").Enabled
+                                    Editor(d, "txtCategoryID").EditorValue = "饮料"
+                                    Editor(d, "txtSafetyStockLevel").EditorValue = "8"
+                                    Editor(d, "txtProductName").EditorValue = ""
+                                    Save(d)
+                                    Editor(d, "txtProductName").EditorValue = "可乐"
+                                    Save(d)
+                                End Sub,
+                                Sub() ClickTool(l, "CtlToolBar1", "pdModify"))
+                        End Sub,
+                        Sub() oApp.UR.Funcs.Find("pdProductList").Execute(oApp.MainForm, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
+                    tProduct = oApp.DB.GetDataTable("select SafetyStockLevel, CategoryID from Prod_Product where ProductID=1")
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"产品名称不能为空！", "商品修改成功!"}, oAnswerer.Texts.Take(2))
+        End Using
+        Assert.Equal("普通商品,计时项目", sChoices)
+        Assert.Equal("饮料:0|钟点房:1", String.Join("|", tCategory.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & ":" & r(1))))
+        Assert.Equal("True,True,False", sEnabled)
+        Assert.Equal("8:1", CDec(tProduct.Rows(0)(0)).ToString("0.##") & ":" & tProduct.Rows(0)(1))
+    End Sub
 End Class

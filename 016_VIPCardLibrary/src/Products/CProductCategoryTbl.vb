@@ -30,6 +30,8 @@ Namespace Products
             AddField("CategoryNote", "备注", MyDataCategory.General)
             AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
+            Fields("CategoryType").ComboBoxFillItems.Add(Enums.lbeCategoryType.Normal, "普通商品")
+            Fields("CategoryType").ComboBoxFillItems.Add(Enums.lbeCategoryType.OverTime, "计时项目")
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase
