@@ -7,7 +7,7 @@ Imports VIPCardLibrary
 ''' </summary>
 Public Class Issue20ProductTests
     ''' <summary>Logs on, adds two products (P1 可乐, P2 雪碧 in category 1), runs the menu key and, once its window of type sForm shows, oAct on it; returns the exception met.</summary>
-    Private Shared Function RunJob(ByVal sKey As String, ByVal sForm As String, ByVal oAct As Action(Of Form, TVIPCardApplication)) As Exception
+    Private Shared Function RunJob(ByVal sKey As String, ByVal sForm As String, ByVal oAct As Action(Of Form, TVIPCardApplication), ParamArray ByVal aSql As String()) As Exception
         Return StartTests.RunMain(
             Sub(oLogin, oApp)
                 oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
@@ -16,6 +16,9 @@ Public Class Issue20ProductTests
                 oApp.DB.ExecSql("insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice) values (1, 1, 1, 'P1', '可乐', 1, 10)")
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice) values (2, 1, 1, 'P2', '雪碧', 1, 5.5)")
+                For Each s As String In aSql
+                    oApp.DB.ExecSql(s)
+                Next
                 Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
                 Try
                     OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
@@ -87,6 +90,32 @@ Public Class Issue20ProductTests
             Assert.Empty(oAnswerer.Texts)
         End Using
         Assert.Equal("0:;1:P2;", sFound)
+    End Sub
+
+    ''' <summary>pdSetList: two stored sets, each picked in the list, show their own lines (an unknown code typed into a set refused).</summary>
+    <Fact>
+    Public Sub pdSetList_PickedSetShowsItsStoredLines()
+        Dim sShown As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("pdSetList", "frmProductSet",
+                Sub(f, oApp)
+                    Dim h As beldeLio.NetGrid = Grid(f, "grdHeader"), g As beldeLio.NetGrid = Grid(f, "grdDetail")
+                    For Each sSet As String In {"午餐", "双饮", "午餐"}
+                        h.CurrentRowIndex = h.Find("ProductName", sSet)
+                        Application.DoEvents()
+                        sShown &= sSet & ":" & Shown(g, "ProductName") & ":" & Shown(g, "Qty") & ";"
+                    Next
+                    g.OnCellValidating(New beldeLio.lbnCommon.ValidatingCellEventArgs(g, g.Rows.Count - 1, g.Columns("ProductCode").ColumnIndex, "PX"))
+                End Sub,
+                "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, ProductType, CategoryID, SalePrice) values (3, 1, 1, 'S1', '双饮', 1, 1, 15.5)",
+                "insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, ProductType, CategoryID, SalePrice) values (4, 1, 1, 'S2', '午餐', 1, 1, 20)",
+                "insert into Prod_ProductSetProduct (SetProductID, ProductID, Qty, SalesAmount) values (3, 1, 1, 10)",
+                "insert into Prod_ProductSetProduct (SetProductID, ProductID, Qty, SalesAmount) values (3, 2, 1, 5.5)",
+                "insert into Prod_ProductSetProduct (SetProductID, ProductID, Qty, SalesAmount) values (4, 1, 2, 20)")
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+            Assert.Equal({"产品编号：PX 不存在！"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("午餐:可乐,:2,;双饮:可乐,雪碧,:1,1,;午餐:可乐,:2,;", sShown)
     End Sub
 
     ''' <summary>The edit form's save button (its DataAction AC).</summary>

@@ -79,6 +79,13 @@ Namespace Products
             Return New CProductSetProductRecord(Me)
         End Function
 
+        ''' <summary>The owner's current set: its stored lines (none for a new set) into Rows and the grid.</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal bAppend As Boolean)
+            SyncOwner()
+            LoadFromTable()
+            MyBase.FillGrid(grd, bAppend)
+        End Sub
+
         ''' <summary>The grid keeps the set's products with their code, name and price (from the product table).</summary>
         Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
             Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",(select ProductCode from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as ProductCode,(select ProductName from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as ProductName,(select SalePrice from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as SalePrice"
