@@ -169,4 +169,36 @@ Public Class Issue20ProductTests
         Assert.Equal("True,True,False", sEnabled)
         Assert.Equal("8:1", CDec(tProduct.Rows(0)(0)).ToString("0.##") & ":" & tProduct.Rows(0)(1))
     End Sub
+
+    ''' <summary>wmWKType: a position's shop is chosen from the shops (分店 of two) and saved, painted by name in the list, which hides the internal columns.</summary>
+    <Fact>
+    Public Sub wmWKType_ShopChosenFromTheShops_InternalColumnsHidden()
+        Dim sChoices As String = "", tPosi As DataTable = Nothing, sColumns As String = "", sShop As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = RunJob("wmWKType", "frmWKTypeList",
+                Sub(f, oApp)
+                    OnWindow("frmTableEdit",
+                        Sub(d)
+                            Dim cb As ComboBox = d.Controls.Find("txtShopID", True)(0).Controls.OfType(Of ComboBox)().First()
+                            sChoices = String.Join(",", cb.Items.Cast(Of Object)())
+                            Editor(d, "txtPosiName").EditorValue = "技师"
+                            Editor(d, "txtShopID").EditorValue = "分店"
+                            Save(d)
+                        End Sub,
+                        Sub() ClickTool(f, "CtlToolBar1", "AddNew"))
+                    tPosi = oApp.DB.GetDataTable("select ShopID, RegisterID from HR_WKType where PosiName='技师'")
+                    Dim g As beldeLio.NetGrid = Grid(f, "grd")
+                    sColumns = String.Join(",", Enumerable.Range(0, g.Columns.Count).Select(Function(i) g.Columns(i)).Where(Function(c) c.Visible).Select(Function(c) c.Text))
+                    Dim e As New beldeLio.lbnCommon.NetGridCellFormattingArgs(g.Rows(g.Find("PosiName", "技师"))("ShopID"), g.Rows(g.Find("PosiName", "技师"))("ShopID").Value)
+                    g.OnCellFormatting(g, e)
+                    sShop = CStr(e.Value)
+                End Sub,
+                "insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID, ShopOwnerUserID) values (2, 1, '分店', 1, 1)")
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        End Using
+        Assert.Equal("总店,分店", sChoices)
+        Assert.Equal("2:1", tPosi.Rows(0)(0) & ":" & tPosi.Rows(0)(1))
+        Assert.Equal("职位编号,店铺,职位名称", sColumns)
+        Assert.Equal("分店", sShop)
+    End Sub
 End Class

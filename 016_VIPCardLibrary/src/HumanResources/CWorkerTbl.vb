@@ -124,11 +124,12 @@ Namespace HumanResources
         Public Sub New(ByVal oApp As TApplicationBase)
             MyBase.New(oApp, "HR_WKType", "职位")
             AddField("PosiID", "职位编号", MyDataCategory.Identity, True)
-            AddField("RegisterID", "注册号", MyDataCategory.Integer)
+            AddField("RegisterID", "注册号", MyDataCategory.Integer).ShowInGrid = False
             AddField("ShopID", "店铺", MyDataCategory.Integer)
             AddField("PosiName", "职位名称", MyDataCategory.General)
-            AddField("DeleteFlag", "删除", MyDataCategory.Flag)
-            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+            AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
+            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
+            Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
         End Sub
 
         ''' <summary>The positions of the shop and the common ones (key PosiID, text PosiName); every shop's when nShopID is 0.</summary>
