@@ -231,7 +231,7 @@ Public Class frmPurchOrderList
 
         ElseIf InStr(e.Func.KeyValue, "Rejected", CompareMethod.Text) > 0 Then
             Me.m_PurchOrderHeaderTbl.DataChanged = False
-            objFrmUse = New frmRejectedPurchOrder(VIPCardLibrary.Enums.lbePurchOrderType.Adjust)
+            objFrmUse = New frmRejectedPurchOrder(VIPCardLibrary.Enums.lbePurchOrderType.采购单)
             If objFrmUse.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Me.CtlDataNavigate1.RefreshEnquiry()
                 Me.m_PurchOrderHeaderTbl.DataChanged = False
