@@ -98,12 +98,22 @@ Namespace Printing
 		End Sub
 	End Class
 
-	''' <summary>A transfer order: its header fields and its lines.</summary>
+	''' <summary>An order (a transfer order from the transfer screens, any order from the order list): its header fields and its lines under its type's title.</summary>
 	Public Class RptPurchAdjustOrder : Inherits RptTablePrint
 		Public Sub New(ByVal oRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord, ByVal bFromEnquiry As Boolean)
-			MyBase.New("调拨单", oRecord.PurchOrderDetailTbl, VIPCardLibrary.Enums.lbePrinterCateg.PurchasePrinter)
+			MyBase.New(GetOrderTypeText(oRecord.OrderType), oRecord.PurchOrderDetailTbl, VIPCardLibrary.Enums.lbePrinterCateg.PurchasePrinter)
 			AddRecordLines(oRecord)
 		End Sub
+		Private Shared Function GetOrderTypeText(ByVal eOrderType As VIPCardLibrary.Enums.lbePurchOrderType) As String
+			Select Case eOrderType
+				Case VIPCardLibrary.Enums.lbePurchOrderType.Order
+					Return "采购单"
+				Case VIPCardLibrary.Enums.lbePurchOrderType.Returnment
+					Return "采购退货单"
+				Case Else
+					Return "调拨单"
+			End Select
+		End Function
 	End Class
 End Namespace
 
