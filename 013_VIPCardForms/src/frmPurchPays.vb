@@ -36,6 +36,12 @@ Public Class frmPurchPays
             ' combo text can be mapped back to an ID through this table.
             m_PurchPayTbl.Fields.Item("VendorID").ComboBoxFillItems.AddFrom(.Item("VendorID").ComboBoxFillItems, True)
         End With
+        ' grdPay shows 结款方式 by name (as the paying screens name them: 下单支付, 退还货款, 付款).
+        With m_PurchPayTbl.Fields.Item("PayType").ComboBoxFillItems
+            .Add(VIPCardLibrary.Enums.lbePurchPayType.eCash, "下单支付")
+            .Add(VIPCardLibrary.Enums.lbePurchPayType.ddicPurchCashPayout, "退还货款")
+            .Add(VIPCardLibrary.Enums.lbePurchPayType.VendorPay, "付款")
+        End With
 
         m_VendorPayEnquiryTbl.AdjustTabIndex(0)
     End Sub
@@ -130,10 +136,15 @@ Public Class frmPurchPays
 
     Private Sub pCalcPayTotal()
         With grdPay
+            ' A refund from the vendor (退还货款) counts against the payments, as in the vendor's balance.
+            Dim dPay As Double = 0
+            For i As Integer = 0 To .Rows.UBound
+                dPay += If(CInt(.Rows(i)("PayType").Value) = VIPCardLibrary.Enums.lbePurchPayType.ddicPurchCashPayout, -1, 1) * .Rows(i)("PayAmount").NumericValue
+            Next
             .BeginUpdate()
             .ColumnFooters.Visible = True
             .ColumnFooters.Text("VendorID") = "合计："
-            .ColumnFooters.Text("PayAmount") = CFormat.FormatNumber2(.Columns.Item("PayAmount").CalcTotalVal)
+            .ColumnFooters.Text("PayAmount") = CFormat.FormatNumber2(dPay)
             .ColumnFooters.Text("AdjustAmount") = CFormat.FormatNumber2(.Columns.Item("AdjustAmount").CalcTotalVal)
             .ColumnFooters.Text("TotalPayAmount") = CFormat.FormatNumber2(.Columns.Item("TotalPayAmount").CalcTotalVal)
             .EndUpdate(True)

@@ -42,10 +42,10 @@ Namespace Purchase
         Protected Overrides Function OnGetOrderBySegment(ByVal oFields As TFieldList, ByVal sTableAlias As String) As String
             Return If(sTableAlias = "", "", sTableAlias & ".") & "PayID desc"
         End Function
-        ''' <summary>TotalPayAmount: the pay plus the adjustment.</summary>
+        ''' <summary>TotalPayAmount: the pay plus the adjustment, as the vendor's balance counts it: a refund from the vendor (ddicPurchCashPayout) negative.</summary>
         Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
             Dim p As String = If(sTableAlias = "", "", sTableAlias & ".")
-            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",(" & p & "PayAmount+" & p & "AdjustAmount) as TotalPayAmount"
+            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",(case when " & p & "PayType=" & CInt(lbePurchPayType.ddicPurchCashPayout) & " then -1 else 1 end)*(" & p & "PayAmount+" & p & "AdjustAmount) as TotalPayAmount"
         End Function
 
         ''' <summary>The payments of the current filter into Rows and the grid.</summary>
