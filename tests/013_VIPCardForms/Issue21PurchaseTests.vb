@@ -1,0 +1,191 @@
+Imports System.Linq
+Imports beldeLio
+Imports lbDataAccessHelper.lbnDataAccess
+Imports lbDataAccessHelper.lbnUtilities.Security
+Imports VIPCardLibrary
+Imports VIPCardLibrary.Products
+Imports VIPCardLibrary.Purchase
+
+''' <summary>
+''' Issue 21, items 5–7: the purchase list's 退货 and 打印单据, and finOutPayment's history totals, run from the
+''' logged-on main window (as StartTests gets there) with two products P01, P02 (purchase price 2.85) and
+''' vendors V1, V2; the dialogs are driven through their own buttons, message boxes answered.
+''' </summary>
+Public Class Issue21PurchaseTests
+
+    Private m_DialogError As Exception
+
+    ''' <summary>From the main window: adds the products and vendors, then runs oJob with the product IDs.</summary>
+    Private Sub RunJob(ByVal oJob As Action(Of VIPCardForms.frmMainExtend, TVIPCardApplication, Integer()))
+        Dim oError As Exception = StartTests.RunMain(
+            Sub(oLogin, oApp)
+                oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+                oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+                Assert.True(oLogin.Logon(lbeUserType.eFreeVisitor))
+                Dim nIDs(1) As Integer
+                For i As Integer = 0 To 1
+                    Dim p As CProductTbl.CProductRecord = New CProductTbl(oApp, lbeProductType.Product, False).NewRecord()
+                    p.ProductCode = "P0" & (i + 1) : p.ProductName = p.ProductCode : p.PurchasePrice = 2.85
+                    Assert.True(p.SubmitExtend(False))
+                    nIDs(i) = p.ProductID
+                    Dim v As TRecordBase = New CVendorTbl(oApp).NewRecord()
+                    v.FieldValue("VendorName") = "V" & (i + 1)
+                    Assert.True(v.SubmitExtend(False))
+                Next
+                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                Try
+                    oJob(oMain, oApp, nIDs)
+                    If m_DialogError IsNot Nothing Then Throw New Exception("dialog", m_DialogError)
+                Finally
+                    oMain.ExitApp()
+                End Try
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+    End Sub
+
+    Private Shared Sub RunKey(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String)
+        oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Runs oAction on the next modal window shown (the newest, not a message box), then closes it if still open.</summary>
+    Private Sub OnDialog(ByVal oAction As Action(Of Form))
+        Dim oTimer As New Timer With {.Interval = 100}
+        AddHandler oTimer.Tick,
+            Sub()
+                Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.GetType().Name <> "MessageBoxForm")
+                If f Is Nothing Then Return
+                oTimer.Dispose()
+                Try
+                    oAction(f)
+                Catch ex As Exception
+                    m_DialogError = ex
+                Finally
+                    If f.Visible Then f.Close()
+                End Try
+            End Sub
+        oTimer.Start()
+    End Sub
+
+    Private Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
+        Return CType(f.Controls.Find(sName, True)(0), T)
+    End Function
+
+    ''' <summary>Fills the order form's vendor (V1) and worker (the operator), then clicks 确定.</summary>
+    Private Shared Sub SaveOrder(ByVal f As Form, ByVal oApp As TVIPCardApplication)
+        Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+        Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+        Ctl(Of Button)(f, "btnOK").PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Item 5: InvPurchase 退货 takes a positive quantity as the purchRejected key's return does: P01 × 2 and
+    ''' P02 × 1 are returned (stored as −2, −1) with the total 8.55; 确定 without a vendor is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub InvPurchase_ReturnTakesAPositiveQuantity()
+        Dim oReturn As DataRow() = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            RunJob(
+                Sub(oMain, oApp, p)
+                    RunKey(oApp, oMain, "InvPurchase")
+                    Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().First()
+                    OnDialog(Sub(f)
+                                 CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
+                                 Dim g As NetGrid = Ctl(Of NetGrid)(f, "grdDetail")
+                                 Dim nCol As Integer = g.Columns("QtyOrdered").Index
+                                 Dim e As New lbnCommon.ValidatingCellEventArgs(g, 0, nCol, "2")
+                                 g.OnCellValidating(e)
+                                 If Not e.Cancel Then g.OnCellValidated(New lbnCommon.CellEventArgs(g, 0, nCol))
+                                 Ctl(Of Button)(f, "btnOK").PerformClick()
+                                 SaveOrder(f, oApp)
+                             End Sub)
+                    Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("Rejected").PerformClick()
+                    oReturn = oApp.DB.GetDataTable("select h.OrderType, h.TotalDue, d.QtyOrdered from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by d.PurchaseOrderLineID").Rows.Cast(Of DataRow)().ToArray()
+                End Sub)
+            Assert.Equal({"供应商不能为空！", "要打印当前退货单吗？", "是否继续新增单？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal({"4 8.55 -2", "4 8.55 -1"}, oReturn.Select(Function(r) String.Join(" ", CInt(r(0)), CDec(r(1)).ToString("0.##"), CDec(r(2)).ToString("0.##"))).ToArray())
+    End Sub
+
+    ''' <summary>Item 6: InvPurchase 打印单据 of a purchase order (P01, P02; 确定 without a vendor refused first) is titled 采购单 in the preview.</summary>
+    <Fact>
+    Public Sub InvPurchase_PrintOrderTitlesTheOrdersType()
+        Dim sLines As String() = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            RunJob(
+                Sub(oMain, oApp, p)
+                    RunKey(oApp, oMain, "InvPurchase")
+                    Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().First()
+                    OnDialog(Sub(f)
+                                 CType(f, VIPCardForms.frmPurchOrder).AddProducts({p(0), p(1)})
+                                 Ctl(Of Button)(f, "btnOK").PerformClick()
+                                 SaveOrder(f, oApp)
+                             End Sub)
+                    Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("AddNew").PerformClick()
+                    Dim sTxt As String = IO.Path.Combine(IO.Path.GetTempPath(), "i21_print_" & Guid.NewGuid().ToString("N") & ".txt")
+                    OnDialog(Sub(f)
+                                 Ctl(Of NetPreview.lbPreviewCtl)(f, "vp").ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
+                                 sLines = IO.File.ReadAllLines(sTxt).Select(Function(l) l.Trim()).Where(Function(l) l <> "").ToArray()
+                                 IO.File.Delete(sTxt)
+                             End Sub)
+                    Ctl(Of NetGrid)(oList, "grdHeader").ContextMenuStrip.Items("prPrintOrder").PerformClick()
+                End Sub)
+            Assert.Equal({"供应商不能为空！", "要打印当前采购单吗？", "是否继续新增采购单？"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("采购单", sLines(0))
+        Assert.DoesNotContain(sLines, Function(l) l.Contains("调拨单"))
+    End Sub
+
+    ''' <summary>
+    ''' Item 7: after a return of P01, P02 refunded 2.00 by V1 (purchRejected) and a payment of 3 + 0.20
+    ''' (finOutPayment; 30 more than owed refused first), the history shows 结款方式 by name and totals the
+    ''' net paid as V1's balance counts it: 1.00 paid, 1.20 in all (owed 20 − 5.70 − 1.20 = 13.10).
+    ''' </summary>
+    <Fact>
+    Public Sub FinOutPayment_RefundCountsAgainstThePayments()
+        Dim sTypes As String() = Nothing, sFooters As String() = Nothing, oOwed As Object = Nothing, oTexts As New List(Of String)
+        RunJob(
+            Sub(oMain, oApp, p)
+                oApp.DB.ExecSql("update Purch_Vendor set PayAmount=20 where VendorName='V1'")
+                Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+                    OnDialog(Sub(f)
+                                 CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
+                                 Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "2"
+                                 SaveOrder(f, oApp)
+                             End Sub)
+                    RunKey(oApp, oMain, "purchRejected")
+                    oTexts.AddRange(oAnswerer.Texts)
+                End Using
+                Using oAnswerer As New MsgBoxAnswerer(DialogResult.Yes)
+                    OnDialog(Sub(f)
+                                 Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                                 Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+                                 OnDialog(Sub(d)
+                                              Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+                                              Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "30"
+                                              Ctl(Of Button)(d, "OK_Button").PerformClick()
+                                              Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "3"
+                                              Ctl(Of CtlTextEditor)(d, "txtAdjustAmount").EditorValue = "0.2"
+                                              Ctl(Of Button)(d, "OK_Button").PerformClick()
+                                          End Sub)
+                                 Ctl(Of Button)(f, "btnPay").PerformClick()
+                                 Dim g As NetGrid = Ctl(Of NetGrid)(f, "grdPay")
+                                 sTypes = Enumerable.Range(0, g.Rows.Count).Select(Function(i)
+                                                                                       Dim e As New lbnCommon.NetGridCellFormattingArgs(g.Rows(i)("PayType"), g.Rows(i)("PayType").Value)
+                                                                                       g.OnCellFormatting(g, e)
+                                                                                       Return CStr(e.Value)
+                                                                                   End Function).ToArray()
+                                 sFooters = {g.ColumnFooters.Text("PayAmount"), g.ColumnFooters.Text("TotalPayAmount")}
+                             End Sub)
+                    RunKey(oApp, oMain, "finOutPayment")
+                    oTexts.AddRange(oAnswerer.Texts)
+                End Using
+                oOwed = oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)
+            End Sub)
+        Assert.Equal({"要打印当前退货单吗？", "是否继续新增单？", "支付金额〉应付金额！", "真要付款吗？"}, oTexts)
+        Assert.Equal({"付款", "退还货款"}, sTypes)
+        Assert.Equal({"1.00", "1.20"}, sFooters)
+        Assert.Equal(13.1D, CDec(oOwed))
+    End Sub
+End Class
