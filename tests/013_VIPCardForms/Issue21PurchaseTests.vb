@@ -89,7 +89,8 @@ Public Class Issue21PurchaseTests
             RunJob(
                 Sub(oMain, oApp, p)
                     RunKey(oApp, oMain, "InvPurchase")
-                    Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().First()
+                    ' The list just opened (an earlier test's closed list may still be in OpenForms).
+                    Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().Last()
                     OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
                                  Dim g As NetGrid = Ctl(Of NetGrid)(f, "grdDetail")
@@ -116,7 +117,8 @@ Public Class Issue21PurchaseTests
             RunJob(
                 Sub(oMain, oApp, p)
                     RunKey(oApp, oMain, "InvPurchase")
-                    Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().First()
+                    ' The list just opened (an earlier test's closed list may still be in OpenForms).
+                    Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().Last()
                     OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmPurchOrder).AddProducts({p(0), p(1)})
                                  Ctl(Of Button)(f, "btnOK").PerformClick()
