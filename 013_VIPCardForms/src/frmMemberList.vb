@@ -116,6 +116,7 @@ Public Class frmMemberList
         CGridFormat.SetGridReadOnly(grd)
         grd.AllowUserToAddRows = False
         Me.m_MemberMainEnquiry.FillGrid(grd, CInt(nEnquiryStartRowNbr), CInt(nEnquiryEndRowNbr))
+        CGridFormat.AddSelectedColumn(grd)
         If grd.Columns.Contains("State") Then
             grd.Columns("State").ColumnType = NetGridColumnType.Image
             grd.Columns("State").ValueIsImageIdx_Key = True

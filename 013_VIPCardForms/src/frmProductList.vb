@@ -215,6 +215,7 @@ Public Class frmProductList
         CGridFormat.SetGridReadOnly(grd)
 
         m_ProductMainEnquiry.FillGrid(grd, CInt(nEnquiryStartRowNbr), CInt(nEnquiryEndRowNbr))
+        CGridFormat.AddSelectedColumn(grd)
 
         TGridOP.gFormatColumnsFormat(m_ProductMainEnquiry.ProductInventoryTbl, grd)
 

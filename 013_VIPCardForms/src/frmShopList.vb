@@ -133,6 +133,7 @@ Public Class frmShopList
         Call CGridFormat.SetGridReadOnly(grd)
 
         m_ShopTbl.FillGrid(grd, nEnquiryStartRowNbr, nEnquiryEndRowNbr)
+        CGridFormat.AddSelectedColumn(grd)
 
         ' The State value is used as an index or key into grd.ImageList, which is set in
         ' OnMyFormLoad.

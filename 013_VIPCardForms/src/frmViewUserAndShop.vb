@@ -79,6 +79,7 @@ Partial Public Class frmViewUserAndShop
             .Clear()
             CGridFormat.SetGridReadOnly(grd)
             m_UserTbl.FillGrid(grd, nEnquiryStartRowNbr, nEnquiryEndRowNbr)
+            CGridFormat.AddSelectedColumn(grd)
 
             ' The saved row is restored only if it exists on the newly filled page; otherwise no
             ' cell is selected.

@@ -19,6 +19,21 @@ Public Class CGridFormat
     End Sub
 
     ''' <summary>
+    ''' A filled list grid's leading check box column Selected (选择), which the lists' row actions
+    ''' read: the one column the user may tick, every other column read-only.
+    ''' </summary>
+    Public Shared Sub AddSelectedColumn(ByVal grd As NetGrid)
+        grd.ReadOnly = False
+        For c As Integer = 0 To grd.Columns.Count - 1
+            grd.Columns(c).ReadOnly = True
+        Next
+        Dim oColumn As lbnCommon.ExportedColumn = grd.Columns.Insert("Selected", 0)
+        oColumn.Text = "选择"
+        oColumn.ColumnType = NetGridColumnType.CheckBox
+        oColumn.Width = CInt(grd.Columns.DefaultColumnWidth / 2)
+    End Sub
+
+    ''' <summary>
     ''' Sets every row of the check box columns to bChecked: the first column's when
     ''' bNotFirstColumn is False, the other check box columns' when it is True.
     ''' </summary>
