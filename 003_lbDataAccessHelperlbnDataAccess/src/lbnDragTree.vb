@@ -58,7 +58,7 @@ Namespace Global.lbDataAccessHelper.lbnDragTree
         Public Sub Clear()
             m_Nodes.Clear()
         End Sub
-        ''' <summary>Builds the tree: node Name = key, under the node whose key is the parent key.</summary>
+        ''' <summary>Builds the tree: node Name = key, under the first node added with the parent key (also when the node has that key itself, as a product keyed by its ID under the category of that ID).</summary>
         Public Sub LoadTree(ByVal bExpandAll As Boolean, ByVal bSelectFirst As Boolean)
             m_Tree.BeginUpdate()
             m_Tree.Nodes.Clear()
@@ -73,7 +73,7 @@ Namespace Global.lbDataAccessHelper.lbnDragTree
             For Each kv As KeyValuePair(Of ITreeViewMgrTreeNode, TreeNode) In list
                 Dim p As TreeNode = Nothing
                 Dim sParent As String = kv.Key.GetParentNodeKey
-                If sParent <> "" AndAlso sParent <> kv.Value.Name AndAlso made.TryGetValue(sParent, p) Then
+                If sParent <> "" AndAlso made.TryGetValue(sParent, p) AndAlso p IsNot kv.Value Then
                     p.Nodes.Add(kv.Value)
                 Else
                     m_Tree.Nodes.Add(kv.Value)
