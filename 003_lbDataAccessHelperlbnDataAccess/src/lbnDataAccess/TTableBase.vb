@@ -258,12 +258,13 @@ Partial Public Class TTableBase
         Next
         Return ""
     End Function
+    ''' <summary>The rows dated on the days dStart to dEnd, the whole of dEnd included.</summary>
     Public Overridable Function DeleteByDateRange(ByVal dStart As Date, ByVal dEnd As Date) As Boolean
         Dim sField As String = OnGetDateRangeFieldName()
         If sField = "" Then Return False
-        Dim d1 As New TFieldBase("D1", "", MyDataCategory.DateTime) With {.Value = dStart}
-        Dim d2 As New TFieldBase("D2", "", MyDataCategory.DateTime) With {.Value = dEnd}
-        Dim cmd As lbcCommandBase = DB.CreateUpdatingCmd(DB.DeleteHead() & " " & TableName & " where " & sField & " between @D1 and @D2")
+        Dim d1 As New TFieldBase("D1", "", MyDataCategory.DateTime) With {.Value = dStart.Date}
+        Dim d2 As New TFieldBase("D2", "", MyDataCategory.DateTime) With {.Value = dEnd.Date.AddDays(1)}
+        Dim cmd As lbcCommandBase = DB.CreateUpdatingCmd(DB.DeleteHead() & " " & TableName & " where " & sField & " >= @D1 and " & sField & " < @D2")
         cmd.AddParameter(d1)
         cmd.AddParameter(d2)
         cmd.Execute()

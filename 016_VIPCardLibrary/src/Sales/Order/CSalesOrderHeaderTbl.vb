@@ -90,6 +90,10 @@ Namespace Sales.Order
         Protected Overrides Function OnGetOrderBySegment(ByVal oFields As TFieldList, ByVal sTableAlias As String) As String
             Return If(sTableAlias = "", "", sTableAlias & ".") & "OrderID desc"
         End Function
+        ''' <summary>The orders of the range (OrderDate) go.</summary>
+        Protected Overrides Function OnGetDateRangeFieldName() As String
+            Return "OrderDate"
+        End Function
 
         ''' <summary>The order type of the table (new records take it).</summary>
         Public ReadOnly Property OrderType() As lbeSalesOrderType
