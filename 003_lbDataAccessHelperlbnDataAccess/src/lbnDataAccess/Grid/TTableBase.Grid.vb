@@ -23,7 +23,7 @@ Partial Public Class TTableBase
             Return -1
         End Try
     End Function
-    ''' <summary>One grid column per field (named by the field, the field's text as its header); fields not shown get hidden columns.</summary>
+    ''' <summary>One grid column per field (named by the field, the field's text as its header, numeric for a number field); fields not shown get hidden columns.</summary>
     Public Sub EnsureGridColumns(ByVal grd As NetGrid)
         grd.ColumnHeaders.CaptionType = beldeLio.Enums.ColumnCaptionType.NormalCaption
         For i As Integer = 0 To Fields.UBound
@@ -31,6 +31,8 @@ Partial Public Class TTableBase
             If GridColumnIndex(grd, f.Name) < 0 Then
                 Dim c As ExportedColumn = grd.Columns.Add(f.Name, f.Text, 90)
                 If Not f.ShowInGrid OrElse f.Hidden Then c.Visible = False
+                ' A number field's column holds numbers (its format then formats the number, not the text).
+                If f.MyDataCategory = MyDataCategory.Money OrElse f.MyDataCategory = MyDataCategory.Numeric OrElse f.MyDataCategory = MyDataCategory.Integer Then c.DataType = beldeLio.Enums.NetGridDataType.DTNumeric
             End If
         Next
     End Sub
