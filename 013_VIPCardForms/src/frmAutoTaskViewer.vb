@@ -498,7 +498,7 @@ Public Class frmAutoTaskViewer
                     If m_CurRuleStoreValFilterID <> CInt(lbeAutoStoreValRuleFilter.CompletedRuleStoreVal) Then
                         oColumn = grd.Columns.Add("ExecuteNow")
                         With oColumn
-                            .ColumnType = beldeLio.Enums.NetGridColumnType.Image
+                            .ColumnType = beldeLio.Enums.NetGridColumnType.Button
                             .ButtonText = "立即执行"
                             .Text = "立即执行"
                         End With
