@@ -61,10 +61,10 @@ Namespace Enums
         Enabled = 0
         Active = Enabled
         eAccept = Enabled
-        Disabled = 1
+        Disabled = 2
         InActive = Disabled
         eStop = Disabled
-        Locked = 2
+        Locked = 1
     End Enum
 
     Public Enum lbeUserGroupType

@@ -48,7 +48,35 @@ Public Class Issue19RowActionTests
                 aState = Rows(oApp, "select m.CardNo, m.State, d.StoredScoreQty from Sales_Member m join Sales_MemberData d on d.MemberID = m.MemberID order by m.CardNo")
             End Sub)
         Assert.Equal({"赠送积分 不能为空！", "完成：成功 1 / 1"}, aTexts)
-        Assert.Equal({"A001,0,0", "A002,1,10"}, aState)
+        Assert.Equal({"A001,0,0", "A002,2,10"}, aState)
+    End Sub
+
+    ''' <summary>memMemberList: A001 and A002 ticked and 锁定 (State 1); A002 unticked, 启用 the ticked A001 (State 0).</summary>
+    <Fact>
+    Public Sub MemberList_TickedRowsLocked_LockedRowEnabled()
+        Dim aLocked As String() = Nothing, aState As String() = Nothing
+        Dim aTexts As List(Of String) = RunJob("memMemberList", "frmMemberList",
+            Sub(oApp)
+                For Each sCard As String In {"A001", "A002"}
+                    Dim r As Sales.CMemberTbl.CMemberRecord = New Sales.CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsAdded)
+                    r.CardNo = sCard
+                    r.MemberName = "M" & sCard
+                    r.MemberGradeID = 1
+                    r.SubmitExtend(False)
+                Next
+            End Sub,
+            Sub(f, g, oApp)
+                Tick(g, RowOf(g, "CardNo", "A001"))
+                Tick(g, RowOf(g, "CardNo", "A002"))
+                ClickTool(f, "Locked")
+                aLocked = Rows(oApp, "select CardNo, State from Sales_Member order by CardNo")
+                Tick(g, RowOf(g, "CardNo", "A002"))
+                ClickTool(f, "Enabled")
+                aState = Rows(oApp, "select CardNo, State from Sales_Member order by CardNo")
+            End Sub)
+        Assert.Empty(aTexts)
+        Assert.Equal({"A001,1", "A002,1"}, aLocked)
+        Assert.Equal({"A001,0", "A002,1"}, aState)
     End Sub
 
     ''' <summary>urShopManage: of 总店 and 分店, the ticked 分店 is 停用.</summary>
@@ -64,7 +92,7 @@ Public Class Issue19RowActionTests
                 aState = Rows(oApp, "select ShopName, State from Sales_Shop order by ShopID")
             End Sub)
         Assert.Empty(aTexts)
-        Assert.Equal({"总店,0", "分店,1"}, aState)
+        Assert.Equal({"总店,0", "分店,2"}, aState)
     End Sub
 
     ''' <summary>urViewUserAndShop: admin and u2 ticked and 停用: u2 stops, the registration's own admin is left as it is.</summary>
@@ -80,7 +108,7 @@ Public Class Issue19RowActionTests
                 aState = Rows(oApp, "select WorkerNo, State from HR_User order by UserID")
             End Sub)
         Assert.Empty(aTexts)
-        Assert.Equal({"admin,0", "u2,1"}, aState)
+        Assert.Equal({"admin,0", "u2,2"}, aState)
     End Sub
 
     ''' <summary>pdProductList: P1 and P2 ticked and 停用; with nothing ticked, 启用 the current P2.</summary>
@@ -103,7 +131,7 @@ Public Class Issue19RowActionTests
                 aState = Rows(oApp, "select ProductCode, State from Prod_Product order by ProductID")
             End Sub)
         Assert.Empty(aTexts)
-        Assert.Equal({"P1,1", "P2,0"}, aState)
+        Assert.Equal({"P1,2", "P2,0"}, aState)
     End Sub
 
     ''' <summary>opMemberConsume: P001 (ID 1, as category 日用品's ID) sits under 日用品 with P002; a double click on 日用品 adds nothing, on P001 adds it.</summary>

@@ -387,9 +387,9 @@ Namespace Sales
                 Return StrValue("PhoneNo")
             End Function
 
-            ''' <summary>A lost card's state stays as it is.</summary>
+            ''' <summary>A walk-in (FIT) member's state stays as it is.</summary>
             Public Overrides Function CanChangeState() As Boolean
-                Return Not IsFIT() AndAlso State <> lbeMemberState.lbnMSLost AndAlso State <> lbeMemberState.LostMember
+                Return Not IsFIT()
             End Function
 
             ''' <summary>Stores the password's hash (MD5, hex).</summary>
