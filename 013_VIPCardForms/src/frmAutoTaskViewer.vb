@@ -203,6 +203,7 @@ Public Class frmAutoTaskViewer
     ''' after this.
     ''' </summary>
     Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        BackgroundWorker1.CancelAsync()
         SafeRemoveHandlers()
         m_TabPageManager.SafeDispose()
         m_TabPageManager = Nothing
@@ -562,8 +563,7 @@ Public Class frmAutoTaskViewer
 
     ''' <summary>
     ''' Polls every nSleepTime seconds for the life of the form and runs the day's due top-ups once,
-    ''' after the configured time. The loop has no exit condition, so the worker stays busy until
-    ''' the process ends.
+    ''' after the configured time. Closing the form cancels the worker; the loop ends at its next pass.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         'This event handler is where the actual,
@@ -581,7 +581,7 @@ Public Class frmAutoTaskViewer
             ' today.
             oLastDateTime(i) = FormatDate(CDate("01/01/1990"))
         Next
-        While True
+        While Not BackgroundWorker1.CancellationPending
             Dim dNow As Date = Now
             Dim oAutoTasksTimeRecord As VIPCardLibrary.AutoTasks.CAutoTasksTimeTbl.CAutoTasksTimeRecord = g_App.AutoTask.AutoTasksTimeRecord
             ' oLastDateTime(0) holds the date of the last run. A run is started only when top-ups
