@@ -2,7 +2,8 @@ Imports VIPCardLibrary
 
 ''' <summary>
 ''' Hosts a chart report (CDrawPrintBase) on a drawing-engine page control: the report is handed the
-''' page control and drawn on load; the page tool buttons (print, zoom, export) sit above it.
+''' page control and drawn on load; the strip above it holds the page control's tool buttons
+''' (RptPageToolButtons: select and the shape tools).
 ''' </summary>
 Public Class frmCommonDrawPrint
 
