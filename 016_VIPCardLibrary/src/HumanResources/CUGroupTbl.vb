@@ -39,6 +39,8 @@ Namespace HumanResources
 
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
+                FieldValue("RegisterID") = VIPApp.RegisterID
+                FieldValue("ShopID") = VIPApp.OpShopID
             End Sub
 
             Public Property GroupID() As Integer
