@@ -417,8 +417,20 @@ Namespace Global.lbDataAccessHelper.lbnUserRight
             Next
             Return d
         End Function
+        ''' <summary>A node ticked or cleared by the user takes what lies under it along; a ticked node also ticks the nodes above it (an item's menu).</summary>
         Private Sub m_Tree_AfterCheck(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles m_Tree.AfterCheck
-            If Not m_Loading Then Changed = True
+            If m_Loading Then Return
+            Changed = True
+            m_Loading = True
+            For Each n As TreeNode In AllNodes(e.Node.Nodes)
+                n.Checked = e.Node.Checked
+            Next
+            Dim p As TreeNode = e.Node.Parent
+            Do While e.Node.Checked AndAlso p IsNot Nothing
+                p.Checked = True
+                p = p.Parent
+            Loop
+            m_Loading = False
         End Sub
         Private Sub m_Tree_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles m_Tree.AfterSelect
             Dim fn As CFuncTreeNode = TryCast(e.Node, CFuncTreeNode)
