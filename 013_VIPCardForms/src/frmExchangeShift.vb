@@ -37,13 +37,14 @@ Public Class frmExchangeShift
         If oMain IsNot Nothing Then
             oMain.lblUser.Text = "帐号：" & g_App.RegistryInfo.RegAccountID & ",工号：" & g_App.CurrentUser.WorkerNo & ", 姓名: " & g_App.CurrentUser.Name _
                             & "，店面：" & g_App.OpShop.ShopName & "  "
-            ' The menu and the tool bar become the new user's (Logon set the rights they are filtered by).
+            ' The menu, the tool bar and the navigation page become the new user's (Logon set the rights they are filtered by).
             For i As Integer = oMain.MenuStrip.Items.Count - 1 To 0 Step -1
                 If TypeOf oMain.MenuStrip.Items(i).Tag Is lbDataAccessHelper.lbnUserRight.CFunc Then oMain.MenuStrip.Items.RemoveAt(i)
             Next
             oMain.MainMenuCreator.AddMenus(g_App.UR.Funcs, New CMainMenuCreatorArgs(lbeMainMenuCreateOption.ExcludeShortCut))
             oMain.CtlToolBar1.ToolStripCtl.Items.Clear()
             TCommonOperation.gFillCtlToolBar("mnuHomePage", oMain.CtlToolBar1, True)
+            oMain.RefreshNavigateForm()
         End If
         MsgBox("交接班完成，当前操作员：" & g_App.CurrentUser.Name, MsgBoxStyle.Information, g_App.MsgBoxTitle)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -460,6 +460,10 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
             Me.m_NavigateForm.Visible = True
         End If
     End Sub
+    ''' <summary>Shift handover: the navigation page becomes the new user's.</summary>
+    Public Sub RefreshNavigateForm()
+        If Not Me.m_NavigateForm Is Nothing Then Me.m_NavigateForm.RefreshForNewUser()
+    End Sub
     ''' <summary>
     ''' Every call replaces the previous log viewer with a new one.
     ''' </summary>

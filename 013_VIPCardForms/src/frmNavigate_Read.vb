@@ -111,6 +111,15 @@ Public Class frmNavigate_Read
         Call Me.frmNavigate_Load(Me, Nothing)
     End Sub
 
+    ''' <summary>Shift handover: the pages built again for the user now logged on, as after the logon (none shown yet).</summary>
+    Public Sub RefreshForNewUser()
+        Me.m_NavigateHeaderRecord = Nothing
+        Me.UmlEditor.BeginUpdate()
+        Me.UmlEditor.ActivePage.ShapeList.Clear()
+        Me.UmlEditor.EndUpdate(True)
+        Call Me.RefreshMe()
+    End Sub
+
     Public Sub OnMyFormLoad()
         Try
             ' A previous load may have subscribed OnCoreParamChanged, so it is removed first. This
