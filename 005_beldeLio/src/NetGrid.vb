@@ -1,4 +1,4 @@
-Option Strict On
+﻿Option Strict On
 
 Imports System
 Imports System.ComponentModel
@@ -238,6 +238,12 @@ Partial Public Class NetGrid
     ''' </summary>
     Public Sub OnCellFormatting(ByVal sender As Object, ByVal e As NetGridCellFormattingArgs)
         RaiseEvent CellFormatting(sender, e)
+        ' A coded column (its ColumnInfo.Tag formats the keys, e.g. the field with the items' texts)
+        ' shows the text where no handler gave one, so the text is given exactly once.
+        If Not e.FormattingApplied AndAlso e.Cell.Column.ColumnInfo IsNot Nothing Then
+            Dim oFormatter As ICustomFormatter = TryCast(e.Cell.Column.ColumnInfo.Tag, ICustomFormatter)
+            If oFormatter IsNot Nothing Then e.Value = oFormatter.Format("", e.Value, Nothing)
+        End If
     End Sub
 
     ''' <summary>

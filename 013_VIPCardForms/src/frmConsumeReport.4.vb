@@ -221,11 +221,9 @@ Partial Public Class frmConsumeReport
         Return True
     End Function
 
-    ''' <summary>The rows shown in the tab's grid in the print preview, as the enquiry lists print theirs (frmPurchOrdersEnquiry).</summary>
+    ''' <summary>The rows shown in the tab's grid in the print preview, with the texts the grid shows.</summary>
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ShowPreviewForm
-        Dim oEnquiry As TEnquiryBase = CType(CType(GetCtlDataNavigate(nTabIndex), CtlDataNavigate).GetCurEnquiry, TEnquiryBase)
-        oEnquiry.LoadFromGrid(CType(GetNetGrid(nTabIndex), NetGrid), False, lbeRecordState.rsModified)
-        Dim f As New frmCommonPrint(New Printing.RptTablePrint(GetTabPage(nTabIndex).Text, oEnquiry, lbePrinterCateg.表格打印))
+        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), lbePrinterCateg.表格打印))
         f.ShowDialog()
     End Sub
 

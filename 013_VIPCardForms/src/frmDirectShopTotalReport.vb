@@ -355,6 +355,7 @@ Public Class frmDirectShopTotalReport
                         g_App.GridOP.ExportGridToExcel(l_nGrid, True)
                     End If
                 Case 3
+                    ShowPreviewForm(nTabIndex)
             End Select
         Catch e As Exception
             MsgBox(e.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
@@ -530,7 +531,8 @@ Public Class frmDirectShopTotalReport
     End Sub
 
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements VIPCardLibrary.IFormEnquiryReport.ShowPreviewForm
-
+        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
+        f.ShowDialog()
     End Sub
 
     Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String Implements VIPCardLibrary.IFormEnquiryReport.GetUserFilterWhere

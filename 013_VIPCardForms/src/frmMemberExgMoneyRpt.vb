@@ -325,6 +325,8 @@ Partial Public Class frmMemberExgMoneyRpt
                 Case 2
                     grd = CType(GetNetGrid(nCurTabIndex), NetGrid)
                     If grd Is Nothing = False Then g_App.GridOP.ExportGridToExcel(grd, True)
+                Case 3
+                    ShowPreviewForm(nCurTabIndex)
             End Select
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
@@ -509,7 +511,8 @@ Partial Public Class frmMemberExgMoneyRpt
     End Sub
 
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ShowPreviewForm
-
+        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
+        f.ShowDialog()
     End Sub
 
     ''' <summary>

@@ -382,6 +382,8 @@ Public Class frmMemberInvestReport
                     If Not oGrd Is Nothing Then
                         g_App.GridOP.ExportGridToExcel(oGrd, True)
                     End If
+                Case 3
+                    ShowPreviewForm(nTabIndex)
             End Select
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
@@ -571,7 +573,8 @@ Public Class frmMemberInvestReport
     End Sub
 
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ShowPreviewForm
-
+        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
+        f.ShowDialog()
     End Sub
 
     ''' <summary>

@@ -250,6 +250,7 @@ Public Class frmMemberRejectReport
                         g_App.GridOP.ExportGridToExcel(oNetGrid, True)
                     End If
                 Case 2 'btnPrint
+                    ShowPreviewForm(nTabIndex)
             End Select
 
         Catch ex As Exception
@@ -409,7 +410,8 @@ Public Class frmMemberRejectReport
     End Sub
 
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ShowPreviewForm
-
+        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
+        f.ShowDialog()
     End Sub
 
     ''' <summary>

@@ -321,7 +321,7 @@ Partial Public Class frmMemberReport
                         g_App.GridOP.ExportGridToExcel(grd, True)
                     End If
                 Case 3
-
+                    ShowPreviewForm(nTabIndex)
             End Select
 
         Catch ex As Exception

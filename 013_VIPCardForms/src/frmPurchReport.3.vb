@@ -311,6 +311,7 @@ Partial Public Class frmPurchReport
                         g_App.GridOP.ExportGridToExcel(grd, True)
                     End If
                 Case 3  'Print preview
+                    ShowPreviewForm(nTabIndex)
                 Case Else
             End Select
 
@@ -547,7 +548,8 @@ Partial Public Class frmPurchReport
     End Sub
 
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements VIPCardLibrary.IFormEnquiryReport.ShowPreviewForm
-
+        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
+        f.ShowDialog()
     End Sub
 #End Region
 

@@ -59,7 +59,7 @@ Public Class TGridOP
         End If
     End Sub
 
-    ''' <summary>One sheet: the column captions, then each row's shown texts.</summary>
+    ''' <summary>One sheet: the column captions, then each row's shown texts (as the grid paints them, through its CellFormatting).</summary>
     Public Shared Sub WriteGridToExcel(ByVal grd As NetGrid, ByVal sFile As String)
         Dim wb As New NPOI.HSSF.UserModel.HSSFWorkbook()
         Dim sh As NPOI.SS.UserModel.ISheet = wb.CreateSheet("Sheet1")
@@ -74,7 +74,7 @@ Public Class TGridOP
         For r As Integer = 0 To grd.Rows.Count - 1
             Dim oRow As NPOI.SS.UserModel.IRow = sh.CreateRow(r + 1)
             For j As Integer = 0 To oCols.Count - 1
-                oRow.CreateCell(j).SetCellValue(grd.Rows(r)(oCols(j)).DisplayText)
+                oRow.CreateCell(j).SetCellValue(grd.CellFormatedText(r, oCols(j)))
             Next
         Next
         Using fs As New IO.FileStream(sFile, IO.FileMode.Create)

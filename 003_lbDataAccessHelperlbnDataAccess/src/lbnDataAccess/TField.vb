@@ -105,6 +105,7 @@ End Class
 ''' <summary>A field of a table that can be attached to a control and shown in a grid.</summary>
 Public Class TField
     Inherits TFieldBase
+    Implements ICustomFormatter
     Private m_Table As TTableBase
     Private m_BindedControl As TBindedControl
     Private m_ComboBoxFillItems As TIntKeyValueList
@@ -146,6 +147,11 @@ Public Class TField
     End Property
     Public Function HasComboBoxFillItems() As Boolean
         Return m_ComboBoxFillItems IsNot Nothing AndAlso m_ComboBoxFillItems.Count > 0
+    End Function
+    ''' <summary>The item's text of a key (a grid column of this field shows it, see TTableBase.EnsureGridColumns).</summary>
+    Public Function Format(ByVal sFormat As String, ByVal oKey As Object, ByVal oProvider As IFormatProvider) As String Implements ICustomFormatter.Format
+        If HasComboBoxFillItems() AndAlso IsNumeric(oKey) Then Return m_ComboBoxFillItems.GetValue(CInt(oKey))
+        Return Convert.ToString(oKey)
     End Function
     ''' <summary>Asks the table for the list again and refills the attached combo.</summary>
     Public Sub RefreshComboBoxFillItems()

@@ -67,6 +67,41 @@ Namespace Printing
 		End Sub
 	End Class
 
+	''' <summary>
+	''' The rows of a grid as it shows them: its visible columns, each cell's shown text (the text the
+	''' Excel export writes, so coded columns print their names).
+	''' </summary>
+	Public Class RptGridPrint : Inherits RptTablePrint
+		Private ReadOnly m_Grid As beldeLio.NetGrid
+		Private ReadOnly m_Columns As New List(Of Integer)
+
+		Public Sub New(ByVal sTitle As String, ByVal grd As beldeLio.NetGrid, ByVal ePrinterCateg As VIPCardLibrary.Enums.lbePrinterCateg)
+			MyBase.New(sTitle, Nothing, ePrinterCateg)
+			m_Grid = grd
+		End Sub
+
+		Public Overrides Sub OnBeforeDocs()
+			m_Columns.Clear()
+			For c As Integer = 0 To m_Grid.Columns.Count - 1
+				If m_Grid.Columns(c).Visible Then m_Columns.Add(c)
+			Next
+			For Each c As Integer In m_Columns
+				vp.Columns.Add(m_Grid.Columns(c).Name, m_Grid.Columns(c).Text, "<1/" & m_Columns.Count, "<1/1")
+			Next
+		End Sub
+
+		Public Overrides Sub OnPrintBody(ByVal oDrawer As NetPreview.lbnReport.lbcReportDrawer)
+			If m_vp Is Nothing Then Exit Sub
+			Me.BoldReportRow(vp.Columns.Print(NetPreview.lbnReport.lbePrintOption.poPrintText, Nothing))
+			For r As Integer = 0 To m_Grid.Rows.Count - 1
+				For Each c As Integer In m_Columns
+					vp.Columns(m_Grid.Columns(c).Name).Value = m_Grid.CellFormatedText(r, c)
+				Next
+				vp.Columns.Print()
+			Next
+		End Sub
+	End Class
+
 	''' <summary>The purchase orders of the enquiry.</summary>
 	Public Class RptPurchOrdersEnquiry : Inherits RptTablePrint
 		Public Sub New(ByVal oTable As CPurchOrderHeaderTbl, ByVal oForm As frmPurchOrdersEnquiry)
