@@ -102,7 +102,7 @@ Namespace Products
         Public Sub New(ByVal oSalesOrderHeaderTbl As TTableBase)
             MyBase.New(oSalesOrderHeaderTbl.App, oSalesOrderHeaderTbl, "商品销售明细")
             AddColumn("OrderDate", "日期", MyDataCategory.DateTime)
-            AddColumn("ShopID", "店铺", MyDataCategory.Integer)
+            AddColumn("ShopID", "店铺", MyDataCategory.Integer).ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
             AddColumn("CardNo", "卡号", MyDataCategory.General)
             AddColumn("MemberName", "会员", MyDataCategory.General)
             AddColumn("QtyOrdered", "数量", MyDataCategory.Numeric)

@@ -21,7 +21,10 @@ Namespace Purchase
         Public Sub New(ByVal oApp As TApplicationBase, ByVal bLoadFillItems As Boolean)
             Me.New(oApp, lbePurchOrderType.None, bLoadFillItems)
         End Sub
-        ''' <summary>eOrderType: the orders listed (None: all); bLoadFillItems: fill the shop, vendor and worker lists.</summary>
+        ''' <summary>
+        ''' eOrderType: the orders listed (None: all); bLoadFillItems: fill the shop, vendor and worker lists (a table of
+        ''' one order type, as frmPurchReport's, always has them: its CellFormatting reads the coded columns' texts here).
+        ''' </summary>
         Public Sub New(ByVal oApp As TApplicationBase, ByVal eOrderType As lbePurchOrderType, ByVal bLoadFillItems As Boolean)
             MyBase.New(oApp, "Purch_OrderHeader", "采购单")
             m_OrderType = eOrderType
@@ -41,7 +44,14 @@ Namespace Purchase
             AddField("OrderNote", "备注", MyDataCategory.General)
             AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
-            If bLoadFillItems Then
+            With Fields("OrderType").ComboBoxFillItems
+                .Add(lbePurchOrderType.Order, "采购单")
+                .Add(lbePurchOrderType.Adjust, "调拨单")
+                .Add(lbePurchOrderType.Returnment, "退货单")
+                .Add(lbePurchOrderType.AdjustOut, "调出单")
+                .Add(lbePurchOrderType.AdjustIn, "调入单")
+            End With
+            If bLoadFillItems OrElse eOrderType <> lbePurchOrderType.None Then
                 Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
                 Fields("AdjustOutShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
                 Fields("AdjustInShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems

@@ -283,6 +283,7 @@ Namespace Sales
             Next
             Fields("CardNo").TableFieldType = lbeTableFieldType.None
             Fields("MemberName").TableFieldType = lbeTableFieldType.None
+            Fields("ShopID").ComboBoxFillItems = CType(App, TVIPCardApplicationLib).AllShopComboBoxFillItems
             Fields("ClosedTime").ShowInGrid = m_bClosed
             Fields("InterestAmount").ShowInGrid = m_bClosed
             Fields("ClosedAmount").ShowInGrid = m_bClosed

@@ -37,6 +37,23 @@ Namespace Sales
             Return New CMemberStoredValHistoryRecord(Me)
         End Function
 
+        ''' <summary>The rows into the grid, shops and members by name (the lists are read when the rows are first shown).</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+            If Not Fields("ShopID").HasComboBoxFillItems Then Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+            If Not Fields("MemberID").HasComboBoxFillItems Then
+                Dim oMembers As New CMemberTbl(App, False, False)
+                Dim oRec As TRecordBase = oMembers.NewRecord()
+                oRec.FieldValue("RegisterID") = VIPApp.RegisterID
+                Dim t As DataTable = oMembers.GetDataTableByFields(oRec, "RegisterID")
+                If t IsNot Nothing Then
+                    For Each r As DataRow In t.Rows
+                        Fields("MemberID").ComboBoxFillItems.Add(CInt(r("MemberID")), r("MemberName") & "(" & r("CardNo") & ")")
+                    Next
+                End If
+            End If
+            MyBase.FillGrid(grd, nStartRow, nEndRow)
+        End Sub
+
         Public Class CMemberStoredValHistoryRecord
             Inherits TSalesRecord
 

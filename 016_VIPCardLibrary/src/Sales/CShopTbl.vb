@@ -35,6 +35,13 @@ Namespace Sales
             Return New CShopRecord(Me)
         End Function
 
+        ''' <summary>The rows into the grid, the parent shop and the owner by name (the lists are read when the rows are first shown).</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+            If Not Fields("ParentShopID").HasComboBoxFillItems Then Fields("ParentShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+            If Not Fields("ShopOwnerUserID").HasComboBoxFillItems Then Fields("ShopOwnerUserID").ComboBoxFillItems = VIPApp.AllUserComboBoxFillItems
+            MyBase.FillGrid(grd, nStartRow, nEndRow)
+        End Sub
+
         ''' <summary>The tenant's shops (Nothing when it cannot be read).</summary>
         Public Function GetTenantShops(ByVal nRegisterID As Integer) As DataTable
             Dim oRec As TRecordBase = NewRecord()

@@ -17,6 +17,30 @@ Namespace Sys
             AddField("LogDate", "时间", MyDataCategory.DateTime)
             AddField("LogMsg", "内容", MyDataCategory.General)
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+            With Fields("OpType").ComboBoxFillItems
+                .Add(lbeLogOpType.Other, "其他")
+                .Add(lbeLogOpType.SalesOp, "销售")
+                .Add(lbeLogOpType.Consume, "消费")
+                .Add(lbeLogOpType.ConsumeAndIn, "消费充值")
+                .Add(lbeLogOpType.MemberStoreMoney, "会员充值")
+                .Add(lbeLogOpType.MemberJiCi, "会员计次")
+                .Add(lbeLogOpType.会员退货, "会员退货")
+                .Add(lbeLogOpType.lotMemberSign, "会员登记")
+                .Add(lbeLogOpType.QuickAddMemberScore, "快速加积分")
+                .Add(lbeLogOpType.QuickUseMemberScore, "快速扣积分")
+                .Add(lbeLogOpType.QuickMemberUseValue, "快速扣储值")
+                .Add(lbeLogOpType.change_product_inventory, "库存调整")
+                .Add(lbeLogOpType.Modify, "修改")
+                .Add(lbeLogOpType.ConfigLists, "设置")
+                .Add(lbeLogOpType.ExecTask, "执行任务")
+            End With
+        End Sub
+
+        ''' <summary>The rows into the grid, shops and users by name (the lists are read when the rows are first shown).</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+            If Not Fields("ShopID").HasComboBoxFillItems Then Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+            If Not Fields("OpUserID").HasComboBoxFillItems Then Fields("OpUserID").ComboBoxFillItems = VIPApp.AllUserComboBoxFillItems
+            MyBase.FillGrid(grd, nStartRow, nEndRow)
         End Sub
 
         ''' <summary>Writes one log row for the current user, shop and tenant.</summary>

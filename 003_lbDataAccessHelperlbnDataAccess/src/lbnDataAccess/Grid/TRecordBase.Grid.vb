@@ -25,7 +25,8 @@ Partial Public Class TRecordBase
     End Function
     ''' <summary>
     ''' Writes the values into the row's cells named like the fields. Combo fields keep their keys:
-    ''' the forms' CellFormatting handlers show the items' texts.
+    ''' the forms' CellFormatting handlers show the items' texts, or else the grid does through the
+    ''' table's field with the items, which is its column's Tag (NetGrid.OnCellFormatting).
     ''' </summary>
     Public Overridable Sub SetValuesToGridRow(ByVal row As ExportedRow)
         RelatedGridRow = row
@@ -35,6 +36,8 @@ Partial Public Class TRecordBase
             Dim f As TField = Fields(i)
             If TTableBase.GridColumnIndex(grd, f.Name) >= 0 Then
                 row(f.Name).Value = f.Value
+                Dim tf As TField = Table.Fields(f.Name)
+                grd.Columns(f.Name).ColumnInfo.Tag = If(tf.HasComboBoxFillItems, tf, Nothing)
             End If
         Next
     End Sub

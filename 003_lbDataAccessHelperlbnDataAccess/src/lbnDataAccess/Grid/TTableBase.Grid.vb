@@ -23,10 +23,7 @@ Partial Public Class TTableBase
             Return -1
         End Try
     End Function
-    ''' <summary>
-    ''' One grid column per field (named by the field, the field's text as its header); fields not shown get hidden columns.
-    ''' A field with items is the Tag of its column: the grid shows the item's text where no CellFormatting handler gives one.
-    ''' </summary>
+    ''' <summary>One grid column per field (named by the field, the field's text as its header); fields not shown get hidden columns.</summary>
     Public Sub EnsureGridColumns(ByVal grd As NetGrid)
         grd.ColumnHeaders.CaptionType = beldeLio.Enums.ColumnCaptionType.NormalCaption
         For i As Integer = 0 To Fields.UBound
@@ -35,7 +32,6 @@ Partial Public Class TTableBase
                 Dim c As ExportedColumn = grd.Columns.Add(f.Name, f.Text, 90)
                 If Not f.ShowInGrid OrElse f.Hidden Then c.Visible = False
             End If
-            grd.Columns(f.Name).ColumnInfo.Tag = If(f.HasComboBoxFillItems, f, Nothing)
         Next
     End Sub
     ''' <summary>Rows nStartRow..nEndRow (1-based; 0, 0: all) of the current enquiry, replacing the grid's rows.</summary>
