@@ -37,7 +37,7 @@ Public Class Issue15ReportTests
         Next
     End Sub
 
-    Private Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
+    Friend Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
         Put(New CShopTbl(oApp), "RegisterID", 1, "ShopName", "分店", "ParentShopID", 1, "DeleteFlag", 0, "State", 0)
         Dim m(2) As Integer
         For i As Integer = 0 To 2
@@ -142,9 +142,10 @@ Public Class Issue15ReportTests
                                                 Dim p As Form = Application.OpenForms.OfType(Of VIPCardForms.frmCommonPrint)().FirstOrDefault()
                                                 If p Is Nothing OrElse Not p.Visible Then Return
                                                 oTimer.Stop()
-                                                Dim r As Object = p.GetType().GetField("m_PrintBase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p)
-                                                Dim tb As TTableBase = CType(r.GetType().GetField("m_Table", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(r), TTableBase)
-                                                sPrinted = String.Join(",", Enumerable.Range(0, tb.Rows.Count).Select(Function(i) CStr(tb.Rows(i).FieldValue("CardNo"))))
+                                                Dim sTxt As String = IO.Path.GetTempFileName()     ' the preview's text: the rows' cards
+                                                CType(p, VIPCardForms.frmCommonPrint).vp.ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
+                                                sPrinted = String.Join(",", Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(sTxt), "C00\d").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Value))
+                                                IO.File.Delete(sTxt)
                                                 p.Close()
                                             End Sub
                     oTimer.Start()
