@@ -148,7 +148,7 @@ Public Class TField
     Public Function HasComboBoxFillItems() As Boolean
         Return m_ComboBoxFillItems IsNot Nothing AndAlso m_ComboBoxFillItems.Count > 0
     End Function
-    ''' <summary>The item's text of a key (a grid column of this field shows it, see TTableBase.EnsureGridColumns).</summary>
+    ''' <summary>The item's text of a key (a grid column of this field shows it where no CellFormatting handler does, see TRecordBase.SetValuesToGridRow).</summary>
     Public Function Format(ByVal sFormat As String, ByVal oKey As Object, ByVal oProvider As IFormatProvider) As String Implements ICustomFormatter.Format
         If HasComboBoxFillItems() AndAlso IsNumeric(oKey) Then Return m_ComboBoxFillItems.GetValue(CInt(oKey))
         Return Convert.ToString(oKey)
