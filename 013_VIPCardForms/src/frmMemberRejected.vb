@@ -426,7 +426,10 @@ Public Class frmMemberRejected
             Dim oPaymentArgs As New CTermsPaymentArgs(m_OrdHeaderFormula, m_OrdHeaderFormula.SalesOrderHeaderRecord)
             Dim dlgPayment As New frmTermsPayment_Rejected(oPaymentArgs)
             If dlgPayment.ShowDialog() = DialogResult.OK Then
-                ' Reloads the order list so it reflects the quantities just returned.
+                ' Drops the returned lines and order, then reloads the order list so it reflects
+                ' the quantities just returned; entering its row reloads that order's lines.
+                m_RefSalesOrderHRecord = Nothing
+                Call CreateEmptyRejectedOrder(Nothing)
                 Call CtlDataNavigate1.RefreshEnquiry()
 
                 Dim sFuncLogText As String = m_OrdHeaderFormula.MemberRecord.GetSysLogText _
