@@ -139,6 +139,9 @@ Public Class frmMemberStoreValue
                 Case lbeMemberStoreMode.批量充值
 
                     Me.m_RemovedTabPage = Me.TabPage1
+                    ' The remaining page is selected before the selected one goes: under Mono,
+                    ' removing the selected page leaves the tab control showing no page.
+                    Me.TabControl1.SelectedTab = Me.TabPage2
                     Me.TabControl1.TabPages.RemoveAt(0)
                 Case Else
                     Me.m_RemovedTabPage = Nothing
