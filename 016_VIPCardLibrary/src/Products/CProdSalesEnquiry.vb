@@ -92,7 +92,7 @@ Namespace Products
         End Function
     End Class
 
-    ''' <summary>The sales order lines of one product (ProductRecord) with the order's date, shop and member (b).</summary>
+    ''' <summary>The sales order lines of one product (ProductRecord) with the order's date, shop and member (b) and the line's product.</summary>
     Public Class CProdSalesOrderDetailEnquiry
         Inherits TProdSqlEnquiry
 
@@ -105,6 +105,8 @@ Namespace Products
             AddColumn("ShopID", "店铺", MyDataCategory.Integer)
             AddColumn("CardNo", "卡号", MyDataCategory.General)
             AddColumn("MemberName", "会员", MyDataCategory.General)
+            AddColumn("ProductCode", "商品代码", MyDataCategory.General)
+            AddColumn("ProductName", "商品名称", MyDataCategory.General)
             AddColumn("QtyOrdered", "数量", MyDataCategory.Numeric)
             AddColumn("LineAmountDiscount", "金额", MyDataCategory.Money)
         End Sub
@@ -112,7 +114,7 @@ Namespace Products
         Protected Overrides Function OnGetInnerSql(ByVal sWhere As String) As String
             Dim w As String = CProdSalesTotalByMonthEnquiry.SalesLinesWhere(MainTable, VIPApp.RegisterID)
             If ProductRecord IsNot Nothing Then w = MergeWhere_And(w, "d.ProductID=" & ProductRecord.ProductID)
-            Return "select a.OrderDate,a.ShopID,b.CardNo,b.MemberName,d.QtyOrdered,d.LineAmountDiscount" & CProdSalesTotalByMonthEnquiry.SalesLinesFrom(MainTable) &
+            Return "select a.OrderDate,a.ShopID,b.CardNo,b.MemberName,d.ProductCode,d.ProductName,d.QtyOrdered,d.LineAmountDiscount" & CProdSalesTotalByMonthEnquiry.SalesLinesFrom(MainTable) &
                 " left join Sales_Member b on b.MemberID=a.MemberID" & WhereOf(w, sWhere)
         End Function
         Protected Overrides Function OnGetOrderColumns() As String
