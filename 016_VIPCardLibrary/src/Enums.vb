@@ -442,14 +442,15 @@ Namespace Enums
         SCSPT_VIPMsgCount = lbeShopDataType.lbsdStoredMsgCount
     End Enum
 
+    ''' <summary>Reasons of a balance change that no order type names: ReasonID also holds order types (lbeSalesOrderType), so these come after them.</summary>
     Public Enum lbeStoredValReasonID
-        MemberOp_AddScore = 0
-        MemberOp_AddZeroScore = 1
-        MemberOp_AddStoredVal = 2
-        MemberOp_AddZeroStoredVal = 3
-        MemberOp_AutoUpgrade = 4
-        MemberOp_SendCount = 5
-        礼品兑换 = 6
+        MemberOp_AddScore = 100
+        MemberOp_AddZeroScore = 101
+        MemberOp_AddStoredVal = 102
+        MemberOp_AddZeroStoredVal = 103
+        MemberOp_AutoUpgrade = 104
+        MemberOp_SendCount = 105
+        礼品兑换 = 106
         sr_Point = MemberOp_AddScore
         sr_StoredVal = MemberOp_AddStoredVal
         会员升级 = MemberOp_AutoUpgrade

@@ -69,7 +69,7 @@ Public Class Issue19CodedColumnTests
 
     ''' <summary>
     ''' frmMemberReport's 积分变动统计: its handler finds no list (the form's order table has none), the grid shows
-    ''' the shops and members by name; a card that no member holds lists nothing.
+    ''' the shops, members and reasons by name; a card that no member holds lists nothing.
     ''' </summary>
     <Fact>
     Public Sub ReportTab_ShopsAndMembersByName_WhereTheFormsHandlerFindsNoList()
@@ -82,9 +82,12 @@ Public Class Issue19CodedColumnTests
                 Click(f, "CtlPrintButtons5", "查询")
                 Assert.Empty(Col(f, "grd5", "ShopID"))
                 Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = ""
+                ' ReasonID holds an order type (an order's change) or a member operation's reason.
+                VIPCardForms.g_App.DB.ExecSql("update Sales_MemberStoredValHistory set ReasonID = case when ShopID = 2 then " & CInt(VIPCardLibrary.Enums.lbeStoredValReasonID.MemberOp_AddScore) & " else " & CInt(VIPCardLibrary.Enums.lbeSalesOrderType.Consume) & " end")
                 Click(f, "CtlPrintButtons5", "查询")
                 Assert.Equal({"总店", "分店", "总店"}, Col(f, "grd5", "ShopID"))
                 Assert.Equal({"甲(C001)", "乙(C002)", "甲(C001)"}, Col(f, "grd5", "MemberID"))
+                Assert.Equal({"消费", "赠送积分", "消费"}, Col(f, "grd5", "ReasonID"))
             End Sub))
     End Sub
 

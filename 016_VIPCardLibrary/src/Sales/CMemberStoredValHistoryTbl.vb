@@ -37,8 +37,20 @@ Namespace Sales
             Return New CMemberStoredValHistoryRecord(Me)
         End Function
 
-        ''' <summary>The rows into the grid, shops and members by name (the lists are read when the rows are first shown).</summary>
+        ''' <summary>The rows into the grid, shops, members and reasons by name (the lists are read when the rows are first shown).</summary>
         Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+            If Not Fields("ReasonID").HasComboBoxFillItems Then
+                With Fields("ReasonID").ComboBoxFillItems
+                    .AddFrom(New Order.CSalesOrderHeaderTbl(App).Fields("OrderType").ComboBoxFillItems)
+                    .Add(lbeStoredValReasonID.MemberOp_AddScore, "赠送积分")
+                    .Add(lbeStoredValReasonID.MemberOp_AddZeroScore, "积分清零")
+                    .Add(lbeStoredValReasonID.MemberOp_AddStoredVal, "赠送储值")
+                    .Add(lbeStoredValReasonID.MemberOp_AddZeroStoredVal, "储值清零")
+                    .Add(lbeStoredValReasonID.MemberOp_AutoUpgrade, "会员自动升级")
+                    .Add(lbeStoredValReasonID.MemberOp_SendCount, "赠送次数")
+                    .Add(lbeStoredValReasonID.礼品兑换, "礼品兑换")
+                End With
+            End If
             If Not Fields("ShopID").HasComboBoxFillItems Then Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
             If Not Fields("MemberID").HasComboBoxFillItems Then
                 Dim oMembers As New CMemberTbl(App, False, False)
