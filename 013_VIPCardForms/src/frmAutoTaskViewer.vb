@@ -203,7 +203,6 @@ Public Class frmAutoTaskViewer
     ''' after this.
     ''' </summary>
     Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        BackgroundWorker1.CancelAsync()
         SafeRemoveHandlers()
         m_TabPageManager.SafeDispose()
         m_TabPageManager = Nothing
@@ -563,7 +562,7 @@ Public Class frmAutoTaskViewer
 
     ''' <summary>
     ''' Polls every nSleepTime seconds for the life of the form and runs the day's due top-ups once,
-    ''' after the configured time. Closing the form cancels the worker; the loop ends at its next pass.
+    ''' after the configured time. The loop ends at its next pass once the form is disposed (closed, or gone with the main window).
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         'This event handler is where the actual,
@@ -581,7 +580,7 @@ Public Class frmAutoTaskViewer
             ' today.
             oLastDateTime(i) = FormatDate(CDate("01/01/1990"))
         Next
-        While Not BackgroundWorker1.CancellationPending
+        While Not IsDisposed
             Dim dNow As Date = Now
             Dim oAutoTasksTimeRecord As VIPCardLibrary.AutoTasks.CAutoTasksTimeTbl.CAutoTasksTimeRecord = g_App.AutoTask.AutoTasksTimeRecord
             ' oLastDateTime(0) holds the date of the last run. A run is started only when top-ups
