@@ -99,6 +99,10 @@ Public Class StartTests
         IO.File.Copy(TestDB.SourceFile("Menus", "FuncList.mnu"), IO.Path.Combine(sMenus, "FuncList.mnu"), True)
         Dim oError As Exception = Nothing
         fApp.SetValue(Nothing, Nothing)
+        ' A window that an earlier test left open (closed but never disposed) must not be taken for this test's.
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            f.Dispose()
+        Next
         Try
             Using oTimer As New Timer With {.Interval = 300}
                 AddHandler oTimer.Tick,
