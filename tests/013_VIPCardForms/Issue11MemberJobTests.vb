@@ -356,7 +356,7 @@ Public Class Issue11MemberJobTests
         Assert.Equal("13900000001", sPhone)
     End Sub
 
-    Private Shared Function AllNodes(ByVal oNodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+    Friend Shared Function AllNodes(ByVal oNodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return oNodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
@@ -447,7 +447,7 @@ Public Class Issue11MemberJobTests
         Assert.Equal(1, nRows)
     End Sub
 
-    Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
+    Friend Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
         CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
         Application.DoEvents()
     End Sub

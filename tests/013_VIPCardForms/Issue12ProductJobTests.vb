@@ -28,7 +28,7 @@ Public Class Issue12ProductJobTests
     End Function
 
     ''' <summary>Runs oOpen (which may show the window modally) and, once a window of type sForm shows, oAct on it, then closes it.</summary>
-    Private Shared Sub OnWindow(ByVal sForm As String, ByVal oAct As Action(Of Form), ByVal oOpen As Action)
+    Friend Shared Sub OnWindow(ByVal sForm As String, ByVal oAct As Action(Of Form), ByVal oOpen As Action)
         Dim oError As Exception = Nothing, bDone As Boolean = False
         Using oTimer As New Timer With {.Interval = 300}
             AddHandler oTimer.Tick,
@@ -74,10 +74,10 @@ Public Class Issue12ProductJobTests
         g.OnCellValidated(New beldeLio.lbnCommon.CellEventArgs(g, nRow, nCol))
     End Sub
     ''' <summary>The edit form's save button (its DataAction AC).</summary>
-    Private Shared Sub Save(ByVal d As Form)
+    Friend Shared Sub Save(ByVal d As Form)
         CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction).ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
     End Sub
-    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
+    Friend Shared Function Editor(ByVal f As Form, ByVal sName As String) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
         Return CType(f.Controls.Find(sName, True)(0), lbDataAccessHelper.lbnDataAccess.CtlTextEditor)
     End Function
 

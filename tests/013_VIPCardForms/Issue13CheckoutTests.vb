@@ -298,7 +298,7 @@ Public Class Issue13CheckoutTests
     End Sub
 
     ' ---------- what the jobs share ----------
-    Private Shared Function NewMember(ByVal oApp As TVIPCardApplication, ByVal sCardNo As String, ByVal dValue As Double, ByVal dScore As Double) As CMemberTbl.CMemberRecord
+    Friend Shared Function NewMember(ByVal oApp As TVIPCardApplication, ByVal sCardNo As String, ByVal dValue As Double, ByVal dScore As Double) As CMemberTbl.CMemberRecord
         Dim oRec As CMemberTbl.CMemberRecord = New CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsAdded)
         oRec.CardNo = sCardNo
         oRec.MemberName = "M" & sCardNo
@@ -309,7 +309,7 @@ Public Class Issue13CheckoutTests
         Return oRec
     End Function
 
-    Private Shared Function NewProduct(ByVal oApp As TVIPCardApplication, ByVal sCode As String, ByVal dPrice As Double, Optional ByVal eType As lbeProductType = lbeProductType.Consume) As CProductTbl.CProductRecord
+    Friend Shared Function NewProduct(ByVal oApp As TVIPCardApplication, ByVal sCode As String, ByVal dPrice As Double, Optional ByVal eType As lbeProductType = lbeProductType.Consume) As CProductTbl.CProductRecord
         Dim r As CProductTbl.CProductRecord = New CProductTbl(oApp).NewRecord(lbeRecordState.rsAdded)
         r.ProductCode = sCode
         r.ProductName = "品" & sCode
@@ -322,7 +322,7 @@ Public Class Issue13CheckoutTests
     End Function
 
     ''' <summary>A paid consumption order of two products (stored value), as the payment dialog books it.</summary>
-    Private Shared Sub NewConsumption(ByVal oApp As TVIPCardApplication, ByVal oMember As CMemberTbl.CMemberRecord, ByVal oP1 As CProductTbl.CProductRecord, ByVal n1 As Integer, ByVal oP2 As CProductTbl.CProductRecord, ByVal n2 As Integer)
+    Friend Shared Sub NewConsumption(ByVal oApp As TVIPCardApplication, ByVal oMember As CMemberTbl.CMemberRecord, ByVal oP1 As CProductTbl.CProductRecord, ByVal n1 As Integer, ByVal oP2 As CProductTbl.CProductRecord, ByVal n2 As Integer)
         Dim oTbl As New Sales.Order.CSalesOrderHeaderTbl(oApp, Enums.lbeSalesOrderType.Consume)
         Dim h As Sales.Order.CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = oTbl.NewRecord(lbeRecordState.rsAdded)
         oTbl.CurRecord = h
@@ -353,7 +353,7 @@ Public Class Issue13CheckoutTests
         oApp.DB.CommitTransaction()
     End Sub
 
-    Private Shared Function Scalar(ByVal oApp As TVIPCardApplication, ByVal sql As String) As String
+    Friend Shared Function Scalar(ByVal oApp As TVIPCardApplication, ByVal sql As String) As String
         Return CStr(oApp.DB.GetDataTable(sql).Rows(0)(0) & "")
     End Function
 
@@ -368,7 +368,7 @@ Public Class Issue13CheckoutTests
     End Function
 
     ''' <summary>The form's card reading: its button, the card dialog with the number and OK.</summary>
-    Private Shared Sub ReadCard(ByVal f As Form, ByVal sCardNo As String)
+    Friend Shared Sub ReadCard(ByVal f As Form, ByVal sCardNo As String)
         WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) FillAndClick(g, "txtCardNo", sCardNo, "OK_Button"))
         Click(f, "btnGetCard")
     End Sub
@@ -386,7 +386,7 @@ Public Class Issue13CheckoutTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function Grid(ByVal f As Form, ByVal sName As String) As beldeLio.NetGrid
+    Friend Shared Function Grid(ByVal f As Form, ByVal sName As String) As beldeLio.NetGrid
         Return CType(f.Controls.Find(sName, True)(0), beldeLio.NetGrid)
     End Function
 
@@ -394,17 +394,17 @@ Public Class Issue13CheckoutTests
         Return CType(f.Controls.Find(sName, True)(0), CtlTextEditor)
     End Function
 
-    Private Shared Sub FillAndClick(ByVal f As Form, ByVal sBox As String, ByVal sText As String, ByVal sButton As String)
+    Friend Shared Sub FillAndClick(ByVal f As Form, ByVal sBox As String, ByVal sText As String, ByVal sButton As String)
         f.Controls.Find(sBox, True)(0).Text = sText
         Click(f, sButton)
     End Sub
 
-    Private Shared Sub Click(ByVal f As Form, ByVal sName As String)
+    Friend Shared Sub Click(ByVal f As Form, ByVal sName As String)
         CType(f.Controls.Find(sName, True)(0), Button).PerformClick()
     End Sub
 
     ''' <summary>Once a window of type T shows and is the last window shown (no dialog of its Load still open), does oAct on it (from a timer, as a modal window blocks its caller).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal oAct As Action(Of T), Optional ByVal fReady As Func(Of T, Boolean) = Nothing)
+    Friend Shared Sub WhenShown(Of T As Form)(ByVal oAct As Action(Of T), Optional ByVal fReady As Func(Of T, Boolean) = Nothing)
         Dim oTimer As New Timer With {.Interval = 200}
         s_Timers.Add(oTimer)
         AddHandler oTimer.Tick, Sub()
@@ -421,11 +421,11 @@ Public Class Issue13CheckoutTests
         oTimer.Start()
     End Sub
 
-    ''' <summary>Logs on, runs oBefore (data, and what the job's windows get), runs the menu key, then exits.</summary>
+    ''' <summary>Logs on, runs oBefore (data, and what the job's windows get), runs the menu key (and sNextKey), then oAfter (for a window that docks), then exits.</summary>
     Private Shared s_Error As Exception
     Private Shared ReadOnly s_Timers As New List(Of Timer)
 
-    Private Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication), Optional ByVal sNextKey As String = "") As Exception
+    Friend Shared Function RunJob(ByVal sKey As String, ByVal oBefore As Action(Of TVIPCardApplication), Optional ByVal sNextKey As String = "", Optional ByVal oAfter As Action(Of TVIPCardApplication) = Nothing) As Exception
         s_Error = Nothing
         Return If(StartTests.RunMain(
             Sub(oLogin, oApp)
@@ -438,6 +438,11 @@ Public Class Issue13CheckoutTests
                     oApp.UR.Funcs.Find(k).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
                     Application.DoEvents()
                 Next
+                Try
+                    If oAfter IsNot Nothing Then oAfter(oApp)
+                Catch ex As Exception
+                    s_Error = If(s_Error, ex)
+                End Try
                 oMain.ExitApp()
                 s_Timers.ForEach(Sub(t) t.Dispose())
                 s_Timers.Clear()

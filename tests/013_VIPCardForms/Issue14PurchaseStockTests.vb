@@ -44,7 +44,7 @@ Public Class Issue14PurchaseStockTests
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
     End Sub
 
-    Private Shared Sub RunKey(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String)
+    Friend Shared Sub RunKey(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String)
         oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
         Application.DoEvents()
     End Sub
@@ -68,7 +68,7 @@ Public Class Issue14PurchaseStockTests
         oTimer.Start()
     End Sub
 
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
+    Friend Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
         Return CType(f.Controls.Find(sName, True)(0), T)
     End Function
 

@@ -72,7 +72,7 @@ Public Class Issue15ReportTests
     End Sub
 
     ''' <summary>Starts the program on the data, runs the menu key from the main window, hands its window to oCheck; the message boxes' texts.</summary>
-    Private Shared Function RunReport(Of T As Form)(ByVal sKey As String, ByVal oCheck As Action(Of T)) As List(Of String)
+    Friend Shared Function RunReport(Of T As Form)(ByVal sKey As String, ByVal oCheck As Action(Of T)) As List(Of String)
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oFail As Exception = Nothing
             Dim oError As Exception = StartTests.RunMain(
@@ -97,7 +97,7 @@ Public Class Issue15ReportTests
         End Using
     End Function
 
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
+    Friend Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
         Return CType(f.Controls.Find(sName, True)(0), T)
     End Function
     ''' <summary>Shows the tab (its enquiry is set up on the switch).</summary>
@@ -106,7 +106,7 @@ Public Class Issue15ReportTests
         Application.DoEvents()
     End Sub
     ''' <summary>Clicks the button of the tab's print strip (查询 / 导出Excel / 打印).</summary>
-    Private Shared Sub Click(ByVal f As Form, ByVal sStrip As String, ByVal sText As String)
+    Friend Shared Sub Click(ByVal f As Form, ByVal sStrip As String, ByVal sText As String)
         Ctl(Of Control)(f, sStrip).Controls(0).Controls.OfType(Of Button)().First(Function(b) b.Text = sText).PerformClick()
         Application.DoEvents()
     End Sub

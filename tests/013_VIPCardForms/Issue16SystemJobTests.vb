@@ -13,7 +13,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' </summary>
 Public Class Issue16SystemJobTests
     ''' <summary>Logs admin on, shows the main window, runs oJob on it, exits; returns the error met.</summary>
-    Private Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend), Optional ByRef aTexts As String() = Nothing, Optional ByVal eAnswer As DialogResult = DialogResult.OK) As Exception
+    Friend Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend), Optional ByRef aTexts As String() = Nothing, Optional ByVal eAnswer As DialogResult = DialogResult.OK) As Exception
         Using oAnswerer As New MsgBoxAnswerer(eAnswer)
         Try
         Return StartTests.RunMain(
@@ -40,7 +40,7 @@ Public Class Issue16SystemJobTests
         End Using
     End Function
 
-    Private Shared Sub RunKey(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String)
+    Friend Shared Sub RunKey(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String)
         oApp.UR.Funcs.Find(sKey).Execute(oMain, lbeExecMethod.Normal)
         Application.DoEvents()
     End Sub
@@ -54,7 +54,7 @@ Public Class Issue16SystemJobTests
     End Function
 
     ''' <summary>Runs oAction on the first visible form of type T once it is shown (a modal form opened next).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal oAction As Action(Of T))
+    Friend Shared Sub WhenShown(Of T As Form)(ByVal oAction As Action(Of T))
         Dim oTimer As New Timer With {.Interval = 200}
         AddHandler oTimer.Tick, Sub()
                                     Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
@@ -164,7 +164,7 @@ Public Class Issue16SystemJobTests
         Assert.Contains("urExchangeShift", aAfter)
     End Sub
 
-    Private Shared Function FindNode(ByVal oNodes As TreeNodeCollection, ByVal sText As String) As TreeNode
+    Friend Shared Function FindNode(ByVal oNodes As TreeNodeCollection, ByVal sText As String) As TreeNode
         For Each n As TreeNode In oNodes
             If n.Text = sText Then Return n
             Dim c As TreeNode = FindNode(n.Nodes, sText)
@@ -205,7 +205,7 @@ Public Class Issue16SystemJobTests
         Assert.True(bLogon)
     End Sub
 
-    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As CtlTextEditor
+    Friend Shared Function Editor(ByVal f As Form, ByVal sName As String) As CtlTextEditor
         Return CType(f.Controls.Find(sName, True)(0), CtlTextEditor)
     End Function
 
@@ -263,12 +263,12 @@ Public Class Issue16SystemJobTests
         Assert.Empty(aCovered)
     End Sub
 
-    Private Shared Sub ClickTool(ByVal f As Control, ByVal sKey As String)
+    Friend Shared Sub ClickTool(ByVal f As Control, ByVal sKey As String)
         CType(f.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
         Application.DoEvents()
     End Sub
 
-    Private Shared Function Rows(ByVal oApp As TVIPCardApplication, ByVal sql As String) As String()
+    Friend Shared Function Rows(ByVal oApp As TVIPCardApplication, ByVal sql As String) As String()
         Return oApp.DB.GetDataTable(sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
     End Function
 

@@ -14,19 +14,19 @@ Public Class Issue19CellTests
         Dim aShown As String() = Nothing
         Dim aTexts As List(Of String) = RunJob("opMemberRejected",
             Sub(oApp)
-                Dim oMember As CMemberTbl.CMemberRecord = NewMember(oApp, "C01")
-                NewMember(oApp, "C02")
+                Dim oMember As CMemberTbl.CMemberRecord = Issue13CheckoutTests.NewMember(oApp, "C01", 0, 0)
+                Issue13CheckoutTests.NewMember(oApp, "C02", 0, 0)
                 NewConsumption(oApp, oMember, NewProduct(oApp, "P01", 30), 2, NewProduct(oApp, "P02", 12.5), 1)
                 WhenShown(Of VIPCardForms.frmMemberRejected)(
                     Sub(f)
                         WhenShown(Of VIPCardForms.frmGetMemberRecord)(
                             Sub(g)
                                 g.Controls.Find("txtCardNo", True)(0).Text = "C09"
-                                Click(g, "OK_Button")
+                                Issue13CheckoutTests.Click(g, "OK_Button")
                                 g.Controls.Find("txtCardNo", True)(0).Text = "C01"
-                                Click(g, "OK_Button")
+                                Issue13CheckoutTests.Click(g, "OK_Button")
                             End Sub)
-                        Click(f, "btnGetCard")
+                        Issue13CheckoutTests.Click(f, "btnGetCard")
                         Dim grd As beldeLio.NetGrid = CType(f.Controls.Find("grdDetail", True)(0), beldeLio.NetGrid)
                         Dim c As Integer = grd.Columns("ActualConsumedAmount").Index
                         aShown = Enumerable.Range(0, grd.Rows.Count).Select(Function(r) grd(r, c)).ToArray()
@@ -46,8 +46,8 @@ Public Class Issue19CellTests
         Dim nInk As Integer, sValue As String = "", sOrder As String = "", sGave As String = ""
         Dim aTexts As List(Of String) = RunJob("sysAutoTasks",
             Sub(oApp)
-                NewSchedule(oApp, NewMember(oApp, "C01"), 0)
-                NewSchedule(oApp, NewMember(oApp, "C02"), 30)
+                NewSchedule(oApp, Issue13CheckoutTests.NewMember(oApp, "C01", 0, 0), 0)
+                NewSchedule(oApp, Issue13CheckoutTests.NewMember(oApp, "C02", 0, 0), 30)
             End Sub,
             Sub(oApp)
                 Dim f As Form = Application.OpenForms.OfType(Of VIPCardForms.frmAutoTaskViewer)().First()
@@ -81,16 +81,6 @@ Public Class Issue19CellTests
     End Sub
 
     ' ---------- what the jobs share ----------
-    Private Shared Function NewMember(ByVal oApp As TVIPCardApplication, ByVal sCardNo As String) As CMemberTbl.CMemberRecord
-        Dim oRec As CMemberTbl.CMemberRecord = New CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsAdded)
-        oRec.CardNo = sCardNo
-        oRec.MemberName = "M" & sCardNo
-        oRec.MemberGradeID = 1
-        Assert.True(oRec.SubmitExtend(False))
-        oRec.MemberDataRecord.SaveZeroData()
-        Return oRec
-    End Function
-
     Private Shared Function NewProduct(ByVal oApp As TVIPCardApplication, ByVal sCode As String, ByVal dPrice As Double) As CProductTbl.CProductRecord
         Dim r As CProductTbl.CProductRecord = New CProductTbl(oApp).NewRecord(lbeRecordState.rsAdded)
         r.ProductCode = sCode
@@ -158,10 +148,6 @@ Public Class Issue19CellTests
             GetType(Control).GetMethod(s, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {e})
         Next
         Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Click(ByVal f As Form, ByVal sName As String)
-        CType(f.Controls.Find(sName, True)(0), Button).PerformClick()
     End Sub
 
     ''' <summary>Once a window of type T shows, does oAct on it (from a timer, as a modal window blocks its caller).</summary>

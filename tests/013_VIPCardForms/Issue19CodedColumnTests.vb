@@ -8,43 +8,9 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' the grid paints them, the Excel file and the print preview as written.
 ''' </summary>
 Public Class Issue19CodedColumnTests
-    ''' <summary>Starts the program on the data, runs the menu key, hands its window to oCheck; the message boxes' texts.</summary>
-    Private Shared Function Run(Of T As Form)(ByVal sKey As String, ByVal oCheck As Action(Of T)) As List(Of String)
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oFail As Exception = Nothing
-            Dim oError As Exception = StartTests.RunMain(
-                Sub(oLogin, oApp)
-                    oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
-                    oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
-                    Assert.True(oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor))
-                    Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
-                    Try
-                        Issue15ReportTests.MakeData(oApp)
-                        oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
-                        Application.DoEvents()
-                        oCheck(Application.OpenForms.OfType(Of T)().First())
-                    Catch ex As Exception
-                        oFail = ex
-                    End Try
-                    oMain.ExitApp()
-                End Sub)
-            oError = If(oFail, oError)
-            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString() & String.Join("|", oAnswerer.Texts)))
-            Return oAnswerer.Texts
-        End Using
-    End Function
-
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
-        Return CType(f.Controls.Find(sName, True)(0), T)
-    End Function
-    ''' <summary>Clicks the button of the tab's print strip (查询 / 导出Excel / 打印).</summary>
-    Private Shared Sub Click(ByVal f As Form, ByVal sStrip As String, ByVal sText As String)
-        Ctl(Of Control)(f, sStrip).Controls(0).Controls.OfType(Of Button)().First(Function(b) b.Text = sText).PerformClick()
-        Application.DoEvents()
-    End Sub
     ''' <summary>The column's cells as the grid paints them.</summary>
     Private Shared Function Col(ByVal f As Form, ByVal sGrid As String, ByVal sColumn As String) As String()
-        Dim g As NetGrid = Ctl(Of NetGrid)(f, sGrid)
+        Dim g As NetGrid = Issue15ReportTests.Ctl(Of NetGrid)(f, sGrid)
         Return Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.CellFormatedText(i, g.Columns.IndexOf(sColumn))).ToArray()
     End Function
     ''' <summary>Runs oClick and, once the window of type sFormType shows, hands it to oOnShown and closes it.</summary>
@@ -73,18 +39,18 @@ Public Class Issue19CodedColumnTests
     ''' </summary>
     <Fact>
     Public Sub ReportTab_ShopsAndMembersByName_WhereTheFormsHandlerFindsNoList()
-        Assert.Empty(Run(Of VIPCardForms.frmMemberReport)("rptMemberReport",
+        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmMemberReport)("rptMemberReport",
             Sub(f)
-                Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 5
+                Issue15ReportTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 5
                 Application.DoEvents()
-                Ctl(Of CtlTextEditor)(f, "txtShopID5").EditorValue = ""
-                Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = "C009"
-                Click(f, "CtlPrintButtons5", "查询")
+                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID5").EditorValue = ""
+                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = "C009"
+                Issue15ReportTests.Click(f, "CtlPrintButtons5", "查询")
                 Assert.Empty(Col(f, "grd5", "ShopID"))
-                Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = ""
+                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = ""
                 ' ReasonID holds an order type (an order's change) or a member operation's reason.
                 VIPCardForms.g_App.DB.ExecSql("update Sales_MemberStoredValHistory set ReasonID = case when ShopID = 2 then " & CInt(VIPCardLibrary.Enums.lbeStoredValReasonID.MemberOp_AddScore) & " else " & CInt(VIPCardLibrary.Enums.lbeSalesOrderType.Consume) & " end")
-                Click(f, "CtlPrintButtons5", "查询")
+                Issue15ReportTests.Click(f, "CtlPrintButtons5", "查询")
                 Assert.Equal({"总店", "分店", "总店"}, Col(f, "grd5", "ShopID"))
                 Assert.Equal({"甲(C001)", "乙(C002)", "甲(C001)"}, Col(f, "grd5", "MemberID"))
                 Assert.Equal({"消费", "赠送积分", "消费"}, Col(f, "grd5", "ReasonID"))
@@ -94,7 +60,7 @@ Public Class Issue19CodedColumnTests
     ''' <summary>frmMemberTeamReport has no CellFormatting handler: grade, shop and sex show by name.</summary>
     <Fact>
     Public Sub ListWithoutHandler_GradeShopAndSexByName()
-        Assert.Empty(Run(Of VIPCardForms.frmMemberTeamReport)("rptMemberTeamReport",
+        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmMemberTeamReport)("rptMemberTeamReport",
             Sub(f)
                 Assert.Equal({"C001", "C002", "C003"}, Col(f, "grdMemberTeam", "CardNo"))
                 Assert.Equal({"普通会员", "普通会员", "普通会员"}, Col(f, "grdMemberTeam", "MemberGradeID"))
@@ -107,15 +73,15 @@ Public Class Issue19CodedColumnTests
     <Fact>
     Public Sub ExcelExport_HoldsTheNamesTheGridShows()
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "i19_" & Guid.NewGuid().ToString("N") & ".xls")
-        Dim aTexts As List(Of String) = Run(Of VIPCardForms.frmMemberRejectReport)("rptMemberRejected",
+        Dim aTexts As List(Of String) = Issue15ReportTests.RunReport(Of VIPCardForms.frmMemberRejectReport)("rptMemberRejected",
             Sub(f)
-                Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
-                Click(f, "CtlPrintButtons0", "查询")
+                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
+                Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
                 WhenShown("DialogForm", Sub(d)     ' the save dialog: the file's name, then Save
                                             d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = sFile
                                             d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
                                         End Sub,
-                          Sub() Click(f, "CtlPrintButtons0", "导出Excel"))
+                          Sub() Issue15ReportTests.Click(f, "CtlPrintButtons0", "导出Excel"))
             End Sub)
         Dim oHead, oRow As NPOI.SS.UserModel.IRow
         Using fs As New IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read)
@@ -135,12 +101,12 @@ Public Class Issue19CodedColumnTests
     <Fact>
     Public Sub Print_ShowsTheTabsRowsWithNames()
         Dim aLines As String() = Nothing
-        Assert.Empty(Run(Of VIPCardForms.frmPurchReport)("rptPurchReport",
+        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmPurchReport)("rptPurchReport",
             Sub(f)
-                Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                Issue15ReportTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
                 Application.DoEvents()
-                Ctl(Of CtlTextEditor)(f, "txtShopID1").EditorValue = ""
-                Click(f, "CtlPrintButtons1", "查询")
+                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID1").EditorValue = ""
+                Issue15ReportTests.Click(f, "CtlPrintButtons1", "查询")
                 WhenShown("frmCommonPrint", Sub(p)
                                                 Dim sTxt As String = IO.Path.GetTempFileName()
                                                 CType(p, VIPCardForms.frmCommonPrint).vp.ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
@@ -148,7 +114,7 @@ Public Class Issue19CodedColumnTests
                                                 IO.File.Delete(sTxt)
                                                 p.Close()
                                             End Sub,
-                          Sub() Click(f, "CtlPrintButtons1", "打印"))
+                          Sub() Issue15ReportTests.Click(f, "CtlPrintButtons1", "打印"))
             End Sub))
         Assert.Contains("进货流水", aLines(0))
         Assert.Equal(2, aLines.Length - 1)

@@ -28,7 +28,7 @@ Public Class Issue19RowActionTests
             Sub(f, g, oApp)
                 Tick(g, RowOf(g, "CardNo", "A001"))
                 Tick(g, RowOf(g, "CardNo", "A002"))
-                ClickTool(f, "Disabled")
+                Issue16SystemJobTests.ClickTool(f, "Disabled")
                 Tick(g, RowOf(g, "CardNo", "A001"))
                 WhenShown(Of VIPCardForms.NSales.NMember.frmMemberBatchOpParam)(
                     Sub(d)
@@ -41,10 +41,10 @@ Public Class Issue19RowActionTests
                         Click(d, "OK_Button")
                         d.Close()
                     End Sub)
-                ClickTool(f, "memSendScore")
+                Issue16SystemJobTests.ClickTool(f, "memSendScore")
                 Tick(g, RowOf(g, "CardNo", "A002"))
                 g.CurrentCell = g.Cells(RowOf(g, "CardNo", "A001"), 1)
-                ClickTool(f, "Enabled")
+                Issue16SystemJobTests.ClickTool(f, "Enabled")
                 aState = Rows(oApp, "select m.CardNo, m.State, d.StoredScoreQty from Sales_Member m join Sales_MemberData d on d.MemberID = m.MemberID order by m.CardNo")
             End Sub)
         Assert.Equal({"赠送积分 不能为空！", "完成：成功 1 / 1"}, aTexts)
@@ -68,10 +68,10 @@ Public Class Issue19RowActionTests
             Sub(f, g, oApp)
                 Tick(g, RowOf(g, "CardNo", "A001"))
                 Tick(g, RowOf(g, "CardNo", "A002"))
-                ClickTool(f, "Locked")
+                Issue16SystemJobTests.ClickTool(f, "Locked")
                 aLocked = Rows(oApp, "select CardNo, State from Sales_Member order by CardNo")
                 Tick(g, RowOf(g, "CardNo", "A002"))
-                ClickTool(f, "Enabled")
+                Issue16SystemJobTests.ClickTool(f, "Enabled")
                 aState = Rows(oApp, "select CardNo, State from Sales_Member order by CardNo")
             End Sub)
         Assert.Empty(aTexts)
@@ -88,7 +88,7 @@ Public Class Issue19RowActionTests
             Sub(f, g, oApp)
                 Tick(g, RowOf(g, "ShopName", "分店"))
                 g.CurrentCell = g.Cells(RowOf(g, "ShopName", "总店"), 1)
-                ClickTool(f, "Disabled")
+                Issue16SystemJobTests.ClickTool(f, "Disabled")
                 aState = Rows(oApp, "select ShopName, State from Sales_Shop order by ShopID")
             End Sub)
         Assert.Empty(aTexts)
@@ -104,7 +104,7 @@ Public Class Issue19RowActionTests
             Sub(f, g, oApp)
                 Tick(g, RowOf(g, "WorkerNo", "admin"))
                 Tick(g, RowOf(g, "WorkerNo", "u2"))
-                ClickTool(f, "Stop")
+                Issue16SystemJobTests.ClickTool(f, "Stop")
                 aState = Rows(oApp, "select WorkerNo, State from HR_User order by UserID")
             End Sub)
         Assert.Empty(aTexts)
@@ -123,11 +123,11 @@ Public Class Issue19RowActionTests
             Sub(f, g, oApp)
                 Tick(g, RowOf(g, "ProductCode", "P1"))
                 Tick(g, RowOf(g, "ProductCode", "P2"))
-                ClickTool(f, "Disabled")
+                Issue16SystemJobTests.ClickTool(f, "Disabled")
                 Tick(g, RowOf(g, "ProductCode", "P1"))
                 Tick(g, RowOf(g, "ProductCode", "P2"))
                 g.CurrentCell = g.Cells(RowOf(g, "ProductCode", "P2"), 1)
-                ClickTool(f, "Enabled")
+                Issue16SystemJobTests.ClickTool(f, "Enabled")
                 aState = Rows(oApp, "select ProductCode, State from Prod_Product order by ProductID")
             End Sub)
         Assert.Empty(aTexts)
@@ -159,9 +159,9 @@ Public Class Issue19RowActionTests
                             End Sub)
                         Click(f, "btnGetCard")
                         Dim tv As TreeView = CType(f.Controls.Find("tvLeft", True)(0), TreeView)
-                        Dim oNode As TreeNode = AllNodes(tv.Nodes).First(Function(n) n.Text = "牙刷(P001)")
+                        Dim oNode As TreeNode = Issue11MemberJobTests.AllNodes(tv.Nodes).First(Function(n) n.Text = "牙刷(P001)")
                         sParent = If(oNode.Parent Is Nothing, "", oNode.Parent.Text)
-                        aChildren = AllNodes(tv.Nodes).First(Function(n) n.Text = "日用品").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
+                        aChildren = Issue11MemberJobTests.AllNodes(tv.Nodes).First(Function(n) n.Text = "日用品").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
                         For Each n As TreeNode In {oNode.Parent, oNode}
                             tv.SelectedNode = n
                             f.GetType().GetMethod("tvLeft_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {tv, EventArgs.Empty})
@@ -226,11 +226,6 @@ Public Class Issue19RowActionTests
         Return Enumerable.Range(0, g.Rows.Count).First(Function(i) CStr(g.Rows(i)(sColumn).Value) = sValue)
     End Function
 
-    Private Shared Sub ClickTool(ByVal f As Form, ByVal sKey As String)
-        CType(f.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
-        Application.DoEvents()
-    End Sub
-
     Private Shared Sub Click(ByVal f As Form, ByVal sName As String)
         CType(f.Controls.Find(sName, True)(0), Button).PerformClick()
         Application.DoEvents()
@@ -238,10 +233,6 @@ Public Class Issue19RowActionTests
 
     Private Shared Function Rows(ByVal oApp As TVIPCardApplication, ByVal sql As String) As String()
         Return oApp.DB.GetDataTable(sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray.Select(Function(v) If(TypeOf v Is String, CStr(v), CStr(Val(v)))))).ToArray()
-    End Function
-
-    Private Shared Function AllNodes(ByVal oNodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return oNodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
     Private Shared s_Error As Exception

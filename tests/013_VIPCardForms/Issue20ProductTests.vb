@@ -21,48 +21,13 @@ Public Class Issue20ProductTests
                 Next
                 Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
                 Try
-                    OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
+                    Issue12ProductJobTests.OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
                 Finally
                     oMain.ExitApp()
                 End Try
             End Sub)
     End Function
 
-    ''' <summary>Runs oOpen (which may show the window modally) and, once a window of type sForm shows, oAct on it, then closes it.</summary>
-    Private Shared Sub OnWindow(ByVal sForm As String, ByVal oAct As Action(Of Form), ByVal oOpen As Action)
-        Dim oError As Exception = Nothing, bDone As Boolean = False
-        Using oTimer As New Timer With {.Interval = 300}
-            AddHandler oTimer.Tick,
-                Sub()
-                    Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = sForm AndAlso x.Visible)
-                    If f Is Nothing Then Return
-                    oTimer.Stop()
-                    Try
-                        oAct(f)
-                    Catch ex As Exception
-                        oError = ex
-                    End Try
-                    If Not f.IsDisposed AndAlso f.Visible Then f.Close()
-                    bDone = True
-                End Sub
-            oTimer.Start()
-            oOpen()
-            WaitFor(Function() bDone, 30)
-        End Using
-        If oError IsNot Nothing Then Throw New Exception(sForm, oError)
-        If Not bDone Then Throw New Exception("no " & sForm)
-    End Sub
-
-    Private Shared Sub ClickTool(ByVal f As Form, ByVal sToolBar As String, ByVal sKey As String)
-        CType(f.Controls.Find(sToolBar, True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
-        Application.DoEvents()
-    End Sub
-    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As lbDataAccessHelper.lbnDataAccess.CtlTextEditor
-        Return CType(f.Controls.Find(sName, True)(0), lbDataAccessHelper.lbnDataAccess.CtlTextEditor)
-    End Function
-    Private Shared Function Grid(ByVal f As Form, ByVal sName As String) As beldeLio.NetGrid
-        Return CType(f.Controls.Find(sName, True)(0), beldeLio.NetGrid)
-    End Function
     ''' <summary>The column's cells as shown, joined by ",".</summary>
     Private Shared Function Shown(ByVal g As beldeLio.NetGrid, ByVal sColumn As String) As String
         Return String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)(sColumn).Text))
@@ -75,14 +40,14 @@ Public Class Issue20ProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("pdProductList", "frmProductList",
                 Sub(f, oApp)
-                    Dim g As beldeLio.NetGrid = Grid(f, "grd")
+                    Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd")
                     For Each sName As String In {"芬达", "雪碧"}
-                        OnWindow("frmProductSearchList",
+                        Issue12ProductJobTests.OnWindow("frmProductSearchList",
                             Sub(d)
-                                Editor(d, "txtProductName").EditorValue = sName
+                                Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = sName
                                 CType(d.Controls.Find("btnOK", True)(0), Button).PerformClick()
                             End Sub,
-                            Sub() ClickTool(f, "CtlToolBar1", "pdSearch"))
+                            Sub() Issue11MemberJobTests.ClickTool(f, "CtlToolBar1", "pdSearch"))
                         sFound &= g.Rows.Count & ":" & Shown(g, "ProductCode") & ";"
                     Next
                 End Sub)
@@ -99,7 +64,7 @@ Public Class Issue20ProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("pdSetList", "frmProductSet",
                 Sub(f, oApp)
-                    Dim h As beldeLio.NetGrid = Grid(f, "grdHeader"), g As beldeLio.NetGrid = Grid(f, "grdDetail")
+                    Dim h As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grdHeader"), g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
                     For Each sSet As String In {"午餐", "双饮", "午餐"}
                         h.CurrentRowIndex = h.Find("ProductName", sSet)
                         Application.DoEvents()
@@ -118,11 +83,6 @@ Public Class Issue20ProductTests
         Assert.Equal("午餐:可乐,:2,;双饮:可乐,雪碧,:1,1,;午餐:可乐,:2,;", sShown)
     End Sub
 
-    ''' <summary>The edit form's save button (its DataAction AC).</summary>
-    Private Shared Sub Save(ByVal d As Form)
-        CType(d.Controls.Find("AC", True)(0), lbDataAccessHelper.lbnDataAccess.DataAction).ExecAction(lbDataAccessHelper.lbnDataAccess.lbeButtonType.btSave)
-    End Sub
-
     ''' <summary>pdCategory offers the category types; a 计时项目 category is saved as such. In pdProductList's edit window P1 (饮料, a normal category) takes 安全库存 8 (an empty name refused), and the box is shut for 计时项目.</summary>
     <Fact>
     Public Sub pdCategory_TypesOffered_StockTypedForANormalCategory()
@@ -130,33 +90,33 @@ Public Class Issue20ProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("pdCategory", "frmProductCategoryList",
                 Sub(f, oApp)
-                    OnWindow("frmProductCategory",
+                    Issue12ProductJobTests.OnWindow("frmProductCategory",
                         Sub(d)
                             Dim cb As ComboBox = d.Controls.Find("txtCategoryType", True)(0).Controls.OfType(Of ComboBox)().First()
                             sChoices = String.Join(",", cb.Items.Cast(Of Object)())
-                            Editor(d, "txtCategoryName").EditorValue = "钟点房"
-                            Editor(d, "txtCategoryType").EditorValue = "计时项目"
-                            Save(d)
+                            Issue12ProductJobTests.Editor(d, "txtCategoryName").EditorValue = "钟点房"
+                            Issue12ProductJobTests.Editor(d, "txtCategoryType").EditorValue = "计时项目"
+                            Issue12ProductJobTests.Save(d)
                         End Sub,
-                        Sub() ClickTool(f, "CtlToolBar1", "AddNew"))
+                        Sub() Issue11MemberJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
                     tCategory = oApp.DB.GetDataTable("select CategoryName, CategoryType from Prod_ProductCategory order by CategoryID")
-                    OnWindow("frmProductList",
+                    Issue12ProductJobTests.OnWindow("frmProductList",
                         Sub(l)
-                            Dim g As beldeLio.NetGrid = Grid(l, "grd")
+                            Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(l, "grd")
                             g.CurrentRowIndex = g.Find("ProductCode", "P1")
-                            OnWindow("frmProduct",
+                            Issue12ProductJobTests.OnWindow("frmProduct",
                                 Sub(d)
-                                    sEnabled = Editor(d, "txtSafetyStockLevel").Enabled & "," & Editor(d, "txtProductInventory").Enabled
-                                    Editor(d, "txtCategoryID").EditorValue = "钟点房"
-                                    sEnabled &= "," & Editor(d, "txtSafetyStockLevel").Enabled
-                                    Editor(d, "txtCategoryID").EditorValue = "饮料"
-                                    Editor(d, "txtSafetyStockLevel").EditorValue = "8"
-                                    Editor(d, "txtProductName").EditorValue = ""
-                                    Save(d)
-                                    Editor(d, "txtProductName").EditorValue = "可乐"
-                                    Save(d)
+                                    sEnabled = Issue12ProductJobTests.Editor(d, "txtSafetyStockLevel").Enabled & "," & Issue12ProductJobTests.Editor(d, "txtProductInventory").Enabled
+                                    Issue12ProductJobTests.Editor(d, "txtCategoryID").EditorValue = "钟点房"
+                                    sEnabled &= "," & Issue12ProductJobTests.Editor(d, "txtSafetyStockLevel").Enabled
+                                    Issue12ProductJobTests.Editor(d, "txtCategoryID").EditorValue = "饮料"
+                                    Issue12ProductJobTests.Editor(d, "txtSafetyStockLevel").EditorValue = "8"
+                                    Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = ""
+                                    Issue12ProductJobTests.Save(d)
+                                    Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = "可乐"
+                                    Issue12ProductJobTests.Save(d)
                                 End Sub,
-                                Sub() ClickTool(l, "CtlToolBar1", "pdModify"))
+                                Sub() Issue11MemberJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
                         End Sub,
                         Sub() oApp.UR.Funcs.Find("pdProductList").Execute(oApp.MainForm, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
                     tProduct = oApp.DB.GetDataTable("select SafetyStockLevel, CategoryID from Prod_Product where ProductID=1")
@@ -177,17 +137,17 @@ Public Class Issue20ProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("wmWKType", "frmWKTypeList",
                 Sub(f, oApp)
-                    OnWindow("frmTableEdit",
+                    Issue12ProductJobTests.OnWindow("frmTableEdit",
                         Sub(d)
                             Dim cb As ComboBox = d.Controls.Find("txtShopID", True)(0).Controls.OfType(Of ComboBox)().First()
                             sChoices = String.Join(",", cb.Items.Cast(Of Object)())
-                            Editor(d, "txtPosiName").EditorValue = "技师"
-                            Editor(d, "txtShopID").EditorValue = "分店"
-                            Save(d)
+                            Issue12ProductJobTests.Editor(d, "txtPosiName").EditorValue = "技师"
+                            Issue12ProductJobTests.Editor(d, "txtShopID").EditorValue = "分店"
+                            Issue12ProductJobTests.Save(d)
                         End Sub,
-                        Sub() ClickTool(f, "CtlToolBar1", "AddNew"))
+                        Sub() Issue11MemberJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
                     tPosi = oApp.DB.GetDataTable("select ShopID, RegisterID from HR_WKType where PosiName='技师'")
-                    Dim g As beldeLio.NetGrid = Grid(f, "grd")
+                    Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd")
                     sColumns = String.Join(",", Enumerable.Range(0, g.Columns.Count).Select(Function(i) g.Columns(i)).Where(Function(c) c.Visible).Select(Function(c) c.Text))
                     Dim e As New beldeLio.lbnCommon.NetGridCellFormattingArgs(g.Rows(g.Find("PosiName", "技师"))("ShopID"), g.Rows(g.Find("PosiName", "技师"))("ShopID").Value)
                     g.OnCellFormatting(g, e)

@@ -5,84 +5,12 @@ Imports lbDataAccessHelper.lbnUserRight
 Imports lbDataAccessHelper.lbnDataAccess
 Imports lbDrawEngine
 Imports lbDrawEngine.dorteVel.Shapes
-Imports lbDataAccessHelper.lbnUtilities.Security
 
 ''' <summary>
 ''' Issue 20 (users and groups, shift handover, first-use notice): each job run from the logged-on main
 ''' window as the menu runs it (StartTests.RunMain / ShowMain), message boxes answered OK.
 ''' </summary>
 Public Class Issue20UserTests
-    ''' <summary>Logs admin on, shows the main window, runs oJob on it, exits; returns the error met.</summary>
-    Private Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend), Optional ByRef aTexts As String() = Nothing) As Exception
-        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Try
-                Return StartTests.RunMain(
-                    Sub(oLogin, oApp)
-                        oApp.FileManager.Ini.WriteValue("FirstNavNotice", "NotAppear", "False")
-                        oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
-                        oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
-                        oLogin.Logon(lbeUserType.eFreeVisitor)
-                        Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
-                        Try
-                            oJob(oApp, oMain)
-                        Finally
-                            oMain.ExitApp()
-                            For Each f As Form In Application.OpenForms.OfType(Of VIPCardForms.frmFirstNavNotice)().ToArray()
-                                f.Close()
-                            Next
-                        End Try
-                    End Sub)
-            Finally
-                aTexts = oAnswerer.Texts.ToArray()
-            End Try
-        End Using
-    End Function
-
-    Private Shared Sub RunKey(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String)
-        oApp.UR.Funcs.Find(sKey).Execute(oMain, lbeExecMethod.Normal)
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Runs oAction on the first visible form of type T once it is shown (a modal form opened next).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal oAction As Action(Of T))
-        Dim oTimer As New Timer With {.Interval = 200}
-        AddHandler oTimer.Tick, Sub()
-                                    Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                    If f Is Nothing Then Return
-                                    oTimer.Stop()
-                                    oTimer.Dispose()
-                                    Try
-                                        oAction(f)
-                                    Catch
-                                        f.Close()
-                                        Throw
-                                    End Try
-                                End Sub
-        oTimer.Start()
-    End Sub
-
-    Private Shared Function Editor(ByVal f As Form, ByVal sName As String) As CtlTextEditor
-        Return CType(f.Controls.Find(sName, True)(0), CtlTextEditor)
-    End Function
-
-    Private Shared Sub ClickTool(ByVal f As Control, ByVal sKey As String)
-        CType(f.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).FindToolStripItem(sKey).PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function Rows(ByVal oApp As TVIPCardApplication, ByVal sql As String) As String()
-        Return oApp.DB.GetDataTable(sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
-    End Function
-
-    Private Shared Function FindNode(ByVal oNodes As TreeNodeCollection, ByVal sText As String) As TreeNode
-        For Each n As TreeNode In oNodes
-            If n.Text = sText Then Return n
-            Dim c As TreeNode = FindNode(n.Nodes, sText)
-            If c IsNot Nothing Then Return c
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>A cashier group (GroupID 2) seeing navigation page 1 with the given rights, and its user c1 (password pw).</summary>
     Private Shared Sub AddCashier(ByVal oApp As TVIPCardApplication, ByVal aRights As Integer())
         oApp.DB.ExecSql("insert into HR_UGroup (GroupID, RegisterID, ShopID, GroupName, NavigateIDList) values (2, 1, 1, '收银员', '1')")
@@ -94,7 +22,7 @@ Public Class Issue20UserTests
 
     ''' <summary>Hands the shift over to c1 (the password mistyped first) from the main window (urExchangeShift).</summary>
     Private Shared Sub HandOverToCashier(ByVal oApp As TVIPCardApplication, ByVal oMain As Form)
-        WhenShown(Of VIPCardForms.frmExchangeShift)(
+        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmExchangeShift)(
             Sub(f)
                 f.Controls.Find("txtUserKey", True)(0).Text = "c1"
                 f.Controls.Find("txtPassword", True)(0).Text = "px"
@@ -102,7 +30,7 @@ Public Class Issue20UserTests
                 f.Controls.Find("txtPassword", True)(0).Text = "pw"
                 CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
             End Sub)
-        RunKey(oApp, oMain, "urExchangeShift")
+        Issue16SystemJobTests.RunKey(oApp, oMain, "urExchangeShift")
     End Sub
 
     ''' <summary>
@@ -112,41 +40,41 @@ Public Class Issue20UserTests
     <Fact>
     Public Sub GroupList_NewGroupsAreOfferedInTheUserWindow()
         Dim aTexts As String() = {}, sOffered As String = "", aGroups As String() = {}, aUsers As String() = {}
-        Dim oError As Exception = RunJob(
+        Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                WhenShown(Of VIPCardForms.frmGroupList)(
+                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
                     Sub(oList)
                         For Each s As String In {"收银员", "店长"}
-                            WhenShown(Of VIPCardForms.frmGroup)(
+                            Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroup)(
                                 Sub(f)
-                                    Editor(f, "txtGroupName").EditorValue = s
+                                    Issue16SystemJobTests.Editor(f, "txtGroupName").EditorValue = s
                                     CType(f.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
                                     f.Close()
                                 End Sub)
-                            ClickTool(oList, "AddNew")
+                            Issue16SystemJobTests.ClickTool(oList, "AddNew")
                         Next
                         oList.Close()
                     End Sub)
-                RunKey(oApp, oMain, "urUserGroupList")
-                RunKey(oApp, oMain, "urUserList")
-                WhenShown(Of VIPCardForms.frmUser)(
+                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
+                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserList")
+                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmUser)(
                     Sub(f)
-                        Editor(f, "txtWorkerNo").EditorValue = "u2"
-                        Editor(f, "txtName").EditorValue = "店长甲"
-                        Editor(f, "txtOpShopID").SetEditorSelectedIndex(0)
-                        Editor(f, "txtPassword").EditorValue = "pw"
-                        Editor(f, "txtConfirmPassword").EditorValue = "pw"
+                        Issue16SystemJobTests.Editor(f, "txtWorkerNo").EditorValue = "u2"
+                        Issue16SystemJobTests.Editor(f, "txtName").EditorValue = "店长甲"
+                        Issue16SystemJobTests.Editor(f, "txtOpShopID").SetEditorSelectedIndex(0)
+                        Issue16SystemJobTests.Editor(f, "txtPassword").EditorValue = "pw"
+                        Issue16SystemJobTests.Editor(f, "txtConfirmPassword").EditorValue = "pw"
                         Dim ac As DataAction = CType(f.Controls.Find("AC", True)(0), DataAction)
                         ac.ExecAction(lbeButtonType.btSave)
                         Dim cb As ComboBox = f.Controls.Find("txtGroupID", True)(0).Controls.OfType(Of ComboBox)().First()
                         sOffered = String.Join(",", cb.Items.Cast(Of Object)())
-                        Editor(f, "txtGroupID").SetEditorSelectedIndex(2)
+                        Issue16SystemJobTests.Editor(f, "txtGroupID").SetEditorSelectedIndex(2)
                         ac.ExecAction(lbeButtonType.btSave)
                         If Not f.IsDisposed Then f.Close()
                     End Sub)
-                ClickTool(oMain.GetDockForm("frmUserList"), "AddNew")
-                aGroups = Rows(oApp, "select GroupName, RegisterID, ShopID from HR_UGroup order by GroupID")
-                aUsers = Rows(oApp, "select u.WorkerNo, g.GroupName from HR_User u join HR_UGroup g on g.GroupID = u.GroupID where u.WorkerNo = 'u2'")
+                Issue16SystemJobTests.ClickTool(oMain.GetDockForm("frmUserList"), "AddNew")
+                aGroups = Issue16SystemJobTests.Rows(oApp, "select GroupName, RegisterID, ShopID from HR_UGroup order by GroupID")
+                aUsers = Issue16SystemJobTests.Rows(oApp, "select u.WorkerNo, g.GroupName from HR_User u join HR_UGroup g on g.GroupID = u.GroupID where u.WorkerNo = 'u2'")
             End Sub, aTexts)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Assert.Equal({"系统管理员,1,1", "收银员,1,1", "店长,1,1"}, aGroups)
@@ -162,26 +90,26 @@ Public Class Issue20UserTests
     <Fact>
     Public Sub GroupRights_TickedNodeTakesItsItemsAndItsMenu()
         Dim aMenu As String() = {}, aRights As String() = {}
-        Dim oError As Exception = RunJob(
+        Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 AddCashier(oApp, {1, 11, 12})
-                WhenShown(Of VIPCardForms.frmGroupList)(
+                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
                     Sub(oList)
-                        WhenShown(Of VIPCardForms.frmGroupRights)(
+                        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroupRights)(
                             Sub(f)
                                 Dim oTree As TreeView = CType(f.Controls.Find("DTV", True)(0), DragDropFuncTree).TreeView
-                                FindNode(oTree.Nodes, "系统维护").Checked = True
-                                FindNode(oTree.Nodes, "用户列表").Checked = True
+                                Issue16SystemJobTests.FindNode(oTree.Nodes, "系统维护").Checked = True
+                                Issue16SystemJobTests.FindNode(oTree.Nodes, "用户列表").Checked = True
                                 CType(f.Controls.Find("btnSave", True)(0), Button).PerformClick()
                                 f.Close()
                             End Sub)
                         Dim g As beldeLio.NetGrid = CType(oList.Controls.Find("grd", True)(0), beldeLio.NetGrid)
                         g.CurrentCell = g.Cells(1, 0)
-                        ClickTool(oList, "ugGroupRights")
+                        Issue16SystemJobTests.ClickTool(oList, "ugGroupRights")
                         oList.Close()
                     End Sub)
-                RunKey(oApp, oMain, "urUserGroupList")
-                aRights = Rows(oApp, "select FuncID from HR_UGroupRight where GroupID = 2 and FuncID in (900, 901, 1000, 1001, 1015, 902)")
+                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
+                aRights = Issue16SystemJobTests.Rows(oApp, "select FuncID from HR_UGroupRight where GroupID = 2 and FuncID in (900, 901, 1000, 1001, 1015, 902)")
                 HandOverToCashier(oApp, oMain)
                 Dim oStrip As MenuStrip = CType(oMain.Controls.Find("MenuStrip", True)(0), MenuStrip)
                 aMenu = oStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripItem)()).Select(Function(i) i.Name).ToArray()
@@ -201,7 +129,7 @@ Public Class Issue20UserTests
     <Fact>
     Public Sub ExchangeShift_NavigationPageBecomesTheNewUsers()
         Dim aTexts As String() = {}, sButtons As String = "", bListOpened As Boolean = True
-        Dim oError As Exception = RunJob(
+        Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 AddCashier(oApp, {1, 11, 12, 100, 101, 104})
                 HandOverToCashier(oApp, oMain)
@@ -227,7 +155,7 @@ Public Class Issue20UserTests
     <Fact>
     Public Sub FirstNavNotice_OpensWithinTheScreen()
         Dim aOff As String() = {}, sNotAppear As String = ""
-        Dim oError As Exception = RunJob(
+        Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 Dim oNotice As VIPCardForms.frmFirstNavNotice = Application.OpenForms.OfType(Of VIPCardForms.frmFirstNavNotice)().First()
                 Dim rScreen As Rectangle = Screen.GetBounds(oNotice)

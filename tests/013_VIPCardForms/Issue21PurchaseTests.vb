@@ -43,11 +43,6 @@ Public Class Issue21PurchaseTests
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
     End Sub
 
-    Private Shared Sub RunKey(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String)
-        oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal)
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>Runs oAction on the next modal window shown (the newest, not a message box), then closes it if still open.</summary>
     Private Sub OnDialog(ByVal oAction As Action(Of Form))
         Dim oTimer As New Timer With {.Interval = 100}
@@ -67,15 +62,11 @@ Public Class Issue21PurchaseTests
         oTimer.Start()
     End Sub
 
-    Private Shared Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
-        Return CType(f.Controls.Find(sName, True)(0), T)
-    End Function
-
     ''' <summary>Fills the order form's vendor (V1) and worker (the operator), then clicks 确定.</summary>
     Private Shared Sub SaveOrder(ByVal f As Form, ByVal oApp As TVIPCardApplication)
-        Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
-        Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
-        Ctl(Of Button)(f, "btnOK").PerformClick()
+        Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+        Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+        Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK").PerformClick()
     End Sub
 
     ''' <summary>
@@ -88,20 +79,20 @@ Public Class Issue21PurchaseTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             RunJob(
                 Sub(oMain, oApp, p)
-                    RunKey(oApp, oMain, "InvPurchase")
+                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "InvPurchase")
                     ' The list just opened (an earlier test's closed list may still be in OpenForms).
                     Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().Last()
                     OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
-                                 Dim g As NetGrid = Ctl(Of NetGrid)(f, "grdDetail")
+                                 Dim g As NetGrid = Issue14PurchaseStockTests.Ctl(Of NetGrid)(f, "grdDetail")
                                  Dim nCol As Integer = g.Columns("QtyOrdered").Index
                                  Dim e As New lbnCommon.ValidatingCellEventArgs(g, 0, nCol, "2")
                                  g.OnCellValidating(e)
                                  If Not e.Cancel Then g.OnCellValidated(New lbnCommon.CellEventArgs(g, 0, nCol))
-                                 Ctl(Of Button)(f, "btnOK").PerformClick()
+                                 Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK").PerformClick()
                                  SaveOrder(f, oApp)
                              End Sub)
-                    Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("Rejected").PerformClick()
+                    Issue14PurchaseStockTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("Rejected").PerformClick()
                     oReturn = oApp.DB.GetDataTable("select h.OrderType, h.TotalDue, d.QtyOrdered from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by d.PurchaseOrderLineID").Rows.Cast(Of DataRow)().ToArray()
                 End Sub)
             Assert.Equal({"供应商不能为空！", "要打印当前退货单吗？", "是否继续新增单？"}, oAnswerer.Texts)
@@ -116,22 +107,22 @@ Public Class Issue21PurchaseTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             RunJob(
                 Sub(oMain, oApp, p)
-                    RunKey(oApp, oMain, "InvPurchase")
+                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "InvPurchase")
                     ' The list just opened (an earlier test's closed list may still be in OpenForms).
                     Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().Last()
                     OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmPurchOrder).AddProducts({p(0), p(1)})
-                                 Ctl(Of Button)(f, "btnOK").PerformClick()
+                                 Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK").PerformClick()
                                  SaveOrder(f, oApp)
                              End Sub)
-                    Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("AddNew").PerformClick()
+                    Issue14PurchaseStockTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("AddNew").PerformClick()
                     Dim sTxt As String = IO.Path.Combine(IO.Path.GetTempPath(), "i21_print_" & Guid.NewGuid().ToString("N") & ".txt")
                     OnDialog(Sub(f)
-                                 Ctl(Of NetPreview.lbPreviewCtl)(f, "vp").ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
+                                 Issue14PurchaseStockTests.Ctl(Of NetPreview.lbPreviewCtl)(f, "vp").ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
                                  sLines = IO.File.ReadAllLines(sTxt).Select(Function(l) l.Trim()).Where(Function(l) l <> "").ToArray()
                                  IO.File.Delete(sTxt)
                              End Sub)
-                    Ctl(Of NetGrid)(oList, "grdHeader").ContextMenuStrip.Items("prPrintOrder").PerformClick()
+                    Issue14PurchaseStockTests.Ctl(Of NetGrid)(oList, "grdHeader").ContextMenuStrip.Items("prPrintOrder").PerformClick()
                 End Sub)
             Assert.Equal({"供应商不能为空！", "要打印当前采购单吗？", "是否继续新增采购单？"}, oAnswerer.Texts)
         End Using
@@ -153,26 +144,26 @@ Public Class Issue21PurchaseTests
                 Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
                     OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
-                                 Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "2"
+                                 Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "2"
                                  SaveOrder(f, oApp)
                              End Sub)
-                    RunKey(oApp, oMain, "purchRejected")
+                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "purchRejected")
                     oTexts.AddRange(oAnswerer.Texts)
                 End Using
                 Using oAnswerer As New MsgBoxAnswerer(DialogResult.Yes)
                     OnDialog(Sub(f)
-                                 Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
-                                 Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+                                 Issue14PurchaseStockTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                                 Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
                                  OnDialog(Sub(d)
-                                              Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
-                                              Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "30"
-                                              Ctl(Of Button)(d, "OK_Button").PerformClick()
-                                              Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "3"
-                                              Ctl(Of CtlTextEditor)(d, "txtAdjustAmount").EditorValue = "0.2"
-                                              Ctl(Of Button)(d, "OK_Button").PerformClick()
+                                              Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+                                              Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "30"
+                                              Issue14PurchaseStockTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
+                                              Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "3"
+                                              Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtAdjustAmount").EditorValue = "0.2"
+                                              Issue14PurchaseStockTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
                                           End Sub)
-                                 Ctl(Of Button)(f, "btnPay").PerformClick()
-                                 Dim g As NetGrid = Ctl(Of NetGrid)(f, "grdPay")
+                                 Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnPay").PerformClick()
+                                 Dim g As NetGrid = Issue14PurchaseStockTests.Ctl(Of NetGrid)(f, "grdPay")
                                  sTypes = Enumerable.Range(0, g.Rows.Count).Select(Function(i)
                                                                                        Dim e As New lbnCommon.NetGridCellFormattingArgs(g.Rows(i)("PayType"), g.Rows(i)("PayType").Value)
                                                                                        g.OnCellFormatting(g, e)
@@ -180,7 +171,7 @@ Public Class Issue21PurchaseTests
                                                                                    End Function).ToArray()
                                  sFooters = {g.ColumnFooters.Text("PayAmount"), g.ColumnFooters.Text("TotalPayAmount")}
                              End Sub)
-                    RunKey(oApp, oMain, "finOutPayment")
+                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "finOutPayment")
                     oTexts.AddRange(oAnswerer.Texts)
                 End Using
                 oOwed = oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)
