@@ -223,8 +223,7 @@ Partial Public Class frmConsumeReport
 
     ''' <summary>The rows shown in the tab's grid in the print preview, with the texts the grid shows.</summary>
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ShowPreviewForm
-        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), lbePrinterCateg.表格打印))
-        f.ShowDialog()
+        Printing.RptGridPrint.ShowPreview(Me, nTabIndex)
     End Sub
 
     Public Sub ReadLastSettingValues(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ReadLastSettingValues

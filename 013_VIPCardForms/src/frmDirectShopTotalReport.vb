@@ -531,8 +531,7 @@ Public Class frmDirectShopTotalReport
     End Sub
 
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements VIPCardLibrary.IFormEnquiryReport.ShowPreviewForm
-        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
-        f.ShowDialog()
+        Printing.RptGridPrint.ShowPreview(Me, nTabIndex)
     End Sub
 
     Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String Implements VIPCardLibrary.IFormEnquiryReport.GetUserFilterWhere

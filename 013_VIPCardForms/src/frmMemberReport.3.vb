@@ -202,8 +202,7 @@ Partial Public Class frmMemberReport
     End Function
 
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ShowPreviewForm
-        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
-        f.ShowDialog()
+        Printing.RptGridPrint.ShowPreview(Me, nTabIndex)
     End Sub
 
     Public Sub ReadLastSettingValues(ByVal nTabIndex As Integer) Implements IFormEnquiryReport.ReadLastSettingValues

@@ -548,8 +548,7 @@ Partial Public Class frmPurchReport
     End Sub
 
     Public Sub ShowPreviewForm(ByVal nTabIndex As Integer) Implements VIPCardLibrary.IFormEnquiryReport.ShowPreviewForm
-        Dim f As New frmCommonPrint(New Printing.RptGridPrint(GetTabPage(nTabIndex).Text, CType(GetNetGrid(nTabIndex), NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
-        f.ShowDialog()
+        Printing.RptGridPrint.ShowPreview(Me, nTabIndex)
     End Sub
 #End Region
 

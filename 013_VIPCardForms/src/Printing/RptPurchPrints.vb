@@ -80,6 +80,12 @@ Namespace Printing
 			m_Grid = grd
 		End Sub
 
+		''' <summary>A report form's 打印: the tab's grid, under the tab's text, in the print preview.</summary>
+		Public Shared Sub ShowPreview(ByVal oForm As IFormEnquiryReport, ByVal nTabIndex As Integer)
+			Dim f As New frmCommonPrint(New RptGridPrint(oForm.GetTabPage(nTabIndex).Text, CType(oForm.GetNetGrid(nTabIndex), beldeLio.NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
+			f.ShowDialog()
+		End Sub
+
 		Public Overrides Sub OnBeforeDocs()
 			m_Columns.Clear()
 			For c As Integer = 0 To m_Grid.Columns.Count - 1
