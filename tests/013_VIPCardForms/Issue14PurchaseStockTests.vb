@@ -15,14 +15,14 @@ Public Class Issue14PurchaseStockTests
 
     Private m_DialogError As Exception
 
-    ''' <summary>From the main window: adds the products, vendors and shop, then runs oJob with the product IDs.</summary>
-    Private Sub RunJob(ByVal oJob As Action(Of VIPCardForms.frmMainExtend, TVIPCardApplication, Integer()))
+    ''' <summary>From the main window: adds the products, vendors and (bSecondShop) shop, then runs oJob with the product IDs.</summary>
+    Friend Sub RunJob(ByVal oJob As Action(Of VIPCardForms.frmMainExtend, TVIPCardApplication, Integer()), Optional ByVal bSecondShop As Boolean = True)
         Dim oError As Exception = StartTests.RunMain(
             Sub(oLogin, oApp)
                 oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
                 oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
                 Assert.True(oLogin.Logon(lbeUserType.eFreeVisitor))
-                oApp.DB.ExecSql("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID) values (2, 1, 'B', 1)")
+                If bSecondShop Then oApp.DB.ExecSql("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID) values (2, 1, 'B', 1)")
                 Dim nIDs(1) As Integer
                 For i As Integer = 0 To 1
                     Dim p As CProductTbl.CProductRecord = New CProductTbl(oApp, lbeProductType.Product, False).NewRecord()
@@ -50,7 +50,7 @@ Public Class Issue14PurchaseStockTests
     End Sub
 
     ''' <summary>Runs oAction on the next modal window shown (the newest, not a message box), then closes it if still open; what it throws fails the job.</summary>
-    Private Sub OnDialog(ByVal oAction As Action(Of Form))
+    Friend Sub OnDialog(ByVal oAction As Action(Of Form))
         Dim oTimer As New Timer With {.Interval = 100}
         AddHandler oTimer.Tick,
             Sub()

@@ -1,10 +1,7 @@
 Imports System.Linq
 Imports beldeLio
 Imports lbDataAccessHelper.lbnDataAccess
-Imports lbDataAccessHelper.lbnUtilities.Security
 Imports VIPCardLibrary
-Imports VIPCardLibrary.Products
-Imports VIPCardLibrary.Purchase
 
 ''' <summary>
 ''' Issue 21, items 5–7: the purchase list's 退货 and 打印单据, and finOutPayment's history totals, run from the
@@ -13,54 +10,8 @@ Imports VIPCardLibrary.Purchase
 ''' </summary>
 Public Class Issue21PurchaseTests
 
-    Private m_DialogError As Exception
-
-    ''' <summary>From the main window: adds the products and vendors, then runs oJob with the product IDs.</summary>
-    Private Sub RunJob(ByVal oJob As Action(Of VIPCardForms.frmMainExtend, TVIPCardApplication, Integer()))
-        Dim oError As Exception = StartTests.RunMain(
-            Sub(oLogin, oApp)
-                oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
-                oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
-                Assert.True(oLogin.Logon(lbeUserType.eFreeVisitor))
-                Dim nIDs(1) As Integer
-                For i As Integer = 0 To 1
-                    Dim p As CProductTbl.CProductRecord = New CProductTbl(oApp, lbeProductType.Product, False).NewRecord()
-                    p.ProductCode = "P0" & (i + 1) : p.ProductName = p.ProductCode : p.PurchasePrice = 2.85
-                    Assert.True(p.SubmitExtend(False))
-                    nIDs(i) = p.ProductID
-                    Dim v As TRecordBase = New CVendorTbl(oApp).NewRecord()
-                    v.FieldValue("VendorName") = "V" & (i + 1)
-                    Assert.True(v.SubmitExtend(False))
-                Next
-                Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
-                Try
-                    oJob(oMain, oApp, nIDs)
-                    If m_DialogError IsNot Nothing Then Throw New Exception("dialog", m_DialogError)
-                Finally
-                    oMain.ExitApp()
-                End Try
-            End Sub)
-        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-    End Sub
-
-    ''' <summary>Runs oAction on the next modal window shown (the newest, not a message box), then closes it if still open.</summary>
-    Private Sub OnDialog(ByVal oAction As Action(Of Form))
-        Dim oTimer As New Timer With {.Interval = 100}
-        AddHandler oTimer.Tick,
-            Sub()
-                Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.GetType().Name <> "MessageBoxForm")
-                If f Is Nothing Then Return
-                oTimer.Dispose()
-                Try
-                    oAction(f)
-                Catch ex As Exception
-                    m_DialogError = ex
-                Finally
-                    If f.Visible Then f.Close()
-                End Try
-            End Sub
-        oTimer.Start()
-    End Sub
+    ''' <summary>Issue14's job runner (without its second shop) and dialog driver.</summary>
+    Private ReadOnly m_Jobs As New Issue14PurchaseStockTests
 
     ''' <summary>Fills the order form's vendor (V1) and worker (the operator), then clicks 确定.</summary>
     Private Shared Sub SaveOrder(ByVal f As Form, ByVal oApp As TVIPCardApplication)
@@ -77,12 +28,12 @@ Public Class Issue21PurchaseTests
     Public Sub InvPurchase_ReturnTakesAPositiveQuantity()
         Dim oReturn As DataRow() = Nothing
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            RunJob(
+            m_Jobs.RunJob(
                 Sub(oMain, oApp, p)
                     Issue14PurchaseStockTests.RunKey(oApp, oMain, "InvPurchase")
                     ' The list just opened (an earlier test's closed list may still be in OpenForms).
                     Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().Last()
-                    OnDialog(Sub(f)
+                    m_Jobs.OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
                                  Dim g As NetGrid = Issue14PurchaseStockTests.Ctl(Of NetGrid)(f, "grdDetail")
                                  Dim nCol As Integer = g.Columns("QtyOrdered").Index
@@ -94,7 +45,7 @@ Public Class Issue21PurchaseTests
                              End Sub)
                     Issue14PurchaseStockTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("Rejected").PerformClick()
                     oReturn = oApp.DB.GetDataTable("select h.OrderType, h.TotalDue, d.QtyOrdered from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by d.PurchaseOrderLineID").Rows.Cast(Of DataRow)().ToArray()
-                End Sub)
+                End Sub, False)
             Assert.Equal({"供应商不能为空！", "要打印当前退货单吗？", "是否继续新增单？"}, oAnswerer.Texts)
         End Using
         Assert.Equal({"4 8.55 -2", "4 8.55 -1"}, oReturn.Select(Function(r) String.Join(" ", CInt(r(0)), CDec(r(1)).ToString("0.##"), CDec(r(2)).ToString("0.##"))).ToArray())
@@ -105,25 +56,25 @@ Public Class Issue21PurchaseTests
     Public Sub InvPurchase_PrintOrderTitlesTheOrdersType()
         Dim sLines As String() = Nothing
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            RunJob(
+            m_Jobs.RunJob(
                 Sub(oMain, oApp, p)
                     Issue14PurchaseStockTests.RunKey(oApp, oMain, "InvPurchase")
                     ' The list just opened (an earlier test's closed list may still be in OpenForms).
                     Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().Last()
-                    OnDialog(Sub(f)
+                    m_Jobs.OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmPurchOrder).AddProducts({p(0), p(1)})
                                  Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK").PerformClick()
                                  SaveOrder(f, oApp)
                              End Sub)
                     Issue14PurchaseStockTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("AddNew").PerformClick()
                     Dim sTxt As String = IO.Path.Combine(IO.Path.GetTempPath(), "i21_print_" & Guid.NewGuid().ToString("N") & ".txt")
-                    OnDialog(Sub(f)
+                    m_Jobs.OnDialog(Sub(f)
                                  Issue14PurchaseStockTests.Ctl(Of NetPreview.lbPreviewCtl)(f, "vp").ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
                                  sLines = IO.File.ReadAllLines(sTxt).Select(Function(l) l.Trim()).Where(Function(l) l <> "").ToArray()
                                  IO.File.Delete(sTxt)
                              End Sub)
                     Issue14PurchaseStockTests.Ctl(Of NetGrid)(oList, "grdHeader").ContextMenuStrip.Items("prPrintOrder").PerformClick()
-                End Sub)
+                End Sub, False)
             Assert.Equal({"供应商不能为空！", "要打印当前采购单吗？", "是否继续新增采购单？"}, oAnswerer.Texts)
         End Using
         Assert.Equal("采购单", sLines(0))
@@ -138,11 +89,11 @@ Public Class Issue21PurchaseTests
     <Fact>
     Public Sub FinOutPayment_RefundCountsAgainstThePayments()
         Dim sTypes As String() = Nothing, sFooters As String() = Nothing, oOwed As Object = Nothing, oTexts As New List(Of String)
-        RunJob(
+        m_Jobs.RunJob(
             Sub(oMain, oApp, p)
                 oApp.DB.ExecSql("update Purch_Vendor set PayAmount=20 where VendorName='V1'")
                 Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-                    OnDialog(Sub(f)
+                    m_Jobs.OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
                                  Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "2"
                                  SaveOrder(f, oApp)
@@ -151,10 +102,10 @@ Public Class Issue21PurchaseTests
                     oTexts.AddRange(oAnswerer.Texts)
                 End Using
                 Using oAnswerer As New MsgBoxAnswerer(DialogResult.Yes)
-                    OnDialog(Sub(f)
+                    m_Jobs.OnDialog(Sub(f)
                                  Issue14PurchaseStockTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
                                  Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
-                                 OnDialog(Sub(d)
+                                 m_Jobs.OnDialog(Sub(d)
                                               Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
                                               Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "30"
                                               Issue14PurchaseStockTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
@@ -175,7 +126,7 @@ Public Class Issue21PurchaseTests
                     oTexts.AddRange(oAnswerer.Texts)
                 End Using
                 oOwed = oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)
-            End Sub)
+            End Sub, False)
         Assert.Equal({"要打印当前退货单吗？", "是否继续新增单？", "支付金额〉应付金额！", "真要付款吗？"}, oTexts)
         Assert.Equal({"付款", "退还货款"}, sTypes)
         Assert.Equal({"1.00", "1.20"}, sFooters)
