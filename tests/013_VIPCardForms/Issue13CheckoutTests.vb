@@ -403,13 +403,15 @@ Public Class Issue13CheckoutTests
         CType(f.Controls.Find(sName, True)(0), Button).PerformClick()
     End Sub
 
-    ''' <summary>Once a window of type T shows and is the last window shown (no dialog of its Load still open), does oAct on it (from a timer, as a modal window blocks its caller).</summary>
+    ''' <summary>Once a window of type T shows and is the last window shown (no dialog of its Load still open), and no code of
+    ''' its own is running (a dialog of its Load, closed, may still be ending its message loop), does oAct on it (from a
+    ''' timer, as a modal window blocks its caller).</summary>
     Friend Shared Sub WhenShown(Of T As Form)(ByVal oAct As Action(Of T), Optional ByVal fReady As Func(Of T, Boolean) = Nothing)
         Dim oTimer As New Timer With {.Interval = 200}
         s_Timers.Add(oTimer)
         AddHandler oTimer.Tick, Sub()
                                     Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x Is Application.OpenForms.Cast(Of Form)().Last(Function(o) o.Visible) AndAlso (fReady Is Nothing OrElse fReady(x)))
-                                    If f Is Nothing Then Return
+                                    If f Is Nothing OrElse New Diagnostics.StackTrace().GetFrames().Any(Function(x) x.GetMethod()?.DeclaringType Is f.GetType()) Then Return
                                     oTimer.Dispose()
                                     Try
                                         oAct(f)
