@@ -216,6 +216,9 @@ Public Class frmAutoTaskViewer
         Try
             g_App.DB.BeginTask()
             OnMyFormLoad()
+            ' The task times are read here, on the window's thread: the worker then finds them in memory
+            ' (the shared connection serves one thread at a time).
+            Dim oTimes As VIPCardLibrary.AutoTasks.CAutoTasksTimeTbl.CAutoTasksTimeRecord = g_App.AutoTask.AutoTasksTimeRecord
             'Performs the work on a separate thread so that user interface remains responsive during the operation.
             BackgroundWorker1.WorkerReportsProgress = True
             BackgroundWorker1.WorkerSupportsCancellation = True

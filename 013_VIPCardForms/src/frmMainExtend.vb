@@ -162,13 +162,13 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
     End Sub
 
     ''' <summary>
-    ''' Order matters: config and toolbar come first, then the worker starts. Its first run performs
-    ''' post-logon work while the rest of Load continues.
+    ''' Order matters: config and toolbar come first, and the worker starts last. Its first run performs
+    ''' post-logon work on the shared connection, which serves one thread at a time, so it starts once
+    ''' the rest of Load (navigation page, first-use notice) has read what it needs.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.OnSetControlsConfig()
         Me.pInitControls()
-        Me.OnStartBackgroupWorker()
         m_ScreenRC = PCInfo.GetScreenBounds()
         '--------------------------------------
         Me.tmrAutoTask.Enabled = False
@@ -241,6 +241,7 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
                 frmFirstNavNotice.Show(Me)
             End If
         End If
+        Me.OnStartBackgroupWorker()
     End Sub
 
     ''' <summary>
