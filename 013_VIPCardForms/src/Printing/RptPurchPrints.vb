@@ -123,19 +123,20 @@ Namespace Printing
 	End Class
 
 	''' <summary>
-	''' A purchase order: its header fields, its lines, and after saving with a payment the payment
+	''' A purchase order or return under its type's title: its header fields, its lines, and after saving the payment (refund)
 	''' and the vendor's balance. bFromEnquiry: printed again from an enquiry screen.
 	''' </summary>
 	Public Class RptPurchOrder : Inherits RptTablePrint
 		Public Sub New(ByVal oRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord, ByVal bFromEnquiry As Boolean)
-			MyBase.New("采购单", oRecord.PurchOrderDetailTbl, VIPCardLibrary.Enums.lbePrinterCateg.PurchasePrinter)
+			MyBase.New(RptPurchAdjustOrder.GetOrderTypeText(oRecord.OrderType), oRecord.PurchOrderDetailTbl, VIPCardLibrary.Enums.lbePrinterCateg.PurchasePrinter)
 			AddRecordLines(oRecord)
 		End Sub
-		''' <summary>dVendorPayAmount: the vendor's balance before this order and payment.</summary>
+		''' <summary>dVendorPayAmount: the vendor's balance before this order and payment; a return (refund) lowers it by its total less the refund, as frmRejectedPurchOrder books it.</summary>
 		Public Sub New(ByVal oRecord As CPurchOrderHeaderTbl.CPurchOrderHeaderRecord, ByVal dVendorPayAmount As Double, ByVal dCurPayment As Double)
 			Me.New(oRecord, False)
-			m_FooterLines.Add("本次付款：" & CFormat.FormatMoney(dCurPayment))
-			m_FooterLines.Add("应付余额：" & CFormat.FormatMoney(dVendorPayAmount + oRecord.TotalDue - dCurPayment))
+			Dim bReturn As Boolean = oRecord.OrderType = VIPCardLibrary.Enums.lbePurchOrderType.Returnment
+			m_FooterLines.Add(If(bReturn, "本次退款：", "本次付款：") & CFormat.FormatMoney(dCurPayment))
+			m_FooterLines.Add("应付余额：" & CFormat.FormatMoney(dVendorPayAmount + If(bReturn, dCurPayment - Math.Abs(oRecord.TotalDue), oRecord.TotalDue - dCurPayment)))
 		End Sub
 	End Class
 
@@ -145,7 +146,7 @@ Namespace Printing
 			MyBase.New(GetOrderTypeText(oRecord.OrderType), oRecord.PurchOrderDetailTbl, VIPCardLibrary.Enums.lbePrinterCateg.PurchasePrinter)
 			AddRecordLines(oRecord)
 		End Sub
-		Private Shared Function GetOrderTypeText(ByVal eOrderType As VIPCardLibrary.Enums.lbePurchOrderType) As String
+		Friend Shared Function GetOrderTypeText(ByVal eOrderType As VIPCardLibrary.Enums.lbePurchOrderType) As String
 			Select Case eOrderType
 				Case VIPCardLibrary.Enums.lbePurchOrderType.Order
 					Return "采购单"

@@ -84,7 +84,8 @@ Namespace Purchase
 
             ''' <summary>
             ''' What is owed to the vendor changes by dAmount (an order adds its total, a payment
-            ''' takes its amount off), in the caller's transaction; the record then holds the new balance.
+            ''' takes its amount off), in the caller's transaction; the record keeps the balance it was read with,
+            ''' which the order forms print their slips from.
             ''' </summary>
             Public Function UpdateCoreData(ByVal dAmount As Double) As Boolean
                 If dAmount = 0 Then Return True
@@ -101,7 +102,6 @@ Namespace Purchase
                     If DB.Errors.Count = n Then DB.Errors.Add(2201, "CVendorRecord.UpdateCoreData", ex.Message)
                 End Try
                 If DB.Errors.Count > n Then Return False
-                FieldValue("PayAmount") = PayAmount + dAmount
                 Table.DataChanged = True
                 Return True
             End Function
