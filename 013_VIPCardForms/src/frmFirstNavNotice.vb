@@ -87,6 +87,7 @@ Public Class frmFirstNavNotice
 
         ' Example: a screen height of 1080 minus 200 gives 880, so both page heights become 860.
         Me.m_LeftPageSize.Height = rect.Height - 20
+        Me.m_LeftPageSize.Width = Me.UmlAllNavigates.Width
         Me.m_PageSize.Height = rect.Height - 20
         Me.m_PageSize.Width = rect.Width - Me.m_LeftPageSize.Width - 20
 
