@@ -69,7 +69,7 @@ Namespace Printing
 
 	''' <summary>
 	''' The rows of a grid as it shows them: its visible columns, each cell's shown text (the text the
-	''' Excel export writes, so coded columns print their names).
+	''' Excel export writes, so coded columns print their names), and its footer after them.
 	''' </summary>
 	Public Class RptGridPrint : Inherits RptTablePrint
 		Private ReadOnly m_Grid As beldeLio.NetGrid
@@ -82,17 +82,36 @@ Namespace Printing
 
 		''' <summary>A report form's 打印: the tab's grid, under the tab's text, in the print preview.</summary>
 		Public Shared Sub ShowPreview(ByVal oForm As IFormEnquiryReport, ByVal nTabIndex As Integer)
-			Dim f As New frmCommonPrint(New RptGridPrint(oForm.GetTabPage(nTabIndex).Text, CType(oForm.GetNetGrid(nTabIndex), beldeLio.NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印))
+			Dim oPrint As New RptGridPrint(oForm.GetTabPage(nTabIndex).Text, CType(oForm.GetNetGrid(nTabIndex), beldeLio.NetGrid), VIPCardLibrary.Enums.lbePrinterCateg.表格打印)
+			Dim f As New frmCommonPrint(oPrint)
+			oPrint.SetPaper()
 			f.ShowDialog()
 		End Sub
 
+		''' <summary>
+		''' Where the page is narrower than the visible columns at their grid widths, a custom paper that holds them, as the
+		''' chart prints do; set before the document starts, since its file keeps the paper it starts with.
+		''' </summary>
+		Private Sub SetPaper()
+			Dim nWidth As Integer = 0
+			For c As Integer = 0 To m_Grid.Columns.Count - 1
+				If m_Grid.Columns(c).Visible Then nWidth += m_Grid.Columns(c).Width
+			Next
+			Dim oPaper As NetPreview.lbnReport.lbcDocumentPaper = vp.Paper
+			Dim fWidth As Single = oPaper.GetXFrom(nWidth, NetPreview.lbnReport.lbePageUnit.smFont) + oPaper.Width - oPaper.BodyWidth
+			If fWidth > oPaper.Width Then
+				vp.PageSettings.SetPaper(NetPreview.lbnReport.lbePaperType.ptCustom, oPaper.PageUnit, New SizeF(fWidth, oPaper.Height), If(fWidth > oPaper.Height, NetPreview.lbnReport.PrinterOrientation.Landscape, oPaper.Orientation))
+			End If
+		End Sub
+
+		''' <summary>The visible columns at their grid widths (screen pixels).</summary>
 		Public Overrides Sub OnBeforeDocs()
 			m_Columns.Clear()
 			For c As Integer = 0 To m_Grid.Columns.Count - 1
 				If m_Grid.Columns(c).Visible Then m_Columns.Add(c)
 			Next
 			For Each c As Integer In m_Columns
-				vp.Columns.Add(m_Grid.Columns(c).Name, m_Grid.Columns(c).Text, "<1/" & m_Columns.Count, "<1/1")
+				vp.Columns.Add(m_Grid.Columns(c).Name, m_Grid.Columns(c).Text, "<" & m_Grid.Columns(c).Width & "FONT", "<1/1")
 			Next
 		End Sub
 
@@ -105,6 +124,12 @@ Namespace Printing
 				Next
 				vp.Columns.Print()
 			Next
+			If m_Grid.ColumnFooters.Visible Then
+				For Each c As Integer In m_Columns
+					vp.Columns(m_Grid.Columns(c).Name).Value = m_Grid.ColumnFooters.Text(c)
+				Next
+				Me.BoldReportRow(vp.Columns.Print())
+			End If
 		End Sub
 	End Class
 

@@ -1,0 +1,45 @@
+Imports System.Linq
+Imports beldeLio
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>
+''' Issue 25: the report forms' 打印 (Printing.RptGridPrint), run from the logged-on main window on the reports' data
+''' (Issue15ReportTests); the print preview read as its text file holds it.
+''' </summary>
+Public Class Issue25PrintTests
+    ''' <summary>
+    ''' Item 5: frmConsumeReport's first tab (23 columns, all shops) with a long cash amount: 打印 prints the cards,
+    ''' grades and amount whole, on a paper as wide as the grid's columns, and the grid's 合计 footer after the rows.
+    ''' </summary>
+    <Fact>
+    Public Sub Print_ValuesWholeOnAWidePaper_AndTheFooter()
+        Dim aLines As String() = Nothing
+        Dim fColumnsWidth, fPaperWidth As Single
+        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmConsumeReport)("rptConsumeReport",
+            Sub(f)
+                VIPCardForms.g_App.DB.ExecSql("update Sales_OrderHeader set Payment_Cash = 123456.78 where Payment_Cash = 40")
+                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
+                Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
+                Dim g As NetGrid = Issue15ReportTests.Ctl(Of NetGrid)(f, "grd0")
+                Dim nWidth As Integer = Enumerable.Range(0, g.Columns.Count).Where(Function(c) g.Columns(c).Visible).Sum(Function(c) g.Columns(c).Width)
+                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
+                    Sub(p)
+                        fColumnsWidth = p.vp.Paper.GetXFrom(nWidth, NetPreview.lbnReport.lbePageUnit.smFont)
+                        fPaperWidth = p.vp.Paper.BodyWidth
+                        Dim sTxt As String = IO.Path.GetTempFileName()
+                        p.vp.ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
+                        aLines = IO.File.ReadAllLines(sTxt)
+                        IO.File.Delete(sTxt)
+                        p.Close()
+                    End Sub)
+                Issue15ReportTests.Click(f, "CtlPrintButtons0", "打印")
+            End Sub))
+        Dim aWords As String() = aLines.SelectMany(Function(l) l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).ToArray()
+        Assert.Equal(2, aWords.Count(Function(w) w = "普通会员"))
+        Assert.Contains("C001", aWords)
+        Assert.Contains("C002", aWords)
+        Assert.Contains("123456.78", aWords)
+        Assert.Contains(aLines, Function(l) l.Contains("合计：") AndAlso l.Contains(" 123456.8 "))
+        Assert.True(fPaperWidth >= fColumnsWidth, fPaperWidth & " < " & fColumnsWidth)
+    End Sub
+End Class
