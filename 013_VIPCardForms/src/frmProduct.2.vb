@@ -96,6 +96,12 @@ Partial Public Class frmProduct
             .Item("CT_FirstPeriodTakeAll").AttachControl(txtCT_FirstPeriodTakeAll)
             .Item("PhotoFileID").AttachControl(txtPhotoFileID)
         End With
+        ' The user's edits in the product's own editors mark it changed, for the question on closing.
+        For i As Integer = 0 To m_ProductTbl.Fields.UBound
+            If m_ProductTbl.Fields(i).HasBindedControl AndAlso TypeOf m_ProductTbl.Fields(i).BindedControl.FormControl Is lbDataAccessHelper.lbnDataAccess.CtlTextEditor Then
+                AddHandler CType(m_ProductTbl.Fields(i).BindedControl.FormControl, lbDataAccessHelper.lbnDataAccess.CtlTextEditor).EditorValueChanged, Sub() m_ProductTbl.DataChanged = True
+            End If
+        Next
 
         With m_ProductTbl.OverTimeRule.Fields
             .Item("LessThanTimePeriod").AttachControl(txtLessThanTimePeriod)
@@ -186,6 +192,10 @@ Partial Public Class frmProduct
                 txtPurchasePrice.Enabled = False
                 txtPurchasePrice.UseSystemPasswordChar(True)
         End Select
+
+        ' Filling in the record (and a save made before in the list's table) is no change of the user's.
+        m_ProductTbl.DataChanged = False
+        If m_ProductTbl.HasExpandTable Then m_ProductTbl.ExpandTable.DataChanged = False
     End Sub
 
     Private Sub pDoWithProdInv_Read()
@@ -288,6 +298,9 @@ Partial Public Class frmProduct
                     ' CloseForm is set before the message and Close, so AC treats the form as
                     ' closing once the modify commit finishes.
                     e.CloseForm = True
+                    ' What is saved leaves no change to ask about when the window closes.
+                    m_ProductTbl.DataChanged = False
+                    If m_ProductTbl.HasExpandTable Then m_ProductTbl.ExpandTable.DataChanged = False
                     MsgBox(m_ProductTbl.TableText + "修改成功!")
                     Me.Close()
                 End If
