@@ -54,12 +54,11 @@ Public Class frmClearDataDetail
             Exit Sub
         End If
 
-        ' The orders (their payments are the order's Payment_* columns) and their lines, with the same range.
+        ' The orders of the range (their payments are the order's Payment_* columns) go with their lines.
         stratDate = CFormat.FormatDate(CDate(txtStartDate0.EditorValue))
         endDate = CFormat.FormatDate(CDate(txtEndDate0.EditorValue))
         SalesOrder = New Sales.Order.CSalesOrderHeaderTbl(g_App)
         SalesOrder.DeleteByDateRange(stratDate, endDate)
-        SalesOrder.OrderDetailTbl.DeleteByDateRange(stratDate, endDate)
         MsgBox("清除完成！", MsgBoxStyle.OkOnly, g_App.MsgBoxTitle)
     End Sub
 #End Region

@@ -94,6 +94,16 @@ Namespace Sales.Order
         Protected Overrides Function OnGetDateRangeFieldName() As String
             Return "OrderDate"
         End Function
+        ''' <summary>The orders of the range go with their lines, and no other lines (a line's own Modify_Date changes with a later return).</summary>
+        Public Overrides Function DeleteByDateRange(ByVal dStart As Date, ByVal dEnd As Date) As Boolean
+            Dim d1 As New TFieldBase("D1", "", MyDataCategory.DateTime) With {.Value = dStart.Date}
+            Dim d2 As New TFieldBase("D2", "", MyDataCategory.DateTime) With {.Value = dEnd.Date.AddDays(1)}
+            Dim cmd As lbDataAccessHelper.lbnDB.lbcCommandBase = DB.CreateUpdatingCmd(DB.DeleteHead() & " " & OrderDetailTbl.TableName & " where OrderID in (select OrderID from " & TableName & " where OrderDate >= @D1 and OrderDate < @D2)")
+            cmd.AddParameter(d1)
+            cmd.AddParameter(d2)
+            cmd.Execute()
+            Return MyBase.DeleteByDateRange(dStart, dEnd)
+        End Function
 
         ''' <summary>The order type of the table (new records take it).</summary>
         Public ReadOnly Property OrderType() As lbeSalesOrderType
