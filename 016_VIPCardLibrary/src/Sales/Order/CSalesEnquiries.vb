@@ -56,7 +56,7 @@ Namespace Sales.Order
             AddHeaderColumns()
             Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
             Fields("OpUserID").ComboBoxFillItems = VIPApp.AllUserComboBoxFillItems
-            Fields("SalesWorkerID").ComboBoxFillItems = Fields("OpUserID").ComboBoxFillItems
+            Fields("SalesWorkerID").ComboBoxFillItems = VIPApp.AllWorkerComboBoxFillItems
         End Sub
         Protected Overrides Function OnGetInnerSql(ByVal sWhere As String) As String
             Return HeadersSql(sWhere)
@@ -291,7 +291,7 @@ Namespace Sales.Order
             For i As Integer = 0 To t.Fields.UBound
                 AddColumn(t.Fields(i).Name, t.Fields(i).Text, t.Fields(i).MyDataCategory)
             Next
-            Fields("SalesWorkerID").ComboBoxFillItems = VIPApp.AllUserComboBoxFillItems
+            Fields("SalesWorkerID").ComboBoxFillItems = VIPApp.AllWorkerComboBoxFillItems
         End Sub
 
         Public Shared ReadOnly Property GroupByComboBoxItems() As TIntKeyValueList
@@ -396,7 +396,7 @@ Namespace Sales.Order
                     .ShowInGrid = (.Name = "ProductName" OrElse .Name = "SalesWorkerID" OrElse .Name = "SalesWorkerPointed" OrElse .Name = "LineAmountDiscount" OrElse .Name = "MentionMoney")
                 End With
             Next
-            m_WorkerTbl.Fields("SalesWorkerID").ComboBoxFillItems = CType(oApp, TVIPCardApplicationLib).AllUserComboBoxFillItems
+            m_WorkerTbl.Fields("SalesWorkerID").ComboBoxFillItems = CType(oApp, TVIPCardApplicationLib).AllWorkerComboBoxFillItems
         End Sub
 
         Public ReadOnly Property OrderDetailTbl() As CSalesOrderDetailTbl
