@@ -250,6 +250,12 @@ Namespace Sales
             End With
         End Sub
 
+        ''' <summary>The rows into the grid, the operators by name (the users' list is read when the rows are first shown).</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+            If Not Fields("OpUserID").HasComboBoxFillItems Then Fields("OpUserID").ComboBoxFillItems = VIPApp.AllUserComboBoxFillItems
+            MyBase.FillGrid(grd, nStartRow, nEndRow)
+        End Sub
+
         ''' <summary>The alias prefix of the history's columns in where-clauses.</summary>
         Public ReadOnly Property FdPrefix() As String
             Get
