@@ -217,6 +217,12 @@ Public Class frmSuspendOrder
             grdH.RowHeaders.Visible = False
             ' This table is limited to held single orders (SingleSuspend).
             m_SalesOrderHeaderCacheTbl = New Sales.Order.CSalesOrderHeaderCacheTbl(g_App, VIPCardLibrary.Enums.lbeSalesOrderType.SingleSuspend)
+            ' The order table has no lists of the held orders' shop, worker and operator: the list shows them by name.
+            With m_SalesOrderHeaderCacheTbl
+                .Fields("ShopID").ComboBoxFillItems = g_App.AllShopComboBoxFillItems
+                .Fields("SalesWorkerID").ComboBoxFillItems = g_App.AllWorkerComboBoxFillItems
+                .Fields("OpUserID").ComboBoxFillItems = g_App.AllUserComboBoxFillItems
+            End With
 
             ' The detail table is taken from the header table, so header and detail share one
             ' current order.
