@@ -59,10 +59,11 @@ Public Class frmTableEdit
         For Each sName As String In m_FieldNames
             Dim f As TField = m_Tbl.Fields(sName)
             Dim ed As CtlTextEditor = m_Editors(sName)
-            If f.HasComboBoxFillItems Then
-                ed.EditorType = lbeEditorType.ComboBox
-            ElseIf f.MyDataCategory = MyDataCategory.Flag Then
+            ' A flag is ticked even where its field names its values for the lists.
+            If f.MyDataCategory = MyDataCategory.Flag Then
                 ed.EditorType = lbeEditorType.CheckBox
+            ElseIf f.HasComboBoxFillItems Then
+                ed.EditorType = lbeEditorType.ComboBox
             ElseIf f.MyDataCategory = MyDataCategory.Date OrElse f.MyDataCategory = MyDataCategory.DateTime Then
                 ed.EditorType = lbeEditorType.DateTime
             ElseIf f.MyDataCategory = MyDataCategory.Numeric OrElse f.MyDataCategory = MyDataCategory.Money OrElse f.MyDataCategory = MyDataCategory.Integer Then

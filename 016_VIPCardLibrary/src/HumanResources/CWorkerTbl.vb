@@ -36,11 +36,21 @@ Namespace HumanResources
             AddField("MobilePhoneNo", "手机", MyDataCategory.General)
             AddField("IsSalesWorker", "销售员", MyDataCategory.Flag)
             AddField("CanBePointed", "可点钟", MyDataCategory.Flag)
-            AddField("DeleteFlag", "删除", MyDataCategory.Flag)
+            AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("State", "状态", MyDataCategory.Integer)
-            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
             Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
             Fields("PosiID").ComboBoxFillItems = CWKTypeTbl.gPosiComboBoxFillItems(oApp, 0)
+            With Fields("Sex").ComboBoxFillItems
+                .Add(lbeSex.Male, "男")
+                .Add(lbeSex.Female, "女")
+            End With
+            With Fields("IsSalesWorker").ComboBoxFillItems
+                .Add(lbeYesNo.No, "否")
+                .Add(lbeYesNo.Yes, "是")
+            End With
+            Fields("CanBePointed").ComboBoxFillItems = Fields("IsSalesWorker").ComboBoxFillItems
+            Fields("State").ComboBoxFillItems = VIPApp.GetSysFillItems("State")
 
             If Not bAllShops AndAlso oUser IsNot Nothing Then
                 Dim oShops As Sales.CShopTbl = oUser.GetAllLevelShops()
