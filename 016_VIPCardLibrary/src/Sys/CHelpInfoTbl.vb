@@ -104,6 +104,12 @@ Namespace Sys
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
         End Sub
 
+        ''' <summary>The rows into the grid, the trades by name (the list is read when the rows are first shown).</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+            If Not Fields("ProfessionID").HasComboBoxFillItems Then Fields("ProfessionID").ComboBoxFillItems = New VIPServer.Registry.CProfessionTbl(App).ActivedProfessionIDFillItems()
+            MyBase.FillGrid(grd, nStartRow, nEndRow)
+        End Sub
+
         Protected Overrides Function OnCreateRecord() As TRecordBase
             Return New CTemplateFileRecord(Me)
         End Function
