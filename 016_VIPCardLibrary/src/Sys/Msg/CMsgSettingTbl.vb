@@ -97,13 +97,20 @@ Namespace Sys.Msg
         Public Sub New(ByVal oApp As TApplicationBase)
             MyBase.New(oApp, "Sys_MsgSendHeader", "短信发送记录")
             AddField("SendID", "编号", MyDataCategory.Identity, True)
-            AddField("RegisterID", "注册号", MyDataCategory.Integer)
+            AddField("RegisterID", "注册号", MyDataCategory.Integer).ShowInGrid = False
             AddField("ShopID", "店铺", MyDataCategory.Integer)
             AddField("UserID", "用户", MyDataCategory.Integer)
             AddField("FuncKey", "功能", MyDataCategory.General)
             AddField("MsgContent", "内容", MyDataCategory.General)
             AddField("ReceiverCount", "接收人数", MyDataCategory.Integer)
             AddField("Modify_Date", "发送时间", MyDataCategory.DateTime)
+        End Sub
+
+        ''' <summary>The rows into the grid, shops and users by name (the lists are read when the rows are first shown).</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal nStartRow As Integer, ByVal nEndRow As Integer)
+            If Not Fields("ShopID").HasComboBoxFillItems Then Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+            If Not Fields("UserID").HasComboBoxFillItems Then Fields("UserID").ComboBoxFillItems = VIPApp.AllUserComboBoxFillItems
+            MyBase.FillGrid(grd, nStartRow, nEndRow)
         End Sub
 
         Public ReadOnly Property MsgSendDetailTbl() As CMsgSendDetailTbl
