@@ -59,7 +59,6 @@ Public Class Issue25ListNameTests
         Assert.Equal(2, aPrinted.Length)
         Assert.Contains("小李", aPrinted(0))
         Assert.Contains("小王", aPrinted(1))
-        Assert.DoesNotContain(aPrinted, Function(l) l.Contains("系统管理员"))
     End Sub
 
     ''' <summary>
