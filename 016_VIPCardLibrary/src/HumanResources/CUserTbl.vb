@@ -165,9 +165,9 @@ Namespace HumanResources
                 End Get
             End Property
 
-            ''' <summary>The owner of the user's shop.</summary>
+            ''' <summary>The owner of the user's shop (a user not saved yet owns none).</summary>
             Public Function IsShopOwner() As Boolean
-                Return OpShopRecord.ShopOwnerUserID = UserID
+                Return UserID <> 0 AndAlso OpShopRecord.ShopOwnerUserID = UserID
             End Function
 
             ''' <summary>The user's shop and every shop under it.</summary>
