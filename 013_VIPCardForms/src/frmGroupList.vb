@@ -13,7 +13,7 @@ Public Class frmGroupList
     End Sub
 
     Protected Overrides Function CreateTable() As TTableBase
-        Return New HumanResources.CUGroupTbl(g_App)
+        Return New HumanResources.CUGroupTbl(g_App, True)
     End Function
 
     Protected Overrides Function CreateEditForm(ByVal e As lbeEditStatus, ByVal oRow As ExportedRow) As Form

@@ -5,10 +5,11 @@ Namespace HumanResources
     ''' <summary>The group form's members of the user groups (area HumanResources).</summary>
     Partial Public Class CUGroupTbl
 
-        ''' <summary>bForEdit: the table of the group forms (the tenant's groups only).</summary>
+        ''' <summary>bForEdit: the table of the group forms and list (the tenant's groups only; the navigation pages offered).</summary>
         Public Sub New(ByVal oApp As TApplicationBase, ByVal bForEdit As Boolean)
             Me.New(oApp)
             UserFilterWhere = "RegisterID=" & VIPApp.RegisterID
+            Fields("NavigateIDList").ComboBoxFillItems = New Sys.CNavigateHeaderTbl(oApp).NavigateComboBoxFillItems
         End Sub
 
         ''' <summary>The tenant's groups for a combo (key GroupID, text GroupName).</summary>

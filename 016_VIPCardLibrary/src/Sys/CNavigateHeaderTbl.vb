@@ -29,6 +29,22 @@ Namespace Sys
             Return New CNavigateHeaderRecord(Me)
         End Function
 
+        ''' <summary>The tenant's navigation pages for a combo (key NavigateID, text NavigateName).</summary>
+        Public ReadOnly Property NavigateComboBoxFillItems() As TIntKeyValueList
+            Get
+                Dim l As New TIntKeyValueList
+                Dim oRec As TRecordBase = NewRecord()
+                oRec.FieldValue("RegisterID") = VIPApp.RegisterID
+                Dim t As DataTable = GetDataTableByFields(oRec, "RegisterID")
+                If t IsNot Nothing Then
+                    For Each r As DataRow In t.Select("", "NavigateID")
+                        l.Add(CInt(r("NavigateID")), r("NavigateName") & "")
+                    Next
+                End If
+                Return l
+            End Get
+        End Property
+
         ''' <summary>The names of the groups in a comma list of GroupIDs ("1,3" → "系统管理员,收银员").</summary>
         Public Function GetGroupIDListDesc(ByVal vGroupIDList As Object) As String
             Dim oGroups As New HumanResources.CUGroupTbl(App)
