@@ -20,6 +20,16 @@ Public Class frmGroupList
         Return New frmGroup(CType(m_Tbl, HumanResources.CUGroupTbl), e, oRow)
     End Function
 
+    ''' <summary>导航: every page of the group's key list by name ("1,2" → "会员,商品"); frmTableList's handler, which runs first, names the first key only.</summary>
+    Private Sub grd_NavigateIDList(ByVal sender As Object, ByVal e As NetGridCellFormattingArgs) Handles grd.CellFormatting
+        If e.Cell.Column.Name <> "NavigateIDList" OrElse m_Tbl Is Nothing Then Return
+        Dim l As New List(Of String)
+        For Each s As String In Split(e.Cell.Value & "", ",")
+            If Trim(s) <> "" Then l.Add(m_Tbl.Fields("NavigateIDList").ComboBoxFillItems.GetValue(CInt(Val(s))))
+        Next
+        e.Value = String.Join(",", l.ToArray())
+    End Sub
+
     ''' <summary>权限设置: the rights of the chosen group.</summary>
     Private Sub CtlToolBar1_ExecuteRights(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnUserRight.CFuncExecArgs) Handles CtlToolBar1.ExecuteFunc
         If e.Func.KeyValue <> "ugGroupRights" OrElse Not grd.CurrentCell.IsValid Then Return

@@ -5,10 +5,12 @@ Namespace HumanResources
     ''' <summary>The group form's members of the user groups (area HumanResources).</summary>
     Partial Public Class CUGroupTbl
 
-        ''' <summary>bForEdit: the table of the group forms and list (the tenant's groups only; the navigation pages offered).</summary>
+        ''' <summary>bForEdit: the table of the group forms and list (the tenant's groups only; shops, states and navigation pages by name).</summary>
         Public Sub New(ByVal oApp As TApplicationBase, ByVal bForEdit As Boolean)
             Me.New(oApp)
             UserFilterWhere = "RegisterID=" & VIPApp.RegisterID
+            Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+            Fields("State").ComboBoxFillItems = VIPApp.GetSysFillItems("State")
             Fields("NavigateIDList").ComboBoxFillItems = New Sys.CNavigateHeaderTbl(oApp).NavigateComboBoxFillItems
         End Sub
 

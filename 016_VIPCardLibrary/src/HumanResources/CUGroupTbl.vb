@@ -8,8 +8,8 @@ Namespace HumanResources
 
         Public Sub New(ByVal oApp As TApplicationBase)
             MyBase.New(oApp, "HR_UGroup", "用户组")
-            AddField("GroupID", "组编号", MyDataCategory.Identity, True)
-            AddField("RegisterID", "注册号", MyDataCategory.Integer)
+            AddField("GroupID", "组编号", MyDataCategory.Identity, True).ShowInGrid = False
+            AddField("RegisterID", "注册号", MyDataCategory.Integer).ShowInGrid = False
             AddField("ShopID", "店铺", MyDataCategory.Integer)
             AddField("GroupName", "组名称", MyDataCategory.General)
             AddField("GroupNote", "备注", MyDataCategory.General)
@@ -24,9 +24,17 @@ Namespace HumanResources
             AddField("EnablePresentFunc", "允许赠送", MyDataCategory.Flag)
             AddField("AllowModifySalesPerson", "允许修改销售员", MyDataCategory.Flag)
             AddField("StopInputCardNoManually", "禁止手工输入卡号", MyDataCategory.Flag)
-            AddField("DeleteFlag", "删除", MyDataCategory.Flag)
+            AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("State", "状态", MyDataCategory.Integer)
-            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
+            With Fields("GroupType").ComboBoxFillItems
+                .Add(Enums.lbeUserGroupType.lbgrInsideSuperAdministrator, "超级管理员")
+                .Add(Enums.lbeUserGroupType.SystemAdministrator, "系统管理员")
+                .Add(Enums.lbeUserGroupType.lbgrBranchAdministrator, "分店管理员")
+                .Add(Enums.lbeUserGroupType.ShopOwner, "店主")
+                .Add(Enums.lbeUserGroupType.ugtAssetManager, "资产管理员")
+                .Add(Enums.lbeUserGroupType.ugtSuperStock, "库存管理员")
+            End With
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase

@@ -6,7 +6,7 @@ Namespace HumanResources
     ''' <summary>The user forms' members of the users (area HumanResources).</summary>
     Partial Public Class CUserTbl
 
-        ''' <summary>bForEdit: the table of the user forms (the tenant's users, combos, password confirmation).</summary>
+        ''' <summary>bForEdit: the table of the user forms and lists (the tenant's users, combos, coded columns by name, password confirmation).</summary>
         Public Sub New(ByVal oApp As TApplicationBase, ByVal bForEdit As Boolean)
             Me.New(oApp)
             If Not bForEdit Then Return
@@ -17,6 +17,8 @@ Namespace HumanResources
             Fields("Password").ShowInGrid = False
             Fields("GroupID").ComboBoxFillItems = New CUGroupTbl(oApp, True).GroupComboBoxFillItems
             Fields("OpShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+            Fields("ShopID").ComboBoxFillItems = Fields("OpShopID").ComboBoxFillItems
+            Fields("State").ComboBoxFillItems = VIPApp.GetSysFillItems("State")
             ReFillUserTypeComboItems(False)
         End Sub
 

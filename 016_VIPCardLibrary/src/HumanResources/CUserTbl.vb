@@ -9,8 +9,8 @@ Namespace HumanResources
 
         Public Sub New(ByVal oApp As TApplicationBase)
             MyBase.New(oApp, "HR_User", "用户")
-            AddField("UserID", "用户编号", MyDataCategory.Identity, True)
-            AddField("RegisterID", "注册号", MyDataCategory.Integer)
+            AddField("UserID", "用户编号", MyDataCategory.Identity, True).ShowInGrid = False
+            AddField("RegisterID", "注册号", MyDataCategory.Integer).ShowInGrid = False
             AddField("ShopID", "店铺", MyDataCategory.Integer)
             AddField("WorkerNo", "工号", MyDataCategory.General).IsUnique = True
             AddField("Name", "姓名", MyDataCategory.General)
@@ -23,10 +23,10 @@ Namespace HumanResources
             AddField("SetShopRange", "设置店铺范围", MyDataCategory.Flag)
             AddField("StartSafeLogon", "安全登录", MyDataCategory.Flag)
             AddField("StartCountTimeProduct", "计时项目", MyDataCategory.Flag)
-            AddField("GridAccessRuleID", "表格规则", MyDataCategory.Integer)
-            AddField("DeleteFlag", "删除", MyDataCategory.Flag)
+            AddField("GridAccessRuleID", "表格规则", MyDataCategory.Integer).ShowInGrid = False
+            AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("State", "状态", MyDataCategory.Integer)
-            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime)
+            AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase
@@ -41,6 +41,7 @@ Namespace HumanResources
             Public Sub New(ByVal oTable As TTableBase)
                 MyBase.New(oTable)
                 FieldValue("RegisterID") = VIPApp.RegisterID
+                FieldValue("ShopID") = VIPApp.OpShopID
             End Sub
 
             ''' <summary>A node of the user and shop tree (urViewUserAndShop): the user under the shop it works for (keys "U" + ID, apart from the shops').</summary>
