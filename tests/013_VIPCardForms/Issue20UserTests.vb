@@ -21,7 +21,7 @@ Public Class Issue20UserTests
     End Sub
 
     ''' <summary>Hands the shift over to c1 (the password mistyped first) from the main window (urExchangeShift).</summary>
-    Private Shared Sub HandOverToCashier(ByVal oApp As TVIPCardApplication, ByVal oMain As Form)
+    Friend Shared Sub HandOverToCashier(ByVal oApp As TVIPCardApplication, ByVal oMain As Form)
         Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmExchangeShift)(
             Sub(f)
                 f.Controls.Find("txtUserKey", True)(0).Text = "c1"
