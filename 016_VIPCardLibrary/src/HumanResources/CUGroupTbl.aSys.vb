@@ -5,10 +5,13 @@ Namespace HumanResources
     ''' <summary>The group form's members of the user groups (area HumanResources).</summary>
     Partial Public Class CUGroupTbl
 
-        ''' <summary>bForEdit: the table of the group forms (the tenant's groups only).</summary>
+        ''' <summary>bForEdit: the table of the group forms and list (the tenant's groups only; shops, states and navigation pages by name).</summary>
         Public Sub New(ByVal oApp As TApplicationBase, ByVal bForEdit As Boolean)
             Me.New(oApp)
             UserFilterWhere = "RegisterID=" & VIPApp.RegisterID
+            Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+            Fields("State").ComboBoxFillItems = VIPApp.GetSysFillItems("State")
+            Fields("NavigateIDList").ComboBoxFillItems = New Sys.CNavigateHeaderTbl(oApp).NavigateComboBoxFillItems
         End Sub
 
         ''' <summary>The tenant's groups for a combo (key GroupID, text GroupName).</summary>
