@@ -16,6 +16,8 @@ Public Class frmShop
     Private m_FormCommonOp As TFormCommonOp
     Private m_TabPageManager As CTabPageManager
     Private m_EnquiryShopTbl As CShopTbl
+    ''' <summary>The parent-shop names of the list that opened the form, given back to the field when it closes.</summary>
+    Private m_ListParentShopItems As TIntKeyValueList
 
     Public Sub New(ByVal oShopTbl As CShopTbl, ByVal e As lbDataAccessHelper.lbnDataAccess.lbeEditStatus, Optional ByVal oGridRow As ExportedRow = Nothing)
         m_ShopTbl = Nothing
@@ -25,9 +27,11 @@ Public Class frmShop
         m_CurAction = e
         m_GridRow = oGridRow
         m_ShopTbl = oShopTbl
-        ' Fills the parent-shop list on the field before InitializeComponent, so the combo already
-        ' has its items when InitMe attaches txtParentShopID.
-        m_ShopTbl.Fields("ParentShopID").ComboBoxFillItems.AddFrom(pGetParentShopItems(), True)
+        ' Gives the field the form's own parent-shop list before InitializeComponent, so the combo
+        ' already has its items when InitMe attaches txtParentShopID; the list window's names (no
+        ' 请选择...) are kept aside for it.
+        m_ListParentShopItems = m_ShopTbl.Fields("ParentShopID").ComboBoxFillItems
+        m_ShopTbl.Fields("ParentShopID").ComboBoxFillItems = pGetParentShopItems()
         Me.InitializeComponent()
     End Sub
 
@@ -58,6 +62,7 @@ Public Class frmShop
 
     Private Sub frmShop_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         m_TabPageManager.SafeDispose()
+        m_ShopTbl.Fields("ParentShopID").ComboBoxFillItems = m_ListParentShopItems
     End Sub
 
     Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
