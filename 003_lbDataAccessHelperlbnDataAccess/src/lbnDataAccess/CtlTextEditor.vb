@@ -409,8 +409,6 @@ Public Class CtlTextEditor
             End If
         ElseIf TypeOf m_Editor Is DateTimePicker Then
             EditorValue = s
-        ElseIf TypeOf m_Editor Is CheckBox Then
-            EditorValue = s
         Else
             m_Editor.Text = s
         End If

@@ -168,12 +168,13 @@ Public Class TField
             m_ComboBoxFillItems.FillComboBox(CType(m_BindedControl.FormControl, CtlTextEditor))
         End If
     End Sub
-    ''' <summary>Binds the field to an editor: its caption becomes the label, a combo or a multi-select list gets the list.</summary>
+    ''' <summary>Binds the field to an editor: its caption becomes the label (a check box without its label shows it as its text), a combo or a multi-select list gets the list.</summary>
     Public Sub AttachControl(ByVal oControl As Control)
         m_BindedControl = New TBindedControl(oControl)
         If TypeOf oControl Is CtlTextEditor Then
             Dim ed As CtlTextEditor = CType(oControl, CtlTextEditor)
             If Len(Text) > 0 Then ed.LabelText = Text
+            If Len(Text) > 0 AndAlso ed.EditorType = lbeEditorType.CheckBox AndAlso Not ed.LabelVisible Then ed.EditorText = Text
             If Len(TextFormat) > 0 AndAlso Len(ed.TextFormat) = 0 Then ed.TextFormat = TextFormat
             FillEditorItems()
         ElseIf TypeOf oControl Is CtlMultiSelectList AndAlso HasComboBoxFillItems() Then
