@@ -50,6 +50,20 @@ Public Class TVIPCardTable
         Return t
     End Function
 
+    ''' <summary>The tenant's rows for a combo (key sKeyField, text sTextField), in key order.</summary>
+    Public Function TenantComboBoxFillItems(ByVal sKeyField As String, ByVal sTextField As String) As TIntKeyValueList
+        Dim l As New TIntKeyValueList
+        Dim oRec As TRecordBase = NewRecord()
+        oRec.FieldValue("RegisterID") = VIPApp.RegisterID
+        Dim t As DataTable = GetDataTableByFields(oRec, "RegisterID")
+        If t IsNot Nothing Then
+            For Each r As DataRow In t.Select("", sKeyField)
+                l.Add(CInt(r(sKeyField)), r(sTextField) & "")
+            Next
+        End If
+        Return l
+    End Function
+
     ''' <summary>Loads the first row where the given fields equal the record's values into the record.</summary>
     Public Function LoadRecordByFields(ByVal oRecord As TRecordBase, ByVal ParamArray asFieldNames() As String) As Boolean
         Dim t As DataTable = GetDataTableByFields(oRecord, asFieldNames)

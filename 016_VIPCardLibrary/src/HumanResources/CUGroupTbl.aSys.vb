@@ -17,16 +17,7 @@ Namespace HumanResources
         ''' <summary>The tenant's groups for a combo (key GroupID, text GroupName).</summary>
         Public ReadOnly Property GroupComboBoxFillItems() As TIntKeyValueList
             Get
-                Dim l As New TIntKeyValueList
-                Dim oRec As TRecordBase = NewRecord()
-                oRec.FieldValue("RegisterID") = VIPApp.RegisterID
-                Dim t As DataTable = GetDataTableByFields(oRec, "RegisterID")
-                If t IsNot Nothing Then
-                    For Each r As DataRow In t.Select("", "GroupID")
-                        l.Add(CInt(r("GroupID")), CStr(r("GroupName")))
-                    Next
-                End If
-                Return l
+                Return TenantComboBoxFillItems("GroupID", "GroupName")
             End Get
         End Property
 

@@ -32,16 +32,7 @@ Namespace Sys
         ''' <summary>The tenant's navigation pages for a combo (key NavigateID, text NavigateName).</summary>
         Public ReadOnly Property NavigateComboBoxFillItems() As TIntKeyValueList
             Get
-                Dim l As New TIntKeyValueList
-                Dim oRec As TRecordBase = NewRecord()
-                oRec.FieldValue("RegisterID") = VIPApp.RegisterID
-                Dim t As DataTable = GetDataTableByFields(oRec, "RegisterID")
-                If t IsNot Nothing Then
-                    For Each r As DataRow In t.Select("", "NavigateID")
-                        l.Add(CInt(r("NavigateID")), r("NavigateName") & "")
-                    Next
-                End If
-                Return l
+                Return TenantComboBoxFillItems("NavigateID", "NavigateName")
             End Get
         End Property
 
