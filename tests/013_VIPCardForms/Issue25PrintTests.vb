@@ -9,15 +9,17 @@ Imports lbDataAccessHelper.lbnDataAccess
 Public Class Issue25PrintTests
     ''' <summary>
     ''' Item 5: frmConsumeReport's first tab (23 columns, all shops) with a long cash amount: 打印 prints the cards,
-    ''' grades and amount whole, on a paper as wide as the grid's columns, and the grid's 合计 footer after the rows.
+    ''' grades and amount whole, and the order numbers, wider than their 90-pixel column, whole too, on a paper as wide
+    ''' as the grid's columns, and the grid's 合计 footer after the rows.
     ''' </summary>
     <Fact>
     Public Sub Print_ValuesWholeOnAWidePaper_AndTheFooter()
-        Dim aLines As String() = Nothing
+        Dim aLines As String() = Nothing, aOrders As String() = Nothing
         Dim fColumnsWidth, fPaperWidth As Single
         Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmConsumeReport)("rptConsumeReport",
             Sub(f)
                 VIPCardForms.g_App.DB.ExecSql("update Sales_OrderHeader set Payment_Cash = 123456.78 where Payment_Cash = 40")
+                aOrders = VIPCardForms.g_App.DB.GetDataTable("select OrderNumber from Sales_OrderHeader where OrderType = " & CInt(VIPCardLibrary.Enums.lbeSalesOrderType.Consume)).Rows.Cast(Of DataRow)().Select(Function(d) CStr(d(0))).ToArray()
                 Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
                 Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
                 Dim g As NetGrid = Issue15ReportTests.Ctl(Of NetGrid)(f, "grd0")
@@ -38,6 +40,8 @@ Public Class Issue25PrintTests
         Assert.Equal(2, aWords.Count(Function(w) w = "普通会员"))
         Assert.Contains("C001", aWords)
         Assert.Contains("C002", aWords)
+        Assert.Equal(2, aOrders.Length)
+        Assert.All(aOrders, Sub(o) Assert.Contains(o, aWords))
         Assert.Contains("123456.78", aWords)
         Assert.Contains(aLines, Function(l) l.Contains("合计：") AndAlso l.Contains(" 123456.8 "))
         Assert.True(fPaperWidth >= fColumnsWidth, fPaperWidth & " < " & fColumnsWidth)

@@ -89,29 +89,42 @@ Namespace Printing
 		End Sub
 
 		''' <summary>
-		''' Where the page is narrower than the visible columns at their grid widths, a custom paper that holds them, as the
+		''' Where the page is narrower than the visible columns at their print widths, a custom paper that holds them, as the
 		''' chart prints do; set before the document starts, since its file keeps the paper it starts with.
 		''' </summary>
 		Private Sub SetPaper()
-			Dim nWidth As Integer = 0
-			For c As Integer = 0 To m_Grid.Columns.Count - 1
-				If m_Grid.Columns(c).Visible Then nWidth += m_Grid.Columns(c).Width
-			Next
 			Dim oPaper As NetPreview.lbnReport.lbcDocumentPaper = vp.Paper
-			Dim fWidth As Single = oPaper.GetXFrom(nWidth, NetPreview.lbnReport.lbePageUnit.smFont) + oPaper.Width - oPaper.BodyWidth
+			Dim fWidth As Single = oPaper.Width - oPaper.BodyWidth
+			For c As Integer = 0 To m_Grid.Columns.Count - 1
+				If m_Grid.Columns(c).Visible Then fWidth += GetColumnWidth(c)
+			Next
 			If fWidth > oPaper.Width Then
 				vp.PageSettings.SetPaper(NetPreview.lbnReport.lbePaperType.ptCustom, oPaper.PageUnit, New SizeF(fWidth, oPaper.Height), If(fWidth > oPaper.Height, NetPreview.lbnReport.PrinterOrientation.Landscape, oPaper.Orientation))
 			End If
 		End Sub
 
-		''' <summary>The visible columns at their grid widths (screen pixels).</summary>
+		''' <summary>
+		''' A column's print width in the paper's unit: its grid width, or the widest text it shows (its header, cells and
+		''' footer) where that is wider, measured as the preview draws it and as its text file lays it out (a GBK byte as
+		''' wide as "A", and two more: the gap the file keeps after a text, and one against rounding).
+		''' </summary>
+		Private Function GetColumnWidth(ByVal c As Integer) As Single
+			Dim oFont As Font = vp.ReportManger.GdiManager.GetFont(vp.ReportManger.Style.Font)
+			Dim fWidth As Single = vp.Paper.GetXFrom(m_Grid.Columns(c).Width, NetPreview.lbnReport.lbePageUnit.smFont)
+			For Each sText As String In Enumerable.Range(0, m_Grid.Rows.Count).Select(Function(r) m_Grid.CellFormatedText(r, c)).Concat({m_Grid.Columns(c).Text, If(m_Grid.ColumnFooters.Visible, m_Grid.ColumnFooters.Text(c), "")})
+				fWidth = Math.Max(fWidth, Math.Max(vp.MeasureString(sText, oFont).Width, vp.MeasureString(New String("A"c, System.Text.Encoding.GetEncoding(936).GetByteCount(sText & "") + 2), oFont).Width))
+			Next
+			Return fWidth
+		End Function
+
+		''' <summary>The visible columns at their print widths.</summary>
 		Public Overrides Sub OnBeforeDocs()
 			m_Columns.Clear()
 			For c As Integer = 0 To m_Grid.Columns.Count - 1
 				If m_Grid.Columns(c).Visible Then m_Columns.Add(c)
 			Next
 			For Each c As Integer In m_Columns
-				vp.Columns.Add(m_Grid.Columns(c).Name, m_Grid.Columns(c).Text, "<" & m_Grid.Columns(c).Width & "FONT", "<1/1")
+				vp.Columns.Add(m_Grid.Columns(c).Name, m_Grid.Columns(c).Text, "<" & GetColumnWidth(c) & vp.Paper.GetUnitText(), "<1/1")
 			Next
 		End Sub
 
