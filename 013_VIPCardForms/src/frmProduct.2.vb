@@ -43,6 +43,12 @@ Partial Public Class frmProduct
         Return False
     End Function
 
+    ''' <summary>The two tables that DataIsChanged reads hold no change of the user's.</summary>
+    Private Sub ClearDataChanged()
+        m_ProductTbl.DataChanged = False
+        If m_ProductTbl.HasExpandTable Then m_ProductTbl.ExpandTable.DataChanged = False
+    End Sub
+
     Private Sub frmProduct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If (e.KeyCode = Keys.Escape) Then
             Me.Close()
@@ -194,8 +200,7 @@ Partial Public Class frmProduct
         End Select
 
         ' Filling in the record (and a save made before in the list's table) is no change of the user's.
-        m_ProductTbl.DataChanged = False
-        If m_ProductTbl.HasExpandTable Then m_ProductTbl.ExpandTable.DataChanged = False
+        ClearDataChanged()
     End Sub
 
     Private Sub pDoWithProdInv_Read()
@@ -299,8 +304,7 @@ Partial Public Class frmProduct
                     ' closing once the modify commit finishes.
                     e.CloseForm = True
                     ' What is saved leaves no change to ask about when the window closes.
-                    m_ProductTbl.DataChanged = False
-                    If m_ProductTbl.HasExpandTable Then m_ProductTbl.ExpandTable.DataChanged = False
+                    ClearDataChanged()
                     MsgBox(m_ProductTbl.TableText + "修改成功!")
                     Me.Close()
                 End If
