@@ -161,7 +161,8 @@ Public Class frmCommonImport
                 If Len(sMsg) > 0 Then bIsAnyFieldValued = True
             Next 'I
             Try
-                ' Rows that fail CheckImportValidated are skipped and not counted as errors.
+                ' Rows that fail CheckImportValidated (empty, or a unique field empty) are skipped and not
+                ' counted as errors; a row it refuses (a name no item has, a unique value stored) throws.
                 If oRec.CheckImportValidated() Then
                     oTable.Rows.AddObject(oRec, -1)
                     If Not oRec.SubmitExtend(False) Then
