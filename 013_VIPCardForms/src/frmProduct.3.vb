@@ -239,7 +239,7 @@ Partial Public Class frmProduct
     End Sub
 
 
-    Private Sub btnWholeOrderAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnWholeOrderAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWholeOrderAdd.Click
         With grdOverTime
             Dim oRecord As CProductOverTimeRuleRecord
             ' The new rule is taken from the input controls and only shown as a grid row. It
@@ -275,7 +275,7 @@ Partial Public Class frmProduct
         End With
     End Sub
 
-    Private Sub grdOverTime_CellButtonClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs)
+    Private Sub grdOverTime_CellButtonClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Handles grdOverTime.CellButtonClick
         With grdOverTime
             Dim sCol As String = .Columns(e.ColumnIndex).Name
             Select Case sCol
@@ -305,7 +305,7 @@ Partial Public Class frmProduct
         End With
     End Sub
 
-    Private Sub grdOverTime_CellFormatting(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.NetGridCellFormattingArgs)
+    Private Sub grdOverTime_CellFormatting(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.NetGridCellFormattingArgs) Handles grdOverTime.CellFormatting
         With grdOverTime
             ' DeleteBtn is always added last, so the second-to-last column is spDescription.
             ' Its text is built from the combo texts of LessThanTimePeriod and

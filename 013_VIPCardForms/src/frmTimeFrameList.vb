@@ -81,6 +81,7 @@ Public Class frmTimeFrameList
             .Clear()
             CGridFormat.SetGridReadOnly(grdDetail)
             m_TimeFrameDTbl.FillGrid(grdDetail, nEnquiryStartRowNbr, nEnquiryEndRowNbr)
+            TGridOP.gFormatColumnsFormat(m_TimeFrameDTbl, grdDetail)
             .ExpandLastColumnWidth = True
             ' The remembered row is reselected only if it exists in the newly filled page.
             If .RowIsValid(nRowIndex) Then

@@ -25,7 +25,7 @@ Public Class TGridOP
         oTable.FillGrid(grd, False)
     End Sub
 
-    ''' <summary>Gives each grid column the text format of the table field of the same name (a number field's column holds numbers).</summary>
+    ''' <summary>Gives each grid column the text format of the table field of the same name (a number field's column holds numbers, a date field's dates).</summary>
     Public Shared Sub gFormatColumnsFormat(ByVal oFormatTable As TTableBase, ByVal grd As NetGrid)
         For i As Integer = 0 To grd.Columns.Count - 1
             Dim f As TField = Nothing
@@ -33,6 +33,7 @@ Public Class TGridOP
                 grd.Columns(i).TextFormat = f.TextFormat
                 ' A number's format applies to the column's numbers (a text column formats its text as a string).
                 If f.MyDataCategory = MyDataCategory.Money OrElse f.MyDataCategory = MyDataCategory.Numeric OrElse f.MyDataCategory = MyDataCategory.Integer Then grd.Columns(i).DataType = beldeLio.Enums.NetGridDataType.DTNumeric
+                If f.MyDataCategory = MyDataCategory.Date OrElse f.MyDataCategory = MyDataCategory.DateTime Then grd.Columns(i).DataType = beldeLio.Enums.NetGridDataType.DTDateTime
             End If
         Next
     End Sub

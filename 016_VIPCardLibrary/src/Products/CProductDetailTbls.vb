@@ -45,6 +45,11 @@ Namespace Products
             AddField("ChargeTimePeriod", "计费时段", MyDataCategory.Numeric)
             AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             AddField("Modify_Date", "修改时间", MyDataCategory.DateTime).ShowInGrid = False
+            ' Both are whole numbers of charge periods: 不足 N 个周期, 按 M 个周期计算.
+            For i As Integer = 1 To 10
+                Fields("LessThanTimePeriod").ComboBoxFillItems.Add(i, CStr(i))
+            Next
+            Fields("ChargeTimePeriod").ComboBoxFillItems = Fields("LessThanTimePeriod").ComboBoxFillItems
         End Sub
 
         Protected Overrides Function OnCreateRecord() As TRecordBase

@@ -357,6 +357,10 @@ Namespace Sales
         Protected Overrides Function OnCreateRecord() As TRecordBase
             Return New CTimeFrameDRecord(Me)
         End Function
+        ''' <summary>The grid keeps the section's product with its code and name (from the product table).</summary>
+        Protected Overrides Function OnGetSelectFieldsSegment(ByVal sTableAlias As String) As String
+            Return MyBase.OnGetSelectFieldsSegment(sTableAlias) & ",(select ProductCode from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as ProductCode,(select ProductName from Prod_Product p where p.ProductID=" & sTableAlias & ".ProductID) as ProductName"
+        End Function
 
         Public Class CTimeFrameDRecord
             Inherits TSalesRecord
