@@ -535,7 +535,7 @@ Partial Public Class frmMemberExgMoneyRpt
                 ' A shop key of 0 or less adds no shop condition, so the query covers every shop.
                 nShopID = m_ShopComboBoxItems.GetKey(CStr(txtShopID0.EditorValue))
                 If nShopID > 0 Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.ShopID=" + CStr(nShopID))
-                sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.StoredScoreQty<>0")
+                sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.StoredScoreQty<>0 and a.Payment_Cash<>0")
             Case 1
                 sWhere = "(a.OrderDate between" + g_App.DB.AddC(CFormat.GetEnquiryStartDate(CType(oCtlDateFrom.EditorValue, Date))) + " and  " + _
                          g_App.DB.AddC(CFormat.GetEnquiryEndDate(CType(oCtlDateTo.EditorValue, Date))) + ")"
@@ -543,7 +543,7 @@ Partial Public Class frmMemberExgMoneyRpt
                 If txtCardNo1.ValueIsEmpty() = False Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, pGetCardNoUserWhere(txtCardNo1))
                 nShopID = m_ShopComboBoxItems.GetKey(CStr(txtShopID1.EditorValue))
                 If nShopID > 0 Then sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.ShopID=" + CStr(nShopID))
-                sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.StoredValueAmount<>0")
+                sWhere = m_SalesOrderHeaderTbl.MergeWhere_And(sWhere, "a.StoredValueAmount<>0 and a.Payment_Cash<>0")
         End Select
 
         Return sWhere
