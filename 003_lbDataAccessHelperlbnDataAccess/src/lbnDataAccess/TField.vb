@@ -145,12 +145,13 @@ Public Class TField
             m_ComboBoxFillItems = value
         End Set
     End Property
-    Public Function HasComboBoxFillItems() As Boolean
-        Return m_ComboBoxFillItems IsNot Nothing AndAlso m_ComboBoxFillItems.Count > 0
+    ''' <summary>The field has a list with items (bEmptyToo: a list given, even one without items).</summary>
+    Public Function HasComboBoxFillItems(Optional ByVal bEmptyToo As Boolean = False) As Boolean
+        Return m_ComboBoxFillItems IsNot Nothing AndAlso (bEmptyToo OrElse m_ComboBoxFillItems.Count > 0)
     End Function
     ''' <summary>The item's text of a key (a grid column of this field shows it where no CellFormatting handler does, see TRecordBase.SetValuesToGridRow).</summary>
     Public Function Format(ByVal sFormat As String, ByVal oKey As Object, ByVal oProvider As IFormatProvider) As String Implements ICustomFormatter.Format
-        If HasComboBoxFillItems() AndAlso IsNumeric(oKey) Then Return m_ComboBoxFillItems.GetValue(CInt(oKey))
+        If HasComboBoxFillItems(True) AndAlso IsNumeric(oKey) Then Return m_ComboBoxFillItems.GetValue(CInt(oKey))
         Return Convert.ToString(oKey)
     End Function
     ''' <summary>Asks the table for the list again and refills the attached combo.</summary>

@@ -38,7 +38,7 @@ Namespace Sales
             Dim g As TField = AddField(f.Name, f.Text, f.MyDataCategory, f.IsKey)
             g.ShowInGrid = f.ShowInGrid
             g.TextFormat = f.TextFormat
-            If f.HasComboBoxFillItems Then g.ComboBoxFillItems = f.ComboBoxFillItems
+            If f.HasComboBoxFillItems(True) Then g.ComboBoxFillItems = f.ComboBoxFillItems
             Return g
         End Function
 

@@ -93,6 +93,7 @@ Namespace Sales
             If bLoadFillItems Then
                 Fields("MemberGradeID").ComboBoxFillItems = New CMemberGradeTbl(oApp).GradeIDComboBoxFillItems()
                 Fields("ShopID").ComboBoxFillItems = VIPApp.AllShopComboBoxFillItems
+                Fields("SalesPersonWorkerID").ComboBoxFillItems = VIPApp.AllWorkerComboBoxFillItems
             End If
         End Sub
 

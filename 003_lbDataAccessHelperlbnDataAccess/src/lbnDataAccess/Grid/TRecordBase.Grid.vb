@@ -37,7 +37,7 @@ Partial Public Class TRecordBase
             If TTableBase.GridColumnIndex(grd, f.Name) >= 0 Then
                 row(f.Name).Value = f.Value
                 Dim tf As TField = Table.Fields(f.Name)
-                grd.Columns(f.Name).ColumnInfo.Tag = If(tf.HasComboBoxFillItems, tf, Nothing)
+                grd.Columns(f.Name).ColumnInfo.Tag = If(tf.HasComboBoxFillItems(True), tf, Nothing)
             End If
         Next
     End Sub

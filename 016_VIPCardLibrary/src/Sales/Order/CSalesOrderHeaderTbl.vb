@@ -552,6 +552,11 @@ Namespace Sales.Order
             MyBase.FillGrid(grd, nStartRow, nEndRow)
             UserFilterWhere = sWhere
         End Sub
+        ''' <summary>The lines into the grid, the workers by name (the workers' list is read when the lines are first shown).</summary>
+        Public Overrides Sub FillGrid(ByVal grd As beldeLio.NetGrid, ByVal bReload As Boolean)
+            If Not Fields("SalesWorkerID").HasComboBoxFillItems Then Fields("SalesWorkerID").ComboBoxFillItems = VIPApp.AllWorkerComboBoxFillItems
+            MyBase.FillGrid(grd, bReload)
+        End Sub
 
         ''' <summary>Writes the lines as the owner's (numbered 1, 2, 3… when unnumbered).</summary>
         Public Overrides Function SaveAllRecords() As Boolean
