@@ -182,7 +182,13 @@ Public Class frmAutoTaskViewer
     Private Sub pExecStoreValues()
         Dim sMsgTitle As String = "要立即执行，所有定时充值吗"
         If MsgBox(sMsgTitle, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then
-
+            ' Every rule of the list (its filter, all pages) runs as its row's 立即执行 runs it; the
+            ' formula leaves a rule that is not due today alone.
+            m_RuleStoredValHistoryTblEx.LoadFromTable()
+            For i As Integer = 0 To m_RuleStoredValHistoryTblEx.Rows.UBound
+                Call New Formulas.CTimerStoreValueFormula(g_App, m_RuleStoredValHistoryTblEx.Rows(i)).SubmitExtend()
+            Next
+            CtlDataNavigate1.RefreshEnquiry()
         End If
     End Sub
 

@@ -481,7 +481,11 @@ Public Class frmMemberList
             Dim oArgs As New CMemberBatchOpSendCountArgs(lbeStoredValReasonID.MemberOp_SendCount)
             Dim frmParam As New frmMemberBatchSendCountParam(oArgs)
             If frmParam.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-
+                Dim oMemberList As SortedList(Of Integer, CMemberTbl.CMemberRecord) = pGetMemberList()
+                Dim frmMemberBatchOperation As New frmMemberBatchOperation(oArgs, oMemberList)
+                If frmMemberBatchOperation.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+                    pRefreshCurEnquiry(oMemberList)
+                End If
             End If
         ElseIf InStr(sKeyValue, "mbrGetAllLowerMembers", CompareMethod.Text) > 0 Then
             If grd.RowIsValid(grd.CurrentRowIndex) Then

@@ -51,13 +51,18 @@ Public Module mdlCounterOp
         Dim oGradeTbl As CMemberGradeTbl = CType(oGradeRecord.Table, CMemberGradeTbl)
         oGradeTbl.CurRecord = oGradeRecord
         oGradeTbl.MemberGradeInitTbl.LoadFromTable()
-        If oGradeTbl.MemberGradeInitTbl.Rows.Count < 1 Then Return Nothing
+        Return pGetMemberProductInvTbl(oMemberRecord, oGradeTbl.MemberGradeInitTbl, oSalesOrderHeaderRecord)
+    End Function
+
+    ''' <summary>The same from the given init rows (the grade's, or the items 赠送次数 gives).</summary>
+    Public Function pGetMemberProductInvTbl(ByVal oMemberRecord As CMemberTbl.CMemberRecord, ByVal oInitTbl As CMemberGradeInitTbl, ByRef oSalesOrderHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord) As CMemberProductInventoryTbl
+        If oInitTbl.Rows.Count < 1 Then Return Nothing
 
         Dim oInvTbl As New CMemberProductInventoryTbl(g_App, oMemberRecord)
         oSalesOrderHeaderRecord = gNewOrderHeaderRecord(lbeSalesOrderType.smMemberStorePoint)
         oSalesOrderHeaderRecord.MemberID = oMemberRecord.MemberID
         oSalesOrderHeaderRecord.OrderDate = Now
-        With oGradeTbl.MemberGradeInitTbl
+        With oInitTbl
             For i As Integer = 0 To .Rows.UBound
                 Dim ir As CMemberGradeInitTbl.CMemberGradeInitTblRecord = CType(.Rows(i), CMemberGradeInitTbl.CMemberGradeInitTblRecord)
                 Dim r As TRecordBase = oInvTbl.NewRecord(lbeRecordState.rsAdded)

@@ -7,7 +7,8 @@ Namespace NSales.NMember
 ''' <summary>
 ''' Runs one member operation on each chosen member, each in its own transaction, and shows the
 ''' result per member: points or stored value given (OpValue), points or stored value set to zero
-''' (a history row takes the balance back), or an upgrade by the upgrade rules.
+''' (a history row takes the balance back), counts of items given (赠送次数), or an upgrade by the upgrade
+''' rules.
 ''' </summary>
 Public Class frmMemberBatchOperation
 
@@ -27,6 +28,7 @@ Public Class frmMemberBatchOperation
             Case lbeStoredValReasonID.MemberOp_AddStoredVal : Return "赠送储值 " & m_Args.OpValue
             Case lbeStoredValReasonID.MemberOp_AddZeroStoredVal : Return "储值清零"
             Case lbeStoredValReasonID.MemberOp_AutoUpgrade : Return "会员自动升级"
+            Case lbeStoredValReasonID.MemberOp_SendCount : Return "赠送次数"
         End Select
         Return ""
     End Function
@@ -93,13 +95,15 @@ Public Class frmMemberBatchOperation
         Dim oHistory As CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord = CType(oHistoryTbl.NewRecord(lbeRecordState.rsAdded), CMemberStoredValHistoryTbl.CMemberStoredValHistoryRecord)
         oHistory.ReasonID = m_Args.ReasonID
         oHistory.FieldValue("ShopID") = g_App.OpShopID
+        Dim oInvTbl As Order.CMemberProductInventoryTbl = Nothing
         Select Case m_Args.ReasonID
             Case lbeStoredValReasonID.MemberOp_AddScore : oHistory.StoredScoreQty = m_Args.OpValue
             Case lbeStoredValReasonID.MemberOp_AddZeroScore : oHistory.StoredScoreQty = -oData.StoredScoreQty
             Case lbeStoredValReasonID.MemberOp_AddStoredVal : oHistory.StoredValueAmount = m_Args.OpValue
             Case lbeStoredValReasonID.MemberOp_AddZeroStoredVal : oHistory.StoredValueAmount = -oData.StoredValueAmount
+            Case lbeStoredValReasonID.MemberOp_SendCount : oInvTbl = pGetMemberProductInvTbl(oMember, CType(m_Args, CMemberBatchOpSendCountArgs).MemberGradeInitTbl, Nothing)
         End Select
-        If oHistory.StoredScoreQty = 0 AndAlso oHistory.StoredValueAmount = 0 Then
+        If oHistory.StoredScoreQty = 0 AndAlso oHistory.StoredValueAmount = 0 AndAlso oInvTbl Is Nothing Then
             sMsg = "无需处理"
             Return True
         End If
@@ -111,6 +115,10 @@ Public Class frmMemberBatchOperation
         oDB.Errors.Clear()
         oDB.BeginTransaction()
         oHistory.Submit()
+        ' A product the member already holds adds to its count (SubmitExtend).
+        For i As Integer = 0 To If(oInvTbl Is Nothing, -1, oInvTbl.Rows.UBound)
+            oInvTbl.Rows(i).SubmitExtend(False)
+        Next
         oData.OnUpdateCoreData(oData.IncreaseData)
         If oDB.Errors.Count > 0 Then
             sMsg = oDB.Errors.LastError.Message
