@@ -411,6 +411,11 @@ Public Class CtlTextEditor
             EditorValue = s
         Else
             m_Editor.Text = s
+            ' a check box's caption set at run time (frmShopScoreDiscount's InheritsFromHomeShop) shows whole: the box sizes to it, the editor holds it
+            If TypeOf m_Editor Is CheckBox AndAlso Me.Created Then
+                m_Editor.AutoSize = True
+                Width = Math.Max(Width, m_Editor.Left + m_Editor.PreferredSize.Width)
+            End If
         End If
     End Sub
     Private Sub CreateEditor()
@@ -496,7 +501,12 @@ Public Class CtlTextEditor
         If m_Editor Is Nothing Then Return
         Dim h As Integer = Me.ClientSize.Height
         Dim x As Integer = 0
-        If m_LabelVisible Then
+        ' EditorAutoSize: a box its designer made no wider than its label (the mention windows' 60 px MentionType) is its editor alone
+        Dim bEditorOnly As Boolean = EditorAutoSize AndAlso m_LabelVisible AndAlso m_LabelWidth >= Me.ClientSize.Width
+        m_Label.Visible = m_LabelVisible AndAlso Not bEditorOnly
+        If bEditorOnly Then
+            x = -m_MarkWidth - m_ColumnSepWidth ' its mark lies outside too
+        ElseIf m_LabelVisible Then
             m_Label.SetBounds(0, 0, m_LabelWidth, h)
             x = m_LabelWidth
         End If
@@ -506,6 +516,7 @@ Public Class CtlTextEditor
         Dim rest As Integer = Me.ClientSize.Width - x - If(m_NoteVisible, m_NoteWidth + m_NoteLeftIndent, 0)
         If w <= 0 OrElse w > rest Then w = Math.Max(rest, 10)
         Dim eh As Integer = If(m_MultiLine OrElse TypeOf m_Editor Is Label, h, Math.Min(h, m_Editor.PreferredSize.Height))
+        m_Editor.Dock = If(bEditorOnly, DockStyle.Fill, DockStyle.None) ' filled, it stays inside the box when the window's scaling scales the children after this
         m_Editor.SetBounds(x, 0, w, eh)
         x += w + m_NoteLeftIndent
         m_Note.SetBounds(x, 0, Math.Max(m_NoteWidth, 1), h)
