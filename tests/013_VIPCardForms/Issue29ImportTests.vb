@@ -53,8 +53,8 @@ Public Class Issue29ImportTests
     End Sub
 
     ''' <summary>
-    ''' In the list sForm of menu key sKey: 导入, 下载Excel模板 saved as a new file, the sheet's rows from the 4th filled with
-    ''' aRows (cells under the captions aHead), 确定; returns the failed rows shown. Then 刷新 (sRefresh): aList gets the
+    ''' In the list sForm of menu key sKey: 导入, 下载Excel模板 saved as a new file (the file box then names it), the sheet's
+    ''' rows from the 4th filled with aRows (cells under the captions aHead), 确定; returns the failed rows shown. Then 刷新 (sRefresh): aList gets the
     ''' list's rows in the aHead columns, as painted, in code order.
     ''' </summary>
     Private Shared Function Import(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String, ByVal sForm As String, ByVal sRefresh As String,
@@ -75,7 +75,6 @@ Public Class Issue29ImportTests
                                 GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {New LinkLabelLinkClickedEventArgs(k.Links(0))})
                             End Sub)
                         Fill(sFile, aHead, aRows)
-                        CType(d.Controls.Find("txtFileName", True)(0), CtlTextEditor).EditorValue = sFile
                         Issue12ProductJobTests.OnWindow("frmCommonImportFailed",
                             Sub(e)
                                 Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(e, "grd")

@@ -275,6 +275,15 @@ Public Class CtlTextEditor
             SetEditorText(If(value, ""))
         End Set
     End Property
+    ''' <summary>The editor's text, as the forms set it (frmCommonImport's file name, frmProduct's 助记码).</summary>
+    Public Overrides Property Text() As String
+        Get
+            Return EditorText
+        End Get
+        Set(ByVal value As String)
+            EditorText = value
+        End Set
+    End Property
     ''' <summary>
     ''' The value by editor kind: text (text box, combo, label), 1 or 0 (check box, as the forms test it: > 0), Decimal
     ''' (numeric), Date or Nothing when empty (date).
