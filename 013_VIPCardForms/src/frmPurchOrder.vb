@@ -332,6 +332,7 @@ Public Class frmPurchOrder
         txtShopID.Enabled = bEnabled
         txtWorkerID.Enabled = bEnabled
         txtVendorID.Enabled = bEnabled
+        btnOK.Enabled = bEnabled
     End Sub
 
     ''' <summary>
@@ -384,6 +385,9 @@ Public Class frmPurchOrder
 
         ' IDs below 1 add nothing and return Nothing.
         If nProductID < 1 Then Return Nothing
+        ' In the stopped state left by a save, the product starts a fresh order, as a tree
+        ' double-click does.
+        If m_IsStoppedState Then Me.CreateEmptySalesOrder()
 
         grdTemp = grdDetail
 
@@ -695,8 +699,8 @@ Public Class frmPurchOrder
 
             If MsgBox("是否继续新增采购单？", vbYesNo Or vbQuestion, g_App.MsgBoxTitle) = vbYes Then
                 ' After a save, "continue" either locks the controls and enters the stopped state,
-                ' or resets straight away. The stopped state is cleared by the next tree
-                ' double-click.
+                ' or resets straight away. The stopped state is cleared by the next product added
+                ' (tree, code box, 添加).
                 If g_App.VersionInfo.IsSinglePCVersion OrElse g_App.CoreParameter.PlaceParams.结帐后是否设置为停用状态 = lbeYesNo.eYes Then
                     Me.pEnableControls(False)
                     m_IsStoppedState = True

@@ -293,6 +293,7 @@ Public Class frmRejectedPurchOrder
         Me.txtShopID.Enabled = bEnabled
         Me.txtWorkerID.Enabled = bEnabled
         Me.txtVendorID.Enabled = bEnabled
+        Me.btnOK.Enabled = bEnabled
     End Sub
 
     ''' <summary>
@@ -338,6 +339,8 @@ Public Class frmRejectedPurchOrder
 
         ' Product IDs below 1 add nothing and return Nothing.
         If nProductID < 1 Then Return Nothing
+        ' In the stopped state, the product starts a fresh order, as a tree double-click does.
+        If m_IsStoppedState Then CreateEmptySalesOrder()
         With grdDetail
             ' If the product already has a row, its quantity is increased instead of adding a
             ' duplicate row. The row's current values are read back first, so a shown 2 plus 1
@@ -603,8 +606,8 @@ Public Class frmRejectedPurchOrder
             m_PurchOrderHeaderTbl.DataChanged = True
             If MsgBox("是否继续新增单？", vbQuestion + vbYesNo, g_App.MsgBoxTitle) = vbYes Then
                 ' On a single-PC version, or when the place parameter is set, the form is locked
-                ' in a stopped state instead of opening a fresh order. A later tree double-click
-                ' starts the new order.
+                ' in a stopped state instead of opening a fresh order. The next product added
+                ' (tree, code box, 添加) starts the new order.
                 If g_App.VersionInfo.IsSinglePCVersion OrElse g_App.CoreParameter.PlaceParams.结帐后是否设置为停用状态 = lbeYesNo.lbgYes Then
                     pEnableControls(False)
                     m_IsStoppedState = True

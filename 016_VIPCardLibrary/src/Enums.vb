@@ -275,7 +275,7 @@ Namespace Enums
         Member = 1
         Guest = 2
         mtNormal = 3
-        PotentialMember = 4
+        PotentialMember = Guest
         mtAll = All
         mtMember = Member
         AllMember = All
