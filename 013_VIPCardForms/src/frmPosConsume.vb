@@ -898,10 +898,10 @@ Public Class frmPosConsume
         ' the same worker again exits without recalculating.
         Dim oLvRow As beldeLio.lbnCommon.ExportedRow = grdDetail.CurrentCell.Row
         Dim nCurrentWorkerID As Integer = mdlFuncs.TxtToNum(oLvRow.Item("SalesWorkerID").Value)
-        If nCurrentWorkerID = CInt(e) Then Exit Sub
+        If nCurrentWorkerID = CInt(sender) Then Exit Sub
 
         grdDetail.BeginUpdate()
-        oLvRow.Item("SalesWorkerID").Value = e
+        oLvRow.Item("SalesWorkerID").Value = CInt(sender)
 
         Dim oOrderDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord = oLvRow.Tag
         oOrderDetailRecord.GetValuesFromGridRow(oLvRow, False)

@@ -25,7 +25,7 @@ Namespace Products
             AddField("DeleteFlag", "删除", MyDataCategory.Flag).ShowInGrid = False
             Dim f As TField = AddField("SalesWorkerID", "服务员", MyDataCategory.Integer)
             f.TableFieldType = lbeTableFieldType.None
-            f.ComboBoxFillItems = VIPApp.AllUserComboBoxFillItems
+            f.ComboBoxFillItems = VIPApp.AllWorkerComboBoxFillItems
             AddField("SalesWorkerPointed", "点钟", MyDataCategory.Flag).TableFieldType = lbeTableFieldType.None
         End Sub
 

@@ -135,9 +135,10 @@ Namespace VIPServer.Registry
                     Return IntValue("StopProductInventory")
                 End Get
             End Property
-            Public ReadOnly Property AllowEmployeeMention() As Boolean
+            ''' <summary>1 or more: the workers' commission (the checkouts' 服务员 column) is on.</summary>
+            Public ReadOnly Property AllowEmployeeMention() As Integer
                 Get
-                    Return Flag("AllowEmployeeMention")
+                    Return IntValue("AllowEmployeeMention")
                 End Get
             End Property
             Public ReadOnly Property AllowIntroducerFunc() As Boolean
