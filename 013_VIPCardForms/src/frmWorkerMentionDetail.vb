@@ -103,7 +103,7 @@ Public Class frmWorkerMentionDetail
             ' Grid row i is read as table row i, so this relies on the grid having been filled in
             ' table order with no rows added or removed.
             rec = DirectCast(m_ProductMentionTbl.Rows(i), VIPCardLibrary.Products.CProductMentionTblEx.CProductMentionRecordEx)
-            grd.Rows.Item(i).Item(C_Pointed).Value = rec.SalesWorkerPointed
+            If grd.Columns.Contains(C_Pointed) Then grd.Rows.Item(i).Item(C_Pointed).Value = rec.SalesWorkerPointed
         Next
         grd.EndUpdate(False)
     End Sub
@@ -139,7 +139,7 @@ Public Class frmWorkerMentionDetail
                 Dim currow As lbnCommon.ExportedRow = grd.Rows(e.RowIndex)
                 iSalesWorkerID = currow(C_SalesWorkerID).Value
                 Dim bPointed As Boolean
-                bPointed = currow(C_Pointed).Value
+                If grd.Columns.Contains(C_Pointed) Then bPointed = currow(C_Pointed).Value
 
                 m_frmSalesWorkerSearch.UpdateSelectedWorker(iSalesWorkerID, bPointed)
             End If
@@ -218,7 +218,7 @@ Public Class frmWorkerMentionDetail
 
         grd.BeginUpdate()
         currow(C_SalesWorkerID).Value = iSalesWorkerID
-        currow(C_Pointed).Value = bPointed
+        If grd.Columns.Contains(C_Pointed) Then currow(C_Pointed).Value = bPointed
         grd.EndUpdate(True)
     End Sub
 
@@ -249,7 +249,7 @@ Public Class frmWorkerMentionDetail
             row = grd.Rows.Item(i)
             rec.GetValuesFromGridRow(row, False)
             ' The designated flag is copied separately from the grid's checkbox column.
-            rec.SalesWorkerPointed = row(C_Pointed).Value
+            If grd.Columns.Contains(C_Pointed) Then rec.SalesWorkerPointed = row(C_Pointed).Value
             m_ProductMentionTblWorker.Rows.AddObject(rec, -1)
         Next
 

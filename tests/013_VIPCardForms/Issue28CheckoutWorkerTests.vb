@@ -84,7 +84,7 @@ Public Class Issue28CheckoutWorkerTests
     ''' <summary>
     ''' opMemberConsume with 员工提成 and 多人提成 on in the registration (and 员工提成 in the parameters): the 服务员 column and
     ''' its "..." show; P02 (no steps) served by 小李; P01's two commission steps split over 小王 and 小李 in the split
-    ''' window (服务行业 on, as its 指定 column needs), which names them; booked with the workers.
+    ''' window (服务行业 off, so without its 指定 column), which names them; booked with the workers.
     ''' </summary>
     <Fact>
     Public Sub MemberConsume_WorkerColumnShows_AndTheSplitWindowNamesTheWorkers()
@@ -94,7 +94,7 @@ Public Class Issue28CheckoutWorkerTests
                 Sub(oLogin, oApp)
                     ' The registration as the upgrade server hands it out, before the logon reads it.
                     Dim sDB As String = IO.File.ReadAllLines(IO.Path.Combine(StartupDir(), "ServerInfo.ini")).First(Function(l) l.StartsWith("DBFile=")).Substring(7)
-                    Using cn As New FbConnection(TestDB.ConnectionString(sDB)), cmd As New FbCommand("update Sys_Registry set AllowEmployeeMention=1, MustMultiMention=1, IsServiceProfession=1", cn)
+                    Using cn As New FbConnection(TestDB.ConnectionString(sDB)), cmd As New FbCommand("update Sys_Registry set AllowEmployeeMention=1, MustMultiMention=1, IsServiceProfession=0", cn)
                         cn.Open()
                         cmd.ExecuteNonQuery()
                     End Using
