@@ -145,6 +145,9 @@ Partial Public Class frmProdSalesTotalByMonthEnquiry
                 CloseReason.TaskManagerClosing,
                 CloseReason.WindowsShutDown
             Case Else
+                ' Under Mono a modal form hidden here leaves the windows its ShowDialog disabled disabled (Mono enables
+                ' them in OnFormClosed only): a modal close goes through, ShowDialog hides the form and Load hooks it again.
+                If Me.Modal Then Exit Sub
                 e.Cancel = True
                 Me.Hide()
         End Select

@@ -137,6 +137,9 @@ Partial Public Class frmWorkerMentionReportDlg
     Select Case e.CloseReason
       Case CloseReason.WindowsShutDown, CloseReason.MdiFormClosing, CloseReason.TaskManagerClosing, CloseReason.FormOwnerClosing, CloseReason.ApplicationExitCall
       Case Else
+        ' Under Mono a modal form hidden here leaves the windows its ShowDialog disabled disabled (Mono enables
+        ' them in OnFormClosed only): a modal close goes through, ShowDialog hides the form and Load hooks it again.
+        If Me.Modal Then Exit Sub
         e.Cancel = True
         Me.Hide()
     End Select

@@ -213,7 +213,7 @@ Public Class Issue19RowActionTests
     End Sub
 
     ''' <summary>Ticks (or unticks) the row's 选择 box as a click on it does.</summary>
-    Private Shared Sub Tick(ByVal g As beldeLio.NetGrid, ByVal nRow As Integer)
+    Friend Shared Sub Tick(ByVal g As beldeLio.NetGrid, ByVal nRow As Integer)
         Dim rc As Drawing.Rectangle = g.Cells(nRow, g.Columns("Selected").Index).GetClipRect()
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
         For Each s As String In {"OnMouseDown", "OnMouseUp"}

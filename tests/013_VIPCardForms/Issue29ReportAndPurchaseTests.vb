@@ -10,52 +10,101 @@ Imports lbDrawEngine.dorteVel.Shapes
 Public Class Issue29ReportAndPurchaseTests
 
     ''' <summary>
-    ''' Item 5: of this month's sales of P1, two by customers who are no members (2 for 20, 3 for 30) and one by
-    ''' member C001 (1 for 10), 潜在会员按月销售统计 charts the non-members' 5 for 50 under 顾客类型： 散客.
+    ''' Item 5: of this month's sales of P1 and P2 (both ticked in the list), three by customers who are no members
+    ''' (P1 2 for 20 and 3 for 30, P2 4 for 40) and one by member C001 (P1 1 for 10), 潜在会员按月销售统计 charts the
+    ''' non-members' P1 5 for 50 and P2 4 for 40 under 顾客类型： 散客. Closed as a user closes it, the report leaves
+    ''' the windows its ShowDialog disabled usable, and shown again from the list its 查询 charts the same.
     ''' </summary>
     <Fact>
     Public Sub PotentialMemberSalesByMonth_ChartsTheNonMembersSales()
-        Dim aLines As String() = Nothing, aBars As String() = Nothing
+        Dim aLines As String() = Nothing, aBars As New List(Of String), aEnabled As New List(Of Boolean)
         Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, SalePrice) values (1, 1, 1, 'P1', 'P1', 10)")
+                oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, SalePrice) values (2, 1, 1, 'P2', 'P2', 10)")
                 Dim m As Sales.CMemberTbl.CMemberRecord = New Sales.CMemberTbl(oApp, False, False).NewRecord(lbeRecordState.rsAdded)
                 m.CardNo = "C001" : m.MemberName = "甲" : m.MemberGradeID = 1
                 Assert.True(m.SubmitExtend(False))
-                For Each a As Integer() In {New Integer() {1, 0, 2}, New Integer() {2, m.MemberID, 1}, New Integer() {3, 0, 3}}
+                For Each a As Integer() In {New Integer() {1, 0, 2, 1}, New Integer() {2, m.MemberID, 1, 1}, New Integer() {3, 0, 3, 1}, New Integer() {4, 0, 4, 2}}
                     oApp.DB.ExecSql("insert into Sales_OrderHeader (OrderID, RegisterID, ShopID, OrderType, OrderDate, MemberID, TotalAmountDiscount) values (" & a(0) & ", 1, 1, 1, current_timestamp, " & a(1) & ", " & a(2) * 10 & ")")
-                    oApp.DB.ExecSql("insert into Sales_OrderDetail (OrderID, LineNumber, RegisterID, ShopID, ProductID, ProductCode, ProductName, QtyOrdered, LineAmountDiscount) values (" & a(0) & ", 1, 1, 1, 1, 'P1', 'P1', " & a(2) & ", " & a(2) * 10 & ")")
+                    oApp.DB.ExecSql("insert into Sales_OrderDetail (OrderID, LineNumber, RegisterID, ShopID, ProductID, ProductCode, ProductName, QtyOrdered, LineAmountDiscount) values (" & a(0) & ", 1, 1, 1, " & a(3) & ", 'P" & a(3) & "', 'P" & a(3) & "', " & a(2) & ", " & a(2) * 10 & ")")
                 Next
                 Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList")
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmProdSalesTotalByMonthEnquiry)(
-                    Sub(f)
-                        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(
-                            Sub(p)
-                                Dim l As New List(Of RptShapeBase)
-                                Issue14PurchaseStockTests.Ctl(Of lbDrawEngine.NetPageCtl)(p, "PageCtl").ActivePage.ListAllShapes(l)
-                                aLines = l.OfType(Of RptTextBox)().Select(Function(t) t.Text).ToArray()
-                                aBars = l.OfType(Of RptQtyAmountVBarChart)().SelectMany(Function(c) Enumerable.Range(0, c.Bars.Count).Select(Function(i) CType(c.Bars(i), RptBarQtyAmountItem))).Where(Function(b) b.Qty <> 0).Select(Function(b) b.Qty & "/" & b.Amount).ToArray()
-                                p.Close()
-                            End Sub)
-                        For Each sDate As String In {"txtOrderDateFrom0", "txtOrderDateTo0"}
-                            Dim oDate As CtlTextEditor = Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, sDate)
-                            Assert.True(oDate.Enabled)
-                            oDate.EditorValue = Today
-                        Next
-                        Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
-                        f.Close()
-                    End Sub)
-                Issue16SystemJobTests.ClickTool(oMain.GetDockForm("frmProductList"), "ptTotalByMember")
-                ' Under Mono the report window, hidden instead of closed, leaves the windows its ShowDialog disabled
-                ' disabled (they come back only in OnFormClosed); enabled again here so that the program can exit.
-                For Each f As Form In Application.OpenForms
-                    f.Enabled = True
+                Dim oList As Form = oMain.GetDockForm("frmProductList")
+                Dim g As beldeLio.NetGrid = Issue14PurchaseStockTests.Ctl(Of beldeLio.NetGrid)(oList, "grd")
+                Issue19RowActionTests.Tick(g, 0) : Issue19RowActionTests.Tick(g, 1)
+                For nTime As Integer = 1 To 2
+                    Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmProdSalesTotalByMonthEnquiry)(
+                        Sub(f)
+                            Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(
+                                Sub(p)
+                                    Dim l As New List(Of RptShapeBase)
+                                    Issue14PurchaseStockTests.Ctl(Of lbDrawEngine.NetPageCtl)(p, "PageCtl").ActivePage.ListAllShapes(l)
+                                    aLines = l.OfType(Of RptTextBox)().Select(Function(t) t.Text).ToArray()
+                                    aBars.AddRange(l.OfType(Of RptQtyAmountVBarChart)().SelectMany(Function(c) Enumerable.Range(0, c.Bars.Count).Select(Function(i) CType(c.Bars(i), RptBarQtyAmountItem))).Where(Function(b) b.Qty <> 0).Select(Function(b) b.Qty & "/" & b.Amount))
+                                    p.Close()
+                                End Sub)
+                            For Each sDate As String In {"txtOrderDateFrom0", "txtOrderDateTo0"}
+                                Dim oDate As CtlTextEditor = Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, sDate)
+                                Assert.True(oDate.Enabled)
+                                oDate.EditorValue = Today
+                            Next
+                            Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
+                            f.Close()
+                        End Sub)
+                    Issue16SystemJobTests.ClickTool(oList, "ptTotalByMember")
+                    aEnabled.Add(Usable(oMain, oList))
+                    If Not aEnabled.Last() Then Exit For
                 Next
             End Sub)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
-        Assert.Equal({"5/50"}, aBars)
+        Assert.Equal({True, True}, aEnabled)
+        Assert.Equal({"5/50", "4/40", "5/50", "4/40"}, aBars)
         Assert.Equal("顾客类型： 散客", aLines.Last())
     End Sub
+
+    ''' <summary>
+    ''' The reports shown modally from 综合情况统计 (rptSummaryReport) and 员工业绩报表's 提成统计 (rptWorkerReport), closed
+    ''' as a user closes them, leave the main window usable; the 提成统计 dialog shown again still charts on 查询.
+    ''' </summary>
+    <Fact>
+    Public Sub SummaryAndWorkerMentionReports_LeaveTheMainWindowUsable()
+        Dim aSeen As New List(Of String)
+        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+            Sub(oApp, oMain)
+                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmSummaryReport)(Sub(f) f.Close())
+                Issue16SystemJobTests.RunKey(oApp, oMain, "rptSummaryReport")
+                aSeen.Add("综合 " & Usable(oMain))
+                Issue16SystemJobTests.RunKey(oApp, oMain, "rptWorkerReport")
+                Dim oReport As Form = oMain.GetDockForm("frmWorkerReport")
+                For nTime As Integer = 1 To 2
+                    Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionReportDlg)(
+                        Sub(f)
+                            Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(Sub(p)
+                                                                                                    aSeen.Add("图表")
+                                                                                                    p.Close()
+                                                                                                End Sub)
+                            Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
+                            f.Close()
+                        End Sub)
+                    oReport.Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)().First().PerformClick()
+                    aSeen.Add("提成 " & Usable(oMain, oReport))
+                    If aSeen.Last().EndsWith("False") Then Exit For
+                Next
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal({"综合 True", "图表", "提成 True", "图表", "提成 True"}, aSeen)
+    End Sub
+
+    ''' <summary>
+    ''' Whether the windows are usable after a report closed. Left disabled (the fault), the program could not exit:
+    ''' they are enabled again then, so that the test fails, not hangs.
+    ''' </summary>
+    Private Shared Function Usable(ByVal ParamArray aForms As Form()) As Boolean
+        If aForms.All(Function(f) f.Enabled) Then Return True
+        Array.ForEach(Application.OpenForms.Cast(Of Form)().ToArray(), Sub(f) f.Enabled = True)
+        Return False
+    End Function
 
     ''' <summary>Types the code into the form's code box and presses Enter, as a user does.</summary>
     Private Shared Sub TypeCode(ByVal f As Form, ByVal sCode As String)
