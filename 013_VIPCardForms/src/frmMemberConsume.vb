@@ -956,6 +956,11 @@ Public Class frmMemberConsume
                             sdr.SalesWorkerID = 0
                             dr.Item(C_SalesWorkerID).Value = 0
                         End If
+                        ' The line's 提成 follows the split, then the order's totals.
+                        pdr.CalculateFts()
+                        sdr.SetValuesToGridRow(dr)
+                        m_OrdHeaderFormula.CalculateFts()
+                        OnCalcTotal()
                         grdDetail.RefreshMe()
                     End If
                 Else

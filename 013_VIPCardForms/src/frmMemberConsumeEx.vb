@@ -1107,6 +1107,11 @@ Partial Public Class frmMemberConsumeEx
                                 oOrderRecord.SalesWorkerID = 0
                                 oRow.Item(C_SalesWorkerID).Value = 0
                             End If
+                            ' The line's 提成 follows the split, then the order's totals.
+                            oOrdDetailFormula.CalculateFts()
+                            oOrderRecord.SetValuesToGridRow(oRow)
+                            m_OrdHeaderFormula.CalculateFts()
+                            OnCalcTotal()
 
                             grdDetail.RefreshMe()
 

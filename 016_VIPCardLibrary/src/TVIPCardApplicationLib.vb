@@ -45,7 +45,7 @@ Partial Public Class TVIPCardApplicationLib
         End Get
     End Property
 
-    ''' <summary>The texts of the coded values of a system column (State, DeleteFlag…); Nothing for other columns.</summary>
+    ''' <summary>The texts of the coded values of a system column (State, DeleteFlag…) and of a line's 服务员 (SalesWorkerID: the workers' names); Nothing for other columns.</summary>
     Public Function GetSysFillItems(ByVal sColumnName As String) As lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
         Dim l As New lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
         Select Case UCase(sColumnName)
@@ -56,6 +56,8 @@ Partial Public Class TVIPCardApplicationLib
             Case "DELETEFLAG", "ISTESTING"
                 l.Add(0, "否")
                 l.Add(1, "是")
+            Case "SALESWORKERID"
+                Return AllWorkerComboBoxFillItems()
             Case Else
                 Return Nothing
         End Select
