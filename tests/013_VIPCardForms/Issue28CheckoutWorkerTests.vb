@@ -10,7 +10,7 @@ Imports FirebirdSql.Data.FirebirdClient
 ''' main window with member C01, goods P01 (10) and P02 (20), the sales workers 小王 and 小李 and a 10 % commission rule.
 ''' </summary>
 Public Class Issue28CheckoutWorkerTests
-    Private Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
+    Friend Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
         Issue13CheckoutTests.NewMember(oApp, "C01", 100, 0)
         Issue13CheckoutTests.NewProduct(oApp, "P01", 10) : Issue13CheckoutTests.NewProduct(oApp, "P02", 20)
         For Each s As String() In {New String() {"W1", "小王"}, New String() {"W2", "小李"}}
@@ -22,7 +22,7 @@ Public Class Issue28CheckoutWorkerTests
     End Sub
 
     ''' <summary>A code typed into the form's product box and Enter pressed.</summary>
-    Private Shared Sub TypeCode(ByVal f As Form, ByVal sCode As String)
+    Friend Shared Sub TypeCode(ByVal f As Form, ByVal sCode As String)
         Dim o As CtlSearch = CType(f.Controls.Find("txtProductCode", True)(0), CtlSearch)
         o.Text = sCode
         f.GetType().GetMethod("txtProductCode_TextBoxKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {o, New KeyEventArgs(Keys.Enter)})
@@ -30,7 +30,7 @@ Public Class Issue28CheckoutWorkerTests
     End Sub
 
     ''' <summary>The grid's button cell clicked (it becomes the current cell).</summary>
-    Private Shared Sub ClickCell(ByVal g As NetGrid, ByVal nRow As Integer, ByVal sColumn As String)
+    Friend Shared Sub ClickCell(ByVal g As NetGrid, ByVal nRow As Integer, ByVal sColumn As String)
         Dim nCol As Integer = g.Columns(sColumn).Index
         g.CurrentCell = g.Cells(nRow, nCol)
         g.OnCellButtonClick(New PositionEventArgs(nRow, nCol))
@@ -38,7 +38,7 @@ Public Class Issue28CheckoutWorkerTests
     End Sub
 
     ''' <summary>In the worker pop-up shown, 选择 on the worker's row.</summary>
-    Private Shared Sub ChooseWorker(ByVal sName As String)
+    Friend Shared Sub ChooseWorker(ByVal sName As String)
         Dim s As Form = Application.OpenForms.OfType(Of VIPCardForms.frmSalesWorkerSearch)().Last(Function(x) x.Visible)
         Dim g As NetGrid = Issue13CheckoutTests.Grid(s, "grd")
         ClickCell(g, Enumerable.Range(0, g.Rows.Count).First(Function(i) CStr(g.Rows(i)("WorkerName").Value) = sName), "SelectWorker")

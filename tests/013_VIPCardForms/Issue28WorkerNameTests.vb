@@ -8,7 +8,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' </summary>
 Public Class Issue28WorkerNameTests
     ''' <summary>Per row, the named columns' cells as painted, joined by ",".</summary>
-    Private Shared Function Painted(ByVal g As NetGrid, ByVal ParamArray aColumns() As String) As String()
+    Friend Shared Function Painted(ByVal g As NetGrid, ByVal ParamArray aColumns() As String) As String()
         Return Enumerable.Range(0, g.Rows.Count).Select(Function(r) String.Join(",", aColumns.Select(Function(c) g.CellFormatedText(r, g.Columns.IndexOf(c))))).ToArray()
     End Function
 
