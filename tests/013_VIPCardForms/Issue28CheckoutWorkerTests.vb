@@ -10,7 +10,7 @@ Imports FirebirdSql.Data.FirebirdClient
 ''' main window with member C01, goods P01 (10) and P02 (20), the sales workers 小王 and 小李 and a 10 % commission rule.
 ''' </summary>
 Public Class Issue28CheckoutWorkerTests
-    Private Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
+    Friend Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
         Issue13CheckoutTests.NewMember(oApp, "C01", 100, 0)
         Issue13CheckoutTests.NewProduct(oApp, "P01", 10) : Issue13CheckoutTests.NewProduct(oApp, "P02", 20)
         For Each s As String() In {New String() {"W1", "小王"}, New String() {"W2", "小李"}}
@@ -22,7 +22,7 @@ Public Class Issue28CheckoutWorkerTests
     End Sub
 
     ''' <summary>A code typed into the form's product box and Enter pressed.</summary>
-    Private Shared Sub TypeCode(ByVal f As Form, ByVal sCode As String)
+    Friend Shared Sub TypeCode(ByVal f As Form, ByVal sCode As String)
         Dim o As CtlSearch = CType(f.Controls.Find("txtProductCode", True)(0), CtlSearch)
         o.Text = sCode
         f.GetType().GetMethod("txtProductCode_TextBoxKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {o, New KeyEventArgs(Keys.Enter)})
@@ -30,7 +30,7 @@ Public Class Issue28CheckoutWorkerTests
     End Sub
 
     ''' <summary>The grid's button cell clicked (it becomes the current cell).</summary>
-    Private Shared Sub ClickCell(ByVal g As NetGrid, ByVal nRow As Integer, ByVal sColumn As String)
+    Friend Shared Sub ClickCell(ByVal g As NetGrid, ByVal nRow As Integer, ByVal sColumn As String)
         Dim nCol As Integer = g.Columns(sColumn).Index
         g.CurrentCell = g.Cells(nRow, nCol)
         g.OnCellButtonClick(New PositionEventArgs(nRow, nCol))
@@ -38,16 +38,30 @@ Public Class Issue28CheckoutWorkerTests
     End Sub
 
     ''' <summary>In the worker pop-up shown, 选择 on the worker's row.</summary>
-    Private Shared Sub ChooseWorker(ByVal sName As String)
+    Friend Shared Sub ChooseWorker(ByVal sName As String)
         Dim s As Form = Application.OpenForms.OfType(Of VIPCardForms.frmSalesWorkerSearch)().Last(Function(x) x.Visible)
         Dim g As NetGrid = Issue13CheckoutTests.Grid(s, "grd")
         ClickCell(g, Enumerable.Range(0, g.Rows.Count).First(Function(i) CStr(g.Rows(i)("WorkerName").Value) = sName), "SelectWorker")
     End Sub
 
     ''' <summary>The booked lines: product, worker (by name) and commission.</summary>
-    Private Shared Function Booked(ByVal oApp As TVIPCardApplication) As String
+    Friend Shared Function Booked(ByVal oApp As TVIPCardApplication) As String
         Return Issue13CheckoutTests.Scalar(oApp, "select list(x, ';') from (select d.ProductCode || ',' || coalesce(w.WorkerName, d.SalesWorkerID) || ',' || d.MentionMoney as x" &
                                            " from Sales_OrderDetail d left join HR_Worker w on w.WorkerID=d.SalesWorkerID order by d.ProductCode)")
+    End Function
+
+    ''' <summary>admin logged on (main window shown) with 员工提成 and 多人提成 on in the registration, 服务行业 off.</summary>
+    Friend Shared Function LogOnWithMultiMention(ByVal oLogin As VIPCardForms.frmLoginSingle, ByVal oApp As TVIPCardApplication) As VIPCardForms.frmMainExtend
+        ' The registration as the upgrade server hands it out, before the logon reads it.
+        Dim sDB As String = IO.File.ReadAllLines(IO.Path.Combine(StartupDir(), "ServerInfo.ini")).First(Function(l) l.StartsWith("DBFile=")).Substring(7)
+        Using cn As New FbConnection(TestDB.ConnectionString(sDB)), cmd As New FbCommand("update Sys_Registry set AllowEmployeeMention=1, MustMultiMention=1, IsServiceProfession=0", cn)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+        oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+        oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor)
+        Return StartTests.ShowMain(oLogin, oApp)
     End Function
 
     ''' <summary>opPosConsume: an unknown code refused; P01 served by 小王, P02 by 小李: the lines and the booked order carry them and their commission.</summary>
@@ -92,16 +106,7 @@ Public Class Issue28CheckoutWorkerTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = StartTests.RunMain(
                 Sub(oLogin, oApp)
-                    ' The registration as the upgrade server hands it out, before the logon reads it.
-                    Dim sDB As String = IO.File.ReadAllLines(IO.Path.Combine(StartupDir(), "ServerInfo.ini")).First(Function(l) l.StartsWith("DBFile=")).Substring(7)
-                    Using cn As New FbConnection(TestDB.ConnectionString(sDB)), cmd As New FbCommand("update Sys_Registry set AllowEmployeeMention=1, MustMultiMention=1, IsServiceProfession=0", cn)
-                        cn.Open()
-                        cmd.ExecuteNonQuery()
-                    End Using
-                    oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
-                    oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
-                    oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor)
-                    Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                    Dim oMain As VIPCardForms.frmMainExtend = LogOnWithMultiMention(oLogin, oApp)
                     Try
                         MakeData(oApp)
                         Dim nP01 As String = Issue13CheckoutTests.Scalar(oApp, "select ProductID from Prod_Product where ProductCode='P01'")

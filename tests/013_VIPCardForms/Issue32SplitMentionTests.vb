@@ -1,0 +1,66 @@
+Imports beldeLio
+Imports VIPCardLibrary
+
+''' <summary>
+''' Issue 32 item 2: a 多人提成 line's 提成 is the sum of its steps, in both member checkouts (opMemberConsume opens
+''' frmMemberConsume, or frmMemberConsumeEx when XF_CheckOutFormOption is 两路服务员账目明细).
+''' </summary>
+Public Class Issue32SplitMentionTests
+    ''' <summary>
+    ''' P01 at 30 with the steps 洗 10 % and 剪 5 %, P02 without steps; an unknown code refused; P01's "..." splits
+    ''' 洗 → 小王 and 剪 → 小李, 确定: the line shows 提成 4.50 (3.00 + 1.50) and is booked with it.
+    ''' </summary>
+    <Theory>
+    <InlineData(0)>  ' frmMemberConsume
+    <InlineData(3)>  ' 两路服务员账目明细: frmMemberConsumeEx
+    Public Sub MemberConsume_SplitLineCarriesTheSumOfItsSteps(ByVal nCheckOutFormOption As Integer)
+        Dim sShown As String = "", sBooked As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = StartTests.RunMain(
+                Sub(oLogin, oApp)
+                    Dim oMain As VIPCardForms.frmMainExtend = Issue28CheckoutWorkerTests.LogOnWithMultiMention(oLogin, oApp)
+                    Try
+                        Issue28CheckoutWorkerTests.MakeData(oApp)
+                        oApp.DB.ExecSql("update Prod_Product set SalePrice=30 where ProductCode='P01'")
+                        oApp.DB.ExecSql("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionName, MentionType, MentionValue) select 1, ProductID, 1, '洗', 0, 10 from Prod_Product where ProductCode='P01'")
+                        oApp.DB.ExecSql("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionName, MentionType, MentionValue) select 2, ProductID, 2, '剪', 0, 5 from Prod_Product where ProductCode='P01'")
+                        oApp.DB.ExecSql("update Sys_CoreParameter set ParamValue='" & nCheckOutFormOption & "' where ParamName='XF_CheckOutFormOption'")
+                        oApp.CoreParameter.Refresh()
+                        Dim oJob As Action(Of Form) =
+                            Sub(f)
+                                Issue13CheckoutTests.ReadCard(f, "C01")
+                                For Each s As String In {"NONE", "P01", "P02"}
+                                    Issue28CheckoutWorkerTests.TypeCode(f, s)
+                                Next
+                                Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmWorkerMentionDetail)(
+                                    Sub(m)
+                                        Dim gm As NetGrid = Issue13CheckoutTests.Grid(m, "grd")
+                                        Issue28CheckoutWorkerTests.ClickCell(gm, 0, "GetSalesWorkerID") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
+                                        Issue28CheckoutWorkerTests.ClickCell(gm, 1, "GetSalesWorkerID") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
+                                        Issue13CheckoutTests.Click(m, "btnOK")
+                                    End Sub)
+                                Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn")
+                                sShown = g.CellFormatedText(0, g.Columns.IndexOf("MentionMoney"))
+                                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                                Issue13CheckoutTests.Click(f, "btnCheckOut")
+                                sBooked = Issue28CheckoutWorkerTests.Booked(oApp)
+                                f.Close()
+                            End Sub
+                        If nCheckOutFormOption = 0 Then
+                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberConsume)(oJob)
+                        Else
+                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberConsumeEx)(oJob)
+                        End If
+                        Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberConsume")
+                    Finally
+                        oMain.ExitApp()
+                    End Try
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"产品代码不存在!"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal("4.5", sShown)                              ' 10 % and 5 % of 30
+        Assert.Equal("P01,-999,4.50;P02,0,0.00", sBooked)
+    End Sub
+End Class
