@@ -45,9 +45,23 @@ Public Class Issue28CheckoutWorkerTests
     End Sub
 
     ''' <summary>The booked lines: product, worker (by name) and commission.</summary>
-    Private Shared Function Booked(ByVal oApp As TVIPCardApplication) As String
+    Friend Shared Function Booked(ByVal oApp As TVIPCardApplication) As String
         Return Issue13CheckoutTests.Scalar(oApp, "select list(x, ';') from (select d.ProductCode || ',' || coalesce(w.WorkerName, d.SalesWorkerID) || ',' || d.MentionMoney as x" &
                                            " from Sales_OrderDetail d left join HR_Worker w on w.WorkerID=d.SalesWorkerID order by d.ProductCode)")
+    End Function
+
+    ''' <summary>admin logged on (main window shown) with 员工提成 and 多人提成 on in the registration, 服务行业 off.</summary>
+    Friend Shared Function LogOnWithMultiMention(ByVal oLogin As VIPCardForms.frmLoginSingle, ByVal oApp As TVIPCardApplication) As VIPCardForms.frmMainExtend
+        ' The registration as the upgrade server hands it out, before the logon reads it.
+        Dim sDB As String = IO.File.ReadAllLines(IO.Path.Combine(StartupDir(), "ServerInfo.ini")).First(Function(l) l.StartsWith("DBFile=")).Substring(7)
+        Using cn As New FbConnection(TestDB.ConnectionString(sDB)), cmd As New FbCommand("update Sys_Registry set AllowEmployeeMention=1, MustMultiMention=1, IsServiceProfession=0", cn)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
+        oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
+        oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor)
+        Return StartTests.ShowMain(oLogin, oApp)
     End Function
 
     ''' <summary>opPosConsume: an unknown code refused; P01 served by 小王, P02 by 小李: the lines and the booked order carry them and their commission.</summary>
@@ -92,16 +106,7 @@ Public Class Issue28CheckoutWorkerTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = StartTests.RunMain(
                 Sub(oLogin, oApp)
-                    ' The registration as the upgrade server hands it out, before the logon reads it.
-                    Dim sDB As String = IO.File.ReadAllLines(IO.Path.Combine(StartupDir(), "ServerInfo.ini")).First(Function(l) l.StartsWith("DBFile=")).Substring(7)
-                    Using cn As New FbConnection(TestDB.ConnectionString(sDB)), cmd As New FbCommand("update Sys_Registry set AllowEmployeeMention=1, MustMultiMention=1, IsServiceProfession=0", cn)
-                        cn.Open()
-                        cmd.ExecuteNonQuery()
-                    End Using
-                    oLogin.Controls.Find("txtUserKey", True)(0).Text = "admin"
-                    oLogin.Controls.Find("txtPassword", True)(0).Text = "admin"
-                    oLogin.Logon(lbDataAccessHelper.lbnUtilities.Security.lbeUserType.eFreeVisitor)
-                    Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
+                    Dim oMain As VIPCardForms.frmMainExtend = LogOnWithMultiMention(oLogin, oApp)
                     Try
                         MakeData(oApp)
                         Dim nP01 As String = Issue13CheckoutTests.Scalar(oApp, "select ProductID from Prod_Product where ProductCode='P01'")
