@@ -13,6 +13,7 @@ Namespace Products
             AddField("LineNumber", "序号", MyDataCategory.Integer)
             AddField("MentionName", "提成名称", MyDataCategory.General)
             AddField("MentionType", "提成方式", MyDataCategory.Integer)
+            Fields("MentionType").ComboBoxFillItems = HumanResources.CEmployeeMentionTblBase.MentionTypeItems()
             AddField("MentionValue", "提成值", MyDataCategory.Numeric)
             AddField("MentionValue2", "提成值2", MyDataCategory.Numeric)
             AddField("DeductFromTotal", "从总额扣除", MyDataCategory.Flag)
