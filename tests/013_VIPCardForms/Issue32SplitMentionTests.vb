@@ -1,5 +1,6 @@
 Imports beldeLio
 Imports VIPCardLibrary
+Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
 ''' Issue 32 item 2: a 多人提成 line's 提成 is the sum of its steps, in both member checkouts (opMemberConsume opens
@@ -62,5 +63,53 @@ Public Class Issue32SplitMentionTests
         End Using
         Assert.Equal("4.5", sShown)                              ' 10 % and 5 % of 30
         Assert.Equal("P01,-999,4.50;P02,0,0.00", sBooked)
+    End Sub
+
+    ''' <summary>
+    ''' pdProductList, P01's pdModify, tab 多步提成设置: 洗 with 固定金额 2 and 剪 with 按比例(%) 5, each kind picked where the
+    ''' 提成方式 box is painted, 添加, saved: the steps are stored with their kinds (1 and 0) and the steps' grid names them.
+    ''' </summary>
+    <Fact>
+    Public Sub ProductWindow_StepKindPickedInTheComboIsSavedAndNamed()
+        Dim aRows As String() = {}, aPainted As String() = {}
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = StartTests.RunMain(
+                Sub(oLogin, oApp)
+                    Dim oMain As VIPCardForms.frmMainExtend = Issue28CheckoutWorkerTests.LogOnWithMultiMention(oLogin, oApp)
+                    Try
+                        Issue13CheckoutTests.NewProduct(oApp, "P01", 30)
+                        Issue12ProductJobTests.OnWindow("frmProductList",
+                            Sub(f)
+                                Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grd")
+                                g.CurrentRowIndex = g.Find("ProductCode", "P01")
+                                Issue12ProductJobTests.OnWindow("frmProduct",
+                                    Sub(d)
+                                        Dim tc As TabControl = CType(d.Controls.Find("TabControl1", True)(0), TabControl)
+                                        tc.SelectedTab = tc.TabPages("tabPageMultiMention")
+                                        Dim ed As CtlTextEditor = Issue16SystemJobTests.Editor(d, "txtMentionType")
+                                        Dim cb As ComboBox = CType(ed.GetChildAtPoint(New Point(ed.Width - 5, ed.Height \ 2), GetChildAtPointSkip.Invisible), ComboBox)
+                                        For Each a As String() In {New String() {"洗", "固定金额", "2"}, New String() {"剪", "按比例(%)", "5"}}
+                                            Issue16SystemJobTests.Editor(d, "txtMentionName").EditorValue = a(0)
+                                            cb.SelectedIndex = cb.FindStringExact(a(1))
+                                            Issue16SystemJobTests.Editor(d, "txtMentionValue").EditorValue = a(2)
+                                            Issue13CheckoutTests.Click(d, "btnAddProductMention")
+                                        Next
+                                        Issue12ProductJobTests.Save(d)
+                                        Dim gm As NetGrid = Issue13CheckoutTests.Grid(d, "grdProductMention")
+                                        aPainted = Enumerable.Range(0, gm.Rows.Count).Select(Function(i) gm.CellFormatedText(i, gm.Columns.IndexOf("MentionType"))).ToArray()
+                                    End Sub,
+                                    Sub() Issue11MemberJobTests.ClickTool(f, "CtlToolBar1", "pdModify"))
+                            End Sub,
+                            Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
+                        aRows = Issue16SystemJobTests.Rows(oApp, "select MentionName, MentionType, MentionValue from Prod_ProductMention where DeleteFlag=0 order by LineNumber")
+                    Finally
+                        oMain.ExitApp()
+                    End Try
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+            Assert.Equal({"商品修改成功!"}, oAnswerer.Texts)
+        End Using
+        Assert.Equal({"洗,1,2", "剪,0,5"}, aRows)
+        Assert.Equal({"固定金额", "按比例(%)"}, aPainted)
     End Sub
 End Class
