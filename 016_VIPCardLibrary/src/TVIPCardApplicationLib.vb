@@ -57,12 +57,22 @@ Partial Public Class TVIPCardApplicationLib
                 l.Add(0, "否")
                 l.Add(1, "是")
             Case "SALESWORKERID"
-                Return AllWorkerComboBoxFillItems()
+                ' Read once for the cells painted together (a grid asks at each cell); dropped when the window goes idle.
+                If m_WorkerItems Is Nothing Then
+                    m_WorkerItems = AllWorkerComboBoxFillItems()
+                    AddHandler Application.Idle, AddressOf ForgetWorkerItems
+                End If
+                Return m_WorkerItems
             Case Else
                 Return Nothing
         End Select
         Return l
     End Function
+    Private m_WorkerItems As lbDataAccessHelper.lbnDataAccess.TIntKeyValueList
+    Private Sub ForgetWorkerItems(ByVal sender As Object, ByVal e As EventArgs)
+        RemoveHandler Application.Idle, AddressOf ForgetWorkerItems
+        m_WorkerItems = Nothing
+    End Sub
 
     Public Function GetCompanyImage() As Image
         If m_IconManager Is Nothing Then Return Nothing
