@@ -32,13 +32,14 @@ Namespace Printing
 			m_DateTo = dtTo
 		End Sub
 
-		''' <summary>Sales amount and commission per worker and month of the chosen workers' lines.</summary>
+		''' <summary>Sales amount and commission per worker and month of the chosen workers' lines; a return's lines count against them.</summary>
 		Private Function pGetDataTable() As DataTable
 			Dim oParams As New List(Of TFieldBase)
 			Dim fReg As New TFieldBase("RegID", "", MyDataCategory.Integer) With {.Value = App.RegisterID}
 			Dim fFrom As New TFieldBase("DateFrom", "", MyDataCategory.DateTime) With {.Value = m_DateFrom}
 			Dim fTo As New TFieldBase("DateTo", "", MyDataCategory.DateTime) With {.Value = m_DateTo}
-			oParams.Add(fReg) : oParams.Add(fFrom) : oParams.Add(fTo)
+			Dim fRejected As New TFieldBase("RejectedType", "", MyDataCategory.Integer) With {.Value = CInt(lbeSalesOrderType.退货单)}
+			oParams.Add(fReg) : oParams.Add(fFrom) : oParams.Add(fTo) : oParams.Add(fRejected)
 			Dim sWhere As String = "a.DeleteFlag=0 and a.RegisterID=" & fReg.ParameterName & _
 				" and a.OrderDate between " & fFrom.ParameterName & " and " & fTo.ParameterName & " and b.SalesWorkerID<>0"
 			If m_ShopID > 0 Then
@@ -50,7 +51,8 @@ Namespace Printing
 				sWhere &= " and b.SalesWorkerID in (" & String.Join(",", m_Enquiry.WorkerRecordList.Keys) & ")"
 			End If
 			Dim sSql As String = "select b.SalesWorkerID,extract(year from a.OrderDate) as YearID,extract(month from a.OrderDate) as MonthID," & _
-				"sum(b.LineAmountDiscount) as LineAmountDiscount,sum(b.MentionMoney) as MentionMoney" & _
+				"sum(case when a.OrderType=" & fRejected.ParameterName & " then -b.LineAmountDiscount else b.LineAmountDiscount end) as LineAmountDiscount," & _
+				"sum(case when a.OrderType=" & fRejected.ParameterName & " then -b.MentionMoney else b.MentionMoney end) as MentionMoney" & _
 				" from Sales_OrderHeader a join Sales_OrderDetail b on b.OrderID=a.OrderID where " & sWhere & _
 				" group by b.SalesWorkerID,extract(year from a.OrderDate),extract(month from a.OrderDate) order by 1,2,3"
 			Dim t As DataTable = App.DB.GetDataTable(sSql, oParams)

@@ -405,19 +405,21 @@ Namespace Formulas
         End Sub
     End Class
 
-    ''' <summary>A returned line: the original discounted price; points in proportion to the original line's.</summary>
+    ''' <summary>A returned line: the original discounted price; points and commission in proportion to the original line's.</summary>
     Public Class CRejectedDetailFormula
         Inherits COrderDetailFormulaBase
         Private ReadOnly m_ScorePerUnit As Double
+        Private ReadOnly m_MentionPerUnit As Double
         Public Sub New(ByVal oHeaderFormula As COrderHeaderFormulaBase, ByVal oDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord, ByVal oProductRecord As Products.CProductTbl.CProductRecord)
             MyBase.New(oHeaderFormula, oDetailRecord, oProductRecord)
             If oDetailRecord.QtyOrdered <> 0 Then m_ScorePerUnit = oDetailRecord.StoredScoreQty / oDetailRecord.QtyOrdered
+            If oDetailRecord.QtyOrdered <> 0 Then m_MentionPerUnit = oDetailRecord.MentionMoney / oDetailRecord.QtyOrdered
         End Sub
         Public Overrides Sub CalculateFts()
             With DetailRecord
                 .LineAmountDiscount = Math.Round(.UnitPriceDiscount * .QtyOrdered, 2)
                 .StoredScoreQty = Math.Round(m_ScorePerUnit * .QtyOrdered, 2)
-                .MentionMoney = 0
+                .MentionMoney = Math.Round(m_MentionPerUnit * .QtyOrdered, 2)
             End With
         End Sub
     End Class

@@ -1,0 +1,66 @@
+Imports System.Linq
+Imports beldeLio
+Imports VIPCardLibrary
+Imports lbDrawEngine.dorteVel.Shapes
+
+''' <summary>Issue 35: a return taken off its workers' sales and commission in 职员报表's 提成统计 (rptWorkerReport), run from the logged-on main window.</summary>
+Public Class Issue35WorkerReturnTests
+    ''' <summary>
+    ''' opPosConsume for C01 at 10 % commission: P01 × 2 (20) served by 小李, P02 (20) by 小王. opMemberRejected: 退货 with
+    ''' nothing ticked refused; one of the two P01 and the whole P02 returned. 提成统计 of this month: 小王 0/0, 小李 10/1.
+    ''' </summary>
+    <Fact>
+    Public Sub MentionChart_AReturnCountsAgainstItsWorkers()
+        Dim aTexts As String() = Nothing, aBars As String() = Nothing
+        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+            Sub(oApp, oMain)
+                Issue28CheckoutWorkerTests.MakeData(oApp)
+                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
+                    Sub(f)
+                        Issue13CheckoutTests.ReadCard(f, "C01")
+                        For Each s As String In {"P01", "P01", "P02"}
+                            Issue28CheckoutWorkerTests.TypeCode(f, s)
+                        Next
+                        Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                        Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
+                        Issue28CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
+                        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                        Issue13CheckoutTests.Click(f, "btnCheckOut")
+                        f.Close()
+                    End Sub)
+                Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
+                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
+                    Sub(f)
+                        Issue13CheckoutTests.ReadCard(f, "C01")
+                        Issue13CheckoutTests.Click(f, "btnCheckOut")
+                        Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                        For i As Integer = 0 To g.Rows.Count - 1
+                            g.Rows(i)("ProductSelected").Value = True
+                            g.Rows(i)("CurQtyRejected").Value = 1
+                        Next
+                        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) Issue13CheckoutTests.Click(d, "btnOK"))
+                        Issue13CheckoutTests.Click(f, "btnCheckOut")
+                        f.Close()
+                    End Sub)
+                Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberRejected")
+                Issue16SystemJobTests.RunKey(oApp, oMain, "rptWorkerReport")
+                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionReportDlg)(
+                    Sub(f)
+                        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(
+                            Sub(p)
+                                Dim l As New List(Of RptShapeBase)
+                                Issue14PurchaseStockTests.Ctl(Of lbDrawEngine.NetPageCtl)(p, "PageCtl").ActivePage.ListAllShapes(l)
+                                aBars = l.OfType(Of RptQtyAmountVBarChart)().SelectMany(Function(c) Enumerable.Range(0, c.Bars.Count).Select(Function(i) CType(c.Bars(i), RptBarQtyAmountItem))).Select(Function(b) b.Name & " " & b.Qty & "/" & b.Amount).ToArray()
+                                p.Close()
+                            End Sub)
+                        Issue14PurchaseStockTests.Ctl(Of ToolStrip)(f, "CtlDateRange0").Items.OfType(Of ToolStripButton)().First(Function(b) b.Text = "本月").PerformClick()
+                        Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
+                        f.Close()
+                    End Sub)
+                oMain.GetDockForm("frmWorkerReport").Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)().First().PerformClick()
+            End Sub, aTexts)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", aTexts))
+        Assert.Equal({"请选择退货项目并输入退货数量！", "退货成功"}, aTexts)
+        Assert.Equal({"小王 0/0", "小李 10/1"}, aBars)
+    End Sub
+End Class
