@@ -412,8 +412,10 @@ Namespace Formulas
         Private ReadOnly m_MentionPerUnit As Double
         Public Sub New(ByVal oHeaderFormula As COrderHeaderFormulaBase, ByVal oDetailRecord As CSalesOrderDetailTbl.CSalesOrderDetailRecord, ByVal oProductRecord As Products.CProductTbl.CProductRecord)
             MyBase.New(oHeaderFormula, oDetailRecord, oProductRecord)
-            If oDetailRecord.QtyOrdered <> 0 Then m_ScorePerUnit = oDetailRecord.StoredScoreQty / oDetailRecord.QtyOrdered
-            If oDetailRecord.QtyOrdered <> 0 Then m_MentionPerUnit = oDetailRecord.MentionMoney / oDetailRecord.QtyOrdered
+            If oDetailRecord.QtyOrdered <> 0 Then
+                m_ScorePerUnit = oDetailRecord.StoredScoreQty / oDetailRecord.QtyOrdered
+                m_MentionPerUnit = oDetailRecord.MentionMoney / oDetailRecord.QtyOrdered
+            End If
         End Sub
         Public Overrides Sub CalculateFts()
             With DetailRecord
