@@ -29,6 +29,15 @@ Public Class Issue28CheckoutWorkerTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>C01's card read and the codes typed into the form's product box; the lines' grid.</summary>
+    Friend Shared Function TypeLines(ByVal f As Form, ByVal ParamArray aCodes As String()) As NetGrid
+        Issue13CheckoutTests.ReadCard(f, "C01")
+        For Each s As String In aCodes
+            TypeCode(f, s)
+        Next
+        Return Issue13CheckoutTests.Grid(f, "grdDetail")
+    End Function
+
     ''' <summary>The grid's button cell clicked (it becomes the current cell).</summary>
     Friend Shared Sub ClickCell(ByVal g As NetGrid, ByVal nRow As Integer, ByVal sColumn As String)
         Dim nCol As Integer = g.Columns(sColumn).Index
@@ -74,11 +83,7 @@ Public Class Issue28CheckoutWorkerTests
                     MakeData(oApp)
                     Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                         Sub(f)
-                            Issue13CheckoutTests.ReadCard(f, "C01")
-                            For Each s As String In {"NONE", "P01", "P02"}
-                                TypeCode(f, s)
-                            Next
-                            Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                            Dim g As NetGrid = TypeLines(f, "NONE", "P01", "P02")
                             ClickCell(g, 0, "FindWorkerBtn") : ChooseWorker("小王")
                             ClickCell(g, 1, "FindWorkerBtn") : ChooseWorker("小李")
                             sLines = String.Join(";", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)("ProductCode").Value & "," & g.Rows(i)("SalesWorkerID").Value))
@@ -114,11 +119,7 @@ Public Class Issue28CheckoutWorkerTests
                         oApp.DB.ExecSql("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionName, MentionType, MentionValue) values (2, " & nP01 & ", 2, '剪', 0, 5)")
                         Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberConsume)(
                             Sub(f)
-                                Issue13CheckoutTests.ReadCard(f, "C01")
-                                For Each s As String In {"NONE", "P01", "P02"}
-                                    TypeCode(f, s)
-                                Next
-                                Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                                Dim g As NetGrid = TypeLines(f, "NONE", "P01", "P02")
                                 bShown = g.Columns("SalesWorkerID").Visible AndAlso g.Columns("FindWorkerBtn").Visible
                                 ClickCell(g, 1, "FindWorkerBtn") : ChooseWorker("小李")
                                 Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmWorkerMentionDetail)(

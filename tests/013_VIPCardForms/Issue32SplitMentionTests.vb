@@ -29,11 +29,7 @@ Public Class Issue32SplitMentionTests
                         oApp.CoreParameter.Refresh()
                         Dim oJob As Action(Of Form) =
                             Sub(f)
-                                Issue13CheckoutTests.ReadCard(f, "C01")
-                                For Each s As String In {"NONE", "P01", "P02"}
-                                    Issue28CheckoutWorkerTests.TypeCode(f, s)
-                                Next
-                                Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                                Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "NONE", "P01", "P02")
                                 Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmWorkerMentionDetail)(
                                     Sub(m)
                                         Dim gm As NetGrid = Issue13CheckoutTests.Grid(m, "grd")

@@ -15,11 +15,7 @@ Public Class Issue32WorkerNameTests
                     Issue28CheckoutWorkerTests.MakeData(oApp)
                     Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                         Sub(f)
-                            Issue13CheckoutTests.ReadCard(f, "C01")
-                            For Each s As String In {"NONE", "P01", "P02"}
-                                Issue28CheckoutWorkerTests.TypeCode(f, s)
-                            Next
-                            Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                            Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "NONE", "P01", "P02")
                             Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
                             aPainted = Issue28WorkerNameTests.Painted(g, "ProductCode", "SalesWorkerID")
                             f.Close()

@@ -17,11 +17,7 @@ Public Class Issue35WorkerReturnTests
                 Issue28CheckoutWorkerTests.MakeData(oApp)
                 Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                     Sub(f)
-                        Issue13CheckoutTests.ReadCard(f, "C01")
-                        For Each s As String In {"P01", "P01", "P02"}
-                            Issue28CheckoutWorkerTests.TypeCode(f, s)
-                        Next
-                        Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                        Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "P01", "P01", "P02")
                         Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
                         Issue28CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
                         Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
