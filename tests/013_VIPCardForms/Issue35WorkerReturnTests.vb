@@ -14,31 +14,7 @@ Public Class Issue35WorkerReturnTests
         Dim aTexts As String() = Nothing, aBars As String() = Nothing
         Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Issue28CheckoutWorkerTests.MakeData(oApp)
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
-                    Sub(f)
-                        Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "P01", "P01", "P02")
-                        Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
-                        Issue28CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
-                        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
-                        Issue13CheckoutTests.Click(f, "btnCheckOut")
-                        f.Close()
-                    End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
-                    Sub(f)
-                        Issue13CheckoutTests.ReadCard(f, "C01")
-                        Issue13CheckoutTests.Click(f, "btnCheckOut")
-                        Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
-                        For i As Integer = 0 To g.Rows.Count - 1
-                            g.Rows(i)("ProductSelected").Value = True
-                            g.Rows(i)("CurQtyRejected").Value = 1
-                        Next
-                        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) Issue13CheckoutTests.Click(d, "btnOK"))
-                        Issue13CheckoutTests.Click(f, "btnCheckOut")
-                        f.Close()
-                    End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberRejected")
+                SaleAndReturn(oApp, oMain)
                 Issue16SystemJobTests.RunKey(oApp, oMain, "rptWorkerReport")
                 Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionReportDlg)(
                     Sub(f)
@@ -58,5 +34,34 @@ Public Class Issue35WorkerReturnTests
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", aTexts))
         Assert.Equal({"请选择退货项目并输入退货数量！", "退货成功"}, aTexts)
         Assert.Equal({"小王 0/0", "小李 10/1"}, aBars)
+    End Sub
+
+    ''' <summary>opPosConsume for C01: P01 × 2 served by 小李, P02 by 小王; opMemberRejected: 退货 with nothing ticked refused, then one P01 and the whole P02 returned.</summary>
+    Friend Shared Sub SaleAndReturn(ByVal oApp As TVIPCardApplication, ByVal oMain As VIPCardForms.frmMainExtend)
+        Issue28CheckoutWorkerTests.MakeData(oApp)
+        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
+            Sub(f)
+                Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "P01", "P01", "P02")
+                Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
+                Issue28CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
+                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                Issue13CheckoutTests.Click(f, "btnCheckOut")
+                f.Close()
+            End Sub)
+        Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
+        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
+            Sub(f)
+                Issue13CheckoutTests.ReadCard(f, "C01")
+                Issue13CheckoutTests.Click(f, "btnCheckOut")
+                Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                For i As Integer = 0 To g.Rows.Count - 1
+                    g.Rows(i)("ProductSelected").Value = True
+                    g.Rows(i)("CurQtyRejected").Value = 1
+                Next
+                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) Issue13CheckoutTests.Click(d, "btnOK"))
+                Issue13CheckoutTests.Click(f, "btnCheckOut")
+                f.Close()
+            End Sub)
+        Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberRejected")
     End Sub
 End Class

@@ -311,8 +311,11 @@ Namespace Sales.Order
                 Case lbeGroupByOption.Product : sKey = "b.ProductName as GroupKey,0 as SalesWorkerID" : sGroup = "b.ProductName"
                 Case Else : sKey = "a.OrderNumber as GroupKey,0 as SalesWorkerID" : sGroup = "a.OrderNumber"
             End Select
-            Return "select " & sKey & ",sum(b.LineAmountDiscount) as LineAmountDiscount,sum(b.MentionMoney) as MentionMoney," &
-                "case when sum(b.LineAmountDiscount)=0 then 0 else sum(b.MentionMoney)*100/sum(b.LineAmountDiscount) end as BobiRate" &
+            ' A return order's lines are booked positive: they count with a minus sign.
+            Dim sSign As String = "(case when a.OrderType=" & CInt(lbeSalesOrderType.退货单) & " then -1 else 1 end)*"
+            Dim sAmount As String = "sum(" & sSign & "b.LineAmountDiscount)", sMention As String = "sum(" & sSign & "b.MentionMoney)"
+            Return "select " & sKey & "," & sAmount & " as LineAmountDiscount," & sMention & " as MentionMoney," &
+                "case when " & sAmount & "=0 then 0 else " & sMention & "*100/" & sAmount & " end as BobiRate" &
                 LinesFrom() & WhereOf(HeaderWhere(), sWhere) & " group by " & sGroup
         End Function
         Protected Overrides Function OnGetOrderColumns() As String
