@@ -41,6 +41,8 @@ Public Class Issue28WorkerNameTests
 
                 oApp.DB.ExecSql("insert into HR_Worker (WorkerID, RegisterID, ShopID, WorkerNo, WorkerName, PosiID) values (1, 1, 1, 'W1', '小王', 1)")
                 oApp.DB.ExecSql("insert into HR_Worker (WorkerID, RegisterID, ShopID, WorkerNo, WorkerName, PosiID) values (2, 1, 1, 'W2', '小李', 1)")
+                ' A user types the workers in their own window, so the main window goes idle before the next paint (DoEvents raises no Idle under Mono).
+                Application.RaiseIdle(EventArgs.Empty)
                 oApp.DB.ExecSql("update Sales_OrderDetail set SalesWorkerID=case when ShopID=1 then 1 else 0 end")
                 oApp.DB.ExecSql("update Sales_Member set SalesPersonWorkerID=case CardNo when 'C001' then 1 when 'C002' then 2 else 0 end")
                 Issue16SystemJobTests.RunKey(oApp, oMain, "rptConsumeReport")
