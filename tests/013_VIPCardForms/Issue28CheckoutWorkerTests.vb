@@ -73,10 +73,13 @@ Public Class Issue28CheckoutWorkerTests
         Return StartTests.ShowMain(oLogin, oApp)
     End Function
 
-    ''' <summary>opPosConsume: an unknown code refused; P01 served by 小王, P02 by 小李: the lines and the booked order carry them and their commission.</summary>
+    ''' <summary>
+    ''' opPosConsume: an unknown code refused; P01 served by 小王 (its "..." then 选择), painted by name while P02 without a
+    ''' worker is blank (#32 item 1); P02 then by 小李: the lines and the booked order carry them and their commission.
+    ''' </summary>
     <Fact>
     Public Sub PosConsume_TheChosenWorkerIsOnTheLineAndTheBookedOrder()
-        Dim sLines As String = "", sBooked As String = ""
+        Dim sLines As String = "", sBooked As String = "", aPainted As String() = {}
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = Issue13CheckoutTests.RunJob("opPosConsume",
                 Sub(oApp)
@@ -85,6 +88,7 @@ Public Class Issue28CheckoutWorkerTests
                         Sub(f)
                             Dim g As NetGrid = TypeLines(f, "NONE", "P01", "P02")
                             ClickCell(g, 0, "FindWorkerBtn") : ChooseWorker("小王")
+                            aPainted = Issue28WorkerNameTests.Painted(g, "ProductCode", "SalesWorkerID")
                             ClickCell(g, 1, "FindWorkerBtn") : ChooseWorker("小李")
                             sLines = String.Join(";", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)("ProductCode").Value & "," & g.Rows(i)("SalesWorkerID").Value))
                             Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
@@ -96,6 +100,7 @@ Public Class Issue28CheckoutWorkerTests
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
             Assert.Equal({"消费项目不存在！"}, oAnswerer.Texts)
         End Using
+        Assert.Equal({"P01,小王", "P02,"}, aPainted)
         Assert.Equal("P01,1;P02,2", sLines)                      ' WorkerIDs of 小王 and 小李
         Assert.Equal("P01,小王,1.00;P02,小李,2.00", sBooked)     ' 10 % of 10 and of 20
     End Sub
