@@ -23,7 +23,7 @@ Module Module1
         '存在就执行，不存在不执行。
         If System.IO.File.Exists(sFile) Then
             ' Wait is False, so this returns at once without waiting for the program to exit.
-            Shell(sFile, AppWinStyle.NormalFocus, False)
+            Shell(AddQ(sFile), AppWinStyle.NormalFocus, False)
         Else
             MsgBox("主执行文件VIPCardForms.exe不存在！", MsgBoxStyle.Critical, "Error")
         End If
