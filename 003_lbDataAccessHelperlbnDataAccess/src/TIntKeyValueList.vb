@@ -52,8 +52,10 @@ Public Class TIntKeyValueList
     Public Sub Add(ByVal nKey As Integer, ByVal sValue As String, Optional ByVal sValue2 As String = "")
         If m_KeyList.ContainsKey(nKey) Then
             With m_KeyList.Item(nKey)
+                m_ValueList.Remove(.Value)
                 .Value = sValue
                 .Value2 = sValue2
+                m_ValueList(sValue) = m_KeyList.Item(nKey)
             End With
         Else
             Dim oIntKeyValue As New TIntKeyValue(nKey, sValue)
@@ -63,6 +65,10 @@ Public Class TIntKeyValueList
     End Sub
     Public Sub AddFrom(ByVal oIntKeyValues As TIntKeyValueList, Optional ByVal bClearExisted As Boolean = True)
         If oIntKeyValues Is Nothing Then Return
+        If Not bClearExisted Then
+            Append(oIntKeyValues)
+            Return
+        End If
         ' Clear runs before the source's settings are copied so it empties the m_List that
         ' exists now, before m_List is replaced below.
         Me.Clear()
@@ -252,7 +258,9 @@ Public Class TIntKeyValueList
     End Function
     Public Function GetComboBoxListIndex(ByVal sValue As String) As Integer
         If m_ValueList.ContainsKey(sValue) Then
-            If m_SortBy = SortByMode.ByKey Then
+            If m_HasNormalList Then
+                Return m_List.IndexOf(m_ValueList.Item(sValue))
+            ElseIf m_SortBy = SortByMode.ByKey Then
                 Dim nKey As TIntKeyValue = m_ValueList.Item(sValue)
                 Return m_KeyList.IndexOfKey(nKey.Key)
             Else
