@@ -189,7 +189,7 @@ System.ComponentModel.DefaultValue(True)> _
                 SetStyle(ControlStyles.UserPaint Or _
                          ControlStyles.AllPaintingInWmPaint Or _
                          ControlStyles.Opaque Or _
-                         ControlStyles.AllPaintingInWmPaint, True)
+                         ControlStyles.OptimizedDoubleBuffer, True)
             Case Else ' SAME OF NUMBER 1
                 SetStyle(ControlStyles.AllPaintingInWmPaint Or _
                        ControlStyles.OptimizedDoubleBuffer, True)
@@ -309,8 +309,9 @@ System.ComponentModel.DefaultValue(True)> _
     End Sub
 
     Public Overloads Sub DrawToBitmap(ByVal oImg As Image, ByVal tClipRect As Rectangle)
-        Dim oGraphics As Graphics = Graphics.FromImage(oImg)
-        DrawToGraphics(oGraphics, tClipRect)
+        Using oGraphics As Graphics = Graphics.FromImage(oImg)
+            DrawToGraphics(oGraphics, tClipRect)
+        End Using
     End Sub
 
     ''' <summary>
@@ -334,6 +335,7 @@ System.ComponentModel.DefaultValue(True)> _
             Dim e As New PaintEventArgs(g, tClipRect)
 
             Dim oTransform As System.Drawing.Drawing2D.Matrix = g.Transform
+            g.TranslateTransform(tClipRect.X, tClipRect.Y)
             Dim GraphState As System.Drawing.Drawing2D.GraphicsState _
                 = g.Save() ' save the graphics
 
