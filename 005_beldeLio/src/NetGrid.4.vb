@@ -80,7 +80,11 @@ Partial Public Class NetGrid
             cKey = ""
             Select Case keyData
                 Case Keys.A To Keys.Z, Keys.NumPad0 To Keys.NumPad9, Keys.D0 To Keys.D9
-                    cKey = Chr(keyData)
+                    If keyData >= Keys.NumPad0 AndAlso keyData <= Keys.NumPad9 Then
+                        cKey = Chr(keyData - Keys.NumPad0 + Keys.D0)
+                    Else
+                        cKey = Chr(keyData)
+                    End If
                     Dim KPArgs As New KeyPressEventArgs(cKey)
                     CellCtr.CellKeyPress(MergedStartCell, KPArgs)
                 Case Keys.Delete, Keys.Space, Keys.Shift, Keys.ShiftKey Or Keys.Shift, Keys.LShiftKey
@@ -163,8 +167,8 @@ Partial Public Class NetGrid
         If m_tmrEndInt < 1 Then
             m_tmrPassedTime = 1
             m_Thread = New System.Threading.Thread(AddressOf TimerLoop)
-            m_Thread.Start()
             System.Threading.Interlocked.Increment(m_tmrEndInt)
+            m_Thread.Start()
         End If
     End Sub
 
@@ -359,7 +363,7 @@ Partial Public Class NetGrid
     End Property
 
     Friend Sub ShowMyToolTip(ByVal RowIndex As Integer, ByVal ColumnIndex As Integer, ByVal ShowAt As Point, ByVal sToolTip As String, Optional ByVal sTitle As String = "")
-        MyToolTip.Show(RowIndex, ColumnIndex, ShowAt, sToolTip, "")
+        MyToolTip.Show(RowIndex, ColumnIndex, ShowAt, sToolTip, sTitle)
     End Sub
 
     Friend Sub HideMyToolTip()
@@ -388,9 +392,10 @@ Partial Public Class NetGrid
     End Sub
 
     Public Sub ShowFindMoreDlg(ByVal oFindMore As IFindMore, ByVal oFindArgs As lbnCommon.FindMoreDlgArgs)
-        Dim dlg As New frmFindMore(oFindMore, oFindArgs)
-        If dlg.ShowDialog = DialogResult.OK Then
-        End If
+        Using dlg As New frmFindMore(oFindMore, oFindArgs)
+            If dlg.ShowDialog = DialogResult.OK Then
+            End If
+        End Using
     End Sub
 
     Public Sub ShowFindMoreDlg(ByVal oFindMore As IFindMore)
@@ -570,7 +575,7 @@ Partial Public Class NetGrid
                     RowArea.Y = RightBottomBounds.Y + (m_RowsInfo.DefaultRowHeight / 2)
                     RowArea.Width = RightBottomBounds.Width - m_ColumnsInfo.DefaultColumnWidth
                     RowArea.Height = RightBottomBounds.Height - m_RowsInfo.DefaultRowHeight - GetHScrollHeight()
-                    If (m_MouseMgr.CurrentMouseAction = Enums.NGCurrentMouseAction.maDragDropRow) AndAlso VScrollVisible Then
+                    If (m_MouseMgr.CurrentMouseAction = Enums.NGCurrentMouseAction.maMovingRow) AndAlso VScrollVisible Then
                         If ClientPt.Y > RowArea.Bottom Then
                             .F_SetTopRowIndex(m_RowsInfo.TopRowIndex + 1)
                         ElseIf ClientPt.Y < RowArea.Top Then
@@ -599,10 +604,9 @@ Partial Public Class NetGrid
             Dim nDragItemIndex As Integer
             nDragItemIndex = -1
             ' The payload is text naming "Row" or "Column" with the index after ":", e.g. "Row:3".
-            ' A non-numeric index fails the Integer conversion.
+            ' A non-numeric index ends the drop.
             If InStr(sDragData, "Row", CompareMethod.Text) > 0 Then
-                nDragItemIndex = Trim(RightString(sDragData, ":"))
-                If RowIsValid(nDragItemIndex) = False Then
+                If Integer.TryParse(Trim(RightString(sDragData, ":")), nDragItemIndex) = False OrElse RowIsValid(nDragItemIndex) = False Then
                     m_MouseMgr.ClearCurrentMouseAction()
                     Exit Sub
                 End If
@@ -629,8 +633,7 @@ Partial Public Class NetGrid
                     EndUpdate(False)
                 End If
             ElseIf InStr(sDragData, "Column", CompareMethod.Text) > 0 Then
-                nDragItemIndex = Trim(RightString(sDragData, ":"))
-                If ColumnIsValid(nDragItemIndex) = False Then
+                If Integer.TryParse(Trim(RightString(sDragData, ":")), nDragItemIndex) = False OrElse ColumnIsValid(nDragItemIndex) = False Then
                     m_MouseMgr.ClearCurrentMouseAction()
                     Exit Sub
                 End If
