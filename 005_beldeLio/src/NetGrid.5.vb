@@ -106,31 +106,37 @@ Partial Public Class NetGrid
     ''' </summary>
     Public Sub Read(ByVal rd As BinaryReader) Implements IReadWrite.Read
         Me.BeginUpdate()
-        Dim objChk As New ObjectCheck()
-        objChk.Read(rd)
-        ' 119999 marks a grid stream. With any other code nothing more is read.
-        If (objChk.ObjCode = 119999) Then
-            Me.ReadGridProperties(rd)
-            Me.ColumnsInfo.Read(rd)
-            Me.RowsInfo.Read(rd)
-            Me.MergedRanges.Read(rd)
-            Me.m_Cells.Read(rd)
-        End If
-        Me.EndUpdate(True)
+        Try
+            Dim objChk As New ObjectCheck()
+            objChk.Read(rd)
+            ' 119999 marks a grid stream. With any other code nothing more is read.
+            If (objChk.ObjCode = 119999) Then
+                Me.ReadGridProperties(rd)
+                Me.ColumnsInfo.Read(rd)
+                Me.RowsInfo.Read(rd)
+                Me.MergedRanges.Read(rd)
+                Me.m_Cells.Read(rd)
+            End If
+        Finally
+            Me.EndUpdate(True)
+        End Try
     End Sub
     ''' <summary>
     ''' The check code goes first so Read and Read_FormatOnly can recognise the stream.
     ''' </summary>
     Public Sub Write(ByVal wt As BinaryWriter) Implements IReadWrite.Write
         Me.BeginUpdate()
-        Dim objChk As New ObjectCheck(119999)
-        objChk.Write(wt)
-        Me.WriteGridProperties(wt)
-        Me.ColumnsInfo.Write(wt)
-        Me.RowsInfo.Write(wt)
-        Me.MergedRanges.Write(wt)
-        Me.m_Cells.Write(wt)
-        Me.EndUpdate(False)
+        Try
+            Dim objChk As New ObjectCheck(119999)
+            objChk.Write(wt)
+            Me.WriteGridProperties(wt)
+            Me.ColumnsInfo.Write(wt)
+            Me.RowsInfo.Write(wt)
+            Me.MergedRanges.Write(wt)
+            Me.m_Cells.Write(wt)
+        Finally
+            Me.EndUpdate(False)
+        End Try
     End Sub
 #End Region
 
@@ -141,15 +147,18 @@ Partial Public Class NetGrid
     ''' </summary>
     Public Sub Read_FormatOnly(ByVal rd As BinaryReader)
         Me.BeginUpdate()
-        Dim objChk As New ObjectCheck()
-        objChk.Read(rd)
-        If (objChk.ObjCode = 119999) Then
-            Me.ReadGridProperties(rd)
-            Me.ColumnsInfo.Read(rd)
-            Me.RowsInfo.Read(rd)
-            Me.MergedRanges.Read(rd)
-        End If
-        Me.EndUpdate(True)
+        Try
+            Dim objChk As New ObjectCheck()
+            objChk.Read(rd)
+            If (objChk.ObjCode = 119999) Then
+                Me.ReadGridProperties(rd)
+                Me.ColumnsInfo.Read(rd)
+                Me.RowsInfo.Read(rd)
+                Me.MergedRanges.Read(rd)
+            End If
+        Finally
+            Me.EndUpdate(True)
+        End Try
     End Sub
     ''' <summary>
     ''' Must stay identical to Write up to the merged ranges so both readers agree on the shared
@@ -157,19 +166,22 @@ Partial Public Class NetGrid
     ''' </summary>
     Public Sub Write_FormatOnly(ByVal wt As BinaryWriter)
         Me.BeginUpdate()
-        Dim objChk As New ObjectCheck(119999)
-        objChk.Write(wt)
-        Me.WriteGridProperties(wt)
-        Me.ColumnsInfo.Write(wt)
-        Me.RowsInfo.Write(wt)
-        Me.MergedRanges.Write(wt)
-        Me.EndUpdate(False)
+        Try
+            Dim objChk As New ObjectCheck(119999)
+            objChk.Write(wt)
+            Me.WriteGridProperties(wt)
+            Me.ColumnsInfo.Write(wt)
+            Me.RowsInfo.Write(wt)
+            Me.MergedRanges.Write(wt)
+        Finally
+            Me.EndUpdate(False)
+        End Try
     End Sub
 
     Public Sub SaveToFile(ByVal sFileName As String, Optional ByVal eSaveOption As Enums.NetGridSaveOption = Enums.NetGridSaveOption.SaveAll)
         ' Opening is outside the Try, so a file that cannot be opened throws to the caller. Only
         ' errors while writing reach the message box.
-        Dim strFile As Stream = File.Open(sFileName, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+        Dim strFile As Stream = File.Open(sFileName, FileMode.Create, FileAccess.ReadWrite)
         Dim wrt As New BinaryWriter(strFile)
         Try
             If eSaveOption = Enums.NetGridSaveOption.SaveFormatOnly Then
@@ -222,6 +234,7 @@ Partial Public Class NetGrid
     ''' VisibleChanged events back to the grid. CloseInsightWindow detaches the same three.
     ''' </summary>
     Public Sub ShowInsightWindow(ByVal oInsightWindow As IGridInsightWindow, Optional ByVal bAlignLeft_Right As Boolean = True)
+        If m_InsightWindow IsNot Nothing AndAlso m_InsightWindow IsNot oInsightWindow Then Me.CloseInsightWindow(Me, EventArgs.Empty)
         Me.m_InsightWindow = oInsightWindow
         Dim sizWin As Size
         Dim ptWin As Point
@@ -257,7 +270,7 @@ Partial Public Class NetGrid
                     If sizWin.Width <= 0 Then sizWin.Width = Me.Width
 
                     Dim oFrm As Form = Me.ParentForm
-                    Dim ptParent As Point = oFrm.PointToScreen(New Point(oFrm.Right, oFrm.Bottom))
+                    Dim ptParent As Point = oFrm.PointToScreen(New Point(oFrm.ClientSize))
                     ' On overflow to the right the window shifts left by its excess over the grid
                     ' width. A 300 wide window over a 200 wide grid moves 100 to the left.
                     If ptWin.X + sizWin.Width > ptParent.X Then
@@ -338,7 +351,7 @@ Partial Public Class NetGrid
                     If sizWin.Width <= 0 Then sizWin.Width = Me.Width
 
                     Dim oFrm As Form = Me.ParentForm
-                    Dim ptParent As Point = oFrm.PointToScreen(New Point(oFrm.Right, oFrm.Bottom))
+                    Dim ptParent As Point = oFrm.PointToScreen(New Point(oFrm.ClientSize))
                     If ptWin.X + sizWin.Width > ptParent.X Then
                         ptWin.X = ptWin.X - (sizWin.Width - Me.Width)
                     End If
