@@ -95,7 +95,7 @@ Namespace elriRel
 		End Sub
 
 		Public Function GetFont() As Font
-			Dim oFont As New Font(_fontName, CSng(_fontSize), _fontStyle)
+			Dim oFont As New Font(FontName, CSng(_fontSize), _fontStyle)
 			Return oFont
 		End Function
 
