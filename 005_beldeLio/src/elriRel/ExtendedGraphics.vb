@@ -308,16 +308,20 @@ Namespace elriRel
         Public Sub DrawRoundedRectangle(ByVal tPen As Pen, ByVal rect As Rectangle, ByVal radius As Single)
             Dim path As System.Drawing.Drawing2D.GraphicsPath = GenerateRoundedRectangle(rect, radius)
             DrawPath(tPen, path)
+            path.Dispose()
         End Sub
 
         Public Sub FillRoundedRectangle(ByVal brush As Brush, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal radius As Single)
             Dim rect As New Rectangle(x, y, width, height)
-            FillRoundedRectangle(brush, rect, radius)
+            Dim path As System.Drawing.Drawing2D.GraphicsPath = GenerateRoundedRectangle(rect, radius)
+            FillPath(brush, path)
+            path.Dispose()
         End Sub
 
         Public Sub FillRoundedRectangle(ByVal brush As Brush, ByVal rect As Rectangle, ByVal radius As Integer)
             Dim path As System.Drawing.Drawing2D.GraphicsPath = GenerateRoundedRectangle(rect, radius)
             FillPath(brush, path)
+            path.Dispose()
         End Sub
 
         ''' <summary>
@@ -360,7 +364,7 @@ Namespace elriRel
         End Sub
 
         Public Sub DrawRectBorders(ByVal oBorder As Border, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
-            Dim rect As Rectangle = New Rectangle(x1, y1, x2, y2)
+            Dim rect As Rectangle = New Rectangle(x1, y1, x2 - x1, y2 - y1)
             DrawRectBorders(oBorder, rect)
         End Sub
 
@@ -416,11 +420,15 @@ Namespace elriRel
         End Sub
 
         Public Sub DrawIcon(ByVal oIcon As Icon, ByVal imgRect As RectangleF)
-            DrawImage(oIcon.ToBitmap, imgRect)
+            Using bmp As Bitmap = oIcon.ToBitmap()
+                DrawImage(bmp, imgRect)
+            End Using
         End Sub
 
         Public Sub DrawIcon(ByVal oIcon As Icon, ByVal imgRect As RectangleF, ByVal AutoSizeImage As Boolean)
-            DrawImage(oIcon.ToBitmap, imgRect, AutoSizeImage)
+            Using bmp As Bitmap = oIcon.ToBitmap()
+                DrawImage(bmp, imgRect, AutoSizeImage)
+            End Using
         End Sub
 
         ''' <summary>
@@ -601,6 +609,7 @@ Namespace elriRel
         Public Sub RestoreClip()
             If m_oldClip Is Nothing Then Return
             _graphics.SetClip(m_oldClip, Drawing2D.CombineMode.Replace)
+            m_oldClip.Dispose()
             m_oldClip = Nothing
         End Sub
 
