@@ -89,7 +89,7 @@ Namespace elriRel
 		Public Function GetInteriorBrush(interior As Interior) As Brush
 			' The key covers back color, pattern and pattern color, so changing any of them gives
 			' a separate brush.
-			Dim key As String = interior.Color.ToArgb() & CStr(CInt(interior.Pattern)) & interior.PatternColor.ToArgb()
+			Dim key As String = interior.Color.ToArgb() & "|" & CStr(CInt(interior.Pattern)) & "|" & interior.PatternColor.ToArgb()
 			Dim brush As Brush = _interiorBrushPool(key)
 			If (brush Is Nothing) Then
 				brush = interior.GetBrush()
