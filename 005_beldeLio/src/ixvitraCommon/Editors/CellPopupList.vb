@@ -825,6 +825,7 @@ Namespace lbnCommon.Editors
         Public Overrides Function Cut() As String
             Dim sRet As String
             sRet = GetText()
+            SetText("")
 
             Return sRet
         End Function
