@@ -136,7 +136,7 @@ Namespace lbnCommon
         Public Overrides Sub UpdatePropertyValue(ByVal ePropertyID As Enums.GridPropertyID,
                                                  ByVal PropertyValue As Object)
             If IsValid() Then
-                For i As Integer = 0 To m_ObjList.Count - 1
+                For i As Integer = 0 To Count() - 1
                     Item(i).UpdatePropertyValue(ePropertyID, PropertyValue)
                 Next
             End If
@@ -168,8 +168,8 @@ Namespace lbnCommon
             End If
             Dim iNode As Integer
             oRows = m_Grid.RowsInfo
-            For iNode = 0 To m_ObjList.Count - 1
-                iRow = oRows.GetOut_Item(m_ObjList.Values(iNode))
+            For iNode = 0 To Count() - 1
+                iRow = oRows.GetOut_Item(Item(iNode).RowIndex)
                 If iRow Is Nothing OrElse iRow.InnerProperties Is Nothing Then Continue For
                 iRow.InnerProperties.Clear()
             Next
@@ -242,7 +242,7 @@ Namespace lbnCommon
             End Get
             Set(ByVal Value As Integer)
                 For i As Integer = 0 To Count() - 1
-                    Item(i).IsOrigin = (Value <> 0)
+                    Item(i).Height = Value
                 Next
             End Set
         End Property
@@ -306,7 +306,9 @@ Namespace lbnCommon
             ' lowest. Deleting a lower row first would shift the indexes of the rows above it.
             For nNode = 0 To Count() - 1
                 iRow = Item(nNode)
-                objList.Add(iRow.RowIndex, iRow)
+                If Not objList.ContainsKey(iRow.RowIndex) Then
+                    objList.Add(iRow.RowIndex, iRow)
+                End If
             Next nNode
             For nNode = objList.Count - 1 To 0 Step -1
                 iRow = objList.Values(nNode)
