@@ -48,7 +48,7 @@ Public Class MyIntArray
     ''' </summary>
     Public Sub Resize(ByVal nNewCount As Integer)
         Dim nChanged As Integer = m_Count
-        Me.ExpandArray(nNewCount)
+        Me.ExpandArray(nNewCount - 1)
         If nNewCount > nChanged Then
             Return
         End If
@@ -63,6 +63,9 @@ Public Class MyIntArray
     ''' Searches only the first m_Count slots and returns -1 when ID is absent.
     ''' </summary>
     Public Function IndexOf(ByVal ID As Integer) As Integer
+        If m_IntArray Is Nothing Then
+            Return -1
+        End If
         Return Array.IndexOf(m_IntArray, ID, 0, m_Count)
     End Function
 
@@ -113,6 +116,9 @@ Public Class MyIntArray
     ''' value are not checked.
     ''' </summary>
     Public Function Contains(ByVal value As Integer) As Boolean
+        If m_IntArray Is Nothing Then
+            Return False
+        End If
         For i As Integer = 0 To LastUsedIndex
             If Item(i) = value Then
                 Return True
@@ -331,7 +337,7 @@ Public Class MyIntArray
     ''' Copies the source's slots into the same positions here without changing Count.
     ''' </summary>
     Public Sub CopyFrom(ByVal oSourceIntArray As MyIntArray, ByVal StartIndex As Integer, ByVal EndIndex As Integer)
-        F_SetArrayForSort(oSourceIntArray.m_IntArray, StartIndex, EndIndex)
+        F_SetArrayForSort(oSourceIntArray.F_GetArrayForSort(StartIndex, EndIndex), StartIndex, EndIndex)
     End Sub
 
     ''' <summary>
@@ -467,9 +473,11 @@ Public Class MyIntArray
         m_MemoryCount = oSour.m_MemoryCount
         m_Count = oSour.m_Count
         m_LastUsedIndex = oSour.m_LastUsedIndex
-        ReDim m_IntArray(m_MemoryCount - 1)
+        If m_MemoryCount > 0 Then
+            ReDim m_IntArray(m_MemoryCount - 1)
 
-        Array.Copy(oSour.m_IntArray, m_IntArray, oSour.m_IntArray.GetLength(0))
+            Array.Copy(oSour.m_IntArray, m_IntArray, oSour.m_IntArray.GetLength(0))
+        End If
     End Sub
 
     ''' <summary>

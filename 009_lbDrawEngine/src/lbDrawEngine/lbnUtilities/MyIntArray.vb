@@ -34,7 +34,7 @@ Public Class MyIntArray
     Public Sub Resize(ByVal nNewCount As Integer)
         Dim I As Integer
         Dim nSourceCount As Integer=m_Count
-        ExpandArray(nNewCount)
+        ExpandArray(nNewCount-1)
         If nNewCount>nSourceCount Then
         ElseIf nNewCount<nSourceCount Then
             For I=nNewCount To nSourceCount-1
@@ -241,11 +241,11 @@ Public Class MyIntArray
         hPin.Free()
     End Sub
     ''' <summary>
-    ''' F_SetArrayForSort reads from the start of the given array, so source elements
-    ''' 0..EndIndex-StartIndex land at StartIndex..EndIndex. Count is not changed.
+    ''' Copies the source's slots StartIndex..EndIndex into the same positions here. Count is not
+    ''' changed.
     ''' </summary>
     Public Sub CopyFrom(ByVal oSourceIntArray As MyIntArray,ByVal StartIndex As Integer,ByVal EndIndex As Integer)
-        F_SetArrayForSort(oSourceIntArray.m_IntArray,StartIndex,EndIndex)
+        F_SetArrayForSort(oSourceIntArray.F_GetArrayForSort(StartIndex,EndIndex),StartIndex,EndIndex)
     End Sub
     ''' <summary>
     ''' Zeroes the range by copying from a fresh zero-filled buffer. Reversed, negative or
