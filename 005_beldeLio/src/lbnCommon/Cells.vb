@@ -50,13 +50,17 @@ Namespace lbnCommon
             nRowIndex = Grid.CurrentRowIndex
             nColIndex = Grid.CurrentColumnIndex
 
+            Dim oSource As IDataSource = CreateIDataSource(oDatasource)
+            If oDatasource IsNot Nothing AndAlso oSource Is Nothing Then
+                Exit Sub
+            End If
             m_DataSource = oDatasource
             ' A Nothing source just empties the rows, without the binding events.
             If oDatasource Is Nothing Then
                 m_Grid.Rows.Clear()
                 Exit Sub
             End If
-            m_IDataSource = CreateIDataSource(m_DataSource)
+            m_IDataSource = oSource
 
             Dim oRowInfo As RowInfo
 
@@ -72,8 +76,9 @@ Namespace lbnCommon
             m_RowsInfo.IsBinding = True
             nRowsCount = tSource.RowsCount - 1
             For i = 0 To nRowsCount
-                oDataRow = CType(tSource.GetRow(i), DataRow)
+                oDataRow = TryCast(tSource.GetRow(i), DataRow)
                 oRowInfo = m_RowsInfo.AddBindedRow(tSource.GetRow(i))
+                If oRowInfo Is Nothing Then Continue For
                 oRowInfo.Name = tSource.RowName(i)
                 oRowInfo.IsOrigin = True
             Next i
@@ -165,7 +170,9 @@ Namespace lbnCommon
 
             Dim nIndex As Integer
             For nIndex = 0 To tSource.ColumnsCount - 1
-                tDataBindColumn = m_ColumnsInfo.AddBindedColumn(nIndex, tSource.ColumnName(nIndex)).ColumnInfo
+                Dim oBindedColumn As ExportedColumn = m_ColumnsInfo.AddBindedColumn(nIndex, tSource.ColumnName(nIndex))
+                If oBindedColumn Is Nothing Then Continue For
+                tDataBindColumn = oBindedColumn.ColumnInfo
                 ' AddBindedColumn appends, so the column just added is the last one.
                 oColIndex = m_ColumnsInfo.Count - 1
                 tDataBindColumn.Text = tSource.ColumnText(nIndex)
@@ -249,6 +256,7 @@ Namespace lbnCommon
             nRowsCount = tSource.RowsCount - 1
             For nIndex = 0 To nRowsCount
                 oRowsInfo = m_RowsInfo.AddBindedRow(tSource.GetRow(nIndex))
+                If oRowsInfo Is Nothing Then Continue For
                 oRowsInfo.Name = tSource.RowName(nIndex)
                 oRowsInfo.IsOrigin = True
             Next nIndex
