@@ -43,7 +43,7 @@ Namespace lbnCommon
 
 #Region "变量"
         Private m_ID As Integer
-        Private m_BindingID As Integer
+        Private m_BindingID As Integer = -1
         Private m_Name As String
         Private m_Text As String
         Private m_FooterText As String
@@ -838,10 +838,9 @@ Namespace lbnCommon
                 m_Properties = Nothing
             Else
                 With oSourColumnInfo
-                    ' .Width goes through GetWidth, so the source's effective width is copied. A
-                    ' source with stored width 0 and a grid default of 80 gives this column a
-                    ' stored width of 80.
-                    m_Width = .Width
+                    ' The source's raw width is copied, so a source on the grid default leaves this
+                    ' column on the grid default as well.
+                    m_Width = .m_Width
                     m_AutoSizeMode = .AutoSizeMode
                     ' All state flags travel in one byte, so Visible, ReadOnly, AllowNull and the
                     ' key and image flags are copied together.
@@ -907,8 +906,8 @@ Namespace lbnCommon
                 .Write(CByte(m_ColumnType))
                 .Write(CByte(m_DataType))
                 .Write(m_NumberScale)
-                .Write(m_TextFormat)
-                .Write(m_FieldName)
+                .Write(If(m_TextFormat, ""))
+                .Write(If(m_FieldName, ""))
             End With
             ' Properties, HeaderProperties and ExtendProperty create their objects when needed, so
             ' all three blocks are always written, even when empty. That is why Read can always
