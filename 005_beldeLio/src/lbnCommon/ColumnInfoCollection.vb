@@ -643,6 +643,7 @@ Namespace lbnCommon
         Friend Function AddBindedColumn(ByVal DataSourceColumnIndex As Integer, ByVal ColumnName As String) As ExportedColumn
 
             Dim oCol As ExportedColumn = Add(ColumnName)
+            If oCol Is Nothing Then Return Nothing
             oCol.BindColumn(DataSourceColumnIndex)
 
             Return oCol
@@ -663,6 +664,7 @@ Namespace lbnCommon
         Public Overloads Function Add(ByVal ColumnName As String, ByVal Text As String, ByVal Width As Integer) As ExportedColumn Implements IColumns.Add
             Dim InOut_ColumnIdx As Integer = -1
             Dim oColumn As ExportedColumn = F_Insert(ColumnName, InOut_ColumnIdx)
+            If oColumn Is Nothing Then Return Nothing
             oColumn.Text = Text
             oColumn.Width = Width
             Return oColumn
@@ -1061,7 +1063,7 @@ Namespace lbnCommon
                     Left = CInt(Left - GetColumnWidth(列) * zoom)
                 Next
             ElseIf nColumnIndex > RightColumnIndex Then
-                If m_RightFrozenCount > 0 AndAlso nColumnIndex > RightFrozenStartIndex() Then
+                If m_RightFrozenCount > 0 AndAlso nColumnIndex >= RightFrozenStartIndex() Then
                     Left = cxClient
                     For 列 As Integer = RightFrozenStartIndex To nColumnIndex - 1
                         Left = CInt(Left + GetColumnWidth(列) * zoom)
@@ -1124,7 +1126,7 @@ Namespace lbnCommon
             Dim iColIDX As Integer = 0
             If nColIndex < m_FrozenCount Then
                 For iColIDX = 0 To nColIndex - 1
-                    Left += GetColumnWidth(iColIDX)
+                    Left = CInt(Left + GetColumnWidth(iColIDX) * zoom)
                 Next
             ElseIf m_RightFrozenCount > 0 AndAlso nColIndex >= RightFrozenStartIndex() Then
                 Left = cxClient
