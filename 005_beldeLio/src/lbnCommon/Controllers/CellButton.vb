@@ -73,6 +73,7 @@ Namespace lbnCommon.Controllers
      ControlPaint.DrawButton(e.Graphics, buttonRect, ButtonState)
      If Not ButtonImage Is Nothing Then
       e.ExGraphics.DrawImage(CType(ButtonImage, Drawing.Image), buttonRect, True)
+      CType(ButtonImage, Drawing.Image).Dispose()
      Else
       m_ButtonStyle.ForeColor = Color.Gray
       e.ExGraphics.DrawCellText(Column.ButtonText, m_ButtonStyle, buttonRect)
