@@ -78,6 +78,7 @@ Namespace lbnCommon.Controllers
     End If
 
    Catch ex As Exception
+    System.Diagnostics.Trace.TraceError(ex.ToString())
    End Try
   End Sub
   '
