@@ -198,6 +198,7 @@ Namespace lbnCommon
                     Return Nothing
                 End If
             Catch ex As Exception
+                m_OuterCalling = False
                 Return Nothing
             End Try
 
@@ -227,6 +228,7 @@ Namespace lbnCommon
                 m_OuterCalling = False
                 Return True
             Catch ex As Exception
+                m_OuterCalling = False
                 m_ErrorID = DataSourceErrorID.InsertError
                 m_ErrorMessage = ex.Message
                 Return False
@@ -332,6 +334,7 @@ Namespace lbnCommon
         Protected Overridable Sub Dispose(ByVal disposing As Boolean)
             If Not Me.disposedValue Then
                 If disposing Then
+                    SafeRemoveHandles()
                 End If
             End If
 
