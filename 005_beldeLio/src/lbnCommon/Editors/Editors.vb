@@ -738,6 +738,7 @@ Public Class CellMaskedMaskedTextBox
             ' applied to that form.
             sAllText = GetText()
             iStart = SectionStart
+            If iStart > Len(sAllText) Then iStart = Len(sAllText)
             If iStart > 0 Then
                 ' Inserts at the caret. For "abcd" with the caret at 2 and sText "XY", the result
                 ' is "abXYcd".
