@@ -246,7 +246,8 @@ Namespace lbnCommon
 
         Friend Overrides Sub Clear()
             ' Only detaches this wrapper. Cell values and column settings are not touched.
-            F_SetColumn(-1)
+            F_SetColumn(-1, Nothing)
+            m_ColumnID = 0
         End Sub
         ''' <summary>
         ''' Sets Value to Nothing for rows 0 to LastUsedRowIndex. Formatting and column settings
@@ -270,7 +271,7 @@ Namespace lbnCommon
             Return (m_ColumnIndex = nColumnIndex)
         End Function
         Public Overloads Overrides Function ContainsCell(ByVal oCellPostion As Position) As Boolean
-            Return (m_ColumnIndex = oCellPostion.Row)
+            Return (m_ColumnIndex = oCellPostion.Column)
         End Function
         ''' <summary>
         ''' Both directions return the same collection from the ColumnInfo.
