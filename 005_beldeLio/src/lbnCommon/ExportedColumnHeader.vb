@@ -54,7 +54,7 @@ Namespace lbnCommon
             Return (m_ColumnIndex = nColumnIndex)
         End Function
         Public Overloads Overrides Function ContainsCell(ByVal oCellPostion As Position) As Boolean
-            Return (m_ColumnIndex = oCellPostion.Row)
+            Return (m_ColumnIndex = oCellPostion.Column)
         End Function
         Friend Overrides Function SetIn_Properties() As GridPropertyCollection
             Return m_ColumnHeadersInfo.HeaderProperties(m_ColumnIndex)
