@@ -424,7 +424,7 @@ Public Class ExportedColumns
             Dim sLIst As New SortedList(Of Integer, ExportedColumn)
             For i As Integer = 0 To Count() - 1
                 ColInfo = Item(i)
-                sLIst.Add(ColInfo.ColumnIndex, ColInfo)
+                If Not sLIst.ContainsKey(ColInfo.ColumnIndex) Then sLIst.Add(ColInfo.ColumnIndex, ColInfo)
             Next
             For i As Integer = sLIst.Count - 1 To 0 Step -1
                 ColInfo = sLIst.Values(i)
@@ -595,7 +595,7 @@ Public Class ExportedColumns
         Else
             strTemp = ExportedAll.gGetCopiedText(Grid, 0, Grid.Rows.UBound(), StartColumnIndex, EndColumnIndex)
         End If
-        Clipboard.SetText(strTemp)
+        If strTemp <> "" Then Clipboard.SetText(strTemp)
     End Sub
     ''' <summary>
     ''' When bTrue is set, only the first column is updated. Otherwise every column gets the data.
