@@ -190,9 +190,10 @@ Public Class ExportedRectRange
     End Sub
 
     ''' <summary>
-    ''' IsValid is not checked here. A cleared range (all -1) gives (0+1)*(0+1) = 1.
+    ''' A range that is not valid, such as a cleared range (all -1), counts as 0 cells.
     ''' </summary>
     Public Function Count() As Integer Implements IExportedCollection.Count
+        If Not IsValid() Then Return 0
         With Me
             Return (m_EndRowIndex - m_StartRowIndex + 1) * (m_EndColumnIndex - m_StartColumnIndex + 1)
         End With
@@ -344,9 +345,10 @@ Public Class ExportedRectRange
         Return Not Left.Equals(Right)
     End Operator
     ''' <summary>
-    ''' Ranges are equal only when all four bounds match. p_RectRange must not be Nothing.
+    ''' Ranges are equal only when all four bounds match. A Nothing p_RectRange gives False.
     ''' </summary>
     Public Overloads Function Equals(ByVal p_RectRange As ExportedRectRange) As Boolean
+        If p_RectRange Is Nothing Then Return False
         With Me
             If m_StartRowIndex <> p_RectRange.StartRowIndex _
             OrElse m_StartColumnIndex <> p_RectRange.m_StartColumnIndex _
@@ -370,6 +372,13 @@ Public Class ExportedRectRange
     ''' range.
     ''' </summary>
     Public Overridable Sub Union(ByVal p_RectRange As ExportedRectRange)
+        If Not p_RectRange.IsValid() Then Exit Sub
+        If Not IsValid() Then
+            m_StartRowIndex = p_RectRange.StartRowIndex
+            m_StartColumnIndex = p_RectRange.StartColumnIndex
+            m_EndRowIndex = p_RectRange.EndRowIndex
+            m_EndColumnIndex = p_RectRange.EndColumnIndex
+        End If
         With Me
             With p_RectRange
                 m_StartRowIndex = System.Math.Min(m_StartRowIndex, .StartRowIndex)
@@ -415,6 +424,11 @@ Public Class ExportedRectRange
     ''' 25 cells instead of 8.
     ''' </summary>
     Public Shared Function GetUnion(ByVal A As ExportedRectRange, ByVal B As ExportedRectRange) As ExportedRectRange
+        If Not B.IsValid() Then
+            If A.IsValid() Then Return New ExportedRectRange(A)
+            Return Nothing
+        End If
+        If Not A.IsValid() Then Return New ExportedRectRange(B)
         With A
             Dim StartR As Integer = System.Math.Min(.StartRowIndex, B.StartRowIndex)
             Dim StartC As Integer = System.Math.Min(.StartColumnIndex, B.StartColumnIndex)
