@@ -295,6 +295,8 @@ Public Class ExportedRow
     
     Friend Overrides Sub Clear()
         F_SetRow(-1)
+        m_RowInfo = Nothing
+        m_RowID = 0
     End Sub
     Public Overrides Sub ClearValue()
         Dim c As Integer
