@@ -30,9 +30,10 @@ Namespace lbnCommon
         ''' <remarks></remarks>
         Sub New(ByVal ePropertyID As Enums.GridPropertyID, ByVal tValue As Object)
             m_PropertyID = ePropertyID
-            ' Goes through the Value setter rather than the field. A value that differs from the
-            ' current one then gets an ActionID from AllocID, which ranks it in Union.
-            Value = tValue
+            ' Sets the field directly and always takes an ActionID from AllocID, which ranks it in
+            ' Union, even when the value equals the type's default.
+            m_Value = tValue
+            m_ActionID = lbnUtilities.MyAction.AllocID
         End Sub
 
         ''' <summary>
@@ -281,7 +282,7 @@ Namespace lbnCommon
                     nColor = CType(m_Value, Color).ToArgb
                     wt.Write(nColor)
                 Case Enums.GridPropertyID.FontName, beldeLio.Enums.GridPropertyID.FormatText
-                    wt.Write(CStr(m_Value))
+                    wt.Write(If(CStr(m_Value), String.Empty))
                 Case Enums.GridPropertyID.FontSize, Enums.GridPropertyID.Indent
                     wt.Write(CInt(m_Value))
                 Case Enums.GridPropertyID.FontStyle, _
