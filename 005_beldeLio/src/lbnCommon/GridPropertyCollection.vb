@@ -265,7 +265,7 @@ Namespace lbnCommon
         ''' <param name="oSourPropeties">Исходная коллекция или Nothing</param>
         ''' <param name="oDestProperties">Целевая коллекция или Nothing</param>
         ''' <remarks>В целевую коллекцию копируются атрибуты из исходной</remarks>
-        Public Shared Sub Clone(ByVal oSourPropeties As GridPropertyCollection, ByVal oDestProperties As GridPropertyCollection)
+        Public Shared Sub Clone(ByVal oSourPropeties As GridPropertyCollection, ByRef oDestProperties As GridPropertyCollection)
             If oSourPropeties Is Nothing Then
                 ' A Nothing source empties the destination.
                 If Not oDestProperties Is Nothing Then oDestProperties.CopyFrom(oSourPropeties)
