@@ -174,6 +174,7 @@ Namespace lbnCommon
 			End If
 		End Sub
 		Public Function Count() As Int32 Implements IExportedCollection.Count
+			If Not IsValid() Then Return 0
 			Return (m_EndRowIndex - m_StartRowIndex + 1) * (m_EndColumnIndex - m_StartColumnIndex + 1)
 		End Function
 		Default Public ReadOnly Property Item(ByVal nIndex As Int32) As ExportedCell
@@ -265,6 +266,7 @@ Namespace lbnCommon
 			Return (Not Left.Equals(Right))
 		End Operator
 		Public Overloads Function Equals(ByVal p_RectRange As MergedRange) As Boolean
+			If p_RectRange Is Nothing Then Return False
 			Return m_StartRowIndex = p_RectRange.StartRowIndex AndAlso m_StartColumnIndex = p_RectRange.m_StartColumnIndex AndAlso m_EndRowIndex = p_RectRange.EndRowIndex AndAlso m_EndColumnIndex = p_RectRange.EndColumnIndex
 		End Function
 		Public Overrides Function Equals(ByVal obj As Object) As Boolean
@@ -273,6 +275,13 @@ Namespace lbnCommon
 		End Function
 
 		Public Overridable Sub Union(ByVal p_RectRange As ExportedRectRange)
+			If Not p_RectRange.IsValid() Then Exit Sub
+			If Not IsValid() Then
+				m_StartRowIndex = p_RectRange.StartRowIndex
+				m_StartColumnIndex = p_RectRange.StartColumnIndex
+				m_EndRowIndex = p_RectRange.EndRowIndex
+				m_EndColumnIndex = p_RectRange.EndColumnIndex
+			End If
 			With p_RectRange
 				m_StartRowIndex = Math.Min(m_StartRowIndex, .StartRowIndex)
 				m_StartColumnIndex = Math.Min(m_StartColumnIndex, .StartColumnIndex)
@@ -308,6 +317,11 @@ Namespace lbnCommon
 		''' The bounding box of both ranges. It can contain cells that are in neither range.
 		''' </summary>
 		Public Shared Function GetUnion(ByVal A As ExportedRectRange, ByVal B As ExportedRectRange) As ExportedRectRange
+			If Not B.IsValid() Then
+				If A.IsValid() Then Return New ExportedRectRange(A)
+				Return Nothing
+			End If
+			If Not A.IsValid() Then Return New ExportedRectRange(B)
 			Dim StartRow As Int32, StartCol As Int32, EndRow As Int32, EndCol As Int32
 			StartRow = Math.Min(A.StartRowIndex, B.StartRowIndex)
 			StartCol = Math.Min(A.StartColumnIndex, B.StartColumnIndex)
@@ -704,6 +718,9 @@ Namespace lbnCommon
 				For nIndex = 0 To aTempList.Count - 1
 					aTempList.Item(nIndex).InsertRow(nInsertAt)
 				Next
+				For nIndex = 0 To aTempList.Count - 1
+					Add(aTempList.Item(nIndex))
+				Next
 				aTempList.Clear()
 			End If
 		End Sub
@@ -725,6 +742,9 @@ Namespace lbnCommon
 				For nIndex = 0 To aTempList.Count - 1
 					aTempList.Item(nIndex).InsertColumn(nInsertAt)
 				Next
+				For nIndex = 0 To aTempList.Count - 1
+					Add(aTempList.Item(nIndex))
+				Next
 				aTempList.Clear()
 			End If
 		End Sub
@@ -743,6 +763,9 @@ Namespace lbnCommon
 				For nIndex = 0 To aTempList.Count - 1
 					aTempList.Item(nIndex).RemoveRow(nRemoveAt)
 				Next
+				For nIndex = 0 To aTempList.Count - 1
+					If aTempList.Item(nIndex).IsValid() Then Add(aTempList.Item(nIndex))
+				Next
 				aTempList.Clear()
 			End If
 		End Sub
@@ -760,6 +783,9 @@ Namespace lbnCommon
 				Next
 				For nIndex = 0 To aTempList.Count - 1
 					aTempList.Item(nIndex).RemoveColumn(nRemoveAt)
+				Next
+				For nIndex = 0 To aTempList.Count - 1
+					If aTempList.Item(nIndex).IsValid() Then Add(aTempList.Item(nIndex))
 				Next
 				aTempList.Clear()
 			End If
