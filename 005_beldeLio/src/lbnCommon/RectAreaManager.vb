@@ -56,11 +56,11 @@ Friend Class RectAreaManager
                     Return BottomRightArea
                 Case 6
                     Return GridBodyArea
-                Case 8
+                Case 7
                     Return BottomFooterArea
-                Case 9
+                Case 8
                     Return BottomLeftArea
-                Case 10
+                Case 9
                     Return GridFreeBodyArea
                 Case Else
                     Return Nothing
