@@ -379,10 +379,9 @@ Namespace lbnCommon
             End If
 
             With (CType(oSourRowInfo, RowInfo))
-                ' The source's Height is its effective height. A source on the grid default
-                ' therefore gives this row a fixed height, and the source needs its grid when its
-                ' own height is 0 or less.
-                Me.m_Height = .Height
+                ' The source's raw height is copied, so a source on the grid default leaves this
+                ' row on the grid default as well.
+                Me.m_Height = .m_Height
                 Me.m_StateArray.CopyFrom(.m_StateArray)
                 ' A source without properties leaves this row without any as well.
                 If (.m_Properties Is Nothing) Then
