@@ -362,7 +362,7 @@ Public Class RowInfoCollection
         Dim oResult As RowInfo
         Dim rtRowIndex As Int32 = 0
         oResult = F_Insert("", -1, rtRowIndex)
-        oResult.BindRow(DataSourceRow)
+        If Not oResult Is Nothing Then oResult.BindRow(DataSourceRow)
         Return oResult
     End Function
 
@@ -401,7 +401,7 @@ Public Class RowInfoCollection
         RowLBound = LBound()
         RowUBound = UBound()
         For nRowIndex = RowLBound To RowUBound
-            If Not BindNotEmptyRow(nRowIndex) Then
+            If Not BindNotEmptyRow(nRowIndex) AndAlso Not GetIsBinding(nRowIndex) AndAlso Not m_Grid.Rows.Item(nRowIndex).IsNullOrEmpty(True) Then
                 m_Grid.Rows.Item(nRowIndex).SetError(oIDataSource.ErrorMessage)
             End If
         Next
@@ -433,7 +433,7 @@ Public Class RowInfoCollection
         RowUBound = UBound()
         RowLBound = LBound()
         For nRowIndex = RowUBound To RowLBound Step -1
-            If Not UndoEmptyBindedRow(nRowIndex) Then
+            If Not UndoEmptyBindedRow(nRowIndex) AndAlso GetIsBinding(nRowIndex) AndAlso m_Grid.Rows.Item(nRowIndex).IsNullOrEmpty(True) Then
                 m_Grid.Rows.Item(nRowIndex).SetError(oIDataSource.ErrorMessage)
             End If
         Next
@@ -526,9 +526,8 @@ Public Class RowInfoCollection
         Dim id As String
         Dim oIDataSource As beldeLio.lbnCommon.IDataSource
 
-        ' This gate applies to every removal, including RemoveByDataSource, not only to user
-        ' actions.
-        If Not m_Grid.AllowUserToDeleteRows Then Return False
+        ' This gate applies to every removal except those requested through RemoveByDataSource.
+        If Not m_CallingByDataSource AndAlso Not m_Grid.AllowUserToDeleteRows Then Return False
 
         nRowIndex = F_GetIndex(vRowIndex)
         If RowIsValid(nRowIndex) Then
@@ -569,10 +568,10 @@ Public Class RowInfoCollection
             m_Grid.OnAfterRowRemove(argsAfterRowRemove)
 
 
-            ' Example: removing row 5 while the top row is 7 moves the top to 4. The setter then
+            ' Example: removing row 5 while the top row is 7 moves the top to 6. The setter then
             ' raises it to the frozen count if needed.
-            If TopRowIndex > nRowIndex - 1 Then
-                TopRowIndex = nRowIndex - 1
+            If TopRowIndex >= nRowIndex Then
+                TopRowIndex = TopRowIndex - 1
             End If
             RefreshMe()
             Dim nOldCurrentIdx As Int32 = CurrentRowIndex
@@ -722,7 +721,7 @@ Public Class RowInfoCollection
 
     Friend Sub F_UpdateMustValues(ByVal nInsertAt As Int32)
         Dim nRowIndex As Int32
-        nRowIndex = IIf(nInsertAt < 0, LBound(), nInsertAt)
+        nRowIndex = IIf(nInsertAt < 0, UBound(), nInsertAt)
         UpdateMustValues(nRowIndex, nRowIndex) 'all Columns
     End Sub
     Private Sub CallAfterInsertRow(ByVal nInsertAt As Int32)
@@ -1022,7 +1021,7 @@ Public Class RowInfoCollection
         ' row 0.
         If nRowIndex < m_FrozenCount Then
             For idx = 0 To nRowIndex - 1
-                Top += GetRowHeight(idx)
+                Top = CInt(Top + GetRowHeight(idx) * zoom)
             Next
         Else
             Top += FrozenHeight(True)
@@ -1320,9 +1319,8 @@ Public Class RowInfoCollection
         m_RowIndexColl.Read(rd)
 
         nCount = rd.ReadInt32
-        ' A count outside 1 to 999 loads no row entries. Those entries' bytes are then left unread
-        ' in the stream.
-        If nCount > 0 AndAlso nCount < 1000 Then
+        ' A count of 0 or less loads no row entries.
+        If nCount > 0 Then
             For i = 0 To nCount - 1
                 oRowInfo = New RowInfo(Grid)
                 oRowInfo.Read(rd)
