@@ -112,8 +112,8 @@ Public Class RowTreeNodeInfo
     End Sub
     ''' <summary>
     ''' Unlike Expand, this also runs when tree view is off. It hides every row from the one below
-    ''' this node down to the last direct child's row, at any level. For example, a node at row 3
-    ''' with its last child at row 7 hides rows 4 to 7.
+    ''' this node down to the last direct child's row, at any level, and then that child's descendants.
+    ''' For example, a node at row 3 with its last child at row 7 and no deeper rows hides rows 4 to 7.
     ''' </summary>
     Public Sub Collapse(Optional ByVal bIgnoreChildren As Boolean = True) Implements IRowTreeNode.Collapse
         Dim oBeforeArgs As New RowTreeNodeBeforeArgs(Me)
@@ -127,6 +127,9 @@ Public Class RowTreeNodeInfo
             Dim n As Integer
             For n = Me.RowIndex + 1 To oLastChildNode.RowIndex
                 oRows(n).Visible = False
+            Next
+            For Each oDescNode As IRowTreeNode In oLastChildNode.AllLvlsChildren
+                oDescNode.Visible = False
             Next
             oRows = Nothing
         End If
@@ -151,6 +154,8 @@ Public Class RowTreeNodeInfo
                 If oRow.HasTreeNode Then
                     If oRow.RowTreeNode.NodeLevel = bLevel Then
                         Return (oRow.RowTreeNode)
+                    ElseIf oRow.RowTreeNode.NodeLevel < bLevel Then
+                        Return (Nothing)
                     End If
                 End If
             Next
@@ -258,7 +263,7 @@ Public Class RowTreeNodeInfo
         End Get
     End Property
     ''' <summary>
-    ''' Scans upward all the way to row 0 for the nearest row at the same level.
+    ''' Scans upward for the nearest row at the same level, stopping at a shallower row.
     ''' </summary>
     Public ReadOnly Property PrevSiblingNode() As IRowTreeNode Implements IRowTreeNode.PrevSiblingNode
         Get
@@ -270,6 +275,8 @@ Public Class RowTreeNodeInfo
                     If oRow.HasTreeNode Then
                         If oRow.RowTreeNode.NodeLevel = m_Level Then
                             Return (oRow.RowTreeNode)
+                        ElseIf oRow.RowTreeNode.NodeLevel < m_Level Then
+                            Return (Nothing)
                         End If
                     End If
                 Next
@@ -415,7 +422,7 @@ Public Class RowTreeNodeInfo
         Return (AddChild("", sText, nPositon))
     End Function
     ''' <summary>
-    ''' The new row goes right after the last direct child, or right after this row when there is no
+    ''' The new row goes right after the last direct child's subtree, or right after this row when there is no
     ''' child yet. When that spot is the last row, Add appends instead of Insert.
     ''' </summary>
     Public Function AddChild(ByVal sKey As String, ByVal sText As String, ByVal nPositon As Integer) As IRowTreeNode Implements IRowTreeNode.AddChild
@@ -429,6 +436,8 @@ Public Class RowTreeNodeInfo
         Else
             Dim oMyLastChild As RowTreeNodeInfo = CType(Me.LastChildNode, RowTreeNodeInfo)
             If oMyLastChild Is Nothing Then oMyLastChild = Me
+            Dim oDescendants As List(Of IRowTreeNode) = oMyLastChild.AllLvlsChildren
+            If oMyLastChild IsNot Me AndAlso oDescendants.Count > 0 Then oMyLastChild = CType(oDescendants(oDescendants.Count - 1), RowTreeNodeInfo)
             If oMyLastChild.RowIndex = m_Grid.Rows.UBound Then
                 oCurrRow = m_Grid.Rows.Add(sKey)
             Else
