@@ -47,6 +47,7 @@ Public Class FindMoreTrigger
         If Me.m_DataTable IsNot Nothing Then
             Dim f As New frmFindMoreTrigger(Me)
             f.ShowDialog()
+            f.Dispose()
             If Me.UserChoosenRow > C_InvalidValue AndAlso Me.m_DataTable.Rows.Count > 0 Then
                 InnerUpdateColumns(Me.m_DataTable, Me.m_Grid.CurrentRowIndex, Me.UserChoosenRow)
                 If Me.m_Grid.EditorManager.IsStartEditing Then
