@@ -269,6 +269,7 @@ Public Class GridConfigFile
             ' This call also replaces m_BlockSize with the value stored in the file, so the file's
             ' block size takes priority over the one passed to the constructor.
             Dim nPos As Integer = ReadFileHeader(binRead, nCheckCode, nCheckVersion)
+            nBlockSize = Me.BlockSize
             Dim sCurGridID As String = ""
             If nCheckCode = C_CheckCode AndAlso nCheckVersion = C_CheckVersion Then
                 ' Integer division ignores a trailing partial block, so only complete blocks are
