@@ -85,9 +85,11 @@ Public Class CImage
         Return orgBitmap
     End Function
     Public Shared Sub ByteArrayToImageFile(ByVal byteArray As Byte(), ByVal sImageFile As String)
-        Dim ms As MemoryStream = New MemoryStream(byteArray)
-        Dim orgBitmap As Image = New Bitmap(ms)
-        orgBitmap.Save(sImageFile)
+        Using ms As MemoryStream = New MemoryStream(byteArray)
+            Using orgBitmap As Image = New Bitmap(ms)
+                orgBitmap.Save(sImageFile)
+            End Using
+        End Using
     End Sub
 #End Region
 End Class
