@@ -227,6 +227,7 @@ Public Class SQLManager
         With Grid
             Select Case eViewStyle
                 Case beldeLio.Enums.NetGridViewStyle.BindingAndEdit
+                    .ReadOnly = False
                     .SelectionMode = beldeLio.Enums.NetGridSelectionMode.CellSelect
                     .KeyPressManager.EnterKeyDirection = beldeLio.Enums.NetGridEnterDirection.ToRightEditable
                     .EditMode = beldeLio.Enums.NetGridEditMode.AutoEdit
