@@ -190,9 +190,10 @@ Public Class CConnectInfo
         FileName = sFile
         Try
             If System.IO.File.Exists(sFile) <> True Then Return
-            Dim fs As System.IO.FileStream = New System.IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read)
-            Dim wt As System.IO.BinaryReader = New System.IO.BinaryReader(fs)
-            Read(wt) : wt.Close() : fs.Close() : fs.Dispose()
+            Using fs As System.IO.FileStream = New System.IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read)
+                Dim wt As System.IO.BinaryReader = New System.IO.BinaryReader(fs)
+                Read(wt) : wt.Close()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -460,6 +461,8 @@ Public Class Style
     Public Sub CopyFrom(ByVal oSourStyle As Style)
         If oSourStyle Is Nothing Then Exit Sub
         ForeColor = oSourStyle.ForeColor
+        FormatText = oSourStyle.FormatText
+        ButtonEnabled = oSourStyle.ButtonEnabled
         CFont.Clone(oSourStyle.Font, m_Font)
         Alignment.Clone(oSourStyle.Alignment, m_Alignment)
         Interior.Clone(oSourStyle.Interior, m_Interior)
@@ -478,6 +481,7 @@ Public Class Style
 
 #Region "IReadWrite"
     Public Sub Read(rd As System.IO.BinaryReader) Implements IReadWrite.Read
+        m_Borders = Nothing
         m_ForeColor = System.Drawing.Color.FromArgb(rd.ReadInt32)
         Dim bHasObj As Boolean = rd.ReadBoolean
         If bHasObj Then
@@ -549,6 +553,7 @@ Public Class Style
 #End Region
 
     Public Sub Clear()
+        m_Borders = Nothing
         m_Font = Nothing
         m_ForeColor = DefaultForeColor
         m_Alignment = Nothing
@@ -570,6 +575,7 @@ Public Class Style
                     Optional ByVal notAllocEvent As Byte = 0)
         m_Font = font
         m_ForeColor = Color.Black
+        m_FormatText = format
         m_Alignment = alignment
         m_Interior = interior
         m_LeftBorder = leftBorder
@@ -677,7 +683,7 @@ Public Class Style
             End If
 
             oBorder.Weight = values(i)
-            If oBorder.Weight = Border.LineWeight.None Then oBorder.Style = Border.LineStyle.Continuous
+            If oBorder.Weight <> Border.LineWeight.None Then oBorder.Style = Border.LineStyle.Continuous
             If values(i) = "0" Then oBorder.Style = Border.LineStyle.None
 
         Next i
