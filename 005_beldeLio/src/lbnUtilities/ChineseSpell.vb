@@ -13,7 +13,7 @@ Public Class ChineseSpell
     End Function
 
     Private Function getSpell(ByVal cnChar As String) As String
-        Dim codeBytes As Byte() = System.Text.Encoding.Default.GetBytes(cnChar)
+        Dim codeBytes As Byte() = System.Text.Encoding.GetEncoding("gb2312").GetBytes(cnChar)
         If codeBytes.Length > 1 Then
             'convert 16-bit binary to uint
             Dim hByte As Integer = codeBytes(0)
