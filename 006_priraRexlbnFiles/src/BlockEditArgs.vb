@@ -23,8 +23,8 @@ Public Class BlockEditArgs
     Public Sub New(ByVal oBlock As FBlock, _
                    ByVal eEditState As lbeEditState, _
                    Optional ByVal vEditColumn As Object = Nothing)
-        ' vEditColumn is not passed on, so EditColumn is always Nothing for block edits.
-        MyBase.New(eEditState, Nothing)
+        ' vEditColumn is passed on as the EditColumn for block edits.
+        MyBase.New(eEditState, vEditColumn)
         m_Block = oBlock
     End Sub
 
