@@ -564,7 +564,9 @@ Public Class FRootFile
 
     Public Sub StartIdleThread(Optional nTimerSeconds As Integer = 1)
         If (Not _IdleThread Is Nothing) Then
+            Dim oldThread As Threading.Thread = _IdleThread
             StopIdleThread()
+            If (Not oldThread Is Threading.Thread.CurrentThread) Then oldThread.Join()
         End If
         m_TimerSeconds = nTimerSeconds
         ' Values below 1 are raised to 1.
