@@ -261,14 +261,16 @@ Public Class FSubfile
         ' Subfiles share the root stream, so the lock serializes all writers on the same
         ' container. m_IsWritting is True only inside the lock.
         SyncLock ost
-            m_IsWritting = True
             bw = Me.OpenBinaryWriter()
-            Me.InnerWrite(bw)
-            bw.Flush()
-            bw.Close()
-
-            CloseFile()
-            m_IsWritting = False
+            m_IsWritting = True
+            Try
+                Me.InnerWrite(bw)
+                bw.Flush()
+                bw.Close()
+            Finally
+                CloseFile()
+                m_IsWritting = False
+            End Try
         End SyncLock
         ' Runs after the lock is released and after CloseFile has saved the length and date.
         OnAfterWritting(Nothing)
@@ -277,13 +279,16 @@ Public Class FSubfile
         Dim ost As Stream = Me.RootFile.GetStream
         Dim bw As BinaryWriter
         SyncLock ost
-            m_IsWritting = True
             bw = Me.OpenBinaryWriter
-            Me.InnerWriteOne(bw, e)
-            bw.Flush()
-            bw.Close()
-            CloseFile()
-            m_IsWritting = False
+            m_IsWritting = True
+            Try
+                Me.InnerWriteOne(bw, e)
+                bw.Flush()
+                bw.Close()
+            Finally
+                CloseFile()
+                m_IsWritting = False
+            End Try
         End SyncLock
         OnAfterWritting(e)
     End Sub
@@ -703,6 +708,7 @@ Public Class FSubfile
 
         SubFileInfo.F_SetLength(oStream.Length)
         SubFileInfo.F_SetActualLength(oStream.MaxPosition)
+        Me.CloseFile()
     End Sub
 
     ' Append current file data to an external disk file, the disk file will be enlarged automately. 
@@ -711,10 +717,14 @@ Public Class FSubfile
         Try
 
             Dim oBR As BinaryReader = OpenBinaryReader()
-            Dim oStream As FSubfileStream = Me.SubfileStream
-            oStream.Export(sDiskFile)
-            oBR.Close()
-            Return True
+            Try
+                Dim oStream As FSubfileStream = Me.SubfileStream
+                oStream.Export(sDiskFile)
+                oBR.Close()
+                Return True
+            Finally
+                CloseFile()
+            End Try
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return False
