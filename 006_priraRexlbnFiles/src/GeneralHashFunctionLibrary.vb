@@ -28,7 +28,7 @@ Friend Class GeneralHashFunctionLibrary
     Public Function JSHash(ByVal str As String) As Long
         Dim hash As Long = 1315423911
         For i As Integer = 0 To str.Length - 1
-            hash = hash Xor ((hash << 5) + AscW(str(i)) + (hash >> 2))
+            hash = (hash Xor ((hash << 5) + AscW(str(i)) + (hash >> 2))) And &HFFFFFFFFL
         Next
 
         Return hash
@@ -88,7 +88,7 @@ Friend Class GeneralHashFunctionLibrary
         Dim hash As Long = 0
 
         For i As Integer = 0 To str.Length - 1
-            hash = (hash * seed) + AscW(str(i))
+            hash = ((hash * seed) + AscW(str(i))) And &HFFFFFFFFL
         Next
 
         Return hash
@@ -101,7 +101,7 @@ Friend Class GeneralHashFunctionLibrary
 
         For i As Integer = 0 To str.Length - 1
             ' The sum equals hash * 65599.
-            hash = AscW(str(i)) + (hash << 6) + (hash << 16) - hash
+            hash = (AscW(str(i)) + (hash << 6) + (hash << 16) - hash) And &HFFFFFFFFL
         Next
 
         Return hash
@@ -114,7 +114,7 @@ Friend Class GeneralHashFunctionLibrary
 
         For i As Integer = 0 To str.Length - 1
             ' (hash << 5) + hash is hash * 33, e.g. "a" gives 5381 * 33 + 97 = 177670.
-            hash = ((hash << 5) + hash) + AscW(str(i))
+            hash = (((hash << 5) + hash) + AscW(str(i))) And &HFFFFFFFFL
         Next
 
         Return hash
@@ -150,7 +150,7 @@ Friend Class GeneralHashFunctionLibrary
         Dim fnv_prime As Long = &H811C9DC5L
         Dim hash As Long = 0
         For i As Integer = 0 To str.Length - 1
-            hash = hash * fnv_prime
+            hash = CLng((CULng(hash) * CULng(fnv_prime)) And &HFFFFFFFFUL)
             hash = hash Xor AscW(str(i))
         Next
 
@@ -166,9 +166,9 @@ Friend Class GeneralHashFunctionLibrary
         For i As Integer = 0 To str.Length - 1
             ' Even and odd positions use different mixes.
             If (i And 1) = 0 Then
-                hash = hash Xor ((hash << 7) Xor (AscW(str(i)) * (hash >> 3)))
+                hash = (hash Xor ((hash << 7) Xor (AscW(str(i)) * (hash >> 3)))) And &HFFFFFFFFL
             Else
-                hash = hash Xor (Not (((hash << 11) + AscW(str(i))) Xor (hash >> 5)))
+                hash = (hash Xor (Not (((hash << 11) + AscW(str(i))) Xor (hash >> 5)))) And &HFFFFFFFFL
             End If
         Next
 
