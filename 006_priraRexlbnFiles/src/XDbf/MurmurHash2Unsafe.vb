@@ -33,10 +33,10 @@ Public Class MurmurHash2Unsafe
             currentIndex = i * 4
             ' BitConverter uses the machine byte order, unlike Read_UInt32.
             k = BitConverter.ToUInt32(data, currentIndex)
-            k = k And m
+            k = CUInt((CULng(k) * m) And &HFFFFFFFFUL)
             k = k Xor (k >> r)
-            k = k And m
-            h = k And m
+            k = CUInt((CULng(k) * m) And &HFFFFFFFFUL)
+            h = CUInt((CULng(h) * m) And &HFFFFFFFFUL)
             h = h Xor k
         Next
         Select Case rest
@@ -54,7 +54,7 @@ Public Class MurmurHash2Unsafe
                 h = CUInt((CULng(h) * m) And &HFFFFFFFFUL)
         End Select
         h = h Xor (h >> 13)
-        h = k And m
+        h = CUInt((CULng(h) * m) And &HFFFFFFFFUL)
         h = h Xor (h >> 15)
         Return h
     End Function
