@@ -32,13 +32,22 @@ Public Sub CreateMultiLvlFolder(ByVal sFolder As String)
 Dim arFolder() As String
 Dim nloop As Integer
 Dim sFolderWork As String
+Dim nSkip As Integer
     
     arFolder = sFolder.Split("\"c)
     sFolderWork = ""
+    ' Keep any leading backslashes so rooted and network share paths stay where they point.
+    Do While sFolderWork.Length < sFolder.Length AndAlso sFolder.Chars(sFolderWork.Length) = "\"c
+        sFolderWork = sFolderWork & "\"
+    Loop
+    ' The server and share levels of a network path already exist and cannot be made.
+    If sFolderWork = "\\" Then nSkip = 2
     For nloop = 0 To arFolder.GetUpperBound(0)
         If Len(arFolder(nloop)) > 0 Then
             sFolderWork = sFolderWork & arFolder(nloop)
-            If Len(Dir(sFolderWork, FileAttribute.Directory)) < 1 Then
+            If nSkip > 0 Then
+                nSkip = nSkip - 1
+            ElseIf Len(Dir(sFolderWork, FileAttribute.Directory)) < 1 Then
                 MkDir(sFolderWork)
             End If
             sFolderWork = sFolderWork & "\"
