@@ -52,13 +52,13 @@ Friend Class CtlBlockInfoList
     ''' </summary>
     Private Function SafeGetBlockIndex(ByVal oSelectedFileInfo As lbnFiles.FSubfileInfo, _
             ByVal nFileID As UInteger, ByVal nBlockID As Integer) As Integer
-        If m_CalcedFileID = nBlockID Then
+        If m_CalcedFileID = nFileID Then
             If m_SelectedFileDict.ContainsKey(nBlockID) Then
                 Return m_SelectedFileDict.Item(nBlockID)
             End If
         Else
             UpdateSelectedFileDict(oSelectedFileInfo)
-            m_CalcedFileID = nBlockID
+            m_CalcedFileID = nFileID
             If m_SelectedFileDict.ContainsKey(nBlockID) Then
                 Return m_SelectedFileDict.Item(nBlockID)
             End If
@@ -103,8 +103,10 @@ Friend Class CtlBlockInfoList
                     oNode = oNode.Next
                 End While
 
-                ' The file is closed as soon as its block list has been read.
-                oSub.CloseFile(True)
+                ' A file opened here is closed as soon as its block list has been read.
+                If Not oSelectedFileInfo.IsSystemRequired() Then
+                    oSub.CloseFile(True)
+                End If
             End If
         End If
     End Sub
@@ -212,6 +214,8 @@ Friend Class CtlBlockInfoList
 
         Dim g As Graphics = e.Graphics
         g.Clear(BackColor)
+        ' The position map is rebuilt once per paint, so blocks attached since the last paint count.
+        m_CalcedFileID = 0
 
         Dim nWidth As Integer = 80
         Dim nHeight As Integer = 60
@@ -231,6 +235,8 @@ Label_RESET:
             nTimeCount += 1
             If VS.Visible Then
                 oSubRect.Width = Width - 2 - nTextHeight
+            Else
+                oSubRect.Width = Width - 2
             End If
             ' Int truncates. Example: 408/60 = 6.8 gives 6 rows, and 765/80 = 9.56 gives 9
             ' columns.
