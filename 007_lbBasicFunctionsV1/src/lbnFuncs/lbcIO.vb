@@ -27,15 +27,24 @@ Public Class lbcIO
         Dim i As Integer
         Dim sTempn As String
         Dim arrDirn() As String
+        Dim nSkip As Integer
 
         arrDirn = sFolder.Split("\")
         sTempn = ""
+        ' Keep any leading backslashes so rooted and network share paths stay where they point.
+        Do While sTempn.Length < sFolder.Length AndAlso sFolder.Chars(sTempn.Length) = "\"c
+            sTempn = sTempn & "\"
+        Loop
+        ' The server and share levels of a network path already exist and cannot be made.
+        If sTempn = "\\" Then nSkip = 2
         For i = 0 To arrDirn.GetUpperBound(0)
             If Len(arrDirn(i)) > 0 Then
                 sTempn = sTempn & arrDirn(i)
                 ' Each level is created only when Dir finds nothing, so existing parents are kept;
                 ' a relative path resolves against the current directory.
-                If Len(Dir(sTempn, vbDirectory)) < 1 Then
+                If nSkip > 0 Then
+                    nSkip = nSkip - 1
+                ElseIf Len(Dir(sTempn, vbDirectory)) < 1 Then
                     MkDir(sTempn)
                 End If
                 sTempn = sTempn & "\"
@@ -44,7 +53,7 @@ Public Class lbcIO
     End Sub
 
     Public Shared Sub OpenFile(ByVal sFile As String)
-        Call ShellExecute(0, "open", sFile, "", "", 0)
+        Call ShellExecute(0, "open", sFile, "", "", 1)
     End Sub
 
 End Class
