@@ -216,6 +216,7 @@ Public Class lbcString
                             End If
                             bInWords = False
                             bSepFound = False
+                            sSepWords = ""
                             bFoundSep = True
                             Exit For
                         End If
