@@ -38,10 +38,18 @@ Public Class Form1
 
                     bakcmd = pGetRestoreCmd(Me.txtFile.Text)
                     Try
-                        ' Shell returns once gbak has started and does not wait for it, so this
-                        ' catch only sees launch failures, not restore errors.
-                        Shell(bakcmd, AppWinStyle.MinimizedFocus, False)
-                        MsgBox("恢复完成，请重起程序！")
+                        ' gbak is awaited and its exit code checked; this catch sees launch failures.
+                        Dim sExe As String = SafePath(Application.StartupPath) + "DB\gbak.exe"
+                        Dim psi As New System.Diagnostics.ProcessStartInfo(sExe, bakcmd.Substring(sExe.Length))
+                        psi.WindowStyle = System.Diagnostics.ProcessWindowStyle.Minimized
+                        Using p As System.Diagnostics.Process = System.Diagnostics.Process.Start(psi)
+                            p.WaitForExit()
+                            If p.ExitCode <> 0 Then
+                                MsgBox("恢复失败！", vbCritical)
+                            Else
+                                MsgBox("恢复完成，请重起程序！")
+                            End If
+                        End Using
                     Catch ex As Exception
                         MsgBox(ex.Message, vbCritical)
                     End Try
