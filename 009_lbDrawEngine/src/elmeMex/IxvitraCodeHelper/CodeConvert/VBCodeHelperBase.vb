@@ -19,11 +19,11 @@ Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
             '截取"("和 ")"内的内容
             Dim nBraBegin, nBraEnd As Integer
             nBraBegin = InStr(sLine, sBegin)
-            nBraEnd = InStr(sLine, sEnd)
+            nBraEnd = InStr(nBraBegin + 1, sLine, sEnd)
             If nBraBegin > 0 AndAlso nBraEnd > 0 Then
                 ' For "Read(x)", "(" is at 5 and ")" at 7, so Mid from 6 for 1 character gives x.
-                ' Both delimiters are first occurrences, so the end must follow the start or Mid
-                ' raises an error on the negative length.
+                ' The end is searched for after the start, so the length passed to Mid is never
+                ' negative.
                 Dim sText As String = Trim(Mid(sLine, nBraBegin + 1, nBraEnd - nBraBegin - 1))
                 Return sText
             End If
