@@ -104,6 +104,8 @@ Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
                 Case InStr(sText, "Double") > 0
                     Return "Double"
 
+                Case InStr(sText, "Bytes") > 0
+                    Return "Bytes"
                 Case InStr(sText, "Byte") > 0
                     Return "Byte"
 
@@ -160,11 +162,13 @@ Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
                 Case InStr(sVarType, "Boolean") > 0
                     Return "False"
 
+                Case InStr(sVarType, "Bytes") > 0
+                    Return "Nothing"
                 Case InStr(sVarType, "Byte") > 0
                     Return "0"
 
                 Case InStr(sVarType, "Date") > 0
-                    Return "0"
+                    Return "Nothing"
 
                 Case InStr(sVarType, "Image") > 0
                     Return "Nothing"
@@ -188,7 +192,7 @@ Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
             nFindLen = Len(sFind)
 
             If bLeftToRight = True Then
-                For i = 1 To Len(sText) - nFindLen
+                For i = 1 To Len(sText) - nFindLen + 1
                     If StrComp(Mid(sText, i, nFindLen), sFind, CompareMethod.Text) = 0 Then
                         Return i
                     End If
