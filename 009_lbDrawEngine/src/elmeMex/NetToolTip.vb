@@ -173,7 +173,7 @@ Friend Class NetToolTip
         ' Stops the resize from triggering a paint of half-updated content.
         m_redraw += 1
         Me.Size = New Size(nWidth, nHeight)
-        m_redraw = 0
+        m_redraw -= 1
     End Sub
 
     Property Title() As String
