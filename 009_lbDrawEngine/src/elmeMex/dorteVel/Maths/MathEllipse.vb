@@ -53,11 +53,11 @@ Public Class MathEllipse
     End Function
 
     ''' <summary>
-    ''' Half of the larger of Width and Height, compared before Abs; a 10×4 box gives a = 5 and b =
+    ''' Half of the larger of Width and Height, compared after Abs; a 10×4 box gives a = 5 and b =
     ''' 2.
     ''' </summary>
     Public Function a() As Double
-        If Width < Height Then
+        If Math.Abs(Width) < Math.Abs(Height) Then
             Return Math.Abs(Height) / 2
         Else
             Return Math.Abs(Width) / 2
@@ -65,7 +65,7 @@ Public Class MathEllipse
     End Function
 
     Public Function b() As Double
-        If Width < Height Then
+        If Math.Abs(Width) < Math.Abs(Height) Then
             Return Math.Abs(Width) / 2
         Else
             Return Math.Abs(Height) / 2
@@ -193,7 +193,7 @@ Public Class MathEllipse
     ''' <remarks></remarks>
     Public ReadOnly Property KAngle() As Single
         Get
-            ' Axis-aligned cases come first because Atan cannot give 180; a single point falls
+            ' Axis-aligned cases are handled first; a single point falls
             ' into the vertical branch and yields -90.
             If X1 = X2 Then
                 If Y2 > Y1 Then
@@ -208,8 +208,8 @@ Public Class MathEllipse
                     Return 180.0F
                 End If
             Else
-                ' Atan only returns -90 to 90, so (0,0)-(4,4) and (4,4)-(0,0) both give 45.
-                Return CSng(Math.Atan(K) / Math.PI * 180)
+                ' Atan2 keeps the direction, so (0,0)-(4,4) gives 45 and (4,4)-(0,0) gives -135.
+                Return CSng(Math.Atan2(Y2 - Y1, X2 - X1) / Math.PI * 180)
             End If
         End Get
     End Property
@@ -240,20 +240,21 @@ Public Class MathEllipse
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function globalCrossPoint(ByVal oEllipse As MathEllipse, ByVal oLine As MathLine) As Point
-        ' Works in coordinates centred on the ellipse, with A = a² taken along X and B = b² along
-        ' Y.
+        ' Works in coordinates centred on the ellipse, with A = (half width)² taken along X and
+        ' B = (half height)² along Y.
         Dim ptCenter As Point = oEllipse.CenterPT
         Dim ptCross1 As New Point, ptCross2 As New Point
         Dim dx As Integer = ptCenter.X
         Dim dy As Integer = ptCenter.Y
-        Dim nA As Double = oEllipse.a ^ 2
-        Dim nB As Double = oEllipse.b ^ 2
+        Dim nA As Double = (Math.Abs(oEllipse.Width) / 2) ^ 2
+        Dim nB As Double = (Math.Abs(oEllipse.Height) / 2) ^ 2
 
         If oLine.X1 = oLine.X2 Then
             Dim fx As Integer = oLine.X1
             Dim fy2 As Double = (1 - (fx - dx) ^ 2 / nA) * nB
-            ' Abs keeps the root real when the line passes outside the ellipse, so two points are
-            ' still produced and only the Contains checks decide.
+            ' A negative value means the line passes outside the ellipse, so there is no
+            ' crossing.
+            If fy2 < 0 Then Return Point.Empty
             ptCross1.Y = Math.Sqrt(Math.Abs(fy2)) + dy
             ptCross2.Y = -Math.Sqrt(Math.Abs(fy2)) + dy
             ptCross1.X = fx
@@ -261,6 +262,7 @@ Public Class MathEllipse
         ElseIf oLine.Y1 = oLine.Y2 Then
             Dim fy As Integer = oLine.Y1
             Dim fx2 As Double = (1 - (fy - dy) ^ 2 / nB) * nA
+            If fx2 < 0 Then Return Point.Empty
             ptCross1.X = Math.Sqrt(Math.Abs(fx2)) + dx
             ptCross2.X = -Math.Sqrt(Math.Abs(fx2)) + dx
             ptCross1.Y = fy
@@ -322,9 +324,10 @@ Public Class MathEllipse
     Public Overridable Function Contains(ByVal pt As Point) As Boolean
         Dim x As Double = CenterPT.X
         Dim y As Double = CenterPT.Y
-        Dim nTest As Double = (pt.X - x) ^ 2 / (a() ^ 2) + (pt.Y - y) ^ 2 / (b() ^ 2)
+        Dim nTest As Double = (pt.X - x) ^ 2 / ((Math.Abs(Width) / 2) ^ 2) + (pt.Y - y) ^ 2 / ((Math.Abs(Height) / 2) ^ 2)
         ' CInt rounds, so True only for nTest between 0.5 and 1.5: a band around the outline, not
-        ' the interior. A zero a or b makes nTest non-finite and CInt throws OverflowException.
+        ' the interior. A zero width or height makes nTest non-finite, which counts as a miss.
+        If Double.IsNaN(nTest) OrElse Double.IsInfinity(nTest) Then Return False
         Dim nTestResult As Integer = CInt(nTest)
         If nTestResult = 1 Then
             Return True
