@@ -282,13 +282,13 @@ Public Class MathLine
             If X2 > X1 Then
                 ' Walks one X unit at a time from PT2's side toward PT1's; distance grows linearly
                 ' in i, so scaling i by nlength/fTestLen lands on nlength. Slope 1, pt (10,10),
-                ' nlength 3: distance 4.24 at i 3 gives x ≈ 7.88. When CInt rounds nlength down on
-                ' a shallow line, the loop can end short and the last stepped point is returned.
-                For i As Integer = 0 To CInt(nlength)
+                ' nlength 3: distance 4.24 at i 3 gives x ≈ 7.88. The bound is rounded up so a
+                ' shallow line still reaches nlength.
+                For i As Integer = 0 To CInt(Math.Ceiling(nlength))
                     fx = pt.X - i '简单处理为 -1,X=X-i
                     fy = fK * fx + fB
                     fTestLen = Math.Sqrt((fy - pt.Y) ^ 2 + (fx - pt.X) ^ 2)
-                    If fTestLen >= nlength Then
+                    If fTestLen > 0 AndAlso fTestLen >= nlength Then
                         fx = pt.X - i * (nlength / fTestLen)
                         fy = fK * fx + fB
                         Return New Point(fx, fy)
@@ -297,11 +297,11 @@ Public Class MathLine
             Else
                 ' X2 < X1 here, so stepping toward larger x also moves from PT2's side toward
                 ' PT1's.
-                For i As Integer = 0 To CInt(nlength)
+                For i As Integer = 0 To CInt(Math.Ceiling(nlength))
                     fx = pt.X + i
                     fy = fK * fx + fB
                     fTestLen = Math.Sqrt((fy - pt.Y) ^ 2 + (fx - pt.X) ^ 2)
-                    If fTestLen >= nlength Then
+                    If fTestLen > 0 AndAlso fTestLen >= nlength Then
                         fx = pt.X + i * (nlength / fTestLen)
                         fy = fK * fx + fB
                         Return New Point(fx, fy)
@@ -350,6 +350,7 @@ Public Class MathLine
             tMatrix.RotateAt(CSng(fRotateAngle), tRotateAt)
             .AddLine(tRotateAt, tPoint)
             .Transform(tMatrix)
+            tMatrix.Dispose()
             ' The path runs from the centre to tPoint, so its last point is the rotated tPoint.
             tPathPoint = .GetLastPoint()          ' 这儿取得线段另外一端的坐标
             .Dispose()
