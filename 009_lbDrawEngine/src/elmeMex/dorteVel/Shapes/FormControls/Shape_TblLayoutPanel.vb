@@ -416,10 +416,11 @@ Namespace lbDrawEngine.dorteVel.Shapes.FormControls
                         bCallerEndUpdate = True
                     End If
                 Case "lpEditRowsAndColumns"
-                    Dim ofrm As New frmColumnRowStyles(Me)
-                    If ofrm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                        RefreshMe()
-                    End If
+                    Using ofrm As New frmColumnRowStyles(Me)
+                        If ofrm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+                            RefreshMe()
+                        End If
+                    End Using
                     ' The flag is set whether the dialog returns OK or not, so shapes are re-laid
                     ' out either way.
                     bCallerEndUpdate = True
