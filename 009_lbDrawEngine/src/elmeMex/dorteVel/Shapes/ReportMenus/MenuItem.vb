@@ -323,8 +323,8 @@ Public Class MenuManager
     End Function
 
     Public Sub Clear()
-        m_ObjList.Clear()
         Me.ClearSystemMenus()
+        m_ObjList.Clear()
     End Sub
     ''' <summary>
     ''' Click handlers are detached and the menu items disposed before the strip is emptied.
@@ -522,6 +522,7 @@ Public Class MenuManager
         For ii = Me.LBound To Me.UBound
             Me.Item(ii).Visible = False
         Next
+        Me.VariableMenus.SafeRemoveHanders()
         Me.VariableMenus.Clear()
     End Sub
 End Class
