@@ -52,7 +52,9 @@ Public Class RptAttachedFile
         Dim oRect As Rectangle = Me.GetScreenRect(e)
         iWH = GetIconWH()
         Dim oIconRect As Rectangle = New Rectangle(oRect.Left + 1, oRect.Top + 1, iWH, iWH)
-        e.ExtendedDrawing.DrawImage(e, AttachedFileIcon.ToBitmap, oIconRect)
+        Using oIconBmp As Bitmap = AttachedFileIcon.ToBitmap
+            e.ExtendedDrawing.DrawImage(e, oIconBmp, oIconRect)
+        End Using
         oRect.X += iWH
         oRect.Width -= iWH
 
