@@ -99,7 +99,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                     Case Else
                         sCode = "public"
                 End Select
-                sCode = sCode & " " & oItem.Name & "    'Method  " & Text
+                sCode = sCode & " " & oItem.Name & "    'Method  " & oItem.Text
                 oItemName = oItemName & vbCrLf & sCode
 
             Next
@@ -229,6 +229,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 Case "ClassProperties"
                     frm = New frmClassProperties(e.Shape)
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "NewProperty"
                     Me.NewProperty()
