@@ -141,6 +141,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 Case "TableProperties"
                     frm = New frmTableProperties(e.Shape)
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "NewField"
                     Me.NewFiled()
