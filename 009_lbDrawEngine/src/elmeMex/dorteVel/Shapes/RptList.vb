@@ -149,11 +149,12 @@ Namespace lbDrawEngine.dorteVel.Shapes
                         If MsgBox("要删除当前项吗?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then ' 删除
                             Dim nCurrIndex As Integer = SelectedIndex
                             If IndexIsValid(nCurrIndex) Then
-                                ListItems.RemoveAt(nCurrIndex)
+                                ListItems.RemoveAt(ListItems.IndexOf(SelectedItem))
+                                m_VisibleItems = ListItems.GetVisibleItems()
                                 ' After the last item is removed, the selection moves back to the
                                 ' new last index.
-                                If nCurrIndex > ListItems.UBound Then
-                                    SelectedIndex = ListItems.UBound
+                                If nCurrIndex > VisibleItems.Count - 1 Then
+                                    SelectedIndex = VisibleItems.Count - 1
                                 End If
                             End If
                         End If
@@ -424,7 +425,9 @@ Namespace lbDrawEngine.dorteVel.Shapes
             Dim IconRect As Rectangle = eListItem.IconRect
             Dim item As RptListItemBase = eListItem.Item
 
-            TheDraw.DrawImage(e, item.GetIcon().ToBitmap, IconRect)
+            Using oIconBmp As Bitmap = item.GetIcon().ToBitmap
+                TheDraw.DrawImage(e, oIconBmp, IconRect)
+            End Using
 
             If eListItem.Selected = True Then
 
@@ -714,6 +717,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 Case "ListProperties"
                     Dim frm As New frmTableProperties(e.Shape)
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "NewField"
                     NewFiled()
                     e.Cancel = True
@@ -923,7 +927,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                     Dim index As Integer = SelectedIndex + 1
                     ' Down stops at the last item and scrolls one row once the selection passes
                     ' the last fully shown row. Both keys are always consumed.
-                    If index > ListItems.UBound Then index = ListItems.UBound
+                    If index > VisibleItems.Count - 1 Then index = VisibleItems.Count - 1
                     SelectedIndex = index
                     If VS.Visible Then
                         If index > m_BottomIndex Then
