@@ -296,9 +296,9 @@ Partial Public Class RptScrollBar
             ' 16, so the track is 200-32-4 = 164. Value 10 over range 100 gives a 16 px offset,
             ' and LargeChange 10 gives a 16 px thumb.
             nScrollWidth = rect.Width - nButtonWH * 2 - 4
-            ' The offset is Value / (Maximum - Minimum) of the track. A zero range gives 0 through
+            ' The offset is (Value - Minimum) / (Maximum - Minimum) of the track. A zero range gives 0 through
             ' SafeDiv. The Double result rounds when stored in Int32.
-            nValWidth = SafeDiv(m_Value, m_Maximum - m_Minimum) * nScrollWidth
+            nValWidth = SafeDiv(m_Value - m_Minimum, m_Maximum - m_Minimum) * nScrollWidth
             nLargeChange = SafeDiv(m_LargeChange, m_Maximum - m_Minimum) * nScrollWidth
             ' The thumb is never shorter than two thirds of a button: a 16 px button gives 11 px
             ' (10.56 rounded).
@@ -325,7 +325,7 @@ Partial Public Class RptScrollBar
 
             ' Same calculation as the horizontal case, along Y.
             nScrollHeight = rect.Height - nButtonWH * 2 - 4
-            nValHeight = SafeDiv(m_Value, m_Maximum - m_Minimum) * nScrollHeight
+            nValHeight = SafeDiv(m_Value - m_Minimum, m_Maximum - m_Minimum) * nScrollHeight
             nLargeChange = SafeDiv(m_LargeChange, m_Maximum - m_Minimum) * nScrollHeight
             If nLargeChange < nButtonWH * 0.66 Then
                 nLargeChange = nButtonWH * 0.66
@@ -461,7 +461,7 @@ Partial Public Class RptScrollBar
                 Else
                     nValueDiff = GetScrollValueDiff(Me.m_ClientRect, ptMouse.Y - Me.m_ClientRect.Y - nButtonWH)
                 End If
-                Me.Value = nValueDiff
+                Me.Value = m_Minimum + nValueDiff
             End If
 
         End If
@@ -482,11 +482,9 @@ Partial Public Class RptScrollBar
             nValue = GetScrollValueDiff(m_ClientRect, nMoveDistance)
             If nValue <> 0 Then
                 Me.Value = Me.Value + nValue
+                ' Advances only when the delta is nonzero, so small movements accumulate.
+                m_MouseMovePt = e.Location
             End If
-
-            ' Advances even when the delta rounded to 0, so a movement of less than half a unit
-            ' per event is dropped.
-            m_MouseMovePt = e.Location
         End If
     End Sub
     Public Overrides Sub OnMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
