@@ -1374,13 +1374,16 @@ Namespace lbDrawEngine.dorteVel.Shapes
             ' cleared to white before painting, and the caller owns the returned bitmap.
             bmp = New Bitmap(clientWidth, clientHeight, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             gp = Graphics.FromImage(bmp)
-
-            clientRect = New Rectangle(0, 0, clientWidth, clientHeight)
-            gd = Root.GdiManager()
-            g = New ExtendedGraphics(gd, gp)
-            rptDrawArgs = New ReportDrawArgs(gd, g, clientRect)
-            gp.Clear(Color.White)
-            Me.Paint(Me, rptDrawArgs)
+            Try
+                clientRect = New Rectangle(0, 0, clientWidth, clientHeight)
+                gd = Root.GdiManager()
+                g = New ExtendedGraphics(gd, gp)
+                rptDrawArgs = New ReportDrawArgs(gd, g, clientRect)
+                gp.Clear(Color.White)
+                Me.Paint(Me, rptDrawArgs)
+            Finally
+                gp.Dispose()
+            End Try
             Return bmp
         End Function
 
