@@ -153,8 +153,9 @@ Public Class RptTable
         MyBase.OnClickContextMenuItem(sender, e)
         Select Case e.MenuItem.Name
             Case "TableProperties"
-                Dim frm As New frmTableProperties(e.Shape)
-                frm.ShowDialog()
+                Using frm As New frmTableProperties(e.Shape)
+                    frm.ShowDialog()
+                End Using
             Case "NewField"
                 Me.NewFiled() : e.Cancel = True
             Case "GenerateCode"
