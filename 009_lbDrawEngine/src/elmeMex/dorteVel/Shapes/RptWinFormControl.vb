@@ -69,7 +69,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
             Dim tRect As Rectangle = e.DrawingRect
             ' The title strip is m_MoveTitleHeight (18) times the zoom.
             Dim tLineRect As New Rectangle(tRect.X, tRect.Y + m_MoveTitleHeight * Root.Zoom, tRect.Width, 0)
-            Dim tTitleRect As New Rectangle(tRect.X, tRect.Top, tRect.Width, tRect.Y + m_MoveTitleHeight * Root.Zoom - 1)
+            Dim tTitleRect As New Rectangle(tRect.X, tRect.Top, tRect.Width, m_MoveTitleHeight * Root.Zoom - 1)
             e.ExtendedDrawing.DrawCellText(e, Name, tTitleRect, Style, "")
             e.ExtendedDrawing.DrawLine(e, tLineRect, Style)
             AdjustWinControlOutline(e)
@@ -86,7 +86,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
             ' The control is repositioned only when the computed rect changes, not on every paint.
             ' The stored rect starts empty, so the first non-empty layout is always applied.
-            If Not Object.Equals(m_OldWinControlRect, tOutLine) Then
+            If WinFormControl IsNot Nothing AndAlso Not Object.Equals(m_OldWinControlRect, tOutLine) Then
                 With WinFormControl
                     .Location = tOutLine.Location
                     .Size = tOutLine.Size
