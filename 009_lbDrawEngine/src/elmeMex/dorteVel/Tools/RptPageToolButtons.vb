@@ -221,7 +221,7 @@ Public Class RptPageToolButtons
             Case "TblLayoutPanel"
                 oPage.CreateShape(GetType(FormControls.RptTblLayoutPanel))
             Case "DataGridView"
-                oPage.CreateShape(GetType(RptHBarChart))
+                oPage.CreateShape(GetType(RptDataGridView))
             Case "StockMinuteLine"
                 oPage.CreateShape(GetType(FormControls.RptStockMinuteChart))
             Case "LinkLabel"
