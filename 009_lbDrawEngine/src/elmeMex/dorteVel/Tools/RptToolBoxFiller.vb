@@ -149,7 +149,7 @@ Public Class RptToolBoxFiller
                 oPage.CreateShape(GetType(RptLine))
             Case "Ellipse"
                 oPage.CreateShape(GetType(RptEllipse))
-            Case "Arris"
+            Case "Arris", "ArrisIcon"
                 oPage.CreateShape(GetType(RptArris))
             Case "Rectangle"
                 oPage.CreateShape(GetType(RptRectangle))
@@ -157,7 +157,7 @@ Public Class RptToolBoxFiller
                 oPage.CreateShape(GetType(RptRoundedRect))
             Case "AttachedFile"
                 oPage.CreateShape(GetType(RptAttachedFile))
-            Case "Picture"
+            Case "Picture", "PictureIcon"
                 oPage.CreateShape(GetType(RptPictureBox))
             Case "Role"
                 oPage.CreateShape(GetType(RptRole))
