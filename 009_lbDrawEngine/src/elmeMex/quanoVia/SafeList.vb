@@ -18,16 +18,20 @@ Public Class SafeList(Of TValue)
     End Sub
 
     ''' <summary>
-    ''' Reads are not taken under the lock, so a count or index read here holds only while no other
-    ''' thread adds, removes or clears.
+    ''' Reads are taken under the same lock as writes, so a count or index read never overlaps
+    ''' an add, remove or clear.
     ''' </summary>
     Public Function Count() As Integer
-        Return Me._List.Count
+        SyncLock (_Padlock)
+            Return Me._List.Count
+        End SyncLock
     End Function
 
     Default Public ReadOnly Property Item(ByVal nIndex As Integer) As TValue
         Get
-            Return _List(nIndex)
+            SyncLock (_Padlock)
+                Return _List(nIndex)
+            End SyncLock
         End Get
     End Property
 
@@ -61,7 +65,7 @@ Public Class SafeList(Of TValue)
     '========================================
     Function UBound() As Integer
         ' Returns -1 for an empty list, so a For loop from LBound to UBound runs zero times.
-        Return _List.Count - 1
+        Return Count() - 1
     End Function
 
     Function LBound() As Integer
