@@ -21,6 +21,8 @@ Public Class CVBCompiler
 
     Public Sub Compile(sCompileText As String, Optional bCompileToFile As Boolean = False)
         Dim CompParams As New CompilerParameters()
+        mInstance = Nothing
+        mVBCodeHelper = Nothing
         If Not bCompileToFile Then
             CompParams.GenerateInMemory = True
             mAssembly = Nothing
@@ -79,7 +81,7 @@ Public Class CVBCompiler
             ' case-insensitively) inheriting VBCodeHelperBase, or the cast below fails.
             mInstance = mAssembly.CreateInstance("lbnMyCodeConvert.VBCodeHelper", True)
         End If
-        ' The helper is created once and kept across Compile calls; only Clear drops it.
+        ' The helper is created once per compiled assembly; Compile and Clear drop it.
         If mVBCodeHelper Is Nothing Then
             mVBCodeHelper = DirectCast(mInstance, VBCodeHelperBase)
         End If
