@@ -25,6 +25,7 @@ Public Class VBConvertFormulaList
     Implements IReadWrite
     Private m_RootFile As priraRex.lbnFiles.FRootFile = Nothing
     Private m_SubFileName As String = "_VBConvert_Formula_Head_File_"
+    Private m_ReadFailed As Boolean = False
     Public Const C_StartKeyID = 99910000000000
     ReadOnly Property SubFileName() As String
         Get
@@ -33,6 +34,7 @@ Public Class VBConvertFormulaList
     End Property
     Public Sub Read(ByVal rd As System.IO.BinaryReader) Implements IReadWrite.Read
         Me.Clear()
+        m_ReadFailed = False
         Try
             Dim iCount As Int32 = rd.ReadInt32
             Dim oItem As VBConvertFormula
@@ -44,6 +46,7 @@ Public Class VBConvertFormulaList
                 End If
             Next
         Catch ext As Exception
+            m_ReadFailed = True
             MsgBox(ext.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
@@ -64,6 +67,7 @@ Public Class VBConvertFormulaList
         End If
     End Sub
     Public Sub SaveTo()
+        If m_ReadFailed Then Return
         Dim oSubFile As priraRex.lbnFiles.FSubfile = RootFile.SubFileManager.OpenOrCreate(Me.SubFileName)
         Dim wt As System.IO.BinaryWriter = oSubFile.OpenBinaryWriter(False)
         Me.Write(wt)
