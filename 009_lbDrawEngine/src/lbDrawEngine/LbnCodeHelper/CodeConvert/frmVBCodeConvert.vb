@@ -72,7 +72,9 @@ Public Class frmVBCodeConvert
     End Sub
     Private Sub cmdCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
         Clipboard.Clear()
-        Clipboard.SetText(Me.txtDestination.Text)
+        If Len(Me.txtDestination.Text) > 0 Then
+            Clipboard.SetText(Me.txtDestination.Text)
+        End If
     End Sub
 
     Private Sub frmVBCodeConvert_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -203,9 +205,8 @@ Public Class frmVBCodeConvert
                     oFStream = System.IO.File.Open(sFile, IO.FileMode.CreateNew)
                 End If
                 sWriter = New IO.StreamWriter(oFStream)
-                ' WriteLine adds a line break after the text, and ReadFromFile returns that break
-                ' as part of the text.
-                sWriter.WriteLine(sText)
+                ' Write stores the text as is, so ReadFromFile returns exactly what was saved.
+                sWriter.Write(sText)
                 sWriter.Flush()
                 sWriter.Close()
                 oFStream.Close()
