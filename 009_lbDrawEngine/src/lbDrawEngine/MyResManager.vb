@@ -28,9 +28,9 @@ Public Class MyResManager
             Case "pasteimage"
                 Return MyIIF(bLanguage,"Paste Image","粘帖图片")
             Case "zoomout"
-                Return MyIIF(bLanguage,"Zoom Out","放大")
+                Return MyIIF(bLanguage,"Zoom Out","缩小")
             Case "zoomin"
-                Return MyIIF(bLanguage,"Zoom In","缩小")
+                Return MyIIF(bLanguage,"Zoom In","放大")
             Case "addline"
                 Return MyIIF(bLanguage,"Line","直线")
             Case "addellipse"
