@@ -84,8 +84,9 @@ Public Class NetShapeNavigation
     ''' </summary>
     Private Sub tmrDrogDrop_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrDragDrop.Tick
         If Len(m_DrogDropKey) > 0 Then
-            ' DoDragDrop does not return until the drop or cancel ends. StopDragDrop then clears
-            ' the key and stops the timer, which keeps the next tick from starting a second drag.
+            ' DoDragDrop does not return until the drop or cancel ends, so the timer is stopped
+            ' first to keep later ticks from starting a second drag. StopDragDrop then clears the key.
+            tmrDragDrop.Stop()
             DoDragDrop(m_DrogDropKey, DragDropEffects.Copy)
             Me.StopDragDrop()
         End If
@@ -292,11 +293,12 @@ Public Class NetShapeNavigation
 
                 End With
             End If
-            ' Reached only when the rebuild succeeds. After an exception the flag stays set, and
-            ' add, remove and rename events keep being ignored.
+            ' Cleared here after a successful rebuild, and in the Catch block after an exception,
+            ' so add, remove and rename events are handled again.
             m_bLoadingFile = False
 
         Catch ex As Exception
+            m_bLoadingFile = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error in OnAfterLoadFile")
         End Try
 
@@ -751,7 +753,7 @@ Public Class NetShapeNavigation
 
                         Else
                             Dim oPackage As RptPackageBase = oPair.RelatedObject
-                            If oParentNode.Tag = "1" Then
+                            If oParentNode.Tag = "1" AndAlso Not IsNodeInBranch(oPair.TVNode, oParentNode) Then
                                 Me.m_NetPagesCtl.ChangeParent(oPackage, CInt(oParentNode.Name))
                                 oPair.TVNode.Remove()
                                 oParentNode.Nodes.Add(oPair.TVNode)
@@ -775,6 +777,14 @@ Public Class NetShapeNavigation
         Me.m_TVDragIsStarting = False
 
     End Sub
+    Private Function IsNodeInBranch(ByVal oBranchRoot As TreeNode, ByVal oNode As TreeNode) As Boolean
+        Dim oCur As TreeNode = oNode
+        Do While oCur IsNot Nothing
+            If oCur Is oBranchRoot Then Return True
+            oCur = oCur.Parent
+        Loop
+        Return False
+    End Function
     Private Sub SetChanged()
         If Me.ObjectManager IsNot Nothing Then
             Me.ObjectManager.ActiveRoot.Changed = True
@@ -972,6 +982,7 @@ Public Class NetShapeNavigation
             If frmExport.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             End If
+            frmExport.Dispose()
         End If
 
     End Sub
@@ -1003,6 +1014,7 @@ Public Class NetShapeNavigation
                     oNode.ImageKey = oPage.GetIconKey
                     oNode.SelectedImageKey = oNode.ImageKey
                 End If
+                oForm.Dispose()
             End If
         End If
 
