@@ -525,6 +525,12 @@ Public Class ToolTesting
                                 Optional ByVal eToolCmdsType As lbeToolCmdsType = lbeToolCmdsType.MultiBands)
         ' Clearing the field first makes ManageUndoRedoButtons take its Nothing branch, which
         ' disables Undo and Redo before the new control is known.
+        If Not m_NetPagesCtl Is Nothing Then
+            RemoveHandler m_NetPagesCtl.ActionAdded, AddressOf OnActionAdded
+            RemoveHandler m_NetPagesCtl.ActionListClear, AddressOf OnActionListClear
+            RemoveHandler m_NetPagesCtl.ActivePageChanged, AddressOf OnActivePageChanged
+            RemoveHandler m_NetPagesCtl.PagePaperChanged, AddressOf OnPagePaperChanged
+        End If
         m_NetPagesCtl = Nothing
 
         Call ManageUndoRedoButtons()
@@ -552,7 +558,11 @@ Public Class ToolTesting
         If Not m_NetPagesCtl Is Nothing Then
             chkVisibleOfHRuler.Checked = oNetPagesCtl.ActiveRoot.ParentCtl.VisibleOfHRuler
             chkVisibleOfVRuler.Checked = oNetPagesCtl.ActiveRoot.ParentCtl.VisibleOfVRuler
-            ' An option that is not listed here leaves all four items as they were.
+            ' An option that is not listed here leaves all four items unchecked.
+            miUndoAutoSave.Checked = False
+            miAutoSaveOne.Checked = False
+            miAutoSaveFive.Checked = False
+            miAutoSaveTen.Checked = False
             Select Case m_NetPagesCtl.AutoSaveOption
                 Case NetRptAutoSaveOption.NoAutoSave
                     miUndoAutoSave.Checked = True
@@ -567,10 +577,12 @@ Public Class ToolTesting
 
         ' These events keep the Undo and Redo buttons in step with the action list of the active
         ' page, and fit the zoom again after a paper change.
-        AddHandler m_NetPagesCtl.ActionAdded, AddressOf OnActionAdded
-        AddHandler m_NetPagesCtl.ActionListClear, AddressOf OnActionListClear
-        AddHandler m_NetPagesCtl.ActivePageChanged, AddressOf OnActivePageChanged
-        AddHandler m_NetPagesCtl.PagePaperChanged, AddressOf OnPagePaperChanged
+        If Not m_NetPagesCtl Is Nothing Then
+            AddHandler m_NetPagesCtl.ActionAdded, AddressOf OnActionAdded
+            AddHandler m_NetPagesCtl.ActionListClear, AddressOf OnActionListClear
+            AddHandler m_NetPagesCtl.ActivePageChanged, AddressOf OnActivePageChanged
+            AddHandler m_NetPagesCtl.PagePaperChanged, AddressOf OnPagePaperChanged
+        End If
     End Sub
 
     ''' <summary>
