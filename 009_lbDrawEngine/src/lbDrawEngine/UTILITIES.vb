@@ -417,13 +417,18 @@ Namespace lbDrawEngine
             Dim sCurFldr As String = ""
 
             For ii As Integer = 0 To sTemp.GetUpperBound(0)
-                ' Empty segments are skipped, so doubled or trailing backslashes add no level.
-                ' Each level is created only when Dir finds nothing there.
+                ' Leading empty segments keep their backslashes, so rooted and network paths stay
+                ' rooted. Other empty segments are skipped, so doubled or trailing backslashes
+                ' add no level. Each level is created only when Dir finds nothing there; the
+                ' server and share of a network path are never created.
                 If Len(sTemp(ii)) > 0 Then
                     sCurFldr = sCurFldr & sTemp(ii)
-                    If Len(Dir(sCurFldr, vbDirectory)) < 1 Then
+                    If Len(Dir(sCurFldr, vbDirectory)) < 1 AndAlso _
+                       Not (sCurFldr.StartsWith("\\") AndAlso sCurFldr.Split("\"c).Length <= 4) Then
                         MkDir(sCurFldr)
                     End If
+                    sCurFldr = sCurFldr & "\"
+                ElseIf sCurFldr.Trim("\"c).Length = 0 Then
                     sCurFldr = sCurFldr & "\"
                 End If
             Next
@@ -445,10 +450,10 @@ Namespace lbDrawEngine.lbnUtilities
     Public Class MeasureString
 
         ''' <summary>
-        ''' The DC is taken once, from whichever window is in the foreground when the class is first
-        ''' used, and every later measurement shares it.
+        ''' The DC is taken once, from the whole screen when the class is first used, and every
+        ''' later measurement shares it.
         ''' </summary>
-        Private Shared s_hdc As IntPtr = Win32API.GetWindowDC(Win32API.GetForegroundWindow())
+        Private Shared s_hdc As IntPtr = Win32API.GetWindowDC(IntPtr.Zero)
 
 
         Public Overloads Shared Function GetStringSize(ByVal s As String, ByVal hfont As IntPtr) As Size
@@ -464,7 +469,12 @@ Namespace lbDrawEngine.lbnUtilities
         End Function
 
         Public Overloads Shared Function GetStringSize(ByVal s As String, ByVal oFont As Font) As Size
-            Return GetStringSize(s, oFont.ToHfont)
+            Dim hFont As IntPtr = oFont.ToHfont
+            Try
+                Return GetStringSize(s, hFont)
+            Finally
+                Win32API.DeleteObject(hFont)
+            End Try
         End Function
 
     End Class
@@ -531,7 +541,7 @@ Namespace lbDrawEngine.lbnUtilities
             End Set
         End Property
 
-        Public Shared Sub SetBitValue(ByVal BitValue As Byte, ByVal bTrue As Boolean, ByVal BitIndex As Byte)
+        Public Shared Sub SetBitValue(ByRef BitValue As Byte, ByVal bTrue As Boolean, ByVal BitIndex As Byte)
             Dim b As Byte
             If bTrue Then
                 b = Math.Pow(2, BitIndex)
