@@ -206,7 +206,7 @@ Public Class FActionManager
         '</MakeBackup>
         '<ExecTask>
         oArgs.Reset()
-        Errors.Clear()
+        If oAction.State = lbeActionProcessState.AfterBackup Then Errors.Clear()
         If oAction.State = lbeActionProcessState.AfterBackup Then
             Try
                 If oAction.RunTask(oParentSender, oArgs) Then
@@ -221,7 +221,7 @@ Public Class FActionManager
         End If
         '</ExecTask>
 
-        If Errors.Count > 0 Then
+        If Errors.Count > 0 AndAlso CInt(oAction.State) >= CInt(lbeActionProcessState.AfterBackup) Then
             oArgs.Reset()
             ' Errors is emptied before the undo, so afterwards it lists only undo failures.
             Errors.Clear()
