@@ -108,8 +108,8 @@ Namespace lbDrawEngine.dorteVel
             Set(ByVal Value As Integer)
                 ' The value is clamped to 0..Items.UBound, and the strip repaints only when the
                 ' value actually changes.
-                If Value < 0 Then Value = 0
                 If Value > Me.Items.UBound Then Value = Me.Items.UBound
+                If Value < 0 Then Value = 0
                 If Me.m_LeftTabIndex <> Value Then
                     Me.m_LeftTabIndex = Value
                     Me.RefreshMe()
@@ -213,7 +213,7 @@ Namespace lbDrawEngine.dorteVel
 
                     ' This remembers where the active tab landed so it can be redrawn on top after
                     ' the loop.
-                    If oPageX.ID = oActivePage.ID Then
+                    If Not (oActivePage Is Nothing) AndAlso oPageX.ID = oActivePage.ID Then
                         activeRect = butonRect
                     End If
                     ' These widths must match the layout that OnMouseDown and OnMouseDblClick
