@@ -108,7 +108,7 @@ Public Class TextBoxEditor
 
                 Dim sCR_LF As String = Mid(sText, nIndex1, 2)
                 If sCR_LF = Chr(13) & Chr(10) Then
-                    nStartIndex = nIndex1 + 1
+                    nStartIndex = nIndex1 + 2
                     Exit For
                 End If
             Next
