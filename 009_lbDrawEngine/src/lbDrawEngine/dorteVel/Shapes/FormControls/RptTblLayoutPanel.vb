@@ -50,7 +50,7 @@ Public Class TblLayoutPanelCell
         m_Parent = oParent
         m_RowIndex = nRowIndex
         m_ColumnIndex = nColumnIndex
-        If nRowIndex > 10000 OrElse nColumnIndex > 10000 Then
+        If nRowIndex > 10000 OrElse nColumnIndex >= 10000 Then
             Throw New Exception("Row,Column Index cannot >= 10000")
         End If
     End Sub
