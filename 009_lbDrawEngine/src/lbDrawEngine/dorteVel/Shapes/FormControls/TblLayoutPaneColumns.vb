@@ -121,7 +121,7 @@ Public Class TblLayoutPaneColumns
                 nWidth = nWidth + column.Width
             End If
         Next
-        m_AbsColumnsWidth = nWidth
+        If nExceptIndex < 0 Then m_AbsColumnsWidth = nWidth
         Return (nWidth)
     End Function
 
