@@ -215,7 +215,7 @@ Public Class TblLayoutPaneRows
                 nHeight = nHeight + row.Height
             End If
         Next
-        m_AbsRowsHeight = nHeight
+        If nExceptIndex < 0 Then m_AbsRowsHeight = nHeight
         Return (nHeight)
     End Function
 
