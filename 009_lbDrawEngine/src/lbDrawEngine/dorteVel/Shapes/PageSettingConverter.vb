@@ -72,10 +72,10 @@ Namespace lbDrawEngine.dorteVel.Shapes
         Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
             If destinationType Is GetType(String) AndAlso _
                TypeOf value Is lbcPageSettings Then
-                ' The instance itself is returned, not text, and kept for a later ConvertFrom.
+                ' The instance is kept for a later ConvertFrom, and its text is returned.
                 Me._myPage = CType(value, lbcPageSettings)
 
-                Return Me._myPage
+                Return MyBase.ConvertTo(context, culture, value, destinationType)
             Else
 
                 Return MyBase.ConvertTo(context, culture, value, destinationType)
