@@ -19,7 +19,7 @@ Public Class RptContainer
         MyBase.New(oParentContainer, bAllocID)
         SetDefaultProperties()
         SetBoundsLRTB(1, 1, 100, 60)
-        Name = "ShapeContainer"
+        Name = sName
         m_IsLowestContainer = False
     End Sub
 
