@@ -239,6 +239,10 @@ Namespace lbDrawEngine.dorteVel.Shapes
                     ' The field is set directly instead of through the Image property, so no
                     ' property-changed notification is raised.
                     Me.m_Image = Image.FromFile(sFile)
+                    If Not Me.m_ImageDisabled Is Nothing Then
+                        Me.m_ImageDisabled.Dispose()
+                        Me.m_ImageDisabled = Nothing
+                    End If
                 Catch ex As Exception
                     Call MsgBox(ex.Message, MsgBoxStyle.Critical, "Error in loading Image")
                 End Try
@@ -251,6 +255,10 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 ' then clears the picture. The field is set directly, so no property-changed
                 ' notification is raised.
                 Me.m_Image = Clipboard.GetImage
+                If Not Me.m_ImageDisabled Is Nothing Then
+                    Me.m_ImageDisabled.Dispose()
+                    Me.m_ImageDisabled = Nothing
+                End If
             Catch ex As Exception
                 Call MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
@@ -413,8 +421,12 @@ Namespace lbDrawEngine.dorteVel.Shapes
             If igr > 0 AndAlso igr < 10485760 Then
                 bytes = rd.ReadBytes(igr)
                 imgstream = New lbcMemoryReader(bytes)
-                Me.m_Image = Image.FromStream(imgstream.MemStream)
+                Dim oLoaded As Image = Image.FromStream(imgstream.MemStream)
+                Me.m_Image = New Bitmap(oLoaded)
+                oLoaded.Dispose()
                 imgstream.Dispose()
+            ElseIf igr > 0 Then
+                bytes = rd.ReadBytes(igr)
             End If
         End Sub
 
@@ -444,7 +456,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                     oNewImg.Save(mstream.MemStream, Drawing.Imaging.ImageFormat.Bmp)
                     oNewImg.Dispose()
 
-                    bytes = mstream.MemStream.GetBuffer
+                    bytes = mstream.MemStream.ToArray
                     nDataSize = bytes.GetLength(0)
                 Catch ex As Exception
                     Call MsgBox(ex.Message, MsgBoxStyle.Critical)
@@ -471,6 +483,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
             Dim bmp As New Bitmap(oSourceImage.Width, oSourceImage.Height)
             Dim g As Graphics = Graphics.FromImage(bmp)
             g.DrawImageUnscaled(oSourceImage, 0, 0)
+            g.Dispose()
             Return bmp
         End Function
 
