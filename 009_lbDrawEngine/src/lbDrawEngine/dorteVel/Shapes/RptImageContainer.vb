@@ -78,6 +78,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
             MyBase.New(oParentContainer, bAllocID)
 
             SetDefaultProperties() ' gọi thủ tục đặt giá trị mặc định
+            Name = sName
         End Sub
 
         Public Sub New(ByVal oRoot As IRoot, ByVal bAllocID As Boolean)
