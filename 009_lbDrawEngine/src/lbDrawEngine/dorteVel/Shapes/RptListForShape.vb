@@ -246,11 +246,11 @@ Public Class RptListForShape
             Dim oStyle As Style = Me.Style
             Dim oBorder As Border = oStyle.LeftBorder
             Dim inia As Interior = oStyle.Interior
-            Dim oFont As Font = e.GdiManager.GetFont(oStyle.Font)
             '计算行的高度
             m_RowHeight = CalcRowHeight(e)
             Dim nRowHeight As Integer = CInt(m_RowHeight * fZoom)
             oStyle.Font.Zoom = fZoom
+            Dim oFont As Font = e.GdiManager.GetFont(oStyle.Font)
 
             '计算可以显示的行数
             Dim nVisibleCount As Integer = Me.Height / m_RowHeight
