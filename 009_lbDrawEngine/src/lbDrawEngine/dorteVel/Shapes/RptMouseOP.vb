@@ -379,7 +379,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
             ' For connectors, the three left-side handles set the start attachment. Every other
             ' handle, RightBottom included, sets the end attachment.
-            If m_ResizeItem.IsConnector Then
+            If m_ResizeItem IsNot Nothing AndAlso m_ResizeItem.IsConnector Then
 
                 '在箭头上
                 Dim oConnector = CType(m_ResizeItem, RptConnector)
