@@ -320,6 +320,7 @@ Public Class RptPage
         ' While this flag is set, setting Changed does not raise OnPageChanged, so loading or
         ' saving does not mark the page dirty.
         m_IsWriteReading = True
+        Try
 
         '首先读入纸张信息
         m_Paper.Read(rd)
@@ -350,7 +351,9 @@ Public Class RptPage
         ' by the base class.
         SyncWithPaper()
 
-        m_IsWriteReading = False
+        Finally
+            m_IsWriteReading = False
+        End Try
 
     End Sub
 
@@ -575,9 +578,9 @@ Public Class RptPage
         If (Len(sSubfileName) < 1) Then
             sSubfileName = GetSubfileName()
         Else
-            ' A name with no dot gets ".pge" added, so it matches the names GetSubfileName
-            ' produces.
-            If InStr(sSubfileName, ".", CompareMethod.Text) < 1 Then
+            ' A name with no dot that is not in the container gets ".pge" added, so it matches
+            ' the names GetSubfileName produces.
+            If InStr(sSubfileName, ".", CompareMethod.Text) < 1 AndAlso Not oRootFile.SubfileInfoList.ContainsKey(sSubfileName) Then
                 sSubfileName &= ".pge"
             End If
         End If
@@ -970,8 +973,10 @@ Public Class RptPage
 
                 Dim oShape As RptShapeBase = Me.FindTopLevelControl(e.Location)
                 ' Ctrl+left click adds the shape to the selection. A plain left click on empty
-                ' space sets the selection to Nothing.
-                If (.PressControlKey) Then
+                ' space sets the selection to Nothing. A finished mouse operation keeps the selection.
+                If (bHasMouseSign) Then
+                    'Do Nothing
+                ElseIf (.PressControlKey) Then
                     If (oShape IsNot Nothing) Then
                         Me.Root.ActivePage.AddToSelection(oShape)
                     End If
@@ -1022,6 +1027,7 @@ Public Class RptPage
             Else
                 If (MouseHitTestObject IsNot Nothing) Then
                     MouseHitTestObject.MouseHitTesting = False
+                    MouseHitTestObject.RefreshMe()
                 End If
                 MouseHitTestObject = oShape
                 oShape.MouseHitTesting = True
