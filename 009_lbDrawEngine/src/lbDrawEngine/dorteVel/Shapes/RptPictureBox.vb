@@ -102,7 +102,9 @@ Public Class RptPictureBox
         ' image is kept.
         If Len(sFile) > 0 Then
             Try
-                m_Image = Image.FromFile(sFile)
+                Dim oOld As Image = m_Image
+                m_Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(sFile)))
+                If Not (oOld Is Nothing) Then oOld.Dispose()
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Error in loading Image")
             End Try
@@ -128,8 +130,12 @@ Public Class RptPictureBox
         If nLen > 0 AndAlso nLen < 10 * 1024 * 1024 Then
             Dim buff() As Byte = rd.ReadBytes(nLen)
             Dim mr As New lbDrawEngine.lbnUtilities.lbcMemoryReader(buff)
-            m_Image = Image.FromStream(mr.MemStream)
+            Dim img As Image = Image.FromStream(mr.MemStream)
+            m_Image = CreateImageCopy(img)
+            img.Dispose()
             mr.Dispose()
+        ElseIf nLen > 0 Then
+            rd.ReadBytes(nLen)
         End If
     End Sub
 
@@ -145,8 +151,11 @@ Public Class RptPictureBox
             Dim mw As New lbDrawEngine.lbnUtilities.lbcMemoryWriter(1024)
             Try
                 Dim img As Image = CreateImageCopy(m_Image)
-                img.Save(mw.MemStream, ImageFormat.Jpeg)
-                img.Dispose()
+                Try
+                    img.Save(mw.MemStream, ImageFormat.Jpeg)
+                Finally
+                    img.Dispose()
+                End Try
                 buff = mw.MemStream.GetBuffer
                 nLen = buff.GetLength(0)
             Catch ex As Exception
@@ -172,6 +181,7 @@ Public Class RptPictureBox
         Dim bmp As New Bitmap(oSourceImage.Width, oSourceImage.Height)
         Dim g As Graphics = Graphics.FromImage(bmp)
         g.DrawImageUnscaled(oSourceImage, 0, 0)
+        g.Dispose()
         Return bmp
     End Function
 
