@@ -82,7 +82,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                     rtMaxQty = tItem.Qty
                     For i As Integer = 1 To Bars.UBound
                         tItem = DirectCast(Bars(i), RptBarQtyAmountItem)
-                        If tItem.Value > rtMaxQty Then
+                        If tItem.Qty > rtMaxQty Then
                             rtMaxQty = tItem.Qty
                         End If
                     Next
