@@ -80,7 +80,7 @@ Public Class RptQtyAmountVBarChart
                 rtMaxQty = oBar.Qty
                 For i = 1 To Me.Bars.UBound
                     oBar = Me.Bars.Items(i)
-                    If oBar.Value > rtMaxQty Then
+                    If oBar.Qty > rtMaxQty Then
                         rtMaxQty = oBar.Qty
 
                     End If
