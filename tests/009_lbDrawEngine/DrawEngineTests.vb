@@ -62,6 +62,7 @@ Public Class DrawEngineTests
             Dim pt As New Point(rc.Left + rc.Width \ 2, rc.Top + rc.Height \ 2)
             SendMouse(oCtl, "OnMouseMove", pt)
             SendMouse(oCtl, "OnMouseDown", pt)
+            SendMouse(oCtl, "OnMouseClick", pt)
             SendMouse(oCtl, "OnMouseUp", pt)
             Assert.Equal("1002", sClicked)
             Assert.Equal("1002", sSelected)

@@ -65,7 +65,10 @@ Public Class RptShape
             ' they do not overlap, the result is empty and Paint draws nothing.
             Return Rectangle.Intersect(parentScreenClip, screenRect)
         Else
-            Return GetScreenRect(e)
+            Dim tRect As System.Drawing.Rectangle = GetScreenRect(e)
+            tRect.Width += 1
+            tRect.Height += 1
+            Return tRect
         End If
 
     End Function
@@ -87,7 +90,7 @@ Public Class RptShape
         Dim tPoint As System.Drawing.Point
 
         If HasParent() Then
-            tPoint = ParentContainer.PointToClient(clientPoint)
+            tPoint = ParentContainer.RectToScreen(New System.Drawing.Rectangle(clientPoint, System.Drawing.Size.Empty)).Location
             Return CType(IIf(e.IsDrawingOnScreen(), Root.PointToScreen(tPoint), tPoint), System.Drawing.Point)
         Else
             Return CType(IIf(e.IsDrawingOnScreen(), Root.PointToScreen(clientPoint), clientPoint), System.Drawing.Point)
@@ -156,7 +159,6 @@ Public Class RptShape
 
     Public Overrides Sub OnMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         RaiseEvent MouseDown(sender, e)
-        Root.OnClickShape(Me)
     End Sub
 
     Public Overrides Sub OnMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -313,7 +315,7 @@ Public Class RptShape
             ' px from the corner.
             tNewForePos = New Point(tStrRect.Left + (tStrRect.Width - tNewForeSizeF.Width) / 2 + 3, _
                      tStrRect.Top - tNewForeSizeF.Height + 2)
-            tBrush = New SolidBrush(Me.Style.ForeColor)
+            tBrush = New SolidBrush(oStyle.ForeColor)
 
             If bUseGraphPathDraw Then
                 tGraphPath = New System.Drawing.Drawing2D.GraphicsPath
@@ -326,7 +328,7 @@ Public Class RptShape
                 tGraphPath.AddString(sText, tFontFamily, 0, _
                                      tGdiFont.Size, tNewForePos, tStrFormat)
 
-                tPen = e.GdiManager.GetBorderPen(Me.Style.LeftBorder)
+                tPen = e.GdiManager.GetBorderPen(oStyle.LeftBorder)
 
                 ' Round joins keep sharp glyph corners from producing miter spikes.
                 tPen.LineJoin = Drawing2D.LineJoin.Round
@@ -336,6 +338,8 @@ Public Class RptShape
                 tGraphics.DrawPath(tPen, tGraphPath)
 
                 tGraphPath.Dispose()
+                tFontFamily.Dispose()
+                tStrFormat.Dispose()
 
             Else
                 tGraphicsPath.Dispose()
@@ -360,6 +364,8 @@ Public Class RptShape
 
             tBrush.Dispose()
             tGraphicsPath.Dispose()
+            tMatrix0.Dispose()
+            tMatrix1.Dispose()
         End If
 
     End Sub
