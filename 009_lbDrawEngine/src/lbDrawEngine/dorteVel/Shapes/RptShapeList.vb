@@ -396,8 +396,10 @@ Public Class RptShapeList
         If Me(LBound) Is vObject Then
             Return
         End If
-        Me.Remove(vObject)
-        Me.m_ObjectList.Insert(0, vObject)
+        SyncLock (Me._Padlock)
+            Me.m_ObjectList.Remove(vObject)
+            Me.m_ObjectList.Insert(0, vObject)
+        End SyncLock
         Me.ParentContainer.RefreshMe()
     End Sub
 
@@ -414,8 +416,10 @@ Public Class RptShapeList
         If Me(UBound) Is vObject Then
             Return
         End If
-        Me.Remove(vObject)
-        Me.m_ObjectList.Add(vObject)
+        SyncLock (Me._Padlock)
+            Me.m_ObjectList.Remove(vObject)
+            Me.m_ObjectList.Add(vObject)
+        End SyncLock
         Me.ParentContainer.RefreshMe()
     End Sub
 
