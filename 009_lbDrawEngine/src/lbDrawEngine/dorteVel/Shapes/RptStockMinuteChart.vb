@@ -45,12 +45,13 @@ Public Class RptStockMinuteChart
     Private m_UnitHeight As Integer = 0
 
     ''' <summary>
-    ''' Assigns the field, not the property: no clamping, no rebuild of the axis rows and no change
-    ''' event. The value follows the base data, as Write puts it.
+    ''' Assigns the field, not the property: no clamping and no change event, but the axis rows are
+    ''' rebuilt. The value follows the base data, as Write puts it.
     ''' </summary>
     Public Overrides Sub Read(ByVal rd As BinaryReader)
         MyBase.Read(rd)
         m_MaxUpLtd = rd.ReadInt32
+        Call CreateXYList()
     End Sub
     Public Overrides Sub Write(ByVal wt As BinaryWriter)
         Call MyBase.Write(wt)
@@ -278,6 +279,10 @@ Public Class RptStockMinuteChart
                 End If
             End If
         Next
+        If nMinuteCount2 = 0 Then
+            m_DayData = New TDayData
+            Exit Sub
+        End If
         With m_DayData
             ' Screen y grows downward, so the smallest top is the highest price; the swap moves it
             ' into DHigh before conversion to percent.
@@ -411,7 +416,7 @@ Public Class RptStockMinuteChart
                     .DrawLine(e, oxl, oxh, oStyle.LeftBorder)
                 Next
                 m_UnitHeight = (rcRect.Height - YMargin - YMargin) / m_YList.Count
-                rcCell = Rectangle.FromLTRB(rcRect.X + XMargin, rcRect.Y + YMargin, rcRect.X + XMargin, m_UnitHeight)
+                rcCell = New Rectangle(rcRect.X + XMargin, rcRect.Y + YMargin, XMargin, m_UnitHeight)
                 Dim yt As YNode
                 For nIndex = 0 To m_YList.Count - 1
                     yt = m_YList(nIndex)
