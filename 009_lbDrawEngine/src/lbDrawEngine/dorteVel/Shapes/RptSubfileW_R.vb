@@ -65,7 +65,7 @@ Public Class RptSubfileW_R
     Public Sub WriteToSubfile(ByVal oRootFile As FRootFile, ByVal bChanged As Boolean)
 
         ' Without a backup, write when changed or when the subfile does not exist yet; write
-        ' errors are only logged.
+        ' errors are logged and rethrown.
         If Not HasBakFile Then
             Dim bWrite As Boolean = bChanged
             If Not bWrite Then
@@ -86,6 +86,7 @@ Public Class RptSubfileW_R
                     If (oRootFile.Logs.isLoging) Then
                         oRootFile.Logs.AddLog("WriteToSubfile " & ex.Message)
                     End If
+                    Throw
                 Finally
                     ' The subfile is closed even after a failed write.
                     oSubFile.CloseFile(True)
@@ -121,6 +122,7 @@ Public Class RptSubfileW_R
                 bw.Close()
             Catch ex As Exception
                 bIsError = True
+                Throw
             Finally
                 oSubFile.CloseFile(True)
             End Try
