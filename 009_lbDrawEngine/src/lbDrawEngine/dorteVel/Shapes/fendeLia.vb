@@ -92,7 +92,7 @@ Public Class fendeLia
     End Sub
     Public Function DataLen() As Integer
         Dim lgFloat As Single = 1
-        Return (Len(lgFloat) * 8 + 2 + 4)
+        Return (Len(lgFloat) * 4 + 2 + 4)
     End Function
 
 
@@ -185,7 +185,7 @@ Public Class fendeLia
             ' size argument and uses its fixed millimetre table.
             If Not (m_PaperType = Value) Then
                 m_PaperType = Value
-                Dim tSize As New System.Drawing.SizeF(m_WidthOnMM, m_HeightOnMM)
+                Dim tSize As New System.Drawing.SizeF(m_Width, m_Height)
                 SetPaper(Value, Me.PageUnit, tSize, Me.Orientation)
             End If
         End Set
@@ -197,7 +197,7 @@ Public Class fendeLia
         End Get
         Set(ByVal Value As lbeScaleMode)
             If Not (m_PageUnit = Value) Then
-                SetPaper(PaperType, Value, PageSize, Me.Orientation)
+                SetPaper(PaperType, Value, New Drawing.SizeF(ToUserX(m_WidthOnMM, Value), ToUserY(m_HeightOnMM, Value)), Me.Orientation)
                 m_PageUnit = Value
             End If
         End Set
@@ -211,7 +211,7 @@ Public Class fendeLia
 
     ''' <summary>
     ''' Splits text such as "12.5mm" by scanning from the right. The first character that is neither
-    ''' a digit nor "/" marks the unit. The scan then stops at the next digit to its left, giving
+    ''' a digit, "." nor "/" marks the unit. The scan then stops at the next digit to its left, giving
     ''' base "12.5" and unit "mm". Always returns True.
     ''' </summary>
     Public Function ParseSizeUnit(ByVal sSizeWithUnit As String, ByRef rtUnit As lbeScaleMode, ByRef rtSize As Single) As Boolean
@@ -236,9 +236,9 @@ Public Class fendeLia
                     Exit For
                 End If
             Else
-                ' Trailing digits and "/" before any letter stay in the number part. "25" alone
+                ' Trailing digits, "." and "/" before any letter stay in the number part. "25" alone
                 ' sets no flag, so the whole string becomes the number and the unit is empty.
-                If IsNumeric(sChar) = False And sChar <> "/" Then lgDone = True
+                If IsNumeric(sChar) = False And sChar <> "/" And sChar <> "." Then lgDone = True
             End If
         Next
         ' A string with no digit at all, such as "mm", becomes the unit in full, and the size
@@ -445,7 +445,7 @@ Public Class fendeLia
             Case lbeScaleMode.smMM : Return (Y)
             Case lbeScaleMode.smNone : Return (Y)
             Case lbeScaleMode.smPixel : Return (Y)
-            Case lbeScaleMode.smTwip : Return (Y)
+            Case lbeScaleMode.smTwip : Return (Y / C_TwipPerCM * 10.0)
             Case lbeScaleMode.smFont : Return ((Y / DpiY * C_CmPerInch * 10.0))  ''Inch =Y/DpiY 
             Case lbeScaleMode.smDpi : Return (Y / DpiY * C_CmPerInch * 10.0)  ''Inch =Y/DpiY
             Case lbeScaleMode.smPoint : Return (Y / DpiY * C_CmPerInch * 10.0)  ''Inch =Y/DpiY
@@ -464,7 +464,7 @@ Public Class fendeLia
             Case lbeScaleMode.smMM : Return (fMMX)
             Case lbeScaleMode.smNone : Return (fMMX)
             Case lbeScaleMode.smPixel : Return (fMMX)
-            Case lbeScaleMode.smTwip : Return (fMMX)
+            Case lbeScaleMode.smTwip : Return (fMMX / 10.0 * C_TwipPerCM)
             Case lbeScaleMode.smFont : Return ((fMMX / 10.0 / C_CmPerInch * DpiX))
             Case lbeScaleMode.smDpi : Return (fMMX / 10.0 / C_CmPerInch * DpiX)
             Case lbeScaleMode.smPoint : Return (fMMX / 10.0 / C_CmPerInch * DpiX)
@@ -479,7 +479,7 @@ Public Class fendeLia
             Case lbeScaleMode.smMM : Return (fMMY)
             Case lbeScaleMode.smNone : Return (fMMY)
             Case lbeScaleMode.smPixel : Return (fMMY)
-            Case lbeScaleMode.smTwip : Return (fMMY)
+            Case lbeScaleMode.smTwip : Return (fMMY / 10.0 * C_TwipPerCM)
             Case lbeScaleMode.smFont : Return ((fMMY / 10.0 / C_CmPerInch * DpiY))
             Case lbeScaleMode.smDpi : Return (fMMY / 10.0 / C_CmPerInch * DpiY)
             Case lbeScaleMode.smPoint : Return (fMMY / 10.0 / C_CmPerInch * DpiY)
@@ -537,6 +537,7 @@ Public Class lbcPrinterPaper : Inherits lbcDrawingPaper
                 Me.DpiX = 72
                 Me.DpiY = 72
         End Select
+        SetPaper(PaperType, PageUnit, New Drawing.SizeF(ToUserX(WidthOnMM, PageUnit), ToUserY(HeightOnMM, PageUnit)), Orientation)
     End Sub
     Public Function UnitSameAsDocument() As Boolean
         Return (PageUnit = DocumentPaper.PageUnit)
