@@ -291,6 +291,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
             Me._PaperType = oPaper.PaperType
             Me._Width = oPaper.Width
             Me._Height = oPaper.Height
+            Me._Orientation = oPaper.Orientation
             Me._MBottom = oPaper.MarginBottom
             Me._MLeft = oPaper.MarginLeft
             Me._MTop = oPaper.MarginTop
