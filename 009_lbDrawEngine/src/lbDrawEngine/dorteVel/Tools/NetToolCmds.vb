@@ -526,6 +526,12 @@ Public Class NetToolCmds
         ' The old control is dropped before the new one is stored. ManageUndoRedoButtons then
         ' takes its Nothing branch and disables undo and redo, so no state from the previous
         ' control survives the switch.
+        If (m_NetPagesCtl IsNot Nothing) Then
+            RemoveHandler m_NetPagesCtl.ActionAdded, AddressOf Me.OnActionAdded
+            RemoveHandler m_NetPagesCtl.ActionListClear, AddressOf Me.OnActionListClear
+            RemoveHandler m_NetPagesCtl.ActivePageChanged, AddressOf Me.OnActivePageChanged
+            RemoveHandler m_NetPagesCtl.PagePaperChanged, AddressOf Me.OnPagePaperChanged
+        End If
         m_NetPagesCtl = Nothing
         ManageUndoRedoButtons()
         m_NetPagesCtl = oNetPagesCtl
@@ -548,6 +554,7 @@ Public Class NetToolCmds
 
             ' Only the item that matches the control's current option gets a check mark. An option
             ' outside these four checks nothing.
+            Call NoChooseAllAutoSave()
             Select Case (m_NetPagesCtl.AutoSaveOption)
                 Case NetRptAutoSaveOption.NoAutoSave
                     miUndoAutoSave.Checked = True
@@ -564,10 +571,12 @@ Public Class NetToolCmds
 
         ' These events keep the undo and redo buttons current while actions are recorded, cleared,
         ' or the page changes. A paper change re-applies the chosen percentage zoom.
-        AddHandler m_NetPagesCtl.ActionAdded, AddressOf Me.OnActionAdded
-        AddHandler m_NetPagesCtl.ActionListClear, AddressOf Me.OnActionListClear
-        AddHandler m_NetPagesCtl.ActivePageChanged, AddressOf Me.OnActivePageChanged
-        AddHandler m_NetPagesCtl.PagePaperChanged, AddressOf Me.OnPagePaperChanged
+        If (m_NetPagesCtl IsNot Nothing) Then
+            AddHandler m_NetPagesCtl.ActionAdded, AddressOf Me.OnActionAdded
+            AddHandler m_NetPagesCtl.ActionListClear, AddressOf Me.OnActionListClear
+            AddHandler m_NetPagesCtl.ActivePageChanged, AddressOf Me.OnActivePageChanged
+            AddHandler m_NetPagesCtl.PagePaperChanged, AddressOf Me.OnPagePaperChanged
+        End If
     End Sub
 
     Private Sub OnPagePaperChanged(ByVal sender As Object, ByVal oPage As RptPage)
@@ -880,6 +889,7 @@ Public Class NetToolCmds
         If (Me.m_NetPagesCtl IsNot Nothing) Then
             Dim oFrmPagesInfo As New frmPagesInfo(Me.m_NetPagesCtl)
             Call oFrmPagesInfo.ShowDialog()
+            oFrmPagesInfo.Dispose()
         End If
     End Sub
 
@@ -894,6 +904,7 @@ Public Class NetToolCmds
                                                         NetRptPrintOption.AllOpenedPages)
             If (oFrmExportOption.ShowDialog() = DialogResult.OK) Then
             End If
+            oFrmExportOption.Dispose()
 
         End If
     End Sub
@@ -908,6 +919,7 @@ Public Class NetToolCmds
                                                         NetRptPrintOption.AllOpenedPages)
             If (oFrmExportOption.ShowDialog() = DialogResult.OK) Then
             End If
+            oFrmExportOption.Dispose()
 
         End If
     End Sub
