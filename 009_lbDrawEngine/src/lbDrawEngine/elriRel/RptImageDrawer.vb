@@ -94,7 +94,7 @@ Namespace lbDrawEngine.elriRel
             Dim oBrush As Brush
             Dim ssElement As String
             ' One brush is cached for each combination of color, pattern and pattern color.
-            ssElement = skey1 & skey2 & skey3
+            ssElement = skey1 & "|" & skey2 & "|" & skey3
             oBrush = CType(_interiorBrushPool(ssElement), Brush)
             If oBrush Is Nothing Then
                 oBrush = interior.GetBrush
@@ -589,6 +589,7 @@ Namespace lbDrawEngine.elriRel
             Finally
                 g.Dispose()
                 g = Nothing
+                bm.Dispose()
             End Try
         End Sub
 
