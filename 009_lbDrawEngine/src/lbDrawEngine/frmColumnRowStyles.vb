@@ -198,7 +198,7 @@ Public Class frmColumnRowStyles
                 txtAbsolute.Enabled = bAbsolute
                 ' The unused box is set to 0. NumericUpDown throws if Value is outside Minimum to
                 ' Maximum, and txtPercent keeps the default range of 0 to 100.
-                txtAbsolute.Value = CDec(IIf(bAbsolute, oCol.Width, 0))
+                txtAbsolute.Value = CDec(IIf(bAbsolute, Math.Min(CDec(oCol.Width), txtAbsolute.Maximum), 0))
 
                 rdoPercent.Checked = Not (bAbsolute)
                 txtPercent.Enabled = Not (bAbsolute)
@@ -214,7 +214,7 @@ Public Class frmColumnRowStyles
                 bAbsolute = (oRow.CalcValOption = Enums.NetRptCalcValOption.Normal)
                 rdoAbsolute.Checked = bAbsolute
                 txtAbsolute.Enabled = bAbsolute
-                txtAbsolute.Value = CDec(IIf(bAbsolute, oRow.Height, 0))
+                txtAbsolute.Value = CDec(IIf(bAbsolute, Math.Min(CDec(oRow.Height), txtAbsolute.Maximum), 0))
 
                 rdoPercent.Checked = Not (bAbsolute)
                 txtPercent.Enabled = Not (bAbsolute)
