@@ -133,7 +133,6 @@ Public Class DBConnManager
         Dim wt As System.IO.BinaryWriter = Nothing
         Try
             wt = New System.IO.BinaryWriter(System.IO.File.Open(Me.FileName, IO.FileMode.Create))
-            Me.ConnInfoList.Write(wt)
         Catch ext As Exception
             wt = Nothing
             MsgBox(ext.Message, MsgBoxStyle.Critical)
@@ -142,6 +141,7 @@ Public Class DBConnManager
             Try
                 m_ConnInfoList.Write(wt)
             Catch ext As Exception
+                MsgBox(ext.Message, MsgBoxStyle.Critical)
             Finally
                 wt.Flush()
                 wt.Close()
