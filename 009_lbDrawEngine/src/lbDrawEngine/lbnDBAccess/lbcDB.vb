@@ -205,7 +205,7 @@ Namespace lbDrawEngine.lbnDBAccess
                 SqlCommandBuilder.DeriveParameters(oCmd)
                 ' With no values passed, GetUpperBound(0) is -1 and the loop does not run.
                 For i = 0 To ParameterValues.GetUpperBound(0)
-                    oCmd.Parameters(i).Value = ParameterValues(i)
+                    oCmd.Parameters(i + 1).Value = ParameterValues(i)
                 Next
                 nResult = oCmd.ExecuteNonQuery()
             Catch ex As Exception
@@ -226,7 +226,7 @@ Namespace lbDrawEngine.lbnDBAccess
                 oCmd.CommandType = System.Data.CommandType.StoredProcedure
                 SqlCommandBuilder.DeriveParameters(oCmd)
                 For i = 0 To ParameterValues.GetUpperBound(0)
-                    oCmd.Parameters(i).Value = ParameterValues(i)
+                    oCmd.Parameters(i + 1).Value = ParameterValues(i)
                 Next
                 nResult = oCmd.ExecuteNonQuery()
             Catch ex As Exception
@@ -322,7 +322,7 @@ Namespace lbDrawEngine.lbnDBAccess
                 oCmd.CommandType = System.Data.CommandType.StoredProcedure
                 SqlCommandBuilder.DeriveParameters(oCmd)
                 For i = 0 To ParameterValues.GetUpperBound(0)
-                    oCmd.Parameters(i).Value = ParameterValues(i)
+                    oCmd.Parameters(i + 1).Value = ParameterValues(i)
                 Next
                 oAdapter = New SqlDataAdapter(oCmd)
                 oAdapter.Fill(ds)
