@@ -125,13 +125,17 @@ Namespace lbDrawEngine.lbnLanguageParser
                             oParseResCurr.Starting = False
                         ' No keyword found means a field: "Public Count As Integer" gives Name
                         ' "Count". "Class" is not returned by FindMethodCateg, so it is excluded
-                        ' here by its position.
+                        ' here by its position after any modifiers.
                         Case lbeMethodCateg.None
                             If nCount > 0 Then
-                                If oWord(1) = "Class" Then
+                                Dim nName As Integer = 1
+                                Do While nName < nCount AndAlso IsModifierWord(oWord(nName))
+                                    nName += 1
+                                Loop
+                                If oWord(nName) = "Class" OrElse oWord(nName) = "Event" OrElse oWord(nName) = "Interface" OrElse IsModifierWord(oWord(nName)) Then
 
                                 Else
-                                    oParseResCurr.Name = oWord(1)
+                                    oParseResCurr.Name = oWord(nName)
                                     oParseResCurr.MethodCateg = lbeMethodCateg.IsVar
                                 End If
                             End If
@@ -146,6 +150,14 @@ Namespace lbDrawEngine.lbnLanguageParser
                     End Select
             End Select
             Return oParseResCurr
+        End Function
+
+        Private Function IsModifierWord(ByVal sWord As String) As Boolean
+            Select Case sWord
+                Case "Shared", "ReadOnly", "Const", "WithEvents", "Shadows", "Static", "MustInherit", "NotInheritable", "Partial", "Overloads", "Custom"
+                    Return True
+            End Select
+            Return False
         End Function
 
     End Class
