@@ -329,14 +329,13 @@ Public Class ITextPDFDrawer
     End Function
 
     ''' <summary>
-    ''' True if any character's Asc code, taken as an absolute value, is above 255. This covers
-    ''' double-byte codes in the current ANSI code page, which may be negative. Empty or Nothing
-    ''' text returns False.
+    ''' True if any character's AscW code, the UTF-16 code unit, is above 255, so the result does
+    ''' not depend on the ANSI code page. Empty or Nothing text returns False.
     ''' </summary>
     Public Function ifExistChinaChar(ByVal sText As String) As Boolean
         Dim i As Integer
         For i = 1 To Len(sText)
-            If Math.Abs(Asc(Mid(sText, i, 1))) > 255 Then
+            If Math.Abs(AscW(Mid(sText, i, 1))) > 255 Then
                 Return True
             End If
         Next

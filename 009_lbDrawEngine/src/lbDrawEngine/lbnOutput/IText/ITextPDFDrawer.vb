@@ -289,12 +289,12 @@ Namespace lbDrawEngine.lbnOutput.IText
 
 
         ''' <summary>
-        ''' Asc can return a negative value for double-byte characters under a DBCS code page.
-        ''' Math.Abs keeps those counted as non-Latin.
+        ''' AscW returns the UTF-16 code unit, so the result does not depend on the ANSI code page.
+        ''' Math.Abs keeps any negative value counted as non-Latin.
         ''' </summary>
         Public Function ifExistChinaChar(ByVal sText As String) As Boolean
             For i As Integer = 1 To Len(sText)
-                If Math.Abs(Asc(Mid(sText, i, 1))) > 255 Then
+                If Math.Abs(AscW(Mid(sText, i, 1))) > 255 Then
                     Return True
                 End If
             Next
@@ -348,10 +348,10 @@ Namespace lbDrawEngine.lbnOutput.IText
             ' Stroke it
             cb.FillStroke()
             cb.Stroke()
+            path.Dispose()
         End Sub
         ''' <summary>
-        ''' The four sides are added to one path and painted by the single Stroke at the end. That
-        ''' stroke uses whichever color and width were set last.
+        ''' Each side is stroked on its own, with that side's color and width.
         ''' </summary>
         Public Sub DrawBorders(ByVal dr As ReportDrawArgs, ByVal rect As Rectangle, ByVal oStyle As Style) Implements IExtendedDrawing.DrawBorders
             Dim cb As PdfContentByte = Me.cb
@@ -367,6 +367,7 @@ Namespace lbDrawEngine.lbnOutput.IText
 
                 cb.MoveTo(RT.X, RT.Y)
                 cb.LineTo(RT.X, RT.Bottom)
+                cb.Stroke()
 
             End If
 
@@ -381,6 +382,7 @@ Namespace lbDrawEngine.lbnOutput.IText
 
                 cb.MoveTo(RT.X, RT.Y)
                 cb.LineTo(RT.Right, RT.Y)
+                cb.Stroke()
 
             End If
 
@@ -394,6 +396,7 @@ Namespace lbDrawEngine.lbnOutput.IText
 
                 cb.MoveTo(RT.Right, RT.Y)
                 cb.LineTo(RT.Right, RT.Bottom)
+                cb.Stroke()
 
             End If
 
