@@ -144,6 +144,7 @@ Namespace lbDrawEngine.lbnOutput
         ''' </summary>
         Public Overrides Function WritePageToFile(ByVal oPage As RptPage, ByVal nPageIndex As Integer) As Boolean
             Dim g As System.Drawing.Graphics = Me.ParentCtl.CreateGraphics
+            Try
             Dim args1 As ReportDrawArgs = GetPdfDrawArgs(g)
             If Not oPage Is Nothing Then
                 If nPageIndex > 0 Then
@@ -158,8 +159,10 @@ Namespace lbDrawEngine.lbnOutput
                     Next
                 End With
             End If
-            g.Dispose()
-            g = Nothing
+            Finally
+                g.Dispose()
+                g = Nothing
+            End Try
             Return True
 
         End Function
