@@ -118,7 +118,8 @@ Public Class TGridCore
         Return Me.DataTable.Rows.Add(New Object() {})
     End Function
     Public Function AddDataColumn() As DataRow
-        Return Me.DataTable.Rows.Add(New Object() {})
+        Me.DataTable.Columns.Add()
+        Return Nothing
     End Function
 
 #End Region
