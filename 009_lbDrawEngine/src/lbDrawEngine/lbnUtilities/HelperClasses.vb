@@ -51,7 +51,7 @@ Namespace lbDrawEngine.lbnUtilities
             Dim writer As TextWriter = New StreamWriter(sLogFile)
 
             For I As Integer = 0 To Count - 1
-                writer.WriteLine(Me(I))
+                writer.WriteLine(Me(I).FormatedText)
             Next
 
             writer.Close()
@@ -119,6 +119,10 @@ Namespace lbDrawEngine.lbnUtilities
         ''' </summary>
         Public Function FormatedText() As String
             Return m_Text & "," & m_LDate & "," & m_LTime
+        End Function
+
+        Public Overrides Function ToString() As String
+            Return FormatedText()
         End Function
 
         Public ReadOnly Property LDate() As Integer
@@ -278,9 +282,9 @@ Namespace lbDrawEngine.lbnUtilities
         End Function
 
         Private Function getSpell(ByVal cnChar As String) As String
-            ' Encoding.Default is the system ANSI code page, so results depend on the machine.
+            ' GB2312 is used whatever the system code page, as the ranges below are GB2312 codes.
             ' Characters that encode to one byte are returned unchanged.
-            Dim arrCN As Byte() = Encoding.Default.GetBytes(cnChar)
+            Dim arrCN As Byte() = Encoding.GetEncoding("gb2312").GetBytes(cnChar)
             If arrCN.Length > 1 Then
                 Dim i As Integer = CInt(arrCN(0))
                 Dim j As Integer = CInt(arrCN(1))
