@@ -46,6 +46,7 @@ Public Class MyIntArray
     ''' Searches only the first m_Count slots; returns -1 when absent.
     ''' </summary>
     Public Function IndexOf(ByVal ID As Integer) As Integer
+        If m_IntArray Is Nothing Then Return -1
         Return Array.IndexOf(m_IntArray,ID,0,m_Count)
     End Function
     Default Public Property Item(ByVal nIndex As Integer) As Integer
@@ -77,6 +78,7 @@ Public Class MyIntArray
     End Sub
     Public Function Contains(ByVal value As Integer) As Boolean
         Dim I As Integer
+        If m_IntArray Is Nothing Then Return False
         ' Scans up to LastUsedIndex, not UBound.
         For I=0 To LastUsedIndex
             If Me(I)=value Then Return True
@@ -156,6 +158,7 @@ Public Class MyIntArray
             Next J
             Me(DestIndex)=nTemp
         End If
+        Return True
     End Function
     Public Sub Swap(ByVal IndexA As Integer,ByVal IndexB As Integer)
         Dim nTemp As Integer
@@ -362,6 +365,7 @@ Public Class MyIntArray
         m_MemoryCount=oSour.m_MemoryCount
         m_Count=oSour.m_Count
         m_LastUsedIndex=oSour.m_LastUsedIndex
+        If (oSour.m_IntArray Is Nothing) Then Exit Sub
         ReDim m_IntArray(m_MemoryCount-1)
         Array.Copy(oSour.m_IntArray,m_IntArray,oSour.m_IntArray.GetLength(0))
     End Sub
