@@ -1,6 +1,6 @@
 Namespace lbDrawEngine.lbnUtilities
 ''' <summary>
-''' Add, Remove and Clear lock. ContainsKey, TryGetValue, the indexer and enumeration do not.
+''' Add, Remove, Clear and the indexer setter lock. ContainsKey, TryGetValue, the indexer getter and enumeration do not.
 ''' </summary>
 Public Class SafeDictionary(Of TKey,TValue)
     Private ReadOnly _Padlock As New Object
@@ -24,7 +24,9 @@ Public Class SafeDictionary(Of TKey,TValue)
             Return _Dictionary(key)
         End Get
         Set(ByVal value As TValue)
-            _Dictionary(key)=value
+            SyncLock _Padlock
+                _Dictionary(key)=value
+            End SyncLock
         End Set
     End Property
     ''' <summary>
