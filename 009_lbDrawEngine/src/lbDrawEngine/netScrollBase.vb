@@ -468,6 +468,7 @@ Public MustInherit Class NetScrollBase
         ' This is passed ByRef, so a subclass that changes the rectangle also changes
         ' m_MainDrawingRect.
         OnPaintPaperBackgroud(g, m_MainDrawingRect)
+        oSldBr.Dispose()
 
         Return Me.m_MainDrawingRect
     End Function
@@ -553,7 +554,7 @@ Public MustInherit Class NetScrollBase
             g.DrawLine(oPen, oRulerRect.X - GetVRulerWidth(), oRulerRect.Bottom, oRulerRect.Right, oRulerRect.Bottom)      '绘制标尺分隔线    
             g.SetClip(oRulerRect, CombineMode.Replace)  '建立裁剪区域为标尺区域
             Dim oBrush As System.Drawing.Brush = Brushes.Black
-            Dim nRightLimit As Integer = CInt(m_ScrollBaseInfo.CoordPt.X + oPaper.Width * fZoom)
+            Dim nRightLimit As Integer = CInt(m_ScrollBaseInfo.CoordPt.X + oPaper.Width * fZoom - m_ScrollBaseInfo.OffsetX)
             While nXBeg < nRightLimit
                 ' nCount counts millimetres from the page edge, so the label is the number of
                 ' centimetres.
@@ -623,7 +624,7 @@ Public MustInherit Class NetScrollBase
             g.DrawLine(oPen, oRulerRect.Right, oRulerRect.Y - GetHRulerHeight, oRulerRect.Right, oRulerRect.Bottom)      '绘制标尺分隔线    
             g.SetClip(oRulerRect, CombineMode.Replace)  '建立裁剪区域为标尺区域
             Dim oBrush As System.Drawing.Brush = Brushes.Black
-            Dim nLimit As Integer = CInt(m_ScrollBaseInfo.CoordPt.Y + oPaper.Height * fZoom)
+            Dim nLimit As Integer = CInt(m_ScrollBaseInfo.CoordPt.Y + oPaper.Height * fZoom - m_ScrollBaseInfo.OffsetY)
             While nYBeg < nLimit
                 If nCount Mod 10 = 0 Then
                     '每十个画一个长刻读
