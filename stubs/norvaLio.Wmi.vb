@@ -4,14 +4,23 @@
 ' Declared in norvaLio.melvaRix, so CpuInfo's names resolve here before its System.Management import.
 Namespace melvaRix
 Public Class ManagementObjectSearcher
+    Implements System.IDisposable
     Public Sub New(ByVal sQuery As String)
     End Sub
-    Public Function [Get]() As ManagementObject()
+    Public Sub Dispose() Implements System.IDisposable.Dispose
+    End Sub
+    Public Function [Get]() As ManagementObjectCollection
         Dim oProcessor As New ManagementObject
         Dim sId As String = valtaTia.lbcMD5.GetMd5Hash(Environment.MachineName).Substring(0, 16).ToUpper
         oProcessor.Properties.Add(New PropertyData With {.Name = "ProcessorId", .Value = sId})
-        Return New ManagementObject() {oProcessor}
+        Return New ManagementObjectCollection From {oProcessor}
     End Function
+End Class
+Public Class ManagementObjectCollection
+    Inherits System.Collections.Generic.List(Of ManagementObject)
+    Implements System.IDisposable
+    Public Sub Dispose() Implements System.IDisposable.Dispose
+    End Sub
 End Class
 Public Class ManagementObject
     Public ReadOnly Properties As New System.Collections.Generic.List(Of PropertyData)

@@ -36,7 +36,7 @@ Namespace melvaRix
                         ' property feeds ProcessorIdText.
                         Aitem.Name = pd.Name
                         'My Added Procedure
-                        If StrComp(Aitem.Name, C_ProcessorId, CompareMethod.Text) = 0 Then
+                        If StrComp(Aitem.Name, C_ProcessorId, CompareMethod.Text) = 0 AndAlso pd.Value IsNot Nothing Then
                             If Len(m_ProcessorIdText) < 1 Then
                                 m_ProcessorIdText = pd.Value.ToString()
                             Else
@@ -81,6 +81,7 @@ Namespace melvaRix
                     Next
                 End If
             Next
+            Return True
         End Function
 
         Public Overrides Function GetEnquiryID() As String
@@ -101,11 +102,12 @@ Namespace melvaRix
         ''' </summary>
         Public Overrides Function EnquiryNeccessary() As Boolean
 
-            Dim mc As New ManagementObjectSearcher("select * from " + Me.GetEnquiryID())
+            Using mc As New ManagementObjectSearcher("select * from " + Me.GetEnquiryID())
             Dim Aitem As KeyValue
             Aitem = New KeyValue
             m_ProcessorIdText = ""
-            For Each mo As ManagementObject In mc.Get
+            Using moc As ManagementObjectCollection = mc.Get()
+            For Each mo As ManagementObject In moc
                 If mo.Properties.Count <= 0 Then
                     Return False
                 End If
@@ -114,7 +116,7 @@ Namespace melvaRix
 
                     Aitem.Name = pd.Name
                     'My Added Procedure
-                    If StrComp(Aitem.Name, C_ProcessorId, CompareMethod.Text) = 0 Then
+                    If StrComp(Aitem.Name, C_ProcessorId, CompareMethod.Text) = 0 AndAlso pd.Value IsNot Nothing Then
                         If Len(m_ProcessorIdText) < 1 Then
                             m_ProcessorIdText = pd.Value.ToString()
                         Else
@@ -125,6 +127,9 @@ Namespace melvaRix
                 Next
 
             Next
+            End Using
+            End Using
+            Return True
         End Function
 
 
