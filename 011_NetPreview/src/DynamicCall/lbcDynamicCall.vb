@@ -352,7 +352,7 @@ Namespace DynamicCall
                 Case TValueType.UInt64
                     Return System.TypeCode.UInt64
                 Case TValueType.Short
-                    Return System.TypeCode.Single
+                    Return System.TypeCode.Int16
                 Case TValueType.Single
                     Return System.TypeCode.Single
                 Case TValueType.Double
