@@ -27,7 +27,7 @@ Namespace Utilities
         Public Shared Function GetShort(ByVal arr() As Byte, ByVal offset As Integer) As Short
             Dim c1 As Integer = arr(offset + 0) And &HFF
             Dim c2 As Integer = arr(offset + 1) And &HFF
-            Return CShort((c1 << 8) + c2)
+            Return CShort((c1 << 8) + c2 - ((c1 And &H80) << 9))
         End Function
 
         ''' <summary>
@@ -255,7 +255,7 @@ Namespace Utilities
             If number >= 0 Then
                 Return number >> bits
             Else
-                Return (number >> bits) + (2 << Not bits)
+                Return (number >> bits) + (2L << Not bits)
             End If
         End Function
 
@@ -268,6 +268,9 @@ Namespace Utilities
         ''' &amp;HFF. A non-hex character throws ApplicationException.
         ''' </summary>
         Public Shared Function HextToByte(ByVal s As String) As Byte()
+            If s.Length Mod 2 <> 0 Then
+                Throw New ApplicationException("hexadecimal string has odd length")
+            End If
             Dim byteLength As Integer = CInt(s.Length / 2)
             Dim b(byteLength - 1) As Byte
             Dim i As Integer = 0
