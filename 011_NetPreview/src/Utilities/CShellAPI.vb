@@ -10,7 +10,7 @@ Namespace Utilities
         ''' <summary>
         ''' Win32 ShellExecute returns a value above 32 on success.
         ''' </summary>
-        Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecute" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
+        Declare Auto Function ShellExecute Lib "shell32.dll" Alias "ShellExecute" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
 
         ' ShellExecute 函数 SW_ 参数字符串 
         Public Const SW_HIDE As Integer = 0
