@@ -5,10 +5,10 @@ Namespace Utilities
     Public Class MeasureString
 
         ''' <summary>
-        ''' One DC, taken from whichever window is in the foreground when the class is first used,
+        ''' One DC, taken from the whole screen when the class is first used,
         ''' serves every call.
         ''' </summary>
-        Private Shared s_hdc As IntPtr = Win32API.GetWindowDC(Win32API.GetForegroundWindow())
+        Private Shared s_hdc As IntPtr = Win32API.GetWindowDC(IntPtr.Zero)
 
         ''' <summary>
         ''' 获取指定字体、大小的字符串的宽度。
