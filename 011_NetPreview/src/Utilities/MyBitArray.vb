@@ -73,7 +73,7 @@ Namespace Utilities
                 Me.SetValue(BitIndex, value)
             End Set
         End Property
-        Public Shared Sub SetBitValue(ByVal BitValue As Byte, ByVal bTrue As Boolean, ByVal BitIndex As Byte)
+        Public Shared Sub SetBitValue(ByRef BitValue As Byte, ByVal bTrue As Boolean, ByVal BitIndex As Byte)
             Dim iRes As Byte
             If (bTrue = True) Then  'True 
                 iRes = Math.Pow(2, BitIndex)
