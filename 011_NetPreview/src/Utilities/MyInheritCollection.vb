@@ -52,8 +52,7 @@ Namespace Utilities
         End Sub
 
         Public Overridable Sub InnerRemove(ByVal IntKey As Integer, ByVal ObjectName As String)
-            ' Only this name's entry is dropped. Positions stored for other names are not shifted
-            ' down.
+            ' This name's entry is dropped, and positions stored after it are shifted down by one.
             m_NameToIndex.CallBeforeRemove(ObjectName)
             Me.m_ObjectList.Remove(IntKey)
         End Sub

@@ -84,7 +84,15 @@ Namespace Utilities
         End Function
 
         Public Sub CallBeforeRemove(ByVal Name As String)
-            If m_NameList.ContainsKey(Name) Then m_NameList.Remove(Name)
+            If m_NameList.ContainsKey(Name) Then
+                Dim nRemovedAt As Integer = m_NameList.Item(Name).Index
+                m_NameList.Remove(Name)
+                For Each enumerator As KeyValuePair(Of String, CIndex) In m_NameList
+                    If enumerator.Value.Index > nRemovedAt Then
+                        enumerator.Value.Index = enumerator.Value.Index - 1
+                    End If
+                Next
+            End If
         End Sub
 
         Public Sub Clear()
