@@ -13,8 +13,8 @@ Namespace lbnGrouping
         Public ReadOnly Property SortedGroupList() As lbcSortedGroupList '清单本身并不排序，只是会提供排序结果  '排序后清单并不能导致它内部的先后改变
             Get
                 If m_SortedGroupList Is Nothing Then
-                    ' The sorted view copies the group references once, on first access, and is
-                    ' kept afterwards. GroupBy does not rebuild it.
+                    ' The sorted view copies the group references on first access and is kept
+                    ' until GroupBy discards it, so it is rebuilt here from the current groups.
                     m_SortedGroupList = New lbcSortedGroupList(Me, GroupList)
                 End If
                 Return m_SortedGroupList
@@ -57,6 +57,7 @@ Namespace lbnGrouping
             ' earlier ones. This property access also creates m_GroupList, which the loop below
             ' uses directly.
             GroupList.Clear() '分组时需要改变它
+            m_SortedGroupList = Nothing
             Dim i As Integer
             For i = 0 To m_DataTable.Rows.Count - 1
                 m_GroupList.AddDataRow(m_DataTable.Rows(i), GroupConfig)
