@@ -12,7 +12,8 @@ Namespace lbnGrouping
         Private m_Count As Integer = 0
         Public Function Count() As Integer '控件的清单内容数量随分组而变化，但控件内容组内次序由分组时第一属性决定（若第一属性相等则第二属性）
             ' The array stays Nothing if the group list was empty at construction, or after Clear.
-            ' Count and UBound then have no array to read.
+            ' Count then returns zero; UBound has no array to read.
+            If m_ArrObject Is Nothing Then Return 0
             Return m_ArrObject.GetLength(0)
         End Function
 
