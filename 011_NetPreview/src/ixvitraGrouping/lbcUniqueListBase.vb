@@ -50,9 +50,9 @@ Namespace lbnGrouping
         End Sub
 
         Public Sub Remove(ByVal nIndex As Integer)
-            ' This removes the key equal to the number's text, not the item at that position. For
-            ' example, Remove(0) removes the key "0".
-            m_KeyList.Remove(CStr(nIndex))
+            ' This removes the item at that position in key order. For
+            ' example, Remove(0) removes the first item.
+            m_KeyList.RemoveAt(nIndex)
         End Sub
 
     End Class
