@@ -71,7 +71,8 @@ Partial Class lbDrawerCtl
 
     ''' <summary>
     ''' A negative Delta scrolls down. Each notch moves 5 units, and the upper limit is Maximum - 5.
-    ''' Example: Maximum 100, Value 97 gives 102, which is clamped to 95. Nothing happens while VS
+    ''' Example: Maximum 100, Value 93 gives 98, which is clamped to 95; a Value already past 95 does
+    ''' not move down. Nothing happens while VS
     ''' is hidden.
     ''' </summary>
     Private Sub lbDrawer_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
@@ -83,7 +84,7 @@ Partial Class lbDrawerCtl
 
             lNewValue = VS.Value + 5
             If lNewValue > VS.Maximum - 5 Then
-                lNewValue = VS.Maximum - 5
+                lNewValue = Math.Max(VS.Value, VS.Maximum - 5)
             End If
             ' Value is assigned only on a real change, so ValueChanged does not fire for a no-op.
             If lNewValue <> VS.Value Then
