@@ -207,6 +207,7 @@ Public Class lbcPageSettings
         _MLeft = oPaper.MarginLeft
         _MTop = oPaper.MarginTop
         _MRight = oPaper.MarginRight
+        _Orientation = oPaper.Orientation
         Me._Paper.CopyFrom(oPaper)
     End Sub
 
@@ -290,11 +291,12 @@ Friend Class PageSettingConverter
                 ' The copy is built through the public setters, so each assignment follows the
                 ' setter rules and raises its own event on the new instance.
                 Dim cp As New lbcPageSettings
-                With _myPage
+                With CType(value, lbcPageSettings)
                     cp.PageUnit = .PageUnit
                     cp.PaperType = .PaperType
                     cp.Width = .Width
                     cp.Height = .Height
+                    cp.Orientation = .Orientation
                     cp.MarginLeft = .MarginLeft
                     cp.MarginRight = .MarginRight
                     cp.MarginBottom = .MarginBottom
@@ -310,7 +312,7 @@ Friend Class PageSettingConverter
     Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
         If destinationType Is GetType(System.String) AndAlso TypeOf value Is lbcPageSettings Then
             _myPage = CType(value, lbcPageSettings)
-            Return _myPage
+            Return _myPage.ToString()
         End If
         Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function
