@@ -260,6 +260,7 @@ Public Class ITextPDFDrawer
 
         Dim cr As Color = oStyle.LeftBorder.Color
         oContent.SetRGBColorStroke(cr.R, cr.G, cr.B)
+        oContent.SetLineWidth(oStyle.LeftBorder.Weight)
         oContent.RoundRectangle(rectF.X, rectF.Y, rectF.Width, rectF.Height, radius)
         oContent.Stroke()
         oContent = Nothing
@@ -278,7 +279,6 @@ Public Class ITextPDFDrawer
         oContent.SetRGBColorFill(cr.R, cr.G, cr.B)
         oContent.Rectangle(rectF.X, rectF.Y, rectF.Width, rectF.Height)
         oContent.Fill()
-        oContent.FillStroke()
 
         oContent = Nothing
     End Sub
@@ -295,7 +295,6 @@ Public Class ITextPDFDrawer
         oContent.SetRGBColorFill(cr.R, cr.G, cr.B)
         oContent.RoundRectangle(rectF.X, rectF.Y, rectF.Width, rectF.Height, radius)
         oContent.Fill()
-        oContent.FillStroke()
 
         oContent = Nothing
     End Sub
@@ -364,7 +363,6 @@ Public Class ITextPDFDrawer
             ' passed.
             oContent.Ellipse(rectF.X, rectF.Y, rectF.Right, rectF.Bottom)
             oContent.Fill()
-            oContent.FillStroke()
 
         End If
         ' The outline needs both a weight and a style. Either one set to None hides it.
@@ -397,6 +395,7 @@ Public Class ITextPDFDrawer
             oContent.SetLineWidth(bd.Weight)
             oContent.MoveTo(rectF.X, rectF.Y)
             oContent.LineTo(rectF.X, rectF.Bottom)
+            oContent.Stroke()
         End If
 
         bd = oStyle.TopBorder
@@ -406,6 +405,7 @@ Public Class ITextPDFDrawer
             oContent.SetLineWidth(bd.Weight)
             oContent.MoveTo(rectF.X, rectF.Y)
             oContent.LineTo(rectF.Right, rectF.Y)
+            oContent.Stroke()
         End If
 
         bd = oStyle.RightBorder
@@ -415,6 +415,7 @@ Public Class ITextPDFDrawer
             oContent.SetLineWidth(bd.Weight)
             oContent.MoveTo(rectF.Right, rectF.Y)
             oContent.LineTo(rectF.Right, rectF.Bottom)
+            oContent.Stroke()
         End If
 
         bd = oStyle.BottomBorder
@@ -424,9 +425,8 @@ Public Class ITextPDFDrawer
             oContent.SetLineWidth(bd.Weight)
             oContent.MoveTo(rectF.X, rectF.Bottom)
             oContent.LineTo(rectF.Right, rectF.Bottom)
+            oContent.Stroke()
         End If
-
-        oContent.Stroke()
 
         oContent = Nothing
     End Sub
@@ -479,6 +479,7 @@ Public Class ITextPDFDrawer
 
         oContent.Rectangle(rectF.X, rectF.Y, rectF.Width, rectF.Height)
         oContent.Clip()
+        oContent.NewPath()
 
         oContent = Nothing
 
