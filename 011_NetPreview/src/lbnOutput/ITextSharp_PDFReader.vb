@@ -39,6 +39,7 @@ Public Class ITextSharp_PDFReader
         ' The list is cleared first, so fields from an earlier read do not remain.
         oTxts.Clear()
         Dim reader As PdfReader = New PdfReader(Me.FileName)
+        Try
         Dim form As AcroFields = reader.AcroFields
         Dim oItem As KeyValuePair(Of String, AcroFields.Item)
         Dim sKey As String
@@ -68,6 +69,9 @@ Public Class ITextSharp_PDFReader
             Subject = ""
         End If
         Return oTxts
+        Finally
+            reader.Close()
+        End Try
     End Function
 
     Public Sub New(ByVal sFileName As String)
