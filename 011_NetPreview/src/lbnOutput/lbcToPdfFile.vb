@@ -70,13 +70,15 @@ Public Class lbcToPdfFile
         Me.DrawingPaper.SyncFrom_DocPaper(Me.ReportManager.Paper)
 
         Dim rect As New iTextSharp.text.Rectangle(0, 0, Me.DrawingPaper.PdfPageSize.Width, Me.DrawingPaper.PdfPageSize.Height)
+        Dim oStream As FileStream = Nothing
 
         Try
 
             m_document = New Document(rect)
 
             ' FileMode.Create overwrites an existing file with the same name.
-            m_PdfWriter = PdfWriter.GetInstance(m_document, New FileStream(FileName, FileMode.Create))
+            oStream = New FileStream(FileName, FileMode.Create)
+            m_PdfWriter = PdfWriter.GetInstance(m_document, oStream)
 
             m_PDFDrawer = New lbnOutput.IText.ITextPDFDrawer(Me.ReportManager, m_document, m_PdfWriter)
 
@@ -90,6 +92,7 @@ Public Class lbcToPdfFile
             Return True
         Catch oEx As Exception
             MsgBox(oEx.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            If Not oStream Is Nothing Then oStream.Close()
             m_document = Nothing
             Return False
 
