@@ -59,7 +59,7 @@ Public Class lbcToTextFile
         Catch ex As Exception
             ' Errors are shown in a message box.
             MsgBox(ex.Message)
-            Return True
+            Return False
         End Try
     End Function
 
