@@ -47,6 +47,7 @@ Namespace lbnReport.Shapes
                 oRgn = dr.ExtendedDrawing.SetClip(dr, rc)
                 MyBase.Draw(dr)
             Catch ex As System.Exception
+                Throw
             Finally
                 dr.ExtendedDrawing.RestoreClip(dr, oRgn)
             End Try
@@ -323,7 +324,6 @@ Namespace lbnReport.Shapes
         Public Function DrawFormField(ByVal sName As String, ByVal sText As String, ByVal rc As System.Drawing.RectangleF) As TFormField
             Dim oFormField = New TFormField(ReportManager, sName)
             oFormField.Outline.F_SetClientRect(rc)
-            ShapeList.Add(oFormField)
             ' Form field names must be unique in the report's name collection; a duplicate raises
             ' error 1006.
             If ReportManager.NameCollection.ContainsKey(sName) Then
@@ -331,6 +331,7 @@ Namespace lbnReport.Shapes
             Else
                 ReportManager.NameCollection.Add(sName, sText)
             End If
+            ShapeList.Add(oFormField)
             oFormField.Text = sText
             Return oFormField
         End Function
