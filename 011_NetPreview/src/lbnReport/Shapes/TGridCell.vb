@@ -29,7 +29,7 @@ Namespace lbnReport.Shapes
                 ' the number, not the token.
                 Dim nPage = Me.Parent.ReportManager.ReportData.PageCount
                 If InStr(m_Text, "@PageCount", CompareMethod.Text) > 0 Then
-                    m_Text = Replace(m_Text, "@PageCount", nPage)
+                    m_Text = Replace(m_Text, "@PageCount", nPage, 1, -1, CompareMethod.Text)
                 End If
             End If
         End Sub
