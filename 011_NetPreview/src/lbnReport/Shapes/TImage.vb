@@ -94,7 +94,7 @@ Namespace lbnReport.Shapes
 			MyBase.OnPaintOutline(dr)
 
 			Dim tHeight As Single = GetTitleHeight(dr)
-			If tHeight > 0 Then
+			If Len(Title) > 0 AndAlso tHeight > 0 Then
 				Dim rct As System.Drawing.RectangleF = OnGetRootRect()
 				Dim rct1 As System.Drawing.RectangleF
 
@@ -176,6 +176,7 @@ Namespace lbnReport.Shapes
 			End Get
 			Set(ByVal Value As String)
 				m_Title = Value
+				m_tmpTitleH = 0
 			End Set
 		End Property
 
@@ -185,6 +186,7 @@ Namespace lbnReport.Shapes
 			Dim ImageSize As Int32
 
 			m_Title = rd.ReadString()
+			m_tmpTitleH = 0
 			ImageSize = rd.ReadInt32()
 
 			Select Case ImageSize
