@@ -108,13 +108,13 @@ Public Class Style
 
   ''' <summary>
   ''' Flag bytes are rebuilt from which members exist just before writing, so they match the blocks
-  ''' that follow. m_Format must not be Nothing, since BinaryWriter.Write(String) throws on Nothing.
+  ''' that follow. A Nothing m_Format is written as an empty string, since BinaryWriter.Write(String) throws on Nothing.
   ''' </summary>
   Public Sub Write(ByVal wt As BinaryWriter) Implements IReadWrite.Write
     wt.Write(m_ForeColor.ToArgb)
     wt.Write(m_Type1)
     wt.Write(m_Type2)
-    wt.Write(m_Format)
+    wt.Write(If(m_Format, String.Empty))
 
     SetBitValue(m_OtherStatus, Not m_Font Is Nothing, 1)
     SetBitValue(m_OtherStatus, Not m_Alignment Is Nothing, 2)
@@ -272,7 +272,7 @@ Public Class Style
   End Property
 
   Private Function GetDefInterior() As Interior
-    If Not Me Is _ReportManager.Style AndAlso Not _ReportManager.Style.Interior Is Nothing Then Return _ReportManager.Style.Interior
+    If Not Me Is _ReportManager.Style AndAlso Not _ReportManager.Style.m_Interior Is Nothing Then Return _ReportManager.Style.m_Interior
     Return DefaultInterior
   End Function
 
