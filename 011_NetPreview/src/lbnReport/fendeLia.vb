@@ -177,7 +177,7 @@ Public Class fendeLia
             ' An equal value returns with no event.
             If m_PaperType = Value Then Exit Property
             m_PaperType = Value
-            SetPaper(Value, PageUnit, New SizeF(m_WidthOnMM, m_HeightOnMM), Orientation)
+            SetPaper(Value, PageUnit, New SizeF(m_Width, m_Height), Orientation)
         End Set
     End Property
 
@@ -187,7 +187,7 @@ Public Class fendeLia
         End Get
         Set(ByVal Value As lbePageUnit)
             If m_PageUnit = Value Then Exit Property
-            SetPaper(PaperType, Value, PageSize, Orientation)
+            SetPaper(PaperType, Value, New SizeF(ConvertUserX(m_Width, m_PageUnit, Value), ConvertUserY(m_Height, m_PageUnit, Value)), Orientation)
             m_PageUnit = Value
         End Set
     End Property
@@ -344,8 +344,8 @@ Public Class fendeLia
                 m_WidthOnMM = 297
                 m_HeightOnMM = 420
             Case lbePaperType.ptLegal
-                m_WidthOnMM = 297
-                m_HeightOnMM = 420
+                m_WidthOnMM = 215.9F
+                m_HeightOnMM = 355.6F
             Case lbePaperType.ptA4
                 m_WidthOnMM = 210
                 m_HeightOnMM = 297
@@ -359,8 +359,8 @@ Public Class fendeLia
                 m_WidthOnMM = To_mmX(newPageSize.Width, newPageUnit)
                 m_HeightOnMM = To_mmY(newPageSize.Height, newPageUnit)
             Case lbePaperType.ptExecutive
-                m_WidthOnMM = 210
-                m_HeightOnMM = 297
+                m_WidthOnMM = 184.15F
+                m_HeightOnMM = 266.7F
         End Select
         'ap_Width height中是存放相对Page.Unit的值
         If newPaperType = lbePaperType.ptCustom Then
@@ -462,7 +462,7 @@ Public Class fendeLia
             Case lbePageUnit.smPixel
                 SngY = Y 'mm
             Case lbePageUnit.smTwip
-                SngY = Y
+                SngY = CSng(Y / C_TwipPerCM * 10.0) 'mm. Twip->CM->MM
             Case lbePageUnit.smFont
                 SngY = CSng(Y / DpiY * C_CmPerInch * 10.0) 'mm
             Case lbePageUnit.smDpi
@@ -495,7 +495,7 @@ Public Class fendeLia
             Case lbePageUnit.smPixel
                 SngPsrX = fMMX 'main Printer_Paper unit=Pixel
             Case lbePageUnit.smTwip
-                SngPsrX = fMMX
+                SngPsrX = CSng(fMMX / 10.0 * C_TwipPerCM)
             Case lbePageUnit.smFont
                 SngPsrX = CSng(fMMX / 10.0 / 2.54F * DpiX) 'mm/CM/InchX-> Font
             Case lbePageUnit.smDpi
@@ -528,7 +528,7 @@ Public Class fendeLia
             Case lbePageUnit.smPixel
                 SngPsrY = fMMY 'main Printer_Paper unit=Pixel
             Case lbePageUnit.smTwip
-                SngPsrY = fMMY
+                SngPsrY = CSng(fMMY / 10.0 * C_TwipPerCM)
             Case lbePageUnit.smFont
                 SngPsrY = CSng(fMMY / 10.0 / 2.54F * DpiY) 'mm/CM/InchY-> Font
             Case lbePageUnit.smDpi
@@ -588,6 +588,7 @@ Public Class lbcPrinterPaper
                 DpiX = 72
                 DpiY = 72
         End Select
+        SetPaper(PaperType, PageUnit, New SizeF(ToUserX(WidthOnMM, PageUnit), ToUserY(HeightOnMM, PageUnit)), Orientation)
     End Sub
 End Class
 
