@@ -344,7 +344,7 @@ Public Class lbcColumn
             m_VIndent = .VIndent
             m_ColFormat = .ColFormat
             m_ColBorder = .ColBorder
-            m_Width = .Width
+            m_Width = .m_Width
             m_Visible = .Visible
             m_TBFieldName = .TBFieldName
             m_Value = .Value
@@ -360,7 +360,7 @@ Public Class lbcColumn
             ' These go through the properties, so ColFormat is parsed again and can replace the
             ' width copied above. The style is copied last, so the source's alignment and borders
             ' take precedence.
-            Width = .Width
+            Width = .m_Width
             OffsetX = .OffsetX
             OffsetY = .OffsetY
             HIndent = .HIndent
