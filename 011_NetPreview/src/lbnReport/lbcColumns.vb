@@ -159,6 +159,7 @@ Public Class lbcColumns
         Me.Clear()
         Me.ColsFormat = sColsFormat
         Me.ColsBorder = sColsBorder
+        Return Me
     End Function
 
     Public Function CreateColumn(ByVal sName As String,
@@ -241,7 +242,7 @@ Public Class lbcColumns
 
     Public Function VisibleCount() As Integer
         Dim I As Integer, nCount As Integer
-        ' The hidden flag is refreshed only by F_CheckHiddenColumn and CopyFrom; after changing
+        ' The hidden flag is refreshed only by F_CheckHiddenColumn, CopyFrom and Read; after changing
         ' Visible it must be called again, or every column is counted as visible.
         If Not Me.m_ExistHiddenColumn Then
             Return Me.Count
@@ -295,6 +296,7 @@ Public Class lbcColumns
 
         Dim nCount As Integer, oColumn As lbcColumn
         oColumn = Me.Add(oDataColumn.ColumnName, oDataColumn.Caption, oColFormat.ColFormat, oColFormat.ColBorder)
+        If oColumn Is Nothing Then Return Nothing
         oColumn.CopyFrom(oColFormat)
         Return oColumn
     End Function
@@ -417,9 +419,18 @@ Public Class lbcColumns
     End Sub
 
     Public Sub UpdateColsFormatBorder()
-        ' GetColsFormat and GetColsBorder leave hidden columns out, so part N of these strings is
-        ' the Nth visible column's setting and is applied to column N.
-        lbcColumns.GenerateColumns(Me, Me.GetColsFormat, Me.GetColsBorder)
+        ' Part N of these strings is column N's own setting, hidden columns included, and is
+        ' applied to column N.
+        Dim sFormat As String = "", sBorder As String = "", I As Integer
+        For I = 0 To Me.Count - 1
+            If I > 0 Then
+                sFormat &= "|"
+                sBorder &= "|"
+            End If
+            sFormat &= Me(I).ColFormat
+            sBorder &= Me(I).ColBorder
+        Next
+        lbcColumns.GenerateColumns(Me, sFormat, sBorder)
     End Sub
 
     Public Sub AllocColumns()
@@ -986,6 +997,7 @@ Public Class lbcColumns
             ' A column whose name is already present is dropped by Add.
             Me.Add(oColumn)
         Next
+        F_CheckHiddenColumn()
 
     End Sub
 
