@@ -55,6 +55,7 @@ Public MustInherit Class lbcDrawerBase
     ''' </summary>
     Protected m_oldClip As Region
     Public Sub SetClipUserCoord(ByVal e As Graph.DrawerArgs, ByVal tClipRect As RectangleF)
+        If m_oldClip IsNot Nothing Then m_oldClip.Dispose()
         m_oldClip = e.Graphics.Clip
         ' Both rectangles are in user coordinates. The result is shifted by the scroll offset but
         ' not zoomed.
@@ -63,6 +64,7 @@ Public MustInherit Class lbcDrawerBase
     End Sub
 
     Public Sub SetClipSystemCoord(ByVal e As Graph.DrawerArgs, ByVal tClipRect As RectangleF)
+        If m_oldClip IsNot Nothing Then m_oldClip.Dispose()
         m_oldClip = e.Graphics.Clip
         e.Graphics.SetClip(tClipRect)
     End Sub
@@ -378,6 +380,7 @@ Public MustInherit Class lbcDrawerBase
         dr.ExGraphics.DrawPath(pn, textPath)
         pn.Dispose()
         pn = Nothing
+        If textPath IsNot Nothing Then textPath.Dispose()
 
     End Sub
 #End Region
