@@ -239,6 +239,7 @@ Public Class lbcEvent
     m_BufferSize = rd.ReadInt32
     If m_BufferSize > 0 Then
       m_Buffer = ReadBufferBytes(rd, m_BufferSize)
+      m_BufferSize = m_Buffer.Length
     End If
   End Sub
 
