@@ -126,8 +126,8 @@ Namespace lbnReport
                     sFrom = AddNC(TextOfValueFrom)
                     sTo = AddNC(TextOfValueTo)
                 Case lbeParamValType.VTNumeric
-                    sFrom = CType(NZN(ValueFrom), String)
-                    sTo = CType(NZN(ValueTo), String)
+                    sFrom = Convert.ToString(NZN(ValueFrom), System.Globalization.CultureInfo.InvariantCulture)
+                    sTo = Convert.ToString(NZN(ValueTo), System.Globalization.CultureInfo.InvariantCulture)
                 Case lbeParamValType.VTDateTime
                     sFrom = AddC(TextOfValueFrom)
                     sTo = AddC(TextOfValueTo)
@@ -150,7 +150,7 @@ Namespace lbnReport
                     Case lbeParamValType.VTString
                         Return AddNC(TextOfValueFrom)
                     Case lbeParamValType.VTNumeric
-                        Return CType(NZN(ValueFrom), String)
+                        Return Convert.ToString(NZN(ValueFrom), System.Globalization.CultureInfo.InvariantCulture)
                     Case lbeParamValType.VTDateTime
                         Return AddC(TextOfValueFrom)
                     Case lbeParamValType.VTYesNo
@@ -166,7 +166,7 @@ Namespace lbnReport
                     Case lbeParamValType.VTString
                         Return AddNC(TextOfValueTo)
                     Case lbeParamValType.VTNumeric
-                        Return CType(NZN(ValueTo), String)
+                        Return Convert.ToString(NZN(ValueTo), System.Globalization.CultureInfo.InvariantCulture)
                     Case lbeParamValType.VTDateTime
                         Return AddC(TextOfValueTo)
                     Case lbeParamValType.VTYesNo
