@@ -65,7 +65,7 @@ Partial Public Class lbcReportData
         End Get
         Set(ByVal Value As Boolean)
             '设定是否空格表示
-            m_VisibleOfMarginLines = True
+            m_VisibleOfMarginLines = Value
         End Set
     End Property
     Public ReadOnly Property Parameters() As lbcParameters
@@ -512,11 +512,11 @@ Error_Handle:
         End With
     End Sub
     Private Sub pDoUserFuncs(ByRef oCell As lbnReport.lbcCellType)
-        ' InStr follows Option Compare Text and ignores case, but Replace below is binary and
-        ' case-sensitive. Only the exact "@PageCount" is replaced, every occurrence. For example,
+        ' InStr follows Option Compare Text and ignores case, and so does Replace below. Every
+        ' "@PageCount", in any letter case, is replaced. For example,
         ' "Page 3 of @PageCount" with 12 pages becomes "Page 3 of 12".
         If InStr(oCell.Text, "@PageCount") > 0 Then
-            oCell.Text = Replace(oCell.Text, "@PageCount", m_PageIndexes.PageCount, 1, -1, CompareMethod.Binary)
+            oCell.Text = Replace(oCell.Text, "@PageCount", m_PageIndexes.PageCount, 1, -1, CompareMethod.Text)
         End If
     End Sub
     ''' <summary>
