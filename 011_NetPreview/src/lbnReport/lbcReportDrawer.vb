@@ -291,7 +291,6 @@ Namespace lbnReport
         Public Function DrawFormField(ByVal sName As String, ByVal sText As String, ByVal rc As RectangleF) As Shapes.TFormField
             Dim oItem As Shapes.TFormField = New Shapes.TFormField(ReportManager, sName)
             oItem.Outline.F_SetClientRect(Paper.ToSysRect(rc))
-            CurPage.ShapeList.Add(oItem, -1)
             ' Form field names must be unique within the manager's NameCollection. A repeated name
             ' raises error 1006.
             If ReportManager.NameCollection.ContainsKey(sName) Then
@@ -299,6 +298,7 @@ Namespace lbnReport
             Else
                 ReportManager.NameCollection.Add(sName, sText)
             End If
+            CurPage.ShapeList.Add(oItem, -1)
             oItem.Text = sText
             DrawFormField = oItem
         End Function
@@ -642,8 +642,8 @@ Namespace lbnReport
             End With
             With Paper
                 DrawMultiLines = New Shapes.TGridRow(ReportManager)
-                DrawMultiLines.Left = CurrentX
-                DrawMultiLines.Top = Y
+                DrawMultiLines.Left = Paper.ToSysX(CurrentX)
+                DrawMultiLines.Top = Paper.ToSysY(Y)
                 DrawMultiLines.Height = nHeight
                 ' Only lbcColumns and lbcRange are handled. For any other type the function
                 ' returns Nothing and adds nothing to the page.
