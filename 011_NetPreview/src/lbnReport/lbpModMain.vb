@@ -183,7 +183,7 @@ Public Class lbcRange
                     'Bat dau dua Column tu Start-End vao lbcRange
                     If bError Then Continue For
                     For j As Integer = nStartIndex To nEndIndex
-                        AddColumn(m_Columns(j))
+                        AddColumn(j)
                     Next j
                 Else
                     ' An out-of-range index or an unknown name is skipped without error. Pieces
