@@ -16,6 +16,7 @@ Public Class frmUpgrade
     Private m_RegistryRecord As CRegistryTbl.CRegistryRecord
     Private m_RegistryNotExist As Boolean = False
     Private m_DBChangeHistoryTbl As CDBChangeHistoryTbl
+    Private m_DBUpgraded As Boolean = False
 
     Private m_Logs As lbDataAccessHelper.lbnDB.CLogs
 
@@ -37,10 +38,12 @@ Public Class frmUpgrade
                 If Not m_ClientApp.ConnectByRegistry(g_App, m_RegistryRecord, g_UpgradeInfo.ConnectionString) Then
                     BackgroundWorker1.ReportProgress(0, "不能连接到数据库")
                     System.Threading.Thread.Sleep(10000)
+                    Throw New ApplicationException("不能连接到数据库")
                 End If
             Catch ex As Exception
-
+                m_ClientApp = Nothing
                 BackgroundWorker1.ReportProgress(0, ex.Message)
+                Throw
             End Try
 
         End If
@@ -74,7 +77,7 @@ Public Class frmUpgrade
         End If
         sFullClientFileName = SafePath(sPath) & sAppFile
         If IO.File.Exists(sFullClientFileName) Then
-            Shell(sFullClientFileName, vbNormalFocus)
+            Shell("""" & sFullClientFileName & """", vbNormalFocus)
             '运行客户端应用程序
         End If
     End Sub
@@ -186,7 +189,7 @@ Public Class frmUpgrade
 
     Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim sSeperator As String = ";"
-        On Error Resume Next
+        If Not m_DBUpgraded Then
         With m_VersionHeaderRecord
             If .UpdDatabaseObject > 0 Then
                 '需要更新数据库对象
@@ -223,9 +226,9 @@ Public Class frmUpgrade
                         If Len(.CmdsForFirebird) > 0 Then
                             Dim asCmds() As String = Split(.CmdsForFirebird, sSeperator)
                             For i = 0 To asCmds.GetUpperBound(0)
-                                asCmds(i) = Trim(asCmds(i)) & sSeperator
+                                asCmds(i) = Trim(asCmds(i))
                                 If Len(asCmds(i)) > 0 Then
-                                    OnExecSql(pGetClientApp(), asCmds(i))
+                                    OnExecSql(pGetClientApp(), asCmds(i) & sSeperator)
                                 End If
                             Next
                             BackgroundWorker1.ReportProgress(0, "Updating Other Info...")
@@ -283,6 +286,8 @@ Public Class frmUpgrade
                 System.Threading.Thread.Sleep(1000)
             End If
         End With
+            m_DBUpgraded = True
+        End If
 
         Dim iUBound As Integer = m_VersionDetailTbl.Rows.UBound
         Dim oVersionDetailRecord As CVersionDetailTbl.CVersionDetailRecord
@@ -293,9 +298,9 @@ Public Class frmUpgrade
             Dim oFileObj As CVersionFile = New CVersionFile(oVersionDetailRecord)
             If oFileObj.DoBackup(m_BackupLDate) Then
                 oFileObj.WriteToClintAppPath()
+                m_DownLoadCount = m_DownLoadCount + 1
             End If
             BackgroundWorker1.ReportProgress(iRowIdx + 1, oVersionDetailRecord)
-            m_DownLoadCount = m_DownLoadCount + 1
             If m_Stop Then
                 m_CurDownIdx = iRowIdx + 1
                 Exit For
@@ -332,7 +337,7 @@ Public Class frmUpgrade
 
         End Try
 
-        If m_DownLoadCount >= m_VersionDetailTbl.Rows.Count Then
+        If e.Error Is Nothing AndAlso m_DownLoadCount >= m_VersionDetailTbl.Rows.Count Then
             lblStatus.Text = "升级完成！"
             g_UpgradeInfo.SaveToFile()
             Call MsgBox(lblStatus.Text, MsgBoxStyle.Exclamation, "升级完成,请重新运行会员管理系统！")
