@@ -51,7 +51,7 @@ Public Class lbcDB_Firebird
 
         Dim arrRet() As Byte
 
-        arrRet = ms.GetBuffer()
+        arrRet = ms.ToArray()
 
         ms.Close()
         mTemp.Close()
@@ -122,9 +122,10 @@ Public Class lbcDB_Firebird
             End If
 
             ' Raised even when no transaction was open or when it was rolled back. Exceptions
-            ' from commit, rollback or the event are swallowed.
+            ' from commit, rollback or the event are passed on to the caller.
             OnDBCommitTransaction()
         Catch ex As Exception
+            Throw
         Finally
             ' The state is always reset, so the next BeginTransaction starts a new
             ' transaction.
@@ -260,6 +261,7 @@ Public Class lbcDB_Firebird
             Next
 
             nRowsAffected = myCommand.ExecuteNonQuery()
+            myCommand.Dispose()
         Catch exLoadSource As Exception
             ' Failures are recorded as code 3 and 0 is returned. They are not thrown.
             Errors.Add(3, "lbcDB.ExecProc()", exLoadSource.Message)
@@ -349,6 +351,8 @@ Public Class lbcDB_Firebird
             Dim selectDA As FbDataAdapter = New FbDataAdapter(myCommand)
 
             selectDA.Fill(selectDS)
+            selectDA.Dispose()
+            myCommand.Dispose()
         Catch exLoadSource As Exception
             ' Nothing on failure, with the error recorded as code 1.
             selectDS = Nothing
@@ -415,6 +419,7 @@ Public Class lbcDB_Firebird
             Next
 
             nRowsAffected = myCommand.ExecuteNonQuery()
+            myCommand.Dispose()
         Catch exLoadSource As Exception
             Errors.Add(3, "lbcDB.NonQuery()", exLoadSource.Message)
             If DisplayErrorMsgBox Then
@@ -459,11 +464,12 @@ Public Class lbcDB_Firebird
 
             If Not Parameters Is Nothing Then
                 For i As Integer = 0 To Parameters.Length - 1
-                    myCommand.Parameters.Add(Parameters(i))
+                    myCommand.Parameters.AddWithValue(Parameters(i).ParameterName, Parameters(i).Value)
                 Next
             End If
 
             nRowsAffected = myCommand.ExecuteNonQuery()
+            myCommand.Dispose()
         Catch exLoadSource As Exception
             Errors.Add(2, "lbcDB.NonQuery()", exLoadSource.Message)
             If DisplayErrorMsgBox Then
@@ -510,7 +516,11 @@ Public Class lbcDB_Firebird
         ' A missing ConnectInfo leaves the connection string unchanged.
         If oConnInfo Is Nothing Then Return
         With oConnInfo
-            GenConnectString(.ServerName, .UserID, .Pwd, .InitDatabase)
+            If String.IsNullOrEmpty(.InitDatabase) Then
+                GenConnectString(.ServerName, .UserID, .Pwd)
+            Else
+                GenConnectString(.ServerName, .UserID, .Pwd, .InitDatabase)
+            End If
         End With
     End Sub
     Public Overrides Sub GenConnectString(ByVal sAccessDBFileName As String, ByVal UserID As String, ByVal Pwd As String)
@@ -560,9 +570,13 @@ Public Class lbcDB_Firebird
     End Sub
 
     Public Overrides Sub GenODBCConnString(ByVal ODBCName As String, ByVal UserID As String, ByVal Pwd As String)
-        ' The connection string is built by plain concatenation, not through
-        ' FbConnectionStringBuilder.
-        m_ConnectString = "Data Source=" & ODBCName & ";User ID=" & UserID & ";Password=" & Pwd
+        ' The connection string is built through FbConnectionStringBuilder, which quotes
+        ' the values.
+        Dim k As FbConnectionStringBuilder = New FbConnectionStringBuilder
+        k.DataSource = ODBCName
+        k.UserID = UserID
+        k.Password = Pwd
+        m_ConnectString = k.ConnectionString
         With ConnectInfo
             .ServerName = ODBCName
             .UserID = UserID
@@ -705,7 +719,7 @@ Public Class lbcDB_SqlCompress
 
         Dim arrRet() As Byte
 
-        arrRet = ms.GetBuffer()
+        arrRet = ms.ToArray()
 
         ms.Close()
         mTemp.Close()
