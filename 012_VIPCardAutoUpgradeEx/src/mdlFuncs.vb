@@ -93,6 +93,7 @@ Module mdlFuncs
             Case Else
                 Return IEStockCode
         End Select
+        If Not bValid Then Return IEStockCode
 
         For i = 1 To Len(sCode)
             Dim ch As String = UCase(Mid(sCode, i, 1))
