@@ -75,7 +75,8 @@ Partial Public Class frmMemberInvest
 
     ''' <summary>
     ''' The form has KeyPreview set, so these keys reach here before the focused control. The
-    ''' handlers are called directly, so F2 and F3 act even while their buttons are disabled.
+    ''' handlers are called directly, so F2 acts even while its button is disabled; F3 is ignored
+    ''' once the inputs are locked after a sale.
     ''' </summary>
     Private Sub frmMemberStoreValue_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim nKeyCode As Keys = e.KeyCode
@@ -84,7 +85,7 @@ Partial Public Class frmMemberInvest
         ElseIf nKeyCode = Keys.F2 Then
             btnPrint_Click(sender, e)
         ElseIf nKeyCode = Keys.F3 Then
-            btnStore_Click(sender, e)
+            If Not m_IsStoppedState Then btnStore_Click(sender, e)
         ElseIf nKeyCode = Keys.Escape Then
             btnExit_Click(sender, e)
         End If
@@ -130,9 +131,11 @@ Partial Public Class frmMemberInvest
                 If Not pGetCard() Then CreateEmptySalesOrder(0, True)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         Finally
             ' EndTask is in Finally so the task is closed even when loading fails. Load errors are
-            ' swallowed, and the form still opens.
+            ' shown, and the form is then closed.
             g_App.DB.EndTask()
         End Try
 
