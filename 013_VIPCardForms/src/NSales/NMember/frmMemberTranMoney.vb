@@ -67,7 +67,8 @@ Public Class frmMemberTranMoney
         Me.txtStoredScore.Enabled = False
     End Sub
     Private Function pGetCard() As Boolean
-        With New frmGetMemberRecord()
+        Using oGetForm As New frmGetMemberRecord()
+        With oGetForm
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Created once and reused when the card is read again.
                 If m_MemberTbl Is Nothing Then
@@ -84,6 +85,7 @@ Public Class frmMemberTranMoney
                 Return False
             End If
         End With
+        End Using
     End Function
 
     Private Sub txtStoredValue_EditorValidating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtStoredValue.EditorValidating
