@@ -46,6 +46,8 @@ Public Class frmMemberUpgradeOp
         End With
         Dim bs As TBatchSubmit = New TBatchSubmit(g_App)
         bs.Add(StoredValHistoryRecord)
+        Dim oOldGradeID = m_Memberrecord.MemberGradeID
+        Dim dOldModifyDate = m_Memberrecord.Modify_Date
         m_Memberrecord.MemberGradeID = oUpgradeRecord.MemberGradeIDAfter
         m_Memberrecord.Modify_Date = Now()
         ' History row, grade change and balance update share one transaction; failures are
@@ -58,7 +60,12 @@ Public Class frmMemberUpgradeOp
 
         If m_MemberUpgradeTbl.DB.Errors.Count > 0 Then
             m_MemberUpgradeTbl.DB.RollbackTransaction()
+            m_Memberrecord.MemberGradeID = oOldGradeID
+            m_Memberrecord.Modify_Date = dOldModifyDate
+            m_Memberrecord.MemberDataRecord.IncreaseData.Clear()
             m_MemberUpgradeTbl.DB.DisplayErrorMsgIfExist()
+            ' The balances may already have been changed in memory; they are read back.
+            m_Memberrecord.MemberDataRecord.GetDetail()
             Exit Sub
         End If
         m_MemberUpgradeTbl.DB.CommitTransaction()
@@ -97,7 +104,9 @@ Public Class frmMemberUpgradeOp
     Private Sub frmMemberChgShop_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         m_Memberrecord.Table.EndUpdating()
         '存储窗体尺寸及控件值
-        m_FormSetting.StoreLastValues()
+        If m_FormSetting IsNot Nothing Then
+            m_FormSetting.StoreLastValues()
+        End If
     End Sub
 
     Private Sub frmMemberUpgradeOp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
