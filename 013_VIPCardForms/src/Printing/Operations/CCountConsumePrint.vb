@@ -27,7 +27,7 @@ Namespace Printing.Operations
                 Dim oFormat_Count As lbcColumnFormat = New lbcColumnFormat(lbeColumnDataType.Money, ">2/10", "000000")
                 .Columns.Add("ProductName", "产品名称", oFormat_Name)
                 .Columns.Add("UnitPrice", "单价", oFormat_Money)
-                .Columns.Add("QtyOrdered", "数量", oFormat_Money)
+                .Columns.Add("QtyOrdered", "数量", oFormat_Qty)
                 .Columns.Add("QtyShipped", "剰余次数", oFormat_Count)
             End With
         End Sub
