@@ -124,6 +124,10 @@ Namespace Printing.Operations
                         ' This reuses the factor table for one extra row after the factors.
                         oColms(0).Value = "提成值"
                         oColms(1).Value = odetailrcd.MentionMoney
+                        oColms(2).Value = ""
+                        oColms(3).Value = ""
+                        oColms(4).Value = ""
+                        oColms(5).Value = ""
                         oColms.Print(lbePrintOption.DetailOnly)
                         ' Both formula texts span the full width, one table each.
                         vp.Drawer.AddTable(oFormula.ProductCalcFactors.GetDiscountCalcFormulaDesc, "<1/1", "000000")
