@@ -88,7 +88,11 @@ Public Class RptNewMemberQty
         ' bar that was clicked.
         Dim rpt As New RptShopMemberQty(CInt(TxtToNum(eItem.Key)), m_Period)
         ofrm = New frmCommonPrint(rpt)
-        ofrm.ShowDialog()
+        Try
+            ofrm.ShowDialog()
+        Finally
+            ofrm.Dispose()
+        End Try
     End Sub
 End Class
 
