@@ -40,7 +40,7 @@ Public Class lbcDB_Sql
     ''' <summary>
     ''' Commits only if no error was collected since BeginTransaction, otherwise rolls back. The
     ''' data methods skip Errors.Clear while transacting, so an earlier failure still counts here.
-    ''' If Commit or Rollback throws, the exception stops here, the event is not raised, and the
+    ''' If Commit or Rollback throws, the exception goes on to the caller, the event is not raised, and the
     ''' state is still reset in Finally.
     ''' </summary>
     Public Overrides Sub CommitTransaction()
@@ -56,6 +56,7 @@ Public Class lbcDB_Sql
             End If
             OnDBCommitTransaction()
         Catch ex As Exception
+            Throw
         Finally
             m_isTransacting = False
             m_SqlTransaction = Nothing
@@ -161,7 +162,7 @@ Public Class lbcDB_Sql
             ' With no values passed, the ParamArray is empty, GetUpperBound is -1 and the loop
             ' does not run.
             For i = 0 To ParameterValues.GetUpperBound(0)
-                oCmd.Parameters(i).Value = ParameterValues(i)
+                oCmd.Parameters(i + 1).Value = ParameterValues(i)
             Next
             ' Stays 0 when the call fails, so check Errors rather than the count.
             lResult = oCmd.ExecuteNonQuery()
@@ -205,7 +206,7 @@ Public Class lbcDB_Sql
             oCmd.CommandType = CommandType.StoredProcedure
             SqlCommandBuilder.DeriveParameters(oCmd)
             For i = 0 To ParameterValues.GetUpperBound(0)
-                oCmd.Parameters(i).Value = ParameterValues(i)
+                oCmd.Parameters(i + 1).Value = ParameterValues(i)
             Next
             Dim oDataAdapter As New SqlDataAdapter(oCmd)
             oDataAdapter.Fill(oDataSet)
@@ -310,7 +311,7 @@ Public Class lbcDB_Sql
             oCmd.CommandType = CommandType.StoredProcedure
             SqlCommandBuilder.DeriveParameters(oCmd)
             For i = 0 To ParameterValues.GetUpperBound(0)
-                oCmd.Parameters(i).Value = ParameterValues(i)
+                oCmd.Parameters(i + 1).Value = ParameterValues(i)
             Next
             lResult = oCmd.ExecuteNonQuery()
         Catch ex As Exception
