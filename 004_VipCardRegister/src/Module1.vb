@@ -4,7 +4,7 @@ Module Module1
         Dim p, s, str As String
         p = "YOUR_DB_PASSWORD"
         ' Trailing space separates path from arguments.
-        s = "C:\Program Files\Firebird\Firebird_2_5\bin\gsec.exe "
+        s = """C:\Program Files\Firebird\Firebird_2_5\bin\gsec.exe"" "
         str = "-user sysdba -pass masterkey -mo sysdba -pw " & p
         ' Does not wait for completion.
         Call Shell(s & str, vbMinimizedFocus)
