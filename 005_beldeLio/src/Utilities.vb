@@ -343,7 +343,7 @@ End Namespace
             End Set
         End Property
 
-        Public Shared Sub SetBitValue(ByVal BitValue As Byte, ByVal bTrue As Boolean, ByVal BitIndex As Byte)
+        Public Shared Sub SetBitValue(ByRef BitValue As Byte, ByVal bTrue As Boolean, ByVal BitIndex As Byte)
             Dim b As Byte
             If bTrue Then
                 b = Math.Pow(2, BitIndex)
