@@ -304,6 +304,7 @@ Module mdlFuncs
                             '*--------------------------------------------------------------------------------------
                             bFoundOne = False
                             bInner = False
+                            sKeyWord = ""
                             bInserted = True
                             Exit For
                         End If
