@@ -161,6 +161,7 @@ Partial Public Class ToolTesting
         If m_NetPagesCtl Is Nothing = False Then
             Dim ofrmPageInfo As New frmPagesInfo(Me.m_NetPagesCtl)
             ofrmPageInfo.ShowDialog()
+            ofrmPageInfo.Dispose()
         End If
     End Sub
 
@@ -169,6 +170,7 @@ Partial Public Class ToolTesting
             Dim ofrmExportOption As New frmExportOption(Me.NetPagesCtl, NetRptExportType.PdfFile, NetRptPrintOption.AllOpenedPages)
             If ofrmExportOption.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             End If
+            ofrmExportOption.Dispose()
         End If
     End Sub
 
@@ -177,6 +179,7 @@ Partial Public Class ToolTesting
             Dim ofrmExportOption As New frmExportOption(Me.NetPagesCtl, NetRptExportType.ImageFile, NetRptPrintOption.AllOpenedPages)
             If ofrmExportOption.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             End If
+            ofrmExportOption.Dispose()
         End If
     End Sub
 
