@@ -175,7 +175,9 @@ Namespace lbDrawEngine.elriRel
 			Dim pPoints() As PointF
 			Dim gp As New GraphicsPath
 			Dim ft As Font = oSysFont
-			gp.AddString(s, ft.FontFamily, ft.Style, ft.Size, New PointF(rc.Left, rc.Top), New StringFormat())
+			Dim sf As New StringFormat()
+			gp.AddString(s, ft.FontFamily, ft.Style, ft.Size, New PointF(rc.Left, rc.Top), sf)
+			sf.Dispose()
 			pBounds = gp.GetBounds
 
 			Dim pts(2) As PointF
@@ -186,7 +188,9 @@ Namespace lbDrawEngine.elriRel
 			pPoints = pts
 
 			Try
-				gp.Transform(New Matrix(pBounds, pPoints))
+				Using m As New Matrix(pBounds, pPoints)
+					gp.Transform(m)
+				End Using
 
 			Catch
 				'do nothing...
@@ -377,6 +381,7 @@ Namespace lbDrawEngine.elriRel
 		Public Sub DrawRoundedRectangle(ByVal tPen As Pen, ByVal rect As RectangleF, ByVal radius As Single)
 			Dim pth As GraphicsPath = GenerateRoundedRectangle(rect, radius)
 			DrawPath(tPen, pth)
+			pth.Dispose()
 		End Sub
 
 		Public Sub FillRoundedRectangle(ByVal brush As Brush, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal radius As Single)
@@ -388,6 +393,7 @@ Namespace lbDrawEngine.elriRel
 		Public Sub FillRoundedRectangle(ByVal brush As Brush, ByVal rect As RectangleF, ByVal radius As Integer)
 			Dim pth As GraphicsPath = GenerateRoundedRectangle(rect, radius)
 			FillPath(brush, pth)
+			pth.Dispose()
 		End Sub
 
 		''' <summary>
@@ -495,11 +501,15 @@ Namespace lbDrawEngine.elriRel
 
 		Public Sub DrawIcon(ByVal oIcon As Icon, ByVal imgRect As RectangleF)
 			' ToBitmap makes a new Bitmap on every call.
-			DrawImage(oIcon.ToBitmap(), imgRect)
+			Using bmp As Bitmap = oIcon.ToBitmap()
+				DrawImage(bmp, imgRect)
+			End Using
 		End Sub
 
 		Public Sub DrawIcon(ByVal oIcon As Icon, ByVal imgRect As RectangleF, ByVal AutoSizeImage As Boolean)
-			DrawImage(oIcon.ToBitmap(), imgRect, AutoSizeImage)
+			Using bmp As Bitmap = oIcon.ToBitmap()
+				DrawImage(bmp, imgRect, AutoSizeImage)
+			End Using
 		End Sub
 
 		Public Function MeasureString(ByVal sText As String, ByVal oStyle As Style) As SizeF
@@ -530,12 +540,15 @@ Namespace lbDrawEngine.elriRel
 				Dim fontFamily As FontFamily = New FontFamily(font.Name)
 				Dim format As StringFormat = New StringFormat()
 				path.AddString(sText, fontFamily, 0, font.Size, pt, format)
+				fontFamily.Dispose()
+				format.Dispose()
 
 
 				Dim p As Pen
 				p = m_GdiManager.GetBorderPen(oStyle.LeftBorder)
 				p.LineJoin = LineJoin.Round
 				path.Transform(m)
+				m.Dispose()
 				g.DrawPath(p, path)
 
 				path.Dispose()
@@ -549,6 +562,7 @@ Namespace lbDrawEngine.elriRel
 				g.DrawString(sText, font, b, 0, 0)
 
 				g.ResetTransform()
+				path.Dispose()
 			End If
 		End Sub
 
@@ -721,6 +735,7 @@ Namespace lbDrawEngine.elriRel
 			'If clip is stored, restore it to this Graphics object
 			If m_oldClip Is Nothing Then Exit Sub
 			_graphics.SetClip(m_oldClip, CombineMode.Replace)
+			m_oldClip.Dispose()
 			m_oldClip = Nothing
 		End Sub
 
