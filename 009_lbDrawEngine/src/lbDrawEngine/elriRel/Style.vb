@@ -129,6 +129,8 @@ Public Class Style
     Public Sub CopyFrom(ByVal oSourStyle As Style)
         If oSourStyle Is Nothing Then Exit Sub
         ForeColor = oSourStyle.ForeColor
+        FormatText = oSourStyle.FormatText
+        ButtonEnabled = oSourStyle.ButtonEnabled
         CFont.Clone(oSourStyle.Font, m_Font)
         Alignment.Clone(oSourStyle.Alignment, m_Alignment)
         Interior.Clone(oSourStyle.Interior, m_Interior)
@@ -147,6 +149,7 @@ Public Class Style
 
 #Region "IReadWrite"
     Public Sub Read(rd As System.IO.BinaryReader) Implements IReadWrite.Read
+        m_Borders = Nothing
         m_ForeColor = System.Drawing.Color.FromArgb(rd.ReadInt32)
         Dim bHasObj As Boolean = rd.ReadBoolean
         If bHasObj Then
@@ -218,6 +221,7 @@ Public Class Style
 #End Region
 
     Public Sub Clear()
+        m_Borders = Nothing
         m_Font = Nothing
         m_ForeColor = DefaultForeColor
         m_Alignment = Nothing
@@ -239,6 +243,7 @@ Public Class Style
                     Optional ByVal notAllocEvent As Byte = 0)
         m_Font = font
         m_ForeColor = Color.Black
+        m_FormatText = format
         m_Alignment = alignment
         m_Interior = interior
         m_LeftBorder = leftBorder
@@ -346,7 +351,7 @@ Public Class Style
             End If
 
             oBorder.Weight = values(i)
-            If oBorder.Weight = Border.LineWeight.None Then oBorder.Style = Border.LineStyle.Continuous
+            If oBorder.Weight <> Border.LineWeight.None Then oBorder.Style = Border.LineStyle.Continuous
             If values(i) = "0" Then oBorder.Style = Border.LineStyle.None
 
         Next i
