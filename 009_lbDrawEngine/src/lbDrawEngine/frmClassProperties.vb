@@ -233,6 +233,7 @@ Public Class frmClassProperties
             ' Reloading from the shape discards any grid edits that have not been applied.
             UpdateData(m_RptShapeBase, True)
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub grdProperty_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdProperty.CellContentClick
@@ -263,6 +264,7 @@ Public Class frmClassProperties
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             grow.Cells(3).Value = dlg.EditingText
         End If
+        dlg.Dispose()
     End Sub
 End Class
 End Namespace
