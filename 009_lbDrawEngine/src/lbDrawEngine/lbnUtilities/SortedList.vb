@@ -53,10 +53,16 @@ Public Class NameToIndex
         Return True
     End Function
     ''' <summary>
-    ''' Only drops the name; other stored indices are not shifted down.
+    ''' Drops the name; every stored index after the removed one shifts down by one.
     ''' </summary>
     Public Sub CallBeforeRemove(ByVal Name As String)
-        If m_NameList.ContainsKey(Name) Then m_NameList.Remove(Name)
+        If m_NameList.ContainsKey(Name) Then
+            Dim nRemovedAt As Integer=m_NameList(Name).Index
+            m_NameList.Remove(Name)
+            For Each kv As KeyValuePair(Of String,CIndex) In m_NameList
+                If kv.Value.Index>nRemovedAt Then kv.Value.Index-=1
+            Next
+        End If
     End Sub
     Public Sub Clear()
         m_NameList.Clear()
