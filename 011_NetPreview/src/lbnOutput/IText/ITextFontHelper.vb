@@ -45,7 +45,7 @@ Public Class ITextFontHelper
 
     End Function
     Function CreateTaiWanFont() As BaseFont
-        Dim sfile As String = m_SysFontPath & "msgothic.ttc"
+        Dim sfile As String = m_SysFontPath & "mingliu.ttc"
         If Len(Dir(sfile)) < 1 Then
             Err.Raise(1002, "CreateTaiWanFont()", sfile & " not exist.")
         End If
