@@ -81,7 +81,7 @@ Public Class GdiManager
     Public Function GetInteriorBrush(ByVal interior As Interior) As Brush
         Dim brush As Brush
         Dim key As String
-        key = interior.Color.ToArgb & CInt(interior.Pattern) & interior.PatternColor.ToArgb
+        key = interior.Color.ToArgb & "|" & CInt(interior.Pattern) & "|" & interior.PatternColor.ToArgb
         brush = CType(_interiorBrushPool(key), Brush)
         If brush Is Nothing Then
             brush = interior.GetBrush()
