@@ -54,7 +54,7 @@ Namespace lbnReport
 		End Sub
 
 		Public Sub New(tColor As Color, eStyle As LineStyle, eWeight As LineWeight)
-			If (Color.IsEmpty) Then
+			If (tColor.IsEmpty) Then
 				Throw New ArgumentOutOfRangeException("Border color cannot be empty.")
 			End If
 			_style = eStyle
