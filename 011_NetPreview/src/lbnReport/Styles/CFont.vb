@@ -108,7 +108,7 @@ Namespace lbnReport
 		End Sub
 
 		Public Function GetFont() As Font
-			Dim oFont As New Font(_fontName, CSng(_fontSize * _zoom), _fontStyle)
+			Dim oFont As New Font(FontName, CSng(_fontSize * _zoom), _fontStyle)
 			Return oFont
 		End Function
 
