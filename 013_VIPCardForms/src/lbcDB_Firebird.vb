@@ -584,7 +584,7 @@ Public Class lbcDB_Firebird
 
             If Not Parameters Is Nothing Then
                 For i As Integer = 0 To Parameters.Length - 1 Step 1
-                    Cmd.Parameters.Add(Parameters(i))
+                    Cmd.Parameters.AddWithValue(Parameters(i).ParameterName, Parameters(i).Value)
                 Next
             End If
 
@@ -655,7 +655,11 @@ Public Class lbcDB_Firebird
         If oConnInfo Is Nothing Then Return
 
         With oConnInfo
-            GenConnectString(.ServerName, .UserID, .Pwd, .InitDatabase)
+            If String.IsNullOrEmpty(.InitDatabase) Then
+                GenConnectString(.ServerName, .UserID, .Pwd)
+            Else
+                GenConnectString(.ServerName, .UserID, .Pwd, .InitDatabase)
+            End If
         End With
     End Sub
 
@@ -714,7 +718,11 @@ Public Class lbcDB_Firebird
 
 
     Public Overrides Sub GenODBCConnString(ByVal ODBCName As String, ByVal UserID As String, ByVal Pwd As String)
-        MyBase.m_ConnectString = "Data Source=" & ODBCName & ";User ID=" & UserID & ";Password=" & Pwd
+        Dim b As New FbConnectionStringBuilder()
+        b.DataSource = ODBCName
+        b.UserID = UserID
+        b.Password = Pwd
+        MyBase.m_ConnectString = b.ConnectionString
 
         With Me.ConnectInfo
             .ServerName = ODBCName
