@@ -158,6 +158,7 @@ Module mdlFuncs
             Case Else
                 Return IEStockCode
         End Select
+        If Not bSpecialCode Then Return IEStockCode
 
         ' Weighted sum: a digit counts its value and a letter A-Z counts 10-35, each times its
         ' position from 1. Other characters add nothing but still use up a position.
