@@ -93,6 +93,30 @@ Public Class NetGridJobTests
     End Sub
 
     <Fact>
+    Public Sub RemovingARowKeepsAdjacentMergedRanges()
+        Dim g As NetGrid = NewGrid()
+        g.AllowUserToDeleteRows = True
+        For i As Integer = 0 To 11
+            g.Rows.Add()
+        Next
+        g.Cells.Merge(9, 0, 1, 2)
+        g.Cells.Merge(10, 0, 1, 2)
+        Assert.True(g.Rows.Remove(5))
+        Assert.True(g.Cells.CellIsMerged(8, 1))
+        Assert.True(g.Cells.CellIsMerged(9, 1))
+    End Sub
+
+    <Fact>
+    Public Sub AddChildGoesBelowTheLastChildsOwnRows()
+        Dim g As New NetGrid With {.Size = New Size(400, 200)}
+        Dim oRoot As IRowTreeNode = g.AddRootNode("root", 0)
+        oRoot.AddChild("A", 0).AddChild("A1", 0)
+        oRoot.AddChild("B", 0)
+        Assert.Equal("A1", g.Cells(2, 0).Text)
+        Assert.Equal("B", g.Cells(3, 0).Text)
+    End Sub
+
+    <Fact>
     Public Sub SaveAndLoadGridLayout()
         Dim g As NetGrid = NewGrid()
         g.GridID = "grdMember"
@@ -113,6 +137,33 @@ Public Class NetGridJobTests
         Assert.Equal(123, g2.Columns(1).Width)
         Assert.Equal("积分", g2.Columns(1).Text)
         File.Delete(sFile)
+    End Sub
+
+    <Fact>
+    Public Sub FormatOnlySaveOverAFullSaveLeavesNoOldBytes()
+        Dim g As NetGrid = NewGrid()
+        g.GridID = "grdMember"
+        g.Rows.Add()
+        g.Cells(0, 0).Text = "Li"
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), "p005_over.grd")
+        Dim sFresh As String = Path.Combine(Path.GetTempPath(), "p005_fresh.grd")
+        File.Delete(sFresh)
+        g.SaveToFile(sFile)
+        g.SaveToFile(sFile, Enums.NetGridSaveOption.SaveFormatOnly)
+        g.SaveToFile(sFresh, Enums.NetGridSaveOption.SaveFormatOnly)
+        Assert.Equal(File.ReadAllBytes(sFresh), File.ReadAllBytes(sFile))
+        File.Delete(sFile)
+        File.Delete(sFresh)
+    End Sub
+
+    <Fact>
+    Public Sub AllRowsHeightSetsEveryRow()
+        Dim g As NetGrid = NewGrid()
+        g.Rows.Add()
+        g.Rows.Add()
+        g.Rows.All.Height = 40
+        Assert.Equal(40, g.Rows(0).Height)
+        Assert.Equal(40, g.Rows(1).Height)
     End Sub
 
     <Fact>

@@ -60,4 +60,22 @@ Public Class NetGridTests
             Assert.InRange(grd.Rows.TopRowIndex, 30, 45)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ColumnAddedToABoundGridKeepsItsOwnValue()
+        Dim dt As DataTable = MemberTable()
+        Dim grd As NetGrid = NewGrid(dt)
+        grd.Columns.Add("Note", "Note", 50)
+        Assert.Equal("", grd.Cells(0, 3).Text)
+        grd.Cells(0, 3).Text = "x"
+        Assert.Equal("M003", CStr(dt.Rows(0)("Code")))   ' the table's first field is not written
+    End Sub
+
+    <Fact>
+    Public Sub UpdateDataSourceWithAnArrayKeepsTheRows()
+        Dim grd As NetGrid = NewGrid()
+        grd.UpdateDataSource(New String() {"M004"})        ' an array cannot be adapted
+        Assert.Equal(4, grd.Rows.Count)
+        Assert.Equal("Zhao", grd.Cells(2, 1).Text)
+    End Sub
 End Class

@@ -66,4 +66,24 @@ Public Class RootFileTests
             IO.File.Delete(sFile)
         End Try
     End Sub
+
+    ''' <summary>A subfile filled from a disk file can be read at once.</summary>
+    <Fact>
+    Public Sub ImportedSubfileCanBeReadAfterwards()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "p009_root_" & Guid.NewGuid().ToString("N") & ".dat")
+        Dim sDisk As String = sFile & ".in"
+        Try
+            IO.File.WriteAllBytes(sDisk, New Byte() {1, 2, 3, 4, 5})
+            Dim oRoot As New FRootFile(sFile)
+            Dim oSub As FSubfile = oRoot.SubFileManager.OpenOrCreate("logo.img")
+            oSub.Import(sDisk)
+            Dim rd As IO.BinaryReader = oSub.OpenBinaryReader()
+            Assert.Equal(New Byte() {1, 2, 3, 4, 5}, rd.ReadBytes(CInt(oSub.ActualFileLength)))
+            oSub.CloseFile(False)
+            oRoot.CloseFile()
+        Finally
+            IO.File.Delete(sFile)
+            IO.File.Delete(sDisk)
+        End Try
+    End Sub
 End Class

@@ -47,4 +47,27 @@ Public Class VIPRestoreDBAppTests
             Directory.Delete(sTemp, True)
         End Try
     End Sub
+
+    ''' <summary>A file that is no backup is not announced as restored.</summary>
+    <Fact>
+    Public Sub SaysSoWhenTheRestoreFails()
+        Dim sTemp As String = NewTempDir()
+        Dim sDbDir As String = Path.Combine(StartupDir(), "DB")
+        Try
+            Directory.CreateDirectory(sDbDir)
+            File.Copy(Path.Combine(BinDir(), "008_gbak.sh"), Path.Combine(sDbDir, "gbak.exe"), True)
+            Process.Start("/bin/chmod", "+x """ & Path.Combine(sDbDir, "gbak.exe") & """").WaitForExit()
+            File.WriteAllText(sTemp & "/notes.bak", "not a backup")
+
+            Using oForm As New VIPRestoreDBApp.Form1, oAnswerer As New MsgBoxAnswerer(DialogResult.Yes)
+                oForm.Show()
+                oForm.Controls.Find("txtFile", True)(0).Text = sTemp & "/notes.bak"
+                CType(oForm.Controls.Find("btnRestore", True)(0), Button).PerformClick()
+                Assert.Equal({"要进行数据恢复？", "恢复失败！"}, oAnswerer.Texts)
+            End Using
+        Finally
+            Directory.Delete(sDbDir, True)
+            Directory.Delete(sTemp, True)
+        End Try
+    End Sub
 End Class

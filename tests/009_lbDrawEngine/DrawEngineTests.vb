@@ -2,6 +2,8 @@ Imports System.Reflection
 Imports lbDrawEngine
 Imports lbDrawEngine.Enums
 Imports lbDrawEngine.dorteVel.Shapes
+Imports lbDrawEngine.dorteVel.Maths
+Imports lbDrawEngine.dorteVel.Tools
 Imports lbDrawEngine.elriRel
 Imports priraRex.lbnFiles
 
@@ -106,6 +108,34 @@ Public Class DrawEngineTests
     End Sub
 
     <Fact>
+    Public Sub PageSavedUnderOwnSubfileNameLoadsBack()
+        Dim sFile As String = TempFile(".dat")
+        Try
+            Dim oCtl As New NetPageCtl()
+            AddNavButton(oCtl, 4001, 10, 10)
+            Dim oRoot As New FRootFile(sFile)
+            oCtl.ActivePage.WriteToSubfile(oRoot, "Home")
+            oRoot.CloseFile()
+
+            oRoot = New FRootFile(sFile)
+            Dim oBack As RptPage = New NetPageCtl().ReadFromSubfile(oRoot, "Home", True)
+            oRoot.CloseFile()
+            Assert.Equal(1, oBack.ShapeList.Count)
+            Assert.Equal("4001", oBack.ShapeList(0).Name)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A4PaperInTwipsHasTwipSize()
+        ' 210 mm = 21 cm = 21 * 567 twips.
+        Dim oPaper As New fendeLia(lbePaperType.ptA4, lbeScaleMode.smTwip, New SizeF(0, 0), 1)
+        Assert.InRange(oPaper.Width, 11906.0F, 11908.0F)
+        Assert.Equal(210.0F, oPaper.WidthOnMM)
+    End Sub
+
+    <Fact>
     Public Sub BarChartDrawsBarsToScale()
         Using frm As New Form With {.Size = New Size(900, 700)}
             Dim oCtl As New NetPageCtl() With {.Dock = DockStyle.Fill}
@@ -158,5 +188,34 @@ Public Class DrawEngineTests
             IO.File.Delete(sRoot)
             IO.File.Delete(sPdf)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub LineMeetsTallEllipseOnItsOutline()
+        ' A 20 wide, 40 high ellipse centred on (10,20): the horizontal line through the centre
+        ' meets it 10 to the right of the centre.
+        Dim oEllipse As New MathEllipse(0, 0, 20, 40)
+        Dim oLine As New MathLine(-10, 20, 30, 20)
+        Assert.Equal(New Point(20, 20), MathEllipse.globalCrossPoint(oEllipse, oLine))
+    End Sub
+
+    <Fact>
+    Public Sub DataGridViewButtonCreatesADataGridView()
+        Using frm As New Form With {.Size = New Size(700, 500)}
+            Dim oCtl As New NetPageCtl() With {.Dock = DockStyle.Fill}
+            Dim oStrip As New ToolStrip()
+            frm.Controls.Add(oCtl)
+            frm.Controls.Add(oStrip)
+            Dim oTools As New RptPageToolButtons(oCtl, oStrip, 0)
+            frm.Show()
+            Application.DoEvents()
+            oStrip.Items("DataGridView").PerformClick()
+            SendMouse(oCtl, "OnMouseDown", New Point(60, 60))
+            SendMouse(oCtl, "OnMouseMove", New Point(260, 200))
+            SendMouse(oCtl, "OnMouseUp", New Point(260, 200))
+            Assert.Equal(1, oCtl.ActivePage.ShapeList.Count)
+            Assert.IsType(Of RptDataGridView)(oCtl.ActivePage.ShapeList(0))
+            frm.Close()
+        End Using
     End Sub
 End Class

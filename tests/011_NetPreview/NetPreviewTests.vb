@@ -184,6 +184,76 @@ Public Class NetPreviewTests
     End Sub
     Private lastY As String = ""
 
+    <Fact>
+    Public Sub RegroupingShowsTheNewGroups()
+        Dim gm As New lbcGroupManager(SalesTable())
+        gm.GroupBy("Shop")
+        gm.OrderBy("Shop")
+        gm.GroupBy("Item")
+        gm.OrderBy("Item")
+        Assert.Equal(50, gm.SortedGroupList.Count())
+        Assert.Equal("Item A1", gm.SortedGroupList(0).GroupFieldVal(0))
+    End Sub
+
+    <Fact>
+    Public Sub LandscapeReportLoadsAsLandscape()
+        m_Form = New Form With {.Width = 800, .Height = 600}
+        vp = New lbPreviewCtl With {.Dock = DockStyle.Fill}
+        m_Form.Controls.Add(vp)
+        m_Form.Show()
+        vp.PageSettings.Orientation = 2
+        Dim sFile As String = TempFile(".rpd")
+        vp.StartDoc(sFile, False)
+        vp.Drawer.AddText("Landscape")
+        vp.EndDoc()
+        Dim vp2 As New lbPreviewCtl With {.Dock = DockStyle.Fill}
+        m_Form.Controls.Add(vp2)
+        vp2.LoadFromFile(sFile)
+        Assert.Equal(2, vp2.PageSettings.Orientation)
+    End Sub
+
+    ''' <summary>
+    ''' Three columns A, B, C; a range "0-10" reaching past the last column selects all three.
+    ''' </summary>
+    <Fact>
+    Public Sub RangePastLastColumnSelectsUpToLastColumn()
+        vp = New lbPreviewCtl
+        For Each c As String In {"A", "B", "C"}
+            vp.Columns.Add(c, c, New lbcColumnFormat(lbeColumnDataType.Str, "<1/3"))
+        Next
+        Dim r As lbcRange = vp.Columns.CreateRange()
+        r.SetRange("0-10")
+        Assert.Equal(3, r.Count())
+    End Sub
+
+    <Fact>
+    Public Sub LegalPaperIsLegalSize()
+        Dim p As New lbcDocumentPaper
+        p.PageUnit = lbePageUnit.smMM
+        p.PaperType = lbePaperType.ptLegal
+        Assert.Equal(215.9!, p.WidthOnMM)
+        Assert.Equal(355.6!, p.HeightOnMM)
+    End Sub
+
+    ''' <summary>
+    ''' Columns A, B, C with B hidden, saved and read back: only A and C count as visible.
+    ''' </summary>
+    <Fact>
+    Public Sub ReadColumnsKeepHiddenColumnHidden()
+        vp = New lbPreviewCtl
+        For Each c As String In {"A", "B", "C"}
+            vp.Columns.Add(c, c, New lbcColumnFormat(lbeColumnDataType.Str, "<1/3"))
+        Next
+        vp.Columns("B").Visible = False
+        Using ms As New IO.MemoryStream
+            vp.Columns.Write(New IO.BinaryWriter(ms))
+            ms.Position = 0
+            vp.HeaderColumns.Read(New IO.BinaryReader(ms))
+        End Using
+        Assert.Equal(3, vp.HeaderColumns.Count())
+        Assert.Equal(2, vp.HeaderColumns.VisibleCount())
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_Form IsNot Nothing Then m_Form.Dispose()
         For Each s As String In m_Files

@@ -81,7 +81,7 @@ Public Class Issue12ProductJobTests
         Return CType(f.Controls.Find(sName, True)(0), lbDataAccessHelper.lbnDataAccess.CtlTextEditor)
     End Function
 
-    ''' <summary>pdSetList: a set of P1 and P2 (an unknown code refused) is saved with its products and amounts, its price their total, and listed.</summary>
+    ''' <summary>pdSetList: a set of P1 and P2 (an unknown code refused) is saved with its products and amounts, its price their total, its shortcut the typed name's initials, and listed.</summary>
     <Fact>
     Public Sub pdSetList_SetOfTwoProductsSavedAndListed()
         Dim tSet As DataTable = Nothing, tItems As DataTable = Nothing, nListed As Integer, sShown As String = ""
@@ -90,12 +90,14 @@ Public Class Issue12ProductJobTests
                 Sub(f, oApp)
                     Dim g As beldeLio.NetGrid = CType(f.Controls.Find("grdDetail", True)(0), beldeLio.NetGrid)
                     Editor(f, "txtProductCode").EditorValue = "S1"
+                    ' A key pressed in the name, as a user types it, lets the name make the shortcut (its initials).
+                    GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Editor(f, "txtProductName").Controls.OfType(Of TextBox)().First(), {New KeyPressEventArgs("双"c)})
                     Editor(f, "txtProductName").EditorValue = "双饮套餐"
                     TypeCell(g, 0, "ProductCode", "PX")
                     TypeCell(g, 0, "ProductCode", "P1")
                     TypeCell(g, 1, "ProductCode", "P2")
                     ClickTool(f, "CtlToolBar1", "Save")
-                    tSet = Rows(oApp, "select ProductID, SalePrice from Prod_Product where ProductCode='S1'")
+                    tSet = Rows(oApp, "select ProductID, SalePrice, ShortCut from Prod_Product where ProductCode='S1'")
                     tItems = Rows(oApp, "select ProductID, Qty, SalesAmount from Prod_ProductSetProduct order by ProductID")
                     Dim gHeader As beldeLio.NetGrid = CType(f.Controls.Find("grdHeader", True)(0), beldeLio.NetGrid)
                     nListed = gHeader.Rows.Count
@@ -107,6 +109,7 @@ Public Class Issue12ProductJobTests
         End Using
         Assert.Equal(1, tSet.Rows.Count)
         Assert.Equal(15.5D, CDec(tSet.Rows(0)("SalePrice")))
+        Assert.Equal("SYTC", CStr(tSet.Rows(0)("ShortCut")))
         Assert.Equal({"1:1:10", "2:1:5.5"}, tItems.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0)) & ":" & CDec(r(1)).ToString("0.##") & ":" & CDec(r(2)).ToString("0.##")).ToArray())
         Assert.Equal(1, nListed)
         Assert.Equal("可乐,雪碧,5.5", sShown)
