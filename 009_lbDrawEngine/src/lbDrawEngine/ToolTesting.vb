@@ -559,10 +559,7 @@ Public Class ToolTesting
             chkVisibleOfHRuler.Checked = oNetPagesCtl.ActiveRoot.ParentCtl.VisibleOfHRuler
             chkVisibleOfVRuler.Checked = oNetPagesCtl.ActiveRoot.ParentCtl.VisibleOfVRuler
             ' An option that is not listed here leaves all four items unchecked.
-            miUndoAutoSave.Checked = False
-            miAutoSaveOne.Checked = False
-            miAutoSaveFive.Checked = False
-            miAutoSaveTen.Checked = False
+            Call NoChooseAllAutoSave()
             Select Case m_NetPagesCtl.AutoSaveOption
                 Case NetRptAutoSaveOption.NoAutoSave
                     miUndoAutoSave.Checked = True
@@ -573,11 +570,9 @@ Public Class ToolTesting
                 Case NetRptAutoSaveOption.SavePerTenMinutes
                     miAutoSaveTen.Checked = True
             End Select
-        End If
 
-        ' These events keep the Undo and Redo buttons in step with the action list of the active
-        ' page, and fit the zoom again after a paper change.
-        If Not m_NetPagesCtl Is Nothing Then
+            ' These events keep the Undo and Redo buttons in step with the action list of the active
+            ' page, and fit the zoom again after a paper change.
             AddHandler m_NetPagesCtl.ActionAdded, AddressOf OnActionAdded
             AddHandler m_NetPagesCtl.ActionListClear, AddressOf OnActionListClear
             AddHandler m_NetPagesCtl.ActivePageChanged, AddressOf OnActivePageChanged

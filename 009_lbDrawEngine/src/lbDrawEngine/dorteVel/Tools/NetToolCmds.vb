@@ -567,11 +567,8 @@ Public Class NetToolCmds
 
             End Select
 
-        End If
-
-        ' These events keep the undo and redo buttons current while actions are recorded, cleared,
-        ' or the page changes. A paper change re-applies the chosen percentage zoom.
-        If (m_NetPagesCtl IsNot Nothing) Then
+            ' These events keep the undo and redo buttons current while actions are recorded, cleared,
+            ' or the page changes. A paper change re-applies the chosen percentage zoom.
             AddHandler m_NetPagesCtl.ActionAdded, AddressOf Me.OnActionAdded
             AddHandler m_NetPagesCtl.ActionListClear, AddressOf Me.OnActionListClear
             AddHandler m_NetPagesCtl.ActivePageChanged, AddressOf Me.OnActivePageChanged
