@@ -317,21 +317,7 @@ Namespace lbnCommon
 		''' The bounding box of both ranges. It can contain cells that are in neither range.
 		''' </summary>
 		Public Shared Function GetUnion(ByVal A As ExportedRectRange, ByVal B As ExportedRectRange) As ExportedRectRange
-			If Not B.IsValid() Then
-				If A.IsValid() Then Return New ExportedRectRange(A)
-				Return Nothing
-			End If
-			If Not A.IsValid() Then Return New ExportedRectRange(B)
-			Dim StartRow As Int32, StartCol As Int32, EndRow As Int32, EndCol As Int32
-			StartRow = Math.Min(A.StartRowIndex, B.StartRowIndex)
-			StartCol = Math.Min(A.StartColumnIndex, B.StartColumnIndex)
-			EndRow = Math.Max(A.EndRowIndex, B.EndRowIndex)
-			EndCol = Math.Max(A.EndColumnIndex, B.EndColumnIndex)
-			If RangeIsValid(StartRow, StartCol, EndRow, EndCol) Then
-				Return New ExportedRectRange(A.Grid, StartRow, StartCol, EndRow, EndCol)
-			Else
-				Return Nothing
-			End If
+			Return ExportedRectRange.GetUnion(A, B)
 		End Function
 		''' <summary>
 		''' True when at least one cell is shared. Rows 2..5 and 5..9 share row 5.
