@@ -77,7 +77,7 @@ Public Class frmUpgrade
         End If
         sFullClientFileName = SafePath(sPath) & sAppFile
         If IO.File.Exists(sFullClientFileName) Then
-            Shell("""" & sFullClientFileName & """", vbNormalFocus)
+            Shell(AddQ(sFullClientFileName), vbNormalFocus)
             '运行客户端应用程序
         End If
     End Sub

@@ -739,7 +739,7 @@ Public Class CFuncExecutor
         g_App.MainForm.ExitApp()
 
         ' The registration ID is the only argument passed to the upgrader.
-        Shell("""" & ci.FileManager.AutoUpgradeExeFile & """ " & upgradeInfo.RegisterID, AppWinStyle.NormalFocus)
+        Shell(AddQ(ci.FileManager.AutoUpgradeExeFile) & " " & upgradeInfo.RegisterID, AppWinStyle.NormalFocus)
     End Sub
 
     ''' <summary>
