@@ -63,6 +63,7 @@ Namespace Printing
 
                 Dim rxDetailForm As New frmProdSalesDetailEnquiry(rxDetailEnqniry)
                 rxDetailForm.ShowDialog()
+                rxDetailForm.Dispose()
 			End If
 		End Sub
 
@@ -291,6 +292,9 @@ Namespace Printing
                         '新建一个图表
                         rxVBarChart = CreateNewChart(rxPage, nRowProductID, nPrevShopID, nTop, rtMaxQty, rtMaxAmount, rxProductRecord)
                         rxPerioList = pGetPerioSortedList(rxVBarChart)
+                        For Each rxItem In rxPerioList.Values
+                            rxItem.Key = CStr(nPrevShopID)
+                        Next
                         nTop = rxVBarChart.Bottom + MarginTop
                         nPrevProductID = nRowProductID
                         nPrevShopID1 = nPrevShopID
