@@ -100,6 +100,7 @@ Namespace Printing
                     If oPage Is Nothing OrElse nPerPageCounter >= nPerPageRows Then
                         oPage = NewPage()
                         nLastSub = nTopDiv
+                        nPerPageCounter = 0
                     ElseIf nLastTop > 0 Then
                         nLastSub = nLastTop
                     Else
@@ -108,15 +109,14 @@ Namespace Printing
 
                     oBarChart = NewBarChart(oPage, "Sub" & h)
                     oBarChart.Text = "扣除积分"
-                    If tb.Rows.Count - h > nPerPageRows Then
-                        nChartHeight = oBarChart.CalcMinHeight(nPerPageRows) + nTopDiv
+                    If tb.Rows.Count - h > nPerPageRows - nPerPageCounter Then
+                        nChartHeight = oBarChart.CalcMinHeight(nPerPageRows - nPerPageCounter) + nTopDiv
                     Else
                         nChartHeight = oBarChart.CalcMinHeight(tb.Rows.Count - h) + nTopDiv
                     End If
                     oBarChart.SetBounds(nTopDiv, nLastSub, oPage.Width - (nTopDiv * 2), nChartHeight)
                     oPage.Add(oBarChart)
-                    ' The deduction chart gets its own thirty bars even when it shares a page.
-                    nPerPageCounter = 0
+                    ' When it shares a page, the deduction chart takes only the bars left of the thirty.
 
                 End If
 
@@ -138,6 +138,7 @@ Namespace Printing
             Dim fp As New frmCommonPrint(prnItf)
 
             fp.ShowDialog()
+            fp.Dispose()
         End Sub
     End Class
 
