@@ -49,8 +49,8 @@ Public Class TAppService
         ' The current user's grid access rule is read only when a grid ID is first requested.
         ' Later calls return the cached table unchanged.
         oRet = New CGrid_ControlTable(gApp, sGridID, CShort(g_App.CurrentUser.GridAccessRuleID))
-        mGridControlTables.Add(sGridID, oRet)
         oRet.LoadFromTable()
+        mGridControlTables.Add(sGridID, oRet)
         Return oRet
 
     End Function
@@ -161,11 +161,15 @@ Public Class TAppService
         Dim oForm As frmGetMemberRecord
         oForm = New frmGetMemberRecord
         ' Cancel or any result other than OK gives Nothing.
-        If (oForm.ShowDialog = DialogResult.OK) Then
-            Return oForm.MemberRecord
-        Else
-            Return Nothing
-        End If
+        Try
+            If (oForm.ShowDialog = DialogResult.OK) Then
+                Return oForm.MemberRecord
+            Else
+                Return Nothing
+            End If
+        Finally
+            oForm.Dispose()
+        End Try
     End Function
 
     Public Overrides Function ImgKeyToImageIdx(ByVal eImageList As Enums.lbeMenuImgList, ByVal sImgKey As String) As Integer
