@@ -167,6 +167,7 @@ Public Class TOneToMultiDataOp
             If (m_MainTableRecord.RestoreFromRecycle = True) Then
                 Call DB.CommitTransaction()
                 RaiseEvent AfterCommitTransactionEvent(m_MainTableRecord, lbeExpandEditStatus.restoreFromRecycle)
+                Return True
 
             Else
                 Call DB.RollbackTransaction()
@@ -326,6 +327,7 @@ Public Class TOneToMultiDataOp
                     ' flags are cleared.
                     RaiseEvent AfterCommitTransactionEvent(m_MainTableRecord, eStatus)
                     m_MainTableRecord.SetModified()
+                    Return True
                 End If
             Catch ex As Exception
                 ' The exception may come after commit or rollback, so rollback is tried only while
