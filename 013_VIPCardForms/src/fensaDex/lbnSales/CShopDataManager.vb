@@ -256,6 +256,7 @@ Namespace fensaDex.lbnSales
 							If Not (oParentRow Is Nothing) Then
 								oParentShopRecord.UpdateGridRowValues(oParentRow)
 							End If
+							pRefreshTotal()
 							.EndUpdate(True)
 						End If
 					Else
