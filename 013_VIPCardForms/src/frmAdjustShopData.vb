@@ -100,9 +100,9 @@ Public Class frmAdjustShopData
                         End If
                     Case lbeShopDataType.Money
                         If .ShopDataOpType = lbeShopDataOpType.AddData Then
-                            .TotalAmountDiscount = .ShopAdjustdData
+                            .TotalAmountDiscount = Math.Abs(.ShopAdjustdData)
                         Else
-                            .TotalAmountDiscount = -.ShopAdjustdData
+                            .TotalAmountDiscount = -Math.Abs(.ShopAdjustdData)
                         End If
                     Case Else
                 End Select
