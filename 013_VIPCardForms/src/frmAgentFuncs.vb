@@ -5,6 +5,7 @@ Public Class frmAgentFuncs
         Dim fm As New frmLtdInfo
         ' Modal, so this menu waits until the details dialog closes.
         fm.ShowDialog()
+        fm.Dispose()
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
