@@ -219,7 +219,7 @@ Partial Class frmAutoTasksTime
         Me.txtAutoServicePlan.EditorForeColor = System.Drawing.Color.Black
         Me.txtAutoServicePlan.EditorLocked = True
         Me.txtAutoServicePlan.EditorMultiLine = False
-        Me.txtAutoServicePlan.EditorText = "AutoStoreVal"
+        Me.txtAutoServicePlan.EditorText = "AutoServicePlan"
         Me.txtAutoServicePlan.EditorType = lbDataAccessHelper.lbnDataAccess.lbeEditorType.CheckBox
         Me.txtAutoServicePlan.EditorValue = 0
         Me.txtAutoServicePlan.EditorValueType = lbDataAccessHelper.lbnDataAccess.lbeEditorValueType.[String]
