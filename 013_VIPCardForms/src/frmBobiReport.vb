@@ -320,7 +320,7 @@ Public Class frmBobiReport
         For nColIdx = 0 To oGrid.Columns.UBound
             oCol = oGrid.Columns(nColIdx)
             If m_BobiFormatTbl.Fields.ContainsKey(oCol.FieldName) Then
-                oCol.Text = m_BobiFormatTbl.Fields(oCol.Name).Text
+                oCol.Text = m_BobiFormatTbl.Fields(oCol.FieldName).Text
             End If
             oCol.HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.Center
             oGrid.ColumnHeaders(nColIdx).HorizontalAlignment = beldeLio.Enums.HorizontalAlignment.Center
