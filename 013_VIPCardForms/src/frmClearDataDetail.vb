@@ -152,7 +152,7 @@ Public Class frmClearDataDetail
         ProductTbl = New Products.CProductTbl(g_App, Products.lbeProductType.Product, False)
         ProductTbl.EmptyTable()
         If ProductTbl.HasExpandTable() Then
-            ProductTbl.EmptyTable()
+            ProductTbl.ExpandTable.EmptyTable()
         End If
         IDGen.RestoreMaxIDToZero(ProductTbl.TableName)
 
