@@ -117,8 +117,9 @@ Partial Public Class frmCommonEnquiry
         ' Details open modally only for a valid current row in a result that has an OrderID
         ' column.
         If grd.RowIsValid(grd.CurrentRowIndex) AndAlso grd.Columns.Contains("OrderID") Then
-            Dim frm As New frmNormalOrderDetail(Me.GetSalesOrderHeaderRecord(), frmNormalOrderDetail.enmViewMode.ViewAll)
-            frm.ShowDialog()
+            Using frm As New frmNormalOrderDetail(Me.GetSalesOrderHeaderRecord(), frmNormalOrderDetail.enmViewMode.ViewAll)
+                frm.ShowDialog()
+            End Using
         End If
     End Sub
 
