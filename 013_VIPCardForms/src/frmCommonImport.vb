@@ -27,6 +27,7 @@ Public Class frmCommonImport
         ' and when the form closes.
         g_App.BeginImporting()
         m_ExcelColumnReader = New CExcelColumnReader(m_CurTable, Me.m_ExcelReadWrite)
+        m_ErrorCount = 0
         Try
             If m_ExcelReadWrite.OpenExcelFile(CStr(txtFileName.EditorValue)) Then
                 m_ExcelColumnReader.ReadColumns()
@@ -103,7 +104,7 @@ Public Class frmCommonImport
                         If Len(sSrcExcel) > 0 AndAlso System.IO.File.Exists(sSrcExcel) Then
                             ' Without this check, picking the source template itself as the target
                             ' would delete it before copying.
-                            If (sFileName <> sSrcExcel) Then
+                            If Not String.Equals(sFileName, sSrcExcel, StringComparison.OrdinalIgnoreCase) Then
                                 If System.IO.File.Exists(sFileName) Then Kill(sFileName)
                                 FileCopy(sSrcExcel, sFileName)
                             End If
