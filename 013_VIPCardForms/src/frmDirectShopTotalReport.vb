@@ -236,8 +236,9 @@ Public Class frmDirectShopTotalReport
                         l_Record.OrderID = grd.Rows(e.RowIndex)("RefOrderID").Value
                         ' The order form opens only when the order header record loads.
                         If l_Record.GetDetail() Then
-                            Dim m_OrderDetailForm As New frmNormalOrderDetail(l_Record, frmNormalOrderDetail.enmViewMode.ViewAll)
-                            m_OrderDetailForm.ShowDialog(Me)
+                            Using m_OrderDetailForm As New frmNormalOrderDetail(l_Record, frmNormalOrderDetail.enmViewMode.ViewAll)
+                                m_OrderDetailForm.ShowDialog(Me)
+                            End Using
                         End If
                     End If
                 End If
