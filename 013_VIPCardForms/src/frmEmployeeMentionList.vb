@@ -148,8 +148,8 @@ Public Class frmEmployeeMentionList
         With g
             .BeginUpdate()
             .Clear()
-            CGridFormat.SetGridReadOnly(grd0)
-            CurrentTable().FillGrid(grd0, nEnquiryStartRowNbr, nEnquiryEndRowNbr)
+            CGridFormat.SetGridReadOnly(g)
+            CurrentTable().FillGrid(g, nEnquiryStartRowNbr, nEnquiryEndRowNbr)
 
             If .RowIsValid(nRow) Then
                 .CurrentCell = .Cells(nRow, 0)
