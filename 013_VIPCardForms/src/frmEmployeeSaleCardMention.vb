@@ -103,12 +103,14 @@ Public Class frmEmployeeSaleCardMention
                     Me.Close()
                 End If
             Case lbeEditStatus.esModify
-                ' The modify branch relies on the grid row passed to the constructor; opening in
-                ' modify mode without one stops here before the message or close.
+                ' The modify branch refreshes the grid row passed to the constructor; opening in
+                ' modify mode without one skips the grid refresh.
                 If True Then
-                    m_GridRow.Grid.BeginUpdate()
-                    e.UpdatedRecord.UpdateGridRowValues(e.UpdatedRecord.RelatedGridRow)
-                    m_GridRow.Grid.EndUpdate(True)
+                    If m_GridRow IsNot Nothing Then
+                        m_GridRow.Grid.BeginUpdate()
+                        e.UpdatedRecord.UpdateGridRowValues(e.UpdatedRecord.RelatedGridRow)
+                        m_GridRow.Grid.EndUpdate(True)
+                    End If
                     e.CloseForm = True
                     m_EmployeeSaleCardMentionTbl.DataChanged = True
                     MsgBox(m_EmployeeSaleCardMentionTbl.TableText & "修改成功!")
