@@ -114,13 +114,15 @@ Public Class frmEmployeeStoreValMention
                     Me.Close()
                 End If
             Case lbeEditStatus.esModify
-                ' Editing needs the constructor that takes a grid row, because the edited row is
+                ' When the dialog was given a grid row, the edited row is
                 ' redrawn through m_GridRow.Grid; BeginUpdate/EndUpdate keep the grid from
                 ' repainting until the row values are written.
                 If True Then
-                    m_GridRow.Grid.BeginUpdate()
-                    e.UpdatedRecord.UpdateGridRowValues(e.UpdatedRecord.RelatedGridRow)
-                    m_GridRow.Grid.EndUpdate(True)
+                    If m_GridRow IsNot Nothing Then
+                        m_GridRow.Grid.BeginUpdate()
+                        e.UpdatedRecord.UpdateGridRowValues(e.UpdatedRecord.RelatedGridRow)
+                        m_GridRow.Grid.EndUpdate(True)
+                    End If
                     e.CloseForm = True
                     m_EmployeeStoreValMentionTbl.DataChanged = True
                     MsgBox(m_EmployeeStoreValMentionTbl.TableText & "修改成功!")
