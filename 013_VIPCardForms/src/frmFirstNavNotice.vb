@@ -110,7 +110,7 @@ Public Class frmFirstNavNotice
             Me.InitUmlEditor()
             Me.LoadAllNavigateTitles()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
