@@ -123,7 +123,7 @@ Public Class frmGetAllLowerMembers
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim fr As New frmGetMemberRecord
+        Using fr As New frmGetMemberRecord
         If fr.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me.Text = "会员的所有下线及上线:" + fr.MemberRecord.CardNo
 
@@ -134,6 +134,7 @@ Public Class frmGetAllLowerMembers
             LoadTreeViews(oRec)
             LoadAllIntroducersExtend(oRec)
         End If
+        End Using
 
     End Sub
 End Class
