@@ -91,12 +91,13 @@ Public Class frmGetMemberRecord
         ' F2 reaches the form even while the text box has focus, because KeyPreview is on.
         If e.KeyCode = Keys.F2 Then
             If g_App.ObjectManager.OwnerConfigRecord.AllowICDevice > 0 Then
-                Dim frmRead As New frmICCardRead(False)
+                Using frmRead As New frmICCardRead(False)
                 If frmRead.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' A card read only fills the box; validation still happens on OK.
                     txtCardNo.Text = frmRead.ICCardNumber
                     txtCardNo.TextBoxSelect()
                 End If
+                End Using
             End If
         End If
     End Sub
