@@ -239,5 +239,6 @@ Public Class frmGift
         Else
             e.Cancel = True
         End If
+        oForm.Dispose()
     End Sub
 End Class
