@@ -160,7 +160,7 @@ Partial Class frmGlobalSetup
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(65, 12)
         Me.Label9.TabIndex = 20
-        Me.Label9.Text = "邮箱地址："
+        Me.Label9.Text = "公司网址："
         '
         'EmailAddress
         '
@@ -176,7 +176,7 @@ Partial Class frmGlobalSetup
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(65, 12)
         Me.Label8.TabIndex = 18
-        Me.Label8.Text = "公司网址："
+        Me.Label8.Text = "邮箱地址："
         '
         'AdressLine3
         '
