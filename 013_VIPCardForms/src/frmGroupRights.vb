@@ -45,8 +45,8 @@ Public Class frmGroupRights
     End Sub
 
     ''' <summary>
-    ''' m_CurGroupRecord must be set before the form loads. Any exception here is caught, so the
-    ''' tree may come up empty with no message.
+    ''' m_CurGroupRecord must be set before the form loads. Any exception here is shown to the
+    ''' user and the group record is dropped, so the form cannot save a partly loaded tree.
     ''' </summary>
     Private Sub frmNavigate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -57,6 +57,8 @@ Public Class frmGroupRights
             LoadFuncTree()
             SetRights()
         Catch ex As Exception
+            m_CurGroupRecord = Nothing
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             g_App.DB.EndTask()
         End Try
@@ -94,6 +96,7 @@ Public Class frmGroupRights
             Me.DTV.LoadTree(o, False, False)
             Me.DTV.TreeView.CheckBoxes = True
             m_RightManager.Funcs.OnlyShowText = True
+            m_RightManager.Funcs.Editable = bEditable
         End If
     End Sub
     Private Sub SetRights()
@@ -113,11 +116,11 @@ Public Class frmGroupRights
                 g_App.DB.BeginTask()
                 Dim i As Dictionary(Of Integer, Integer) = DTV.GetCheckedNodeDict
                 m_CurGroupRecord.SetRights(i)
-                m_CurGroupRecord.SubmitExtend(False)
+                If m_CurGroupRecord.SubmitExtend(True) Then DTV.Changed = False
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             Finally
                 g_App.DB.EndTask()
-                DTV.Changed = False
             End Try
 
         End If
