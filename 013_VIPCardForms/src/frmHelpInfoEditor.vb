@@ -71,6 +71,7 @@ Public Class frmHelpInfoEditor
 
             DTV.LoadTree(oTreeItems, False, False)
             DTV.TreeView.CheckBoxes = False
+            m_RightManager.Funcs.Editable = bEditable
 
             If m_RightManager.Funcs.Editable = True Then
                 Me.Text = "Edit system menu"
@@ -153,6 +154,7 @@ Public Class frmHelpInfoEditor
                 UpdateData(False, m_HelpRecord)
             End With
         Else
+            SaveHelps(True)
             m_CurFunc = Nothing
             UpdateData(False, Nothing)
         End If
