@@ -65,9 +65,9 @@ Public Class frmIntroducerRuleList
 
         With grd
             nRowIndex = grd.CurrentRowIndex
-            ' A current row of 0 or less falls back to the row index stored under the form name
-            ' plus ".NetGrid". This means the first row is also treated as having no position.
-            If nRowIndex <= 0 Then
+            ' A current row below 0 falls back to the row index stored under the form name
+            ' plus ".NetGrid". The first row (index 0) keeps its position.
+            If nRowIndex < 0 Then
                 nRowIndex = g_App.AppService.GlobalValue(Me.Name & ".NetGrid")
             End If
             ' Clearing, formatting and filling happen inside BeginUpdate/EndUpdate, so the grid
