@@ -296,9 +296,15 @@ Public Class frmInvCheckOut
         If IsUpdating() Then Exit Sub
 
         If m_ProductInvEnquiryForAdjust IsNot Nothing Then
-            m_ProductInvEnquiryForAdjust.UserFilterWhere = GetUserFilterWhere()
-            m_ProductInvEnquiryForAdjust.NewEnquiry()
-            CtlDataNavigate1.RefreshEnquiry()
+            Dim oldEnquiry As CProductInvEnquiryForAdjust = m_ProductInvEnquiryForAdjust
+            Dim sWhere As String = GetUserFilterWhere()
+            m_ProductInvEnquiryForAdjust.UserFilterWhere = sWhere
+            If m_ProductInvEnquiryForAdjust IsNot oldEnquiry Then
+                CtlDataNavigate1.AttachEnquiry(m_ProductInvEnquiryForAdjust, -1)
+            Else
+                m_ProductInvEnquiryForAdjust.NewEnquiry()
+                CtlDataNavigate1.RefreshEnquiry()
+            End If
         End If
     End Sub
 
