@@ -198,7 +198,8 @@ Public Class frmLogViewer
         Try
             OnMyFormLoad()
         Catch ex As Exception
-
+            TCommonOperation.EnabledFormControls(Me, False, True)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         Finally
             ' EndTask runs even if loading fails, so BeginTask is always paired.
             g_App.DB.EndTask()
