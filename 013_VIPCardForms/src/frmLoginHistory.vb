@@ -27,6 +27,7 @@ Public Class frmLoginHistory
     End Sub
 
     Private Sub frmCommonEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Me.KeyPreview = True
         CGridFormat.InitNetGrid(grd)
         m_Enquiry.NewEnquiry()
         CtlDataNavigate1.AttachEnquiry(m_Enquiry, -1)
