@@ -162,6 +162,9 @@ Public Class frmLoginMulti
             ' listener worker starts only in that mode.
             If (Not m_ClientSkt Is Nothing) Then
 
+                If Not m_bLogin Then
+                    Return
+                End If
                 m_bLogin = True
                 BackgroundWorker1.WorkerReportsProgress = True
                 BackgroundWorker1.WorkerSupportsCancellation = True
