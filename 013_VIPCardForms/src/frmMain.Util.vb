@@ -242,6 +242,7 @@ Public Class CFuncExecutor
                             f = New frmMemberInfo(frmGetMemberRec.MemberRecord.MemberID)
                             oMainForm.CallFormShowDialog(f)
                         End If
+                        frmGetMemberRec.Dispose()
                     End If
 
                 Case "memMemberData"
@@ -258,6 +259,7 @@ Public Class CFuncExecutor
                             f = New frmMemberData(frmGetMemberRec.MemberRecord.MemberID)
                             oMainForm.CallFormShowDialog(f)
                         End If
+                        frmGetMemberRec.Dispose()
                     End If
                 Case "memMemberList"
                     If Not oMainForm.OpenExistedDockForm("frmMemberList") Then
@@ -279,6 +281,7 @@ Public Class CFuncExecutor
                         f = New frmSetPwd(frmGetMemberRec.MemberRecord)
                         oMainForm.CallFormShowDialog(f)
                     End If
+                    frmGetMemberRec.Dispose()
 
                 Case "memInvestRule"       '会员投资方案设置
                     If Not oMainForm.OpenExistedDockForm("frmMemberInvestRuleList") Then
@@ -308,6 +311,7 @@ Public Class CFuncExecutor
                             f = New frmMemberFileList(frmGetMemberRec.MemberRecord.MemberID)
                             oMainForm.CallFormShowDialog(f)
                         End If
+                        frmGetMemberRec.Dispose()
                     End If
                 Case "pdProductList"
                     If Not oMainForm.OpenExistedDockForm("frmProductList") Then
