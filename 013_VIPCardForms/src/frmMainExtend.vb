@@ -213,7 +213,7 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
             System.Threading.Thread.Sleep(200)
             If Not Me.m_frmActiveUserList.IsListening() Then
                 MsgBox("同一时间，只能打一个服务器端程序！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
-                Me.Close()
+                Me.ExitApp()
             End If
         End If
         ' The timer runs only in these three modes, every 10 s; in all other modes it stays
@@ -763,7 +763,7 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
     ''' Clears the cache, then starts a fresh sync to rebuild it.
     ''' </summary>
     Private Sub BKClearCache_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BKClearCache.Click
-        If g_App.HasCacheApp Then
+        If g_App.HasCacheApp AndAlso Not Me.BackgroundWorker1.IsBusy Then
             If CType(g_App, TVIPCardApplication).CacheApp.DB.IsConnected Then
                 If MsgBox("要清空缓存数据吗", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then
                     CType(g_App, TVIPCardApplication).CacheApp.TableCacheManager.MustCacheGroup.ClearCache()
@@ -849,6 +849,7 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
             Case "hpExchageShift"
                 Dim frm As New frmExchangeShift
                 Me.CallFormShowDialog(frm)
+                frm.Dispose()
             Case "hpHelp"
                 Dim frm As New frmHelpInfoViewer
                 frm.Show()
@@ -858,6 +859,7 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
                 If g_App.UR.CheckUserRight("rptSummaryReport") Then
                     Dim frm As New frmSummaryReport
                     Me.CallFormShowDialog(frm)
+                    frm.Dispose()
                 Else
                     MsgBox("此功能未授权！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
                 End If
