@@ -300,8 +300,8 @@ Public Class frmMemberCallIn
         ' InStr is 1-based, so for data "12345" followed by a zero byte it returns 6, and 5
         ' characters are kept before the terminator.
         sPhoneNo = Trim(MyLeft(sPhoneNo, InStr(sPhoneNo, Chr(0)) - 1))
-        ' An empty number is replaced by a fixed value, so callers never receive an empty string.
-        If Len(sPhoneNo) < 1 Then sPhoneNo = "123456789"
+        ' An empty number stays empty, so callers can tell that no caller number was received.
+        If Len(sPhoneNo) < 1 Then sPhoneNo = ""
         ' Numbers are cut to at most 25 characters.
         If Len(sPhoneNo) > 25 Then sPhoneNo = MyLeft(sPhoneNo, 25)
         Return sPhoneNo
@@ -425,7 +425,7 @@ Public Class frmMemberCallIn
     Public Sub OnFillGrid(ByVal nEnquiryStartRowNbr As Long, ByVal nEnquiryEndRowNbr As Long)
         Dim nCurRow As Integer = grd.CurrentRowIndex
         ' When no row is current, the row index stored in the global value is used instead.
-        If nCurRow <= 0 Then nCurRow = CInt(g_App.AppService.GlobalValue(Me.Name & ".NetGrid"))
+        If nCurRow < 0 Then nCurRow = CInt(g_App.AppService.GlobalValue(Me.Name & ".NetGrid"))
 
         grd.BeginUpdate()
         grd.Clear()
