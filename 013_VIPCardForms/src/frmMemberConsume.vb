@@ -89,13 +89,14 @@ Public Class frmMemberConsume
                 Next
             End With
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         Finally
             g_App.DB.EndTask()
         End Try
         grdDetail.EndUpdate(True)
     End Sub
 
-    Private Function OnAddProduct(ByVal nProductID As Integer, ByVal nQty As Integer, Optional ByVal fUserUnitPrice As Single = -1 _
+    Private Function OnAddProduct(ByVal nProductID As Integer, ByVal nQty As Single, Optional ByVal fUserUnitPrice As Single = -1 _
 , Optional ByVal nSalesWorkerID As Integer = 0, Optional ByVal bSalesWorkerPointed As Boolean = False) As Order.CSalesOrderDetailTbl.CSalesOrderDetailRecord
         ' Returns Nothing for a ProductID below 1. This is how an empty or rejected product box
         ' ends up adding nothing.
@@ -415,7 +416,7 @@ Public Class frmMemberConsume
             Case Keys.F6
                 btnOpenMoneyBox_Click(sender, e)
             Case Keys.F7
-                btnCheckOut_Click(sender, e)
+                If btnCheckOut.Enabled Then btnCheckOut_Click(sender, e)
             Case Keys.F8 ' Select Text Search cursor to the product box
                 txtProductCode_btnSearchClickButton()
             Case Keys.F10
@@ -579,6 +580,7 @@ Public Class frmMemberConsume
             ' Adds by Key, not Text. Key 0, set for a stopped product, adds nothing.
             OnAddProduct(CInt(txtProductCode.Key), 1)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         Finally
             g_App.DB.EndTask()
         End Try
@@ -665,9 +667,9 @@ Public Class frmMemberConsume
                 For i As Integer = 0 To listResult.Count - 1
                     pMemberQty = listResult(i)
                     ' The captured unit price is not passed on (-1). The line is repriced for the
-                    ' new member, while quantity, worker and pointed flag carry over. CInt rounds
-                    ' a fractional quantity, so 2.5 becomes 2.
-                    OnAddProduct(pMemberQty.ProductID, CInt(pMemberQty.Qty), -1, pMemberQty.SalesWorkerID, pMemberQty.SalesWorkerPointed)
+                    ' new member, while quantity, worker and pointed flag carry over. A fractional
+                    ' quantity is kept, so 2.5 stays 2.5.
+                    OnAddProduct(pMemberQty.ProductID, pMemberQty.Qty, -1, pMemberQty.SalesWorkerID, pMemberQty.SalesWorkerPointed)
                     pdr = CType(m_OrdHeaderFormula.ItemByProduct(pMemberQty.ProductID), CSalesOrderDetailFormula)
                     oProductMentionTblEx = CType(pMemberQty.Tag, Products.CProductMentionTblEx)
                     ' The mention rows are cleared and then copied from the table captured before
@@ -699,7 +701,7 @@ Public Class frmMemberConsume
         oHCache.CurRecord = pdr
         ' OnUpdateOrderData runs before the header is copied, so grid edits and the member sex are
         ' included in the parked order.
-        OnUpdateOrderData()
+        If Not OnUpdateOrderData() Then Exit Sub
         pdr.CopyFrom(m_CurSalesOrderHRecord)
         pdr.OrderNote = sNote
         oLister.Add(pdr)
