@@ -126,6 +126,7 @@ Partial Public Class frmMemberConsumeEx
             End With
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         Finally
             g_App.DB.EndTask()
         End Try
@@ -141,7 +142,7 @@ Partial Public Class frmMemberConsumeEx
     ''' <param name="nQty">添加数量</param>
     ''' <param name="fUserUnitPrice">！！！！！若>0 强行定义售价</param>
     ''' <remarks></remarks>
-    Private Function OnAddProduct(ByVal nProductID As Integer, ByVal nQty As Integer, _
+    Private Function OnAddProduct(ByVal nProductID As Integer, ByVal nQty As Single, _
     Optional ByVal fUserUnitPrice As Single = -1, _
     Optional ByVal nSalesWorkerID As Integer = 0, _
     Optional ByVal bSalesWorkerPointed As Boolean = False _
@@ -493,7 +494,7 @@ Partial Public Class frmMemberConsumeEx
                 Case Keys.F6
                     btnOpenMoneyBox_Click(sender, e)
                 Case Keys.F7
-                    btnCheckOut_Click(sender, e)
+                    If btnCheckOut.Enabled Then btnCheckOut_Click(sender, e)
                 Case Keys.F8
                     txtProductCode_btnSearchClickButton()
                 Case Keys.F10
@@ -683,9 +684,10 @@ Partial Public Class frmMemberConsumeEx
             Try
                 g_App.DB.BeginTask()
                 ' The product comes from Key, not the typed text, and OnAddProduct ignores IDs
-                ' below 1. Exceptions are dropped without a message.
+                ' below 1. Exceptions are shown in a message box.
                 OnAddProduct(txtProductCode.Key, 1)
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, g_App.MsgBoxTitle)
             Finally
                 g_App.DB.EndTask()
             End Try
@@ -819,7 +821,7 @@ Partial Public Class frmMemberConsumeEx
             oSuspendTbl.CurRecord = oSuspendRecord
             ' Sync the grid into the current record before copying it, so the suspended copy has
             ' the latest edits.
-            OnUpdateOrderData()
+            If Not OnUpdateOrderData() Then Exit Sub
             oSuspendRecord.CopyFrom(m_CurSalesOrderHRecord)
             oSuspendRecord.OrderNote = sNote
             oSuspendSubmit.Add(oSuspendRecord)
@@ -1245,7 +1247,7 @@ Partial Public Class frmMemberConsumeEx
 
 
     Public Function AddProduct(ByVal nProductID As Integer) As Boolean Implements IProductGet.AddProduct
-        OnAddProduct(nProductID, 1)
+        Return OnAddProduct(nProductID, 1) IsNot Nothing
     End Function
 
     Public Function AddProducts(ByVal arrProductID() As Integer) As Boolean Implements IProductGet.AddProducts
