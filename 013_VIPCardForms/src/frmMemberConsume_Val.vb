@@ -63,6 +63,7 @@ Public Class frmMemberConsume_Val
                             oCurrentUser = oVerifyPwdArgs.DefaultUserRecord
                             bResult = True
                         End If
+                        oVerifyPwdForm.Dispose()
                     End If
                 Case lbeVerifyRightType.WholeOrderDiscount
 
@@ -82,6 +83,7 @@ Public Class frmMemberConsume_Val
                             oCurrentUser = oVerifyPwdArgs.DefaultUserRecord
                             bResult = True
                         End If
+                        oVerifyPwdForm.Dispose()
                     End If
                 Case lbeVerifyRightType.SetPresentQty
 
@@ -100,6 +102,7 @@ Public Class frmMemberConsume_Val
                             oCurrentUser = oVerifyPwdArgs.DefaultUserRecord
                             bResult = True
                         End If
+                        oVerifyPwdForm.Dispose()
                     End If
                 Case lbeVerifyRightType.ZeroMoneyAmount
 
@@ -118,6 +121,7 @@ Public Class frmMemberConsume_Val
                             oCurrentUser = oVerifyPwdArgs.DefaultUserRecord
                             bResult = True
                         End If
+                        oVerifyPwdForm.Dispose()
                     End If
             End Select
 
