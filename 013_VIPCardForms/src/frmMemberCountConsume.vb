@@ -159,7 +159,9 @@ Partial Public Class frmMemberCountConsume
 
     Private Sub frmMemberCountConsume_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Saves the auto-print and auto-send checkbox states that were registered in OnMyFormLoad.
-        m_FormSetting.StoreLastValues()
+        If Not m_FormSetting Is Nothing Then
+            m_FormSetting.StoreLastValues()
+        End If
     End Sub
 
     Private Sub frmMemberStoreValue_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -516,7 +518,7 @@ Partial Public Class frmMemberCountConsume
                     ' This path starts a fresh order for the same member, which reloads the grid.
                     ' The other path refreshes the member data, then locks the grid and checkout,
                     ' leaving only printing.
-                    If g_App.VersionInfo.IsSinglePCVersion OrElse g_App.CoreParameter.PlaceParams.结帐后是否设置为停用状态 = lbeYesNo.Yes Then
+                    If Not (g_App.VersionInfo.IsSinglePCVersion OrElse g_App.CoreParameter.PlaceParams.结帐后是否设置为停用状态 = lbeYesNo.Yes) Then
                         CreateEmptySalesOrder(m_MemberRecord.MemberID, True)
                     Else
                         m_CountConsumeHeaderFormula.MemberRecord.GetDetail()
