@@ -263,6 +263,7 @@ Partial Public Class frmMemberExgMoneyRpt
 
         oSalesOrderDetail = New frmNormalOrderDetail(oSalesOrderHeaderRecord, frmNormalOrderDetail.enmViewMode.HidenMention)
         oSalesOrderDetail.ShowDialog()
+        oSalesOrderDetail.Dispose()
     End Sub
 
     Private Sub OnGrd_CellPreviewKeyDown(ByVal sender As Object, ByVal e As lbnCommon.PositionPreviewKeyDownArgs)
@@ -282,6 +283,7 @@ Partial Public Class frmMemberExgMoneyRpt
                 If oOrderHeaderRec.GetDetail = True Then
                     oFrmSalesOrderDetail = New frmSalesOrderDetail(oOrderHeaderRec)
                     oFrmSalesOrderDetail.ShowDialog(Me)
+                    oFrmSalesOrderDetail.Dispose()
                 End If
             End If
         End If
@@ -554,7 +556,7 @@ Partial Public Class frmMemberExgMoneyRpt
         ' One entered text is matched against card number, member name and mobile phone. Card
         ' number and phone go through AddCLike, the name through AddNC.
         Return "(a.CardNo like " + g_App.DB.AddCLike(sCardNo) + _
-               " or a.MemberName like " + g_App.DB.AddNC(sCardNo) + _
+               " or a.MemberName like " + g_App.DB.AddNC("%" + sCardNo + "%") + _
                " or a.MobilePhoneNo like " + g_App.DB.AddCLike(sCardNo) + ")"
     End Function
 
