@@ -154,14 +154,16 @@ Partial Public Class frmMemberGrade
 
 
                         m_MemberGradeOp.SaveData()
-                        m_MemberGradeOp.ResetDataChanged()
 
                         If g_App.DB.HasError Then
                             g_App.DB.RollbackTransaction()
                             g_App.DB.DisplayErrorMsgIfExist()
+                            e.Cancel = True
+                            Exit Sub
                         Else
 
                             g_App.DB.CommitTransaction()
+                            m_MemberGradeOp.ResetDataChanged()
                         End If
 
 
@@ -173,6 +175,8 @@ Partial Public Class frmMemberGrade
                         End If
 
                         MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+                        e.Cancel = True
+                        Exit Sub
                     Finally
 
                         g_App.DB.EndTask()
@@ -202,7 +206,9 @@ Partial Public Class frmMemberGrade
             g_App.DB.BeginTask()
             OnMyFormLoad()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Me.Enabled = False
+            Exit Sub
         Finally
             g_App.DB.EndTask()
         End Try
