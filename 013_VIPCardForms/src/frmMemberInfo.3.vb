@@ -290,8 +290,9 @@ Partial Public Class frmMemberInfo
                 ' not checked, and no refresh follows.
                 If Not m_MemberRecord Is Nothing Then
                     m_MemberRecord.GetDetail()
-                    Dim oFrmCutOffDate As New frmMemberCutOffDate(m_MemberRecord)
-                    oFrmCutOffDate.ShowDialog(Me)
+                    Using oFrmCutOffDate As New frmMemberCutOffDate(m_MemberRecord)
+                        oFrmCutOffDate.ShowDialog(Me)
+                    End Using
                 End If
 
             Else
