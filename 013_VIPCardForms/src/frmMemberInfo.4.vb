@@ -119,9 +119,9 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
     m_MemberRecord.GetValuesFromControls()
     Dim nIntroduceCardID As Integer = TxtToNum(txtIntroducerCardNo.EditorValue)
 
-    ' A value of zero or less skips this check. A positive value equal to this member's ID rejects
-    ' the save.
-    If nIntroduceCardID > 0 AndAlso m_MemberRecord.MemberID = nIntroduceCardID Then
+    ' A value of zero or less skips this check. A positive value equal to this member's card number
+    ' rejects the save.
+    If nIntroduceCardID > 0 AndAlso TxtToNum(m_MemberRecord.CardNo) = nIntroduceCardID Then
       MsgBox("推荐人不能是自已！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
       Return
     End If
@@ -267,10 +267,13 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
 
 
   Private Sub frmMemberInfo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-    ' e.Cancel is never set, so the form closes whatever the answer or the save result.
+    ' If the save is chosen but does not succeed, the edits stay flagged and closing is cancelled.
     If Me.IsChanged Then
       If MsgBox("内容已改变，要保存吗啡？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then
         pSave()
+        If Me.IsChanged Then
+          e.Cancel = True
+        End If
       Else
         ' 不保存 的  处理
       End If
@@ -504,6 +507,7 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
         End If
 
         .BeginUpdate()
+        Try
         .Clear()
         ' The row numbers narrow from Long to Integer. A value above Integer.MaxValue throws, and
         ' the catch below shows the message.
@@ -516,7 +520,9 @@ Partial Public Class frmMemberInfo : Inherits Form : Implements IFormEnquiryRepo
           .CurrentCell = .Cells(nRow, 0)
         End If
 
-        .EndUpdate(True)
+        Finally
+          .EndUpdate(True)
+        End Try
       End With
 
     Catch ex As Exception
