@@ -197,7 +197,7 @@ Partial Class frmMemberInfo
         Me.TableLayoutPanel1.Controls.Add(Me.txtShopID, 2, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.txtAddressLine2, 1, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.txtEmailAddress, 1, 2)
-        Me.TableLayoutPanel1.Controls.Add(Me.txtStoredScoreQty, 0, 4)
+        Me.TableLayoutPanel1.Controls.Add(Me.txtStoredScoreQty, 1, 4)
         Me.TableLayoutPanel1.Controls.Add(Me.txtAddressLine3, 2, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.txtPostalCode, 2, 2)
         Me.TableLayoutPanel1.Controls.Add(Me.txtQQ, 0, 3)
