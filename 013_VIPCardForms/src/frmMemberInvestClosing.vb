@@ -68,7 +68,7 @@ Public Class frmMemberInvestClosing
             Case Keys.F2
                 btnPrint_Click(sender, e)
             Case Keys.F3
-                btnStore_Click(sender, e)
+                If Not m_IsStoppedState Then btnStore_Click(sender, e)
             Case Keys.Escape
                 btnExit_Click(sender, e)
         End Select
@@ -99,7 +99,7 @@ Public Class frmMemberInvestClosing
 
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
             End Try
         Finally
             g_App.DB.EndTask()
@@ -276,6 +276,7 @@ Public Class frmMemberInvestClosing
 
             End If
         End If
+        oFrmTermsPayment.Dispose()
 
     End Sub
 
