@@ -667,8 +667,8 @@ Public Class frmMemberInvestReport
         If oGrd.Rows.Count < 1 OrElse oGrd.Columns.Count < 1 Then
             Return
         End If
-        Dim fTotalValue As Single
-        Dim fTotalInterest As Single
+        Dim fTotalValue As Decimal
+        Dim fTotalInterest As Decimal
         With oGrd
             .BeginUpdate()
             Select Case nTabIndex
@@ -718,8 +718,8 @@ Public Class frmMemberInvestReport
                     Next
                     .ColumnFooters.Visible = True
                     .ColumnFooters.Text("StoreTime") = "合计："
-                    ' Single keeps about seven significant digits, so a total such as 1234567.89
-                    ' is shown rounded.
+                    ' Decimal keeps the cents of large totals, so a total such as 1234567.89
+                    ' is shown in full.
                     fTotalValue = .Columns("StoredValueAmount").CalcTotalVal
                     fTotalInterest = .Columns("TempInterestAmount").CalcTotalVal
                     .ColumnFooters.Text("StoredValueAmount") = CFormat.FormatMoney(fTotalValue)
