@@ -243,10 +243,13 @@ Public Class frmMemberList
                 If m_SearchComboBox Is Nothing Then m_SearchComboBox = New ToolStripComboBox
                 m_SearchComboBox.DropDownStyle = ComboBoxStyle.DropDownList
                 Dim nSearchButtonIdx As Integer = .ToolStripCtl.Items.IndexOf(oFilterButton)
-                .ToolStripCtl.Items.Insert(nSearchButtonIdx, m_SearchComboBox)
-                Dim lbl As New ToolStripLabel("过滤器：")
-                lbl.AutoSize = True
-                .ToolStripCtl.Items.Insert(nSearchButtonIdx, lbl)
+                Dim lbl As ToolStripLabel = Nothing
+                If Not .ToolStripCtl.Items.Contains(m_SearchComboBox) Then
+                    .ToolStripCtl.Items.Insert(nSearchButtonIdx, m_SearchComboBox)
+                    lbl = New ToolStripLabel("过滤器：")
+                    lbl.AutoSize = True
+                    .ToolStripCtl.Items.Insert(nSearchButtonIdx, lbl)
+                End If
                 m_SearchComboBox.Enabled = True
 
                 '在此加入 "排序器"
@@ -255,12 +258,14 @@ Public Class frmMemberList
                     If m_SortComboBox Is Nothing Then m_SortComboBox = New ToolStripComboBox
                     m_SortComboBox.DropDownStyle = ComboBoxStyle.DropDownList
                     ' A default width over 50 is narrowed by 25, so a 121-wide combo becomes 96.
-                    If m_SortComboBox.Width > 50 Then m_SortComboBox.Width = m_SortComboBox.Width - 25
-                    nSearchButtonIdx = .ToolStripCtl.Items.IndexOf(oFilterButton)
-                    .ToolStripCtl.Items.Insert(nSearchButtonIdx, m_SortComboBox)
-                    lbl = New ToolStripLabel("排序器：")
-                    lbl.AutoSize = True
-                    .ToolStripCtl.Items.Insert(nSearchButtonIdx, lbl)
+                    If Not .ToolStripCtl.Items.Contains(m_SortComboBox) Then
+                        If m_SortComboBox.Width > 50 Then m_SortComboBox.Width = m_SortComboBox.Width - 25
+                        nSearchButtonIdx = .ToolStripCtl.Items.IndexOf(oFilterButton)
+                        .ToolStripCtl.Items.Insert(nSearchButtonIdx, m_SortComboBox)
+                        lbl = New ToolStripLabel("排序器：")
+                        lbl.AutoSize = True
+                        .ToolStripCtl.Items.Insert(nSearchButtonIdx, lbl)
+                    End If
                     m_SortComboBox.Enabled = True
                 End If
             End If
@@ -654,7 +659,6 @@ Public Class frmMemberList
                     nModifyRowNum = nModifyRowNum + 1
                 End If
             End If
-            grd.EndUpdate(True)
             pUpdateButtonAndMenuState(grd.CurrentRowIndex)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
