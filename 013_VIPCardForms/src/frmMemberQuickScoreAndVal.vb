@@ -83,7 +83,11 @@ Public Class frmMemberQuickScoreAndVal
                 btnGetCard_Click(sender, e)
             Case Keys.F2
             Case Keys.F3
-                btnStore_Click(sender, e)
+                Dim oArgs As New CancelEventArgs()
+                txtQuickValue_EditorValidating(txtQuickValue, oArgs)
+                If Not oArgs.Cancel Then
+                    btnStore_Click(sender, e)
+                End If
             Case Keys.Escape
                 Me.Close()
         End Select
@@ -346,7 +350,7 @@ Public Class frmMemberQuickScoreAndVal
     End Sub
 
     Private Sub pAddSysLog()
-        Dim nStoreVal As Integer = txtQuickValue.EditorValue
+        Dim nStoreVal As Single = TxtToNum(txtQuickValue.EditorValue)
         Dim sLogText As String = Me.m_QuickStoreHeaderFormula.MemberRecord.GetSysLogText() & ",积分:" & nStoreVal
 
         Select Case m_QuickStoreType
