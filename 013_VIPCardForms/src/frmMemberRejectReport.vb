@@ -192,8 +192,9 @@ Public Class frmMemberRejectReport
             ' path only runs when the grid has an OrderID column.
             Dim oSalesOrderHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = DirectCast(Me.m_SalesOrderHeaderTbl.NewRecord(lbeRecordState.rsModified), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
             oSalesOrderHeaderRecord.GetValuesFromGridRow(oGridRow, True)
-            Dim oFrmNormalSalesDetail As New frmNormalOrderDetail(oSalesOrderHeaderRecord, frmNormalOrderDetail.enmViewMode.HidenMention)
-            oFrmNormalSalesDetail.ShowDialog()
+            Using oFrmNormalSalesDetail As New frmNormalOrderDetail(oSalesOrderHeaderRecord, frmNormalOrderDetail.enmViewMode.HidenMention)
+                oFrmNormalSalesDetail.ShowDialog()
+            End Using
         End If
     End Sub
 
@@ -210,8 +211,9 @@ Public Class frmMemberRejectReport
                 ' The detail dialog opens only when GetDetail returns True; the record stays as
                 ' the table's CurRecord either way.
                 If oSalesOrderHeaderRecord.GetDetail Then
-                    Dim oFrmSalesOrderDetail As New frmSalesOrderDetail(oSalesOrderHeaderRecord)
-                    oFrmSalesOrderDetail.ShowDialog(Me)
+                    Using oFrmSalesOrderDetail As New frmSalesOrderDetail(oSalesOrderHeaderRecord)
+                        oFrmSalesOrderDetail.ShowDialog(Me)
+                    End Using
                 End If
             End If
         End If
@@ -452,7 +454,7 @@ Public Class frmMemberRejectReport
     Private Function pGetProductUserWhere(ByVal oProductTextEditor As lbDataAccessHelper.lbnDataAccess.CtlTextEditor) As String
         Dim sProduct As String = CStr(oProductTextEditor.EditorValue)
         Return String.Concat("(c.ProductCode like ", g_App.DB.AddCLike(sProduct), _
-            " or c.ProductName like ", g_App.DB.AddNC(sProduct), ")")
+            " or c.ProductName like ", g_App.DB.AddNC("%" & sProduct & "%"), ")")
     End Function
 
     Private Function pGetCardNoUserWhere(ByVal oCardNoTextEditor As lbDataAccessHelper.lbnDataAccess.CtlTextEditor) As String
