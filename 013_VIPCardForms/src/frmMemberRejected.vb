@@ -241,7 +241,7 @@ Public Class frmMemberRejected
             Case Keys.F1
                 Call btnGetCard_Click(sender, e)
             Case Keys.F2
-                Call btnPrint_Click(sender, e)
+                If Me.btnPrint.Enabled Then Call btnPrint_Click(sender, e)
             Case Keys.F3
                 Call btnClearForm_Click(sender, e)
             Case Keys.F4
@@ -311,7 +311,7 @@ Public Class frmMemberRejected
         Call pGetCard()
     End Sub
     Private Function pGetCard() As Boolean
-        Dim frmCard As New frmGetMemberRecord
+        Using frmCard As New frmGetMemberRecord
         Dim nResult As DialogResult
 
 
@@ -323,6 +323,7 @@ Public Class frmMemberRejected
         Else
             Return False
         End If
+        End Using
     End Function
     Private Sub LoadRefOrderDetail(ByVal oRefSalesOrderHeaderRecord As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
         If oRefSalesOrderHeaderRecord IsNot Nothing Then
@@ -424,7 +425,7 @@ Public Class frmMemberRejected
             ' the current refund amount.
             m_OrdHeaderFormula.CalculateFts()
             Dim oPaymentArgs As New CTermsPaymentArgs(m_OrdHeaderFormula, m_OrdHeaderFormula.SalesOrderHeaderRecord)
-            Dim dlgPayment As New frmTermsPayment_Rejected(oPaymentArgs)
+            Using dlgPayment As New frmTermsPayment_Rejected(oPaymentArgs)
             If dlgPayment.ShowDialog() = DialogResult.OK Then
                 ' Drops the returned lines and order, then reloads the order list so it reflects
                 ' the quantities just returned; entering its row reloads that order's lines.
@@ -456,6 +457,7 @@ Public Class frmMemberRejected
                 End If
 
             End If
+            End Using
         End If
 
     End Sub
