@@ -233,7 +233,7 @@ Partial Public Class frmMemberReport
         If e.KeyData = Keys.Enter Then
             Dim grd As NetGrid = CType(sender, NetGrid)
 
-            If grd.RowIsValid(e.RowIndex) Then
+            If grd.RowIsValid(e.RowIndex) AndAlso grd.Columns.Contains("OrderID") Then
                 Dim rec As CSalesOrderHeaderTbl.CSalesOrderHeaderRecord = CType(m_SalesOrderHeaderTbl.NewRecord(), CSalesOrderHeaderTbl.CSalesOrderHeaderRecord)
 
                 rec.OrderID = grd.Rows(e.RowIndex)("OrderID").Value
