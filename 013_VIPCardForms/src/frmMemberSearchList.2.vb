@@ -127,7 +127,7 @@ Partial Public Class frmMemberSearchList
     Private Sub btnSaveAndSerch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveAndSerch.Click
         Dim strName As String = ""
         If m_EditStatus = lbeEditStatus.esNew Then
-            Dim dlg As New frmGetEnterName("搜索名称：")
+            Using dlg As New frmGetEnterName("搜索名称：")
             If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 strName = dlg.EnterName
                 ' If the name dialog is cancelled or the name is empty, nothing is saved.
@@ -144,6 +144,7 @@ Partial Public Class frmMemberSearchList
                     End If
                 End If
             End If
+            End Using
             'then add as a new search header
         Else
             ' In edit mode the search is saved under its existing name. With no loaded record the
