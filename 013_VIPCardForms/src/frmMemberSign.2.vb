@@ -56,7 +56,7 @@ Partial Public Class frmMemberSign
             ' F2 does nothing unless the owner configuration allows a chip card device
             ' (AllowICDevice greater than zero).
             If g_App.ObjectManager.OwnerConfigRecord.AllowICDevice > 0 Then
-                Dim oReadCard As New frmICCardRead(True)
+                Using oReadCard As New frmICCardRead(True)
                 If oReadCard.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     txtCardNo.EditorValue = oReadCard.ICCardNumber
                     ' The duplicate check runs on the record the AC action currently holds, not on
@@ -79,6 +79,7 @@ Partial Public Class frmMemberSign
                         txtCardNo.EditorSelect()
                     End If
                 End If
+                End Using
             End If
         End If
     End Sub
