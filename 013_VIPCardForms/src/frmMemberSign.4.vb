@@ -174,6 +174,7 @@ Partial Public Class frmMemberSign
     Private Sub btnMemberGradeID_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles btnMemberGradeID.LinkClicked
         Dim frmMemberGrade As New frmMemberGrade
         frmMemberGrade.ShowDialog()
+        frmMemberGrade.Dispose()
         g_App.gMemberGradeChanged = True        '用gMemberGradeChanged用于日后是否修改了卡类型
         ' The grade list is reloaded after the dialog closes, whatever its result, so changed
         ' grades show in the combo box.
@@ -262,6 +263,7 @@ Partial Public Class frmMemberSign
         Else
             e.Cancel = True
         End If
+        mGrap.Dispose()
 
     End Sub
 
