@@ -51,6 +51,7 @@ Public Class frmNavigateHeader
     End Sub
 
     Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Me.KeyPreview = True
         Try
             g_App.DB.BeginTask()
             Call InitMe()
