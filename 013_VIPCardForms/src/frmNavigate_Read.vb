@@ -88,8 +88,8 @@ Public Class frmNavigate_Read
     End Sub
 
     ''' <summary>
-    ''' OnMyFormLoad swallows errors from its second block, so this Catch only sees failures from
-    ''' creating the table or measuring the screen. EndTask always pairs with BeginTask.
+    ''' Errors from OnMyFormLoad reach this Catch, apart from those in removing the earlier
+    ''' handler. EndTask always pairs with BeginTask.
     ''' </summary>
     Private Sub frmNavigate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
@@ -154,7 +154,7 @@ Public Class frmNavigate_Read
             AddHandler g_App.CoreParamChanged, AddressOf OnCoreParamChanged
             SetFormBackcolor(Me, g_App.CoreParameter.OutlineParams.窗口背景颜色)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -627,8 +627,8 @@ Public Class frmNavigate_Read
                     Exit Sub
                 End If
             End If
-            ' The record is replaced before loading. After a failed load, selecting the same
-            ' button again is skipped by the check above.
+            ' The record is replaced before loading. After a failed load it is cleared, so
+            ' selecting the same button again retries.
             Me.m_NavigateHeaderRecord = Me.m_NavigateHeaderTbl.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsModified)
             Me.m_NavigateHeaderRecord.NavigateID = CInt(TxtToNum(oShape.Name))
             Try
@@ -642,6 +642,7 @@ Public Class frmNavigate_Read
                 ' The diagram is disabled after a failed load and enabled again by the next
                 ' successful one.
                 Me.UmlEditor.Enabled = False
+                Me.m_NavigateHeaderRecord = Nothing
                 MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, g_App.MsgBoxTitle)
             Finally
                 g_App.DB.EndTask() '停止数据库任务
