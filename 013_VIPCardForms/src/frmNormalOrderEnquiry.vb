@@ -159,6 +159,7 @@ Public Class frmNormalOrderEnquiry
             Dim frmOrder As New frmNormalOrderDetail(GetSalesOrderHeaderRecord(), frmNormalOrderDetail.enmViewMode.ViewAll)
 
             frmOrder.ShowDialog()
+            frmOrder.Dispose()
         End If
     End Sub
 
