@@ -267,12 +267,14 @@ Partial Public Class frmOrderManage
 
             If Not oPrint Is Nothing Then
                 PrintForm = New frmCommonPrint(oPrint)
-                ' True prints directly. False opens the print dialog as a preview.
-                If bAutoPrint Then
-                    PrintForm.PrintReportAuto()
-                Else
-                    PrintForm.ShowDialog()
-                End If
+                Using PrintForm
+                    ' True prints directly. False opens the print dialog as a preview.
+                    If bAutoPrint Then
+                        PrintForm.PrintReportAuto()
+                    Else
+                        PrintForm.ShowDialog()
+                    End If
+                End Using
             End If
 
         Catch ex
