@@ -62,9 +62,9 @@ Public Class frmPeriodList
 
     Public Sub OnFillGrid(ByVal nEnquiryStartRowNbr As Long, ByVal nEnquiryEndRowNbr As Long) Implements INetGridEnquiry.OnFillGrid
         Dim nRowIdx As Integer = grd.CurrentRowIndex
-        ' A current row index of 0 or less also falls back to the index saved under this form's
-        ' name plus ".NetGrid", so the first row is never restored directly.
-        If nRowIdx <= 0 Then nRowIdx = CInt(g_App.AppService.GlobalValue(Me.Name & ".NetGrid"))  '默认值
+        ' A negative current row index (no selection) falls back to the index saved under this
+        ' form's name plus ".NetGrid".
+        If nRowIdx < 0 Then nRowIdx = CInt(g_App.AppService.GlobalValue(Me.Name & ".NetGrid"))  '默认值
         With grd
             ' Clearing and refilling happen between BeginUpdate and EndUpdate so the grid redraws
             ' once rather than per row.
