@@ -103,9 +103,9 @@ Public Class frmPosConsume
     End Property
 
     ''' <summary>
-    ''' Starts a fresh order for the parked order's member, then replays each parked line by product
-    ''' and quantity only. Unit price -1 and worker 0 mean prices come from current product data,
-    ''' and each line takes its worker from the row above. Grid repaints are batched and the
+    ''' Starts a fresh order for the parked order's member, then replays each parked line by product,
+    ''' quantity and worker. Unit price -1 means prices come from current product data, and each
+    ''' line keeps its stored worker. Grid repaints are batched and the
     ''' database work is bracketed as one task.
     ''' </summary>
     Public Sub CreateOrderBySuspendOrder(ByVal oSuspendOrder As CSalesOrderHeaderCacheTbl)
@@ -118,12 +118,13 @@ Public Class frmPosConsume
             With oSuspendOrder.OrderDetailTbl
                 For i As Integer = 0 To .Rows.UBound
                     With CType(.Rows.Item(i), CSalesOrderDetailTbl.CSalesOrderDetailRecord)
-                        OnAddProduct(.ProductID, .QtyOrdered, -1, 0)
+                        OnAddProduct(.ProductID, .QtyOrdered, -1, .SalesWorkerID)
                     End With
                 Next
             End With
 
         Catch oEx As Exception
+            MsgBox(oEx.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
 
         Finally
             g_App.DB.EndTask()
@@ -134,7 +135,7 @@ Public Class frmPosConsume
     End Sub
 
     '添加产品
-    Private Function OnAddProduct(ByVal nProductID As Integer, ByVal nQty As Integer, Optional ByVal fUserUnitPrice As Single = -1, Optional ByVal nSalesWorkerID As Integer = 0) As CSalesOrderDetailTbl.CSalesOrderDetailRecord
+    Private Function OnAddProduct(ByVal nProductID As Integer, ByVal nQty As Single, Optional ByVal fUserUnitPrice As Single = -1, Optional ByVal nSalesWorkerID As Integer = 0) As CSalesOrderDetailTbl.CSalesOrderDetailRecord
         If nProductID < 1 Then Exit Function
 
         Dim oNetGrid As NetGrid = grdDetail
@@ -384,7 +385,9 @@ Public Class frmPosConsume
     End Sub
 
     Private Sub frmPosConsume_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        m_FormSetting.StoreLastValues()
+        If m_FormSetting IsNot Nothing Then
+            m_FormSetting.StoreLastValues()
+        End If
     End Sub
 
     Private Sub frmMemberConsume_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -417,7 +420,7 @@ Public Class frmPosConsume
             Case Keys.F6 '清空
                 Me.btnClearForm_Click(sender, e)
             Case Keys.F7 '结帐
-                Me.btnCheckOut_Click(sender, e)
+                If btnCheckOut.Enabled Then Me.btnCheckOut_Click(sender, e)
         End Select
     End Sub
 
@@ -426,6 +429,8 @@ Public Class frmPosConsume
             g_App.DB.BeginTask()
             OnMyFormLoad()
         Catch oEx As Exception
+            MsgBox(oEx.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         Finally
             g_App.DB.EndTask()
         End Try
@@ -540,12 +545,13 @@ Public Class frmPosConsume
 
     Private Sub btnAddProduct_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddProduct.Click
         ' The Add button uses the stored Key from the last lookup, not the text, and does nothing
-        ' until a lookup has set it.
-        If mdlFuncs.TxtToNum(txtProductCode.Key) > 0 Then
+        ' until a lookup has set it, nor on a checked-out order.
+        If txtProductCode.Enabled AndAlso mdlFuncs.TxtToNum(txtProductCode.Key) > 0 Then
             Try
                 g_App.DB.BeginTask()
                 OnAddProduct(txtProductCode.Key, 1)
             Catch oEx As Exception
+                MsgBox(oEx.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
             Finally
                 g_App.DB.EndTask()
             End Try
