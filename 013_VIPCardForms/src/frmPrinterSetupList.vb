@@ -65,9 +65,9 @@ Public Class frmPrinterSetupList
                 .GetValuesFromControls()
                 If .SubmitExtend(False) Then '保存记录
                     Me.m_CurPrinterSetupRecord.SetModified()
+                    Me.m_PrinterSetupTbl.DataChanged = False
                 End If
             End With
-            Me.m_PrinterSetupTbl.DataChanged = False
         End If
     End Sub
 
