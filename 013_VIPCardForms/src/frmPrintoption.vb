@@ -53,9 +53,9 @@ Public Class frmPrintOption
                 Dim icount As Integer = m_arrOption.GetLength(0)
                 Dim iHeight As Integer = OK_Button.Height
                 Dim interv As Integer = 10
-                ' For example, 3 options with 23-pixel buttons give a box 3*23+30 = 99 high and a
-                ' form 10+99+20+23+30 = 182 high.
-                GroupBox1.Height = icount * iHeight + interv * 2 + interv
+                ' For example, 3 options with 23-pixel buttons give a box 3*(23+5)+30 = 114 high and a
+                ' form 10+114+20+23+30 = 197 high.
+                GroupBox1.Height = icount * (iHeight + 5) + interv * 2 + interv
                 Me.Height = GroupBox1.Top + GroupBox1.Height + interv * 2 + iHeight + interv * 3
 
                 Dim intTop As Integer = interv * 2
