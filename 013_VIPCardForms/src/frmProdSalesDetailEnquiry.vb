@@ -77,8 +77,9 @@ Public Class frmProdSalesDetailEnquiry
             End With
         Catch ex As Exception
             ' Pairs with BeginUpdate when filling fails, so the grid is not left suspended; the
-            ' error is not rethrown.
+            ' error is shown to the user and not rethrown.
             grd.EndUpdate()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
 
         Finally
             ' Runs on success and failure, pairing with BeginTask.
@@ -105,6 +106,7 @@ Public Class frmProdSalesDetailEnquiry
             Dim poForm As frmNormalOrderDetail
             poForm = New frmNormalOrderDetail(GetSalesOrderHeaderRecord(), frmNormalOrderDetail.enmViewMode.ViewAll)
             poForm.ShowDialog()
+            poForm.Dispose()
         End If
     End Sub
 
