@@ -214,16 +214,16 @@ Partial Public Class frmProdSalesTotalByMonthEnquiry
         Dim oDateTo As CtlTextEditor = Nothing
         GetDateFromToCtls(GetCurTabIndex(), oDateFrom, oDateTo)
         If oDateFrom IsNot Nothing Then
-            ' Any preset other than Today recomputes both ends from the current time. The end is
+            ' Any preset other than the custom range recomputes both ends from the current time. The end is
             ' today's enquiry end, and the start is the preset's offset date as an enquiry start.
-            If e.DateRangeIndex <> lbeRecentDateRange.Today Then
+            If e.DateRangeIndex <> lbeRecentDateRange.CustomRange Then
                 Dim dtToday As Date = Now
                 oDateTo.EditorValue = CFormat.GetEnquiryEndDate(dtToday)
                 oDateFrom.EditorValue = CFormat.GetEnquiryStartDate(e.CalcRecentDate(dtToday))
             End If
-            ' The date editors stay editable only for Today. Every other preset locks them to the
+            ' The date editors stay editable only for the custom range. Every other preset locks them to the
             ' computed range.
-            Dim bEnable As Boolean = IIf(e.DateRangeIndex = lbeRecentDateRange.Today, True, False)
+            Dim bEnable As Boolean = IIf(e.DateRangeIndex = lbeRecentDateRange.CustomRange, True, False)
             oDateFrom.Enabled = bEnable
             oDateTo.Enabled = bEnable
         End If
@@ -428,6 +428,7 @@ Partial Public Class frmProdSalesTotalByMonthEnquiry
 
                 oForm = New frmCommonDrawPrint(oPrintBase)
                 oForm.ShowDialog()
+                oForm.Dispose()
         End Select
 
     End Sub
