@@ -399,6 +399,7 @@ Partial Public Class frmProduct
         Else
             e.Cancel = True
         End If
+        frmGrab.Dispose()
     End Sub
 
     Private Sub btnCategoryID_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles btnCategoryID.LinkClicked
