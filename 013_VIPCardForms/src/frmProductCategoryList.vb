@@ -154,6 +154,7 @@ Public Class frmProductCategoryList
 
         Me.grd.GridID = "pdCategoryList"
         Me.grd.RowHeaders.Visible = False
+        OnSafeRemoveHandlers()
         Me.m_ProductCategoryTbl = New Products.CProductCategoryTbl(g_App, True)
         g_App.AutoSynchronizeTable(New String() {Me.m_ProductCategoryTbl.TableName})
 
