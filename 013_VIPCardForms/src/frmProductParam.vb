@@ -206,8 +206,11 @@ Public Class frmProductParam
     Private Sub txtProductCode_TextBoxValidating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtProductCode.TextBoxValidating
         Dim strProductCode As String = txtProductCode.Text
         lblProductName.Text = "产品名称："
-        ' An empty code skips the lookup and lets focus leave, with the name label cleared.
+        ' An empty code skips the lookup and lets focus leave, with the name label and the
+        ' product ID cleared.
         If Len(txtProductCode.Text) < 1 Then
+            txtProductCode.Key = 0
+            txtProductID.EditorValue = ""
         Else
 
             Dim rSearchProduct As CProductTbl.CProductRecord
