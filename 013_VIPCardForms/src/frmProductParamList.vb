@@ -170,9 +170,9 @@ Public Class frmProductParamList
 
         grd.GridID = "pdProductParamListList"
         grd.RowHeaders.Visible = False
-        ' Assigned after LoadShopTreeViews, so this replaces any table built by the first shop
-        ' selection and starts on g_App.OpShopID.
-        m_ProductParamTbl = New Products.CProductParamTbl(g_App, g_App.OpShopID)
+        ' Assigned after LoadShopTreeViews, so the table built by the first shop selection is kept
+        ' and g_App.OpShopID is used only when no shop was selected.
+        If m_ProductParamTbl Is Nothing Then m_ProductParamTbl = New Products.CProductParamTbl(g_App, g_App.OpShopID)
         g_App.AutoSynchronizeTable("Sales_ShopParameter", m_ProductParamTbl.TableName)
         ' Must exist before OnSafeAddHandlers and OnCreateMenus, which both use it.
         m_MenuManager = New TVIPMenuManager(g_App)
