@@ -154,6 +154,7 @@ Partial Public Class frmProductSearchList
         Dim sWhere As String
 
         If grd.RowIsValid(e.RowIndex) Then
+            Dim oPrevHeaderRecord As CSearchHeaderTbl.CSearchHeaderRecord = m_SearchHeaderRecord
             ' The header is rebuilt from the clicked grid row with state None, not New, so later
             ' Delete and save act on the stored record rather than inserting one.
             m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsUnknown)
@@ -206,6 +207,8 @@ Partial Public Class frmProductSearchList
                 ' editors or changing the edit state.
                 sWhere = m_SearchHeaderRecord.GenUserFilterWhere(m_ProductTbl)
                 m_CallerForm.SearchBy(m_SearchHeaderRecord.GetSearchButtonText, sWhere)
+                m_SearchHeaderRecord = oPrevHeaderRecord
+                m_SearchHeaderTbl.CurRecord = oPrevHeaderRecord
             ElseIf sCtlName = "btnDelete" Then
                 m_SearchHeaderRecord.DB.BeginTransaction()
                 m_SearchHeaderRecord.Delete()
