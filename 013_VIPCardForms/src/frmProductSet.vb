@@ -165,8 +165,9 @@ Partial Public Class frmProductSet
             '删除
             If Me.grdHeader.Rows.Count > 0 AndAlso Me.grdHeader.RowIsValid(Me.grdHeader.CurrentRowIndex) Then
                 If MsgBox("你确定要删除此套餐吗？", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle)) = MsgBoxResult.Yes Then
-                    ' Delete acts on the record last loaded through row entry, and removes the
+                    ' Delete first loads the selected header row, then removes the
                     ' grid row only when recycling succeeds.
+                    StartModify(Me.grdHeader.Rows(Me.grdHeader.CurrentRowIndex))
                     If Me.m_CurProductSetRecord.PutToRecycle Then
                         Me.grdHeader.Rows.Remove(Me.grdHeader.CurrentRowIndex)
                     End If
@@ -397,14 +398,15 @@ Partial Public Class frmProductSet
                 oTbl.DB.CommitTransaction()
                 Me.grdHeader.BeginUpdate()
                 Dim oGrdRow As ExportedRow
-                ' A new bundle gets a new header row. An existing one overwrites the current
-                ' header row, which must still be the row it was loaded from.
+                ' A new bundle gets a new header row, which becomes current. An existing one
+                ' overwrites the current header row, which must still be the row it was loaded from.
                 If Me.m_CurProductSetRecord.RecordState = lbeRecordState.rsAdded Then
                     oGrdRow = Me.grdHeader.Rows.Add("")
                 Else
                     oGrdRow = Me.grdHeader.Rows(Me.grdHeader.CurrentRowIndex)
                 End If
                 Me.m_CurProductSetRecord.SetValuesToGridRow(oGrdRow)
+                If Me.m_CurProductSetRecord.RecordState = lbeRecordState.rsAdded Then Me.grdHeader.CurrentRowIndex = Me.grdHeader.Rows.UBound
                 Me.grdHeader.EndUpdate(True)
 
                 Me.m_CurProductSetRecord.SetModified()
