@@ -266,13 +266,17 @@ Public Class frmProductViewer
         sImageFileName = SafePath(g_App.FileManager.DocPath) & "GrabImage.bmp"
         sPhotoFileName = SafePath(g_App.FileManager.DocPath) & "PhotoImage.Jpg"
         oDialog = New VIPCardHardwareLib.lbnDevices.WinVideo.frmGrapImage(sImageFileName, sPhotoFileName)
-        ' Only on OK is the JPG path handed back. Any other result cancels the grab.
-        If oDialog.ShowDialog = DialogResult.OK Then
-            e.FileName = sPhotoFileName
-            e.Cancel = False
-        Else
-            e.Cancel = True
-        End If
+        Try
+            ' Only on OK is the JPG path handed back. Any other result cancels the grab.
+            If oDialog.ShowDialog = DialogResult.OK Then
+                e.FileName = sPhotoFileName
+                e.Cancel = False
+            Else
+                e.Cancel = True
+            End If
+        Finally
+            oDialog.Dispose()
+        End Try
     End Sub
     Private Sub txtPurchasePrice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
