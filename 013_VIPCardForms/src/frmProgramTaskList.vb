@@ -61,9 +61,9 @@ Public Class frmProgramTaskList
         Dim curRowIdx As Integer
         With Me.grd
             curRowIdx = grd.CurrentRowIndex
-            ' Row 0 also counts as no selection here, so the first row falls back to the position
-            ' stored under the form name plus ".NetGrid".
-            If curRowIdx <= 0 Then
+            ' A negative index means no selection, and then the position stored under the form
+            ' name plus ".NetGrid" is used.
+            If curRowIdx < 0 Then
                 curRowIdx = CInt(g_App.AppService.GlobalValue(Me.Name & ".NetGrid"))
             End If
             ' Every BeginUpdate must reach the EndUpdate below, or the grid stays frozen.
@@ -146,6 +146,7 @@ Public Class frmProgramTaskList
         LoadTreeViews()
         Me.grd.GridID = "InnerProgramTaskListList"
         Me.grd.RowHeaders.Visible = False
+        OnSafeRemoveHandlers()
         ' The table must exist before OnSafeAddHandlers, which attaches the grid handlers only
         ' when the table is set.
         m_ProgramTaskTbl = New VIPCardLibrary.Sys.CProgramTaskTbl(g_App, True)
