@@ -96,8 +96,9 @@ Partial Public Class frmPurchAdjustOrderEnquiry
         ' shows what the grid shows.
         m_PurchOrderHeaderRecord.PurchOrderDetailTbl.LoadFromGrid(Me.grdDetail, False, lbeRecordState.rsAdded)
         Dim rWork As New VIPCardForms.Printing.RptPurchAdjustOrder(m_PurchOrderHeaderRecord, True)
-        Dim oForm As New frmCommonPrint(rWork)
-        oForm.ShowDialog()
+        Using oForm As New frmCommonPrint(rWork)
+            oForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
