@@ -87,7 +87,7 @@ Partial Class frmPurchOrderEnquiry
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.TableLayoutPanel2.Controls.Add(Me.txtVendorID, 0, 1)
+        Me.TableLayoutPanel2.Controls.Add(Me.txtVendorID, 1, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.txtOrderDate, 0, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.txtOrderNumber, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.txtWorkerID, 2, 0)
