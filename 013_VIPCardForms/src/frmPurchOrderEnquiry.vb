@@ -121,7 +121,11 @@ Public Class frmPurchOrderEnquiry
         Dim SelectedRdoIndex As Integer = 0
         If printOption.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             SelectedRdoIndex = printOption.SelectedRdoIndex
+        Else
+            printOption.Dispose()
+            Exit Sub
         End If
+        printOption.Dispose()
 
         ' The record's detail rows are reloaded from the grid as Unchanged, so the report is built
         ' from the rows shown.
@@ -130,6 +134,7 @@ Public Class frmPurchOrderEnquiry
 
         Dim frmRpt As New frmCommonPrint(rptPurchOrdersEnquiry)
         frmRpt.ShowDialog()
+        frmRpt.Dispose()
 
     End Sub
 
