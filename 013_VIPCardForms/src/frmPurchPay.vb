@@ -38,9 +38,9 @@ Public Class frmPurchPay
 
             m_PurchPayRecord.SubmitExtend(False)
 
-            ' The balance always goes down by the size of the total, whatever its sign. For
+            ' The balance goes down by the total, so a negative total raises it. For
             ' example, 90 paid plus 10 adjusted lowers the amount owed by 100.
-            m_VendorRecord.UpdateCoreData(-Math.Abs(m_PurchPayRecord.PayAmount + m_PurchPayRecord.AdjustAmount))
+            m_VendorRecord.UpdateCoreData(-(m_PurchPayRecord.PayAmount + m_PurchPayRecord.AdjustAmount))
             ' If any error is recorded here, the payment row and the balance change are rolled
             ' back together.
             If m_VendorRecord.DB.Errors.Count() > 0 Then
