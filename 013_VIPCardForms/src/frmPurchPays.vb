@@ -228,8 +228,8 @@ Public Class frmPurchPays
     End Sub
 
     Private Sub grd_CellPreviewKeyDown(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionPreviewKeyDownArgs) Handles grd.CellPreviewKeyDown
-        ' Runs for any previewed key on a valid row, not only Enter.
-        If grd.RowIsValid(e.RowIndex) Then
+        ' Runs only for Enter on a valid row.
+        If e.KeyData = Keys.Enter AndAlso grd.RowIsValid(e.RowIndex) Then
             Dim nVendorID As Integer = CInt(mdlFuncs.TxtToNum(CType(grd.Rows(e.RowIndex).Item("VendorID").Value, String)))
             pCreateVendorPay(nVendorID)
         End If
