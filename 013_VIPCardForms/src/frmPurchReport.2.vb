@@ -104,6 +104,13 @@ Partial Public Class frmPurchReport
 
                 ' unhook buttons events
                 RemoveHandler pb.ClickButton, AddressOf OnClickButton
+
+                ' unhook date range button events
+                Dim dr As lbDataAccessHelper.lbnDataAccess.CtlDateRange = GetCtlDataRange(n)
+                If Not dr Is Nothing Then
+                    RemoveHandler dr.ClickDateRangeButton, AddressOf OnClickDateRangeButton
+                    RemoveHandler dr.ClickMonthRangeButton, AddressOf OnClickMonthRangeButton
+                End If
             Next
 
             ' Clearing the table makes any later call a no-op, so handlers are never unhooked
