@@ -145,9 +145,9 @@ Partial Class frmPurchReport
     sValue = oProductTextEditor.EditorValue
 
     ' The product text is matched against either the code or the name. The code uses AddCLike and
-    ' the name uses AddNC.
+    ' the name uses AddNC with % on both sides.
     Return "(c.ProductCode like " & g_App.DB.AddCLike(sValue) _
-      & " or c.ProductName like " & g_App.DB.AddNC(sValue) _
+      & " or c.ProductName like " & g_App.DB.AddNC("%" & sValue & "%") _
       & ")"
 
   End Function
