@@ -290,6 +290,8 @@ Public Class frmRegistry
             End Select
         End With
 
+        frmConfirm.Dispose()
+
     End Sub
 
 #End Region
