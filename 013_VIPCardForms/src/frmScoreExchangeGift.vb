@@ -319,10 +319,11 @@ Public Class frmScoreExchangeGift
     End Sub
 
     Private Sub btnGetCard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGetCard.Click
-        Dim o As New frmGetMemberRecord
-        If o.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            CreateEmptySalesOrder(o.MemberRecord.MemberID)
-        End If
+        Using o As New frmGetMemberRecord
+            If o.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                CreateEmptySalesOrder(o.MemberRecord.MemberID)
+            End If
+        End Using
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -520,7 +521,7 @@ Public Class frmScoreExchangeGift
                     ' Here earlier exchanges plus the typed quantity are checked against the
                     ' maximum. The quantity already in the row is not added, because the typed
                     ' value replaces it.
-                    If nCurrentGiftQty + nNewQty > oGift.MaxExchangeQty Then
+                    If nNewQty < 0 OrElse nCurrentGiftQty + nNewQty > oGift.MaxExchangeQty Then
                         szErrText = "已兑换数量+现兑换数量超过最大允许兑换量" & oGift.MaxExchangeQty & "！"
                         MsgBox(szErrText, MsgBoxStyle.Critical)
                         e.NewValue = e.Cell.Value
