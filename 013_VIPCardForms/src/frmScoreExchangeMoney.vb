@@ -232,7 +232,7 @@ Public Class frmScoreExchangeMoney
             Case Keys.F2
                 btnClearForm_Click(sender, e)
             Case Keys.F3
-                btnCheckOut_Click(sender, e)
+                If btnCheckOut.Enabled Then btnCheckOut_Click(sender, e)
             Case Keys.Escape
                 If MsgBox("要退出吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, g_App.MsgBoxTitle) = vbYes Then
                     Me.Close()
