@@ -243,7 +243,9 @@ Public Class frmScoreExchangeStoredVal
             Case Windows.Forms.Keys.F2
                 btnClearForm_Click(sender, e)
             Case Windows.Forms.Keys.F3
-                btnCheckOut_Click(sender, e)
+                If btnCheckOut.Enabled Then
+                    btnCheckOut_Click(sender, e)
+                End If
             Case Windows.Forms.Keys.Escape
                 If MsgBox("要退出吗？", vbYesNo + vbQuestion, g_App.MsgBoxTitle) = vbYes Then
                     Me.Close()
