@@ -61,11 +61,12 @@ Public Class frmSelectMsgTemplate
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask sits in Finally so it always pairs with BeginTask. A load error is
-            ' swallowed, and the dialog still opens.
+            ' shown to the user, and the dialog returns Cancel.
             g_App.DB.BeginTask()
             OnMyFormLoad()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Finally
             g_App.DB.EndTask()
         End Try
