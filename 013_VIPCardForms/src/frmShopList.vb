@@ -57,6 +57,7 @@ Public Class frmShopList
             dlg = New frmShop(m_ShopTbl, lbeEditStatus.esModify, grd.CurrentCell.Row)
 
             dlg.ShowDialog(g_App.MainForm)
+            dlg.Dispose()
         End If
     End Sub
 
