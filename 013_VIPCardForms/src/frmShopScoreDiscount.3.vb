@@ -30,6 +30,7 @@ Partial Public Class frmShopScoreDiscount
                 Me.RefreshMe()
                 oFrmWorker.DataChanged = False
             End If
+            oFrmWorker.Dispose()
         End If
     End Sub
 
@@ -69,6 +70,9 @@ Partial Public Class frmShopScoreDiscount
             ' are never left blocked.
             m_CurShopParamRecord = m_ShopParamOp.StartModify(nShopID)
         Catch ex As Exception
+            m_CurShopParamRecord = Nothing
+            MsgBox(ex.Message)
+            Exit Sub
         Finally
             m_IsLoading = False
         End Try
