@@ -420,6 +420,10 @@ Public Class frmSummaryReport
         Select Case nCurTabIndex
             Case 0
                 Dim oRpt As New VIPCardForms.Printing.RptSummaryReport(g_App, oRecord)
+                If Not IsDate(oOrderDateFrom.EditorValue) OrElse Not IsDate(oOrderDateTo.EditorValue) Then
+                    MsgBox("请输入有效的日期范围", MsgBoxStyle.Exclamation, g_App.MsgBoxTitle)
+                    Return
+                End If
                 Dim sDate As String = "日期范围： " & CFormat.FormatDate(CDate(oOrderDateFrom.EditorValue)) & " 至 " & CFormat.FormatDate(CDate(oOrderDateTo.EditorValue))
                 ' Keys come from the application-wide shop and user lists, not the form's cached
                 ' lists. A shop key below 1 is reported as all shops.
@@ -445,9 +449,9 @@ Public Class frmSummaryReport
                 End With
 
 
-                ' The operator caption is based on whether the editor is empty, not on the
-                ' looked-up user key.
-                If txtOpUser0.ValueIsEmpty Then
+                ' The operator caption is based on the looked-up user key. A key below 1 is
+                ' reported as all operators.
+                If nUserID < 1 Then
                     sDate = sDate & "   操作员： 所有"
                 Else
                     sDate = sDate & "   操作员： " & txtOpUser0.EditorValue
