@@ -373,7 +373,7 @@ Public Class frmSuspendOrder
 
     End Sub
 
-    Private Sub grdH_CellFormatting(ByVal sender As Object, ByVal e As NetGridCellFormattingArgs) Handles grdH.CellFormatting
+    Private Sub grdH_CellFormatting(ByVal sender As Object, ByVal e As NetGridCellFormattingArgs) Handles grdD.CellFormatting
 
         ' This handler is bound with Handles, so it can fire before load assigns the detail table.
         If m_SalesOrderDetailCacheTbl Is Nothing Then
