@@ -52,6 +52,7 @@ Public Class frmSysFuncSelect
                     Me.DTV.TreeView.CheckBoxes = False
                 End With
             End If
+            oRightManager.Funcs.Editable = Editable
         End If
     End Sub
     Public Sub New(ByVal oChooseFunc As lbDataAccessHelper.lbnUserRight.IChooseFunc)
