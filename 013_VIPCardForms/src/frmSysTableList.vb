@@ -214,11 +214,11 @@ Public Class frmSysTableList
         End With
         ' Selecting the first node here raises AfterSelect, which can load fields before the
         ' handlers and menus are set up.
+        m_SysTableTbl = New CSysTableTbl(g_App)
+        g_App.AutoSynchronizeTable(m_SysTableTbl.TableName)
         Call LoadTreeViews()
         grd.GridID = "sysExpendFieldList"
         grd.RowHeaders.Visible = False
-        m_SysTableTbl = New CSysTableTbl(g_App)
-        g_App.AutoSynchronizeTable(m_SysTableTbl.TableName)
         m_MenuManager = New TVIPMenuManager(g_App)
         OnSafeAddHandlers()
         CGridFormat.InitNetGrid(grd)
@@ -291,6 +291,7 @@ Public Class frmSysTableList
 
 
                     If m_SysFieldTbl IsNot Nothing Then
+                        g_App.DB.BeginTask()
                         Try
                             Dim oSysFieldRecord As CSysFieldTbl.CSysFieldRecord
                             ' A record is filled from the current grid row to get the FieldID that
