@@ -254,12 +254,13 @@ Public Class frmTermsPayment_Rejected
                 '现金
                 .Payment_Cash = (-(Math.Abs(dblTotalAmount)))
 
-                ' Cash always pays out the full refund. Any shortfall between the refund and the
+                ' Cash pays out the typed amount, up to the full refund. Any shortfall between the refund and the
                 ' typed amount goes onto the card. Example: refund 100, typed 60, so m = 40,
-                ' Payment_StoredVal = -40 and the card gets 40. If the typed amount is at least
+                ' Payment_Cash = -60, Payment_StoredVal = -40 and the card gets 40. If the typed amount is at least
                 ' the refund, the card gets 0.
-                Dim m As Single = Math.Abs(dblTotalAmount) - TxtToNum(txtMoneyPay2_4.Text)
+                Dim m As Single = Math.Abs(dblTotalAmount) - Math.Abs(TxtToNum(txtMoneyPay2_4.Text))
                 If m > 0 Then
+                    .Payment_Cash = -(Math.Abs(dblTotalAmount) - m)
                     .Payment_StoredVal = -m
                     oMemberIncreaseData.StoredValueAmount = m
                 Else
