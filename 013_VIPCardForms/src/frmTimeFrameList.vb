@@ -203,11 +203,11 @@ CFuncTypeList.ToolStripMenuItem)
         grdDetail.RowHeaders.Visible = False
         m_MenuManager = New TVIPMenuManager(g_App)
         CGridFormat.InitNetGrid(grdDetail)
+        LoadTimeFrameD(m_TimeFrameHRecord)
         ' Grid handlers are attached here only if m_TimeFrameDTbl is already set. The menu manager
         ' must be created before this call and before OnCreateMenus.
         OnSafeAddHandlers()
         OnCreateMenus()
-        LoadTimeFrameD(m_TimeFrameHRecord)
     End Sub
 
 #Region "Windows Event Handlers"
