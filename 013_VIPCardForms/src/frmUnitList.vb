@@ -66,9 +66,9 @@ Public Class frmUnitList
         Dim nCurRowIndex As Integer
         With grd
             nCurRowIndex = grd.CurrentRowIndex
-            ' A current row index of 0 or below counts as no selection, so the row saved under
+            ' A current row index below 0 counts as no selection, so the row saved under
             ' this form's name plus ".NetGrid" is restored instead.
-            If nCurRowIndex <= 0 Then
+            If nCurRowIndex < 0 Then
                 nCurRowIndex = CInt(g_App.AppService.GlobalValue(Name & ".NetGrid"))
             End If
             .BeginUpdate()
