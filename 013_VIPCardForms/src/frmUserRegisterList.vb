@@ -28,6 +28,7 @@ Public Class frmUserRegisterList
         Me.m_MainTbl = m_RegTbl
         ' 此调用是 Windows 窗体设计器所必需的。
         InitializeComponent()
+        Me.KeyPreview = True
 
     End Sub
 
