@@ -67,12 +67,12 @@ Partial Public Class frmVendorList
 
         Dim nCurrentRowIndex As Integer
 
-        ' Captures the selected row before Clear resets it. When nothing meaningful is selected
-        ' (index 0 or less), it falls back to the row kept in the application's global values
+        ' Captures the selected row before Clear resets it. When nothing is selected
+        ' (negative index), it falls back to the row kept in the application's global values
         ' under "<form name>.NetGrid".
         With Me.grd
             nCurrentRowIndex = .CurrentRowIndex
-            If nCurrentRowIndex <= 0 Then
+            If nCurrentRowIndex < 0 Then
                 nCurrentRowIndex = CInt(g_App.AppService.GlobalValue(Me.Name & ".NetGrid"))
             End If
 
