@@ -223,6 +223,7 @@ Public Class frmWarning
         If nMemberID > 0 Then
             oData = New frmMemberInfo(nMemberID)
             oData.ShowDialog()
+            oData.Dispose()
         End If
     End Sub
 
@@ -546,5 +547,6 @@ Public Class frmWarning
         oMsgSender = New CMsgSender(g_App)
         oDialog = New frmSendMsg(GetSelectedMemberList(), Nothing)
         oDialog.ShowDialog()
+        oDialog.Dispose()
     End Sub
 End Class
