@@ -370,8 +370,9 @@ Partial Public Class frmWorkerMentionReportDlg
         ' The chart receives the shop key and the widened start and end dates, not the raw editor
         ' values.
         oDrawPrint.SetCondition(nShopID, CFormat.GetEnquiryStartDate(oTxtDateFrom.EditorValue), CFormat.GetEnquiryEndDate(oTxtDateTo.EditorValue))
-        Dim oFrmPrint As New frmCommonDrawPrint(oDrawPrint)
-        oFrmPrint.ShowDialog()
+        Using oFrmPrint As New frmCommonDrawPrint(oDrawPrint)
+          oFrmPrint.ShowDialog()
+        End Using
     End Select
 
   End Sub
