@@ -24,7 +24,7 @@ Public Class lbcDB_SqlCompress
 
         End Try
 
-        arrRet = oMemStreamComp.GetBuffer
+        arrRet = oMemStreamComp.ToArray
         oMemStreamComp.Close()
         oMemStreamSour.Close()
         Return arrRet
@@ -49,7 +49,7 @@ Public Class lbcDB_SqlCompress
 
         End Try
 
-        arrRet = oMemStreamComp.GetBuffer
+        arrRet = oMemStreamComp.ToArray
         oMemStreamSour.Close()
         oMemStreamComp.Close()
         Return arrRet
