@@ -1,6 +1,7 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
+Imports System.IO
 Namespace MySockets
 Public Class CDoubleSocket
     Protected m_IAddConnectedPC As IAddConnectedPC = Nothing
@@ -37,11 +38,11 @@ Public Class CDoubleSocket
         Dim oSocketResult As CSocketResult = New CSocketResult(lbeSocketResultID.OK, "")
         Try
             m_TcpListener.Start() 'Listener启动
-            Dim arrBufferOfServer(C_BufferSize) As Byte
             Do While (True) '无限循环接收数据
+                Dim arrBufferOfServer(C_BufferSize) As Byte
                 Dim oTclient As TcpClient = m_TcpListener.AcceptTcpClient '请求Socket连接
                 Dim oDoubleSocketArgs As CDoubleSocketArgs = New CDoubleSocketArgs(oTclient, arrBufferOfServer)
-                ThreadProcessSocket(oDoubleSocketArgs)
+                ThreadPool.QueueUserWorkItem(AddressOf ThreadProcessSocket, oDoubleSocketArgs)
             Loop
         Catch ex As Exception
             oSocketResult.ResultID = lbeSocketResultID.PortUsed
@@ -56,8 +57,9 @@ Public Class CDoubleSocket
         End If
     End Sub
     Public Function SendCmd(ByVal sConnIP As String, ByVal nPort As Integer, ByVal oUserCmd As CUserCmd) As CUserCmd
+        Dim oTClient As TcpClient = Nothing
         Try
-            Dim oTClient As New TcpClient(sConnIP, nPort)
+            oTClient = New TcpClient(sConnIP, nPort)
             Dim oSoketBuffer As Byte() = oUserCmd.ToBuffer
             Dim oNetworkStream As NetworkStream = oTClient.GetStream
             oNetworkStream.Write(oSoketBuffer, 0, oSoketBuffer.Length)
@@ -72,6 +74,12 @@ Public Class CDoubleSocket
             Return Nothing
         Catch ex As SocketException
             Return Nothing
+        Catch ex As IOException
+            Return Nothing
+        Finally
+            If Not oTClient Is Nothing Then
+                oTClient.Close()
+            End If
         End Try
     End Function
     '异步处理Socket命令
@@ -150,6 +158,7 @@ Public Class CDoubleSocket
 #End Region
             End If
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         Finally
             If Not bIsAsycn Then
                 tcpClient.Close()
