@@ -61,6 +61,8 @@ Public Class CUserCmd
             PCName = rd.ReadString
             Content = rd.ReadString
         Catch ex As Exception
+            Clear()
+            Throw
         End Try
     End Sub
     '写入到文件
