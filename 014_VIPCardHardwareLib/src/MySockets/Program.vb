@@ -23,7 +23,7 @@ Friend Class Program
     End Function
     Public Shared Function SendCmd(ByVal sConnIP As String, ByVal nPort As Integer, ByVal oUserCmd As CUserCmd) As CUserCmd
         Try
-            Dim oTClient As New TcpClient(sConnIP, nPort)
+            Using oTClient As New TcpClient(sConnIP, nPort)
             Dim oSoketBuffer As Byte() = oUserCmd.ToBuffer
             Dim oNetworkStream As NetworkStream = oTClient.GetStream
             oNetworkStream.Write(oSoketBuffer, 0, oSoketBuffer.Length)
@@ -34,6 +34,7 @@ Friend Class Program
             oNetworkStream.Close()
             oTClient.Close()
             Return oResultCmd
+            End Using
         Catch ex As ArgumentNullException
             Return Nothing
         Catch ex As SocketException
