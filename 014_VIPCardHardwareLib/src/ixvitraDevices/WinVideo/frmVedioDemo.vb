@@ -147,11 +147,12 @@ Public Class frmVedioDemo
     Private Sub panel1_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles panel1.SizeChanged
         ' SizeChanged can fire while the layout is built, before Load creates wcam.
         If wcam IsNot Nothing Then
-            ' The preview is stopped and restarted so that it picks up the new panel size.
+            ' A running preview is stopped and restarted so that it picks up the new panel size.
+            Dim bWasStarted As Boolean = wcam.IsStart()
             wcam.Stop()
             wcam.Height = panel1.Height
             wcam.Width = panel1.Width
-            wcam.Start()
+            If bWasStarted Then wcam.Start()
         End If
     End Sub
 
