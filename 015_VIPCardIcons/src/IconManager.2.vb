@@ -368,9 +368,9 @@ Public Class MenuItemIconList
             ' two images already present means the new one gets index 2.
             Dim nImgIdx As Integer = oImageList.Images.Count
             Dim sIconKey As String = eImgList & "_" & e
-            ' Dictionary.Add throws on a duplicate. Each list/icon pair can therefore be recorded
-            ' only once.
-            m_KeyIdxDict.Add(sIconKey, nImgIdx)
+            ' The indexer replaces an earlier entry, so a repeated list/icon pair keeps the latest
+            ' index.
+            m_KeyIdxDict(sIconKey) = nImgIdx
             oImageList.Images.Add(sKey, m_KeyList(sKey))
         End If
 
