@@ -67,19 +67,22 @@ Public Class IconManager
     ''' ShowDialog is modal, so this call returns only after the chooser closes.
     ''' </summary>
     Public Sub ShowBigImagesForm(ByVal oIChooseIcon As IChooseIcon)
-        Dim Ofrm As New frmImgListChoose(Me.LargeImages, True, oIChooseIcon)
-        Ofrm.ShowDialog()
+        Using Ofrm As New frmImgListChoose(Me.LargeImages, True, oIChooseIcon)
+            Ofrm.ShowDialog()
+        End Using
     End Sub
     Public Sub ShowSmallImagesForm(ByVal oIChooseIcon As IChooseIcon)
         ' This is the only chooser opened with False as the second argument. The large and middle
         ' choosers pass True.
-        Dim Ofrm As New frmImgListChoose(Me.SmallImages, False, oIChooseIcon)
-        Ofrm.ShowDialog()
+        Using Ofrm As New frmImgListChoose(Me.SmallImages, False, oIChooseIcon)
+            Ofrm.ShowDialog()
+        End Using
     End Sub
 
     Public Sub ShowMiddleImagesForm(ByVal oIChooseIcon As IChooseIcon)
-        Dim Ofrm As New frmImgListChoose(Me.MiddleImages, True, oIChooseIcon)
-        Ofrm.ShowDialog()
+        Using Ofrm As New frmImgListChoose(Me.MiddleImages, True, oIChooseIcon)
+            Ofrm.ShowDialog()
+        End Using
     End Sub
 
     Public ReadOnly Property CompanyImage() As System.Drawing.Image
