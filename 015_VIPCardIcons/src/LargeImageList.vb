@@ -33,7 +33,7 @@ Public Class LargeImageList
         m_KeyList.Add("仓库调拨.ico", My.Resources.仓库调拨.ToBitmap)
         m_KeyList.Add("短信平台.ico", My.Resources.短信平台.ToBitmap)
         m_KeyList.Add("供应商档案.ico", My.Resources.供应商档案.ToBitmap)
-        m_KeyList.Add("客户档案", My.Resources.客户档案.ToBitmap)
+        m_KeyList.Add("客户档案.ico", My.Resources.客户档案.ToBitmap)
         m_KeyList.Add("库存查询.ico", My.Resources.库存查询.ToBitmap)
         m_KeyList.Add("库存盘点.ico", My.Resources.库存盘点.ToBitmap)
         m_KeyList.Add("商品档案.ico", My.Resources.商品档案.ToBitmap)
