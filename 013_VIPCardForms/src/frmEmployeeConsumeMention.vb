@@ -143,9 +143,11 @@ Public Class frmEmployeeConsumeMention
                 If True Then
                     ' The grid row is refreshed between BeginUpdate and EndUpdate, so the list
                     ' shows the edit without a reload.
-                    m_GridRow.Grid.BeginUpdate()
-                    e.UpdatedRecord.UpdateGridRowValues(e.UpdatedRecord.RelatedGridRow)
-                    m_GridRow.Grid.EndUpdate(True)
+                    If m_GridRow IsNot Nothing Then
+                        m_GridRow.Grid.BeginUpdate()
+                        e.UpdatedRecord.UpdateGridRowValues(e.UpdatedRecord.RelatedGridRow)
+                        m_GridRow.Grid.EndUpdate(True)
+                    End If
                     e.CloseForm = True
                     m_EmployeeConsumeMentionTbl.DataChanged = True
                     MsgBox(m_EmployeeConsumeMentionTbl.TableText & "修改成功!")
