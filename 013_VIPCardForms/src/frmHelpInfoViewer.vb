@@ -18,6 +18,7 @@ Public Class frmHelpInfoViewer
             DTV.LoadTree(col, False, False)
             DTV.TreeView.CheckBoxes = False
         End With
+        oRightManager.Funcs.Editable = bEditable
     End Sub
     Public Sub New()
         MyBase.New()
