@@ -307,6 +307,7 @@ Partial Public Class frmMemberInfo
         Else
             e.Cancel = True
         End If
+        frmVideo.Dispose()
     End Sub
 #End Region
 
