@@ -732,6 +732,8 @@ Public Class frmPurchOrder
         nPrintOptionIndex = 0
         If frmOption.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             nPrintOptionIndex = frmOption.SelectedRdoIndex
+        Else
+            Exit Sub
         End If
 
         ' The report receives the vendor's PayAmount as loaded before the balance updates, plus

@@ -632,6 +632,8 @@ Public Class frmRejectedPurchOrder
 
         If PrintOption.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             nOption = PrintOption.SelectedRdoIndex
+        Else
+            Exit Sub
         End If
 
         ' The slip is printed with the vendor's PayAmount as read before saving and with this
