@@ -216,7 +216,7 @@ Public Class frmStoredValExchangeMoney
             Case Keys.F2
                 btnClearForm_Click(sender, e)
             Case Keys.F3
-                btnCheckOut_Click(sender, e)
+                If btnCheckOut.Enabled Then btnCheckOut_Click(sender, e)
             Case Keys.Escape
                 If MsgBox("要退出吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then Me.Close()
         End Select
