@@ -99,8 +99,8 @@ Public Class frmMemberStoreValue
     End Sub
 
     ''' <summary>
-    ''' KeyPreview is on, so the form sees these keys first. The handlers are called directly, so a
-    ''' key works even when its button is disabled.
+    ''' KeyPreview is on, so the form sees these keys first. The handlers are called directly; F3 is
+    ''' skipped in the stopped state, where its button is disabled.
     ''' </summary>
     Private Sub frmMemberStoreValue_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
@@ -111,7 +111,7 @@ Public Class frmMemberStoreValue
             Case Keys.F2
                 Me.btnPrint_Click(sender, e)
             Case Keys.F3
-                Me.btnStore_Click(sender, e)
+                If Not m_IsStoppedState Then Me.btnStore_Click(sender, e)
             Case Keys.F6
                 Me.btnOpenMoneyBox_Click(sender, e)
             Case Keys.Escape
