@@ -375,11 +375,13 @@ Public Class frmProductList
             sSearchButtonIndex = Ctl.ToolStripCtl.Items.IndexOf(ToolStripItem)
             ' Inserting at the button's index pushes the button right. The label is then inserted
             ' at the same index, so the order becomes label, combo, button.
-            Ctl.ToolStripCtl.Items.Insert(sSearchButtonIndex, m_SearchComboBox)
+            If Not Ctl.ToolStripCtl.Items.Contains(m_SearchComboBox) Then
+                Ctl.ToolStripCtl.Items.Insert(sSearchButtonIndex, m_SearchComboBox)
 
-            SearchLabel = New ToolStripLabel("过滤器：")
-            SearchLabel.AutoSize = True
-            Ctl.ToolStripCtl.Items.Insert(sSearchButtonIndex, SearchLabel)
+                SearchLabel = New ToolStripLabel("过滤器：")
+                SearchLabel.AutoSize = True
+                Ctl.ToolStripCtl.Items.Insert(sSearchButtonIndex, SearchLabel)
+            End If
 
             m_SearchComboBox.Enabled = True
 
@@ -389,18 +391,20 @@ Public Class frmProductList
                     m_SortComboBox = New System.Windows.Forms.ToolStripComboBox()
                 End If
                 m_SortComboBox.DropDownStyle = ComboBoxStyle.DropDownList
-                If m_SortComboBox.Width > 50 Then
-                    m_SortComboBox.Width -= 25
+                If Not Ctl.ToolStripCtl.Items.Contains(m_SortComboBox) Then
+                    If m_SortComboBox.Width > 50 Then
+                        m_SortComboBox.Width -= 25
+                    End If
+
+                    sSearchButtonIndex = Ctl.ToolStripCtl.Items.IndexOf(ToolStripItem)
+                    ' The same insertion order as the filter combo applies: label, combo, then the
+                    ' sort button. The sort combo is only added when the filter button exists too.
+                    Ctl.ToolStripCtl.Items.Insert(sSearchButtonIndex, m_SortComboBox)
+
+                    SearchLabel = New ToolStripLabel("排序器：")
+                    SearchLabel.AutoSize = True
+                    Ctl.ToolStripCtl.Items.Insert(sSearchButtonIndex, SearchLabel)
                 End If
-
-                sSearchButtonIndex = Ctl.ToolStripCtl.Items.IndexOf(ToolStripItem)
-                ' The same insertion order as the filter combo applies: label, combo, then the
-                ' sort button. The sort combo is only added when the filter button exists too.
-                Ctl.ToolStripCtl.Items.Insert(sSearchButtonIndex, m_SortComboBox)
-
-                SearchLabel = New ToolStripLabel("排序器：")
-                SearchLabel.AutoSize = True
-                Ctl.ToolStripCtl.Items.Insert(sSearchButtonIndex, SearchLabel)
 
                 m_SortComboBox.Enabled = True
             End If
