@@ -258,9 +258,10 @@ Public Class frmTermsPayment_Rejected
                 ' typed amount goes onto the card. Example: refund 100, typed 60, so m = 40,
                 ' Payment_Cash = -60, Payment_StoredVal = -40 and the card gets 40. If the typed amount is at least
                 ' the refund, the card gets 0.
-                Dim m As Single = Math.Abs(dblTotalAmount) - Math.Abs(TxtToNum(txtMoneyPay2_4.Text))
+                Dim dblCashPaid As Double = Math.Abs(TxtToNum(txtMoneyPay2_4.Text))
+                Dim m As Single = Math.Abs(dblTotalAmount) - dblCashPaid
                 If m > 0 Then
-                    .Payment_Cash = -(Math.Abs(dblTotalAmount) - m)
+                    .Payment_Cash = -dblCashPaid
                     .Payment_StoredVal = -m
                     oMemberIncreaseData.StoredValueAmount = m
                 Else
