@@ -165,7 +165,6 @@ Public Class frmLoginMulti
                 If Not m_bLogin Then
                     Return
                 End If
-                m_bLogin = True
                 BackgroundWorker1.WorkerReportsProgress = True
                 BackgroundWorker1.WorkerSupportsCancellation = True
                 BackgroundWorker1.RunWorkerAsync()

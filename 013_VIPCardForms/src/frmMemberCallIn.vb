@@ -300,8 +300,6 @@ Public Class frmMemberCallIn
         ' InStr is 1-based, so for data "12345" followed by a zero byte it returns 6, and 5
         ' characters are kept before the terminator.
         sPhoneNo = Trim(MyLeft(sPhoneNo, InStr(sPhoneNo, Chr(0)) - 1))
-        ' An empty number stays empty, so callers can tell that no caller number was received.
-        If Len(sPhoneNo) < 1 Then sPhoneNo = ""
         ' Numbers are cut to at most 25 characters.
         If Len(sPhoneNo) > 25 Then sPhoneNo = MyLeft(sPhoneNo, 25)
         Return sPhoneNo
