@@ -117,15 +117,14 @@ Public Class frmPurchOrderEnquiry
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
-        Dim printOption As frmPrintOption = New frmPrintOption({"打印常规单据", "打印小票"})
         Dim SelectedRdoIndex As Integer = 0
-        If printOption.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            SelectedRdoIndex = printOption.SelectedRdoIndex
-        Else
-            printOption.Dispose()
-            Exit Sub
-        End If
-        printOption.Dispose()
+        Using printOption As New frmPrintOption({"打印常规单据", "打印小票"})
+            If printOption.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                SelectedRdoIndex = printOption.SelectedRdoIndex
+            Else
+                Exit Sub
+            End If
+        End Using
 
         ' The record's detail rows are reloaded from the grid as Unchanged, so the report is built
         ' from the rows shown.
