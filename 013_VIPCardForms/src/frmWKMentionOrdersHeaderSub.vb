@@ -117,7 +117,7 @@ Partial Public Class frmWKMentionOrdersHeaderSub
             ' The exception is not rethrown, so EndUpdate here stops a failed fill from leaving
             ' the grid in update mode.
             grd.EndUpdate()
-            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         Finally
             ' In Finally so every BeginTask is matched by EndTask, even when filling fails.
             g_App.DB.EndTask()
