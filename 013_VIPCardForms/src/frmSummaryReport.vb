@@ -419,11 +419,11 @@ Public Class frmSummaryReport
         Dim oRecord As CSummaryReportTbl.CSummaryReportRecord = oSManager.NewRecord(lbDataAccessHelper.lbnDataAccess.lbeRecordState.rsAdded)
         Select Case nCurTabIndex
             Case 0
-                Dim oRpt As New VIPCardForms.Printing.RptSummaryReport(g_App, oRecord)
                 If Not IsDate(oOrderDateFrom.EditorValue) OrElse Not IsDate(oOrderDateTo.EditorValue) Then
                     MsgBox("请输入有效的日期范围", MsgBoxStyle.Exclamation, g_App.MsgBoxTitle)
                     Return
                 End If
+                Dim oRpt As New VIPCardForms.Printing.RptSummaryReport(g_App, oRecord)
                 Dim sDate As String = "日期范围： " & CFormat.FormatDate(CDate(oOrderDateFrom.EditorValue)) & " 至 " & CFormat.FormatDate(CDate(oOrderDateTo.EditorValue))
                 ' Keys come from the application-wide shop and user lists, not the form's cached
                 ' lists. A shop key below 1 is reported as all shops.
