@@ -47,7 +47,7 @@ Public Class lbcDB_Firebird
         ms = New System.IO.MemoryStream()
         ' False leaves ms open so its bytes can still be read after compression. Level 1
         ' selects the smallest BZip2 block size.
-        ISharpZipLib.BZip2.BZip2.Compress(mTemp, ms, False, 1)
+        ICSharpCode.SharpZipLib.BZip2.BZip2.Compress(mTemp, ms, False, 1)
 
         Dim arrRet() As Byte
 
@@ -65,7 +65,7 @@ Public Class lbcDB_Firebird
 
         ' False keeps mTemp open for the ToArray call below. ToArray returns exactly the bytes
         ' written.
-        ISharpZipLib.BZip2.BZip2.Decompress(ms, mTemp, False)
+        ICSharpCode.SharpZipLib.BZip2.BZip2.Decompress(ms, mTemp, False)
 
         Dim arrRet() As Byte = mTemp.ToArray
 
@@ -712,7 +712,7 @@ Public Class lbcDB_SqlCompress
         Try
             ' A BZip2 failure does not propagate. Whatever bytes were written up to that point
             ' are returned.
-            ISharpZipLib.BZip2.BZip2.Compress(mTemp, ms, False, 1)
+            ICSharpCode.SharpZipLib.BZip2.BZip2.Compress(mTemp, ms, False, 1)
         Catch ex As Exception
 
         End Try
@@ -734,7 +734,7 @@ Public Class lbcDB_SqlCompress
         Try
             ' A failed decompression does not throw. The bytes produced before the failure are
             ' returned.
-            ISharpZipLib.BZip2.BZip2.Decompress(ms, mTemp, False)
+            ICSharpCode.SharpZipLib.BZip2.BZip2.Decompress(ms, mTemp, False)
         Catch ex As Exception
 
         End Try

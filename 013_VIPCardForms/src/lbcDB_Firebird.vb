@@ -42,7 +42,7 @@ Public Class lbcDB_Firebird
 
         ' False leaves both streams open, so they are closed below. Block size level 1 is the
         ' smallest BZip2 block, 100 KB.
-        ISharpZipLib.BZip2.BZip2.Compress(msIn, msOut, False, 1)
+        ICSharpCode.SharpZipLib.BZip2.BZip2.Compress(msIn, msOut, False, 1)
 
         Compress = msOut.ToArray
         msOut.Close()
@@ -59,7 +59,7 @@ Public Class lbcDB_Firebird
 
         ' The input must be BZip2 data, such as data from Compress. Other bytes make the library
         ' throw.
-        ISharpZipLib.BZip2.BZip2.Decompress(msIn, msOut, False)
+        ICSharpCode.SharpZipLib.BZip2.BZip2.Decompress(msIn, msOut, False)
 
         Decompress = msOut.ToArray
         msIn.Close()

@@ -19,7 +19,7 @@ Public Class lbcDB_SqlCompress
         Try
             ' False leaves both streams open, so the output can still be read and both are closed
             ' below. A failure is not reported; the caller gets whatever was written before it.
-            ISharpZipLib.BZip2.BZip2.Compress(oMemStreamSour, oMemStreamComp, False, 1)
+            ICSharpCode.SharpZipLib.BZip2.BZip2.Compress(oMemStreamSour, oMemStreamComp, False, 1)
         Catch ex As Exception
 
         End Try
@@ -44,7 +44,7 @@ Public Class lbcDB_SqlCompress
         Try
             ' As in Compress, a failed decompress is not raised; the bytes written so far are
             ' returned.
-            ISharpZipLib.BZip2.BZip2.Decompress(oMemStreamSour, oMemStreamComp, False)
+            ICSharpCode.SharpZipLib.BZip2.BZip2.Decompress(oMemStreamSour, oMemStreamComp, False)
         Catch ex As Exception
 
         End Try
