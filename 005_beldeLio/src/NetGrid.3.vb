@@ -592,7 +592,7 @@ System.ComponentModel.DefaultValue(True)> _
             m_ColumnsInfo.RightColumnIndex = m_ColumnsInfo.CalcRightColumnIndex(m_AreaMgr.TopHeaderArea)
 
             With Me.m_AreaMgr.LeftHeaderArea
-                .ClipRect.Height = clientRect.Bottom - .ClipRect.Y - CInt(nHeight) - nColumnFootersHeight
+                .ClipRect.Height = clientRect.Bottom - .ClipRect.Y - nHeight - nColumnFootersHeight
             End With
             m_RowsInfo.BottomRowIndex = m_RowsInfo.CalcBottomRowIndex(m_AreaMgr.LeftHeaderArea)
 
