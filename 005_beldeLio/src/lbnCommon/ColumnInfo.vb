@@ -899,7 +899,7 @@ Namespace lbnCommon
                 .Write(m_ID)
                 .Write(m_Name)
                 .Write(m_Text)
-                .Write(CInt(m_Width))
+                .Write(m_Width)
                 .Write(CByte(m_AutoSizeMode))
                 .Write(m_StateArray.ByteValue)
                 .Write(CByte(m_EditorType))
