@@ -347,7 +347,7 @@ Namespace lbnCommon
         ''' </summary>
         Public Shared Function IndexToChar(ByVal nInt As Integer) As Char
             If nInt <= 26 Then
-                Return CChar(Chr(Asc("A") + nInt - 1))
+                Return Chr(Asc("A") + nInt - 1)
             End If
         End Function
 
