@@ -95,11 +95,11 @@ Module mdlFuncs
         Dim sglValue As Byte
         If bTrue Then
             sglValue = CByte(Math.Pow(2, (BitIndex - 1)))
-            BitValue = CByte(BitValue Or sglValue)
+            BitValue = BitValue Or sglValue
         Else
             ' Clearing bit 3 ANDs with 255 - 4 = 251 (11111011), which keeps all the other bits.
             sglValue = CByte(255 - Math.Pow(2, (BitIndex - 1)))
-            BitValue = CByte(BitValue And sglValue)
+            BitValue = BitValue And sglValue
         End If
     End Sub
     ''' <summary>
