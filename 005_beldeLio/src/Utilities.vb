@@ -316,10 +316,10 @@ End Namespace
                 ' BitIndex must be 0 to 7, because 2^8 = 256 does not fit in a Byte. For example,
                 ' index 3 gives the set mask 8 and the clear mask 255 - 8 = 247.
                 b = Math.Pow(2, BitIndex)
-                m_ByteValue = CType(m_ByteValue Or b, Byte)
+                m_ByteValue = m_ByteValue Or b
             Else
                 b = 255 - Math.Pow(2, BitIndex)
-                m_ByteValue = CType(m_ByteValue And b, Byte)
+                m_ByteValue = m_ByteValue And b
             End If
         End Sub
 
@@ -347,10 +347,10 @@ End Namespace
             Dim b As Byte
             If bTrue Then
                 b = Math.Pow(2, BitIndex)
-                BitValue = CType(BitValue Or b, Byte)
+                BitValue = BitValue Or b
             Else
                 b = 255 - Math.Pow(2, BitIndex)
-                BitValue = CType(BitValue And b, Byte)
+                BitValue = BitValue And b
             End If
         End Sub
         Public Shared Function GetBitValue(ByVal bValue As Byte, ByVal BitIndex As Byte) As Boolean
