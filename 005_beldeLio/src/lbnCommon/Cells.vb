@@ -324,7 +324,7 @@ Namespace lbnCommon
             Next nIndex
             For nIndex = 0 To tSource.RowsCount - 1
                 For nColIndex = 0 To tSource.ColumnsCount - 1
-                    Me(nInsertAtRow + nIndex, CInt(nInsertAtColumn + nColIndex)).Text = (CType(tSource.GetBindValue(nIndex, nColIndex), String))
+                    Me(nInsertAtRow + nIndex, nInsertAtColumn + nColIndex).Text = (CType(tSource.GetBindValue(nIndex, nColIndex), String))
                 Next nColIndex
                 m_RowsInfo.SetIn_Item(nInsertAtRow + nIndex).IsOrigin = True
             Next nIndex
