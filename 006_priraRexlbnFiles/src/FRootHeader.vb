@@ -129,8 +129,8 @@ Public Class FRootHeader
             Me.m_Version = rd.ReadInt32
             ' Goes through the setters, so out-of-range sizes read from disk are clamped
             ' rather than rejected.
-            Me.SysFileBlockSize = CType(rd.ReadUInt32, UInteger)
-            Me.UserBlockSize = CType(rd.ReadUInt32, UInteger)
+            Me.SysFileBlockSize = rd.ReadUInt32
+            Me.UserBlockSize = rd.ReadUInt32
             Me.m_Spare1 = rd.ReadInt32
             Me.m_Spare2 = rd.ReadInt32
             Me.m_Spare3 = rd.ReadInt32
