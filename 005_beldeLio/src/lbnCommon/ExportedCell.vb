@@ -867,7 +867,7 @@ Public Class ExportedCell
     End Function
 
     Public Function EditingValue() As String
-        Return CType(Grid.EditingControl.GetText(), String)
+        Return Grid.EditingControl.GetText()
     End Function
     Public ReadOnly Property Location() As System.Drawing.Point
         Get
