@@ -285,7 +285,7 @@ Public Class ExportedRow
                 vCell = New ExportedCell(m_Grid, m_Grid.Cells, -1, -1)
                 For c = 0 To LastColumnIndex
                     vCell.F_SetCellPosition(destRow, c)
-                    vSourCell = CType(Me.Cells(c), ExportedCell)
+                    vSourCell = Me.Cells(c)
                     vSourCell.CopyTo(vCell)
                 Next
 
