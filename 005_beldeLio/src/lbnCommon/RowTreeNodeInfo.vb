@@ -451,7 +451,7 @@ Public Class RowTreeNodeInfo
         End If
         ' The node text is always written to column 0.
         oCurrRow.Cells(bColIndex).Value = sText
-        oChildRowInfo = CType(oCurrRow.RowTreeNode, RowTreeNodeInfo)
+        oChildRowInfo = oCurrRow.RowTreeNode
         Dim bChildLvl As Byte = Me.NodeLevel + 1
         oChildRowInfo.F_SetData(nPositon, bChildLvl)
         oChildRowInfo.HasChild = False
@@ -492,7 +492,7 @@ Public Class RowTreeNodeInfo
             End If
         End If
         oCurrRow.Cells(bColIndex).Value = sText
-        oSiblingRowInfo = CType(oCurrRow.RowTreeNode, RowTreeNodeInfo)
+        oSiblingRowInfo = oCurrRow.RowTreeNode
         Dim bSiblingLvl As Byte = Me.NodeLevel
         ' Position is reset to 0 for siblings, unlike AddChild, which stores the caller's value.
         oSiblingRowInfo.F_SetData(0, bSiblingLvl)
