@@ -378,7 +378,7 @@ Namespace lbnCommon
                 Return
             End If
 
-            With (CType(oSourRowInfo, RowInfo))
+            With oSourRowInfo
                 ' The source's raw height is copied, so a source on the grid default leaves this
                 ' row on the grid default as well.
                 Me.m_Height = .m_Height
