@@ -453,7 +453,7 @@ Namespace elriRel
             Dim tFont As System.Drawing.Font
             tFont = m_GdiManager.GetFont(oStyle.Font)
             Dim oAlign As Alignment = oStyle.Alignment
-            Dim eAlign As Enums.HorizontalAlignment = CType(oAlign.Horizontal, Enums.HorizontalAlignment)
+            Dim eAlign As Enums.HorizontalAlignment = oAlign.Horizontal
 
             Dim oriRect As RectangleF
             oriRect = rect
