@@ -14,8 +14,7 @@ Namespace lbnDB
 Public Class CFile
     Public Shared Function ReadFileToByteArray(ByVal fileName As String) As Byte()
         If File.Exists(fileName) = False Then Return Nothing
-        Dim blobData As Byte() = File.ReadAllBytes(fileName)
-        Return blobData
+        Return File.ReadAllBytes(fileName)
     End Function
     Public Shared Sub ByteArrayToFile(ByVal ByteArray As Byte(), ByVal filename As String)
         Dim fs As FileStream = File.Open(filename, FileMode.Create, FileAccess.Write)
@@ -81,8 +80,7 @@ Public Class CImage
     End Function
     Public Shared Function ByteArrayToImage(ByVal byteArray As Byte()) As Image
         Dim ms As MemoryStream = New MemoryStream(byteArray)
-        Dim orgBitmap As Image = New Bitmap(ms)
-        Return orgBitmap
+        Return New Bitmap(ms)
     End Function
     Public Shared Sub ByteArrayToImageFile(ByVal byteArray As Byte(), ByVal sImageFile As String)
         Using ms As MemoryStream = New MemoryStream(byteArray)
