@@ -198,8 +198,7 @@ Namespace elriRel
 		Public Function GetStringSize(sText As String, oFont As Font) As Size
 			Dim sz As SizeF = m_Graphics.MeasureString(sText, oFont)
 			' CInt rounds half to even rather than truncating: 12.5 becomes 12, 13.5 becomes 14.
-			Dim szou As Size = New Size(CInt(sz.Width), CInt(sz.Height))
-			Return szou
+			Return New Size(CInt(sz.Width), CInt(sz.Height))
 
 		End Function
 
