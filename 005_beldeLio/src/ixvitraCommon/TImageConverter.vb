@@ -18,8 +18,7 @@ Public NotInheritable Class TImageConverter
     Public Shared Function byteArrayToImage(ByVal byteArrayIn As Byte()) As Image
         ' The stream is left open; Image.FromStream needs it for the life of the returned image.
         Dim ms As New MemoryStream(byteArrayIn)
-        Dim returnImage As Image = Image.FromStream(ms)
-        Return returnImage
+        Return Image.FromStream(ms)
     End Function
 #Region "Gray Image"
 
