@@ -479,8 +479,7 @@ Public Class CellDateTimePicker
 
     Public Overrides Function Cut() As String
         ' Returns the whole text and leaves the value as it is.
-        Dim sClipboard As String = GetText() 'Copy all once
-        Return sClipboard
+        Return GetText() 'Copy all once
     End Function
 
     Public Overrides Sub Paste(ByVal sText As String)
