@@ -334,10 +334,7 @@ Namespace lbnCommon
 
         Friend Function GetHeaderRect(ByVal ColumnIndex As Integer) As Rectangle
 
-            Dim rc As Rectangle = m_Grid.F_ColumnHeaderRect(ColumnIndex)
-
-
-            Return rc
+            Return m_Grid.F_ColumnHeaderRect(ColumnIndex)
 
         End Function
 
