@@ -115,8 +115,7 @@ Namespace lbnCommon
 
             End If
 
-            Dim rectText As Rectangle = New Rectangle(lleft, ltop, CellClipRect.Width - lHeight, CellClipRect.Height)
-            Return rectText
+            Return New Rectangle(lleft, ltop, CellClipRect.Width - lHeight, CellClipRect.Height)
         End Function
 
 
