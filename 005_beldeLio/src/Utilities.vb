@@ -65,9 +65,7 @@ Module MdlFunctions
         Friend Function ZoomedRect(ByVal r As Rectangle, ByVal fZoom As Single) As Rectangle
             ' Each field is rounded separately, so the scaled right edge can be one pixel off from
             ' rounding (X + Width) * fZoom.
-            Dim rr = New Rectangle(Zoomed(r.X, fZoom), Zoomed(r.Y, fZoom), Zoomed(r.Width, fZoom), Zoomed(r.Height, fZoom))
-
-            Return rr
+            Return New Rectangle(Zoomed(r.X, fZoom), Zoomed(r.Y, fZoom), Zoomed(r.Width, fZoom), Zoomed(r.Height, fZoom))
         End Function
         Public Function ToBoolean(ByVal tValue As Object) As Boolean
             If TypeOf (tValue) Is Boolean Then
