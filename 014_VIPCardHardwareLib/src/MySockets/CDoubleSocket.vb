@@ -220,8 +220,7 @@ Public Class CDoubleSocket
     End Sub
 #End Region
     Public Function GetHostName() As String
-        Dim sHostName As String = Dns.GetHostName()
-        Return sHostName
+        Return Dns.GetHostName()
     End Function
 End Class
 Public Class CDoubleSocketArgs
