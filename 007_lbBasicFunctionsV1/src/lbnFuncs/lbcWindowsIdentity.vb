@@ -2,10 +2,7 @@ Imports System.Security.Principal
 Namespace lbnFuncs
 Public Class lbcWindowsIdentity
     Public Shared Function CurrentLogonUser() As String
-        Dim objIdentity As  _
-        System.Security.Principal.WindowsIdentity
-        objIdentity = System.Security.Principal.WindowsIdentity.GetCurrent()
-        Return objIdentity.Name
+        Return System.Security.Principal.WindowsIdentity.GetCurrent().Name
     End Function
 End Class
 End Namespace
