@@ -7,11 +7,9 @@ Public Class lbcString
     ''' </summary>
     Public Shared Function LeftString(ByVal sText As String, ByVal SepChars As String) As String
         Dim iPos As Integer
-        Dim sTempn As String
         iPos = InStr(1, sText, SepChars, CompareMethod.Text)
         If iPos > 0 Then
-            sTempn = Left(sText, iPos - 1)
-            LeftString = sTempn
+            LeftString = Left(sText, iPos - 1)
         Else
             LeftString = sText
         End If
