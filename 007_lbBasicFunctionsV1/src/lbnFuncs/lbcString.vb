@@ -176,7 +176,7 @@ Public Class lbcString
                 Case Constants.vbTab, Constants.vbCr, Constants.vbLf, Constants.vbCrLf, " "
                     If bSepFound Then
                         For j = 0 To UpperBound
-                            If StrComp(arrSepWords(j), sSepWords, 1) = 0 Then
+                            If StrComp(arrSepWords(j), sSepWords, CompareMethod.Text) = 0 Then
                                 'ignore last words
                                 sLastWords = Trim(Left(sTempn, Len(sTempn) - Len(arrSepWords(j))))
                                 If Len(sLastWords) > 0 Then
@@ -203,7 +203,7 @@ Public Class lbcString
                     For j = 0 To UpperBound
                         ' StrComp mode 1 is a text compare, so letters match in either case. A
                         ' one-character separator splits at once, wherever it stands.
-                        If StrComp(arrSepWords(j), sChar, 1) = 0 Then
+                        If StrComp(arrSepWords(j), sChar, CompareMethod.Text) = 0 Then
                             If Len(sTempn) > 0 Then
                                 iNumWords = iNumWords + 1
                                 ReDim Preserve arrRT(iNumWords - 1)
@@ -273,7 +273,7 @@ nextloop:
                 Case Constants.vbTab, Constants.vbCr, Constants.vbLf, Constants.vbCrLf, " "
                     If bSepFound Then
                         For j = 0 To UpperBound
-                            If StrComp(arrSepWords(j), sSepWords, 1) = 0 Then
+                            If StrComp(arrSepWords(j), sSepWords, CompareMethod.Text) = 0 Then
                                 'ignore last words
                                 sLastWords = Trim(Left(sTempn, Len(sTempn) - Len(arrSepWords(j))))
                                 If Len(sLastWords) > 0 Then
@@ -298,7 +298,7 @@ nextloop:
                 Case Else
                     bSepFound = True : bInWords = True
                     For j = 0 To UpperBound
-                        If StrComp(arrSepWords(j), sChar, 1) = 0 Then
+                        If StrComp(arrSepWords(j), sChar, CompareMethod.Text) = 0 Then
                             If Len(sTempn) > 0 Then
                                 'save values
                                 rtLeft = Trim(sTempn) : rtRight = Trim(Right(sText, Len(sText) - i))
