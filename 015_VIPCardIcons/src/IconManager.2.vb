@@ -202,8 +202,8 @@ Public Class MenuItemIconList
     End Property
 
     ''' <summary>
-    ''' AllIcons returns the base list unchanged. Cases 1 to 7 below match the numeric enum values
-    ''' and are built once, then cached. An unknown value returns Nothing and is not cached.
+    ''' AllIcons returns the base list unchanged. The other seven lists below (values 1 to 7) are
+    ''' built once, then cached. An unknown value returns Nothing and is not cached.
     ''' </summary>
     Public Function GetImageList(ByVal e As lbeMenuImgList) As ImageList
         If e = lbeMenuImgList.AllIcons Then
@@ -211,8 +211,8 @@ Public Class MenuItemIconList
         ElseIf m_ImgLists.ContainsKey(e) Then
             Return m_ImgLists(e)
         Else
-            Select Case CByte(e)
-                Case 1
+            Select Case e
+                Case lbeMenuImgList.ProductCateg
                     ' The list is cached before its icons are added, so a later call returns this
                     ' same list.
                     Dim oImgList = MyBase.OnCreateImageList()
@@ -226,7 +226,7 @@ Public Class MenuItemIconList
                     pAddIcon(e, oImgList, lbeMenuItemIcon.PrivateIcon)
                     Return oImgList
 
-                Case 2
+                Case lbeMenuImgList.NormalTreeView
                     Dim oImgList = MyBase.OnCreateImageList()
                     m_ImgLists.Add(e, oImgList)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.RootPackage)
@@ -234,7 +234,7 @@ Public Class MenuItemIconList
                     pAddIcon(e, oImgList, lbeMenuItemIcon.Package)
                     Return oImgList
 
-                Case 3
+                Case lbeMenuImgList.UserShopTree
                     Dim oImgList = MyBase.OnCreateImageList()
                     m_ImgLists.Add(e, oImgList)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.Package)
@@ -243,7 +243,7 @@ Public Class MenuItemIconList
                     pAddIcon(e, oImgList, lbeMenuItemIcon.Group)
                     Return oImgList
 
-                Case 4
+                Case lbeMenuImgList.ProductTree
                     Dim oImgList = MyBase.OnCreateImageList()
                     m_ImgLists.Add(e, oImgList)
                     ' With every key present, this list gives RootPackage 0, Package 1, Product 2,
@@ -256,21 +256,21 @@ Public Class MenuItemIconList
                     pAddIcon(e, oImgList, lbeMenuItemIcon.ProductSetFld)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.SpecialProduct)
                     Return oImgList
-                Case 5
+                Case lbeMenuImgList.UserState
                     Dim oImgList = MyBase.OnCreateImageList()
                     m_ImgLists.Add(e, oImgList)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.StateStart)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.Locked)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.StateStop)
                     Return oImgList
-                Case 6
+                Case lbeMenuImgList.UserIntroducer
                     Dim oImgList = MyBase.OnCreateImageList()
                     m_ImgLists.Add(e, oImgList)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.Package)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.UserFolder)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.User)
                     Return oImgList
-                Case 7
+                Case lbeMenuImgList.ShopTree
                     Dim oImgList = MyBase.OnCreateImageList()
                     m_ImgLists.Add(e, oImgList)
                     pAddIcon(e, oImgList, lbeMenuItemIcon.Package)
