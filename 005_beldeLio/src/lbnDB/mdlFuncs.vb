@@ -92,14 +92,14 @@ Module mdlFuncs
     ''' CByte and throw.
     ''' </summary>
     Public Sub SetBitValue(ByRef BitValue As Byte, ByVal bTrue As Boolean, ByVal BitIndex As Byte)
-        Dim sglValue As Byte
+        Dim nMask As Byte
         If bTrue Then
-            sglValue = CByte(Math.Pow(2, (BitIndex - 1)))
-            BitValue = BitValue Or sglValue
+            nMask = CByte(Math.Pow(2, (BitIndex - 1)))
+            BitValue = BitValue Or nMask
         Else
             ' Clearing bit 3 ANDs with 255 - 4 = 251 (11111011), which keeps all the other bits.
-            sglValue = CByte(255 - Math.Pow(2, (BitIndex - 1)))
-            BitValue = BitValue And sglValue
+            nMask = CByte(255 - Math.Pow(2, (BitIndex - 1)))
+            BitValue = BitValue And nMask
         End If
     End Sub
     ''' <summary>
