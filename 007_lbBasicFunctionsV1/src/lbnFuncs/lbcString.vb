@@ -22,22 +22,22 @@ Public Class lbcString
     Public Shared Function RightString(ByVal sText As String, ByVal SepChars As String) As String
         Dim I As Integer
         Dim iTempn As Integer
-        Dim arrDelims As Integer
-        arrDelims = 0
+        Dim iSepPos As Integer
+        iSepPos = 0
         iTempn = Len(SepChars)
         I = Len(sText)
         Do Until I < 1
             If Mid(sText, I, iTempn) = SepChars Then
-                arrDelims = I
+                iSepPos = I
                 Exit Do
             End If
             I = I - 1
         Loop
 
-        If arrDelims > 0 Then
+        If iSepPos > 0 Then
             ' Keeps only the characters after the separator: "4-10" finds "-" at 2, so 4 - 2 - 1 +
             ' 1 = 2 gives "10".
-            RightString = Microsoft.VisualBasic.Right(sText, Len(sText) - arrDelims - iTempn + 1)
+            RightString = Microsoft.VisualBasic.Right(sText, Len(sText) - iSepPos - iTempn + 1)
         Else
             RightString = sText
         End If
