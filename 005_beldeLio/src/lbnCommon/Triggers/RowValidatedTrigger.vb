@@ -65,7 +65,7 @@ Public Class RowValidatedTrigger
 
         Me.DynamicSql.UpdateParamValues(lbeValueOption.Value_AddC)
         '
-        sS = Me.DynamicSql.GetDestinationSql()  ' V7.7 12 : Add #6, 16:08:53
+        sS = Me.DynamicSql.GetDestinationSql()
         If Me.TaskType = lbeTriggerTaskType.UpdateDataTable Then
             Me.m_Grid.SqlMgr.DB.NonQuery(sS, CommandType.Text, Nothing)
             '
