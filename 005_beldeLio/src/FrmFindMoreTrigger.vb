@@ -31,7 +31,6 @@ Partial Friend Class frmFindMoreTrigger
             If Len(m_FindMoreTrigger.FormatString) > 0 Then
                 Me.grd.ColumnHeaders.FormatString = Me.m_FindMoreTrigger.FormatString
             End If
-            ' Doc V6.13 #0009.0
             Me.FormatGrid()
             '
         Catch ex As Exception
@@ -41,7 +40,6 @@ Partial Friend Class frmFindMoreTrigger
         End Try
 
     End Sub
-    ' Doc V6.13 #0009.1
     Private Sub FormatGrid()
         grd.BorderStyle = BorderStyle.None
         grd.ExpandLastColumnWidth = True
