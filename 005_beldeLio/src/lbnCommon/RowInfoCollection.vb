@@ -1273,12 +1273,10 @@ Public Class RowInfoCollection
         Return ContainsName(sRowName)
     End Function
     Public Function GetValidatedTrigger(ByVal nRowIndex As Int32) As beldeLio.lbnCommon.Triggers.RowValidatedTrigger
-        Dim oRowInfo As RowInfo = SetIn_Item(nRowIndex)
-        Return oRowInfo.ValidatedTrigger
+        Return SetIn_Item(nRowIndex).ValidatedTrigger
     End Function
     Public Function GetValidatingTrigger(ByVal nRowIndex As Int32) As beldeLio.lbnCommon.Triggers.RowValidatingTrigger
-        Dim oRowInfo As RowInfo = SetIn_Item(nRowIndex)
-        Return oRowInfo.ValidatingTrigger
+        Return SetIn_Item(nRowIndex).ValidatingTrigger
     End Function
     Friend Function HasValidatedTrigger(ByVal nRowIndex As Int32) As Boolean
         Dim oRowInfo As RowInfo = GetOut_Item(nRowIndex)
