@@ -436,8 +436,7 @@ Namespace elriRel
         ''' unwrapped text.
         ''' </summary>
         Public Function MeasureString(ByVal sText As String, ByVal oStyle As Style) As SizeF
-            Dim tFont As Font = m_GdiManager.GetFont(oStyle.Font)
-            Return _graphics.MeasureString(sText, tFont)
+            Return _graphics.MeasureString(sText, m_GdiManager.GetFont(oStyle.Font))
         End Function
 
         ''' <summary>
