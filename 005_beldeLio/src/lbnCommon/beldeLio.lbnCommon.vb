@@ -138,8 +138,7 @@ Public Class GridConfigFile
     End Sub
     Friend Sub Write(ByVal wt As System.IO.BinaryWriter)
         Dim nCount As Integer = Me.ColumnsCount
-        Dim sGridID As String = Me.GridID
-        wt.Write(sGridID)
+        wt.Write(Me.GridID)
         wt.Write(nCount)
         For nPos As Integer = 0 To nCount - 1
             Me.Item(nPos).Write(wt)
