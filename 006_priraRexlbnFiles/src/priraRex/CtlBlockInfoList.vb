@@ -202,8 +202,7 @@ Friend Class CtlBlockInfoList
     ''' 获取字体高度
     ''' </summary>
     Protected Function GetTextHeight(ByVal g As Graphics)
-        Dim oSizeF As SizeF = g.MeasureString("FADFSAF", Font)
-        Return oSizeF.Height
+        Return g.MeasureString("FADFSAF", Font).Height
     End Function
 
     ''' <summary>
