@@ -157,7 +157,7 @@ Public Class lbPreviewCtl
         mySize = GetMeasureGraphics.MeasureString(sText, oFont)
         Dim myUnit As lbePageUnit
         myUnit = ReportManger.DrawerPreview.Paper.PageUnit
-        Dim oPaper As fendeLia
+        Dim oPaper As lbcPaper
         oPaper = Paper
         Return New System.Drawing.SizeF(oPaper.GetXFrom(mySize.Width, myUnit), oPaper.GetYFrom(mySize.Height, myUnit))
     End Function

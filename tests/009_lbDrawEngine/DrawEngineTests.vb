@@ -130,7 +130,7 @@ Public Class DrawEngineTests
     <Fact>
     Public Sub A4PaperInTwipsHasTwipSize()
         ' 210 mm = 21 cm = 21 * 567 twips.
-        Dim oPaper As New fendeLia(lbePaperType.ptA4, lbeScaleMode.smTwip, New SizeF(0, 0), 1)
+        Dim oPaper As New lbcPaper(lbePaperType.ptA4, lbeScaleMode.smTwip, New SizeF(0, 0), 1)
         Assert.InRange(oPaper.Width, 11906.0F, 11908.0F)
         Assert.Equal(210.0F, oPaper.WidthOnMM)
     End Sub

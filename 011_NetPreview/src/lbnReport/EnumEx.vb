@@ -29,7 +29,7 @@ Namespace lbnReport
     End Enum
 
     ''' <summary>
-    ''' The orientation numbers kept in fendeLia.Orientation.
+    ''' The orientation numbers kept in lbcPaper.Orientation.
     ''' </summary>
     Public Enum PrinterOrientation
         Portrait = 1

@@ -13,7 +13,7 @@ Namespace lbnReport
 ''' Represents Main printing paper (paper size & margins)
 ''' </summary>
 Public Class lbcDocumentPaper
-    Inherits fendeLia
+    Inherits lbcPaper
     ''' <summary>
     ''' Margins are kept unrounded here, in the same unit as the paper size. The public margin
     ''' properties round them to two decimals only when read.
@@ -72,7 +72,7 @@ Public Class lbcDocumentPaper
     ''' The base copy runs first so the size and unit come across. Margins are taken only from
     ''' another document paper; otherwise the current margins stay.
     ''' </summary>
-    Public Overloads Overrides Sub CopyFrom(ByVal oPaper As fendeLia)
+    Public Overloads Overrides Sub CopyFrom(ByVal oPaper As lbcPaper)
         MyBase.CopyFrom(oPaper)
         If TypeOf oPaper Is lbcDocumentPaper Then
             With CType(oPaper, lbcDocumentPaper)
@@ -224,16 +224,16 @@ End Class
 ''' Represents printing paper for drawing/design time.
 ''' </summary>
 Public Class lbcDrawingPaper
-    Inherits fendeLia
+    Inherits lbcPaper
     ''' <summary>
     ''' Conversions take their source unit from this paper, so it must not be Nothing.
     ''' </summary>
-    Protected m_DocumentPaper As fendeLia = Nothing
+    Protected m_DocumentPaper As lbcPaper = Nothing
     Public Sub New(ByVal oDocumentPaper As lbcDocumentPaper)
         MyBase.New(oDocumentPaper)
         m_DocumentPaper = oDocumentPaper
     End Sub
-    Friend ReadOnly Property DocumentPaper() As fendeLia
+    Friend ReadOnly Property DocumentPaper() As lbcPaper
         Get
             Return m_DocumentPaper
         End Get

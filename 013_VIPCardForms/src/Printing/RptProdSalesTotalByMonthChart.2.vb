@@ -17,7 +17,7 @@ Namespace Printing
 		''' </summary>
 		Private Sub AdjustCurPageSize(ByVal oLocation As Point, ByVal oSize As Size)
 			Dim oPage As RptPage = ActivePage()
-			Dim oPaper As fendeLia = CType(oPage.Paper, fendeLia)
+			Dim oPaper As lbcPaper = CType(oPage.Paper, lbcPaper)
 			Dim w As Single = Math.Max(oPaper.Width, oLocation.X + oSize.Width)
 			Dim h As Single = Math.Max(oPaper.Height, oLocation.Y + oSize.Height)
 			If w > oPaper.Width OrElse h > oPaper.Height Then

@@ -148,7 +148,7 @@ Namespace Printing
 
 			Dim nLeft As Integer = Me.MarginLeft
 			Dim nHeight As Integer = 200
-			Dim nWidth As Integer = CInt(CType(oPage.Paper, fendeLia).Width - nLeft * 2)
+			Dim nWidth As Integer = CInt(CType(oPage.Paper, lbcPaper).Width - nLeft * 2)
 			Dim nBarWidth As Integer = 70
 
 			Dim rxVBarChart As New RptQtyAmountVBarChart(oPage, True, "C" & nProductID & "_" & nShopID)
@@ -216,7 +216,7 @@ Namespace Printing
 			Dim nTop As Integer = MarginTop + Me.OnGetConditionsHeight + MarginTop
 			Dim nHeight As Integer = 200
 
-			Dim nWidth As Integer = CInt(CType(rxPage.Paper, fendeLia).Width - nLeft * 2)
+			Dim nWidth As Integer = CInt(CType(rxPage.Paper, lbcPaper).Width - nLeft * 2)
 			Dim nBarWidth As Integer = 70
 
 			Dim rtMaxQty As Double = 0.0

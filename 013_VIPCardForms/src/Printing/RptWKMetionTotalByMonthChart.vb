@@ -70,7 +70,7 @@ Namespace Printing
 		Private Function pNewChart(ByVal oPage As RptPage, ByVal sName As String, ByVal sText As String, ByVal nTop As Integer, ByVal nBars As Integer, ByVal dMaxQty As Double, ByVal dMaxAmount As Double) As RptQtyAmountVBarChart
 			Const nBarWidth As Integer = 70
 			Dim oChart As New RptQtyAmountVBarChart(oPage, True, sName)
-			Dim nWidth As Integer = CInt(CType(oPage.Paper, fendeLia).Width - MarginLeft * 2)
+			Dim nWidth As Integer = CInt(CType(oPage.Paper, lbcPaper).Width - MarginLeft * 2)
 			nWidth = Math.Max(nWidth, oChart.CalcMinWidth() + (nBarWidth + 12) * nBars)
 			oChart.SetBounds(MarginLeft, nTop + MarginTop, nWidth, 200)
 			OnFormatBarChart(oChart)
@@ -84,7 +84,7 @@ Namespace Printing
 			oChart.Style.ForeColor = App.CoreParameter.OutlineParams.图表前景颜色
 			oChart.Text = sText
 			oPage.Add(oChart)
-			Dim oPaper As fendeLia = CType(oPage.Paper, fendeLia)
+			Dim oPaper As lbcPaper = CType(oPage.Paper, lbcPaper)
 			If oChart.Bottom + MarginTop > oPaper.Height OrElse oChart.Right + MarginLeft > oPaper.Width Then
 				oPaper.SetPaper(lbePaperType.ptCustom, oPaper.PageUnit, New SizeF(Math.Max(oPaper.Width, oChart.Right + MarginLeft), Math.Max(oPaper.Height, oChart.Bottom + MarginTop)), oPaper.Orientation)
 				oPage.UpdateSizeFromPaper()

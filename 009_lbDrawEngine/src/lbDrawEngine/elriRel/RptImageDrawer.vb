@@ -211,7 +211,7 @@ Namespace lbDrawEngine.elriRel
             m_ExGraphics = eg
             m_ClipRect = tClipRect
         End Sub
-        Public Sub New(ByVal oExtendedDrawing As IExtendedDrawing, ByVal oGdiManager As GdiManager, ByVal eg As ExtendedGraphics, ByVal tClipRect As Rectangle, ByVal oDrawingPaper As fendeLia, ByVal eDrawingTarget As evsaLia)
+        Public Sub New(ByVal oExtendedDrawing As IExtendedDrawing, ByVal oGdiManager As GdiManager, ByVal eg As ExtendedGraphics, ByVal tClipRect As Rectangle, ByVal oDrawingPaper As lbcPaper, ByVal eDrawingTarget As evsaLia)
             m_GdiManager = oGdiManager
             m_ExGraphics = eg
             m_ClipRect = tClipRect

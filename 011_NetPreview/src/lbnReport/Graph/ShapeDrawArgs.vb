@@ -8,7 +8,7 @@ Namespace lbnReport.Graph
         Public DrawingRect As RectangleF = Rectangle.Empty
         Public ExtendedDrawing As IExtendedDrawing
 
-        Public Sub New(ByVal oDrawerArgs As DrawerArgs, ByVal tClipRect As RectangleF, ByVal oDrawingPaper As fendeLia)
+        Public Sub New(ByVal oDrawerArgs As DrawerArgs, ByVal tClipRect As RectangleF, ByVal oDrawingPaper As lbcPaper)
             MyBase.New(oDrawerArgs)
             m_ClipRect = tClipRect
             ' CType throws if the paper passed in is not an lbcDrawingPaper.

@@ -123,7 +123,7 @@ Namespace lbnReport.Shapes
 
 			If Not m_Image Is Nothing Then
 				If Outline.AutoSize Then
-					Dim tCell As fendeLia
+					Dim tCell As lbcPaper
 					Dim newL As Single
 					Dim newT As Single
 					Dim PageUnit As lbePageUnit

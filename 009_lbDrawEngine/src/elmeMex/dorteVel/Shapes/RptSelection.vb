@@ -210,7 +210,7 @@ Public Class RptSelection
         Dim nVal As Int32 = -1
         Dim nHeightVal As Int32 = -1
         Dim oItem As RptShapeBase
-        Dim oPaper As fendeLia
+        Dim oPaper As lbcPaper
         If Me.Count >= 1 Then
             oPaper = Me.Root.ActivePage.Paper
 

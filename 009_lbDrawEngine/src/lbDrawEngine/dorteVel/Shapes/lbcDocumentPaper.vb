@@ -9,7 +9,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
     ''' (0,0) inside the left and top margins.
     ''' </summary>
     Public Class lbcDocumentPaper
-        Inherits fendeLia
+        Inherits lbcPaper
         '-------------------------------------------------
         Protected m_MarginLeft As Single = 0
         Protected m_MarginTop As Single = 0
@@ -78,9 +78,9 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 Return Me.m_Height - Me.m_MarginTop - Me.m_MarginBottom
             End Get
         End Property
-        Public Overrides Sub CopyFrom(ByVal oPaper As fendeLia)
+        Public Overrides Sub CopyFrom(ByVal oPaper As lbcPaper)
             MyBase.CopyFrom(oPaper)
-            ' A plain fendeLia source has no margins, so the current margins are kept.
+            ' A plain lbcPaper source has no margins, so the current margins are kept.
             If TypeOf (oPaper) Is lbcDocumentPaper Then
                 With CType(oPaper, lbcDocumentPaper)
                     ' Values are read through the rounding getters, so a stored 10.456 arrives

@@ -9,12 +9,12 @@ Namespace lbDrawEngine.dorteVel.Shapes
     ''' own page unit. Coordinates are converted from the document unit into this one.
     ''' </summary>
     Public Class lbcDrawingPaper
-        Inherits fendeLia
+        Inherits lbcPaper
         '--------------------------------------------------
         'we use only one Page for Document Paper
-        Protected m_DocumentPaper As fendeLia = Nothing '//document printing paper
+        Protected m_DocumentPaper As lbcPaper = Nothing '//document printing paper
         '-----------------------------------------------
-        Friend ReadOnly Property DocumentPaper() As fendeLia
+        Friend ReadOnly Property DocumentPaper() As lbcPaper
             Get
                 Return m_DocumentPaper
             End Get

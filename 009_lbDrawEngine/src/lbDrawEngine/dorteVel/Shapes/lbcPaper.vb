@@ -7,7 +7,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 ''' current PageUnit (m_Width/m_Height). SetPaper keeps both in step; conversions go through
 ''' millimetres and use this instance's DpiX/DpiY.
 ''' </summary>
-Public Class fendeLia
+Public Class lbcPaper
     Implements IReadWrite
 
     Public Const C_CmPerInch As Single = 2.54
@@ -78,7 +78,7 @@ Public Class fendeLia
     ''' Copies through the public getters, so sizes arrive rounded to 2 decimals. DpiX/DpiY are not
     ''' copied and no PageSettingChanged is raised.
     ''' </summary>
-    Public Overridable Sub CopyFrom(ByVal oPaper As fendeLia)
+    Public Overridable Sub CopyFrom(ByVal oPaper As lbcPaper)
 
         With Me
             .m_WidthOnMM = oPaper.WidthOnMM
@@ -410,7 +410,7 @@ Public Class fendeLia
     Sub New(ByVal ePaper As lbePaperType, ByVal nScaleMode As lbeScaleMode, ByVal tCustomSize As Drawing.SizeF, ByVal nOrientation As Integer)
         SetPaper(ePaper, nScaleMode, tCustomSize, nOrientation)
     End Sub
-    Sub New(ByVal oSourPaper As fendeLia)
+    Sub New(ByVal oSourPaper As lbcPaper)
         CopyFrom(oSourPaper)
     End Sub
     Sub New()

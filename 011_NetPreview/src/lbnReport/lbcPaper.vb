@@ -5,7 +5,7 @@ Imports NetPreview.lbnReport.util
 
 Namespace lbnReport
 
-Public Class fendeLia
+Public Class lbcPaper
     Implements IReadWrite
 
     Public Const C_CmPerInch As Single = 2.54F
@@ -72,7 +72,7 @@ Public Class fendeLia
     End Property
 
     '----------------------------------
-    Public Overridable Sub CopyFrom(ByVal oPaper As fendeLia)
+    Public Overridable Sub CopyFrom(ByVal oPaper As lbcPaper)
         ' Sizes are copied through the rounded public properties, so the copy may differ from the
         ' source fields by up to 0.005. No event is raised.
         With oPaper
@@ -411,7 +411,7 @@ Public Class fendeLia
     Public Sub New(ByVal ePaper As lbePaperType, ByVal nScaleMode As lbePageUnit, ByVal tCustomSize As SizeF, ByVal nOrientation As Integer)
         SetPaper(ePaper, nScaleMode, tCustomSize, nOrientation)
     End Sub
-    Public Sub New(ByVal oSourPaper As fendeLia)
+    Public Sub New(ByVal oSourPaper As lbcPaper)
         CopyFrom(oSourPaper)
     End Sub
     Public Sub New()
