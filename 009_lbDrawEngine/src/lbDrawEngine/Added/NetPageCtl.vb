@@ -196,12 +196,12 @@ Namespace lbDrawEngine
         Protected Overrides Sub OnPaintOnPaper(ByVal e As PaintEventArgs)
             If Not HasPage() Then Return
             Dim eg As New ExtendedGraphics(GdiManager(), e.Graphics)
-            Dim dr As New ReportDrawArgs(ScreenDrawer, GdiManager(), eg, MainDrawingRect, ScreenDrawer.Paper, evsaLia.ToScreen)
+            Dim dr As New ReportDrawArgs(ScreenDrawer, GdiManager(), eg, MainDrawingRect, ScreenDrawer.Paper, lbeDrawingTarget.ToScreen)
             ActivePage.Paint(Me, dr)
         End Sub
 
         Public Function GetClipRect(ByVal nDrawingTarget As Byte) As Rectangle Implements IRoot.GetClipRect
-            If nDrawingTarget = evsaLia.ToScreen Then Return MainDrawingRect
+            If nDrawingTarget = lbeDrawingTarget.ToScreen Then Return MainDrawingRect
             Return New Rectangle(0, 0, Paper.Width, Paper.Height)
         End Function
 

@@ -197,7 +197,7 @@ Namespace lbDrawEngine.elriRel
         Dim m_ClipRect As Rectangle
         Dim m_GdiManager As GdiManager
         Public DrawingRect As Rectangle = Rectangle.Empty
-        Protected m_DrawingTarget As evsaLia = evsaLia.ToScreen
+        Protected m_DrawingTarget As lbeDrawingTarget = lbeDrawingTarget.ToScreen
         'lbcDrawingPaper, one for Screen, One for printing only.
         Private m_DrawingPaper As lbcDrawingPaper
         Public ExtendedDrawing As IExtendedDrawing
@@ -211,7 +211,7 @@ Namespace lbDrawEngine.elriRel
             m_ExGraphics = eg
             m_ClipRect = tClipRect
         End Sub
-        Public Sub New(ByVal oExtendedDrawing As IExtendedDrawing, ByVal oGdiManager As GdiManager, ByVal eg As ExtendedGraphics, ByVal tClipRect As Rectangle, ByVal oDrawingPaper As lbcPaper, ByVal eDrawingTarget As evsaLia)
+        Public Sub New(ByVal oExtendedDrawing As IExtendedDrawing, ByVal oGdiManager As GdiManager, ByVal eg As ExtendedGraphics, ByVal tClipRect As Rectangle, ByVal oDrawingPaper As lbcPaper, ByVal eDrawingTarget As lbeDrawingTarget)
             m_GdiManager = oGdiManager
             m_ExGraphics = eg
             m_ClipRect = tClipRect
@@ -221,11 +221,11 @@ Namespace lbDrawEngine.elriRel
             Me.m_DrawingTarget = eDrawingTarget
             ExtendedDrawing = oExtendedDrawing
         End Sub
-        Public Function DrawingTarget() As evsaLia
+        Public Function DrawingTarget() As lbeDrawingTarget
             Return m_DrawingTarget
         End Function
         Public Function IsDrawingOnScreen() As Boolean
-            Return m_DrawingTarget = evsaLia.ToScreen
+            Return m_DrawingTarget = lbeDrawingTarget.ToScreen
         End Function
         Public ReadOnly Property DrawingPaper() As lbcDrawingPaper
             Get
@@ -606,7 +606,7 @@ Namespace lbDrawEngine.elriRel
             Dim rc As New Rectangle(0, 0, Me.Paper.Width, Me.Paper.Height)
             ' The clip covers the whole paper from 0,0, and the target is ToPrinter to match the
             ' printer drawer.
-            dr = New ReportDrawArgs(dcr, Me.ParentCtl.GdiManager, eg, rc, dcr.Paper, evsaLia.ToPrinter)
+            dr = New ReportDrawArgs(dcr, Me.ParentCtl.GdiManager, eg, rc, dcr.Paper, lbeDrawingTarget.ToPrinter)
             Return dr
         End Function
 

@@ -113,7 +113,7 @@ Namespace lbDrawEngine.lbnOutput
             Dim g1 As lbDrawEngine.elriRel.ExtendedGraphics = _
                                     New lbDrawEngine.elriRel.ExtendedGraphics(Me.ParentCtl.GdiManager, g)
             Return New ReportDrawArgs(Me.Drawer, Me.ParentCtl.GdiManager, g1, tClipRect, oPaper, _
-                            lbDrawEngine.elriRel.evsaLia.dtPDF)
+                            lbDrawEngine.elriRel.lbeDrawingTarget.dtPDF)
         End Function
 
 

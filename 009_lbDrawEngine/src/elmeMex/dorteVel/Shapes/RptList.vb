@@ -390,7 +390,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
                         bIsSelcted = (n = m_SelectedIndex AndAlso bSelected)
                         ' The selection is drawn only for the screen target.
-                        If e.DrawingTarget <> evsaLia.ToScreen Then bIsSelcted = False
+                        If e.DrawingTarget <> lbeDrawingTarget.ToScreen Then bIsSelcted = False
                         DrawArgs.SetValues(item, RowRect, sty, bIsSelcted)
                         DrawArgs.IconRect = IconRect
                         DrawArgs.TextRect = TxtRect
@@ -441,7 +441,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 TheDraw.DrawCellText(e, item.Name, eListItem.TextRect, sty)
                 TheDraw.DrawBorders(e, eListItem.TextRect, sty)
 
-                If e.DrawingTarget = evsaLia.ToScreen Then
+                If e.DrawingTarget = lbeDrawingTarget.ToScreen Then
                     DrawNoteText(eListItem.TextRect, e, item.Text, eListItem.Font)
                 End If
             Else
@@ -449,7 +449,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
             End If
 
-            If item.HasText = True AndAlso e.DrawingTarget = evsaLia.ToScreen Then
+            If item.HasText = True AndAlso e.DrawingTarget = lbeDrawingTarget.ToScreen Then
                 Dim pt As New Point((IconRect.Right + 1), (IconRect.Top + (IconRect.Height / 2)))
                 DrawNoteMark(pt, e.Graphics)
             End If

@@ -151,7 +151,7 @@ Public Class RptUseCase : Inherits RptTextBox
         Finally
             If IsRendered Then
                 e.ExtendedDrawing.RestoreClip(e, rgn)
-                If e.DrawingTarget = elriRel.evsaLia.ToScreen Then
+                If e.DrawingTarget = elriRel.lbeDrawingTarget.ToScreen Then
                     Me.PaintSelectedMarks(e)
                 End If
             End If

@@ -239,7 +239,7 @@ Public Class RptListForShape
         If Not oContainer Is Nothing Then
             Dim fZoom As Single = Root.Zoom '2008-6-30 通过缩放显示
             ' Anything not drawn to the screen is laid out at zoom 1.
-            If e.DrawingTarget <> evsaLia.ToScreen Then
+            If e.DrawingTarget <> lbeDrawingTarget.ToScreen Then
                 fZoom = 1
             End If
             '绘制列表
@@ -298,7 +298,7 @@ Public Class RptListForShape
 
                     itemSelected = (ii = m_SelectedIndex AndAlso bMeSelected) 'set selected value
                     ' Printing and other off-screen targets never show the selection.
-                    If itemSelected AndAlso e.DrawingTarget <> evsaLia.ToScreen Then
+                    If itemSelected AndAlso e.DrawingTarget <> lbeDrawingTarget.ToScreen Then
                         itemSelected = False
                     End If
                     oDrawArgs.SetValues(oItem, rcia, oListStyle, itemSelected)

@@ -232,7 +232,7 @@ Public Class RptShape
                 ' The clip is restored before the selection marks are drawn, so the marks may
                 ' extend past the shape's own clip. Marks and the editor are only handled for the
                 ' screen target.
-                If e.DrawingTarget = evsaLia.ToScreen Then
+                If e.DrawingTarget = lbeDrawingTarget.ToScreen Then
                     PaintSelectedMarks(e)
                     PlaceTextEditor()
                 End If

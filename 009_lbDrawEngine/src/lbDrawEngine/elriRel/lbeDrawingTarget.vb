@@ -3,7 +3,7 @@ Namespace lbDrawEngine.elriRel
 ''' <summary>
 ''' ToScreen is zero, so an unassigned target draws to screen.
 ''' </summary>
-Public Enum evsaLia As Byte
+Public Enum lbeDrawingTarget As Byte
     ToScreen
     ToPrinter
     ToPdf
