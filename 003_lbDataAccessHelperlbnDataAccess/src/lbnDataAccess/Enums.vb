@@ -1,5 +1,5 @@
 ' Canonical enums of the data-binding framework. Callers that wrote other member names are pointed
-' at these members file by file (see the report of the framework issue).
+' at these members file by file.
 
 Public Enum lbeEditorType
     TextBox = 0
