@@ -1,4 +1,4 @@
-''' <summary>The times of the automatic tasks (area Sys).</summary>
+''' <summary>The times of the automatic tasks.</summary>
 Partial Public Class TAutoTaskBase
     Private m_AutoTasksTimeRecord As AutoTasks.CAutoTasksTimeTbl.CAutoTasksTimeRecord
 

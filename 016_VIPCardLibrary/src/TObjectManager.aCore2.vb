@@ -1,6 +1,6 @@
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Month lists, change flags of shared lists and the tenant's own settings (area core2).</summary>
+''' <summary>Month lists, change flags of shared lists and the tenant's own settings.</summary>
 Partial Public Class TObjectManager
     Private m_EnumComboItems As CEnumComboItems
     Private m_OwnerConfigRecord As Sys.COwnerConfigTbl.COwnerConfigRecord

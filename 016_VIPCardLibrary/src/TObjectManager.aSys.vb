@@ -1,4 +1,4 @@
-''' <summary>The tenant's SMS settings (area Sys).</summary>
+''' <summary>The tenant's SMS settings.</summary>
 Partial Public Class TObjectManager
     Private m_MsgSettingRecord As Sys.Msg.CMsgSettingTbl.CMsgSettingRecord
 

@@ -1,6 +1,6 @@
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Lists and helpers of the application object the forms read (area core2).</summary>
+''' <summary>Lists and helpers of the application object the forms read.</summary>
 Partial Public Class TVIPCardApplicationLib
     Private m_CacheContainer As Cache.CCacheContainer
 

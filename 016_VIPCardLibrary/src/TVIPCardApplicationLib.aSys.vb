@@ -1,4 +1,4 @@
-''' <summary>The application object's SMS supplier and this computer's devices (area Sys).</summary>
+''' <summary>The application object's SMS supplier and this computer's devices.</summary>
 Partial Public Class TVIPCardApplicationLib
     ''' <summary>The supplier the SMS settings name (its MsgEnabled: SMS switched on).</summary>
     Public ReadOnly Property MsgSupplier() As Sys.Msg.CMsgSupplierBase

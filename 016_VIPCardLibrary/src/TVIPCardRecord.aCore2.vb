@@ -1,7 +1,7 @@
 Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Records read from an import sheet (area core2).</summary>
+''' <summary>Records read from an import sheet.</summary>
 Partial Public Class TVIPCardRecord
     ''' <summary>
     ''' A sheet row may be saved when it carries a value and every unique field (the row's

@@ -2,7 +2,7 @@ Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
 
 Namespace HumanResources
-    ''' <summary>The group form's members of the user groups (area HumanResources).</summary>
+    ''' <summary>The group form's members of the user groups.</summary>
     Partial Public Class CUGroupTbl
 
         ''' <summary>bForEdit: the table of the group forms and list (the tenant's groups only; shops, states and navigation pages by name).</summary>

@@ -2,7 +2,7 @@ Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
 
 Namespace HumanResources
-    ''' <summary>Users: the shops a user may see, the rights a user may hand on (area core2).</summary>
+    ''' <summary>Users: the shops a user may see, the rights a user may hand on.</summary>
     Partial Public Class CUserTbl
         Partial Public Class CUserRecord
             ''' <summary>Reads the tenant's user with the worker number sWorkerNo.</summary>

@@ -3,7 +3,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 Imports VIPCardLibrary.Enums
 
 Namespace HumanResources
-    ''' <summary>The user forms' members of the users (area HumanResources).</summary>
+    ''' <summary>The user forms' members of the users.</summary>
     Partial Public Class CUserTbl
 
         ''' <summary>bForEdit: the table of the user forms and lists (the tenant's users, combos, coded columns by name, password confirmation).</summary>

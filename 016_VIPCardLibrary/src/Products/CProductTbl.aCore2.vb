@@ -2,7 +2,7 @@ Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
 
 Namespace Products
-    ''' <summary>Products looked up by code (area core2).</summary>
+    ''' <summary>Products looked up by code.</summary>
     Partial Public Class CProductTbl
         Partial Public Class CProductRecord
             ''' <summary>Reads the product with the code sProductCode (the code typed or scanned at the till).</summary>

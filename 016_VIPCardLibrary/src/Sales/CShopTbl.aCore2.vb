@@ -2,7 +2,7 @@ Imports lbDataAccessHelper
 Imports lbDataAccessHelper.lbnDataAccess
 
 Namespace Sales
-    ''' <summary>The tenant's shops for the shop forms; union shops (area core2).</summary>
+    ''' <summary>The tenant's shops for the shop forms; union shops.</summary>
     Partial Public Class CShopTbl
         ''' <summary>The tenant's shops (bForEdit: the table the shop form edits).</summary>
         Public Sub New(ByVal oApp As TApplicationBase, ByVal bForEdit As Boolean)
