@@ -49,7 +49,7 @@ Partial Public Class TAutoTaskBase
     Public Sub RestoreSysRights()
         If Not IO.File.Exists(SysRightsFile) Then Return
         Dim oTbl As New HumanResources.CUGroupRightTbl(m_App)
-        oTbl.UserFilterWhere = "RegisterID=" & CInt(m_App.RegisterID)
+        oTbl.UserFilterWhere = "RegisterID=" & m_App.RegisterID
         m_App.DB.BeginTransaction()
         oTbl.EmptyByOwner()
         For Each sLine As String In IO.File.ReadAllLines(SysRightsFile)
