@@ -50,8 +50,7 @@ Public Class CVersionFile
             Else
                 sPath += ".exe"
             End If
-            Dim sFile2 As String = SafePath(sDestPath) + sPath
-            Return sFile2
+            Return SafePath(sDestPath) + sPath
         Else
             Return m_VersionDetailRecord.GetDestFile(sDestPath)
         End If
