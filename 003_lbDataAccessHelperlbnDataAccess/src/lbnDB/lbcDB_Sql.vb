@@ -263,12 +263,10 @@ Public Class lbcDB_Sql
     End Function
 
     Public Overloads Overrides Function GetRecordSet(oSQLCmds As CSQLCmds) As CRecordSetBase
-        Dim oRecordSet As CRecordSetBase = New CRecordSet_Sql(Me, oSQLCmds)
-        Return oRecordSet
+        Return New CRecordSet_Sql(Me, oSQLCmds)
     End Function
     Public Overloads Overrides Function GetRecordSet(sql As String) As CRecordSetBase
-        Dim oRecordSet As CRecordSetBase = New CRecordSet_Sql(Me, sql)
-        Return oRecordSet
+        Return New CRecordSet_Sql(Me, sql)
     End Function
 
     ''' <summary>
