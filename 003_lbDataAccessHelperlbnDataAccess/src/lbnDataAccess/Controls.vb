@@ -367,7 +367,7 @@ Public Class KPopList
     ''' <summary>Starts (or narrows) the list with the typed character and shows it.</summary>
     Public Sub FirePopList(ByVal cKey As Char)
         If Not Visible Then m_Filter = ""
-        If cKey = ChrW(8) Then
+        If cKey = ControlChars.Back Then
             If m_Filter.Length > 0 Then m_Filter = m_Filter.Substring(0, m_Filter.Length - 1)
         ElseIf Not Char.IsControl(cKey) Then
             m_Filter &= cKey
