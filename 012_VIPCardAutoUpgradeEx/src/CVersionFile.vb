@@ -32,8 +32,7 @@ Public Class CVersionFile
     ''' </summary>
     Public Sub WriteToClintAppPath()
         Dim sDestPath As String = m_VersionDetailRecord.GetDestPath(g_UpgradeInfo.ClientAppPath, True)
-        Dim sFile As String = GetFilenameExtend(sDestPath)
-        Me.SaveToFile(sFile)
+        Me.SaveToFile(GetFilenameExtend(sDestPath))
     End Sub
 
     ''' <summary>
