@@ -248,8 +248,7 @@ Public Class TIntKeyValueList
                 If m_SortBy = SortByMode.ByKey Then
                     Return m_KeyList.IndexOfKey(nKey)
                 Else
-                    Dim sValue As String = m_KeyList.Item(nKey).Value
-                    Return m_ValueList.IndexOfKey(sValue)
+                    Return m_ValueList.IndexOfKey(m_KeyList.Item(nKey).Value)
                 End If
             End If
         Else
@@ -261,8 +260,7 @@ Public Class TIntKeyValueList
             If m_HasNormalList Then
                 Return m_List.IndexOf(m_ValueList.Item(sValue))
             ElseIf m_SortBy = SortByMode.ByKey Then
-                Dim nKey As TIntKeyValue = m_ValueList.Item(sValue)
-                Return m_KeyList.IndexOfKey(nKey.Key)
+                Return m_KeyList.IndexOfKey(m_ValueList.Item(sValue).Key)
             Else
                 Return m_ValueList.IndexOfKey(sValue)
             End If
