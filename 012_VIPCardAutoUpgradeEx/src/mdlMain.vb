@@ -30,8 +30,7 @@ Module mdlMain
         g_UpgradeInfo = New CUpgradeInfo("")
         ' The upgrade commands are read from the local file before connecting, so they are loaded
         ' whether or not the server answers.
-        Dim sFile As String = g_UpgradeInfo.GetUpgradeInfoFile(g_App.AppPath)
-        g_UpgradeInfo.LoadUpgCmdsFromFile(sFile)
+        g_UpgradeInfo.LoadUpgCmdsFromFile(g_UpgradeInfo.GetUpgradeInfoFile(g_App.AppPath))
         If g_App.ConnectToServer(C_ServerIP) Then
             ' Set before the form opens, so it covers every database call the upgrade window
             ' makes.
