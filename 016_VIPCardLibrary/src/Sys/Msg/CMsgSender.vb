@@ -46,8 +46,7 @@ Namespace Sys.Msg
         End Function
 
         Public Shared Function CreateMsgSupplier(ByVal oApp As TApplicationBase) As CMsgSupplierBase
-            Dim oSetting As CMsgSettingTbl.CMsgSettingRecord = New CMsgSettingTbl(oApp).LoadSetting()
-            Return New CMsgSupplierRecorder(oSetting)
+            Return New CMsgSupplierRecorder(New CMsgSettingTbl(oApp).LoadSetting())
         End Function
     End Class
 
