@@ -293,10 +293,10 @@ Public Class TIntKeyValueList
         m_ValueList.Remove(sName)
         If m_List IsNot Nothing Then m_List.Remove(oIntKeyValue)
     End Sub
-    Public Sub SafeRemove(ByVal nKey As String)
+    Public Sub SafeRemove(ByVal sKey As String)
         ' CInt throws on text that is not a number, before the key check runs.
-        If ContainsKey(CInt(nKey)) Then
-            Remove(CInt(nKey))
+        If ContainsKey(CInt(sKey)) Then
+            Remove(CInt(sKey))
         End If
     End Sub
 End Class
