@@ -75,7 +75,7 @@ Module mdlFuncs
 
     Function CalcStockLastChar(ByVal IEStockCode As String) As String
         Dim sCode As String = ""
-        Dim sOld As String
+        Dim sCheckDigit As String
         Dim i As Integer
 
         Dim nWeight As Integer = 0
@@ -112,9 +112,9 @@ Module mdlFuncs
         ' so "A1B2C3" becomes "A1B2C31". A distance of 10 is written as "0".
         For i = 1 To 100
             If 11 * i >= nWeight Then
-                sOld = 11 * i - nWeight
-                If sOld = "10" Then sOld = "0"
-                Return IEStockCode & sOld
+                sCheckDigit = 11 * i - nWeight
+                If sCheckDigit = "10" Then sCheckDigit = "0"
+                Return IEStockCode & sCheckDigit
             End If
         Next
         Return IEStockCode
