@@ -373,13 +373,11 @@ Public Class lbcDB_Firebird
     End Function
 
     Public Overrides Function GetRecordSet(ByVal oSQLCmds As CSQLCmds) As CRecordSetBase
-        Dim oRetRecordSet As New CRecordSet_Sql(Me, oSQLCmds)
-        Return oRetRecordSet
+        Return New CRecordSet_Sql(Me, oSQLCmds)
     End Function
 
     Public Overrides Function GetRecordSet(ByVal sql As String) As CRecordSetBase
-        Dim oRetRecordSet As New CRecordSet_Sql(Me, sql)
-        Return oRetRecordSet
+        Return New CRecordSet_Sql(Me, sql)
     End Function
 
     Public Overrides ReadOnly Property IsOpen() As Boolean
