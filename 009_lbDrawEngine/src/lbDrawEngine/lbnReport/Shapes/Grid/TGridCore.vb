@@ -111,7 +111,7 @@ Public Class TGridCore
         For nColIndex = 0 To m_DataTable.Columns.Count - 1
             ' Every column of the row is read in order, one length-prefixed string per cell.
             sCell = rd.ReadString
-            oRow.Item(nColIndex) = CStr(sCell)
+            oRow.Item(nColIndex) = sCell
         Next
     End Sub
     Public Function AddDataRow() As DataRow
