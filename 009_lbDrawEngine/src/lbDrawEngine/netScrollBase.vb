@@ -125,8 +125,8 @@ Public MustInherit Class NetScrollBase
         Try
             ' Setting Value outside Minimum..Maximum throws, and then both bars go back to
             ' Minimum. This happens even when only one of the two offsets was out of range.
-            Me.HS.Value = CInt(Me.m_ScrollBaseInfo.OffsetX)
-            Me.VS.Value = CInt(Me.m_ScrollBaseInfo.OffsetY)
+            Me.HS.Value = Me.m_ScrollBaseInfo.OffsetX
+            Me.VS.Value = Me.m_ScrollBaseInfo.OffsetY
         Catch ex As Exception
             Me.HS.Value = Me.HS.Minimum
             Me.VS.Value = Me.VS.Minimum
