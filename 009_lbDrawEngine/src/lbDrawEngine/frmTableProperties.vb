@@ -112,7 +112,7 @@ Public Class frmTableProperties
                 myitem(1) = IIf(oTableItem.Visible > 0, True, False)
                 myitem(2) = oTableItem.Name
                 myitem(3) = oTableItem.Text
-                idx = CInt(mygrd.Rows.Add(myitem))
+                idx = mygrd.Rows.Add(myitem)
                 mygrd.Rows(idx).Tag = oTableItem.FieldType '200907
             Next
             ' The new-row placeholder has no item behind it, so it gets the field icon and starts
