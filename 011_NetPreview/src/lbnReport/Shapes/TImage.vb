@@ -164,7 +164,7 @@ Namespace lbnReport.Shapes
 						newW = CInt(rct.Width)
 					End If
 
-					rct = New System.Drawing.RectangleF(CSng(newL), CSng(newT), newW, newH)
+					rct = New System.Drawing.RectangleF(newL, newT, newW, newH)
 				End If
 				dr.ExtendedDrawing.DrawImage(dr, Image, rct)
 			End If
