@@ -99,7 +99,7 @@ Public Class TextBoxEditor
             nStartIndex = 1
             For nIndex1 As Integer = Math.Max(nSelStart, 1) To Len(sText) - 1
                 Dim sCR_LF As String = Mid(sText, nIndex1, 2)
-                If sCR_LF = Chr(13) & Chr(10) Then
+                If sCR_LF = vbCrLf Then
                     nEndIndex = nIndex1 - 1
                     Exit For
                 End If
@@ -107,7 +107,7 @@ Public Class TextBoxEditor
             For nIndex1 As Integer = nSelStart - 1 To 1 Step -1
 
                 Dim sCR_LF As String = Mid(sText, nIndex1, 2)
-                If sCR_LF = Chr(13) & Chr(10) Then
+                If sCR_LF = vbCrLf Then
                     nStartIndex = nIndex1 + 2
                     Exit For
                 End If
