@@ -267,7 +267,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
             Dim nIcoWH As Integer = 0
             ' The icon follows zoom but never exceeds the row height. At zoom 1.5 it is 24,
             ' clamped to 18 when rows are 18 high.
-            nIcoWH = 16 * Root.Zoom
+            nIcoWH = C_IconWH * Root.Zoom
             If nIcoWH > m_RowHeight Then nIcoWH = m_RowHeight
             Return nIcoWH
         End Function
