@@ -275,14 +275,14 @@ Namespace lbDrawEngine.dorteVel.Shapes
         Friend Function CalcRowHeight(ByVal e As ReportDrawArgs) As Integer
             Dim nRowHeight As Integer
 
-            Dim m_MyZoom As Single = Style.Font.Zoom
+            Dim fOldZoom As Single = Style.Font.Zoom
             With Style
                 ' The row height is measured at zoom 1 so m_RowHeight stays in unzoomed units, and
                 ' OnPaint multiplies it by Root.Zoom. The style's own zoom is put back afterwards.
                 .Font.Zoom = 1
                 Dim oFont As Font = e.GdiManager.GetFont(.Font)
                 nRowHeight = e.Graphics.MeasureString("AA", oFont).Height + 2
-                .Font.Zoom = m_MyZoom
+                .Font.Zoom = fOldZoom
             End With
 
             Return nRowHeight
