@@ -86,9 +86,9 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 rect.Width -= 1
                 rect.Height -= 1
 
-                Dim m_style As Style = Me.Style
+                Dim oStyle As Style = Me.Style
                 Dim zoom As Single = Me.Root.Zoom
-                Dim cx As Border = m_style.LeftBorder
+                Dim cx As Border = oStyle.LeftBorder
                 ' The caption band is one text row plus 2 pixels high at the bottom. The image
                 ' area is whatever height remains above it.
                 Dim nBorderSize As Integer = Me.CalcRowHeight(e) + 2
@@ -123,14 +123,14 @@ Namespace lbDrawEngine.dorteVel.Shapes
                             Me.m_Image.Height)
                 End If
 
-                m_style.Font.Zoom = zoom
+                oStyle.Font.Zoom = zoom
                 If Not TextRect.IsEmpty Then
                     TextRect.X += 2
                     Call oExView.DrawCellText( _
                             e, _
                             Me.Text, _
                             TextRect, _
-                            m_style, _
+                            oStyle, _
                             "")
                 End If
 
@@ -146,7 +146,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                     If Me.m_BorderDisplayMode = NetRptBorderDisplayMode.ConstDisplay OrElse Me.m_BorderDisplayMode = NetRptBorderDisplayMode.Raised Then
                         Call oExView.PaintRoundedRect( _
                                 e, _
-                                m_style, _
+                                oStyle, _
                                 rect, _
                                 CInt(Me.Radius * zoom), _
                                 "")
@@ -154,7 +154,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 ElseIf Me.m_BorderDisplayMode <> NetRptBorderDisplayMode.ShowNone Then
                     Call oExView.PaintRoundedRect( _
                             e, _
-                            m_style, _
+                            oStyle, _
                             rect, _
                             CInt(Me.Radius * zoom), _
                             "")
@@ -165,7 +165,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 If Me.Selected Then
                     Call oExView.PaintRoundedRect( _
                             e, _
-                            m_style, _
+                            oStyle, _
                             rect, _
                             CInt(Me.Radius * zoom), _
                             "")
@@ -496,7 +496,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
         End Sub
 
         Public Overrides Sub PaintSelectedMarks(ByVal e As elriRel.ReportDrawArgs)
-            Dim m_style As Style
+            Dim oStyle As Style
             Dim zoom As Single
             Dim rectClient As Rectangle
             Dim clrOld As Color
@@ -504,7 +504,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
             Dim oExView As elriRel.IExtendedDrawing
 
             If Not Me.HasSelectedMarks Then Return
-            m_style = Me.Style
+            oStyle = Me.Style
             zoom = Me.Root.Zoom
             rectClient = e.DrawingRect
             rectClient.Width -= 1
@@ -512,25 +512,25 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
             ' The border colour is swapped for the mark colour only while painting. Finally
             ' restores the old colour so the shape's style is unchanged even if painting fails.
-            clrOld = m_style.LeftBorder.Color
+            clrOld = oStyle.LeftBorder.Color
             Try
                 clrNew = Me.GetMarkBackColor
                 oExView = e.ExtendedDrawing
-                Call m_style.SetBorders( _
+                Call oStyle.SetBorders( _
                                 clrNew, _
-                                m_style.LeftBorder.Style, _
-                                m_style.LeftBorder.Weight)
+                                oStyle.LeftBorder.Style, _
+                                oStyle.LeftBorder.Weight)
                 If Me.Selected Then
                     Call oExView.PaintRoundedRect( _
                                 e, _
-                                m_style, _
+                                oStyle, _
                                 rectClient, _
                                 CInt(Me.Radius * zoom), _
                                 "")
                 Else
                     Call oExView.PaintRoundedRect( _
                                 e, _
-                                m_style, _
+                                oStyle, _
                                 rectClient, _
                                 CInt(Me.Radius * zoom), _
                                 "")
@@ -539,10 +539,10 @@ Namespace lbDrawEngine.dorteVel.Shapes
             Catch ex As Exception
 
             Finally
-                Call m_style.SetBorders( _
+                Call oStyle.SetBorders( _
                                 clrOld, _
-                                m_style.LeftBorder.Style, _
-                                m_style.LeftBorder.Weight)
+                                oStyle.LeftBorder.Style, _
+                                oStyle.LeftBorder.Weight)
             End Try
         End Sub
 
