@@ -569,13 +569,13 @@ Public Class RptListForShape
             Dim oClass As RptClass = ParentContainer
 
             ' Acts on the class's active list and falls back to ListA when none is active.
-            Dim m_List As RptListForShape = oClass.ListA
+            Dim oList As RptListForShape = oClass.ListA
             If Not oClass.ActiveList Is Nothing Then
-                m_List = oClass.ActiveList
+                oList = oClass.ActiveList
             End If
 
-            If Not m_List.SelectedItem Is Nothing Then
-                Dim oItem As RptClassItem = m_List.SelectedItem
+            If Not oList.SelectedItem Is Nothing Then
+                Dim oItem As RptClassItem = oList.SelectedItem
                 Dim oldValue As NetRptVarMethodType = oItem.VarMethodType
 
                 Dim newValue As NetRptVarMethodType
@@ -597,10 +597,10 @@ Public Class RptListForShape
     Private Sub UpdateTableField(ByVal menukey As String)
         If TypeOf ParentContainer Is RptTable Then
             Dim oTable As RptTable = ParentContainer
-            Dim m_List As RptListForShape = oTable.Rows
+            Dim oList As RptListForShape = oTable.Rows
 
-            If Not m_List.SelectedItem Is Nothing Then
-                Dim oItem As RptTableItem = m_List.SelectedItem
+            If Not oList.SelectedItem Is Nothing Then
+                Dim oItem As RptTableItem = oList.SelectedItem
                 Dim oldValue As Byte = oItem.FieldType
 
                 Select Case LCase(menukey)
