@@ -372,9 +372,9 @@ Public Class lbPreviewCtl
     Private Sub myDrawCtl_BeginDraw(ByVal e As lbnReport.Graph.DrawerArgs)
         Dim y1 As Int32, myPen As Drawing.Pen
         myPen = New Drawing.Pen(Drawing.Color.Gray, 1)
-        Dim sStep As Int32
-        sStep = 20 * myDrawCtl.Zoom
-        For y1 = CInt(e.PaperRect.Top) To CInt(e.PaperRect.Bottom) Step sStep
+        Dim nStep As Int32
+        nStep = 20 * myDrawCtl.Zoom
+        For y1 = CInt(e.PaperRect.Top) To CInt(e.PaperRect.Bottom) Step nStep
             e.Graphics.DrawLine(myPen, e.PaperRect.Left, y1, e.PaperRect.Right, y1)
         Next
     End Sub
