@@ -856,7 +856,7 @@ Public Class NetToolCmds
     ''' </summary>
     Private Sub cboZoom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboZoom.SelectedIndexChanged
         If (cboZoom.SelectedIndex >= 0 AndAlso m_NetPagesCtl IsNot Nothing) Then
-            Dim sZoom As Single
+            Dim fZoom As Single
             Select Case (cboZoom.SelectedIndex)
                 Case 0
                     m_NetPagesCtl.ActiveRoot.FitToScreen()
@@ -871,8 +871,8 @@ Public Class NetToolCmds
                     ' The combo box is a DropDownList, so Text is always one of the listed entries
                     ' and always ends in "%". For "150%", the part before "%" is "150", and the
                     ' zoom becomes 150 / 100 = 1.5.
-                    sZoom = CSng(TxtToNum(sPercent) / 100)
-                    Me.NetPagesCtl.ActiveRoot.Zoom = sZoom
+                    fZoom = CSng(TxtToNum(sPercent) / 100)
+                    Me.NetPagesCtl.ActiveRoot.Zoom = fZoom
             End Select
         End If
 
