@@ -54,13 +54,13 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
         End Property
         Public Overrides Function GetConvertingText() As String
-            Dim oItemName As String
+            Dim sLines As String
             Dim sCode As String
             Dim i As Integer
             Dim oItem As RptClassItem
 
             sCode = ""
-            oItemName = ""
+            sLines = ""
             For i = 0 To ListA.ListItems.UBound
                 oItem = ListA.ListItems(i)
                 Select Case oItem.VarMethodType
@@ -78,9 +78,9 @@ Namespace lbDrawEngine.dorteVel.Shapes
                 End Select
                 sCode = sCode & " " & oItem.Name & IIf(oItem.HasText(), "    '" & oItem.Text, "")
                 If i = 0 Then
-                    oItemName = sCode
+                    sLines = sCode
                 Else
-                    oItemName = oItemName & vbCrLf & sCode
+                    sLines = sLines & vbCrLf & sCode
                 End If
 
             Next
@@ -100,10 +100,10 @@ Namespace lbDrawEngine.dorteVel.Shapes
                         sCode = "public"
                 End Select
                 sCode = sCode & " " & oItem.Name & "    'Method  " & oItem.Text
-                oItemName = oItemName & vbCrLf & sCode
+                sLines = sLines & vbCrLf & sCode
 
             Next
-            Return oItemName
+            Return sLines
         End Function
 
         Public Sub New(ByVal oRoot As IRoot, ByVal bAllocID As Boolean)
