@@ -306,9 +306,9 @@ Partial Class lbDrawerCtl
         fTop = e.CellClipRect.Top + (e.CellClipRect.Height - rectSize.Height) / 2.0F
 
         '画进度条
-        Dim fWidth As Integer
-        fWidth = CInt(e.CellClipRect.Width * iCalcedProg / 100.0#)
-        Dim rectProgressCell As RectangleF = New RectangleF(e.CellClipRect.X, e.CellClipRect.Y, fWidth, e.CellClipRect.Height)
+        Dim nWidth As Integer
+        nWidth = CInt(e.CellClipRect.Width * iCalcedProg / 100.0#)
+        Dim rectProgressCell As RectangleF = New RectangleF(e.CellClipRect.X, e.CellClipRect.Y, nWidth, e.CellClipRect.Height)
         Dim oDrawer As lbnReport.lbcDrawerPreview = Drawer
 
         Dim peng As Pen = e.GdiManager.GetBorderPen(Pen)
