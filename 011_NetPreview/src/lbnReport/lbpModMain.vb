@@ -651,12 +651,12 @@ Public Class lbcRange
     ''' outside that span make the list throw. With values 1.5, 2 and 3, Sum(1, 2) is 5.
     ''' </summary>
     Public Function Sum(ByVal nStartIndex As Integer, ByVal nEndIndex As Integer) As Double
-        Dim oTotal As Double = 0.0
+        Dim dTotal As Double = 0.0
 
         For i As Integer = nStartIndex To nEndIndex
-            oTotal += Item(i).NumericValue
+            dTotal += Item(i).NumericValue
         Next i
-        Return oTotal
+        Return dTotal
     End Function
     ''' <summary>
     ''' An empty range calls Sum(0, -1), which returns 0.
