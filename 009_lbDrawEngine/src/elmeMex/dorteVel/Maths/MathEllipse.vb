@@ -229,8 +229,7 @@ Public Class MathEllipse
 
     Public Overridable Function CenterPT() As Point
         ' CInt rounds halves to even: X1 0 with Width 5 gives centre X 2.
-        Dim ptCenter As Point = New Point(CInt(X1 + Width / 2), CInt(Y1 + Height / 2))
-        Return ptCenter
+        Return New Point(CInt(X1 + Width / 2), CInt(Y1 + Height / 2))
     End Function
     ''' <summary>
     ''' 获取椭圆和直线的交点
