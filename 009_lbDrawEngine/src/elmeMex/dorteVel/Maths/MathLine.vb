@@ -212,8 +212,7 @@ Public Class MathLine
     End Function
 
     Public Function CenterPT() As Point
-        Dim ptCenter As Point = New Point(CInt(X1 + Width / 2), CInt(Y1 + Height / 2))
-        Return ptCenter
+        Return New Point(CInt(X1 + Width / 2), CInt(Y1 + Height / 2))
     End Function
     ''' <summary>
     ''' 获取两个直线的焦点
