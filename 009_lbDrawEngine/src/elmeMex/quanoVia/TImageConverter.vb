@@ -31,8 +31,7 @@ Public NotInheritable Class TImageConverter
         Dim ms As New MemoryStream(byteArrayIn)
         ' Image.FromStream needs the stream open for the whole life of the image, so the
         ' MemoryStream must not be disposed here.
-        Dim returnImage As Image = Image.FromStream(ms)
-        Return returnImage
+        Return Image.FromStream(ms)
     End Function
 
     ''' <summary>
