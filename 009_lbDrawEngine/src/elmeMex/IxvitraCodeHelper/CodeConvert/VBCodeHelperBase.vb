@@ -24,8 +24,7 @@ Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
                 ' For "Read(x)", "(" is at 5 and ")" at 7, so Mid from 6 for 1 character gives x.
                 ' The end is searched for after the start, so the length passed to Mid is never
                 ' negative.
-                Dim sText As String = Trim(Mid(sLine, nBraBegin + 1, nBraEnd - nBraBegin - 1))
-                Return sText
+                Return Trim(Mid(sLine, nBraBegin + 1, nBraEnd - nBraBegin - 1))
             End If
             Return ""
         End Function
