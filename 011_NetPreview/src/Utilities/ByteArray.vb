@@ -308,14 +308,12 @@ Namespace Utilities
         ''' ArgumentNullException.
         ''' </summary>
         Public Shared Function ToByteArray(ByVal s As String) As Byte()
-            Dim arr As Byte() = System.Text.Encoding.Default.GetBytes(s)
-            Return arr
+            Return System.Text.Encoding.Default.GetBytes(s)
         End Function
 
 
         Public Shared Function ToTextString(ByVal arr() As Byte) As String
-            Dim s As String = System.Text.Encoding.Default.GetString(arr)
-            Return s
+            Return System.Text.Encoding.Default.GetString(arr)
         End Function
 
     End Class
