@@ -162,7 +162,7 @@ Friend Module mdlReportStruct
 		End Sub
 
 		Public Function Size() As Integer
-			Return 8
+			Return C_Idx_Rec_Len
 		End Function
 	End Structure
 
