@@ -230,7 +230,7 @@ Partial Public Class lbcReportData
         ' The file is accepted only if the opcode matches what OpenFileForWrite writes and it has
         ' at least one page. On rejection the streams are still closed and AfterLoadFile is still
         ' raised.
-        If rpFileBegin.RecType.opcode <> 10001 OrElse rpFileBegin.MaxPageCount < 1 OrElse rpFileBegin.PageCount < 1 Then
+        If rpFileBegin.RecType.opcode <> C_Beg_File_Rec OrElse rpFileBegin.MaxPageCount < 1 OrElse rpFileBegin.PageCount < 1 Then
             GoTo Error_Handle
         End If
         Me.Paper.Read(bw)
@@ -304,7 +304,7 @@ Error_Handle:
         Dim IdxStd As mdlReportStruct.FILE_PAGE_INDEX
         Dim rpFileBegin As lbcReportFileBegin
         rpFileBegin = m_ReportFileBegin
-        rpFileBegin.RecType.opcode = 10001
+        rpFileBegin.RecType.opcode = C_Beg_File_Rec
         rpFileBegin.MaxPageCount = m_MaxPageCount
         ' The header is written with a page count of 1 at this point.
         rpFileBegin.PageCount = 1
