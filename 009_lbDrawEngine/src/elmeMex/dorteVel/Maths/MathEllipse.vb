@@ -215,8 +215,7 @@ Public Class MathEllipse
     End Property
 
     Public Sub Draw(ByVal g As Graphics)
-        Dim tPen As Pen = Pens.Black
-        g.DrawEllipse(tPen, ClientRect)
+        g.DrawEllipse(Pens.Black, ClientRect)
     End Sub
 
     ''' <summary>
