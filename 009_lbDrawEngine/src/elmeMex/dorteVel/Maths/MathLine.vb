@@ -202,8 +202,7 @@ Public Class MathLine
     End Function
 
     Public Sub Draw(ByVal g As Graphics)
-        Dim tPen As Pen = Pens.Black
-        g.DrawLine(tPen, X1, Y1, X2, Y2)
+        g.DrawLine(Pens.Black, X1, Y1, X2, Y2)
     End Sub
 
     Public Function Length() As Single
