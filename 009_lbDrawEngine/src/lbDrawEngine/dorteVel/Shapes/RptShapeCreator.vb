@@ -34,8 +34,7 @@ Public Class RptShapeCreator
     Friend Function CreateListItem(ByVal TypeFullName As String) As [RptListItemBase]
         Dim ls As [RptListItemBase] = Nothing
         Try
-            Dim aa As System.Reflection.Assembly = GetCurrentAssembly()
-            ls = CType(aa.CreateInstance(TypeFullName, True), [RptListItemBase])
+            ls = CType(GetCurrentAssembly().CreateInstance(TypeFullName, True), [RptListItemBase])
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical)
             Return Nothing
@@ -50,8 +49,7 @@ Public Class RptShapeCreator
         '=========================================================
         Dim oPackage As RptPackageBase = Nothing
         Try
-            Dim aa As System.Reflection.Assembly = GetCurrentAssembly()
-            oPackage = CType(aa.CreateInstance(TypeFullName, True), [RptPackageBase])
+            oPackage = CType(GetCurrentAssembly().CreateInstance(TypeFullName, True), [RptPackageBase])
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical)
             Return Nothing
