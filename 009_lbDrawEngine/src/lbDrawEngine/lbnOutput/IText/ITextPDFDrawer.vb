@@ -446,7 +446,6 @@ Namespace lbDrawEngine.lbnOutput.IText
         ''' needs exactly one RestoreClip.
         ''' </summary>
         Public Sub RestoreClip(ByVal dr As ReportDrawArgs, ByVal OldClip As Region) Implements IExtendedDrawing.RestoreClip
-            Dim cb As PdfContentByte = Me.cb
             cb.RestoreState()
         End Sub
 
@@ -455,7 +454,6 @@ Namespace lbDrawEngine.lbnOutput.IText
         ''' Nothing.
         ''' </summary>
         Public Function SetClip(ByVal dr As ReportDrawArgs, ByVal clipRect As Rectangle) As Region Implements IExtendedDrawing.SetClip
-            Dim cb As PdfContentByte = Me.cb
             cb.SaveState()
             Return Nothing
         End Function
