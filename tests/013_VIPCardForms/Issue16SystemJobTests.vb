@@ -468,8 +468,8 @@ Public Class Issue16SystemJobTests
                         ' The program is closing: waited for without pumping its messages, and checked
                         ' before the program's database is dropped (the upgrader works on it).
                         Threading.Thread.Sleep(8000)
-                        nAlive = Issue16LaunchTests.Started(sExe).Length
-                        For Each p As Process In Issue16LaunchTests.Started(sExe)
+                        nAlive = OwnFolderLaunchTests.Started(sExe).Length
+                        For Each p As Process In OwnFolderLaunchTests.Started(sExe)
                             p.Kill()
                             p.WaitForExit()
                         Next

@@ -5,7 +5,7 @@ Imports System.Linq
 ''' Issue 16: the programs the caller (002) and smAutoUpgrade start run from their own folder under
 ''' Mono (the path joined by the platform), instead of crashing at once for want of their libraries.
 ''' </summary>
-Public Class Issue16LaunchTests
+Public Class OwnFolderLaunchTests
     ''' <summary>The mono processes whose command line names sExe; killed by the caller.</summary>
     Friend Shared Function Started(ByVal sExe As String) As Process()
         Return Directory.GetDirectories("/proc").Where(Function(d) IsNumeric(Path.GetFileName(d))).Select(
