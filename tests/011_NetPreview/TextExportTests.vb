@@ -3,7 +3,7 @@ Imports NetPreview
 Imports NetPreview.lbnReport
 
 ''' <summary>Issue 16: the text export of a report keeps each cell whole and its captions apart.</summary>
-Public Class Issue16TextExportTests
+Public Class TextExportTests
     <Fact>
     Public Sub TextExport_KeepsCellsWholeAndCaptionsApart()
         Dim dt As New DataTable
