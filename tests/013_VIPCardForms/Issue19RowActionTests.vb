@@ -159,9 +159,9 @@ Public Class Issue19RowActionTests
                             End Sub)
                         Click(f, "btnGetCard")
                         Dim tv As TreeView = CType(f.Controls.Find("tvLeft", True)(0), TreeView)
-                        Dim oNode As TreeNode = Issue11MemberJobTests.AllNodes(tv.Nodes).First(Function(n) n.Text = "牙刷(P001)")
+                        Dim oNode As TreeNode = MemberAndShopJobTests.AllNodes(tv.Nodes).First(Function(n) n.Text = "牙刷(P001)")
                         sParent = If(oNode.Parent Is Nothing, "", oNode.Parent.Text)
-                        aChildren = Issue11MemberJobTests.AllNodes(tv.Nodes).First(Function(n) n.Text = "日用品").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
+                        aChildren = MemberAndShopJobTests.AllNodes(tv.Nodes).First(Function(n) n.Text = "日用品").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
                         For Each n As TreeNode In {oNode.Parent, oNode}
                             tv.SelectedNode = n
                             f.GetType().GetMethod("tvLeft_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {tv, EventArgs.Empty})

@@ -47,7 +47,7 @@ Public Class Issue20ProductTests
                                 Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = sName
                                 CType(d.Controls.Find("btnOK", True)(0), Button).PerformClick()
                             End Sub,
-                            Sub() Issue11MemberJobTests.ClickTool(f, "CtlToolBar1", "pdSearch"))
+                            Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "pdSearch"))
                         sFound &= g.Rows.Count & ":" & Shown(g, "ProductCode") & ";"
                     Next
                 End Sub)
@@ -98,7 +98,7 @@ Public Class Issue20ProductTests
                             Issue12ProductJobTests.Editor(d, "txtCategoryType").EditorValue = "计时项目"
                             Issue12ProductJobTests.Save(d)
                         End Sub,
-                        Sub() Issue11MemberJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
+                        Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
                     tCategory = oApp.DB.GetDataTable("select CategoryName, CategoryType from Prod_ProductCategory order by CategoryID")
                     Issue12ProductJobTests.OnWindow("frmProductList",
                         Sub(l)
@@ -116,7 +116,7 @@ Public Class Issue20ProductTests
                                     Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = "可乐"
                                     Issue12ProductJobTests.Save(d)
                                 End Sub,
-                                Sub() Issue11MemberJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
+                                Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
                         End Sub,
                         Sub() oApp.UR.Funcs.Find("pdProductList").Execute(oApp.MainForm, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
                     tProduct = oApp.DB.GetDataTable("select SafetyStockLevel, CategoryID from Prod_Product where ProductID=1")
@@ -145,7 +145,7 @@ Public Class Issue20ProductTests
                             Issue12ProductJobTests.Editor(d, "txtShopID").EditorValue = "分店"
                             Issue12ProductJobTests.Save(d)
                         End Sub,
-                        Sub() Issue11MemberJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
+                        Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
                     tPosi = oApp.DB.GetDataTable("select ShopID, RegisterID from HR_WKType where PosiName='技师'")
                     Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd")
                     sColumns = String.Join(",", Enumerable.Range(0, g.Columns.Count).Select(Function(i) g.Columns(i)).Where(Function(c) c.Visible).Select(Function(c) c.Text))

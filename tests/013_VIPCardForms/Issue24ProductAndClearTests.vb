@@ -33,7 +33,7 @@ Public Class Issue24ProductAndClearTests
                                     If o.Name <> "" Then Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = o.Name
                                     If o.Save Then Issue12ProductJobTests.Save(d)
                                 End Sub,
-                                Sub() Issue11MemberJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
+                                Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
                         Next
                     End Sub,
                     Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList"))

@@ -82,8 +82,8 @@ Public Class Issue29ImportTests
                             End Sub,
                             Sub() Issue13CheckoutTests.Click(d, "OK_Button"))
                     End Sub,
-                    Sub() Issue11MemberJobTests.ClickTool(l, "CtlToolBar1", "Import"))
-                Issue11MemberJobTests.ClickTool(l, "CtlToolBar1", sRefresh)
+                    Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "Import"))
+                MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", sRefresh)
                 Dim grd As beldeLio.NetGrid = Issue13CheckoutTests.Grid(l, "grd")
                 Dim aCols As Integer() = aHead.Select(Function(h) Enumerable.Range(0, grd.Columns.Count).First(Function(c) grd.Columns(c).Text = h)).ToArray()
                 aShown = Enumerable.Range(0, grd.Rows.Count).Select(Function(r) String.Join(",", aCols.Select(Function(c) grd.CellFormatedText(r, c)))).OrderBy(Function(x) x).ToArray()

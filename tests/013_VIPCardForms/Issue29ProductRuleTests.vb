@@ -56,7 +56,7 @@ Public Class Issue29ProductRuleTests
                                                 aAgain = Painted(g, "spDescription")
                                             End If
                                         End Sub,
-                                        Sub() Issue11MemberJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
+                                        Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
                                 Next
                             End Sub,
                             Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
@@ -107,11 +107,11 @@ Public Class Issue29ProductRuleTests
                                             Application.DoEvents()
                                             Issue12ProductJobTests.Save(d)
                                         End Sub,
-                                        Sub() Issue11MemberJobTests.ClickTool(l, "CtlToolBar2", "AddNew"))
+                                        Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar2", "AddNew"))
                                 Next
                                 aShown = Painted(Issue13CheckoutTests.Grid(l, "grdDetail"), "ProductCode", "ProductName", "StartTime", "EndTime")
                             End Sub,
-                            Sub() Issue11MemberJobTests.ClickTool(s, "CtlToolBar1", "pdSetSdTimeFrame"))
+                            Sub() MemberAndShopJobTests.ClickTool(s, "CtlToolBar1", "pdSetSdTimeFrame"))
                     End Sub,
                     Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdSetList"))
             End Sub, aTexts)

@@ -94,7 +94,7 @@ Public Class Issue32SplitMentionTests
                                         Dim gm As NetGrid = Issue13CheckoutTests.Grid(d, "grdProductMention")
                                         aPainted = Enumerable.Range(0, gm.Rows.Count).Select(Function(i) gm.CellFormatedText(i, gm.Columns.IndexOf("MentionType"))).ToArray()
                                     End Sub,
-                                    Sub() Issue11MemberJobTests.ClickTool(f, "CtlToolBar1", "pdModify"))
+                                    Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "pdModify"))
                             End Sub,
                             Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
                         aRows = Issue16SystemJobTests.Rows(oApp, "select MentionName, MentionType, MentionValue from Prod_ProductMention where DeleteFlag=0 order by LineNumber")

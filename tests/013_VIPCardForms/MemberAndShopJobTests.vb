@@ -4,7 +4,7 @@ Imports lbDataAccessHelper.lbnUtilities.Security
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>Issue #11: the members' and shops' jobs, each run from its menu key in the logged-on main window.</summary>
-Public Class Issue11MemberJobTests
+Public Class MemberAndShopJobTests
     ''' <summary>memAddMember on a grade with starting balances: saved with its card-sale order, 继续登记, a taken card refused, a second member saved.</summary>
     <Fact>
     Public Sub AddMember_SavesWithGradeBalances_ContinuesAndRefusesTakenCard()
