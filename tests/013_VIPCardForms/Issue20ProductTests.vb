@@ -21,7 +21,7 @@ Public Class Issue20ProductTests
                 Next
                 Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
                 Try
-                    Issue12ProductJobTests.OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
+                    ProductGiftAndWorkerJobTests.OnWindow(sForm, Sub(f) oAct(f, oApp), Sub() oApp.UR.Funcs.Find(sKey).Execute(oMain, lbDataAccessHelper.lbnUserRight.lbeExecMethod.Normal))
                 Finally
                     oMain.ExitApp()
                 End Try
@@ -42,9 +42,9 @@ Public Class Issue20ProductTests
                 Sub(f, oApp)
                     Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd")
                     For Each sName As String In {"芬达", "雪碧"}
-                        Issue12ProductJobTests.OnWindow("frmProductSearchList",
+                        ProductGiftAndWorkerJobTests.OnWindow("frmProductSearchList",
                             Sub(d)
-                                Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = sName
+                                ProductGiftAndWorkerJobTests.Editor(d, "txtProductName").EditorValue = sName
                                 CType(d.Controls.Find("btnOK", True)(0), Button).PerformClick()
                             End Sub,
                             Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "pdSearch"))
@@ -90,31 +90,31 @@ Public Class Issue20ProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("pdCategory", "frmProductCategoryList",
                 Sub(f, oApp)
-                    Issue12ProductJobTests.OnWindow("frmProductCategory",
+                    ProductGiftAndWorkerJobTests.OnWindow("frmProductCategory",
                         Sub(d)
                             Dim cb As ComboBox = d.Controls.Find("txtCategoryType", True)(0).Controls.OfType(Of ComboBox)().First()
                             sChoices = String.Join(",", cb.Items.Cast(Of Object)())
-                            Issue12ProductJobTests.Editor(d, "txtCategoryName").EditorValue = "钟点房"
-                            Issue12ProductJobTests.Editor(d, "txtCategoryType").EditorValue = "计时项目"
-                            Issue12ProductJobTests.Save(d)
+                            ProductGiftAndWorkerJobTests.Editor(d, "txtCategoryName").EditorValue = "钟点房"
+                            ProductGiftAndWorkerJobTests.Editor(d, "txtCategoryType").EditorValue = "计时项目"
+                            ProductGiftAndWorkerJobTests.Save(d)
                         End Sub,
                         Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
                     tCategory = oApp.DB.GetDataTable("select CategoryName, CategoryType from Prod_ProductCategory order by CategoryID")
-                    Issue12ProductJobTests.OnWindow("frmProductList",
+                    ProductGiftAndWorkerJobTests.OnWindow("frmProductList",
                         Sub(l)
                             Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(l, "grd")
                             g.CurrentRowIndex = g.Find("ProductCode", "P1")
-                            Issue12ProductJobTests.OnWindow("frmProduct",
+                            ProductGiftAndWorkerJobTests.OnWindow("frmProduct",
                                 Sub(d)
-                                    sEnabled = Issue12ProductJobTests.Editor(d, "txtSafetyStockLevel").Enabled & "," & Issue12ProductJobTests.Editor(d, "txtProductInventory").Enabled
-                                    Issue12ProductJobTests.Editor(d, "txtCategoryID").EditorValue = "钟点房"
-                                    sEnabled &= "," & Issue12ProductJobTests.Editor(d, "txtSafetyStockLevel").Enabled
-                                    Issue12ProductJobTests.Editor(d, "txtCategoryID").EditorValue = "饮料"
-                                    Issue12ProductJobTests.Editor(d, "txtSafetyStockLevel").EditorValue = "8"
-                                    Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = ""
-                                    Issue12ProductJobTests.Save(d)
-                                    Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = "可乐"
-                                    Issue12ProductJobTests.Save(d)
+                                    sEnabled = ProductGiftAndWorkerJobTests.Editor(d, "txtSafetyStockLevel").Enabled & "," & ProductGiftAndWorkerJobTests.Editor(d, "txtProductInventory").Enabled
+                                    ProductGiftAndWorkerJobTests.Editor(d, "txtCategoryID").EditorValue = "钟点房"
+                                    sEnabled &= "," & ProductGiftAndWorkerJobTests.Editor(d, "txtSafetyStockLevel").Enabled
+                                    ProductGiftAndWorkerJobTests.Editor(d, "txtCategoryID").EditorValue = "饮料"
+                                    ProductGiftAndWorkerJobTests.Editor(d, "txtSafetyStockLevel").EditorValue = "8"
+                                    ProductGiftAndWorkerJobTests.Editor(d, "txtProductName").EditorValue = ""
+                                    ProductGiftAndWorkerJobTests.Save(d)
+                                    ProductGiftAndWorkerJobTests.Editor(d, "txtProductName").EditorValue = "可乐"
+                                    ProductGiftAndWorkerJobTests.Save(d)
                                 End Sub,
                                 Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
                         End Sub,
@@ -137,13 +137,13 @@ Public Class Issue20ProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("wmWKType", "frmWKTypeList",
                 Sub(f, oApp)
-                    Issue12ProductJobTests.OnWindow("frmTableEdit",
+                    ProductGiftAndWorkerJobTests.OnWindow("frmTableEdit",
                         Sub(d)
                             Dim cb As ComboBox = d.Controls.Find("txtShopID", True)(0).Controls.OfType(Of ComboBox)().First()
                             sChoices = String.Join(",", cb.Items.Cast(Of Object)())
-                            Issue12ProductJobTests.Editor(d, "txtPosiName").EditorValue = "技师"
-                            Issue12ProductJobTests.Editor(d, "txtShopID").EditorValue = "分店"
-                            Issue12ProductJobTests.Save(d)
+                            ProductGiftAndWorkerJobTests.Editor(d, "txtPosiName").EditorValue = "技师"
+                            ProductGiftAndWorkerJobTests.Editor(d, "txtShopID").EditorValue = "分店"
+                            ProductGiftAndWorkerJobTests.Save(d)
                         End Sub,
                         Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
                     tPosi = oApp.DB.GetDataTable("select ShopID, RegisterID from HR_WKType where PosiName='技师'")

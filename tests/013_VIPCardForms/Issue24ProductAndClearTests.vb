@@ -19,19 +19,19 @@ Public Class Issue24ProductAndClearTests
                 oApp.DB.ExecSql("insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice) values (1, 1, 1, 'P1', '可乐', 1, 10)")
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice) values (2, 1, 1, 'P2', '雪碧', 1, 5.5)")
-                Issue12ProductJobTests.OnWindow("frmProductList",
+                ProductGiftAndWorkerJobTests.OnWindow("frmProductList",
                     Sub(l)
                         Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(l, "grd")
                         For Each o In {New With {.Code = "P2", .Name = "芬达", .Save = True}, New With {.Code = "P1", .Name = "", .Save = False}, New With {.Code = "P1", .Name = "百事", .Save = False}}
                             g.CurrentRowIndex = g.Find("ProductCode", o.Code)
-                            Issue12ProductJobTests.OnWindow("frmProduct",
+                            ProductGiftAndWorkerJobTests.OnWindow("frmProduct",
                                 Sub(d)
                                     If o.Save Then
-                                        Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = ""
-                                        Issue12ProductJobTests.Save(d)
+                                        ProductGiftAndWorkerJobTests.Editor(d, "txtProductName").EditorValue = ""
+                                        ProductGiftAndWorkerJobTests.Save(d)
                                     End If
-                                    If o.Name <> "" Then Issue12ProductJobTests.Editor(d, "txtProductName").EditorValue = o.Name
-                                    If o.Save Then Issue12ProductJobTests.Save(d)
+                                    If o.Name <> "" Then ProductGiftAndWorkerJobTests.Editor(d, "txtProductName").EditorValue = o.Name
+                                    If o.Save Then ProductGiftAndWorkerJobTests.Save(d)
                                 End Sub,
                                 Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
                         Next

@@ -61,11 +61,11 @@ Public Class Issue29ImportTests
                                    ByVal aHead As String(), ByVal aRows As String(), ByRef aList As String()) As String()
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "i29_" & Guid.NewGuid().ToString("N") & ".xls")
         Dim aFailed As String() = {}, aShown As String() = {}
-        Issue12ProductJobTests.OnWindow(sForm,
+        ProductGiftAndWorkerJobTests.OnWindow(sForm,
             Sub(l)
-                Issue12ProductJobTests.OnWindow("frmCommonImport",
+                ProductGiftAndWorkerJobTests.OnWindow("frmCommonImport",
                     Sub(d)
-                        Issue12ProductJobTests.OnWindow("DialogForm",
+                        ProductGiftAndWorkerJobTests.OnWindow("DialogForm",
                             Sub(s)     ' the save dialog: the file's name, then Save
                                 s.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = sFile
                                 s.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
@@ -75,7 +75,7 @@ Public Class Issue29ImportTests
                                 GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {New LinkLabelLinkClickedEventArgs(k.Links(0))})
                             End Sub)
                         Fill(sFile, aHead, aRows)
-                        Issue12ProductJobTests.OnWindow("frmCommonImportFailed",
+                        ProductGiftAndWorkerJobTests.OnWindow("frmCommonImportFailed",
                             Sub(e)
                                 Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(e, "grd")
                                 aFailed = Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.CellFormatedText(i, 0)).ToArray()

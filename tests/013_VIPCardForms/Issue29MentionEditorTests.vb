@@ -16,9 +16,9 @@ Public Class Issue29MentionEditorTests
                 Issue16SystemJobTests.RunKey(oApp, oMain, "wmMentionSetup")
                 Dim oList As Form = oMain.GetDockForm("frmEmployeeMentionList")
                 CType(oList.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 1
-                Issue12ProductJobTests.OnWindow("frmEmployeeSaleCardMention",
+                ProductGiftAndWorkerJobTests.OnWindow("frmEmployeeSaleCardMention",
                     Sub(d)
-                        Issue12ProductJobTests.Save(d)
+                        ProductGiftAndWorkerJobTests.Save(d)
                         Dim ed As CtlTextEditor = Issue16SystemJobTests.Editor(d, "txtMentionType")
                         ' the user clicks into the box's right end and picks from the list there
                         Dim cb As ComboBox = CType(ed.GetChildAtPoint(New Point(ed.Width - 5, ed.Height \ 2), GetChildAtPointSkip.Invisible), ComboBox)
@@ -26,7 +26,7 @@ Public Class Issue29MentionEditorTests
                         Issue16SystemJobTests.Editor(d, "txtMemberGradeID").SetEditorSelectedIndex(0)
                         Issue16SystemJobTests.Editor(d, "txtPosiID").SetEditorSelectedIndex(0)
                         Issue16SystemJobTests.Editor(d, "txtMentionValue").EditorValue = "5"
-                        Issue12ProductJobTests.Save(d)
+                        ProductGiftAndWorkerJobTests.Save(d)
                     End Sub,
                     Sub() Issue16SystemJobTests.ClickTool(oList, "AddNew"))
                 aRows = Issue16SystemJobTests.Rows(oApp, "select MentionType, MentionValue from HR_EmployeeSaleCardMention")

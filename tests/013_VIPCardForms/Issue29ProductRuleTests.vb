@@ -32,11 +32,11 @@ Public Class Issue29ProductRuleTests
                     oLogin.Logon(lbeUserType.eFreeVisitor)
                     Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
                     Try
-                        Issue12ProductJobTests.OnWindow("frmProductList",
+                        ProductGiftAndWorkerJobTests.OnWindow("frmProductList",
                             Sub(l)
                                 Issue13CheckoutTests.Grid(l, "grd").CurrentRowIndex = 0
                                 For Each bFirst As Boolean In {True, False}
-                                    Issue12ProductJobTests.OnWindow("frmProduct",
+                                    ProductGiftAndWorkerJobTests.OnWindow("frmProduct",
                                         Sub(d)
                                             Dim oTabs As TabControl = CType(d.Controls.Find("TabControl1", True)(0), TabControl)
                                             oTabs.SelectedTab = CType(d.Controls.Find("tabPageMultiMention", True)(0), TabPage)
@@ -44,14 +44,14 @@ Public Class Issue29ProductRuleTests
                                             Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(d, "grdOverTime")
                                             If bFirst Then
                                                 For Each p As Integer() In {New Integer() {3, 2}, New Integer() {6, 4}}
-                                                    Issue12ProductJobTests.Editor(d, "txtLessThanTimePeriod").SetEditorSelectedIndex(p(0) - 1)
-                                                    Issue12ProductJobTests.Editor(d, "txtChargeTimePeriod").SetEditorSelectedIndex(p(1) - 1)
+                                                    ProductGiftAndWorkerJobTests.Editor(d, "txtLessThanTimePeriod").SetEditorSelectedIndex(p(0) - 1)
+                                                    ProductGiftAndWorkerJobTests.Editor(d, "txtChargeTimePeriod").SetEditorSelectedIndex(p(1) - 1)
                                                     CType(d.Controls.Find("btnWholeOrderAdd", True)(0), Button).PerformClick()
                                                 Next
                                                 aShown = Painted(g, "spDescription")
                                                 If g.Rows.Count > 0 Then g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(0, g.Columns("DeleteBtn").Index))
                                                 aLeft = Painted(g, "spDescription")
-                                                Issue12ProductJobTests.Save(d)
+                                                ProductGiftAndWorkerJobTests.Save(d)
                                             Else
                                                 aAgain = Painted(g, "spDescription")
                                             End If
@@ -88,24 +88,24 @@ Public Class Issue29ProductRuleTests
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, ProductType) values (1, 1, 1, 'S1', '午市套餐', 1, 30, 1)")
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice, ProductType) values (2, 1, 1, 'S2', '晚市套餐', 1, 50, 1)")
                 oApp.DB.ExecSql("insert into Sales_TimeFrameH (TimeFrameID, RegisterID, TFName) values (1, 1, '优惠时段')")
-                Issue12ProductJobTests.OnWindow("frmProductSet",
+                ProductGiftAndWorkerJobTests.OnWindow("frmProductSet",
                     Sub(s)
-                        Issue12ProductJobTests.OnWindow("frmTimeFrameList",
+                        ProductGiftAndWorkerJobTests.OnWindow("frmTimeFrameList",
                             Sub(l)
                                 ' the times as picked from the half-hour lists: 11:00 is item 22, 13:30 item 27
                                 For Each o In {New With {.Code = "S1", .Start = 22, .End = 27}, New With {.Code = "S2", .Start = 36, .End = 45}}
-                                    Issue12ProductJobTests.OnWindow("frmTimeFrameD",
+                                    ProductGiftAndWorkerJobTests.OnWindow("frmTimeFrameD",
                                         Sub(d)
-                                            Issue12ProductJobTests.Editor(d, "txtStartTime").SetEditorSelectedIndex(o.Start)
-                                            Issue12ProductJobTests.Editor(d, "txtEndTime").SetEditorSelectedIndex(o.End)
-                                            If o.Code = "S1" Then Issue12ProductJobTests.Save(d)
+                                            ProductGiftAndWorkerJobTests.Editor(d, "txtStartTime").SetEditorSelectedIndex(o.Start)
+                                            ProductGiftAndWorkerJobTests.Editor(d, "txtEndTime").SetEditorSelectedIndex(o.End)
+                                            If o.Code = "S1" Then ProductGiftAndWorkerJobTests.Save(d)
                                             Dim oCode As lbDataAccessHelper.lbnDataAccess.CtlSearch = CType(d.Controls.Find("txtProductCode", True)(0), lbDataAccessHelper.lbnDataAccess.CtlSearch)
                                             ' the code typed and the box left for the next one (its lookup fills the name)
                                             oCode.TextBoxSelect()
                                             oCode.Text = o.Code
-                                            Issue12ProductJobTests.Editor(d, "txtDiscountFactor").EditorSelect()
+                                            ProductGiftAndWorkerJobTests.Editor(d, "txtDiscountFactor").EditorSelect()
                                             Application.DoEvents()
-                                            Issue12ProductJobTests.Save(d)
+                                            ProductGiftAndWorkerJobTests.Save(d)
                                         End Sub,
                                         Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar2", "AddNew"))
                                 Next

@@ -74,11 +74,11 @@ Public Class Issue32SplitMentionTests
                     Dim oMain As VIPCardForms.frmMainExtend = Issue28CheckoutWorkerTests.LogOnWithMultiMention(oLogin, oApp)
                     Try
                         Issue13CheckoutTests.NewProduct(oApp, "P01", 30)
-                        Issue12ProductJobTests.OnWindow("frmProductList",
+                        ProductGiftAndWorkerJobTests.OnWindow("frmProductList",
                             Sub(f)
                                 Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grd")
                                 g.CurrentRowIndex = g.Find("ProductCode", "P01")
-                                Issue12ProductJobTests.OnWindow("frmProduct",
+                                ProductGiftAndWorkerJobTests.OnWindow("frmProduct",
                                     Sub(d)
                                         Dim tc As TabControl = CType(d.Controls.Find("TabControl1", True)(0), TabControl)
                                         tc.SelectedTab = tc.TabPages("tabPageMultiMention")
@@ -90,7 +90,7 @@ Public Class Issue32SplitMentionTests
                                             Issue16SystemJobTests.Editor(d, "txtMentionValue").EditorValue = a(2)
                                             Issue13CheckoutTests.Click(d, "btnAddProductMention")
                                         Next
-                                        Issue12ProductJobTests.Save(d)
+                                        ProductGiftAndWorkerJobTests.Save(d)
                                         Dim gm As NetGrid = Issue13CheckoutTests.Grid(d, "grdProductMention")
                                         aPainted = Enumerable.Range(0, gm.Rows.Count).Select(Function(i) gm.CellFormatedText(i, gm.Columns.IndexOf("MentionType"))).ToArray()
                                     End Sub,

@@ -5,7 +5,7 @@ Imports VIPCardLibrary
 ''' Issue 12's jobs (products, gifts, employees, messages) run from the logged-on main window by
 ''' their menu keys, with two products on the fresh database; the forms' own buttons and methods.
 ''' </summary>
-Public Class Issue12ProductJobTests
+Public Class ProductGiftAndWorkerJobTests
     ''' <summary>Logs on, adds two products (P1 10.00, P2 5.50 in category 1), runs the menu key and, once its window of type sForm shows, oAct on it; returns the exception met.</summary>
     Private Shared Function RunJob(ByVal sKey As String, ByVal sForm As String, ByVal oAct As Action(Of Form, TVIPCardApplication), Optional ByVal oBefore As Action(Of TVIPCardApplication) = Nothing) As Exception
         Return StartTests.RunMain(
