@@ -14,19 +14,19 @@ Public Class Issue19CellTests
         Dim aShown As String() = Nothing
         Dim aTexts As List(Of String) = RunJob("opMemberRejected",
             Sub(oApp)
-                Dim oMember As CMemberTbl.CMemberRecord = Issue13CheckoutTests.NewMember(oApp, "C01", 0, 0)
-                Issue13CheckoutTests.NewMember(oApp, "C02", 0, 0)
+                Dim oMember As CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "C01", 0, 0)
+                CheckoutJobTests.NewMember(oApp, "C02", 0, 0)
                 NewConsumption(oApp, oMember, NewProduct(oApp, "P01", 30), 2, NewProduct(oApp, "P02", 12.5), 1)
                 WhenShown(Of VIPCardForms.frmMemberRejected)(
                     Sub(f)
                         WhenShown(Of VIPCardForms.frmGetMemberRecord)(
                             Sub(g)
                                 g.Controls.Find("txtCardNo", True)(0).Text = "C09"
-                                Issue13CheckoutTests.Click(g, "OK_Button")
+                                CheckoutJobTests.Click(g, "OK_Button")
                                 g.Controls.Find("txtCardNo", True)(0).Text = "C01"
-                                Issue13CheckoutTests.Click(g, "OK_Button")
+                                CheckoutJobTests.Click(g, "OK_Button")
                             End Sub)
-                        Issue13CheckoutTests.Click(f, "btnGetCard")
+                        CheckoutJobTests.Click(f, "btnGetCard")
                         Dim grd As beldeLio.NetGrid = CType(f.Controls.Find("grdDetail", True)(0), beldeLio.NetGrid)
                         Dim c As Integer = grd.Columns("ActualConsumedAmount").Index
                         aShown = Enumerable.Range(0, grd.Rows.Count).Select(Function(r) grd(r, c)).ToArray()
@@ -46,8 +46,8 @@ Public Class Issue19CellTests
         Dim nInk As Integer, sValue As String = "", sOrder As String = "", sGave As String = ""
         Dim aTexts As List(Of String) = RunJob("sysAutoTasks",
             Sub(oApp)
-                NewSchedule(oApp, Issue13CheckoutTests.NewMember(oApp, "C01", 0, 0), 0)
-                NewSchedule(oApp, Issue13CheckoutTests.NewMember(oApp, "C02", 0, 0), 30)
+                NewSchedule(oApp, CheckoutJobTests.NewMember(oApp, "C01", 0, 0), 0)
+                NewSchedule(oApp, CheckoutJobTests.NewMember(oApp, "C02", 0, 0), 30)
             End Sub,
             Sub(oApp)
                 Dim f As Form = Application.OpenForms.OfType(Of VIPCardForms.frmAutoTaskViewer)().First()

@@ -40,7 +40,7 @@ Public Class Issue20ProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("pdProductList", "frmProductList",
                 Sub(f, oApp)
-                    Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd")
+                    Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grd")
                     For Each sName As String In {"芬达", "雪碧"}
                         ProductGiftAndWorkerJobTests.OnWindow("frmProductSearchList",
                             Sub(d)
@@ -64,7 +64,7 @@ Public Class Issue20ProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = RunJob("pdSetList", "frmProductSet",
                 Sub(f, oApp)
-                    Dim h As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grdHeader"), g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                    Dim h As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grdHeader"), g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grdDetail")
                     For Each sSet As String In {"午餐", "双饮", "午餐"}
                         h.CurrentRowIndex = h.Find("ProductName", sSet)
                         Application.DoEvents()
@@ -102,7 +102,7 @@ Public Class Issue20ProductTests
                     tCategory = oApp.DB.GetDataTable("select CategoryName, CategoryType from Prod_ProductCategory order by CategoryID")
                     ProductGiftAndWorkerJobTests.OnWindow("frmProductList",
                         Sub(l)
-                            Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(l, "grd")
+                            Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(l, "grd")
                             g.CurrentRowIndex = g.Find("ProductCode", "P1")
                             ProductGiftAndWorkerJobTests.OnWindow("frmProduct",
                                 Sub(d)
@@ -147,7 +147,7 @@ Public Class Issue20ProductTests
                         End Sub,
                         Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "AddNew"))
                     tPosi = oApp.DB.GetDataTable("select ShopID, RegisterID from HR_WKType where PosiName='技师'")
-                    Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd")
+                    Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grd")
                     sColumns = String.Join(",", Enumerable.Range(0, g.Columns.Count).Select(Function(i) g.Columns(i)).Where(Function(c) c.Visible).Select(Function(c) c.Text))
                     Dim e As New beldeLio.lbnCommon.NetGridCellFormattingArgs(g.Rows(g.Find("PosiName", "技师"))("ShopID"), g.Rows(g.Find("PosiName", "技师"))("ShopID").Value)
                     g.OnCellFormatting(g, e)

@@ -10,34 +10,34 @@ Public Class Issue21CheckoutTests
     Public Sub MemberRejected_AFullyReturnedOrderIsNotReturnedAgain()
         Dim nLines As Integer = -1, sRejected As String = "", sOrders As String = ""
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("opMemberRejected",
+            Dim oError As Exception = CheckoutJobTests.RunJob("opMemberRejected",
                 Sub(oApp)
-                    Dim oMember As CMemberTbl.CMemberRecord = Issue13CheckoutTests.NewMember(oApp, "C01", 100, 100)
-                    Issue13CheckoutTests.NewConsumption(oApp, oMember, Issue13CheckoutTests.NewProduct(oApp, "P01", 10), 2, Issue13CheckoutTests.NewProduct(oApp, "P02", 20), 1)
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
+                    Dim oMember As CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "C01", 100, 100)
+                    CheckoutJobTests.NewConsumption(oApp, oMember, CheckoutJobTests.NewProduct(oApp, "P01", 10), 2, CheckoutJobTests.NewProduct(oApp, "P02", 20), 1)
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
                         Sub(f)
-                            Issue13CheckoutTests.ReadCard(f, "C01")
-                            Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                            CheckoutJobTests.ReadCard(f, "C01")
+                            Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grdDetail")
                             g.Rows(0)("ProductSelected").Value = True
                             g.Rows(0)("CurQtyRejected").Value = 1
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) Issue13CheckoutTests.Click(d, "btnOK"))
-                            Issue13CheckoutTests.Click(f, "btnCheckOut")
-                            g = Issue13CheckoutTests.Grid(f, "grdDetail")
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) CheckoutJobTests.Click(d, "btnOK"))
+                            CheckoutJobTests.Click(f, "btnCheckOut")
+                            g = CheckoutJobTests.Grid(f, "grdDetail")
                             For i As Integer = 0 To g.Rows.Count - 1
                                 g.Rows(i)("ProductSelected").Value = True
                                 g.Rows(i)("CurQtyRejected").Value = 1
                             Next
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) Issue13CheckoutTests.Click(d, "btnOK"))
-                            Issue13CheckoutTests.Click(f, "btnCheckOut")
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) CheckoutJobTests.Click(d, "btnOK"))
+                            CheckoutJobTests.Click(f, "btnCheckOut")
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(
                                 Sub(d)
-                                    Issue13CheckoutTests.Click(d, "btnOK")
+                                    CheckoutJobTests.Click(d, "btnOK")
                                     If d.Visible Then d.Close()
                                 End Sub)
-                            Issue13CheckoutTests.Click(f, "btnCheckOut")
-                            nLines = Issue13CheckoutTests.Grid(f, "grdDetail").Rows.Count
-                            sRejected = Issue13CheckoutTests.Scalar(oApp, "select list(q) from (select cast(QtyRejected as integer) as q from Sales_OrderDetail d join Sales_OrderHeader h on h.OrderID=d.OrderID where h.OrderType=" & CInt(Enums.lbeSalesOrderType.Consume) & " order by d.ProductCode)")
-                            sOrders = Issue13CheckoutTests.Scalar(oApp, "select count(*) from Sales_OrderHeader where OrderType=" & CInt(Enums.lbeSalesOrderType.退货单))
+                            CheckoutJobTests.Click(f, "btnCheckOut")
+                            nLines = CheckoutJobTests.Grid(f, "grdDetail").Rows.Count
+                            sRejected = CheckoutJobTests.Scalar(oApp, "select list(q) from (select cast(QtyRejected as integer) as q from Sales_OrderDetail d join Sales_OrderHeader h on h.OrderID=d.OrderID where h.OrderType=" & CInt(Enums.lbeSalesOrderType.Consume) & " order by d.ProductCode)")
+                            sOrders = CheckoutJobTests.Scalar(oApp, "select count(*) from Sales_OrderHeader where OrderType=" & CInt(Enums.lbeSalesOrderType.退货单))
                             f.Close()
                         End Sub)
                 End Sub)
@@ -54,22 +54,22 @@ Public Class Issue21CheckoutTests
     Public Sub MemberStoreVal_QuickPageShowsInMode1()
         Dim bShown As Boolean, sTotal As String = "", sValue As String = ""
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("opMemberStoreVal",
+            Dim oError As Exception = CheckoutJobTests.RunJob("opMemberStoreVal",
                 Sub(oApp)
-                    Dim oMember As CMemberTbl.CMemberRecord = Issue13CheckoutTests.NewMember(oApp, "C01", 0, 100)
+                    Dim oMember As CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "C01", 0, 100)
                     oApp.DB.ExecSql("update Sys_CoreParameter set ParamValue='1' where ParamName='会员充值模式'")
                     oApp.DB.ExecSql("insert into Sales_MemberGradeQuickStore (MemberGradeID, LineNumber, RegisterID, StoredValueAmountFrom, StoredValueAmountTo, GivePercent) values (1, 1, 1, 100, 1000, 10)")
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) Issue13CheckoutTests.FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberStoreValue)(
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) CheckoutJobTests.FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberStoreValue)(
                         Sub(f)
                             Dim oAmount As CtlTextEditor = CType(f.Controls.Find("txtStoredValueAmountFrom", True)(0), CtlTextEditor)
                             bShown = oAmount.Visible
-                            Issue13CheckoutTests.Click(f, "btnStore")
+                            CheckoutJobTests.Click(f, "btnStore")
                             oAmount.EditorValue = "200"
                             sTotal = CStr(CType(f.Controls.Find("txtTotalAmount", True)(0), CtlTextEditor).EditorValue)
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
-                            Issue13CheckoutTests.Click(f, "btnStore")
-                            sValue = Issue13CheckoutTests.Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                            CheckoutJobTests.Click(f, "btnStore")
+                            sValue = CheckoutJobTests.Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
                             f.Close()
                         End Sub)
                 End Sub)
@@ -85,20 +85,20 @@ Public Class Issue21CheckoutTests
     <Fact>
     Public Sub ConsumeReport_ProductLinesNameTheirProduct()
         Dim sCodes As String = "", sNames As String = "", sFiltered As String = ""
-        Dim oError As Exception = Issue13CheckoutTests.RunJob("rptConsumeReport",
-            Sub(oApp) Issue13CheckoutTests.NewConsumption(oApp, Issue13CheckoutTests.NewMember(oApp, "C01", 100, 100), Issue13CheckoutTests.NewProduct(oApp, "P01", 10), 2, Issue13CheckoutTests.NewProduct(oApp, "P02", 20), 1),
+        Dim oError As Exception = CheckoutJobTests.RunJob("rptConsumeReport",
+            Sub(oApp) CheckoutJobTests.NewConsumption(oApp, CheckoutJobTests.NewMember(oApp, "C01", 100, 100), CheckoutJobTests.NewProduct(oApp, "P01", 10), 2, CheckoutJobTests.NewProduct(oApp, "P02", 20), 1),
             oAfter:=Sub(oApp)
                 Dim f As VIPCardForms.frmConsumeReport = Application.OpenForms.OfType(Of VIPCardForms.frmConsumeReport)().First()
                 CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 4
                 Application.DoEvents()
                 CType(f.Controls.Find("txtShopID4", True)(0), CtlTextEditor).EditorValue = ""
                 Issue15ReportTests.Click(f, "CtlPrintButtons4", "查询")
-                Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd4")
+                Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grd4")
                 sCodes = String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("ProductCode").Value)).OrderBy(Function(x) x))
                 sNames = String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("ProductName").Value)).OrderBy(Function(x) x))
                 CType(f.Controls.Find("txtProductFrom4", True)(0), CtlTextEditor).EditorValue = "P02"
                 Issue15ReportTests.Click(f, "CtlPrintButtons4", "查询")
-                g = Issue13CheckoutTests.Grid(f, "grd4")
+                g = CheckoutJobTests.Grid(f, "grd4")
                 sFiltered = String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("ProductName").Value)))
             End Sub)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))

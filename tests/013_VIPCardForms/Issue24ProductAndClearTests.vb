@@ -21,7 +21,7 @@ Public Class Issue24ProductAndClearTests
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice) values (2, 1, 1, 'P2', '雪碧', 1, 5.5)")
                 ProductGiftAndWorkerJobTests.OnWindow("frmProductList",
                     Sub(l)
-                        Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(l, "grd")
+                        Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(l, "grd")
                         For Each o In {New With {.Code = "P2", .Name = "芬达", .Save = True}, New With {.Code = "P1", .Name = "", .Save = False}, New With {.Code = "P1", .Name = "百事", .Save = False}}
                             g.CurrentRowIndex = g.Find("ProductCode", o.Code)
                             ProductGiftAndWorkerJobTests.OnWindow("frmProduct",

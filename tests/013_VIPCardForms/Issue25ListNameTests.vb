@@ -43,7 +43,7 @@ Public Class Issue25ListNameTests
                 Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
                 Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
                 aShown = Painted(Issue15ReportTests.Ctl(Of NetGrid)(f, "grd0"), "CardNo", "SalesWorkerID")
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
+                CheckoutJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
                     Sub(p)
                         Dim sTxt As String = IO.Path.GetTempFileName()
                         p.vp.ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
@@ -96,7 +96,7 @@ Public Class Issue25ListNameTests
                 Assert.Equal({"分店,系统管理员,你好"}, Painted(g, "ShopID", "UserID", "MsgContent"))
 
                 oApp.DB.ExecSql("insert into Sys_TemplateFile (RegisterID, VersionID, ProfessionID, FuncID, FileTitle, DeleteFlag) values (0, 1, 0, 1, '会员.xls', 0)")
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTemplateFiles)(
+                CheckoutJobTests.WhenShown(Of VIPCardForms.frmTemplateFiles)(
                     Sub(t)
                         sTemplates = Painted(Issue15ReportTests.Ctl(Of NetGrid)(t, "grd"), "FileTitle", "ProfessionID")
                         t.Close()
@@ -106,14 +106,14 @@ Public Class Issue25ListNameTests
                 Dim h As TRecordBase = New Sales.Order.CSalesOrderHeaderCacheTbl(oApp, Enums.lbeSalesOrderType.Consume).NewRecord(lbeRecordState.rsAdded)
                 h.FieldValue("ShopID") = 2 : h.FieldValue("SalesWorkerID") = w1 : h.FieldValue("OpUserID") = 1 : h.FieldValue("OrderDate") = Now
                 Assert.True(h.SubmitExtend(False))
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
+                CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                     Sub(p)
-                        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmSuspendOrder)(
+                        CheckoutJobTests.WhenShown(Of VIPCardForms.frmSuspendOrder)(
                             Sub(s)
                                 sHeld = Painted(Issue15ReportTests.Ctl(Of NetGrid)(s, "grdH"), "ShopID", "SalesWorkerID", "OpUserID")
                                 s.Close()
                             End Sub)
-                        Issue13CheckoutTests.Click(p, "btnUndoSuspend")
+                        CheckoutJobTests.Click(p, "btnUndoSuspend")
                         p.Close()
                     End Sub)
                 Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")

@@ -13,31 +13,31 @@ Public Class Issue28BatchAndAutoTaskTests
         Dim aCounts As String() = Nothing, aHistory As String() = Nothing, aResults As String() = Nothing
         Dim aTexts As New List(Of String)
         Using Answer(aTexts)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("memMemberList",
+            Dim oError As Exception = CheckoutJobTests.RunJob("memMemberList",
                 Sub(oApp)
-                    Dim oMember As Sales.CMemberTbl.CMemberRecord = Issue13CheckoutTests.NewMember(oApp, "A001", 0, 0)
-                    Issue13CheckoutTests.NewMember(oApp, "A002", 0, 0)
-                    Issue13CheckoutTests.NewMember(oApp, "A003", 0, 0)
-                    Dim oProduct As Products.CProductTbl.CProductRecord = Issue13CheckoutTests.NewProduct(oApp, "S01", 10)
-                    Issue13CheckoutTests.NewProduct(oApp, "S02", 20)
+                    Dim oMember As Sales.CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "A001", 0, 0)
+                    CheckoutJobTests.NewMember(oApp, "A002", 0, 0)
+                    CheckoutJobTests.NewMember(oApp, "A003", 0, 0)
+                    Dim oProduct As Products.CProductTbl.CProductRecord = CheckoutJobTests.NewProduct(oApp, "S01", 10)
+                    CheckoutJobTests.NewProduct(oApp, "S02", 20)
                     oApp.DB.ExecSql("insert into Sales_MemberProductInventory (MemberID, ProductID, RegisterID, ProductCode, ProductName, Quantity) values (" & oMember.MemberID & ", " & oProduct.ProductID & ", 1, 'S01', '品S01', 1)")
                 End Sub, "",
                 Sub(oApp)
                     Dim f As Form = Application.OpenForms.OfType(Of VIPCardForms.frmMemberList)().First()
-                    Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd")
+                    Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grd")
                     Tick(g, "A001")
                     Tick(g, "A002")
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.NSales.NMember.frmMemberBatchSendCountParam)(
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.NSales.NMember.frmMemberBatchSendCountParam)(
                         Sub(d)
-                            Issue13CheckoutTests.Click(d, "btnAdd_B")
+                            CheckoutJobTests.Click(d, "btnAdd_B")
                             AddItem(d, "S01", 2, "月", 3)
                             AddItem(d, "S02", 5, "永久", 0)
-                            Issue13CheckoutTests.Click(d, "btnOK")
+                            CheckoutJobTests.Click(d, "btnOK")
                         End Sub)
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.NSales.NMember.frmMemberBatchOperation)(
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.NSales.NMember.frmMemberBatchOperation)(
                         Sub(d)
-                            Issue13CheckoutTests.Click(d, "OK_Button")
-                            Dim r As beldeLio.NetGrid = Issue13CheckoutTests.Grid(d, "grd")
+                            CheckoutJobTests.Click(d, "OK_Button")
+                            Dim r As beldeLio.NetGrid = CheckoutJobTests.Grid(d, "grd")
                             aResults = Enumerable.Range(0, r.Rows.Count).Select(Function(i) CStr(r.Rows(i)("CardNo").Value) & " " & Strings.Left(CStr(r.Rows(i)("Result").Value), 2)).ToArray()
                             d.Close()
                         End Sub)
@@ -63,17 +63,17 @@ Public Class Issue28BatchAndAutoTaskTests
         Dim aValues As String() = Nothing, aOrders As String() = Nothing, aShown As String() = Nothing
         Dim aTexts As New List(Of String)
         Using Answer(aTexts)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("sysAutoTasks",
+            Dim oError As Exception = CheckoutJobTests.RunJob("sysAutoTasks",
                 Sub(oApp)
-                    NewRule(oApp, Issue13CheckoutTests.NewMember(oApp, "C01", 0, 0), Today.AddDays(-7), 7)
-                    NewRule(oApp, Issue13CheckoutTests.NewMember(oApp, "C02", 0, 0), Today, 30)
+                    NewRule(oApp, CheckoutJobTests.NewMember(oApp, "C01", 0, 0), Today.AddDays(-7), 7)
+                    NewRule(oApp, CheckoutJobTests.NewMember(oApp, "C02", 0, 0), Today, 30)
                 End Sub, "",
                 Sub(oApp)
                     Dim f As Form = Application.OpenForms.OfType(Of VIPCardForms.frmAutoTaskViewer)().First()
                     Issue16SystemJobTests.ClickTool(f, "AutoExecute")
                     aValues = Issue16SystemJobTests.Rows(oApp, "select m.CardNo, cast(d.StoredValueAmount as integer) from Sales_MemberData d join Sales_Member m on m.MemberID = d.MemberID order by m.CardNo")
                     aOrders = Issue16SystemJobTests.Rows(oApp, "select m.CardNo, cast(o.StoredValueAmount as integer) from Sales_OrderHeader o join Sales_Member m on m.MemberID = o.MemberID where o.OrderNote = '定时充值赠送'")
-                    Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grd1")
+                    Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grd1")
                     aShown = Enumerable.Range(0, g.Rows.Count).Select(Function(i) String.Join(",", {"CardNo", "GaveCount", "IsTodayRun"}.Select(Function(c) g.Rows(i)(c).Value))).OrderBy(Function(s) s).ToArray()
                     f.Close()
                 End Sub)
@@ -100,14 +100,14 @@ Public Class Issue28BatchAndAutoTaskTests
     Private Shared Sub AddItem(ByVal d As Form, ByVal sCode As String, ByVal nCount As Integer, ByVal sValidity As String, ByVal nPeriod As Integer)
         d.Controls.Find("txtProductCode", True)(0).Controls.OfType(Of Button)().First(Function(b) b.Text = "…").PerformClick()
         Dim s As VIPCardForms.frmProductSearch = Application.OpenForms.OfType(Of VIPCardForms.frmProductSearch)().First()
-        Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(s, "grd")
+        Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(s, "grd")
         g.CurrentCell = g.Cells(Enumerable.Range(0, g.Rows.Count).First(Function(i) CStr(g.Rows(i)("ProductCode").Value) = sCode), 0)
         s.GetType().GetMethod("pSelectRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s, Nothing)
         Application.DoEvents()
         Issue16SystemJobTests.Editor(d, "txtInitProductValue").EditorValue = CStr(nCount)
         Issue16SystemJobTests.Editor(d, "txtValidityTypeB").EditorValue = sValidity
         Issue16SystemJobTests.Editor(d, "txtPeriodOfValidity_B").EditorValue = CStr(nPeriod)
-        Issue13CheckoutTests.Click(d, "btnAdd_B")
+        CheckoutJobTests.Click(d, "btnAdd_B")
     End Sub
 
     ''' <summary>A rule top-up's schedule: two gifts of 10, one every nDays days from dStored.</summary>

@@ -11,8 +11,8 @@ Imports FirebirdSql.Data.FirebirdClient
 ''' </summary>
 Public Class Issue28CheckoutWorkerTests
     Friend Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
-        Issue13CheckoutTests.NewMember(oApp, "C01", 100, 0)
-        Issue13CheckoutTests.NewProduct(oApp, "P01", 10) : Issue13CheckoutTests.NewProduct(oApp, "P02", 20)
+        CheckoutJobTests.NewMember(oApp, "C01", 100, 0)
+        CheckoutJobTests.NewProduct(oApp, "P01", 10) : CheckoutJobTests.NewProduct(oApp, "P02", 20)
         For Each s As String() In {New String() {"W1", "小王"}, New String() {"W2", "小李"}}
             Dim r As TRecordBase = New HumanResources.CWorkerTbl(oApp, True, Nothing, False).NewRecord(lbeRecordState.rsAdded)
             r.FieldValue("ShopID") = 1 : r.FieldValue("PosiID") = 1 : r.FieldValue("WorkerNo") = s(0) : r.FieldValue("WorkerName") = s(1) : r.FieldValue("IsSalesWorker") = 1
@@ -31,11 +31,11 @@ Public Class Issue28CheckoutWorkerTests
 
     ''' <summary>C01's card read and the codes typed into the form's product box; the lines' grid.</summary>
     Friend Shared Function TypeLines(ByVal f As Form, ByVal ParamArray aCodes As String()) As NetGrid
-        Issue13CheckoutTests.ReadCard(f, "C01")
+        CheckoutJobTests.ReadCard(f, "C01")
         For Each s As String In aCodes
             TypeCode(f, s)
         Next
-        Return Issue13CheckoutTests.Grid(f, "grdDetail")
+        Return CheckoutJobTests.Grid(f, "grdDetail")
     End Function
 
     ''' <summary>The grid's button cell clicked (it becomes the current cell).</summary>
@@ -49,13 +49,13 @@ Public Class Issue28CheckoutWorkerTests
     ''' <summary>In the worker pop-up shown, 选择 on the worker's row.</summary>
     Friend Shared Sub ChooseWorker(ByVal sName As String)
         Dim s As Form = Application.OpenForms.OfType(Of VIPCardForms.frmSalesWorkerSearch)().Last(Function(x) x.Visible)
-        Dim g As NetGrid = Issue13CheckoutTests.Grid(s, "grd")
+        Dim g As NetGrid = CheckoutJobTests.Grid(s, "grd")
         ClickCell(g, Enumerable.Range(0, g.Rows.Count).First(Function(i) CStr(g.Rows(i)("WorkerName").Value) = sName), "SelectWorker")
     End Sub
 
     ''' <summary>The booked lines: product, worker (by name) and commission.</summary>
     Friend Shared Function Booked(ByVal oApp As TVIPCardApplication) As String
-        Return Issue13CheckoutTests.Scalar(oApp, "select list(x, ';') from (select d.ProductCode || ',' || coalesce(w.WorkerName, d.SalesWorkerID) || ',' || d.MentionMoney as x" &
+        Return CheckoutJobTests.Scalar(oApp, "select list(x, ';') from (select d.ProductCode || ',' || coalesce(w.WorkerName, d.SalesWorkerID) || ',' || d.MentionMoney as x" &
                                            " from Sales_OrderDetail d left join HR_Worker w on w.WorkerID=d.SalesWorkerID order by d.ProductCode)")
     End Function
 
@@ -81,18 +81,18 @@ Public Class Issue28CheckoutWorkerTests
     Public Sub PosConsume_TheChosenWorkerIsOnTheLineAndTheBookedOrder()
         Dim sLines As String = "", sBooked As String = "", aPainted As String() = {}
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("opPosConsume",
+            Dim oError As Exception = CheckoutJobTests.RunJob("opPosConsume",
                 Sub(oApp)
                     MakeData(oApp)
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                         Sub(f)
                             Dim g As NetGrid = TypeLines(f, "NONE", "P01", "P02")
                             ClickCell(g, 0, "FindWorkerBtn") : ChooseWorker("小王")
                             aPainted = Issue28WorkerNameTests.Painted(g, "ProductCode", "SalesWorkerID")
                             ClickCell(g, 1, "FindWorkerBtn") : ChooseWorker("小李")
                             sLines = String.Join(";", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)("ProductCode").Value & "," & g.Rows(i)("SalesWorkerID").Value))
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
-                            Issue13CheckoutTests.Click(f, "btnCheckOut")
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                            CheckoutJobTests.Click(f, "btnCheckOut")
                             sBooked = Booked(oApp)
                             f.Close()
                         End Sub)
@@ -119,25 +119,25 @@ Public Class Issue28CheckoutWorkerTests
                     Dim oMain As VIPCardForms.frmMainExtend = LogOnWithMultiMention(oLogin, oApp)
                     Try
                         MakeData(oApp)
-                        Dim nP01 As String = Issue13CheckoutTests.Scalar(oApp, "select ProductID from Prod_Product where ProductCode='P01'")
+                        Dim nP01 As String = CheckoutJobTests.Scalar(oApp, "select ProductID from Prod_Product where ProductCode='P01'")
                         oApp.DB.ExecSql("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionName, MentionType, MentionValue) values (1, " & nP01 & ", 1, '洗', 1, 2)")
                         oApp.DB.ExecSql("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionName, MentionType, MentionValue) values (2, " & nP01 & ", 2, '剪', 0, 5)")
-                        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberConsume)(
+                        CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberConsume)(
                             Sub(f)
                                 Dim g As NetGrid = TypeLines(f, "NONE", "P01", "P02")
                                 bShown = g.Columns("SalesWorkerID").Visible AndAlso g.Columns("FindWorkerBtn").Visible
                                 ClickCell(g, 1, "FindWorkerBtn") : ChooseWorker("小李")
-                                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmWorkerMentionDetail)(
+                                CheckoutJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionDetail)(
                                     Sub(m)
-                                        Dim gm As NetGrid = Issue13CheckoutTests.Grid(m, "grd")
+                                        Dim gm As NetGrid = CheckoutJobTests.Grid(m, "grd")
                                         ClickCell(gm, 0, "GetSalesWorkerID") : ChooseWorker("小王")
                                         ClickCell(gm, 1, "GetSalesWorkerID") : ChooseWorker("小李")
                                         aSplit = Enumerable.Range(0, gm.Rows.Count).Select(Function(i) gm.CellFormatedText(i, gm.Columns.IndexOf("MentionName")) & "," & gm.CellFormatedText(i, gm.Columns.IndexOf("SalesWorkerID"))).ToArray()
-                                        Issue13CheckoutTests.Click(m, "btnOK")
+                                        CheckoutJobTests.Click(m, "btnOK")
                                     End Sub)
                                 ClickCell(g, 0, "FindWorkerBtn")
-                                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
-                                Issue13CheckoutTests.Click(f, "btnCheckOut")
+                                CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                                CheckoutJobTests.Click(f, "btnCheckOut")
                                 sBooked = Booked(oApp)
                                 f.Close()
                             End Sub)

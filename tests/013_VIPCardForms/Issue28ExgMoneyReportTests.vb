@@ -14,7 +14,7 @@ Public Class Issue28ExgMoneyReportTests
         Dim aRows0 As String() = {}, aRows1 As String() = {}, aFoot0 As String() = {}, aFoot1 As String() = {}, aTexts As String() = {}
         Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Issue13CheckoutTests.NewMember(oApp, "C01", 100, 1000)
+                CheckoutJobTests.NewMember(oApp, "C01", 100, 1000)
                 Pay(Of VIPCardForms.frmScoreExchangeMoney)(oApp, oMain, "opScoreExchangeMoney", "txtCostScoreQty", "2000", "200", "150")
                 Pay(Of VIPCardForms.frmStoredValExchangeMoney)(oApp, oMain, "opStoredValExchangeMoney", "txtTakeOutMoney", "30")
                 Pay(Of VIPCardForms.frmScoreExchangeStoredVal)(oApp, oMain, "opScoreExchangeStoredVal", "txtCostScoreQty", "100")
@@ -35,12 +35,12 @@ Public Class Issue28ExgMoneyReportTests
 
     ''' <summary>Runs the menu key; in its window reads card C01 and checks out each amount typed into sBox (the window has no card after a payout).</summary>
     Private Shared Sub Pay(Of T As Form)(ByVal oApp As TVIPCardApplication, ByVal oMain As Form, ByVal sKey As String, ByVal sBox As String, ByVal ParamArray aAmounts() As String)
-        Issue13CheckoutTests.WhenShown(Of T)(
+        CheckoutJobTests.WhenShown(Of T)(
             Sub(f)
                 For Each s As String In aAmounts
-                    Issue13CheckoutTests.ReadCard(f, "C01")
+                    CheckoutJobTests.ReadCard(f, "C01")
                     Issue16SystemJobTests.Editor(f, sBox).EditorValue = s
-                    Issue13CheckoutTests.Click(f, "btnCheckOut")
+                    CheckoutJobTests.Click(f, "btnCheckOut")
                 Next
                 f.Close()
             End Sub)

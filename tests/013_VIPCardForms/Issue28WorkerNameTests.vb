@@ -50,7 +50,7 @@ Public Class Issue28WorkerNameTests
                 Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
                 Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
                 Dim g As NetGrid = Issue15ReportTests.Ctl(Of NetGrid)(f, "grd0")
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmSalesOrderDetail)(
+                CheckoutJobTests.WhenShown(Of VIPCardForms.frmSalesOrderDetail)(
                     Sub(d)
                         aLines = Painted(Issue15ReportTests.Ctl(Of NetGrid)(d, "grdDetail"), "ProductName", "SalesWorkerID")
                         d.Close()
@@ -63,16 +63,16 @@ Public Class Issue28WorkerNameTests
                 oApp.DB.ExecSql("insert into Sales_OrderHeaderCache (OrderID, RegisterID, ShopID, OrderType, OrderDate, SalesWorkerID, OpUserID, DeleteFlag) values (1, 1, 1, 1, current_timestamp, 2, 1, 0)")
                 oApp.DB.ExecSql("insert into Sales_OrderDetailCache (OrderID, LineNumber, RegisterID, ShopID, ProductName, QtyOrdered, SalesWorkerID) values (1, 1, 1, 1, 'P1', 1, 2)")
                 oApp.DB.ExecSql("insert into Sales_OrderDetailCache (OrderID, LineNumber, RegisterID, ShopID, ProductName, QtyOrdered, SalesWorkerID) values (1, 2, 1, 1, 'P2', 1, 0)")
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
+                CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                     Sub(p)
-                        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmSuspendOrder)(
+                        CheckoutJobTests.WhenShown(Of VIPCardForms.frmSuspendOrder)(
                             Sub(s)
                                 Issue15ReportTests.Ctl(Of NetGrid)(s, "grdH").CurrentRowIndex = 0
                                 Application.DoEvents()
                                 aHeld = Painted(Issue15ReportTests.Ctl(Of NetGrid)(s, "grdD"), "ProductName", "SalesWorkerID")
                                 s.Close()
                             End Sub)
-                        Issue13CheckoutTests.Click(p, "btnUndoSuspend")
+                        CheckoutJobTests.Click(p, "btnUndoSuspend")
                         p.Close()
                     End Sub)
                 Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")

@@ -77,14 +77,14 @@ Public Class Issue29ImportTests
                         Fill(sFile, aHead, aRows)
                         ProductGiftAndWorkerJobTests.OnWindow("frmCommonImportFailed",
                             Sub(e)
-                                Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(e, "grd")
+                                Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(e, "grd")
                                 aFailed = Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.CellFormatedText(i, 0)).ToArray()
                             End Sub,
-                            Sub() Issue13CheckoutTests.Click(d, "OK_Button"))
+                            Sub() CheckoutJobTests.Click(d, "OK_Button"))
                     End Sub,
                     Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "Import"))
                 MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", sRefresh)
-                Dim grd As beldeLio.NetGrid = Issue13CheckoutTests.Grid(l, "grd")
+                Dim grd As beldeLio.NetGrid = CheckoutJobTests.Grid(l, "grd")
                 Dim aCols As Integer() = aHead.Select(Function(h) Enumerable.Range(0, grd.Columns.Count).First(Function(c) grd.Columns(c).Text = h)).ToArray()
                 aShown = Enumerable.Range(0, grd.Rows.Count).Select(Function(r) String.Join(",", aCols.Select(Function(c) grd.CellFormatedText(r, c)))).OrderBy(Function(x) x).ToArray()
             End Sub,

@@ -34,14 +34,14 @@ Public Class Issue29ProductRuleTests
                     Try
                         ProductGiftAndWorkerJobTests.OnWindow("frmProductList",
                             Sub(l)
-                                Issue13CheckoutTests.Grid(l, "grd").CurrentRowIndex = 0
+                                CheckoutJobTests.Grid(l, "grd").CurrentRowIndex = 0
                                 For Each bFirst As Boolean In {True, False}
                                     ProductGiftAndWorkerJobTests.OnWindow("frmProduct",
                                         Sub(d)
                                             Dim oTabs As TabControl = CType(d.Controls.Find("TabControl1", True)(0), TabControl)
                                             oTabs.SelectedTab = CType(d.Controls.Find("tabPageMultiMention", True)(0), TabPage)
                                             Application.DoEvents()
-                                            Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(d, "grdOverTime")
+                                            Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(d, "grdOverTime")
                                             If bFirst Then
                                                 For Each p As Integer() In {New Integer() {3, 2}, New Integer() {6, 4}}
                                                     ProductGiftAndWorkerJobTests.Editor(d, "txtLessThanTimePeriod").SetEditorSelectedIndex(p(0) - 1)
@@ -109,7 +109,7 @@ Public Class Issue29ProductRuleTests
                                         End Sub,
                                         Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar2", "AddNew"))
                                 Next
-                                aShown = Painted(Issue13CheckoutTests.Grid(l, "grdDetail"), "ProductCode", "ProductName", "StartTime", "EndTime")
+                                aShown = Painted(CheckoutJobTests.Grid(l, "grdDetail"), "ProductCode", "ProductName", "StartTime", "EndTime")
                             End Sub,
                             Sub() MemberAndShopJobTests.ClickTool(s, "CtlToolBar1", "pdSetSdTimeFrame"))
                     End Sub,

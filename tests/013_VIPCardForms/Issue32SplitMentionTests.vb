@@ -30,24 +30,24 @@ Public Class Issue32SplitMentionTests
                         Dim oJob As Action(Of Form) =
                             Sub(f)
                                 Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "NONE", "P01", "P02")
-                                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmWorkerMentionDetail)(
+                                CheckoutJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionDetail)(
                                     Sub(m)
-                                        Dim gm As NetGrid = Issue13CheckoutTests.Grid(m, "grd")
+                                        Dim gm As NetGrid = CheckoutJobTests.Grid(m, "grd")
                                         Issue28CheckoutWorkerTests.ClickCell(gm, 0, "GetSalesWorkerID") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
                                         Issue28CheckoutWorkerTests.ClickCell(gm, 1, "GetSalesWorkerID") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
-                                        Issue13CheckoutTests.Click(m, "btnOK")
+                                        CheckoutJobTests.Click(m, "btnOK")
                                     End Sub)
                                 Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn")
                                 sShown = g.CellFormatedText(0, g.Columns.IndexOf("MentionMoney"))
-                                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
-                                Issue13CheckoutTests.Click(f, "btnCheckOut")
+                                CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                                CheckoutJobTests.Click(f, "btnCheckOut")
                                 sBooked = Issue28CheckoutWorkerTests.Booked(oApp)
                                 f.Close()
                             End Sub
                         If nCheckOutFormOption = 0 Then
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberConsume)(oJob)
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberConsume)(oJob)
                         Else
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberConsumeEx)(oJob)
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberConsumeEx)(oJob)
                         End If
                         Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberConsume")
                     Finally
@@ -73,10 +73,10 @@ Public Class Issue32SplitMentionTests
                 Sub(oLogin, oApp)
                     Dim oMain As VIPCardForms.frmMainExtend = Issue28CheckoutWorkerTests.LogOnWithMultiMention(oLogin, oApp)
                     Try
-                        Issue13CheckoutTests.NewProduct(oApp, "P01", 30)
+                        CheckoutJobTests.NewProduct(oApp, "P01", 30)
                         ProductGiftAndWorkerJobTests.OnWindow("frmProductList",
                             Sub(f)
-                                Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grd")
+                                Dim g As NetGrid = CheckoutJobTests.Grid(f, "grd")
                                 g.CurrentRowIndex = g.Find("ProductCode", "P01")
                                 ProductGiftAndWorkerJobTests.OnWindow("frmProduct",
                                     Sub(d)
@@ -88,10 +88,10 @@ Public Class Issue32SplitMentionTests
                                             Issue16SystemJobTests.Editor(d, "txtMentionName").EditorValue = a(0)
                                             cb.SelectedIndex = cb.FindStringExact(a(1))
                                             Issue16SystemJobTests.Editor(d, "txtMentionValue").EditorValue = a(2)
-                                            Issue13CheckoutTests.Click(d, "btnAddProductMention")
+                                            CheckoutJobTests.Click(d, "btnAddProductMention")
                                         Next
                                         ProductGiftAndWorkerJobTests.Save(d)
-                                        Dim gm As NetGrid = Issue13CheckoutTests.Grid(d, "grdProductMention")
+                                        Dim gm As NetGrid = CheckoutJobTests.Grid(d, "grdProductMention")
                                         aPainted = Enumerable.Range(0, gm.Rows.Count).Select(Function(i) gm.CellFormatedText(i, gm.Columns.IndexOf("MentionType"))).ToArray()
                                     End Sub,
                                     Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "pdModify"))

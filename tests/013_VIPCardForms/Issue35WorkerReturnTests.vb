@@ -39,27 +39,27 @@ Public Class Issue35WorkerReturnTests
     ''' <summary>opPosConsume for C01: P01 × 2 served by 小李, P02 by 小王; opMemberRejected: 退货 with nothing ticked refused, then one P01 and the whole P02 returned.</summary>
     Friend Shared Sub SaleAndReturn(ByVal oApp As TVIPCardApplication, ByVal oMain As VIPCardForms.frmMainExtend)
         Issue28CheckoutWorkerTests.MakeData(oApp)
-        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
+        CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
             Sub(f)
                 Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "P01", "P01", "P02")
                 Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
                 Issue28CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
-                Issue13CheckoutTests.Click(f, "btnCheckOut")
+                CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                CheckoutJobTests.Click(f, "btnCheckOut")
                 f.Close()
             End Sub)
         Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
-        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
+        CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
             Sub(f)
-                Issue13CheckoutTests.ReadCard(f, "C01")
-                Issue13CheckoutTests.Click(f, "btnCheckOut")
-                Dim g As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                CheckoutJobTests.ReadCard(f, "C01")
+                CheckoutJobTests.Click(f, "btnCheckOut")
+                Dim g As NetGrid = CheckoutJobTests.Grid(f, "grdDetail")
                 For i As Integer = 0 To g.Rows.Count - 1
                     g.Rows(i)("ProductSelected").Value = True
                     g.Rows(i)("CurQtyRejected").Value = 1
                 Next
-                Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) Issue13CheckoutTests.Click(d, "btnOK"))
-                Issue13CheckoutTests.Click(f, "btnCheckOut")
+                CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(Sub(d) CheckoutJobTests.Click(d, "btnOK"))
+                CheckoutJobTests.Click(f, "btnCheckOut")
                 f.Close()
             End Sub)
         Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberRejected")

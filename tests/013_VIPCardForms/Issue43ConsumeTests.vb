@@ -9,14 +9,14 @@ Public Class Issue43ConsumeTests
     Public Sub MemberConsume_TakenUpOrderKeepsAFractionalQuantity()
         Dim dQty As Double
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("opMemberConsume",
+            Dim oError As Exception = CheckoutJobTests.RunJob("opMemberConsume",
                 Sub(oApp)
                     Issue28CheckoutWorkerTests.MakeData(oApp)
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberConsume)(
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberConsume)(
                         Sub(f)
                             Issue28CheckoutWorkerTests.TypeLines(f, "P01").Rows(0)("QtyOrdered").Value = 2.5
                             ParkAndTakeUp(f)
-                            dQty = Issue13CheckoutTests.Grid(f, "grdDetail").Columns("QtyOrdered").CalcTotalVal()
+                            dQty = CheckoutJobTests.Grid(f, "grdDetail").Columns("QtyOrdered").CalcTotalVal()
                             f.Close()
                         End Sub)
                 End Sub)
@@ -27,9 +27,9 @@ Public Class Issue43ConsumeTests
 
     ''' <summary>Parks the order with a reason, then takes it up again from the held-orders list.</summary>
     Friend Shared Sub ParkAndTakeUp(f As Form)
-        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmSuspendReason)(Sub(r) Issue13CheckoutTests.FillAndClick(r, "txtOrderNote", "等人", "OK_Button"))
-        Issue13CheckoutTests.Click(f, "btnSuspend")
-        Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmSuspendOrder)(
+        CheckoutJobTests.WhenShown(Of VIPCardForms.frmSuspendReason)(Sub(r) CheckoutJobTests.FillAndClick(r, "txtOrderNote", "等人", "OK_Button"))
+        CheckoutJobTests.Click(f, "btnSuspend")
+        CheckoutJobTests.WhenShown(Of VIPCardForms.frmSuspendOrder)(
             Sub(s)
                 Try
                     CType(s.Controls.Find("CtlToolBar1", True)(0), CtlToolBar).FindToolStripItem("opResumeOrder").PerformClick()
@@ -37,6 +37,6 @@ Public Class Issue43ConsumeTests
                     If s.Visible Then s.Close()
                 End Try
             End Sub)
-        Issue13CheckoutTests.Click(f, "btnUndoSuspend")
+        CheckoutJobTests.Click(f, "btnUndoSuspend")
     End Sub
 End Class

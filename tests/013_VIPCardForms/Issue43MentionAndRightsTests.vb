@@ -28,7 +28,7 @@ Public Class Issue43MentionAndRightsTests
                 Try
                     Issue16SystemJobTests.RunKey(oApp, oMain, "InvCheckOut")
                     Dim f As Form = oMain.GetDockForm("frmInvCheckOut")
-                    Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                    Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grdDetail")
                     Dim fShown As Func(Of String) = Function() String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)("ProductCode").Value & "=" & Val(g.Rows(i)("Quantity").Value & "")))
                     CType(f.Controls.Find("rdo3", True)(0), RadioButton).Checked = True
                     Application.DoEvents()

@@ -12,15 +12,15 @@ Public Class Issue43PosAndProductTests
     Public Sub PosConsume_F7OnThePaidOrderOpensNoSecondPayment()
         Dim nPayments As Integer, sOrders As String = "", sValue As String = ""
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("opPosConsume",
+            Dim oError As Exception = CheckoutJobTests.RunJob("opPosConsume",
                 Sub(oApp)
                     Issue28CheckoutWorkerTests.MakeData(oApp)
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                         Sub(f)
                             Issue28CheckoutWorkerTests.TypeLines(f, "P01")
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
-                            Issue13CheckoutTests.Click(f, "btnCheckOut")
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                            CheckoutJobTests.Click(f, "btnCheckOut")
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(
                                 Sub(d)
                                     nPayments += 1
                                     CType(d.AcceptButton, Button).PerformClick()
@@ -28,8 +28,8 @@ Public Class Issue43PosAndProductTests
                                 End Sub)
                             f.GetType().GetMethod("frmMemberConsume_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.F7)})
                             Application.DoEvents()
-                            sOrders = Issue13CheckoutTests.Scalar(oApp, "select count(*) from Sales_OrderHeader")
-                            sValue = Issue13CheckoutTests.Scalar(oApp, "select StoredValueAmount from Sales_MemberData")
+                            sOrders = CheckoutJobTests.Scalar(oApp, "select count(*) from Sales_OrderHeader")
+                            sValue = CheckoutJobTests.Scalar(oApp, "select StoredValueAmount from Sales_MemberData")
                             f.Close()
                         End Sub)
                 End Sub)
@@ -46,17 +46,17 @@ Public Class Issue43PosAndProductTests
     Public Sub PosConsume_ParkedLinesKeepTheirWorkers()
         Dim sBooked As String = ""
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("opPosConsume",
+            Dim oError As Exception = CheckoutJobTests.RunJob("opPosConsume",
                 Sub(oApp)
                     Issue28CheckoutWorkerTests.MakeData(oApp)
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmPosConsume)(
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                         Sub(f)
                             Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "P01", "P02")
                             Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
                             Issue28CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
                             Issue43ConsumeTests.ParkAndTakeUp(f)
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
-                            Issue13CheckoutTests.Click(f, "btnCheckOut")
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
+                            CheckoutJobTests.Click(f, "btnCheckOut")
                             sBooked = Issue28CheckoutWorkerTests.Booked(oApp)
                             f.Close()
                         End Sub)

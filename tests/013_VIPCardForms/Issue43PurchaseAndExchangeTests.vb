@@ -58,9 +58,9 @@ Public Class Issue43PurchaseAndExchangeTests
     Public Sub ScoreExchangeGift_NegativeQuantityIsRefused()
         Dim sScore As String = "", sStock As String = ""
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("opScoreExchangeGift",
+            Dim oError As Exception = CheckoutJobTests.RunJob("opScoreExchangeGift",
                 Sub(oApp)
-                    Dim oMember As CMemberTbl.CMemberRecord = Issue13CheckoutTests.NewMember(oApp, "C01", 0, 500)
+                    Dim oMember As CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "C01", 0, 500)
                     Dim oCateg As TRecordBase = New CGiftCategoryTbl(oApp).NewRecord(lbeRecordState.rsAdded)
                     oCateg.FieldValue("CategoryName") = "日用"
                     Assert.True(oCateg.SubmitExtend(False))
@@ -70,22 +70,22 @@ Public Class Issue43PurchaseAndExchangeTests
                         g.FieldValue("NeedScoreQty") = o.Item2 : g.FieldValue("MaxExchangeQty") = 5 : g.FieldValue("Quantity") = 10
                         Assert.True(g.SubmitExtend(False))
                     Next
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmScoreExchangeGift)(
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmScoreExchangeGift)(
                         Sub(f)
-                            Issue13CheckoutTests.ReadCard(f, "C01")
+                            CheckoutJobTests.ReadCard(f, "C01")
                             Dim tv As TreeView = CType(f.Controls.Find("tvLeft", True)(0), TreeView)
                             For Each n As TreeNode In tv.Nodes.Cast(Of TreeNode)().Where(Function(x) x.Text = "日用").SelectMany(Function(x) x.Nodes.Cast(Of TreeNode)()).ToArray()
                                 tv.SelectedNode = n
                                 f.GetType().GetMethod("tvLeft_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {tv, EventArgs.Empty})
                             Next
-                            Dim gd As NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                            Dim gd As NetGrid = CheckoutJobTests.Grid(f, "grdDetail")
                             Dim nCol As Integer = gd.Columns("QtyOrdered").Index
                             Dim e As New lbnCommon.ValidatingCellEventArgs(gd, 1, nCol, "-1")
                             gd.OnCellValidating(e)
                             If Not e.Cancel Then gd.OnCellValidated(New lbnCommon.CellEventArgs(gd, 1, nCol))
-                            Issue13CheckoutTests.Click(f, "btnCheckOut")
-                            sScore = Issue13CheckoutTests.Scalar(oApp, "select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID)
-                            sStock = Issue13CheckoutTests.Scalar(oApp, "select list(cast(Quantity as integer), ',') from (select Quantity from Prod_Gift order by GiftID)")
+                            CheckoutJobTests.Click(f, "btnCheckOut")
+                            sScore = CheckoutJobTests.Scalar(oApp, "select StoredScoreQty from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            sStock = CheckoutJobTests.Scalar(oApp, "select list(cast(Quantity as integer), ',') from (select Quantity from Prod_Gift order by GiftID)")
                             f.Close()
                         End Sub)
                 End Sub)
@@ -103,18 +103,18 @@ Public Class Issue43PurchaseAndExchangeTests
         Dim sResult As String = ""
         Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Dim oMember As CMemberTbl.CMemberRecord = Issue13CheckoutTests.NewMember(oApp, "C01", 100, 1000)
+                Dim oMember As CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "C01", 100, 1000)
                 oApp.DB.ExecSql("update Sys_CoreParameter set ParamValue='1' where ParamName='结帐后是否设置为停用状态'")
                 oApp.CoreParameter.Refresh()
-                Issue13CheckoutTests.WhenShown(Of T)(
+                CheckoutJobTests.WhenShown(Of T)(
                     Sub(f)
-                        Issue13CheckoutTests.ReadCard(f, "C01")
+                        CheckoutJobTests.ReadCard(f, "C01")
                         Issue16SystemJobTests.Editor(f, sBox).EditorValue = If(sColumn = "StoredValueAmount", "20", "200")
-                        Issue13CheckoutTests.Click(f, "btnCheckOut")
+                        CheckoutJobTests.Click(f, "btnCheckOut")
                         f.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Keys.F3)})
                         Application.DoEvents()
-                        sResult = CInt(Val(Issue13CheckoutTests.Scalar(oApp, "select " & sColumn & " from Sales_MemberData where MemberID=" & oMember.MemberID))) &
-                            "," & Issue13CheckoutTests.Scalar(oApp, "select count(*) from Sales_OrderHeader")
+                        sResult = CInt(Val(CheckoutJobTests.Scalar(oApp, "select " & sColumn & " from Sales_MemberData where MemberID=" & oMember.MemberID))) &
+                            "," & CheckoutJobTests.Scalar(oApp, "select count(*) from Sales_OrderHeader")
                         f.Close()
                     End Sub)
                 Issue16SystemJobTests.RunKey(oApp, oMain, sKey)

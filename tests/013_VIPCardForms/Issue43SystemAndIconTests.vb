@@ -13,27 +13,27 @@ Public Class Issue43SystemAndIconTests
     Public Sub MemberRejected_CashPartAndCardPartMakeTheRefund(ByVal sTyped As String)
         Dim sCash As String = "", sCard As String = "", sValue As String = ""
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
-            Dim oError As Exception = Issue13CheckoutTests.RunJob("opMemberRejected",
+            Dim oError As Exception = CheckoutJobTests.RunJob("opMemberRejected",
                 Sub(oApp)
-                    Dim oMember As CMemberTbl.CMemberRecord = Issue13CheckoutTests.NewMember(oApp, "C01", 100, 0)
-                    Issue13CheckoutTests.NewConsumption(oApp, oMember, Issue13CheckoutTests.NewProduct(oApp, "P01", 10), 2, Issue13CheckoutTests.NewProduct(oApp, "P02", 20), 1)
-                    Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
+                    Dim oMember As CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "C01", 100, 0)
+                    CheckoutJobTests.NewConsumption(oApp, oMember, CheckoutJobTests.NewProduct(oApp, "P01", 10), 2, CheckoutJobTests.NewProduct(oApp, "P02", 20), 1)
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
                         Sub(f)
-                            Issue13CheckoutTests.ReadCard(f, "C01")
-                            Dim g As beldeLio.NetGrid = Issue13CheckoutTests.Grid(f, "grdDetail")
+                            CheckoutJobTests.ReadCard(f, "C01")
+                            Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grdDetail")
                             g.Rows(0)("ProductSelected").Value = True
                             g.Rows(0)("CurQtyRejected").Value = 1
-                            Issue13CheckoutTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(
+                            CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment_Rejected)(
                                 Sub(d)
                                     CType(d.Controls.Find("RadioButton2", True)(0), RadioButton).Checked = True
                                     d.Controls.Find("txtMoneyPay2_4", True)(0).Text = sTyped
-                                    Issue13CheckoutTests.Click(d, "btnOK")
+                                    CheckoutJobTests.Click(d, "btnOK")
                                 End Sub)
-                            Issue13CheckoutTests.Click(f, "btnCheckOut")
+                            CheckoutJobTests.Click(f, "btnCheckOut")
                             Dim sWhere As String = " from Sales_OrderHeader where OrderType=" & CInt(Enums.lbeSalesOrderType.退货单)
-                            sCash = Issue13CheckoutTests.Scalar(oApp, "select Payment_Cash" & sWhere)
-                            sCard = Issue13CheckoutTests.Scalar(oApp, "select Payment_StoredVal" & sWhere)
-                            sValue = Issue13CheckoutTests.Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
+                            sCash = CheckoutJobTests.Scalar(oApp, "select Payment_Cash" & sWhere)
+                            sCard = CheckoutJobTests.Scalar(oApp, "select Payment_StoredVal" & sWhere)
+                            sValue = CheckoutJobTests.Scalar(oApp, "select StoredValueAmount from Sales_MemberData where MemberID=" & oMember.MemberID)
                             f.Close()
                         End Sub)
                 End Sub)

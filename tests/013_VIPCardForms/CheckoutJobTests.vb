@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnUtilities.Security
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>Issue #13: checkout, stored value and score jobs, each run from its menu key in the logged-on main window.</summary>
-Public Class Issue13CheckoutTests
+Public Class CheckoutJobTests
     ''' <summary>opPosConsume: two goods parked with a reason (an unknown code refused first), listed with their lines, taken up with the member and lines.</summary>
     <Fact>
     Public Sub PosConsume_SuspendAndTakeUp()
