@@ -11,13 +11,13 @@ Imports VIPCardLibrary
 Public Class Issue21PurchaseTests
 
     ''' <summary>Issue14's job runner (without its second shop) and dialog driver.</summary>
-    Private ReadOnly m_Jobs As New Issue14PurchaseStockTests
+    Private ReadOnly m_Jobs As New PurchaseAndStockJobTests
 
     ''' <summary>Fills the order form's vendor (V1) and worker (the operator), then clicks 确定.</summary>
     Private Shared Sub SaveOrder(ByVal f As Form, ByVal oApp As TVIPCardApplication)
-        Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
-        Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
-        Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK").PerformClick()
+        PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+        PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+        PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnOK").PerformClick()
     End Sub
 
     ''' <summary>
@@ -30,20 +30,20 @@ Public Class Issue21PurchaseTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             m_Jobs.RunJob(
                 Sub(oMain, oApp, p)
-                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "InvPurchase")
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, "InvPurchase")
                     ' The list just opened (an earlier test's closed list may still be in OpenForms).
                     Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().Last()
                     m_Jobs.OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
-                                 Dim g As NetGrid = Issue14PurchaseStockTests.Ctl(Of NetGrid)(f, "grdDetail")
+                                 Dim g As NetGrid = PurchaseAndStockJobTests.Ctl(Of NetGrid)(f, "grdDetail")
                                  Dim nCol As Integer = g.Columns("QtyOrdered").Index
                                  Dim e As New lbnCommon.ValidatingCellEventArgs(g, 0, nCol, "2")
                                  g.OnCellValidating(e)
                                  If Not e.Cancel Then g.OnCellValidated(New lbnCommon.CellEventArgs(g, 0, nCol))
-                                 Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK").PerformClick()
+                                 PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnOK").PerformClick()
                                  SaveOrder(f, oApp)
                              End Sub)
-                    Issue14PurchaseStockTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("Rejected").PerformClick()
+                    PurchaseAndStockJobTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("Rejected").PerformClick()
                     oReturn = oApp.DB.GetDataTable("select h.OrderType, h.TotalDue, d.QtyOrdered from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by d.PurchaseOrderLineID").Rows.Cast(Of DataRow)().ToArray()
                 End Sub, False)
             Assert.Equal({"供应商不能为空！", "要打印当前退货单吗？", "是否继续新增单？"}, oAnswerer.Texts)
@@ -58,22 +58,22 @@ Public Class Issue21PurchaseTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             m_Jobs.RunJob(
                 Sub(oMain, oApp, p)
-                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "InvPurchase")
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, "InvPurchase")
                     ' The list just opened (an earlier test's closed list may still be in OpenForms).
                     Dim oList As VIPCardForms.frmPurchOrderList = Application.OpenForms.OfType(Of VIPCardForms.frmPurchOrderList)().Last()
                     m_Jobs.OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmPurchOrder).AddProducts({p(0), p(1)})
-                                 Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK").PerformClick()
+                                 PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnOK").PerformClick()
                                  SaveOrder(f, oApp)
                              End Sub)
-                    Issue14PurchaseStockTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("AddNew").PerformClick()
+                    PurchaseAndStockJobTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("AddNew").PerformClick()
                     Dim sTxt As String = IO.Path.Combine(IO.Path.GetTempPath(), "i21_print_" & Guid.NewGuid().ToString("N") & ".txt")
                     m_Jobs.OnDialog(Sub(f)
-                                 Issue14PurchaseStockTests.Ctl(Of NetPreview.lbPreviewCtl)(f, "vp").ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
+                                 PurchaseAndStockJobTests.Ctl(Of NetPreview.lbPreviewCtl)(f, "vp").ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
                                  sLines = IO.File.ReadAllLines(sTxt).Select(Function(l) l.Trim()).Where(Function(l) l <> "").ToArray()
                                  IO.File.Delete(sTxt)
                              End Sub)
-                    Issue14PurchaseStockTests.Ctl(Of NetGrid)(oList, "grdHeader").ContextMenuStrip.Items("prPrintOrder").PerformClick()
+                    PurchaseAndStockJobTests.Ctl(Of NetGrid)(oList, "grdHeader").ContextMenuStrip.Items("prPrintOrder").PerformClick()
                 End Sub, False)
             Assert.Equal({"供应商不能为空！", "要打印当前采购单吗？", "是否继续新增采购单？"}, oAnswerer.Texts)
         End Using
@@ -95,26 +95,26 @@ Public Class Issue21PurchaseTests
                 Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
                     m_Jobs.OnDialog(Sub(f)
                                  CType(f, VIPCardForms.frmRejectedPurchOrder).AddProducts({p(0), p(1)})
-                                 Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "2"
+                                 PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "2"
                                  SaveOrder(f, oApp)
                              End Sub)
-                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "purchRejected")
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, "purchRejected")
                     oTexts.AddRange(oAnswerer.Texts)
                 End Using
                 Using oAnswerer As New MsgBoxAnswerer(DialogResult.Yes)
                     m_Jobs.OnDialog(Sub(f)
-                                 Issue14PurchaseStockTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
-                                 Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+                                 PurchaseAndStockJobTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                                 PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
                                  m_Jobs.OnDialog(Sub(d)
-                                              Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
-                                              Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "30"
-                                              Issue14PurchaseStockTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
-                                              Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "3"
-                                              Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtAdjustAmount").EditorValue = "0.2"
-                                              Issue14PurchaseStockTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
+                                              PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+                                              PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "30"
+                                              PurchaseAndStockJobTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
+                                              PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "3"
+                                              PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(d, "txtAdjustAmount").EditorValue = "0.2"
+                                              PurchaseAndStockJobTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
                                           End Sub)
-                                 Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnPay").PerformClick()
-                                 Dim g As NetGrid = Issue14PurchaseStockTests.Ctl(Of NetGrid)(f, "grdPay")
+                                 PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnPay").PerformClick()
+                                 Dim g As NetGrid = PurchaseAndStockJobTests.Ctl(Of NetGrid)(f, "grdPay")
                                  sTypes = Enumerable.Range(0, g.Rows.Count).Select(Function(i)
                                                                                        Dim e As New lbnCommon.NetGridCellFormattingArgs(g.Rows(i)("PayType"), g.Rows(i)("PayType").Value)
                                                                                        g.OnCellFormatting(g, e)
@@ -122,7 +122,7 @@ Public Class Issue21PurchaseTests
                                                                                    End Function).ToArray()
                                  sFooters = {g.ColumnFooters.Text("PayAmount"), g.ColumnFooters.Text("TotalPayAmount")}
                              End Sub)
-                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "finOutPayment")
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, "finOutPayment")
                     oTexts.AddRange(oAnswerer.Texts)
                 End Using
                 oOwed = oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)

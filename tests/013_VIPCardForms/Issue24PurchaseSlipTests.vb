@@ -8,11 +8,11 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' </summary>
 Public Class Issue24PurchaseSlipTests
 
-    Private ReadOnly m_Jobs As New Issue14PurchaseStockTests
+    Private ReadOnly m_Jobs As New PurchaseAndStockJobTests
 
     ''' <summary>The next slip's option dialog is taken with OK and its preview's non-empty lines go to oSlips.</summary>
     Private Shared Sub ReadNextSlip(ByVal oSlips As List(Of String()))
-        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmPrintOption)(Sub(o) Issue14PurchaseStockTests.Ctl(Of Button)(o, "OK_Button").PerformClick())
+        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmPrintOption)(Sub(o) PurchaseAndStockJobTests.Ctl(Of Button)(o, "OK_Button").PerformClick())
         Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
             Sub(p)
                 Dim sTxt As String = IO.Path.GetTempFileName()
@@ -25,10 +25,10 @@ Public Class Issue24PurchaseSlipTests
 
     ''' <summary>Fills the order form's vendor (V1), worker (the operator) and payment, then clicks 确定.</summary>
     Private Shared Sub SaveOrder(ByVal f As Form, ByVal oApp As VIPCardLibrary.TVIPCardApplication, ByVal sPay As String)
-        Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
-        Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
-        Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = sPay
-        Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK").PerformClick()
+        PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+        PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+        PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = sPay
+        PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnOK").PerformClick()
     End Sub
 
     ''' <summary>
@@ -47,14 +47,14 @@ Public Class Issue24PurchaseSlipTests
                                         ReadNextSlip(oSlips)
                                         SaveOrder(f, oApp, "1")
                                     End Sub)
-                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "purchAddNew")
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, "purchAddNew")
                     oOwed.Add(CDec(oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)))
                     m_Jobs.OnDialog(Sub(f)
                                         CType(f, VIPCardForms.frmRejectedPurchOrder).AddProduct(p(0))
                                         ReadNextSlip(oSlips)
                                         SaveOrder(f, oApp, "1")
                                     End Sub)
-                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "purchRejected")
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, "purchRejected")
                     oOwed.Add(CDec(oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)))
                 End Sub, False)
             Assert.Equal({"本次支付金额>采购单应付金额！", "要打印当前采购单吗？", "是否继续新增采购单？", "要打印当前退货单吗？", "是否继续新增单？"}, oAnswerer.Texts)

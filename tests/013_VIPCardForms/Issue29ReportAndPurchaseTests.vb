@@ -31,7 +31,7 @@ Public Class Issue29ReportAndPurchaseTests
                 Next
                 Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList")
                 Dim oList As Form = oMain.GetDockForm("frmProductList")
-                Dim g As beldeLio.NetGrid = Issue14PurchaseStockTests.Ctl(Of beldeLio.NetGrid)(oList, "grd")
+                Dim g As beldeLio.NetGrid = PurchaseAndStockJobTests.Ctl(Of beldeLio.NetGrid)(oList, "grd")
                 Issue19RowActionTests.Tick(g, 0) : Issue19RowActionTests.Tick(g, 1)
                 For nTime As Integer = 1 To 2
                     Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmProdSalesTotalByMonthEnquiry)(
@@ -39,17 +39,17 @@ Public Class Issue29ReportAndPurchaseTests
                             Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(
                                 Sub(p)
                                     Dim l As New List(Of RptShapeBase)
-                                    Issue14PurchaseStockTests.Ctl(Of lbDrawEngine.NetPageCtl)(p, "PageCtl").ActivePage.ListAllShapes(l)
+                                    PurchaseAndStockJobTests.Ctl(Of lbDrawEngine.NetPageCtl)(p, "PageCtl").ActivePage.ListAllShapes(l)
                                     aLines = l.OfType(Of RptTextBox)().Select(Function(t) t.Text).ToArray()
                                     aBars.AddRange(l.OfType(Of RptQtyAmountVBarChart)().SelectMany(Function(c) Enumerable.Range(0, c.Bars.Count).Select(Function(i) CType(c.Bars(i), RptBarQtyAmountItem))).Where(Function(b) b.Qty <> 0).Select(Function(b) b.Qty & "/" & b.Amount))
                                     p.Close()
                                 End Sub)
                             For Each sDate As String In {"txtOrderDateFrom0", "txtOrderDateTo0"}
-                                Dim oDate As CtlTextEditor = Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, sDate)
+                                Dim oDate As CtlTextEditor = PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, sDate)
                                 Assert.True(oDate.Enabled)
                                 oDate.EditorValue = Today
                             Next
-                            Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
+                            PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
                             f.Close()
                         End Sub)
                     Issue16SystemJobTests.ClickTool(oList, "ptTotalByMember")
@@ -84,7 +84,7 @@ Public Class Issue29ReportAndPurchaseTests
                                                                                                     aSeen.Add("图表")
                                                                                                     p.Close()
                                                                                                 End Sub)
-                            Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
+                            PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
                             f.Close()
                         End Sub)
                     oReport.Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)().First().PerformClick()
@@ -108,7 +108,7 @@ Public Class Issue29ReportAndPurchaseTests
 
     ''' <summary>Types the code into the form's code box and presses Enter, as a user does.</summary>
     Private Shared Sub TypeCode(ByVal f As Form, ByVal sCode As String)
-        Dim t As TextBox = Issue14PurchaseStockTests.Ctl(Of CtlSearch)(f, "txtProductCode").Controls.OfType(Of TextBox)().First()
+        Dim t As TextBox = PurchaseAndStockJobTests.Ctl(Of CtlSearch)(f, "txtProductCode").Controls.OfType(Of TextBox)().First()
         t.Text = sCode
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t, {New KeyEventArgs(Keys.Enter)})
         Application.DoEvents()
@@ -121,7 +121,7 @@ Public Class Issue29ReportAndPurchaseTests
     ''' </summary>
     Private Function ContinueWithACode(ByVal sKey As String, ByRef aTexts As List(Of String)) As String()
         Dim aResult As String() = Nothing, aSeen As New List(Of String)
-        Dim oJobs As New Issue14PurchaseStockTests
+        Dim oJobs As New PurchaseAndStockJobTests
         Using oAnswerer As New Timer With {.Interval = 200}
             AddHandler oAnswerer.Tick, Sub()
                                            Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Visible)
@@ -135,22 +135,22 @@ Public Class Issue29ReportAndPurchaseTests
             oJobs.RunJob(
                 Sub(oMain, oApp, p)
                     oJobs.OnDialog(Sub(f)
-                                       Dim oOK As Button = Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnOK")
+                                       Dim oOK As Button = PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnOK")
                                        TypeCode(f, "P01")
                                        TypeCode(f, "P02")
                                        oOK.PerformClick()
-                                       Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
-                                       Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
-                                       Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "1"
+                                       PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+                                       PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+                                       PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "1"
                                        oOK.PerformClick()
                                        Application.DoEvents()
                                        oOK.PerformClick()
                                        TypeCode(f, "P02")
-                                       Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
-                                       Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+                                       PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+                                       PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
                                        oOK.PerformClick()
                                    End Sub)
-                    Issue14PurchaseStockTests.RunKey(oApp, oMain, sKey)
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, sKey)
                     aResult = Issue16SystemJobTests.Rows(oApp, "select h.OrderNumber, d.ProductCode, cast(d.QtyOrdered as integer) from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by h.OrderNumber, d.ProductCode").
                         Concat(Issue16SystemJobTests.Rows(oApp, "select cast(PayAmount as numeric(18,2)) from Purch_Vendor where VendorName='V1'")).
                         Concat(Issue16SystemJobTests.Rows(oApp, "select p.ProductCode, cast(i.Quantity as integer) from Prod_ProductInventory i join Prod_Product p on p.ProductID=i.ProductID where i.ShopID=1 order by 1")).ToArray()

@@ -11,23 +11,23 @@ Public Class Issue43PurchaseAndExchangeTests
     ''' <summary>finOutPayment: V1 owes 20; 3 paid with −5 adjusted settles −2, so V1 owes 22 (as the payment row's TotalPayAmount counts it).</summary>
     <Fact>
     Public Sub PurchPay_NegativeAdjustmentRaisesWhatIsOwed()
-        Dim oJobs As New Issue14PurchaseStockTests, oOwed As Object = Nothing
+        Dim oJobs As New PurchaseAndStockJobTests, oOwed As Object = Nothing
         oJobs.RunJob(
             Sub(oMain, oApp, p)
                 oApp.DB.ExecSql("update Purch_Vendor set PayAmount=20 where VendorName='V1'")
                 Using oAnswerer As New MsgBoxAnswerer(DialogResult.Yes)
                     oJobs.OnDialog(Sub(f)
-                                       Issue14PurchaseStockTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
-                                       Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
+                                       PurchaseAndStockJobTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                                       PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtVendorID").EditorValue = "V1"
                                        oJobs.OnDialog(Sub(d)
-                                                          Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
-                                                          Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "3"
-                                                          Issue14PurchaseStockTests.Ctl(Of CtlTextEditor)(d, "txtAdjustAmount").EditorValue = "-5"
-                                                          Issue14PurchaseStockTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
+                                                          PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(d, "txtWorkerID").EditorValue = oApp.AllUserComboBoxFillItems.GetValue(oApp.CurrentUser.UserID)
+                                                          PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(d, "txtPayAmount").EditorValue = "3"
+                                                          PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(d, "txtAdjustAmount").EditorValue = "-5"
+                                                          PurchaseAndStockJobTests.Ctl(Of Button)(d, "OK_Button").PerformClick()
                                                       End Sub)
-                                       Issue14PurchaseStockTests.Ctl(Of Button)(f, "btnPay").PerformClick()
+                                       PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnPay").PerformClick()
                                    End Sub)
-                    Issue14PurchaseStockTests.RunKey(oApp, oMain, "finOutPayment")
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, "finOutPayment")
                     Assert.Equal({"真要付款吗？"}, oAnswerer.Texts)
                 End Using
                 oOwed = oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)

@@ -11,7 +11,7 @@ Imports VIPCardLibrary.Purchase
 ''' products P01 and P02 (purchase price 2.85), two vendors V1 and V2 and a second shop; the dialogs are
 ''' driven through their own buttons and grid events, message boxes answered (OK; Yes to the payment's question).
 ''' </summary>
-Public Class Issue14PurchaseStockTests
+Public Class PurchaseAndStockJobTests
 
     Private m_DialogError As Exception
 
