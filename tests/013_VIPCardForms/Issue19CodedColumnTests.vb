@@ -3,14 +3,14 @@ Imports beldeLio
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Coded columns (#19.2, #19.3, #21.3): run from the logged-on main window on the reports' data (Issue15ReportTests:
+''' Coded columns (#19.2, #19.3, #21.3): run from the logged-on main window on the reports' data (ReportJobTests:
 ''' shops 总店 / 分店, members 甲 C001 / 乙 C002 / 丙 C003, orders, points, two purchase orders); the cells read as
 ''' the grid paints them, the Excel file and the print preview as written.
 ''' </summary>
 Public Class Issue19CodedColumnTests
     ''' <summary>The column's cells as the grid paints them.</summary>
     Private Shared Function Col(ByVal f As Form, ByVal sGrid As String, ByVal sColumn As String) As String()
-        Dim g As NetGrid = Issue15ReportTests.Ctl(Of NetGrid)(f, sGrid)
+        Dim g As NetGrid = ReportJobTests.Ctl(Of NetGrid)(f, sGrid)
         Return Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.CellFormatedText(i, g.Columns.IndexOf(sColumn))).ToArray()
     End Function
     ''' <summary>Runs oClick and, once the window of type sFormType shows, hands it to oOnShown and closes it.</summary>
@@ -39,18 +39,18 @@ Public Class Issue19CodedColumnTests
     ''' </summary>
     <Fact>
     Public Sub ReportTab_ShopsAndMembersByName_WhereTheFormsHandlerFindsNoList()
-        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmMemberReport)("rptMemberReport",
+        Assert.Empty(ReportJobTests.RunReport(Of VIPCardForms.frmMemberReport)("rptMemberReport",
             Sub(f)
-                Issue15ReportTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 5
+                ReportJobTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 5
                 Application.DoEvents()
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID5").EditorValue = ""
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = "C009"
-                Issue15ReportTests.Click(f, "CtlPrintButtons5", "查询")
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID5").EditorValue = ""
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = "C009"
+                ReportJobTests.Click(f, "CtlPrintButtons5", "查询")
                 Assert.Empty(Col(f, "grd5", "ShopID"))
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = ""
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtCardNo5").EditorValue = ""
                 ' ReasonID holds an order type (an order's change) or a member operation's reason.
                 VIPCardForms.g_App.DB.ExecSql("update Sales_MemberStoredValHistory set ReasonID = case when ShopID = 2 then " & CInt(VIPCardLibrary.Enums.lbeStoredValReasonID.MemberOp_AddScore) & " else " & CInt(VIPCardLibrary.Enums.lbeSalesOrderType.Consume) & " end")
-                Issue15ReportTests.Click(f, "CtlPrintButtons5", "查询")
+                ReportJobTests.Click(f, "CtlPrintButtons5", "查询")
                 Assert.Equal({"总店", "分店", "总店"}, Col(f, "grd5", "ShopID"))
                 Assert.Equal({"甲(C001)", "乙(C002)", "甲(C001)"}, Col(f, "grd5", "MemberID"))
                 Assert.Equal({"消费", "赠送积分", "消费"}, Col(f, "grd5", "ReasonID"))
@@ -60,7 +60,7 @@ Public Class Issue19CodedColumnTests
     ''' <summary>frmMemberTeamReport has no CellFormatting handler: grade, shop and sex show by name.</summary>
     <Fact>
     Public Sub ListWithoutHandler_GradeShopAndSexByName()
-        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmMemberTeamReport)("rptMemberTeamReport",
+        Assert.Empty(ReportJobTests.RunReport(Of VIPCardForms.frmMemberTeamReport)("rptMemberTeamReport",
             Sub(f)
                 Assert.Equal({"C001", "C002", "C003"}, Col(f, "grdMemberTeam", "CardNo"))
                 Assert.Equal({"普通会员", "普通会员", "普通会员"}, Col(f, "grdMemberTeam", "MemberGradeID"))
@@ -73,15 +73,15 @@ Public Class Issue19CodedColumnTests
     <Fact>
     Public Sub ExcelExport_HoldsTheNamesTheGridShows()
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "i19_" & Guid.NewGuid().ToString("N") & ".xls")
-        Dim aTexts As List(Of String) = Issue15ReportTests.RunReport(Of VIPCardForms.frmMemberRejectReport)("rptMemberRejected",
+        Dim aTexts As List(Of String) = ReportJobTests.RunReport(Of VIPCardForms.frmMemberRejectReport)("rptMemberRejected",
             Sub(f)
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
-                Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
+                ReportJobTests.Click(f, "CtlPrintButtons0", "查询")
                 WhenShown("DialogForm", Sub(d)     ' the save dialog: the file's name, then Save
                                             d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = sFile
                                             d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
                                         End Sub,
-                          Sub() Issue15ReportTests.Click(f, "CtlPrintButtons0", "导出Excel"))
+                          Sub() ReportJobTests.Click(f, "CtlPrintButtons0", "导出Excel"))
             End Sub)
         Dim oHead, oRow As NPOI.SS.UserModel.IRow
         Using fs As New IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read)
@@ -101,12 +101,12 @@ Public Class Issue19CodedColumnTests
     <Fact>
     Public Sub Print_ShowsTheTabsRowsWithNames()
         Dim aLines As String() = Nothing
-        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmPurchReport)("rptPurchReport",
+        Assert.Empty(ReportJobTests.RunReport(Of VIPCardForms.frmPurchReport)("rptPurchReport",
             Sub(f)
-                Issue15ReportTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                ReportJobTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
                 Application.DoEvents()
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID1").EditorValue = ""
-                Issue15ReportTests.Click(f, "CtlPrintButtons1", "查询")
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID1").EditorValue = ""
+                ReportJobTests.Click(f, "CtlPrintButtons1", "查询")
                 WhenShown("frmCommonPrint", Sub(p)
                                                 Dim sTxt As String = IO.Path.GetTempFileName()
                                                 CType(p, VIPCardForms.frmCommonPrint).vp.ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
@@ -114,7 +114,7 @@ Public Class Issue19CodedColumnTests
                                                 IO.File.Delete(sTxt)
                                                 p.Close()
                                             End Sub,
-                          Sub() Issue15ReportTests.Click(f, "CtlPrintButtons1", "打印"))
+                          Sub() ReportJobTests.Click(f, "CtlPrintButtons1", "打印"))
             End Sub))
         Assert.Contains("进货流水", aLines(0))
         Assert.Equal(2, aLines.Length - 1)

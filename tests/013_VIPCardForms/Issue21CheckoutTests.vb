@@ -92,12 +92,12 @@ Public Class Issue21CheckoutTests
                 CType(f.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 4
                 Application.DoEvents()
                 CType(f.Controls.Find("txtShopID4", True)(0), CtlTextEditor).EditorValue = ""
-                Issue15ReportTests.Click(f, "CtlPrintButtons4", "查询")
+                ReportJobTests.Click(f, "CtlPrintButtons4", "查询")
                 Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grd4")
                 sCodes = String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("ProductCode").Value)).OrderBy(Function(x) x))
                 sNames = String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("ProductName").Value)).OrderBy(Function(x) x))
                 CType(f.Controls.Find("txtProductFrom4", True)(0), CtlTextEditor).EditorValue = "P02"
-                Issue15ReportTests.Click(f, "CtlPrintButtons4", "查询")
+                ReportJobTests.Click(f, "CtlPrintButtons4", "查询")
                 g = CheckoutJobTests.Grid(f, "grd4")
                 sFiltered = String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i)("ProductName").Value)))
             End Sub)

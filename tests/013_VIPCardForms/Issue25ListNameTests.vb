@@ -5,7 +5,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
 ''' Issue 25 items 1 and 2: coded columns by name, run from the logged-on main window on the reports' data
-''' (Issue15ReportTests.MakeData) with two workers 小王 and 小李; cells read as the grid paints them, and the print preview.
+''' (ReportJobTests.MakeData) with two workers 小王 and 小李; cells read as the grid paints them, and the print preview.
 ''' </summary>
 Public Class Issue25ListNameTests
     ''' <summary>Per row, the named columns' cells as painted, joined by ",".</summary>
@@ -26,7 +26,7 @@ Public Class Issue25ListNameTests
         Return CInt(r.FieldValue("WorkerID"))
     End Function
     Private Shared Function Grid(Of T As Form)(ByVal sGrid As String) As NetGrid
-        Return Issue15ReportTests.Ctl(Of NetGrid)(Application.OpenForms.OfType(Of T)().First(), sGrid)
+        Return ReportJobTests.Ctl(Of NetGrid)(Application.OpenForms.OfType(Of T)().First(), sGrid)
     End Function
 
     ''' <summary>frmConsumeReport's 服务员 names the orders' workers (小李 on 分店's order, 小王 on 总店's), on screen and in 打印's preview.</summary>
@@ -35,14 +35,14 @@ Public Class Issue25ListNameTests
         Dim aPrinted As String() = Nothing, aShown As String() = Nothing, aTexts As String() = Nothing
         Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Issue15ReportTests.MakeData(oApp)
+                ReportJobTests.MakeData(oApp)
                 Dim w1 As Integer = AddWorker(oApp, "WorkerNo", "W1", "WorkerName", "小王"), w2 As Integer = AddWorker(oApp, "WorkerNo", "W2", "WorkerName", "小李")
                 oApp.DB.ExecSql("update Sales_OrderHeader set SalesWorkerID=case when ShopID=1 then " & w1 & " else " & w2 & " end")
                 Issue16SystemJobTests.RunKey(oApp, oMain, "rptConsumeReport")
                 Dim f As Form = Application.OpenForms.OfType(Of VIPCardForms.frmConsumeReport)().First()
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
-                Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
-                aShown = Painted(Issue15ReportTests.Ctl(Of NetGrid)(f, "grd0"), "CardNo", "SalesWorkerID")
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
+                ReportJobTests.Click(f, "CtlPrintButtons0", "查询")
+                aShown = Painted(ReportJobTests.Ctl(Of NetGrid)(f, "grd0"), "CardNo", "SalesWorkerID")
                 CheckoutJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
                     Sub(p)
                         Dim sTxt As String = IO.Path.GetTempFileName()
@@ -51,7 +51,7 @@ Public Class Issue25ListNameTests
                         IO.File.Delete(sTxt)
                         p.Close()
                     End Sub)
-                Issue15ReportTests.Click(f, "CtlPrintButtons0", "打印")
+                ReportJobTests.Click(f, "CtlPrintButtons0", "打印")
             End Sub, aTexts)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", aTexts))
         Assert.Empty(aTexts)
@@ -70,15 +70,15 @@ Public Class Issue25ListNameTests
     <Fact>
     Public Sub Lists_CodedColumnsByName()
         Dim sTemplates As String() = Nothing, sHeld As String() = Nothing
-        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmShopDataHistoryReport)("urShopDataHistoryRpt",
+        Assert.Empty(ReportJobTests.RunReport(Of VIPCardForms.frmShopDataHistoryReport)("urShopDataHistoryRpt",
             Sub(f)
                 Dim oApp As TVIPCardApplication = CType(VIPCardForms.g_App, TVIPCardApplication)
                 Dim oMain As Form = Application.OpenForms.OfType(Of VIPCardForms.frmMainExtend)().First()
                 oApp.DB.ExecSql("update Sales_ShopStoredValHistory set OpUserID=1")
                 f.Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)().First(Function(b) b.Text = "查询").PerformClick()
-                Assert.Equal({"分店,系统管理员", "总店,系统管理员", "总店,系统管理员"}, Painted(Issue15ReportTests.Ctl(Of NetGrid)(f, "grdShopDataHistory"), "ShopID", "OpUserID").OrderBy(Function(x) x))
+                Assert.Equal({"分店,系统管理员", "总店,系统管理员", "总店,系统管理员"}, Painted(ReportJobTests.Ctl(Of NetGrid)(f, "grdShopDataHistory"), "ShopID", "OpUserID").OrderBy(Function(x) x))
                 Issue16SystemJobTests.RunKey(oApp, oMain, "urDirectShopTotal")
-                Issue15ReportTests.Ctl(Of TabControl)(Application.OpenForms.OfType(Of VIPCardForms.frmDirectShopTotalReport)().First(), "TabControl1").SelectedIndex = 1
+                ReportJobTests.Ctl(Of TabControl)(Application.OpenForms.OfType(Of VIPCardForms.frmDirectShopTotalReport)().First(), "TabControl1").SelectedIndex = 1
                 Application.DoEvents()
                 Assert.Equal({"总店,系统管理员"}, Painted(Grid(Of VIPCardForms.frmDirectShopTotalReport)("grd1"), "ShopID", "OpUserID"))
 
@@ -98,7 +98,7 @@ Public Class Issue25ListNameTests
                 oApp.DB.ExecSql("insert into Sys_TemplateFile (RegisterID, VersionID, ProfessionID, FuncID, FileTitle, DeleteFlag) values (0, 1, 0, 1, '会员.xls', 0)")
                 CheckoutJobTests.WhenShown(Of VIPCardForms.frmTemplateFiles)(
                     Sub(t)
-                        sTemplates = Painted(Issue15ReportTests.Ctl(Of NetGrid)(t, "grd"), "FileTitle", "ProfessionID")
+                        sTemplates = Painted(ReportJobTests.Ctl(Of NetGrid)(t, "grd"), "FileTitle", "ProfessionID")
                         t.Close()
                     End Sub)
                 Issue16SystemJobTests.RunKey(oApp, oMain, "smTemplateFileList")
@@ -110,7 +110,7 @@ Public Class Issue25ListNameTests
                     Sub(p)
                         CheckoutJobTests.WhenShown(Of VIPCardForms.frmSuspendOrder)(
                             Sub(s)
-                                sHeld = Painted(Issue15ReportTests.Ctl(Of NetGrid)(s, "grdH"), "ShopID", "SalesWorkerID", "OpUserID")
+                                sHeld = Painted(ReportJobTests.Ctl(Of NetGrid)(s, "grdH"), "ShopID", "SalesWorkerID", "OpUserID")
                                 s.Close()
                             End Sub)
                         CheckoutJobTests.Click(p, "btnUndoSuspend")

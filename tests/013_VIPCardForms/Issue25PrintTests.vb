@@ -4,7 +4,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
 ''' Issue 25: the report forms' 打印 (Printing.RptGridPrint), run from the logged-on main window on the reports' data
-''' (Issue15ReportTests); the print preview read as its text file holds it.
+''' (ReportJobTests); the print preview read as its text file holds it.
 ''' </summary>
 Public Class Issue25PrintTests
     ''' <summary>
@@ -16,13 +16,13 @@ Public Class Issue25PrintTests
     Public Sub Print_ValuesWholeOnAWidePaper_AndTheFooter()
         Dim aLines As String() = Nothing, aOrders As String() = Nothing
         Dim fColumnsWidth, fPaperWidth As Single
-        Assert.Empty(Issue15ReportTests.RunReport(Of VIPCardForms.frmConsumeReport)("rptConsumeReport",
+        Assert.Empty(ReportJobTests.RunReport(Of VIPCardForms.frmConsumeReport)("rptConsumeReport",
             Sub(f)
                 VIPCardForms.g_App.DB.ExecSql("update Sales_OrderHeader set Payment_Cash = 123456.78 where Payment_Cash = 40")
                 aOrders = VIPCardForms.g_App.DB.GetDataTable("select OrderNumber from Sales_OrderHeader where OrderType = " & CInt(VIPCardLibrary.Enums.lbeSalesOrderType.Consume)).Rows.Cast(Of DataRow)().Select(Function(d) CStr(d(0))).ToArray()
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
-                Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
-                Dim g As NetGrid = Issue15ReportTests.Ctl(Of NetGrid)(f, "grd0")
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
+                ReportJobTests.Click(f, "CtlPrintButtons0", "查询")
+                Dim g As NetGrid = ReportJobTests.Ctl(Of NetGrid)(f, "grd0")
                 Dim nWidth As Integer = Enumerable.Range(0, g.Columns.Count).Where(Function(c) g.Columns(c).Visible).Sum(Function(c) g.Columns(c).Width)
                 Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
                     Sub(p)
@@ -34,7 +34,7 @@ Public Class Issue25PrintTests
                         IO.File.Delete(sTxt)
                         p.Close()
                     End Sub)
-                Issue15ReportTests.Click(f, "CtlPrintButtons0", "打印")
+                ReportJobTests.Click(f, "CtlPrintButtons0", "打印")
             End Sub))
         Dim aWords As String() = aLines.SelectMany(Function(l) l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).ToArray()
         Assert.Equal(2, aWords.Count(Function(w) w = "普通会员"))

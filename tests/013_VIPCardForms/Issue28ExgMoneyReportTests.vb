@@ -21,7 +21,7 @@ Public Class Issue28ExgMoneyReportTests
                 Issue16SystemJobTests.RunKey(oApp, oMain, VIPCardForms.frmMemberExgMoneyRpt.C_FuncKey)
                 Dim r As Form = oMain.GetDockForm("frmMemberExgMoneyRpt")
                 aRows0 = Cells(r, "grd0", "StoredScoreQty", "TotalAmountDiscount", aFoot0)
-                Issue15ReportTests.Ctl(Of TabControl)(r, "TabControl1").SelectedIndex = 1
+                ReportJobTests.Ctl(Of TabControl)(r, "TabControl1").SelectedIndex = 1
                 Application.DoEvents()
                 aRows1 = Cells(r, "grd1", "StoredValueAmount", "TotalAmountDiscount", aFoot1)
             End Sub, aTexts)
@@ -49,7 +49,7 @@ Public Class Issue28ExgMoneyReportTests
 
     ''' <summary>The grid's rows as painted (card, the two columns) and the two columns' footers.</summary>
     Private Shared Function Cells(ByVal f As Form, ByVal sGrid As String, ByVal sCol1 As String, ByVal sCol2 As String, ByRef aFoot As String()) As String()
-        Dim g As NetGrid = Issue15ReportTests.Ctl(Of NetGrid)(f, sGrid)
+        Dim g As NetGrid = ReportJobTests.Ctl(Of NetGrid)(f, sGrid)
         aFoot = {g.ColumnFooters.Text(sCol1), g.ColumnFooters.Text(sCol2)}
         Return Enumerable.Range(0, g.Rows.Count).Select(Function(i) String.Join("|", {"CardNo", sCol1, sCol2}.Select(Function(c) g(i, g.Columns(c).Index)))).ToArray()
     End Function

@@ -3,7 +3,7 @@ Imports beldeLio
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 28 item 3: workers by name, run from the logged-on main window on the reports' data (Issue15ReportTests.MakeData:
+''' Issue 28 item 3: workers by name, run from the logged-on main window on the reports' data (ReportJobTests.MakeData:
 ''' members C001 总店, C002 / C003 分店, orders); cells read as the grid paints them.
 ''' </summary>
 Public Class Issue28WorkerNameTests
@@ -22,22 +22,22 @@ Public Class Issue28WorkerNameTests
         Dim aManage As String() = Nothing, aLines As String() = Nothing, aHeld As String() = Nothing, aTab As String() = Nothing, aTeam As String() = Nothing, aTexts As String() = Nothing
         Dim oError As Exception = Issue16SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Issue15ReportTests.MakeData(oApp)
+                ReportJobTests.MakeData(oApp)
                 oApp.DB.ExecSql("update Sales_OrderHeader set SalesWorkerID=0")
                 Issue16SystemJobTests.RunKey(oApp, oMain, "smOrderManage")
                 Dim f As Form = oMain.GetDockForm("frmOrderManage")
-                Dim oTree As TreeView = Issue15ReportTests.Ctl(Of TreeView)(f, "tvLeft")
+                Dim oTree As TreeView = ReportJobTests.Ctl(Of TreeView)(f, "tvLeft")
                 oTree.SelectedNode = Issue16SystemJobTests.FindNode(oTree.Nodes, "销售单")
                 Application.DoEvents()
-                aManage = Painted(Issue15ReportTests.Ctl(Of NetGrid)(f, "grd"), "OrderNumber", "SalesWorkerID")
+                aManage = Painted(ReportJobTests.Ctl(Of NetGrid)(f, "grd"), "OrderNumber", "SalesWorkerID")
                 oApp.DB.ExecSql("update Sales_Member set SalesPersonWorkerID=0")
                 Issue16SystemJobTests.RunKey(oApp, oMain, "rptMemberReport")
                 f = Application.OpenForms.OfType(Of VIPCardForms.frmMemberReport)().First()
-                Issue15ReportTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 2
+                ReportJobTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 2
                 Application.DoEvents()
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID2").EditorValue = ""
-                Issue15ReportTests.Click(f, "CtlPrintButtons2", "查询")
-                aTab = Painted(Issue15ReportTests.Ctl(Of NetGrid)(f, "grd2"), "CardNo", "SalesPersonWorkerID")
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID2").EditorValue = ""
+                ReportJobTests.Click(f, "CtlPrintButtons2", "查询")
+                aTab = Painted(ReportJobTests.Ctl(Of NetGrid)(f, "grd2"), "CardNo", "SalesPersonWorkerID")
 
                 oApp.DB.ExecSql("insert into HR_Worker (WorkerID, RegisterID, ShopID, WorkerNo, WorkerName, PosiID) values (1, 1, 1, 'W1', '小王', 1)")
                 oApp.DB.ExecSql("insert into HR_Worker (WorkerID, RegisterID, ShopID, WorkerNo, WorkerName, PosiID) values (2, 1, 1, 'W2', '小李', 1)")
@@ -47,18 +47,18 @@ Public Class Issue28WorkerNameTests
                 oApp.DB.ExecSql("update Sales_Member set SalesPersonWorkerID=case CardNo when 'C001' then 1 when 'C002' then 2 else 0 end")
                 Issue16SystemJobTests.RunKey(oApp, oMain, "rptConsumeReport")
                 f = Application.OpenForms.OfType(Of VIPCardForms.frmConsumeReport)().First()
-                Issue15ReportTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
-                Issue15ReportTests.Click(f, "CtlPrintButtons0", "查询")
-                Dim g As NetGrid = Issue15ReportTests.Ctl(Of NetGrid)(f, "grd0")
+                ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
+                ReportJobTests.Click(f, "CtlPrintButtons0", "查询")
+                Dim g As NetGrid = ReportJobTests.Ctl(Of NetGrid)(f, "grd0")
                 CheckoutJobTests.WhenShown(Of VIPCardForms.frmSalesOrderDetail)(
                     Sub(d)
-                        aLines = Painted(Issue15ReportTests.Ctl(Of NetGrid)(d, "grdDetail"), "ProductName", "SalesWorkerID")
+                        aLines = Painted(ReportJobTests.Ctl(Of NetGrid)(d, "grdDetail"), "ProductName", "SalesWorkerID")
                         d.Close()
                     End Sub)
                 g.OnCellDoubleClick(New lbnCommon.PositionEventArgs(Enumerable.Range(0, g.Rows.Count).First(Function(r) g.Rows(r)("CardNo").Text = "C001"), 0))
 
                 Issue16SystemJobTests.RunKey(oApp, oMain, "rptMemberTeamReport")
-                aTeam = Painted(Issue15ReportTests.Ctl(Of NetGrid)(Application.OpenForms.OfType(Of VIPCardForms.frmMemberTeamReport)().First(), "grdMemberTeam"), "CardNo", "SalesPersonWorkerID")
+                aTeam = Painted(ReportJobTests.Ctl(Of NetGrid)(Application.OpenForms.OfType(Of VIPCardForms.frmMemberTeamReport)().First(), "grdMemberTeam"), "CardNo", "SalesPersonWorkerID")
 
                 oApp.DB.ExecSql("insert into Sales_OrderHeaderCache (OrderID, RegisterID, ShopID, OrderType, OrderDate, SalesWorkerID, OpUserID, DeleteFlag) values (1, 1, 1, 1, current_timestamp, 2, 1, 0)")
                 oApp.DB.ExecSql("insert into Sales_OrderDetailCache (OrderID, LineNumber, RegisterID, ShopID, ProductName, QtyOrdered, SalesWorkerID) values (1, 1, 1, 1, 'P1', 1, 2)")
@@ -67,9 +67,9 @@ Public Class Issue28WorkerNameTests
                     Sub(p)
                         CheckoutJobTests.WhenShown(Of VIPCardForms.frmSuspendOrder)(
                             Sub(s)
-                                Issue15ReportTests.Ctl(Of NetGrid)(s, "grdH").CurrentRowIndex = 0
+                                ReportJobTests.Ctl(Of NetGrid)(s, "grdH").CurrentRowIndex = 0
                                 Application.DoEvents()
-                                aHeld = Painted(Issue15ReportTests.Ctl(Of NetGrid)(s, "grdD"), "ProductName", "SalesWorkerID")
+                                aHeld = Painted(ReportJobTests.Ctl(Of NetGrid)(s, "grdD"), "ProductName", "SalesWorkerID")
                                 s.Close()
                             End Sub)
                         CheckoutJobTests.Click(p, "btnUndoSuspend")

@@ -12,7 +12,7 @@ Imports beldeLio
 ''' expired), sales, top-ups, a count sale, a return, two cash-outs, two investments, points and
 ''' shop quota rows.
 ''' </summary>
-Public Class Issue15ReportTests
+Public Class ReportJobTests
     Private Shared Function Put(ByVal t As TTableBase, ByVal ParamArray kv() As Object) As TRecordBase
         Dim r As TRecordBase = t.NewRecord(lbeRecordState.rsAdded)
         For i As Integer = 0 To kv.Length - 1 Step 2
