@@ -22,7 +22,7 @@ Public Class Issue20UserTests
 
     ''' <summary>Hands the shift over to c1 (the password mistyped first) from the main window (urExchangeShift).</summary>
     Friend Shared Sub HandOverToCashier(ByVal oApp As TVIPCardApplication, ByVal oMain As Form)
-        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmExchangeShift)(
+        SystemJobTests.WhenShown(Of VIPCardForms.frmExchangeShift)(
             Sub(f)
                 f.Controls.Find("txtUserKey", True)(0).Text = "c1"
                 f.Controls.Find("txtPassword", True)(0).Text = "px"
@@ -30,7 +30,7 @@ Public Class Issue20UserTests
                 f.Controls.Find("txtPassword", True)(0).Text = "pw"
                 CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
             End Sub)
-        Issue16SystemJobTests.RunKey(oApp, oMain, "urExchangeShift")
+        SystemJobTests.RunKey(oApp, oMain, "urExchangeShift")
     End Sub
 
     ''' <summary>
@@ -40,41 +40,41 @@ Public Class Issue20UserTests
     <Fact>
     Public Sub GroupList_NewGroupsAreOfferedInTheUserWindow()
         Dim aTexts As String() = {}, sOffered As String = "", aGroups As String() = {}, aUsers As String() = {}
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
+                SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
                     Sub(oList)
                         For Each s As String In {"收银员", "店长"}
-                            Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroup)(
+                            SystemJobTests.WhenShown(Of VIPCardForms.frmGroup)(
                                 Sub(f)
-                                    Issue16SystemJobTests.Editor(f, "txtGroupName").EditorValue = s
+                                    SystemJobTests.Editor(f, "txtGroupName").EditorValue = s
                                     CType(f.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
                                     f.Close()
                                 End Sub)
-                            Issue16SystemJobTests.ClickTool(oList, "AddNew")
+                            SystemJobTests.ClickTool(oList, "AddNew")
                         Next
                         oList.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserList")
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmUser)(
+                SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
+                SystemJobTests.RunKey(oApp, oMain, "urUserList")
+                SystemJobTests.WhenShown(Of VIPCardForms.frmUser)(
                     Sub(f)
-                        Issue16SystemJobTests.Editor(f, "txtWorkerNo").EditorValue = "u2"
-                        Issue16SystemJobTests.Editor(f, "txtName").EditorValue = "店长甲"
-                        Issue16SystemJobTests.Editor(f, "txtOpShopID").SetEditorSelectedIndex(0)
-                        Issue16SystemJobTests.Editor(f, "txtPassword").EditorValue = "pw"
-                        Issue16SystemJobTests.Editor(f, "txtConfirmPassword").EditorValue = "pw"
+                        SystemJobTests.Editor(f, "txtWorkerNo").EditorValue = "u2"
+                        SystemJobTests.Editor(f, "txtName").EditorValue = "店长甲"
+                        SystemJobTests.Editor(f, "txtOpShopID").SetEditorSelectedIndex(0)
+                        SystemJobTests.Editor(f, "txtPassword").EditorValue = "pw"
+                        SystemJobTests.Editor(f, "txtConfirmPassword").EditorValue = "pw"
                         Dim ac As DataAction = CType(f.Controls.Find("AC", True)(0), DataAction)
                         ac.ExecAction(lbeButtonType.btSave)
                         Dim cb As ComboBox = f.Controls.Find("txtGroupID", True)(0).Controls.OfType(Of ComboBox)().First()
                         sOffered = String.Join(",", cb.Items.Cast(Of Object)())
-                        Issue16SystemJobTests.Editor(f, "txtGroupID").SetEditorSelectedIndex(2)
+                        SystemJobTests.Editor(f, "txtGroupID").SetEditorSelectedIndex(2)
                         ac.ExecAction(lbeButtonType.btSave)
                         If Not f.IsDisposed Then f.Close()
                     End Sub)
-                Issue16SystemJobTests.ClickTool(oMain.GetDockForm("frmUserList"), "AddNew")
-                aGroups = Issue16SystemJobTests.Rows(oApp, "select GroupName, RegisterID, ShopID from HR_UGroup order by GroupID")
-                aUsers = Issue16SystemJobTests.Rows(oApp, "select u.WorkerNo, g.GroupName from HR_User u join HR_UGroup g on g.GroupID = u.GroupID where u.WorkerNo = 'u2'")
+                SystemJobTests.ClickTool(oMain.GetDockForm("frmUserList"), "AddNew")
+                aGroups = SystemJobTests.Rows(oApp, "select GroupName, RegisterID, ShopID from HR_UGroup order by GroupID")
+                aUsers = SystemJobTests.Rows(oApp, "select u.WorkerNo, g.GroupName from HR_User u join HR_UGroup g on g.GroupID = u.GroupID where u.WorkerNo = 'u2'")
             End Sub, aTexts)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Assert.Equal({"系统管理员,1,1", "收银员,1,1", "店长,1,1"}, aGroups)
@@ -90,26 +90,26 @@ Public Class Issue20UserTests
     <Fact>
     Public Sub GroupRights_TickedNodeTakesItsItemsAndItsMenu()
         Dim aMenu As String() = {}, aRights As String() = {}
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 AddCashier(oApp, {1, 11, 12})
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
+                SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
                     Sub(oList)
-                        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroupRights)(
+                        SystemJobTests.WhenShown(Of VIPCardForms.frmGroupRights)(
                             Sub(f)
                                 Dim oTree As TreeView = CType(f.Controls.Find("DTV", True)(0), DragDropFuncTree).TreeView
-                                Issue16SystemJobTests.FindNode(oTree.Nodes, "系统维护").Checked = True
-                                Issue16SystemJobTests.FindNode(oTree.Nodes, "用户列表").Checked = True
+                                SystemJobTests.FindNode(oTree.Nodes, "系统维护").Checked = True
+                                SystemJobTests.FindNode(oTree.Nodes, "用户列表").Checked = True
                                 CType(f.Controls.Find("btnSave", True)(0), Button).PerformClick()
                                 f.Close()
                             End Sub)
                         Dim g As beldeLio.NetGrid = CType(oList.Controls.Find("grd", True)(0), beldeLio.NetGrid)
                         g.CurrentCell = g.Cells(1, 0)
-                        Issue16SystemJobTests.ClickTool(oList, "ugGroupRights")
+                        SystemJobTests.ClickTool(oList, "ugGroupRights")
                         oList.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
-                aRights = Issue16SystemJobTests.Rows(oApp, "select FuncID from HR_UGroupRight where GroupID = 2 and FuncID in (900, 901, 1000, 1001, 1015, 902)")
+                SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
+                aRights = SystemJobTests.Rows(oApp, "select FuncID from HR_UGroupRight where GroupID = 2 and FuncID in (900, 901, 1000, 1001, 1015, 902)")
                 HandOverToCashier(oApp, oMain)
                 Dim oStrip As MenuStrip = CType(oMain.Controls.Find("MenuStrip", True)(0), MenuStrip)
                 aMenu = oStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripItem)()).Select(Function(i) i.Name).ToArray()
@@ -129,7 +129,7 @@ Public Class Issue20UserTests
     <Fact>
     Public Sub ExchangeShift_NavigationPageBecomesTheNewUsers()
         Dim aTexts As String() = {}, sButtons As String = "", bListOpened As Boolean = True
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 AddCashier(oApp, {1, 11, 12, 100, 101, 104})
                 HandOverToCashier(oApp, oMain)
@@ -155,7 +155,7 @@ Public Class Issue20UserTests
     <Fact>
     Public Sub FirstNavNotice_OpensWithinTheScreen()
         Dim aOff As String() = {}, sNotAppear As String = ""
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 Dim oNotice As VIPCardForms.frmFirstNavNotice = Application.OpenForms.OfType(Of VIPCardForms.frmFirstNavNotice)().First()
                 Dim rScreen As Rectangle = Screen.GetBounds(oNotice)

@@ -5,7 +5,7 @@ Imports lbDrawEngine.dorteVel.Shapes
 
 ''' <summary>
 ''' Issue 24 (first-use notice): run from the logged-on main window as the menu runs it
-''' (Issue16SystemJobTests.RunJob / RunKey).
+''' (SystemJobTests.RunJob / RunKey).
 ''' </summary>
 Public Class Issue24FirstUseTests
     ''' <summary>
@@ -15,11 +15,11 @@ Public Class Issue24FirstUseTests
     <Fact>
     Public Sub FirstNavNotice_StepsDrawnAsButtonsAndAClickOpensTheirPage()
         Dim aInk As Integer() = {}, sPages As String = ""
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Sys_FirstNavNotice (NavigateID, RegisterID, NavigateName, RelatedFuncID, GroupIDList) values (2, 1, '第二步', 101, '1')")
                 Application.OpenForms.OfType(Of VIPCardForms.frmFirstNavNotice)().First().Close()
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urFirstNavNotice")
+                SystemJobTests.RunKey(oApp, oMain, "urFirstNavNotice")
                 Dim oNotice As VIPCardForms.frmFirstNavNotice = Application.OpenForms.OfType(Of VIPCardForms.frmFirstNavNotice)().Last()
                 Dim oList As NetPageCtl = CType(oNotice.Controls.Find("UmlAllNavigates", True)(0), NetPageCtl)
                 Dim oStep As NetPageCtl = CType(oNotice.Controls.Find("UmlEditor", True)(0), NetPageCtl)

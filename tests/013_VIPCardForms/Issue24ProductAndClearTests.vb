@@ -2,7 +2,7 @@ Imports System.Linq
 Imports VIPCardLibrary
 
 ''' <summary>
-''' Issue 24 items 4 and 5, run from the logged-on main window by their menu keys (Issue16SystemJobTests.RunJob,
+''' Issue 24 items 4 and 5, run from the logged-on main window by their menu keys (SystemJobTests.RunJob,
 ''' message boxes answered Yes): the product window's save question, and 清除过期数据's 历史销售记录.
 ''' </summary>
 Public Class Issue24ProductAndClearTests
@@ -14,7 +14,7 @@ Public Class Issue24ProductAndClearTests
     <Fact>
     Public Sub pdProductList_Modify_AsksToSaveOnlyAfterAChange()
         Dim aTexts As String() = {}, aNames As String() = {}
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, CategoryID, SalePrice) values (1, 1, 1, 'P1', '可乐', 1, 10)")
@@ -36,8 +36,8 @@ Public Class Issue24ProductAndClearTests
                                 Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
                         Next
                     End Sub,
-                    Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
-                aNames = Issue16SystemJobTests.Rows(oApp, "select ProductName from Prod_Product order by ProductID")
+                    Sub() SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
+                aNames = SystemJobTests.Rows(oApp, "select ProductName from Prod_Product order by ProductID")
             End Sub, aTexts, DialogResult.Yes)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Assert.Equal({"产品名称不能为空！", "商品修改成功!", "内容已修改，要保存吗？", "商品修改成功!"}, aTexts)
@@ -53,7 +53,7 @@ Public Class Issue24ProductAndClearTests
     Public Sub ClearDataDetail_SalesOrdersGoWithTheirOwnLines()
         Dim aTexts As String() = {}, aOrders As String() = {}, aLines As String() = {}
         Dim nYear As Integer = Today.Year - 2, sToday As String = Format(Today, "yyyy-MM-dd")
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 For Each o In {New With {.ID = 1, .D = nYear & "-06-01"}, New With {.ID = 2, .D = nYear - 1 & "-12-20"}, New With {.ID = 3, .D = sToday}}
                     oApp.DB.ExecSql("insert into Sales_OrderHeader (OrderID, OrderNumber, RegisterID, ShopID, OrderType, OrderDate, TotalAmount, Payment_Cash, Modify_Date) values (" & o.ID & ", 'S" & o.ID & "', 1, 1, 1, '" & o.D & "', 10, 10, '" & o.D & "')")
@@ -61,21 +61,21 @@ Public Class Issue24ProductAndClearTests
                 For Each l In {New With {.ID = 1, .N = 1, .D = sToday}, New With {.ID = 1, .N = 2, .D = nYear & "-06-01"}, New With {.ID = 2, .N = 1, .D = nYear & "-01-10"}, New With {.ID = 3, .N = 1, .D = sToday}}
                     oApp.DB.ExecSql("insert into Sales_OrderDetail (OrderID, LineNumber, RegisterID, ProductCode, QtyOrdered, QtyRejected, Modify_Date) values (" & l.ID & ", " & l.N & ", 1, 'P1', 1, 1, '" & l.D & "')")
                 Next
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmClearDataDetail)(
+                SystemJobTests.WhenShown(Of VIPCardForms.frmClearDataDetail)(
                     Sub(f)
-                        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmUserVerifyPwd)(
+                        SystemJobTests.WhenShown(Of VIPCardForms.frmUserVerifyPwd)(
                             Sub(d)
-                                Issue16SystemJobTests.Editor(d, "txtPassword").EditorValue = "wrong"
+                                SystemJobTests.Editor(d, "txtPassword").EditorValue = "wrong"
                                 CType(d.Controls.Find("OK_Button", True)(0), Button).PerformClick()
-                                Issue16SystemJobTests.Editor(d, "txtPassword").EditorValue = "admin"
+                                SystemJobTests.Editor(d, "txtPassword").EditorValue = "admin"
                                 CType(d.Controls.Find("OK_Button", True)(0), Button).PerformClick()
                             End Sub)
                         CType(f.Controls.Find("btnDeleteData0", True)(0), Button).PerformClick()
                         f.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "smClearDataDetail")
-                aOrders = Issue16SystemJobTests.Rows(oApp, "select OrderID from Sales_OrderHeader order by OrderID")
-                aLines = Issue16SystemJobTests.Rows(oApp, "select OrderID from Sales_OrderDetail order by OrderID, LineNumber")
+                SystemJobTests.RunKey(oApp, oMain, "smClearDataDetail")
+                aOrders = SystemJobTests.Rows(oApp, "select OrderID from Sales_OrderHeader order by OrderID")
+                aLines = SystemJobTests.Rows(oApp, "select OrderID from Sales_OrderDetail order by OrderID, LineNumber")
             End Sub, aTexts, DialogResult.Yes)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Assert.Equal({"要执行清除操作吗（考虑清楚)？", "用户密码不正确！", "清除完成！"}, aTexts)

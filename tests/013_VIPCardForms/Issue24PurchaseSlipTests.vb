@@ -12,8 +12,8 @@ Public Class Issue24PurchaseSlipTests
 
     ''' <summary>The next slip's option dialog is taken with OK and its preview's non-empty lines go to oSlips.</summary>
     Private Shared Sub ReadNextSlip(ByVal oSlips As List(Of String()))
-        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmPrintOption)(Sub(o) PurchaseAndStockJobTests.Ctl(Of Button)(o, "OK_Button").PerformClick())
-        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
+        SystemJobTests.WhenShown(Of VIPCardForms.frmPrintOption)(Sub(o) PurchaseAndStockJobTests.Ctl(Of Button)(o, "OK_Button").PerformClick())
+        SystemJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
             Sub(p)
                 Dim sTxt As String = IO.Path.GetTempFileName()
                 p.vp.ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)

@@ -6,12 +6,12 @@ Imports lbDrawEngine.dorteVel.Shapes
 
 ''' <summary>
 ''' Issue 24 items 1, 2 and issue 25 item 2 (the user and group lists): each job run from the logged-on main window
-''' as the menu runs it (Issue16SystemJobTests.RunJob / RunKey), message boxes answered OK.
+''' as the menu runs it (SystemJobTests.RunJob / RunKey), message boxes answered OK.
 ''' </summary>
 Public Class Issue24UserTests
     ''' <summary>Types into the box as a user can: only when it is enabled.</summary>
     Private Shared Sub Type(ByVal f As Form, ByVal sName As String, ByVal sValue As String)
-        Dim e As CtlTextEditor = Issue16SystemJobTests.Editor(f, sName)
+        Dim e As CtlTextEditor = SystemJobTests.Editor(f, sName)
         If e.Enabled Then e.EditorValue = sValue
     End Sub
 
@@ -29,36 +29,36 @@ Public Class Issue24UserTests
     <Fact>
     Public Sub UserList_NewUserTakesWorkerNoAndGroup_ShopOwnerStaysLocked()
         Dim aTexts As String() = {}, sNew As String = "", sOwner As String = "", bLogon As Boolean, aListed As String() = {}
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID, ShopOwnerUserID) values (2, 1, '分店', 1, 2)")
                 oApp.DB.ExecSql("insert into HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) values (2, 1, 2, 'o2', '店主乙', 'pw', 1, 2)")
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserList")
+                SystemJobTests.RunKey(oApp, oMain, "urUserList")
                 Dim oList As Form = oMain.GetDockForm("frmUserList")
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmUser)(
+                SystemJobTests.WhenShown(Of VIPCardForms.frmUser)(
                     Sub(f)
-                        sNew = Issue16SystemJobTests.Editor(f, "txtWorkerNo").Enabled & "," & Issue16SystemJobTests.Editor(f, "txtGroupID").Enabled
+                        sNew = SystemJobTests.Editor(f, "txtWorkerNo").Enabled & "," & SystemJobTests.Editor(f, "txtGroupID").Enabled
                         Type(f, "txtWorkerNo", "u3")
                         Type(f, "txtName", "收银员丙")
-                        Issue16SystemJobTests.Editor(f, "txtOpShopID").SetEditorSelectedIndex(0)
+                        SystemJobTests.Editor(f, "txtOpShopID").SetEditorSelectedIndex(0)
                         Type(f, "txtPassword", "pw")
                         Type(f, "txtConfirmPassword", "pw")
                         Dim ac As DataAction = CType(f.Controls.Find("AC", True)(0), DataAction)
                         ac.ExecAction(lbeButtonType.btSave)
-                        If Issue16SystemJobTests.Editor(f, "txtGroupID").Enabled Then Issue16SystemJobTests.Editor(f, "txtGroupID").SetEditorSelectedIndex(0)
+                        If SystemJobTests.Editor(f, "txtGroupID").Enabled Then SystemJobTests.Editor(f, "txtGroupID").SetEditorSelectedIndex(0)
                         ac.ExecAction(lbeButtonType.btSave)
                         If Not f.IsDisposed Then f.Close()
                     End Sub)
-                Issue16SystemJobTests.ClickTool(oList, "AddNew")
+                SystemJobTests.ClickTool(oList, "AddNew")
                 aListed = Shown(oList, "WorkerNo", "ShopID").Skip(1).ToArray()
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmUser)(
+                SystemJobTests.WhenShown(Of VIPCardForms.frmUser)(
                     Sub(f)
-                        sOwner = Issue16SystemJobTests.Editor(f, "txtWorkerNo").Enabled & "," & Issue16SystemJobTests.Editor(f, "txtGroupID").Enabled
+                        sOwner = SystemJobTests.Editor(f, "txtWorkerNo").Enabled & "," & SystemJobTests.Editor(f, "txtGroupID").Enabled
                         f.Close()
                     End Sub)
                 Dim g As beldeLio.NetGrid = CType(oList.Controls.Find("grd", True)(0), beldeLio.NetGrid)
                 g.CurrentCell = g.Cells(Enumerable.Range(0, g.Rows.Count).First(Function(r) CStr(g.Rows(r)("WorkerNo").Value) = "o2"), g.Columns.IndexOf("WorkerNo"))
-                Issue16SystemJobTests.ClickTool(oList, "Modify")
+                SystemJobTests.ClickTool(oList, "Modify")
                 bLogon = oApp.Logon(1, "u3", "pw")
             End Sub, aTexts)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
@@ -76,26 +76,26 @@ Public Class Issue24UserTests
     <Fact>
     Public Sub GroupList_NavigationPageChosenIsTheGroupUsersPage()
         Dim sOffered As String = "", aSaved As String() = {}, sListed As String = "", sPages As String = ""
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Sys_NavigateHeader (NavigateID, RegisterID, NavigateName, RelatedFuncID, GroupIDList, NavContent) select 2, RegisterID, '商品', 200, GroupIDList, NavContent from Sys_NavigateHeader where NavigateID = 1")
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
+                SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
                     Sub(oList)
-                        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroup)(
+                        SystemJobTests.WhenShown(Of VIPCardForms.frmGroup)(
                             Sub(f)
-                                Issue16SystemJobTests.Editor(f, "txtGroupName").EditorValue = "收银员"
+                                SystemJobTests.Editor(f, "txtGroupName").EditorValue = "收银员"
                                 Dim oBox As CheckedListBox = f.Controls.Find("txtNavigateIDList", True)(0).Controls.OfType(Of CheckedListBox)().First()
                                 sOffered = String.Join(",", oBox.Items.Cast(Of Object)())
                                 If oBox.Items.Contains("商品") Then oBox.SetItemChecked(oBox.Items.IndexOf("商品"), True)
                                 CType(f.Controls.Find("AC", True)(0), DataAction).ExecAction(lbeButtonType.btSave)
                                 f.Close()
                             End Sub)
-                        Issue16SystemJobTests.ClickTool(oList, "AddNew")
+                        SystemJobTests.ClickTool(oList, "AddNew")
                         sListed = Shown(oList, "NavigateIDList")(1)
                         oList.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
-                aSaved = Issue16SystemJobTests.Rows(oApp, "select GroupName, NavigateIDList from HR_UGroup order by GroupID")
+                SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
+                aSaved = SystemJobTests.Rows(oApp, "select GroupName, NavigateIDList from HR_UGroup order by GroupID")
                 oApp.DB.ExecSql("insert into HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) select 2, 1, 1, 'c1', '收银员甲', 'pw', GroupID, 1 from HR_UGroup where GroupName = '收银员'")
                 Issue20UserTests.HandOverToCashier(oApp, oMain)
                 Dim oNav As VIPCardForms.frmNavigate_Read = Application.OpenForms.OfType(Of VIPCardForms.frmNavigate_Read)().First()
@@ -116,24 +116,24 @@ Public Class Issue24UserTests
     <Fact>
     Public Sub UserAndGroupLists_CodedColumnsByName_InternalColumnsHidden()
         Dim aUsers As String() = {}, aGroups As String() = {}
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Sales_Shop (ShopID, RegisterID, ShopName, ParentShopID) values (2, 1, '分店', 1)")
                 oApp.DB.ExecSql("insert into Sys_NavigateHeader (NavigateID, RegisterID, NavigateName, RelatedFuncID) values (2, 1, '商品', 200)")
                 oApp.DB.ExecSql("insert into HR_UGroup (GroupID, RegisterID, ShopID, GroupName, GroupType, NavigateIDList) values (2, 1, 2, '店长', 3, '1,2')")
                 oApp.DB.ExecSql("insert into HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) values (2, 1, 2, 'c1', '收银员甲', 'pw', 2, 2)")
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urViewUserAndShop")
+                SystemJobTests.RunKey(oApp, oMain, "urViewUserAndShop")
                 Dim oView As Form = oMain.GetDockForm("frmViewUserAndShop")
                 Dim g As beldeLio.NetGrid = CType(oView.Controls.Find("grd", True)(0), beldeLio.NetGrid)
                 g.Rows(Enumerable.Range(0, g.Rows.Count).First(Function(r) CStr(g.Rows(r)("WorkerNo").Value) = "c1"))("Selected").Value = True
-                Issue16SystemJobTests.ClickTool(oView, "Stop")
+                SystemJobTests.ClickTool(oView, "Stop")
                 aUsers = Shown(oView, "WorkerNo", "ShopID", "State")
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
+                SystemJobTests.WhenShown(Of VIPCardForms.frmGroupList)(
                     Sub(oList)
                         aGroups = Shown(oList, "ShopID", "GroupType", "NavigateIDList")
                         oList.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
+                SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
             End Sub)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Assert.Equal({"选择,店铺,工号,姓名,用户组,用户类型,所属店铺,电话,手机,设置店铺范围,安全登录,计时项目,状态", "WorkerNo:admin|c1", "ShopID:总店|分店", "State:启用|停用"}, aUsers)

@@ -33,12 +33,12 @@ Public Class Issue25ListNameTests
     <Fact>
     Public Sub ConsumeReport_WaiterIsTheWorker()
         Dim aPrinted As String() = Nothing, aShown As String() = Nothing, aTexts As String() = Nothing
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 ReportJobTests.MakeData(oApp)
                 Dim w1 As Integer = AddWorker(oApp, "WorkerNo", "W1", "WorkerName", "小王"), w2 As Integer = AddWorker(oApp, "WorkerNo", "W2", "WorkerName", "小李")
                 oApp.DB.ExecSql("update Sales_OrderHeader set SalesWorkerID=case when ShopID=1 then " & w1 & " else " & w2 & " end")
-                Issue16SystemJobTests.RunKey(oApp, oMain, "rptConsumeReport")
+                SystemJobTests.RunKey(oApp, oMain, "rptConsumeReport")
                 Dim f As Form = Application.OpenForms.OfType(Of VIPCardForms.frmConsumeReport)().First()
                 ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
                 ReportJobTests.Click(f, "CtlPrintButtons0", "查询")
@@ -77,20 +77,20 @@ Public Class Issue25ListNameTests
                 oApp.DB.ExecSql("update Sales_ShopStoredValHistory set OpUserID=1")
                 f.Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)().First(Function(b) b.Text = "查询").PerformClick()
                 Assert.Equal({"分店,系统管理员", "总店,系统管理员", "总店,系统管理员"}, Painted(ReportJobTests.Ctl(Of NetGrid)(f, "grdShopDataHistory"), "ShopID", "OpUserID").OrderBy(Function(x) x))
-                Issue16SystemJobTests.RunKey(oApp, oMain, "urDirectShopTotal")
+                SystemJobTests.RunKey(oApp, oMain, "urDirectShopTotal")
                 ReportJobTests.Ctl(Of TabControl)(Application.OpenForms.OfType(Of VIPCardForms.frmDirectShopTotalReport)().First(), "TabControl1").SelectedIndex = 1
                 Application.DoEvents()
                 Assert.Equal({"总店,系统管理员"}, Painted(Grid(Of VIPCardForms.frmDirectShopTotalReport)("grd1"), "ShopID", "OpUserID"))
 
                 Dim w1 As Integer = AddWorker(oApp, "WorkerNo", "W1", "WorkerName", "小王", "Sex", 1, "IsSalesWorker", 1, "CanBePointed", 0, "State", 0)
                 AddWorker(oApp, "WorkerNo", "W2", "WorkerName", "小李", "Sex", 0, "IsSalesWorker", 0, "CanBePointed", 1, "State", 2)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "wmWorkerList")
+                SystemJobTests.RunKey(oApp, oMain, "wmWorkerList")
                 Dim g As NetGrid = Grid(Of VIPCardForms.frmWorkerList)("grd")
                 Assert.Equal({"店铺", "工号", "姓名", "职位", "性别", "手机", "销售员", "可点钟", "状态"}, Headers(g))
                 Assert.Equal({"小王,女,是,否,启用", "小李,男,否,是,停用"}, Painted(g, "WorkerName", "Sex", "IsSalesWorker", "CanBePointed", "State"))
 
                 oApp.DB.ExecSql("insert into Sys_MsgSendHeader (SendID, RegisterID, ShopID, UserID, FuncKey, MsgContent, ReceiverCount) values (1, 1, 2, 1, 'MsgSendMsg', '你好', 1)")
-                Issue16SystemJobTests.RunKey(oApp, oMain, "MsgSendMsg")
+                SystemJobTests.RunKey(oApp, oMain, "MsgSendMsg")
                 g = Grid(Of VIPCardForms.frmSendMsg)("grd")
                 Assert.DoesNotContain("注册号", Headers(g))
                 Assert.Equal({"分店,系统管理员,你好"}, Painted(g, "ShopID", "UserID", "MsgContent"))
@@ -101,7 +101,7 @@ Public Class Issue25ListNameTests
                         sTemplates = Painted(ReportJobTests.Ctl(Of NetGrid)(t, "grd"), "FileTitle", "ProfessionID")
                         t.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "smTemplateFileList")
+                SystemJobTests.RunKey(oApp, oMain, "smTemplateFileList")
 
                 Dim h As TRecordBase = New Sales.Order.CSalesOrderHeaderCacheTbl(oApp, Enums.lbeSalesOrderType.Consume).NewRecord(lbeRecordState.rsAdded)
                 h.FieldValue("ShopID") = 2 : h.FieldValue("SalesWorkerID") = w1 : h.FieldValue("OpUserID") = 1 : h.FieldValue("OrderDate") = Now
@@ -116,7 +116,7 @@ Public Class Issue25ListNameTests
                         CheckoutJobTests.Click(p, "btnUndoSuspend")
                         p.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
+                SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
             End Sub))
         Assert.Equal({"会员.xls,通用"}, sTemplates)
         Assert.Equal({"分店,小王,系统管理员"}, sHeld)

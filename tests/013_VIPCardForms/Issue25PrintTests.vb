@@ -24,7 +24,7 @@ Public Class Issue25PrintTests
                 ReportJobTests.Click(f, "CtlPrintButtons0", "查询")
                 Dim g As NetGrid = ReportJobTests.Ctl(Of NetGrid)(f, "grd0")
                 Dim nWidth As Integer = Enumerable.Range(0, g.Columns.Count).Where(Function(c) g.Columns(c).Visible).Sum(Function(c) g.Columns(c).Width)
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
+                SystemJobTests.WhenShown(Of VIPCardForms.frmCommonPrint)(
                     Sub(p)
                         fColumnsWidth = p.vp.Paper.GetXFrom(nWidth, NetPreview.lbnReport.lbePageUnit.smFont)
                         fPaperWidth = p.vp.Paper.BodyWidth

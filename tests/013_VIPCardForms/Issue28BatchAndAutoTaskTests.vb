@@ -41,9 +41,9 @@ Public Class Issue28BatchAndAutoTaskTests
                             aResults = Enumerable.Range(0, r.Rows.Count).Select(Function(i) CStr(r.Rows(i)("CardNo").Value) & " " & Strings.Left(CStr(r.Rows(i)("Result").Value), 2)).ToArray()
                             d.Close()
                         End Sub)
-                    Issue16SystemJobTests.ClickTool(f, "memSendCount")
-                    aCounts = Issue16SystemJobTests.Rows(oApp, "select m.CardNo, i.ProductCode, cast(i.Quantity as integer), coalesce(cast(i.Cut_Off_Date as varchar(10)), '-') from Sales_MemberProductInventory i join Sales_Member m on m.MemberID = i.MemberID order by m.CardNo, i.ProductCode")
-                    aHistory = Issue16SystemJobTests.Rows(oApp, "select m.CardNo, h.ReasonID from Sales_MemberStoredValHistory h join Sales_Member m on m.MemberID = h.MemberID order by m.CardNo")
+                    SystemJobTests.ClickTool(f, "memSendCount")
+                    aCounts = SystemJobTests.Rows(oApp, "select m.CardNo, i.ProductCode, cast(i.Quantity as integer), coalesce(cast(i.Cut_Off_Date as varchar(10)), '-') from Sales_MemberProductInventory i join Sales_Member m on m.MemberID = i.MemberID order by m.CardNo, i.ProductCode")
+                    aHistory = SystemJobTests.Rows(oApp, "select m.CardNo, h.ReasonID from Sales_MemberStoredValHistory h join Sales_Member m on m.MemberID = h.MemberID order by m.CardNo")
                 End Sub)
             Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", aTexts))
         End Using
@@ -70,9 +70,9 @@ Public Class Issue28BatchAndAutoTaskTests
                 End Sub, "",
                 Sub(oApp)
                     Dim f As Form = Application.OpenForms.OfType(Of VIPCardForms.frmAutoTaskViewer)().First()
-                    Issue16SystemJobTests.ClickTool(f, "AutoExecute")
-                    aValues = Issue16SystemJobTests.Rows(oApp, "select m.CardNo, cast(d.StoredValueAmount as integer) from Sales_MemberData d join Sales_Member m on m.MemberID = d.MemberID order by m.CardNo")
-                    aOrders = Issue16SystemJobTests.Rows(oApp, "select m.CardNo, cast(o.StoredValueAmount as integer) from Sales_OrderHeader o join Sales_Member m on m.MemberID = o.MemberID where o.OrderNote = '定时充值赠送'")
+                    SystemJobTests.ClickTool(f, "AutoExecute")
+                    aValues = SystemJobTests.Rows(oApp, "select m.CardNo, cast(d.StoredValueAmount as integer) from Sales_MemberData d join Sales_Member m on m.MemberID = d.MemberID order by m.CardNo")
+                    aOrders = SystemJobTests.Rows(oApp, "select m.CardNo, cast(o.StoredValueAmount as integer) from Sales_OrderHeader o join Sales_Member m on m.MemberID = o.MemberID where o.OrderNote = '定时充值赠送'")
                     Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grd1")
                     aShown = Enumerable.Range(0, g.Rows.Count).Select(Function(i) String.Join(",", {"CardNo", "GaveCount", "IsTodayRun"}.Select(Function(c) g.Rows(i)(c).Value))).OrderBy(Function(s) s).ToArray()
                     f.Close()
@@ -104,9 +104,9 @@ Public Class Issue28BatchAndAutoTaskTests
         g.CurrentCell = g.Cells(Enumerable.Range(0, g.Rows.Count).First(Function(i) CStr(g.Rows(i)("ProductCode").Value) = sCode), 0)
         s.GetType().GetMethod("pSelectRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s, Nothing)
         Application.DoEvents()
-        Issue16SystemJobTests.Editor(d, "txtInitProductValue").EditorValue = CStr(nCount)
-        Issue16SystemJobTests.Editor(d, "txtValidityTypeB").EditorValue = sValidity
-        Issue16SystemJobTests.Editor(d, "txtPeriodOfValidity_B").EditorValue = CStr(nPeriod)
+        SystemJobTests.Editor(d, "txtInitProductValue").EditorValue = CStr(nCount)
+        SystemJobTests.Editor(d, "txtValidityTypeB").EditorValue = sValidity
+        SystemJobTests.Editor(d, "txtPeriodOfValidity_B").EditorValue = CStr(nPeriod)
         CheckoutJobTests.Click(d, "btnAdd_B")
     End Sub
 

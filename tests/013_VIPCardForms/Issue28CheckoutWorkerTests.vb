@@ -141,7 +141,7 @@ Public Class Issue28CheckoutWorkerTests
                                 sBooked = Booked(oApp)
                                 f.Close()
                             End Sub)
-                        Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberConsume")
+                        SystemJobTests.RunKey(oApp, oMain, "opMemberConsume")
                     Finally
                         oMain.ExitApp()
                     End Try

@@ -12,13 +12,13 @@ Public Class Issue28ExgMoneyReportTests
     <Fact>
     Public Sub ExgMoneyReport_ListsOnlyTheCashPayouts()
         Dim aRows0 As String() = {}, aRows1 As String() = {}, aFoot0 As String() = {}, aFoot1 As String() = {}, aTexts As String() = {}
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 CheckoutJobTests.NewMember(oApp, "C01", 100, 1000)
                 Pay(Of VIPCardForms.frmScoreExchangeMoney)(oApp, oMain, "opScoreExchangeMoney", "txtCostScoreQty", "2000", "200", "150")
                 Pay(Of VIPCardForms.frmStoredValExchangeMoney)(oApp, oMain, "opStoredValExchangeMoney", "txtTakeOutMoney", "30")
                 Pay(Of VIPCardForms.frmScoreExchangeStoredVal)(oApp, oMain, "opScoreExchangeStoredVal", "txtCostScoreQty", "100")
-                Issue16SystemJobTests.RunKey(oApp, oMain, VIPCardForms.frmMemberExgMoneyRpt.C_FuncKey)
+                SystemJobTests.RunKey(oApp, oMain, VIPCardForms.frmMemberExgMoneyRpt.C_FuncKey)
                 Dim r As Form = oMain.GetDockForm("frmMemberExgMoneyRpt")
                 aRows0 = Cells(r, "grd0", "StoredScoreQty", "TotalAmountDiscount", aFoot0)
                 ReportJobTests.Ctl(Of TabControl)(r, "TabControl1").SelectedIndex = 1
@@ -39,12 +39,12 @@ Public Class Issue28ExgMoneyReportTests
             Sub(f)
                 For Each s As String In aAmounts
                     CheckoutJobTests.ReadCard(f, "C01")
-                    Issue16SystemJobTests.Editor(f, sBox).EditorValue = s
+                    SystemJobTests.Editor(f, sBox).EditorValue = s
                     CheckoutJobTests.Click(f, "btnCheckOut")
                 Next
                 f.Close()
             End Sub)
-        Issue16SystemJobTests.RunKey(oApp, oMain, sKey)
+        SystemJobTests.RunKey(oApp, oMain, sKey)
     End Sub
 
     ''' <summary>The grid's rows as painted (card, the two columns) and the two columns' footers.</summary>

@@ -20,18 +20,18 @@ Public Class Issue28WorkerNameTests
     <Fact>
     Public Sub Workers_ByNameAndBlankWithoutOne()
         Dim aManage As String() = Nothing, aLines As String() = Nothing, aHeld As String() = Nothing, aTab As String() = Nothing, aTeam As String() = Nothing, aTexts As String() = Nothing
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 ReportJobTests.MakeData(oApp)
                 oApp.DB.ExecSql("update Sales_OrderHeader set SalesWorkerID=0")
-                Issue16SystemJobTests.RunKey(oApp, oMain, "smOrderManage")
+                SystemJobTests.RunKey(oApp, oMain, "smOrderManage")
                 Dim f As Form = oMain.GetDockForm("frmOrderManage")
                 Dim oTree As TreeView = ReportJobTests.Ctl(Of TreeView)(f, "tvLeft")
-                oTree.SelectedNode = Issue16SystemJobTests.FindNode(oTree.Nodes, "销售单")
+                oTree.SelectedNode = SystemJobTests.FindNode(oTree.Nodes, "销售单")
                 Application.DoEvents()
                 aManage = Painted(ReportJobTests.Ctl(Of NetGrid)(f, "grd"), "OrderNumber", "SalesWorkerID")
                 oApp.DB.ExecSql("update Sales_Member set SalesPersonWorkerID=0")
-                Issue16SystemJobTests.RunKey(oApp, oMain, "rptMemberReport")
+                SystemJobTests.RunKey(oApp, oMain, "rptMemberReport")
                 f = Application.OpenForms.OfType(Of VIPCardForms.frmMemberReport)().First()
                 ReportJobTests.Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 2
                 Application.DoEvents()
@@ -45,7 +45,7 @@ Public Class Issue28WorkerNameTests
                 Application.RaiseIdle(EventArgs.Empty)
                 oApp.DB.ExecSql("update Sales_OrderDetail set SalesWorkerID=case when ShopID=1 then 1 else 0 end")
                 oApp.DB.ExecSql("update Sales_Member set SalesPersonWorkerID=case CardNo when 'C001' then 1 when 'C002' then 2 else 0 end")
-                Issue16SystemJobTests.RunKey(oApp, oMain, "rptConsumeReport")
+                SystemJobTests.RunKey(oApp, oMain, "rptConsumeReport")
                 f = Application.OpenForms.OfType(Of VIPCardForms.frmConsumeReport)().First()
                 ReportJobTests.Ctl(Of CtlTextEditor)(f, "txtShopID").EditorValue = ""
                 ReportJobTests.Click(f, "CtlPrintButtons0", "查询")
@@ -57,7 +57,7 @@ Public Class Issue28WorkerNameTests
                     End Sub)
                 g.OnCellDoubleClick(New lbnCommon.PositionEventArgs(Enumerable.Range(0, g.Rows.Count).First(Function(r) g.Rows(r)("CardNo").Text = "C001"), 0))
 
-                Issue16SystemJobTests.RunKey(oApp, oMain, "rptMemberTeamReport")
+                SystemJobTests.RunKey(oApp, oMain, "rptMemberTeamReport")
                 aTeam = Painted(ReportJobTests.Ctl(Of NetGrid)(Application.OpenForms.OfType(Of VIPCardForms.frmMemberTeamReport)().First(), "grdMemberTeam"), "CardNo", "SalesPersonWorkerID")
 
                 oApp.DB.ExecSql("insert into Sales_OrderHeaderCache (OrderID, RegisterID, ShopID, OrderType, OrderDate, SalesWorkerID, OpUserID, DeleteFlag) values (1, 1, 1, 1, current_timestamp, 2, 1, 0)")
@@ -75,7 +75,7 @@ Public Class Issue28WorkerNameTests
                         CheckoutJobTests.Click(p, "btnUndoSuspend")
                         p.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
+                SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
             End Sub, aTexts)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", aTexts))
         Assert.Equal(2, aManage.Length)

@@ -22,7 +22,7 @@ Public Class Issue29ImportTests
         For Each s As String In IO.Directory.GetFiles(IO.Path.Combine(BinDir(), "TemplateFiles"))
             IO.File.Copy(s, IO.Path.Combine(sTemplates, IO.Path.GetFileName(s)), True)
         Next
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Sales_MemberGrade (MemberGradeID, RegisterID, GradeName, DiccountFactor, ScoreFactor) values (2, 1, '金卡', 90, 100)")
                 oApp.DB.ExecSql("insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
@@ -36,10 +36,10 @@ Public Class Issue29ImportTests
                 p.SubmitExtend(False)
                 aMemberFailed = Import(oApp, oMain, "memMemberList", "frmMemberList", "memRefresh", {"卡号", "姓名", "会员级别"},
                                        {"A002,乙,金卡", "A003,丙,普通会员", "A001,丁,金卡", "A004,戊,钻石卡"}, aMemberList)
-                aMembers = Issue16SystemJobTests.Rows(oApp, "select CardNo, MemberName, MemberGradeID from Sales_Member order by CardNo")
+                aMembers = SystemJobTests.Rows(oApp, "select CardNo, MemberName, MemberGradeID from Sales_Member order by CardNo")
                 aProductFailed = Import(oApp, oMain, "pdProductList", "frmProductList", "pdRefresh", {"商品代码", "商品名称", "类别", "单位"},
                                         {"P2,雪碧,饮料,瓶", "P3,芬达,饮料,听", "P1,百事,饮料,瓶", "P4,牛奶,乳品,瓶"}, aProductList)
-                aProducts = Issue16SystemJobTests.Rows(oApp, "select ProductCode, ProductName, CategoryID, UnitID from Prod_Product order by ProductCode")
+                aProducts = SystemJobTests.Rows(oApp, "select ProductCode, ProductName, CategoryID, UnitID from Prod_Product order by ProductCode")
             End Sub, aTexts)
         IO.Directory.Delete(sTemplates, True)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
@@ -88,7 +88,7 @@ Public Class Issue29ImportTests
                 Dim aCols As Integer() = aHead.Select(Function(h) Enumerable.Range(0, grd.Columns.Count).First(Function(c) grd.Columns(c).Text = h)).ToArray()
                 aShown = Enumerable.Range(0, grd.Rows.Count).Select(Function(r) String.Join(",", aCols.Select(Function(c) grd.CellFormatedText(r, c)))).OrderBy(Function(x) x).ToArray()
             End Sub,
-            Sub() Issue16SystemJobTests.RunKey(oApp, oMain, sKey))
+            Sub() SystemJobTests.RunKey(oApp, oMain, sKey))
         IO.File.Delete(sFile)
         aList = aShown
         Return aFailed

@@ -3,7 +3,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
 ''' Issue 29 items 3 and 7: editors that CtlTextEditor laid out wrongly, seen from the logged-on main
-''' window (Issue16SystemJobTests.RunJob): the 60 px 提成方式 list of the mention windows and the
+''' window (SystemJobTests.RunJob): the 60 px 提成方式 list of the mention windows and the
 ''' caption of ssScoreDicount's 与总店相同 box.
 ''' </summary>
 Public Class Issue29MentionEditorTests
@@ -11,25 +11,25 @@ Public Class Issue29MentionEditorTests
     <Fact>
     Public Sub SaleCardMention_MentionTypeChosenAndSavedByAmount()
         Dim aTexts As String() = {}, aRows As String() = {}
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "wmMentionSetup")
+                SystemJobTests.RunKey(oApp, oMain, "wmMentionSetup")
                 Dim oList As Form = oMain.GetDockForm("frmEmployeeMentionList")
                 CType(oList.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 1
                 ProductGiftAndWorkerJobTests.OnWindow("frmEmployeeSaleCardMention",
                     Sub(d)
                         ProductGiftAndWorkerJobTests.Save(d)
-                        Dim ed As CtlTextEditor = Issue16SystemJobTests.Editor(d, "txtMentionType")
+                        Dim ed As CtlTextEditor = SystemJobTests.Editor(d, "txtMentionType")
                         ' the user clicks into the box's right end and picks from the list there
                         Dim cb As ComboBox = CType(ed.GetChildAtPoint(New Point(ed.Width - 5, ed.Height \ 2), GetChildAtPointSkip.Invisible), ComboBox)
                         cb.SelectedIndex = cb.FindStringExact("固定金额")
-                        Issue16SystemJobTests.Editor(d, "txtMemberGradeID").SetEditorSelectedIndex(0)
-                        Issue16SystemJobTests.Editor(d, "txtPosiID").SetEditorSelectedIndex(0)
-                        Issue16SystemJobTests.Editor(d, "txtMentionValue").EditorValue = "5"
+                        SystemJobTests.Editor(d, "txtMemberGradeID").SetEditorSelectedIndex(0)
+                        SystemJobTests.Editor(d, "txtPosiID").SetEditorSelectedIndex(0)
+                        SystemJobTests.Editor(d, "txtMentionValue").EditorValue = "5"
                         ProductGiftAndWorkerJobTests.Save(d)
                     End Sub,
-                    Sub() Issue16SystemJobTests.ClickTool(oList, "AddNew"))
-                aRows = Issue16SystemJobTests.Rows(oApp, "select MentionType, MentionValue from HR_EmployeeSaleCardMention")
+                    Sub() SystemJobTests.ClickTool(oList, "AddNew"))
+                aRows = SystemJobTests.Rows(oApp, "select MentionType, MentionValue from HR_EmployeeSaleCardMention")
             End Sub, aTexts)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Assert.Equal({"会员级别 不能为空！", "是否继续新增记录吗？"}, aTexts)
@@ -40,10 +40,10 @@ Public Class Issue29MentionEditorTests
     <Fact>
     Public Sub ScoreDiscount_InheritsFromHomeShopCaptionWhole()
         Dim sCaption As String = "", nShown As Integer, nNeeded As Integer
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "ssScoreDicount")
-                Dim ed As CtlTextEditor = Issue16SystemJobTests.Editor(oMain.GetDockForm("frmShopScoreDiscount"), "txtInheritsFromHomeShop")
+                SystemJobTests.RunKey(oApp, oMain, "ssScoreDicount")
+                Dim ed As CtlTextEditor = SystemJobTests.Editor(oMain.GetDockForm("frmShopScoreDiscount"), "txtInheritsFromHomeShop")
                 Dim ck As Control = ed.EditingControl
                 sCaption = ck.Text
                 nShown = Math.Min(ck.Right, ed.ClientSize.Width) - ck.Left

@@ -59,8 +59,8 @@ Public Class Issue29ProductRuleTests
                                         Sub() MemberAndShopJobTests.ClickTool(l, "CtlToolBar1", "pdModify"))
                                 Next
                             End Sub,
-                            Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
-                        aRows = Issue16SystemJobTests.Rows(oApp, "select cast(LessThanTimePeriod as integer) || ':' || cast(ChargeTimePeriod as integer) from Prod_ProductOverTimeRule where ProductID=1 and DeleteFlag=0")
+                            Sub() SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
+                        aRows = SystemJobTests.Rows(oApp, "select cast(LessThanTimePeriod as integer) || ':' || cast(ChargeTimePeriod as integer) from Prod_ProductOverTimeRule where ProductID=1 and DeleteFlag=0")
                     Finally
                         oMain.ExitApp()
                     End Try
@@ -81,7 +81,7 @@ Public Class Issue29ProductRuleTests
     <Fact>
     Public Sub pdSetList_TimeFrameList_ShowsProductsAndTimes()
         Dim aTexts As String() = {}, aShown As String() = {}
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Prod_ProductCategory (CategoryID, RegisterID, CategoryName) values (1, 1, '饮料')")
                 ' two sets, the products whose code the section's window looks up
@@ -113,7 +113,7 @@ Public Class Issue29ProductRuleTests
                             End Sub,
                             Sub() MemberAndShopJobTests.ClickTool(s, "CtlToolBar1", "pdSetSdTimeFrame"))
                     End Sub,
-                    Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdSetList"))
+                    Sub() SystemJobTests.RunKey(oApp, oMain, "pdSetList"))
             End Sub, aTexts)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Assert.Equal({"消费项目不能为空！"}, aTexts)

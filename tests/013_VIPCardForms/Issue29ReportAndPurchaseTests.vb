@@ -18,7 +18,7 @@ Public Class Issue29ReportAndPurchaseTests
     <Fact>
     Public Sub PotentialMemberSalesByMonth_ChartsTheNonMembersSales()
         Dim aLines As String() = Nothing, aBars As New List(Of String), aEnabled As New List(Of Boolean)
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, SalePrice) values (1, 1, 1, 'P1', 'P1', 10)")
                 oApp.DB.ExecSql("insert into Prod_Product (ProductID, RegisterID, ShopID, ProductCode, ProductName, SalePrice) values (2, 1, 1, 'P2', 'P2', 10)")
@@ -29,14 +29,14 @@ Public Class Issue29ReportAndPurchaseTests
                     oApp.DB.ExecSql("insert into Sales_OrderHeader (OrderID, RegisterID, ShopID, OrderType, OrderDate, MemberID, TotalAmountDiscount) values (" & a(0) & ", 1, 1, 1, current_timestamp, " & a(1) & ", " & a(2) * 10 & ")")
                     oApp.DB.ExecSql("insert into Sales_OrderDetail (OrderID, LineNumber, RegisterID, ShopID, ProductID, ProductCode, ProductName, QtyOrdered, LineAmountDiscount) values (" & a(0) & ", 1, 1, 1, " & a(3) & ", 'P" & a(3) & "', 'P" & a(3) & "', " & a(2) & ", " & a(2) * 10 & ")")
                 Next
-                Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList")
+                SystemJobTests.RunKey(oApp, oMain, "pdProductList")
                 Dim oList As Form = oMain.GetDockForm("frmProductList")
                 Dim g As beldeLio.NetGrid = PurchaseAndStockJobTests.Ctl(Of beldeLio.NetGrid)(oList, "grd")
                 Issue19RowActionTests.Tick(g, 0) : Issue19RowActionTests.Tick(g, 1)
                 For nTime As Integer = 1 To 2
-                    Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmProdSalesTotalByMonthEnquiry)(
+                    SystemJobTests.WhenShown(Of VIPCardForms.frmProdSalesTotalByMonthEnquiry)(
                         Sub(f)
-                            Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(
+                            SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(
                                 Sub(p)
                                     Dim l As New List(Of RptShapeBase)
                                     PurchaseAndStockJobTests.Ctl(Of lbDrawEngine.NetPageCtl)(p, "PageCtl").ActivePage.ListAllShapes(l)
@@ -52,7 +52,7 @@ Public Class Issue29ReportAndPurchaseTests
                             PurchaseAndStockJobTests.Ctl(Of Button)(f, "btnEnquiry0").PerformClick()
                             f.Close()
                         End Sub)
-                    Issue16SystemJobTests.ClickTool(oList, "ptTotalByMember")
+                    SystemJobTests.ClickTool(oList, "ptTotalByMember")
                     aEnabled.Add(Usable(oMain, oList))
                     If Not aEnabled.Last() Then Exit For
                 Next
@@ -70,17 +70,17 @@ Public Class Issue29ReportAndPurchaseTests
     <Fact>
     Public Sub SummaryAndWorkerMentionReports_LeaveTheMainWindowUsable()
         Dim aSeen As New List(Of String)
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmSummaryReport)(Sub(f) f.Close())
-                Issue16SystemJobTests.RunKey(oApp, oMain, "rptSummaryReport")
+                SystemJobTests.WhenShown(Of VIPCardForms.frmSummaryReport)(Sub(f) f.Close())
+                SystemJobTests.RunKey(oApp, oMain, "rptSummaryReport")
                 aSeen.Add("综合 " & Usable(oMain))
-                Issue16SystemJobTests.RunKey(oApp, oMain, "rptWorkerReport")
+                SystemJobTests.RunKey(oApp, oMain, "rptWorkerReport")
                 Dim oReport As Form = oMain.GetDockForm("frmWorkerReport")
                 For nTime As Integer = 1 To 2
-                    Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionReportDlg)(
+                    SystemJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionReportDlg)(
                         Sub(f)
-                            Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(Sub(p)
+                            SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(Sub(p)
                                                                                                     aSeen.Add("图表")
                                                                                                     p.Close()
                                                                                                 End Sub)
@@ -151,9 +151,9 @@ Public Class Issue29ReportAndPurchaseTests
                                        oOK.PerformClick()
                                    End Sub)
                     PurchaseAndStockJobTests.RunKey(oApp, oMain, sKey)
-                    aResult = Issue16SystemJobTests.Rows(oApp, "select h.OrderNumber, d.ProductCode, cast(d.QtyOrdered as integer) from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by h.OrderNumber, d.ProductCode").
-                        Concat(Issue16SystemJobTests.Rows(oApp, "select cast(PayAmount as numeric(18,2)) from Purch_Vendor where VendorName='V1'")).
-                        Concat(Issue16SystemJobTests.Rows(oApp, "select p.ProductCode, cast(i.Quantity as integer) from Prod_ProductInventory i join Prod_Product p on p.ProductID=i.ProductID where i.ShopID=1 order by 1")).ToArray()
+                    aResult = SystemJobTests.Rows(oApp, "select h.OrderNumber, d.ProductCode, cast(d.QtyOrdered as integer) from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by h.OrderNumber, d.ProductCode").
+                        Concat(SystemJobTests.Rows(oApp, "select cast(PayAmount as numeric(18,2)) from Purch_Vendor where VendorName='V1'")).
+                        Concat(SystemJobTests.Rows(oApp, "select p.ProductCode, cast(i.Quantity as integer) from Prod_ProductInventory i join Prod_Product p on p.ProductID=i.ProductID where i.ShopID=1 order by 1")).ToArray()
                 End Sub, False)
         End Using
         aTexts = aSeen

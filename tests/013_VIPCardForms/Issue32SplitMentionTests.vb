@@ -49,7 +49,7 @@ Public Class Issue32SplitMentionTests
                         Else
                             CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberConsumeEx)(oJob)
                         End If
-                        Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberConsume")
+                        SystemJobTests.RunKey(oApp, oMain, "opMemberConsume")
                     Finally
                         oMain.ExitApp()
                     End Try
@@ -82,12 +82,12 @@ Public Class Issue32SplitMentionTests
                                     Sub(d)
                                         Dim tc As TabControl = CType(d.Controls.Find("TabControl1", True)(0), TabControl)
                                         tc.SelectedTab = tc.TabPages("tabPageMultiMention")
-                                        Dim ed As CtlTextEditor = Issue16SystemJobTests.Editor(d, "txtMentionType")
+                                        Dim ed As CtlTextEditor = SystemJobTests.Editor(d, "txtMentionType")
                                         Dim cb As ComboBox = CType(ed.GetChildAtPoint(New Point(ed.Width - 5, ed.Height \ 2), GetChildAtPointSkip.Invisible), ComboBox)
                                         For Each a As String() In {New String() {"洗", "固定金额", "2"}, New String() {"剪", "按比例(%)", "5"}}
-                                            Issue16SystemJobTests.Editor(d, "txtMentionName").EditorValue = a(0)
+                                            SystemJobTests.Editor(d, "txtMentionName").EditorValue = a(0)
                                             cb.SelectedIndex = cb.FindStringExact(a(1))
-                                            Issue16SystemJobTests.Editor(d, "txtMentionValue").EditorValue = a(2)
+                                            SystemJobTests.Editor(d, "txtMentionValue").EditorValue = a(2)
                                             CheckoutJobTests.Click(d, "btnAddProductMention")
                                         Next
                                         ProductGiftAndWorkerJobTests.Save(d)
@@ -96,8 +96,8 @@ Public Class Issue32SplitMentionTests
                                     End Sub,
                                     Sub() MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "pdModify"))
                             End Sub,
-                            Sub() Issue16SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
-                        aRows = Issue16SystemJobTests.Rows(oApp, "select MentionName, MentionType, MentionValue from Prod_ProductMention where DeleteFlag=0 order by LineNumber")
+                            Sub() SystemJobTests.RunKey(oApp, oMain, "pdProductList"))
+                        aRows = SystemJobTests.Rows(oApp, "select MentionName, MentionType, MentionValue from Prod_ProductMention where DeleteFlag=0 order by LineNumber")
                     Finally
                         oMain.ExitApp()
                     End Try

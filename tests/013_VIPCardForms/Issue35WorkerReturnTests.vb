@@ -12,13 +12,13 @@ Public Class Issue35WorkerReturnTests
     <Fact>
     Public Sub MentionChart_AReturnCountsAgainstItsWorkers()
         Dim aTexts As String() = Nothing, aBars As String() = Nothing
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 SaleAndReturn(oApp, oMain)
-                Issue16SystemJobTests.RunKey(oApp, oMain, "rptWorkerReport")
-                Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionReportDlg)(
+                SystemJobTests.RunKey(oApp, oMain, "rptWorkerReport")
+                SystemJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionReportDlg)(
                     Sub(f)
-                        Issue16SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(
+                        SystemJobTests.WhenShown(Of VIPCardForms.frmCommonDrawPrint)(
                             Sub(p)
                                 Dim l As New List(Of RptShapeBase)
                                 PurchaseAndStockJobTests.Ctl(Of lbDrawEngine.NetPageCtl)(p, "PageCtl").ActivePage.ListAllShapes(l)
@@ -48,7 +48,7 @@ Public Class Issue35WorkerReturnTests
                 CheckoutJobTests.Click(f, "btnCheckOut")
                 f.Close()
             End Sub)
-        Issue16SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
+        SystemJobTests.RunKey(oApp, oMain, "opPosConsume")
         CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
             Sub(f)
                 CheckoutJobTests.ReadCard(f, "C01")
@@ -62,6 +62,6 @@ Public Class Issue35WorkerReturnTests
                 CheckoutJobTests.Click(f, "btnCheckOut")
                 f.Close()
             End Sub)
-        Issue16SystemJobTests.RunKey(oApp, oMain, "opMemberRejected")
+        SystemJobTests.RunKey(oApp, oMain, "opMemberRejected")
     End Sub
 End Class

@@ -10,7 +10,7 @@ Public Class Issue38BobiReturnTests
     <Fact>
     Public Sub BobiEnquiry_AReturnCountsNegative()
         Dim aRows As New List(Of String)
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 Issue35WorkerReturnTests.SaleAndReturn(oApp, oMain)
                 For Each e As CCalcBobiEnquiry.lbeGroupByOption In {CCalcBobiEnquiry.lbeGroupByOption.SalesOrder, CCalcBobiEnquiry.lbeGroupByOption.SalesWorker, CCalcBobiEnquiry.lbeGroupByOption.Product}

@@ -26,14 +26,14 @@ Public Class Issue43MentionAndRightsTests
                 Next
                 Dim oMain As VIPCardForms.frmMainExtend = StartTests.ShowMain(oLogin, oApp)
                 Try
-                    Issue16SystemJobTests.RunKey(oApp, oMain, "InvCheckOut")
+                    SystemJobTests.RunKey(oApp, oMain, "InvCheckOut")
                     Dim f As Form = oMain.GetDockForm("frmInvCheckOut")
                     Dim g As beldeLio.NetGrid = CheckoutJobTests.Grid(f, "grdDetail")
                     Dim fShown As Func(Of String) = Function() String.Join(",", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)("ProductCode").Value & "=" & Val(g.Rows(i)("Quantity").Value & "")))
                     CType(f.Controls.Find("rdo3", True)(0), RadioButton).Checked = True
                     Application.DoEvents()
                     sBefore = fShown()
-                    Dim ed As CtlTextEditor = Issue16SystemJobTests.Editor(f, "txtShopID")
+                    Dim ed As CtlTextEditor = SystemJobTests.Editor(f, "txtShopID")
                     ed.SetEditorSelectedIndex(CType(ed.EditingControl, ComboBox).FindStringExact("分店"))
                     Application.DoEvents()
                     sAfter = fShown()

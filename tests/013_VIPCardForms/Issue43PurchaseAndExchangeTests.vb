@@ -101,7 +101,7 @@ Public Class Issue43PurchaseAndExchangeTests
     ''' </summary>
     Private Shared Function F3AfterCheckOut(Of T As Form)(ByVal sKey As String, ByVal sBox As String, ByVal sColumn As String) As String
         Dim sResult As String = ""
-        Dim oError As Exception = Issue16SystemJobTests.RunJob(
+        Dim oError As Exception = SystemJobTests.RunJob(
             Sub(oApp, oMain)
                 Dim oMember As CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "C01", 100, 1000)
                 oApp.DB.ExecSql("update Sys_CoreParameter set ParamValue='1' where ParamName='结帐后是否设置为停用状态'")
@@ -109,7 +109,7 @@ Public Class Issue43PurchaseAndExchangeTests
                 CheckoutJobTests.WhenShown(Of T)(
                     Sub(f)
                         CheckoutJobTests.ReadCard(f, "C01")
-                        Issue16SystemJobTests.Editor(f, sBox).EditorValue = If(sColumn = "StoredValueAmount", "20", "200")
+                        SystemJobTests.Editor(f, sBox).EditorValue = If(sColumn = "StoredValueAmount", "20", "200")
                         CheckoutJobTests.Click(f, "btnCheckOut")
                         f.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Keys.F3)})
                         Application.DoEvents()
@@ -117,7 +117,7 @@ Public Class Issue43PurchaseAndExchangeTests
                             "," & CheckoutJobTests.Scalar(oApp, "select count(*) from Sales_OrderHeader")
                         f.Close()
                     End Sub)
-                Issue16SystemJobTests.RunKey(oApp, oMain, sKey)
+                SystemJobTests.RunKey(oApp, oMain, sKey)
             End Sub)
         Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
         Return sResult

@@ -11,7 +11,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' Issue 16: the system, user and data jobs and the start screens, each run from the logged-on main
 ''' window as the menu runs it (StartTests.RunMain / ShowMain), message boxes answered OK.
 ''' </summary>
-Public Class Issue16SystemJobTests
+Public Class SystemJobTests
     ''' <summary>Logs admin on, shows the main window, runs oJob on it, exits; returns the error met.</summary>
     Friend Shared Function RunJob(ByVal oJob As Action(Of TVIPCardApplication, VIPCardForms.frmMainExtend), Optional ByRef aTexts As String() = Nothing, Optional ByVal eAnswer As DialogResult = DialogResult.OK) As Exception
         Using oAnswerer As New MsgBoxAnswerer(eAnswer)
