@@ -7,7 +7,7 @@ Imports lbDataAccessHelper.lbnUtilities.Security
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>Issue #19 items 4 and 5: number cells and button cells, each from its menu key in the logged-on main window.</summary>
-Public Class Issue19CellTests
+Public Class NumberAndButtonCellTests
     ''' <summary>opMemberRejected (item 4): an unknown card refused, then the order's 购买金额 shows 60.00 and 12.50, not 0.00.</summary>
     <Fact>
     Public Sub MemberRejected_AmountsShowTheirNumbers()
