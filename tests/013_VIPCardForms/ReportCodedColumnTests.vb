@@ -7,7 +7,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' shops 总店 / 分店, members 甲 C001 / 乙 C002 / 丙 C003, orders, points, two purchase orders); the cells read as
 ''' the grid paints them, the Excel file and the print preview as written.
 ''' </summary>
-Public Class Issue19CodedColumnTests
+Public Class ReportCodedColumnTests
     ''' <summary>The column's cells as the grid paints them.</summary>
     Private Shared Function Col(ByVal f As Form, ByVal sGrid As String, ByVal sColumn As String) As String()
         Dim g As NetGrid = ReportJobTests.Ctl(Of NetGrid)(f, sGrid)
