@@ -32,7 +32,7 @@ Public Class Issue29ReportAndPurchaseTests
                 SystemJobTests.RunKey(oApp, oMain, "pdProductList")
                 Dim oList As Form = oMain.GetDockForm("frmProductList")
                 Dim g As beldeLio.NetGrid = PurchaseAndStockJobTests.Ctl(Of beldeLio.NetGrid)(oList, "grd")
-                Issue19RowActionTests.Tick(g, 0) : Issue19RowActionTests.Tick(g, 1)
+                RowActionTests.Tick(g, 0) : RowActionTests.Tick(g, 1)
                 For nTime As Integer = 1 To 2
                     SystemJobTests.WhenShown(Of VIPCardForms.frmProdSalesTotalByMonthEnquiry)(
                         Sub(f)

@@ -9,7 +9,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' products under their categories, and clearing a date range with its last day; each job run from its menu
 ''' key in the logged-on main window.
 ''' </summary>
-Public Class Issue19RowActionTests
+Public Class RowActionTests
     ''' <summary>memMemberList: A001 and A002 ticked and 停用; 赠送积分 (an empty amount refused) to the ticked A002; with nothing ticked, 启用 the current A001.</summary>
     <Fact>
     Public Sub MemberList_TickedRowsDisabled_ScoreGivenToTicked_CurrentRowEnabled()
