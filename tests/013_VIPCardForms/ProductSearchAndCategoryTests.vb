@@ -5,7 +5,7 @@ Imports VIPCardLibrary
 ''' Issue 20's product and position jobs (items 1, 2, 3, 8) run from the logged-on main window by their
 ''' menu keys, with two products on the fresh database; the forms' own buttons.
 ''' </summary>
-Public Class Issue20ProductTests
+Public Class ProductSearchAndCategoryTests
     ''' <summary>Logs on, adds two products (P1 可乐, P2 雪碧 in category 1), runs the menu key and, once its window of type sForm shows, oAct on it; returns the exception met.</summary>
     Private Shared Function RunJob(ByVal sKey As String, ByVal sForm As String, ByVal oAct As Action(Of Form, TVIPCardApplication), ParamArray ByVal aSql As String()) As Exception
         Return StartTests.RunMain(
