@@ -97,7 +97,7 @@ Public Class Issue24UserTests
                 SystemJobTests.RunKey(oApp, oMain, "urUserGroupList")
                 aSaved = SystemJobTests.Rows(oApp, "select GroupName, NavigateIDList from HR_UGroup order by GroupID")
                 oApp.DB.ExecSql("insert into HR_User (UserID, RegisterID, ShopID, WorkerNo, Name, Password, GroupID, OpShopID) select 2, 1, 1, 'c1', '收银员甲', 'pw', GroupID, 1 from HR_UGroup where GroupName = '收银员'")
-                Issue20UserTests.HandOverToCashier(oApp, oMain)
+                GroupRightsAndShiftTests.HandOverToCashier(oApp, oMain)
                 Dim oNav As VIPCardForms.frmNavigate_Read = Application.OpenForms.OfType(Of VIPCardForms.frmNavigate_Read)().First()
                 Dim oShapes As RptShapeList = CType(oNav.Controls.Find("UmlAllNavigates", True)(0), NetPageCtl).ActivePage.ShapeList
                 sPages = String.Join(",", Enumerable.Range(0, oShapes.Count).Select(Function(i) oShapes(i)).OfType(Of RptImageButton)().Select(Function(b) b.Name))

@@ -10,7 +10,7 @@ Imports lbDrawEngine.dorteVel.Shapes
 ''' Issue 20 (users and groups, shift handover, first-use notice): each job run from the logged-on main
 ''' window as the menu runs it (StartTests.RunMain / ShowMain), message boxes answered OK.
 ''' </summary>
-Public Class Issue20UserTests
+Public Class GroupRightsAndShiftTests
     ''' <summary>A cashier group (GroupID 2) seeing navigation page 1 with the given rights, and its user c1 (password pw).</summary>
     Private Shared Sub AddCashier(ByVal oApp As TVIPCardApplication, ByVal aRights As Integer())
         oApp.DB.ExecSql("insert into HR_UGroup (GroupID, RegisterID, ShopID, GroupName, NavigateIDList) values (2, 1, 1, '收银员', '1')")
