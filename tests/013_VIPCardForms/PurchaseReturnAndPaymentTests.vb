@@ -8,7 +8,7 @@ Imports VIPCardLibrary
 ''' logged-on main window (as StartTests gets there) with two products P01, P02 (purchase price 2.85) and
 ''' vendors V1, V2; the dialogs are driven through their own buttons, message boxes answered.
 ''' </summary>
-Public Class Issue21PurchaseTests
+Public Class PurchaseReturnAndPaymentTests
 
     ''' <summary>Issue14's job runner (without its second shop) and dialog driver.</summary>
     Private ReadOnly m_Jobs As New PurchaseAndStockJobTests
