@@ -7,7 +7,7 @@ Imports lbDrawEngine.dorteVel.Shapes
 ''' Issue 24 (first-use notice): run from the logged-on main window as the menu runs it
 ''' (SystemJobTests.RunJob / RunKey).
 ''' </summary>
-Public Class Issue24FirstUseTests
+Public Class FirstUseNoticeTests
     ''' <summary>
     ''' 首次使用向导 with a second step (no page drawn yet): both steps are drawn as buttons in the list
     ''' on the left, and a click on a button opens that step's page.
