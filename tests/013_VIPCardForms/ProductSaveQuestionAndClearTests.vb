@@ -5,7 +5,7 @@ Imports VIPCardLibrary
 ''' Issue 24 items 4 and 5, run from the logged-on main window by their menu keys (SystemJobTests.RunJob,
 ''' message boxes answered Yes): the product window's save question, and 清除过期数据's 历史销售记录.
 ''' </summary>
-Public Class Issue24ProductAndClearTests
+Public Class ProductSaveQuestionAndClearTests
     ''' <summary>
     ''' pdProductList 修改: P2 saved with a new name (an empty name refused first) closes without the question
     ''' and is saved once; then P1 closed unchanged is not asked about; P1 closed with a name typed is asked
