@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' the logged-on main window with Issue14's products P01, P02 (purchase price 2.85) and vendors; message boxes
 ''' answered Yes, the print option taken with OK and the preview read as text.
 ''' </summary>
-Public Class Issue24PurchaseSlipTests
+Public Class PurchaseSlipTests
 
     Private ReadOnly m_Jobs As New PurchaseAndStockJobTests
 
