@@ -8,7 +8,7 @@ Imports lbDrawEngine.dorteVel.Shapes
 ''' Issue 24 items 1, 2 and issue 25 item 2 (the user and group lists): each job run from the logged-on main window
 ''' as the menu runs it (SystemJobTests.RunJob / RunKey), message boxes answered OK.
 ''' </summary>
-Public Class Issue24UserTests
+Public Class UserAndGroupListTests
     ''' <summary>Types into the box as a user can: only when it is enabled.</summary>
     Private Shared Sub Type(ByVal f As Form, ByVal sName As String, ByVal sValue As String)
         Dim e As CtlTextEditor = SystemJobTests.Editor(f, sName)
