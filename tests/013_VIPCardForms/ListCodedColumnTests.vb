@@ -7,7 +7,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' Issue 25 items 1 and 2: coded columns by name, run from the logged-on main window on the reports' data
 ''' (ReportJobTests.MakeData) with two workers 小王 and 小李; cells read as the grid paints them, and the print preview.
 ''' </summary>
-Public Class Issue25ListNameTests
+Public Class ListCodedColumnTests
     ''' <summary>Per row, the named columns' cells as painted, joined by ",".</summary>
     Private Shared Function Painted(ByVal g As NetGrid, ByVal ParamArray aColumns() As String) As String()
         Return Enumerable.Range(0, g.Rows.Count).Select(Function(r) String.Join(",", aColumns.Select(Function(c) g.CellFormatedText(r, g.Columns.IndexOf(c))))).ToArray()
