@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' Issue 25: the report forms' 打印 (Printing.RptGridPrint), run from the logged-on main window on the reports' data
 ''' (ReportJobTests); the print preview read as its text file holds it.
 ''' </summary>
-Public Class Issue25PrintTests
+Public Class ReportPrintTests
     ''' <summary>
     ''' Item 5: frmConsumeReport's first tab (23 columns, all shops) with a long cash amount: 打印 prints the cards,
     ''' grades and amount whole, and the order numbers, wider than their 90-pixel column, whole too, on a paper as wide
