@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>Issue #28 items 5 and 6: the member list's 赠送次数 and the auto tasks' 立即执行, each from its menu key in the logged-on main window.</summary>
-Public Class Issue28BatchAndAutoTaskTests
+Public Class SendCountAndExecuteAllTests
     ''' <summary>
     ''' memMemberList 赠送次数 (item 5): A001 (holding 1 × S01) and A002 ticked; an item left empty refused, then 2 × S01
     ''' for 3 months and 5 × S02 for ever given to both (A003 not ticked), each recorded as 赠送次数 (105).
