@@ -19,9 +19,9 @@ Public Class Issue32SplitMentionTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = StartTests.RunMain(
                 Sub(oLogin, oApp)
-                    Dim oMain As VIPCardForms.frmMainExtend = Issue28CheckoutWorkerTests.LogOnWithMultiMention(oLogin, oApp)
+                    Dim oMain As VIPCardForms.frmMainExtend = CheckoutWorkerTests.LogOnWithMultiMention(oLogin, oApp)
                     Try
-                        Issue28CheckoutWorkerTests.MakeData(oApp)
+                        CheckoutWorkerTests.MakeData(oApp)
                         oApp.DB.ExecSql("update Prod_Product set SalePrice=30 where ProductCode='P01'")
                         oApp.DB.ExecSql("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionName, MentionType, MentionValue) select 1, ProductID, 1, '洗', 0, 10 from Prod_Product where ProductCode='P01'")
                         oApp.DB.ExecSql("insert into Prod_ProductMention (MentionID, ProductID, LineNumber, MentionName, MentionType, MentionValue) select 2, ProductID, 2, '剪', 0, 5 from Prod_Product where ProductCode='P01'")
@@ -29,19 +29,19 @@ Public Class Issue32SplitMentionTests
                         oApp.CoreParameter.Refresh()
                         Dim oJob As Action(Of Form) =
                             Sub(f)
-                                Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "NONE", "P01", "P02")
+                                Dim g As NetGrid = CheckoutWorkerTests.TypeLines(f, "NONE", "P01", "P02")
                                 CheckoutJobTests.WhenShown(Of VIPCardForms.frmWorkerMentionDetail)(
                                     Sub(m)
                                         Dim gm As NetGrid = CheckoutJobTests.Grid(m, "grd")
-                                        Issue28CheckoutWorkerTests.ClickCell(gm, 0, "GetSalesWorkerID") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
-                                        Issue28CheckoutWorkerTests.ClickCell(gm, 1, "GetSalesWorkerID") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
+                                        CheckoutWorkerTests.ClickCell(gm, 0, "GetSalesWorkerID") : CheckoutWorkerTests.ChooseWorker("小王")
+                                        CheckoutWorkerTests.ClickCell(gm, 1, "GetSalesWorkerID") : CheckoutWorkerTests.ChooseWorker("小李")
                                         CheckoutJobTests.Click(m, "btnOK")
                                     End Sub)
-                                Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn")
+                                CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn")
                                 sShown = g.CellFormatedText(0, g.Columns.IndexOf("MentionMoney"))
                                 CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
                                 CheckoutJobTests.Click(f, "btnCheckOut")
-                                sBooked = Issue28CheckoutWorkerTests.Booked(oApp)
+                                sBooked = CheckoutWorkerTests.Booked(oApp)
                                 f.Close()
                             End Sub
                         If nCheckOutFormOption = 0 Then
@@ -71,7 +71,7 @@ Public Class Issue32SplitMentionTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = StartTests.RunMain(
                 Sub(oLogin, oApp)
-                    Dim oMain As VIPCardForms.frmMainExtend = Issue28CheckoutWorkerTests.LogOnWithMultiMention(oLogin, oApp)
+                    Dim oMain As VIPCardForms.frmMainExtend = CheckoutWorkerTests.LogOnWithMultiMention(oLogin, oApp)
                     Try
                         CheckoutJobTests.NewProduct(oApp, "P01", 30)
                         ProductGiftAndWorkerJobTests.OnWindow("frmProductList",

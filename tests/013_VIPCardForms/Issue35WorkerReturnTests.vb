@@ -38,12 +38,12 @@ Public Class Issue35WorkerReturnTests
 
     ''' <summary>opPosConsume for C01: P01 × 2 served by 小李, P02 by 小王; opMemberRejected: 退货 with nothing ticked refused, then one P01 and the whole P02 returned.</summary>
     Friend Shared Sub SaleAndReturn(ByVal oApp As TVIPCardApplication, ByVal oMain As VIPCardForms.frmMainExtend)
-        Issue28CheckoutWorkerTests.MakeData(oApp)
+        CheckoutWorkerTests.MakeData(oApp)
         CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
             Sub(f)
-                Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "P01", "P01", "P02")
-                Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
-                Issue28CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
+                Dim g As NetGrid = CheckoutWorkerTests.TypeLines(f, "P01", "P01", "P02")
+                CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : CheckoutWorkerTests.ChooseWorker("小李")
+                CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : CheckoutWorkerTests.ChooseWorker("小王")
                 CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
                 CheckoutJobTests.Click(f, "btnCheckOut")
                 f.Close()

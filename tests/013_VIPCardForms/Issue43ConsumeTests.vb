@@ -11,10 +11,10 @@ Public Class Issue43ConsumeTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = CheckoutJobTests.RunJob("opMemberConsume",
                 Sub(oApp)
-                    Issue28CheckoutWorkerTests.MakeData(oApp)
+                    CheckoutWorkerTests.MakeData(oApp)
                     CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberConsume)(
                         Sub(f)
-                            Issue28CheckoutWorkerTests.TypeLines(f, "P01").Rows(0)("QtyOrdered").Value = 2.5
+                            CheckoutWorkerTests.TypeLines(f, "P01").Rows(0)("QtyOrdered").Value = 2.5
                             ParkAndTakeUp(f)
                             dQty = CheckoutJobTests.Grid(f, "grdDetail").Columns("QtyOrdered").CalcTotalVal()
                             f.Close()

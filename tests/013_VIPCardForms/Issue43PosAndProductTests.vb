@@ -14,10 +14,10 @@ Public Class Issue43PosAndProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = CheckoutJobTests.RunJob("opPosConsume",
                 Sub(oApp)
-                    Issue28CheckoutWorkerTests.MakeData(oApp)
+                    CheckoutWorkerTests.MakeData(oApp)
                     CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                         Sub(f)
-                            Issue28CheckoutWorkerTests.TypeLines(f, "P01")
+                            CheckoutWorkerTests.TypeLines(f, "P01")
                             CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
                             CheckoutJobTests.Click(f, "btnCheckOut")
                             CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(
@@ -48,16 +48,16 @@ Public Class Issue43PosAndProductTests
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = CheckoutJobTests.RunJob("opPosConsume",
                 Sub(oApp)
-                    Issue28CheckoutWorkerTests.MakeData(oApp)
+                    CheckoutWorkerTests.MakeData(oApp)
                     CheckoutJobTests.WhenShown(Of VIPCardForms.frmPosConsume)(
                         Sub(f)
-                            Dim g As NetGrid = Issue28CheckoutWorkerTests.TypeLines(f, "P01", "P02")
-                            Issue28CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小王")
-                            Issue28CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : Issue28CheckoutWorkerTests.ChooseWorker("小李")
+                            Dim g As NetGrid = CheckoutWorkerTests.TypeLines(f, "P01", "P02")
+                            CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : CheckoutWorkerTests.ChooseWorker("小王")
+                            CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : CheckoutWorkerTests.ChooseWorker("小李")
                             Issue43ConsumeTests.ParkAndTakeUp(f)
                             CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
                             CheckoutJobTests.Click(f, "btnCheckOut")
-                            sBooked = Issue28CheckoutWorkerTests.Booked(oApp)
+                            sBooked = CheckoutWorkerTests.Booked(oApp)
                             f.Close()
                         End Sub)
                 End Sub)

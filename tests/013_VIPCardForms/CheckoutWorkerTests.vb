@@ -9,7 +9,7 @@ Imports FirebirdSql.Data.FirebirdClient
 ''' Issue 28 items 1 and 2: the 服务员 chosen on a checkout line (the line's "..." then 选择), run from the logged-on
 ''' main window with member C01, goods P01 (10) and P02 (20), the sales workers 小王 and 小李 and a 10 % commission rule.
 ''' </summary>
-Public Class Issue28CheckoutWorkerTests
+Public Class CheckoutWorkerTests
     Friend Shared Sub MakeData(ByVal oApp As TVIPCardApplication)
         CheckoutJobTests.NewMember(oApp, "C01", 100, 0)
         CheckoutJobTests.NewProduct(oApp, "P01", 10) : CheckoutJobTests.NewProduct(oApp, "P02", 20)
