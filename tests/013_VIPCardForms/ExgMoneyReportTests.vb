@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports beldeLio
 
 ''' <summary>Issue #28 item 4: 积分提现报告 (rptMemberExgMoneyRpt), run from the logged-on main window.</summary>
-Public Class Issue28ExgMoneyReportTests
+Public Class ExgMoneyReportTests
     ''' <summary>
     ''' Two points cashed out (too many points refused first), stored value cashed out once and a
     ''' 积分换储值, each from its menu key; the report lists only the cash payouts: the points ones on
