@@ -88,7 +88,7 @@ Public Class CheckoutWorkerTests
                         Sub(f)
                             Dim g As NetGrid = TypeLines(f, "NONE", "P01", "P02")
                             ClickCell(g, 0, "FindWorkerBtn") : ChooseWorker("小王")
-                            aPainted = Issue28WorkerNameTests.Painted(g, "ProductCode", "SalesWorkerID")
+                            aPainted = WorkerNameTests.Painted(g, "ProductCode", "SalesWorkerID")
                             ClickCell(g, 1, "FindWorkerBtn") : ChooseWorker("小李")
                             sLines = String.Join(";", Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i)("ProductCode").Value & "," & g.Rows(i)("SalesWorkerID").Value))
                             CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())

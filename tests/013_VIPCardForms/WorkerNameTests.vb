@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' Issue 28 item 3: workers by name, run from the logged-on main window on the reports' data (ReportJobTests.MakeData:
 ''' members C001 总店, C002 / C003 分店, orders); cells read as the grid paints them.
 ''' </summary>
-Public Class Issue28WorkerNameTests
+Public Class WorkerNameTests
     ''' <summary>Per row, the named columns' cells as painted, joined by ",".</summary>
     Friend Shared Function Painted(ByVal g As NetGrid, ByVal ParamArray aColumns() As String) As String()
         Return Enumerable.Range(0, g.Rows.Count).Select(Function(r) String.Join(",", aColumns.Select(Function(c) g.CellFormatedText(r, g.Columns.IndexOf(c))))).ToArray()
