@@ -7,7 +7,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' shipped template, the sheet is filled as a user fills it and imported; the database, the list after 刷新 and the
 ''' failed rows read.
 ''' </summary>
-Public Class Issue29ImportTests
+Public Class ImportTests
     ''' <summary>
     ''' Two new rows each (grade / category and unit by name) are stored with their keys and listed by name; a card number
     ''' or code stored already (A001, P1) and a name no item has (钻石卡, 乳品) are not imported and show among the failed rows.
