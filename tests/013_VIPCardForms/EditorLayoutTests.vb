@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' window (SystemJobTests.RunJob): the 60 px 提成方式 list of the mention windows and the
 ''' caption of ssScoreDicount's 与总店相同 box.
 ''' </summary>
-Public Class Issue29MentionEditorTests
+Public Class EditorLayoutTests
     ''' <summary>wmMentionSetup, 售卡提成 window: 提成方式 is picked where its box is painted; after a rule without member grade is refused, a rule by amount is saved as such.</summary>
     <Fact>
     Public Sub SaleCardMention_MentionTypeChosenAndSavedByAmount()
