@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnUtilities.Security
 ''' Issue 29 items 2 and 4, run from the logged-on main window by their menu keys: a timed item's 计费规则
 ''' in the product window (多人提成 on), and the time frames' list of 时段设置 (from 套餐设置).
 ''' </summary>
-Public Class Issue29ProductRuleTests
+Public Class TimedItemRuleTests
     ''' <summary>The painted texts of the grid's column, row by row.</summary>
     Private Shared Function Painted(ByVal g As beldeLio.NetGrid, ByVal ParamArray aColumns As String()) As String()
         Return Enumerable.Range(0, g.Rows.Count).Select(Function(r) String.Join(",", aColumns.Select(Function(c) g.CellFormatedText(r, g.Columns.IndexOf(c))))).ToArray()
