@@ -7,7 +7,7 @@ Imports lbDrawEngine.dorteVel.Shapes
 ''' Issue 29, items 5 and 6: the product list's 潜在会员按月销售统计 and the purchase (purchAddNew) and return
 ''' (purchRejected) forms after 继续新增, each run from the logged-on main window.
 ''' </summary>
-Public Class Issue29ReportAndPurchaseTests
+Public Class ModalReportAndContinueTests
 
     ''' <summary>
     ''' Item 5: of this month's sales of P1 and P2 (both ticked in the list), three by customers who are no members
