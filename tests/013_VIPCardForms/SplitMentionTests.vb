@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' Issue 32 item 2: a 多人提成 line's 提成 is the sum of its steps, in both member checkouts (opMemberConsume opens
 ''' frmMemberConsume, or frmMemberConsumeEx when XF_CheckOutFormOption is 两路服务员账目明细).
 ''' </summary>
-Public Class Issue32SplitMentionTests
+Public Class SplitMentionTests
     ''' <summary>
     ''' P01 at 30 with the steps 洗 10 % and 剪 5 %, P02 without steps; an unknown code refused; P01's "..." splits
     ''' 洗 → 小王 and 剪 → 小李, 确定: the line shows 提成 4.50 (3.00 + 1.50) and is booked with it.
