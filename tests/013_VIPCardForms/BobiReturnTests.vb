@@ -2,7 +2,7 @@ Imports VIPCardLibrary.Sales
 Imports VIPCardLibrary.Sales.Order
 
 ''' <summary>Issue 38: a return taken off the 拨比 enquiry's sales and commission, as frmBobiReport builds it (header table without order type).</summary>
-Public Class Issue38BobiReturnTests
+Public Class BobiReturnTests
     ''' <summary>
     ''' The sale and return of WorkerReportReturnTests.SaleAndReturn (P01 × 2 小李, P02 小王; one P01 and the whole P02
     ''' returned) at 10 % commission: 按单据 +40/+4 and −30/−3, 按员工 小李 10/1 and 小王 0/0, 按商品 品P01 10/1 and 品P02 0/0.
