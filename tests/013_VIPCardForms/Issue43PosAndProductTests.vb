@@ -54,7 +54,7 @@ Public Class Issue43PosAndProductTests
                             Dim g As NetGrid = CheckoutWorkerTests.TypeLines(f, "P01", "P02")
                             CheckoutWorkerTests.ClickCell(g, 0, "FindWorkerBtn") : CheckoutWorkerTests.ChooseWorker("小王")
                             CheckoutWorkerTests.ClickCell(g, 1, "FindWorkerBtn") : CheckoutWorkerTests.ChooseWorker("小李")
-                            Issue43ConsumeTests.ParkAndTakeUp(f)
+                            ParkedOrderQuantityTests.ParkAndTakeUp(f)
                             CheckoutJobTests.WhenShown(Of VIPCardForms.frmTermsPayment)(Sub(d) CType(d.AcceptButton, Button).PerformClick())
                             CheckoutJobTests.Click(f, "btnCheckOut")
                             sBooked = CheckoutWorkerTests.Booked(oApp)

@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>Issue #43 (group G3): mends of the consumption forms, run from the logged-on main window.</summary>
-Public Class Issue43ConsumeTests
+Public Class ParkedOrderQuantityTests
     ''' <summary>opMemberConsume: a line of 2.5 × P01 parked and taken up again keeps 2.5, not a rounded 2.</summary>
     <Fact>
     Public Sub MemberConsume_TakenUpOrderKeepsAFractionalQuantity()
