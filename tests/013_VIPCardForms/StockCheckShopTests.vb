@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' Issue 43, group G2: the gravest faults of the mends reviewed, each run from the logged-on main
 ''' window as the menu runs it.
 ''' </summary>
-Public Class Issue43MentionAndRightsTests
+Public Class StockCheckShopTests
     ''' <summary>InvCheckOut (库存盘点), 有库存 ticked: after the shop is changed, the grid lists every product in stock in the shop picked (its filter and count, not those of the shop before).</summary>
     <Fact>
     Public Sub InvCheckOut_ShopChangedListsThatShopsStock()
