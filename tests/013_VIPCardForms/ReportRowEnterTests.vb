@@ -5,7 +5,7 @@ Imports beldeLio
 ''' Issue 43 (group G5): order and navigation faults, run from the logged-on main window on the reports' data
 ''' (ReportJobTests.MakeData).
 ''' </summary>
-Public Class Issue43OrderAndNavigateTests
+Public Class ReportRowEnterTests
     ''' <summary>frmMemberReport 过期会员 (a grid with no OrderID column): Enter on its row opens nothing and throws nothing.</summary>
     <Fact>
     Public Sub MemberReport_EnterOnAMemberRow_DoesNotThrow()
