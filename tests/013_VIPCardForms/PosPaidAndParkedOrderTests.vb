@@ -5,7 +5,7 @@ Imports beldeLio
 ''' Issue 43, group G6: faults of the POS consumption window run from the logged-on main window with member C01 (100
 ''' stored value), goods P01 (10) and P02 (20), the sales workers 小王 and 小李 and a 10 % commission rule.
 ''' </summary>
-Public Class Issue43PosAndProductTests
+Public Class PosPaidAndParkedOrderTests
     ''' <summary>opPosConsume: P01 paid by checkout; F7 on the paid order shown read-only opens no second payment (which
     ''' would book the order again, refused by the database).</summary>
     <Fact>
