@@ -2,7 +2,7 @@ Imports System.Linq
 Imports VIPCardLibrary
 
 ''' <summary>Issue 43 (group G1): mends whose fault a run shows in stored data, run from the logged-on main window.</summary>
-Public Class Issue43ReportAndDataTests
+Public Class ProductClearTests
     ''' <summary>
     ''' 清除过期数据, 清除产品数据: with a product extension table (Prod_ProductExpand) the product's extension row
     ''' goes with the product, so a product made after the clear (its ID counted from 1 again) gets none of it.
