@@ -2,7 +2,7 @@ Imports VIPCardLibrary
 Imports VIPCardLibrary.Sales
 
 ''' <summary>Issue #43 (group G8): jobs run from their menu key in the logged-on main window.</summary>
-Public Class Issue43SystemAndIconTests
+Public Class RefundCashAndCardPartTests
     ''' <summary>
     ''' opMemberRejected: of an order of 2 × P01 and 1 × P02 paid from the card (100 - 40), 1 × P01 (10) returned as 现金
     ''' with 6 typed (or -6): the order books 6 cash and 4 to the card, and the card gets 4.
