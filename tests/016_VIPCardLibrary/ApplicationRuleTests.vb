@@ -7,7 +7,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 ''' The application object's rules the forms rest on (area core2), on a fresh database from the
 ''' shipped script, logged on as the seeded administrator.
 ''' </summary>
-Public Class Core2Tests
+Public Class ApplicationRuleTests
     Implements IDisposable
 
     Private ReadOnly m_DBFile As String
