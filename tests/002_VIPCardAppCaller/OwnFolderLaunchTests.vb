@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Linq
 
 ''' <summary>
-''' Issue 16: the programs the caller (002) and smAutoUpgrade start run from their own folder under
+''' The programs the caller (002) and smAutoUpgrade start run from their own folder under
 ''' Mono (the path joined by the platform), instead of crashing at once for want of their libraries.
 ''' </summary>
 Public Class OwnFolderLaunchTests

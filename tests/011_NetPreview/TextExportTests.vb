@@ -2,7 +2,7 @@ Imports System.Data
 Imports NetPreview
 Imports NetPreview.lbnReport
 
-''' <summary>Issue 16: the text export of a report keeps each cell whole and its captions apart.</summary>
+''' <summary>The text export of a report keeps each cell whole and its captions apart.</summary>
 Public Class TextExportTests
     <Fact>
     Public Sub TextExport_KeepsCellsWholeAndCaptionsApart()
