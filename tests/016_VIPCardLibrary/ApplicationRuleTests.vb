@@ -4,7 +4,7 @@ Imports VIPCardLibrary.lbnImport
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' The application object's rules the forms rest on (area core2), on a fresh database from the
+''' The application object's rules the forms rest on, on a fresh database from the
 ''' shipped script, logged on as the seeded administrator.
 ''' </summary>
 Public Class ApplicationRuleTests
