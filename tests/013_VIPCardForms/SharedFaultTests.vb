@@ -5,7 +5,7 @@ Imports lbDataAccessHelper.lbnUserRight
 Imports lbDataAccessHelper.lbnUtilities.Security
 
 ''' <summary>
-''' The shared faults of issue #10 (items 3, 4, 8, 10, 11), each through the menu keys of the
+''' Faults shared by the forms, each through the menu keys of the
 ''' logged-on main window as StartTests gets there, on rows written by the library's own writers.
 ''' </summary>
 Public Class SharedFaultTests
@@ -68,7 +68,7 @@ Public Class SharedFaultTests
         End Using
     End Function
 
-    ''' <summary>Grades, gifts, users and shops go into the trees of their lists (item 4).</summary>
+    ''' <summary>Grades, gifts, users and shops go into the trees of their lists.</summary>
     <Fact>
     Public Sub RecordsGoIntoTheTreesOfTheirLists()
         Dim aGradeNodes As String() = Nothing, oGiftNode As TreeNode = Nothing, sUserParent As String = Nothing, sShopNode As String = Nothing, nShopRows As Integer
@@ -105,7 +105,7 @@ Public Class SharedFaultTests
         Assert.Equal(1, nShopRows)
     End Sub
 
-    ''' <summary>A key column is painted once with its name, by the form's own CellFormatting (item 3).</summary>
+    ''' <summary>A key column is painted once with its name, by the form's own CellFormatting.</summary>
     <Fact>
     Public Sub KeyColumnsArePaintedWithTheirNames()
         Dim aShown As Object() = Nothing
@@ -122,7 +122,7 @@ Public Class SharedFaultTests
         Assert.Equal(New Object() {"总店", "普通会员"}, aShown)
     End Sub
 
-    ''' <summary>A normal member's info is open to edits; an enabled product is offered for sale (item 8).</summary>
+    ''' <summary>A normal member's info is open to edits; an enabled product is offered for sale.</summary>
     <Fact>
     Public Sub NormalMemberAndEnabledProductAreServed()
         Dim sTitle As String = Nothing, bEnabled As Boolean, aProducts As String() = Nothing
@@ -143,7 +143,7 @@ Public Class SharedFaultTests
         Assert.Equal({"洗车"}, aProducts)
     End Sub
 
-    ''' <summary>The lists' tool bars hold their functions, granted to the administrators (item 10).</summary>
+    ''' <summary>The lists' tool bars hold their functions, granted to the administrators.</summary>
     <Fact>
     Public Sub ListsHaveTheirToolBarFunctions()
         Dim aMissing As New List(Of String), bProductModify As Boolean
@@ -172,7 +172,7 @@ Public Class SharedFaultTests
         Assert.True(bProductModify)
     End Sub
 
-    ''' <summary>The ID counters made by the logon name their key column, so smIDGenerator reads the real maximum (item 11).</summary>
+    ''' <summary>The ID counters made by the logon name their key column, so smIDGenerator reads the real maximum.</summary>
     <Fact>
     Public Sub IDGeneratorReadsTheLoginHistoryMaximum()
         Dim oActual As Object = Nothing
