@@ -1,7 +1,7 @@
 Imports VIPCardLibrary.Sales
 Imports VIPCardLibrary.Sales.Order
 
-''' <summary>Issue 38: a return taken off the 拨比 enquiry's sales and commission, as frmBobiReport builds it (header table without order type).</summary>
+''' <summary>A return taken off the 拨比 enquiry's sales and commission, as frmBobiReport builds it (header table without order type).</summary>
 Public Class BobiReturnTests
     ''' <summary>
     ''' The sale and return of WorkerReportReturnTests.SaleAndReturn (P01 × 2 小李, P02 小王; one P01 and the whole P02

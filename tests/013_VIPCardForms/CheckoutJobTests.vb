@@ -5,7 +5,7 @@ Imports VIPCardLibrary.Products
 Imports lbDataAccessHelper.lbnUtilities.Security
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Issue #13: checkout, stored value and score jobs, each run from its menu key in the logged-on main window.</summary>
+''' <summary>Checkout, stored value and score jobs, each run from its menu key in the logged-on main window.</summary>
 Public Class CheckoutJobTests
     ''' <summary>opPosConsume: two goods parked with a reason (an unknown code refused first), listed with their lines, taken up with the member and lines.</summary>
     <Fact>

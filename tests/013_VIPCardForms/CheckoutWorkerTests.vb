@@ -6,7 +6,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 Imports FirebirdSql.Data.FirebirdClient
 
 ''' <summary>
-''' Issue 28 items 1 and 2: the 服务员 chosen on a checkout line (the line's "..." then 选择), run from the logged-on
+''' The 服务员 chosen on a checkout line (the line's "..." then 选择), run from the logged-on
 ''' main window with member C01, goods P01 (10) and P02 (20), the sales workers 小王 and 小李 and a 10 % commission rule.
 ''' </summary>
 Public Class CheckoutWorkerTests
@@ -75,7 +75,7 @@ Public Class CheckoutWorkerTests
 
     ''' <summary>
     ''' opPosConsume: an unknown code refused; P01 served by 小王 (its "..." then 选择), painted by name while P02 without a
-    ''' worker is blank (#32 item 1); P02 then by 小李: the lines and the booked order carry them and their commission.
+    ''' worker is blank; P02 then by 小李: the lines and the booked order carry them and their commission.
     ''' </summary>
     <Fact>
     Public Sub PosConsume_TheChosenWorkerIsOnTheLineAndTheBookedOrder()

@@ -2,7 +2,7 @@ Imports System.Linq
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 29 items 3 and 7: editors that CtlTextEditor laid out wrongly, seen from the logged-on main
+''' Editors that CtlTextEditor laid out wrongly, seen from the logged-on main
 ''' window (SystemJobTests.RunJob): the 60 px 提成方式 list of the mention windows and the
 ''' caption of ssScoreDicount's 与总店相同 box.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Linq
 Imports VIPCardLibrary
 Imports beldeLio
 
-''' <summary>Issue #28 item 4: 积分提现报告 (rptMemberExgMoneyRpt), run from the logged-on main window.</summary>
+''' <summary>积分提现报告 (rptMemberExgMoneyRpt), run from the logged-on main window.</summary>
 Public Class ExgMoneyReportTests
     ''' <summary>
     ''' Two points cashed out (too many points refused first), stored value cashed out once and a

@@ -4,7 +4,7 @@ Imports lbDrawEngine.elriRel
 Imports lbDrawEngine.dorteVel.Shapes
 
 ''' <summary>
-''' Issue 24 (first-use notice): run from the logged-on main window as the menu runs it
+''' The first-use notice, run from the logged-on main window as the menu runs it
 ''' (SystemJobTests.RunJob / RunKey).
 ''' </summary>
 Public Class FirstUseNoticeTests

@@ -7,7 +7,7 @@ Imports lbDrawEngine
 Imports lbDrawEngine.dorteVel.Shapes
 
 ''' <summary>
-''' Issue 20 (users and groups, shift handover, first-use notice): each job run from the logged-on main
+''' Users and groups, shift handover, first-use notice: each job run from the logged-on main
 ''' window as the menu runs it (StartTests.RunMain / ShowMain), message boxes answered OK.
 ''' </summary>
 Public Class GroupRightsAndShiftTests

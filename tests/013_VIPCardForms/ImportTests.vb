@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 29 item 1: 导入 of memMemberList and pdProductList, run from the logged-on main window: 下载Excel模板 saves the
+''' 导入 of memMemberList and pdProductList, run from the logged-on main window: 下载Excel模板 saves the
 ''' shipped template, the sheet is filled as a user fills it and imported; the database, the list after 刷新 and the
 ''' failed rows read.
 ''' </summary>

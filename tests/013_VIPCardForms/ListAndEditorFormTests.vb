@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 Imports lbDataAccessHelper.lbnUtilities.Security
 
-''' <summary>Shared faults of issue #10 (lists, grids, editors), met through the forms as the logged-on main window opens them.</summary>
+''' <summary>Lists, grids and editors, met through the forms as the logged-on main window opens them.</summary>
 Public Class ListAndEditorFormTests
     ''' <summary>Logs on and opens the main window, then does oJob on it; returns the exception met.</summary>
     Private Shared Function RunLoggedOn(ByVal oJob As Action(Of VIPCardForms.frmMainExtend, TVIPCardApplication)) As Exception

@@ -4,7 +4,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 25 items 1 and 2: coded columns by name, run from the logged-on main window on the reports' data
+''' Coded columns by name, run from the logged-on main window on the reports' data
 ''' (ReportJobTests.MakeData) with two workers 小王 and 小李; cells read as the grid paints them, and the print preview.
 ''' </summary>
 Public Class ListCodedColumnTests

@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnUtilities.Security
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Issue #11: the members' and shops' jobs, each run from its menu key in the logged-on main window.</summary>
+''' <summary>The members' and shops' jobs, each run from its menu key in the logged-on main window.</summary>
 Public Class MemberAndShopJobTests
     ''' <summary>memAddMember on a grade with starting balances: saved with its card-sale order, 继续登记, a taken card refused, a second member saved.</summary>
     <Fact>

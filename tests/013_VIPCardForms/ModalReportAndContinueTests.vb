@@ -4,13 +4,13 @@ Imports lbDataAccessHelper.lbnDataAccess
 Imports lbDrawEngine.dorteVel.Shapes
 
 ''' <summary>
-''' Issue 29, items 5 and 6: the product list's 潜在会员按月销售统计 and the purchase (purchAddNew) and return
+''' The product list's 潜在会员按月销售统计 and the purchase (purchAddNew) and return
 ''' (purchRejected) forms after 继续新增, each run from the logged-on main window.
 ''' </summary>
 Public Class ModalReportAndContinueTests
 
     ''' <summary>
-    ''' Item 5: of this month's sales of P1 and P2 (both ticked in the list), three by customers who are no members
+    ''' Of this month's sales of P1 and P2 (both ticked in the list), three by customers who are no members
     ''' (P1 2 for 20 and 3 for 30, P2 4 for 40) and one by member C001 (P1 1 for 10), 潜在会员按月销售统计 charts the
     ''' non-members' P1 5 for 50 and P2 4 for 40 under 顾客类型： 散客. Closed as a user closes it, the report leaves
     ''' the windows its ShowDialog disabled usable, and shown again from the list its 查询 charts the same.
@@ -161,7 +161,7 @@ Public Class ModalReportAndContinueTests
     End Function
 
     ''' <summary>
-    ''' Item 6: after 继续新增 (single-PC version: the stopped state) 确定 books nothing more, and a code typed starts
+    ''' After 继续新增 (single-PC version: the stopped state) 确定 books nothing more, and a code typed starts
     ''' a new order: purchAddNew books P01 + P02 (owed 5.70 − 1) and then P02 alone (+ 2.85), purchRejected
     ''' returns P01 + P02 (owed −5.70 + 1 refunded) and then P02 alone (− 2.85); each order once.
     ''' </summary>

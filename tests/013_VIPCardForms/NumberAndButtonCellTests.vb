@@ -6,9 +6,9 @@ Imports VIPCardLibrary.Products
 Imports lbDataAccessHelper.lbnUtilities.Security
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Issue #19 items 4 and 5: number cells and button cells, each from its menu key in the logged-on main window.</summary>
+''' <summary>Number cells and button cells, each from its menu key in the logged-on main window.</summary>
 Public Class NumberAndButtonCellTests
-    ''' <summary>opMemberRejected (item 4): an unknown card refused, then the order's 购买金额 shows 60.00 and 12.50, not 0.00.</summary>
+    ''' <summary>opMemberRejected: an unknown card refused, then the order's 购买金额 shows 60.00 and 12.50, not 0.00.</summary>
     <Fact>
     Public Sub MemberRejected_AmountsShowTheirNumbers()
         Dim aShown As String() = Nothing
@@ -38,7 +38,7 @@ Public Class NumberAndButtonCellTests
     End Sub
 
     ''' <summary>
-    ''' sysAutoTasks (item 5): the 立即执行 cell shows its text; a click on a due row's cell tops the member up
+    ''' sysAutoTasks: the 立即执行 cell shows its text; a click on a due row's cell tops the member up
     ''' (an order 定时充值赠送), on a row not due it is refused.
     ''' </summary>
     <Fact>

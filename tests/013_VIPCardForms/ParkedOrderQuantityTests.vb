@@ -2,7 +2,7 @@ Imports System.Linq
 Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Issue #43 (group G3): mends of the consumption forms, run from the logged-on main window.</summary>
+''' <summary>The consumption forms, run from the logged-on main window.</summary>
 Public Class ParkedOrderQuantityTests
     ''' <summary>opMemberConsume: a line of 2.5 × P01 parked and taken up again keeps 2.5, not a rounded 2.</summary>
     <Fact>

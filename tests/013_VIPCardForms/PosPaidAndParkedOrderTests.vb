@@ -2,7 +2,7 @@ Imports System.Linq
 Imports beldeLio
 
 ''' <summary>
-''' Issue 43, group G6: faults of the POS consumption window run from the logged-on main window with member C01 (100
+''' The POS consumption window run from the logged-on main window with member C01 (100
 ''' stored value), goods P01 (10) and P02 (20), the sales workers 小王 and 小李 and a 10 % commission rule.
 ''' </summary>
 Public Class PosPaidAndParkedOrderTests

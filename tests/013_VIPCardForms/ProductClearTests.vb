@@ -1,7 +1,7 @@
 Imports System.Linq
 Imports VIPCardLibrary
 
-''' <summary>Issue 43 (group G1): mends whose fault a run shows in stored data, run from the logged-on main window.</summary>
+''' <summary>Clearing data, checked in the stored data, run from the logged-on main window.</summary>
 Public Class ProductClearTests
     ''' <summary>
     ''' 清除过期数据, 清除产品数据: with a product extension table (Prod_ProductExpand) the product's extension row

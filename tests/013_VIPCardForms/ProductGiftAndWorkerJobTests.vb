@@ -2,7 +2,7 @@ Imports System.Linq
 Imports VIPCardLibrary
 
 ''' <summary>
-''' Issue 12's jobs (products, gifts, employees, messages) run from the logged-on main window by
+''' The jobs of products, gifts, employees and messages run from the logged-on main window by
 ''' their menu keys, with two products on the fresh database; the forms' own buttons and methods.
 ''' </summary>
 Public Class ProductGiftAndWorkerJobTests

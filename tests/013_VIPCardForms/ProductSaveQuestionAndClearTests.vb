@@ -2,7 +2,7 @@ Imports System.Linq
 Imports VIPCardLibrary
 
 ''' <summary>
-''' Issue 24 items 4 and 5, run from the logged-on main window by their menu keys (SystemJobTests.RunJob,
+''' Run from the logged-on main window by their menu keys (SystemJobTests.RunJob,
 ''' message boxes answered Yes): the product window's save question, and 清除过期数据's 历史销售记录.
 ''' </summary>
 Public Class ProductSaveQuestionAndClearTests

@@ -2,7 +2,7 @@ Imports System.Linq
 Imports VIPCardLibrary
 
 ''' <summary>
-''' Issue 20's product and position jobs (items 1, 2, 3, 8) run from the logged-on main window by their
+''' Product and position jobs run from the logged-on main window by their
 ''' menu keys, with two products on the fresh database; the forms' own buttons.
 ''' </summary>
 Public Class ProductSearchAndCategoryTests

@@ -4,13 +4,13 @@ Imports lbDataAccessHelper.lbnDataAccess
 Imports VIPCardLibrary
 
 ''' <summary>
-''' Issue 21, items 5–7: the purchase list's 退货 and 打印单据, and finOutPayment's history totals, run from the
+''' The purchase list's 退货 and 打印单据, and finOutPayment's history totals, run from the
 ''' logged-on main window (as StartTests gets there) with two products P01, P02 (purchase price 2.85) and
 ''' vendors V1, V2; the dialogs are driven through their own buttons, message boxes answered.
 ''' </summary>
 Public Class PurchaseReturnAndPaymentTests
 
-    ''' <summary>Issue14's job runner (without its second shop) and dialog driver.</summary>
+    ''' <summary>PurchaseAndStockJobTests' job runner (without its second shop) and dialog driver.</summary>
     Private ReadOnly m_Jobs As New PurchaseAndStockJobTests
 
     ''' <summary>Fills the order form's vendor (V1) and worker (the operator), then clicks 确定.</summary>
@@ -21,7 +21,7 @@ Public Class PurchaseReturnAndPaymentTests
     End Sub
 
     ''' <summary>
-    ''' Item 5: InvPurchase 退货 takes a positive quantity as the purchRejected key's return does: P01 × 2 and
+    ''' InvPurchase 退货 takes a positive quantity as the purchRejected key's return does: P01 × 2 and
     ''' P02 × 1 are returned (stored as −2, −1) with the total 8.55; 确定 without a vendor is refused first.
     ''' </summary>
     <Fact>
@@ -51,7 +51,7 @@ Public Class PurchaseReturnAndPaymentTests
         Assert.Equal({"4 8.55 -2", "4 8.55 -1"}, oReturn.Select(Function(r) String.Join(" ", CInt(r(0)), CDec(r(1)).ToString("0.##"), CDec(r(2)).ToString("0.##"))).ToArray())
     End Sub
 
-    ''' <summary>Item 6: InvPurchase 打印单据 of a purchase order (P01, P02; 确定 without a vendor refused first) is titled 采购单 in the preview.</summary>
+    ''' <summary>InvPurchase 打印单据 of a purchase order (P01, P02; 确定 without a vendor refused first) is titled 采购单 in the preview.</summary>
     <Fact>
     Public Sub InvPurchase_PrintOrderTitlesTheOrdersType()
         Dim sLines As String() = Nothing
@@ -82,7 +82,7 @@ Public Class PurchaseReturnAndPaymentTests
     End Sub
 
     ''' <summary>
-    ''' Item 7: after a return of P01, P02 refunded 2.00 by V1 (purchRejected) and a payment of 3 + 0.20
+    ''' After a return of P01, P02 refunded 2.00 by V1 (purchRejected) and a payment of 3 + 0.20
     ''' (finOutPayment; 30 more than owed refused first), the history shows 结款方式 by name and totals the
     ''' net paid as V1's balance counts it: 1.00 paid, 1.20 in all (owed 20 − 5.70 − 1.20 = 13.10).
     ''' </summary>

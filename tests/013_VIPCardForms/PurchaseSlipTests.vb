@@ -2,8 +2,8 @@ Imports System.Linq
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 24, item 3: the slips printed on saving a purchase (purchAddNew) and a return (purchRejected), run from
-''' the logged-on main window with Issue14's products P01, P02 (purchase price 2.85) and vendors; message boxes
+''' The slips printed on saving a purchase (purchAddNew) and a return (purchRejected), run from
+''' the logged-on main window with PurchaseAndStockJobTests' products P01, P02 (purchase price 2.85) and vendors; message boxes
 ''' answered Yes, the print option taken with OK and the preview read as text.
 ''' </summary>
 Public Class PurchaseSlipTests

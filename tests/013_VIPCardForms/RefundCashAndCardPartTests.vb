@@ -1,7 +1,7 @@
 Imports VIPCardLibrary
 Imports VIPCardLibrary.Sales
 
-''' <summary>Issue #43 (group G8): jobs run from their menu key in the logged-on main window.</summary>
+''' <summary>Jobs run from their menu key in the logged-on main window.</summary>
 Public Class RefundCashAndCardPartTests
     ''' <summary>
     ''' opMemberRejected: of an order of 2 × P01 and 1 × P02 paid from the card (100 - 40), 1 × P01 (10) returned as 现金

@@ -3,7 +3,7 @@ Imports beldeLio
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Coded columns (#19.2, #19.3, #21.3): run from the logged-on main window on the reports' data (ReportJobTests:
+''' Coded columns of the reports: run from the logged-on main window on the reports' data (ReportJobTests:
 ''' shops 总店 / 分店, members 甲 C001 / 乙 C002 / 丙 C003, orders, points, two purchase orders); the cells read as
 ''' the grid paints them, the Excel file and the print preview as written.
 ''' </summary>

@@ -7,7 +7,7 @@ Imports lbDataAccessHelper.lbnDataAccess
 Imports beldeLio
 
 ''' <summary>
-''' The reports (#15), each run by its menu key from the logged-on main window on this month's data
+''' The reports, each run by its menu key from the logged-on main window on this month's data
 ''' written through the library's tables: members 甲 (C001, 总店), 乙 (C002, 分店) and 丙 (C003, 分店,
 ''' expired), sales, top-ups, a count sale, a return, two cash-outs, two investments, points and
 ''' shop quota rows.

@@ -3,12 +3,12 @@ Imports beldeLio
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 25: the report forms' 打印 (Printing.RptGridPrint), run from the logged-on main window on the reports' data
+''' The report forms' 打印 (Printing.RptGridPrint), run from the logged-on main window on the reports' data
 ''' (ReportJobTests); the print preview read as its text file holds it.
 ''' </summary>
 Public Class ReportPrintTests
     ''' <summary>
-    ''' Item 5: frmConsumeReport's first tab (23 columns, all shops) with a long cash amount: 打印 prints the cards,
+    ''' frmConsumeReport's first tab (23 columns, all shops) with a long cash amount: 打印 prints the cards,
     ''' grades and amount whole, and the order numbers, wider than their 90-pixel column, whole too, on a paper as wide
     ''' as the grid's columns, and the grid's 合计 footer after the rows.
     ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Linq
 Imports beldeLio
 
 ''' <summary>
-''' Issue 43 (group G5): order and navigation faults, run from the logged-on main window on the reports' data
+''' Navigation from a report's rows, run from the logged-on main window on the reports' data
 ''' (ReportJobTests.MakeData).
 ''' </summary>
 Public Class ReportRowEnterTests

@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports VIPCardLibrary.Sales
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Issue #21: returns, quick top-up and the product sales lines, each run from its menu key in the logged-on main window.</summary>
+''' <summary>Returns, quick top-up and the product sales lines, each run from its menu key in the logged-on main window.</summary>
 Public Class ReturnAndTopUpTests
     ''' <summary>opMemberRejected: of an order of 2 × P01 and 1 × P02, 1 × P01 returned, then the rest; a third 退货 of the same lines books nothing.</summary>
     <Fact>

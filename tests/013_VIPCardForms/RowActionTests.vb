@@ -5,7 +5,7 @@ Imports lbDataAccessHelper.lbnUtilities.Security
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 19 items 1, 6, 7: the lists' row actions on ticked rows (or the current row), the product tree's
+''' The lists' row actions on ticked rows (or the current row), the product tree's
 ''' products under their categories, and clearing a date range with its last day; each job run from its menu
 ''' key in the logged-on main window.
 ''' </summary>

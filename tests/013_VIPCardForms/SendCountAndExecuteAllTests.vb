@@ -2,10 +2,10 @@ Imports System.Linq
 Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Issue #28 items 5 and 6: the member list's 赠送次数 and the auto tasks' 立即执行, each from its menu key in the logged-on main window.</summary>
+''' <summary>The member list's 赠送次数 and the auto tasks' 立即执行, each from its menu key in the logged-on main window.</summary>
 Public Class SendCountAndExecuteAllTests
     ''' <summary>
-    ''' memMemberList 赠送次数 (item 5): A001 (holding 1 × S01) and A002 ticked; an item left empty refused, then 2 × S01
+    ''' memMemberList 赠送次数: A001 (holding 1 × S01) and A002 ticked; an item left empty refused, then 2 × S01
     ''' for 3 months and 5 × S02 for ever given to both (A003 not ticked), each recorded as 赠送次数 (105).
     ''' </summary>
     <Fact>
@@ -55,7 +55,7 @@ Public Class SendCountAndExecuteAllTests
     End Sub
 
     ''' <summary>
-    ''' sysAutoTasks tool bar 立即执行 (item 6): of C01's rule (due today, every 7 days from a week ago) and C02's (due in 30
+    ''' sysAutoTasks tool bar 立即执行: of C01's rule (due today, every 7 days from a week ago) and C02's (due in 30
     ''' days), C01 gets its 10 as an order 定时充值赠送 and one gift counted; the list shows it no longer due today.
     ''' </summary>
     <Fact>

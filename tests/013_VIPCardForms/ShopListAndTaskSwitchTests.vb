@@ -1,7 +1,7 @@
 Imports System.Linq
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Issue 25 items 3 and 4: the shop list after 修改, the automatic tasks' switches; each job run from its menu key in the logged-on main window.</summary>
+''' <summary>The shop list after 修改, the automatic tasks' switches; each job run from its menu key in the logged-on main window.</summary>
 Public Class ShopListAndTaskSwitchTests
     ''' <summary>urShopManage: 总店 修改 (its phone number) and saved; 总店's and 分店's 上级店铺 read as before.</summary>
     <Fact>

@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 32 item 2: a 多人提成 line's 提成 is the sum of its steps, in both member checkouts (opMemberConsume opens
+''' A 多人提成 line's 提成 is the sum of its steps, in both member checkouts (opMemberConsume opens
 ''' frmMemberConsume, or frmMemberConsumeEx when XF_CheckOutFormOption is 两路服务员账目明细).
 ''' </summary>
 Public Class SplitMentionTests

@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 43, group G2: the gravest faults of the mends reviewed, each run from the logged-on main
+''' The stock check's list after its shop is changed, run from the logged-on main
 ''' window as the menu runs it.
 ''' </summary>
 Public Class StockCheckShopTests

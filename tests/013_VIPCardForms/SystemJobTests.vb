@@ -8,7 +8,7 @@ Imports lbDataAccessHelper.lbnUtilities.Security
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 16: the system, user and data jobs and the start screens, each run from the logged-on main
+''' The system, user and data jobs and the start screens, each run from the logged-on main
 ''' window as the menu runs it (StartTests.RunMain / ShowMain), message boxes answered OK.
 ''' </summary>
 Public Class SystemJobTests

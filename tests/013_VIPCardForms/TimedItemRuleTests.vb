@@ -3,7 +3,7 @@ Imports VIPCardLibrary
 Imports lbDataAccessHelper.lbnUtilities.Security
 
 ''' <summary>
-''' Issue 29 items 2 and 4, run from the logged-on main window by their menu keys: a timed item's 计费规则
+''' Run from the logged-on main window by their menu keys: a timed item's 计费规则
 ''' in the product window (多人提成 on), and the time frames' list of 时段设置 (from 套餐设置).
 ''' </summary>
 Public Class TimedItemRuleTests

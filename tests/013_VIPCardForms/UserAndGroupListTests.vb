@@ -5,7 +5,7 @@ Imports lbDrawEngine
 Imports lbDrawEngine.dorteVel.Shapes
 
 ''' <summary>
-''' Issue 24 items 1, 2 and issue 25 item 2 (the user and group lists): each job run from the logged-on main window
+''' The user and group lists: each job run from the logged-on main window
 ''' as the menu runs it (SystemJobTests.RunJob / RunKey), message boxes answered OK.
 ''' </summary>
 Public Class UserAndGroupListTests

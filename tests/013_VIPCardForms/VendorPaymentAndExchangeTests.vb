@@ -5,7 +5,7 @@ Imports VIPCardLibrary.Sales
 Imports VIPCardLibrary.Products
 Imports lbDataAccessHelper.lbnDataAccess
 
-''' <summary>Issue #43 (group G7): a vendor payment's balance and the points exchanges, each run from its menu key in the logged-on main window.</summary>
+''' <summary>A vendor payment's balance and the points exchanges, each run from its menu key in the logged-on main window.</summary>
 Public Class VendorPaymentAndExchangeTests
 
     ''' <summary>finOutPayment: V1 owes 20; 3 paid with −5 adjusted settles −2, so V1 owes 22 (as the payment row's TotalPayAmount counts it).</summary>

@@ -3,7 +3,7 @@ Imports beldeLio
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Issue 28 item 3: workers by name, run from the logged-on main window on the reports' data (ReportJobTests.MakeData:
+''' Workers by name, run from the logged-on main window on the reports' data (ReportJobTests.MakeData:
 ''' members C001 总店, C002 / C003 分店, orders); cells read as the grid paints them.
 ''' </summary>
 Public Class WorkerNameTests

@@ -3,7 +3,7 @@ Imports beldeLio
 Imports VIPCardLibrary
 Imports lbDrawEngine.dorteVel.Shapes
 
-''' <summary>Issue 35: a return taken off its workers' sales and commission in 职员报表's 提成统计 (rptWorkerReport), run from the logged-on main window.</summary>
+''' <summary>A return taken off its workers' sales and commission in 职员报表's 提成统计 (rptWorkerReport), run from the logged-on main window.</summary>
 Public Class WorkerReportReturnTests
     ''' <summary>
     ''' opPosConsume for C01 at 10 % commission: P01 × 2 (20) served by 小李, P02 (20) by 小王. opMemberRejected: 退货 with
