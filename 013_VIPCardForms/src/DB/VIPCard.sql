@@ -586,7 +586,7 @@ INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1104);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1200);
 INSERT INTO HR_UGroupRight (RegisterID, GroupID, FuncID) VALUES (1, 1, 1201);
 
--- ==== Sys / Sys.Msg / HumanResources / AutoTasks (area Sys) ====
+-- ==== Sys / Sys.Msg / HumanResources / AutoTasks ====
 -- Saved searches and sorts of the list forms, per main table (OwnerTableName).
 CREATE TABLE Sys_SearchHeader (
     SearchID INTEGER NOT NULL PRIMARY KEY,
@@ -1746,7 +1746,7 @@ CREATE TABLE Sales_RuleStoredValHistory (
     Modify_Date TIMESTAMP DEFAULT CURRENT_TIMESTAMP
 );
 
--- ==== Core2 (owner settings, shop contact fields) ====
+-- ==== Owner settings, shop contact fields ====
 CREATE TABLE Sys_OwnerConfig (
     RegisterID INTEGER NOT NULL PRIMARY KEY,
     AllowICDevice SMALLINT DEFAULT 0,

@@ -7,10 +7,10 @@ Imports VIPCardLibrary.HumanResources
 Imports lbDataAccessHelper.lbnDataAccess
 
 ''' <summary>
-''' Area Sys / Sys.Msg / HumanResources on a fresh database from the shipped script, logged on as
+''' The rules of Sys, Sys.Msg and HumanResources on a fresh database from the shipped script, logged on as
 ''' the seeded administrator: saved searches and sorts, group rights, SMS, expand tables, help.
 ''' </summary>
-Public Class SysAreaTests
+Public Class SysRuleTests
     Implements IDisposable
 
     Private ReadOnly m_DBFile As String
