@@ -623,7 +623,7 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
     ''' </summary>
     Private Sub tmrAutoTask_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAutoTask.Tick
         If TVersionInfo.gDatabaseType = lbeDBEngine.Firebird AndAlso TVersionInfo.gSoftwareType = lbeSoftwareType.Server Then
-            If CType(g_App, TVIPCardApplication).ObjectManager.BackupSetupRecord.AutoRunFlag > 0 Then
+            If g_App.ObjectManager.BackupSetupRecord.AutoRunFlag > 0 Then
                 g_App.AutoTask.AutoMakeBackup()
             End If
         ElseIf TVersionInfo.gRunEnvironment = lbeRunEnvironment.UserClient AndAlso TVersionInfo.gSoftwareType = lbeSoftwareType.CLient Then
@@ -672,23 +672,23 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         If Me.m_FirstRun Then
-            CType(g_App, TVIPCardApplication).OnAfterUserLogon()
+            g_App.OnAfterUserLogon()
             Me.m_FirstRun = False
         End If
         If g_App.HasCacheApp Then
-            If CType(g_App, TVIPCardApplication).CacheApp.DB.IsConnected Then
+            If g_App.CacheApp.DB.IsConnected Then
 
                 Dim oProgressUserState As VIPCardForms.NBasicForms.CProgressUserState = Nothing
                 ' The sync handler is attached only for the length of one Synchronize call and
                 ' removed in Finally, so repeated runs never stack duplicate subscriptions.
                 ' Exceptions are logged rather than rethrown, so RunWorkerCompleted sees no error.
-                AddHandler CType(g_App, TVIPCardApplication).CacheApp.TableCacheManager.SynchronizeEvent, AddressOf OnSynchronizeEvent
+                AddHandler g_App.CacheApp.TableCacheManager.SynchronizeEvent, AddressOf OnSynchronizeEvent
                 Try
-                    CType(g_App, TVIPCardApplication).CacheApp.TableCacheManager.MustCacheGroup.Synchronize()
+                    g_App.CacheApp.TableCacheManager.MustCacheGroup.Synchronize()
                 Catch ex As Exception
-                    CType(g_App, TVIPCardApplication).FileLog.AddLog(ex.Message)
+                    g_App.FileLog.AddLog(ex.Message)
                 Finally
-                    RemoveHandler CType(g_App, TVIPCardApplication).CacheApp.TableCacheManager.SynchronizeEvent, AddressOf OnSynchronizeEvent
+                    RemoveHandler g_App.CacheApp.TableCacheManager.SynchronizeEvent, AddressOf OnSynchronizeEvent
                 End Try
             End If
         End If
@@ -764,9 +764,9 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
     ''' </summary>
     Private Sub BKClearCache_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BKClearCache.Click
         If g_App.HasCacheApp AndAlso Not Me.BackgroundWorker1.IsBusy Then
-            If CType(g_App, TVIPCardApplication).CacheApp.DB.IsConnected Then
+            If g_App.CacheApp.DB.IsConnected Then
                 If MsgBox("要清空缓存数据吗", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then
-                    CType(g_App, TVIPCardApplication).CacheApp.TableCacheManager.MustCacheGroup.ClearCache()
+                    g_App.CacheApp.TableCacheManager.MustCacheGroup.ClearCache()
                     Me.BackgroundWorker1.RunWorkerAsync()
                     MsgBox("清空缓存完成！", MsgBoxStyle.Critical, g_App.MsgBoxTitle)
                 End If
