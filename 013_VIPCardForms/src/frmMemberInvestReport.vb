@@ -602,7 +602,7 @@ Public Class frmMemberInvestReport
                 nShopID = m_ShopComboBoxItems.GetKey(txtShopID0.EditorValue)
                 ' A shop key of 0 or less adds no shop condition.
                 If nShopID > 0 Then
-                    sUserFilter = m_SalesOrderHeaderTbl.MergeWhere_And(sUserFilter, "a.ShopID=" & CInt(nShopID))
+                    sUserFilter = m_SalesOrderHeaderTbl.MergeWhere_And(sUserFilter, "a.ShopID=" & nShopID)
                 End If
             Case 1
                 sUserFilter = "(a.StoreTime between" + g_App.DB.AddC(CFormat.GetEnquiryStartDate(oCtlDateFrom.EditorValue)) + " and  " + g_App.DB.AddC(CFormat.GetEnquiryEndDate(oCtlDateTo.EditorValue)) + ")"
@@ -613,7 +613,7 @@ Public Class frmMemberInvestReport
 
                 nShopID = m_ShopComboBoxItems.GetKey(txtShopID1.EditorValue)
                 If nShopID > 0 Then
-                    sUserFilter = m_SalesOrderHeaderTbl.MergeWhere_And(sUserFilter, "a.ShopID=" & CInt(nShopID))
+                    sUserFilter = m_SalesOrderHeaderTbl.MergeWhere_And(sUserFilter, "a.ShopID=" & nShopID)
                 End If
 
         End Select
