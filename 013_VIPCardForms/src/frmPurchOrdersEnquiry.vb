@@ -94,16 +94,15 @@ Public Class frmPurchOrdersEnquiry
 
         ' Zero is the "all" combo entry, so no condition is added.
         If m_PurchOrderHeaderRecord.ShopID > 0 Then
-            ' CInt keeps only an integer in the SQL text.
-            s = "ShopID=" & CInt(m_PurchOrderHeaderRecord.ShopID)
+            s = "ShopID=" & m_PurchOrderHeaderRecord.ShopID
             sUW = m_PurchOrderHeaderTbl.MergeWhere_And(sUW, s)
         End If
         If m_PurchOrderHeaderRecord.VendorID > 0 Then
-            s = "VendorID=" & CInt(m_PurchOrderHeaderRecord.VendorID)
+            s = "VendorID=" & m_PurchOrderHeaderRecord.VendorID
             sUW = m_PurchOrderHeaderTbl.MergeWhere_And(sUW, s)
         End If
         If m_PurchOrderHeaderRecord.WorkerID > 0 Then
-            s = "WorkerID=" & CInt(m_PurchOrderHeaderRecord.WorkerID)
+            s = "WorkerID=" & m_PurchOrderHeaderRecord.WorkerID
             sUW = m_PurchOrderHeaderTbl.MergeWhere_And(sUW, s)
         End If
 
