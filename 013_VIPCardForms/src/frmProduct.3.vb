@@ -326,7 +326,7 @@ Partial Public Class frmProduct
         ' Formatting can run before the product table is assigned.
         If m_ProductTbl Is Nothing = False Then
             Dim oField As TField = Nothing
-            If m_ProductTbl.ProductMentionTbl.Fields.TryGetValue(CStr(e.Cell.Column.Name), oField) Then
+            If m_ProductTbl.ProductMentionTbl.Fields.TryGetValue(e.Cell.Column.Name, oField) Then
                 If oField.HasComboBoxFillItems Then
                     ' Columns whose field has combo fill items show the item text instead of
                     ' the stored key. Columns that are not fields of the table, such as
