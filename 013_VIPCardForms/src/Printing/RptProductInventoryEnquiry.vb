@@ -141,13 +141,13 @@ Namespace Printing
 				' of rdo2–rdo5 is checked, "全部" is shown.
 				Dim szStateString As String = "全部"
 				If m_Form.rdo2.Checked Then
-					szStateString = CStr(m_Form.rdo2.Text)
+					szStateString = m_Form.rdo2.Text
 				ElseIf m_Form.rdo3.Checked Then
-					szStateString = CStr(m_Form.rdo3.Text)
+					szStateString = m_Form.rdo3.Text
 				ElseIf m_Form.rdo4.Checked Then
-					szStateString = CStr(m_Form.rdo4.Text)
+					szStateString = m_Form.rdo4.Text
 				ElseIf m_Form.rdo5.Checked Then
-					szStateString = CStr(m_Form.rdo5.Text)
+					szStateString = m_Form.rdo5.Text
 				End If
 				' The filters are read from the form at print time, so the header shows the
 				' current state of the controls. The four "|" parts match the four quarter-width
