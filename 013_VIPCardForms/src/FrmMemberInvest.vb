@@ -63,7 +63,7 @@ Partial Public Class frmMemberInvest
 
     End Sub
 
-    Private Sub frmMemberStoreValue_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberInvest_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' A removed tab page is no longer in Controls, so closing the form would not dispose it.
         If m_RemovedTabPage IsNot Nothing Then
             m_RemovedTabPage.Dispose()
@@ -78,7 +78,7 @@ Partial Public Class frmMemberInvest
     ''' handlers are called directly, so F2 acts even while its button is disabled; F3 is ignored
     ''' once the inputs are locked after a sale.
     ''' </summary>
-    Private Sub frmMemberStoreValue_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMemberInvest_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim nKeyCode As Keys = e.KeyCode
         If nKeyCode = Keys.F1 Then
             btnGetCard_Click(sender, e)
@@ -107,7 +107,7 @@ Partial Public Class frmMemberInvest
         Return Nothing
     End Function
 
-    Private Sub frmMemberStoreValue_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberInvest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         g_App.DB.BeginTask()
         Try
