@@ -166,7 +166,7 @@ Public Class frmMainExtend : Inherits System.Windows.Forms.Form
     ''' post-logon work on the shared connection, which serves one thread at a time, so it starts once
     ''' the rest of Load (navigation page, first-use notice) has read what it needs.
     ''' </summary>
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMainExtend_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.OnSetControlsConfig()
         Me.pInitControls()
         m_ScreenRC = PCInfo.GetScreenBounds()
