@@ -1,7 +1,7 @@
 Public Class frmMainMenuEditor
    Public frmLogin As System.Windows.Forms.Form
   
-    Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMainMenuEditor_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing this form also closes the login form when one was assigned; with none assigned,
         ' nothing else closes.
         If Not frmLogin Is Nothing Then frmLogin.Close()
