@@ -459,7 +459,7 @@ Partial Public Class frmMemberConsumeEx
         End With
     End Sub
 
-    Private Sub frmMemberConsume_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberConsumeEx_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If m_FormSetting IsNot Nothing Then
             m_FormSetting.StoreLastValues()
         End If
@@ -468,12 +468,12 @@ Partial Public Class frmMemberConsumeEx
         g_App.FileManager.Ini.FormSets(Me, 1) = SplitContainer1.SplitterDistance
     End Sub
 
-    Private Sub frmMemberConsume_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmMemberConsumeEx_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not m_frmSalesWorkerSearch Is Nothing Then m_frmSalesWorkerSearch.Tag = "1"
         If Not m_frmSalesWorkerSearch2 Is Nothing Then m_frmSalesWorkerSearch2.Tag = "1"
     End Sub
 
-    Private Sub frmMemberConsume_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub frmMemberConsumeEx_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
 
     End Sub
 
@@ -518,7 +518,7 @@ Partial Public Class frmMemberConsumeEx
 
     End Sub
 
-    Private Sub frmMemberConsume_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmMemberConsumeEx_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         If KList.Visible Then Exit Sub
         ' Typing opens the quick list unless focus is in the product code box or a grid cell
         ' editor is active.
@@ -627,7 +627,7 @@ Partial Public Class frmMemberConsumeEx
         lblProductName.Text = ""
         EndUpdate()
         ' Run the resize that was skipped while updating, to place KList and size columns.
-        frmMemberConsume_Resize(Me, Nothing)
+        frmMemberConsumeEx_Resize(Me, Nothing)
     End Sub
 
     Private Sub LoadTreeViews()
@@ -1290,7 +1290,7 @@ Partial Public Class frmMemberConsumeEx
         Return bNUgraded
     End Function
 
-    Private Sub frmMemberConsume_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmMemberConsumeEx_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.IsUpdating Then Exit Sub
         On Error Resume Next
         Dim nMaxLeftString As Integer = g_App.CacheContainer.ProductStkListItems.StkListBoxColumns.GetListMaxCharsCount()
