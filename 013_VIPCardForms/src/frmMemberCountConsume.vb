@@ -164,7 +164,7 @@ Partial Public Class frmMemberCountConsume
         End If
     End Sub
 
-    Private Sub frmMemberStoreValue_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberCountConsume_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' BeginTask and EndTask bracket the whole load, and EndTask runs even on failure. A failed
         ' load disables the form's controls after showing the message.
         Try
