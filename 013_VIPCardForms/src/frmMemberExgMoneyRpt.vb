@@ -138,7 +138,7 @@ Partial Public Class frmMemberExgMoneyRpt
     ''' <summary>
     ''' Handlers added in SafeAddHandlers are detached when the form closes.
     ''' </summary>
-    Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberExgMoneyRpt_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SafeRemoveHandlers()
     End Sub
 
@@ -151,14 +151,14 @@ Partial Public Class frmMemberExgMoneyRpt
         Me.InitializeComponent()
     End Sub
 
-    Private Sub frmMemberInfo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMemberExgMoneyRpt_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
 
-    Private Sub frmMemberInfo_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmMemberExgMoneyRpt_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ' Every BeginTask here is paired with EndTask in Finally, so a failure still ends the
         ' task. A failed load disables the form's controls.
         Try
