@@ -54,7 +54,7 @@ Public Class frmMemberInvestClosing
         CtlMemberInfo1.Init(m_MemberTbl, True)
     End Sub
 
-    Private Sub frmMemberStoreValue_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberInvestClosing_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If m_RemovedTabPage IsNot Nothing Then
             m_RemovedTabPage.Dispose()
             m_RemovedTabPage = Nothing
@@ -63,7 +63,7 @@ Public Class frmMemberInvestClosing
         m_FormSetting.StoreLastValues()
     End Sub
 
-    Private Sub frmMemberStoreValue_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMemberInvestClosing_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F2
                 btnPrint_Click(sender, e)
@@ -74,7 +74,7 @@ Public Class frmMemberInvestClosing
         End Select
     End Sub
 
-    Private Sub frmMemberStoreValue_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberInvestClosing_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' EndTask sits in Finally, so the task is always closed, even when loading throws.
         g_App.DB.BeginTask()
         Try
