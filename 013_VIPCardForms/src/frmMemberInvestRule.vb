@@ -30,7 +30,7 @@ Public Class frmMemberInvestRule
         InitializeComponent()
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberInvestRule_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitMe()
     End Sub
 
