@@ -71,13 +71,13 @@ Public Class frmMemberQuickScoreAndVal
 
     End Sub
 
-    Private Sub frmMemberQuickScore_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberQuickScoreAndVal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' m_FormSetting is only created at the end of Load. It saves the two checkbox states for
         ' the next opening.
         m_FormSetting.StoreLastValues()
     End Sub
 
-    Private Sub frmMemberQuickStoreVal_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMemberQuickScoreAndVal_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F1
                 btnGetCard_Click(sender, e)
@@ -93,7 +93,7 @@ Public Class frmMemberQuickScoreAndVal
         End Select
     End Sub
 
-    Private Sub frmMemberStoreValue_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMemberQuickScoreAndVal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' Lets F1, F3 and Esc reach the form even while an input control has focus.
             Me.KeyPreview = True
