@@ -100,7 +100,7 @@ Public Class frmMemberRejectReport
     ''' <summary>
     ''' Grid, navigator and print button handlers are detached when the form closes.
     ''' </summary>
-    Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberRejectReport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Me.SafeRemoveHandlers()
     End Sub
 
@@ -112,11 +112,11 @@ Public Class frmMemberRejectReport
         InitializeComponent()
     End Sub
 
-    Private Sub frmMemberInfo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMemberRejectReport_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
-    Private Sub frmMemberInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMemberRejectReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.OnMyFormLoad()
     End Sub
 
