@@ -229,7 +229,7 @@ Public Class frmMemberRejected
     Private Sub frmMemberRejected_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         m_FormSetting.StoreLastValues()
     End Sub
-    Private Sub frmMemberConsume_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmMemberRejected_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If m_frmSalesWorkerSearch IsNot Nothing Then
             m_frmSalesWorkerSearch.Tag = "1"
         End If
