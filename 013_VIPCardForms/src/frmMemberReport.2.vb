@@ -108,7 +108,7 @@ Partial Public Class frmMemberReport
         End Set
     End Property
 
-    Private Sub frmMemberInfo_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberReport_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Handlers are detached when the form closes.
         SafeRemoveHandlers()
     End Sub
@@ -122,13 +122,13 @@ Partial Public Class frmMemberReport
         Me.InitializeComponent()
     End Sub
 
-    Private Sub frmMemberInfo_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMemberReport_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmMemberInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMemberReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' BeginTask and EndTask are paired through Finally, so the task is ended even when loading
         ' fails.
         Try
