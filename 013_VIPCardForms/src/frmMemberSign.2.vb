@@ -49,7 +49,7 @@ Partial Public Class frmMemberSign
     ''' F5 runs the same handler as the save button, passing the key event arguments through as its
     ''' EventArgs.
     ''' </summary>
-    Private Sub frmProfession_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmMemberSign_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F5 Then
             btnSave_Click(sender, e)
         ElseIf e.KeyCode = Keys.F2 Then
@@ -84,7 +84,7 @@ Partial Public Class frmMemberSign
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMemberSign_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' EndTask is in Finally so that it pairs with BeginTask even when InitMe throws.
             g_App.DB.BeginTask()
