@@ -24,13 +24,13 @@ Public Class frmMemberUpgrade
         InitializeComponent()
     End Sub
 
-    Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMemberUpgrade_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMemberUpgrade_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         InitMe()
     End Sub
     Private Sub InitMe()
