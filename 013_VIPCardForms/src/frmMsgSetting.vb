@@ -28,7 +28,7 @@ Public Class frmMsgSetting
         m_MsgCostTbl.FillGrid(grd2, False)
     End Sub
 
-    Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As Windows.Forms.KeyEventArgs) _
+    Private Sub frmMsgSetting_KeyDown(ByVal sender As Object, ByVal e As Windows.Forms.KeyEventArgs) _
     Handles MyBase.KeyDown
 
         If e.KeyCode = Keys.Escape Then
@@ -36,7 +36,7 @@ Public Class frmMsgSetting
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMsgSetting_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             g_App.DB.BeginTask()
             InitMe()
