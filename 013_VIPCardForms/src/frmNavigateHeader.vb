@@ -44,13 +44,13 @@ Public Class frmNavigateHeader
 
     End Sub
 
-    Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmNavigateHeader_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmNavigateHeader_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.KeyPreview = True
         Try
             g_App.DB.BeginTask()
