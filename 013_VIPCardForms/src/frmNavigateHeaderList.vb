@@ -31,11 +31,11 @@ Public Class frmNavigateHeaderList
         End Get
     End Property
 
-    Private Sub frmNavigate_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmNavigateHeaderList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         g_App.FileManager.Ini.FormSets(Me, 1) = m_MenuFile
     End Sub
 
-    Private Sub frmNavigate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNavigateHeaderList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         m_NavigateHeaderTbl = New CNavigateHeaderTbl(g_App)
         m_NavigateHeaderTbl.Fields.Item("NavigateID").ShowInGrid = False
