@@ -30,7 +30,7 @@ Public Class frmNormalOrderEnquiry
         End If
     End Sub
 
-    Private Sub frmCommonEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNormalOrderEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The grid is set up before the enquiry is started and attached to the navigator, so any
         ' page it fills lands in a prepared grid.
         InitNetGrid(Me.grd)
