@@ -30,14 +30,14 @@ Public Class frmPerio
         '在 InitializeComponent() 调用之后添加任何初始化。
     End Sub
 
-    Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmPerio_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub frmPerio_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles MyBase.Load
         ' The flag stays True only while InitMe runs, so the value-changed handlers can tell
         ' loading from user edits.
