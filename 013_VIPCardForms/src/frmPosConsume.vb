@@ -390,14 +390,14 @@ Public Class frmPosConsume
         End If
     End Sub
 
-    Private Sub frmMemberConsume_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPosConsume_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If m_frmSalesWorkerSearch IsNot Nothing Then
             m_frmSalesWorkerSearch.Tag = "1"
         End If
 
     End Sub
 
-    Private Sub frmMemberConsume_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub frmPosConsume_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
 
     End Sub
     ''' <summary>
