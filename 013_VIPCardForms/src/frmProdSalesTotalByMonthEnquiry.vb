@@ -105,7 +105,7 @@ Partial Public Class frmProdSalesTotalByMonthEnquiry
     ''' FormClosed does not fire when FormClosing cancels, so handlers are removed only when the
     ''' form really closes.
     ''' </summary>
-    Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmProdSalesTotalByMonthEnquiry_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SafeRemoveHandlers()
     End Sub
 
@@ -153,7 +153,7 @@ Partial Public Class frmProdSalesTotalByMonthEnquiry
         End Select
     End Sub
 
-    Private Sub frmMemberInfo_KeyDown(sender As Object, _
+    Private Sub frmProdSalesTotalByMonthEnquiry_KeyDown(sender As Object, _
         e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview lets the form see Escape before the focused editor. The Close it triggers is
         ' turned into a Hide by FormClosing.
@@ -162,7 +162,7 @@ Partial Public Class frmProdSalesTotalByMonthEnquiry
         End If
     End Sub
 
-    Private Sub frmMemberInfo_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProdSalesTotalByMonthEnquiry_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         OnMyFormLoad()
     End Sub
 
