@@ -55,7 +55,7 @@ Partial Public Class frmProduct
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProduct_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
             ' BeginTask and EndTask must stay paired, so EndTask sits in Finally. If
             ' initialisation fails, the form stays open with its controls disabled.
