@@ -48,12 +48,12 @@ Public Class frmProductCategory
 
 	Private m_ShopTbl As CShopTbl = Nothing
 
-	Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+	Private Sub frmProductCategory_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 		If e.KeyCode = Keys.Escape Then Me.Close()
 	End Sub
 
 
-	Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmProductCategory_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Try
 			' EndTask sits in Finally so the task always ends, even if InitMe throws; on failure
 			' the form's controls are disabled.
