@@ -237,11 +237,11 @@ Public Class frmProductInventoryEnquiry
         g_App.FileManager.Ini.FormSets(Me, 1) = CStr(SplitContainer1.SplitterDistance)
     End Sub
 
-    Private Sub frmPurchAdjustOrdersEnquiry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmProductInventoryEnquiry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
-    Private Sub frmPurchOrdersEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProductInventoryEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim vl As String
 
         Try
