@@ -23,7 +23,7 @@ Public Class frmProductParam
     End Sub
 
 
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProductParam_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask sits in Finally so it pairs with BeginTask even when InitMe throws. On
             ' failure the form's controls are disabled.
