@@ -54,7 +54,7 @@ Public Class frmProductViewer
         OnSetValuesToControls()
     End Sub
 
-    Private Sub frmProduct_FormClosed(ByVal sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmProductViewer_FormClosed(ByVal sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' A tab page removed from the TabControl is no longer disposed with the form, so it is
         ' disposed here.
         If m_RemovedTabPage IsNot Nothing Then
@@ -63,7 +63,7 @@ Public Class frmProductViewer
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, _
+    Private Sub frmProductViewer_Load(ByVal sender As Object, _
                                     ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' EndTask runs in Finally, so it is paired with BeginTask even when InitMe throws. On
