@@ -34,7 +34,7 @@ Public Class frmProgramTask
         InitializeComponent()
 
     End Sub
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmProgramTask_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         '
         '==========================================================================================================
         ' 目的说明：标准化初始化函数，将对应表的操作分配给相应的窗口。
