@@ -54,7 +54,7 @@ Public Class frmProgramTaskType
 
 #Region "Form Event Handle 窗体事件"
 
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProgramTaskType_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             InitMe()
