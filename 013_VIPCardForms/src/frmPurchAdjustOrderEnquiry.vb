@@ -71,7 +71,7 @@ Partial Public Class frmPurchAdjustOrderEnquiry
         End If
     End Sub
 
-    Private Sub frmPurchOrdersEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPurchAdjustOrderEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.CreateObjects()
         ' Must follow CreateObjects, because FillGrid does nothing while the updating flag is set
         ' or before the header table exists.
