@@ -162,7 +162,7 @@ Public Class frmPurchAdjustOrdersEnquiry
         End If
     End Sub
 
-    Private Sub frmPurchOrdersEnquiry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPurchAdjustOrdersEnquiry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         '初始化窗体
         Call CreateObjects()
 
