@@ -64,13 +64,13 @@ Public Class frmPurchOrder
     End Sub
 
    
-    Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmPurchOrder_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
         End If
     End Sub
 
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPurchOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         TCommonOperation.gCallMyFormLoadFunc(Me, AddressOf OnMyLoad)
     End Sub
