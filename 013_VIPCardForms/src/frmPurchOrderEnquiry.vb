@@ -87,14 +87,14 @@ Public Class frmPurchOrderEnquiry
         Return m_Updating
     End Function
 
-    Private Sub frmPurchAdjustOrderEnquiry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmPurchOrderEnquiry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so Escape reaches the form even when a child control has focus.
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmPurchOrdersEnquiry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPurchOrderEnquiry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         CreateObjects()
         ' Must follow CreateObjects, which clears the updating flag that would otherwise make
         ' FillGrid return early.
