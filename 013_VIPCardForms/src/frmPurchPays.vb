@@ -17,7 +17,7 @@ Public Class frmPurchPays
         ' 在 InitializeComponent() 调用之后添加任何初始化。
     End Sub
 
-    Private Sub frmOutPayment_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPurchPays_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_VendorPayEnquiryTbl = New Purchase.CVendorPayEnquiryTbl(g_App, VIPCardLibrary.Enums.lbeVendorType.Normal)
         m_PurchPayTbl = New Purchase.CPurchPayTbl(g_App, True)
 
