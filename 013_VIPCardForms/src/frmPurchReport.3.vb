@@ -58,7 +58,7 @@ Partial Public Class frmPurchReport
         End Set
     End Property
 
-    Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmPurchReport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Handlers are detached on close so the form's grids and navigators stop receiving events
         ' once it is gone.
         SafeRemoveHandlers()
@@ -68,14 +68,14 @@ Partial Public Class frmPurchReport
         InitializeComponent()
     End Sub
 
-    Private Sub frmMemberInfo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmPurchReport_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'Global shortcut key
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmMemberInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPurchReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' BeginTask and EndTask are paired in a Finally block. A failed load still ends the
             ' task and then leaves the form's controls disabled.
