@@ -44,12 +44,12 @@ Public Class frmRejectedPurchOrder
 
     End Sub
 
-    Private Sub frmProfession_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmRejectedPurchOrder_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRejectedPurchOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitMe()
     End Sub
 
