@@ -76,7 +76,7 @@ Public Class frmSalesWorkerSearch
         Next
 
     End Sub
-    Private Sub frmMemberSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSalesWorkerSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim h As Integer
         Dim i As Integer
 
@@ -185,7 +185,7 @@ Public Class frmSalesWorkerSearch
     ''' <summary>
     ''' Losing focus closes the pop-up. With the hide flag set, this only hides it.
     ''' </summary>
-    Private Sub frmMemberSearc_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub frmSalesWorkerSearch_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         Me.Close()
     End Sub
     Public Sub DisposeForm() Implements beldeLio.lbnCommon.IGridInsightWindow.DisposeForm
