@@ -51,10 +51,10 @@ Public Class frmSelectMsgTemplate
             StartEnquiry(tvLeft.SelectedNode, nMsgTemplateID)
         End If
     End Sub
-    Private Sub frmMsgTemplateList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmSelectMsgTemplate_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
-    Private Sub frmMsgTemplateList_GiveFeedback(ByVal sender As Object, ByVal e As System.Windows.Forms.GiveFeedbackEventArgs) Handles Me.GiveFeedback
+    Private Sub frmSelectMsgTemplate_GiveFeedback(ByVal sender As Object, ByVal e As System.Windows.Forms.GiveFeedbackEventArgs) Handles Me.GiveFeedback
 
     End Sub
     '窗体装载
