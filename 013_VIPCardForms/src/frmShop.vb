@@ -65,7 +65,7 @@ Public Class frmShop
         m_ShopTbl.Fields("ParentShopID").ComboBoxFillItems = m_ListParentShopItems
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmShop_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             Me.InitMe()
