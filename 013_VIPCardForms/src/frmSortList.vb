@@ -131,7 +131,7 @@ Public Class frmSortList
         End If
     End Sub
 
-    Private Sub frmMemberSortList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSortList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CGridFormat.InitNetGrid(Me.grdMain)
         CGridFormat.InitNetGrid(Me.grdExpand)
         CGridFormat.InitNetGrid(Me.grdSelected)
