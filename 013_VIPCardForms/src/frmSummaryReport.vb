@@ -105,7 +105,7 @@ Public Class frmSummaryReport
         End Set
     End Property
 
-    Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, _
+    Private Sub frmSummaryReport_FormClosed(ByVal sender As Object, _
               ByVal e As System.Windows.Forms.FormClosedEventArgs) _
               Handles Me.FormClosed
 
@@ -126,7 +126,7 @@ Public Class frmSummaryReport
     ''' instance and its cached lists stay alive for the next showing. Only application exit, owner
     ''' or MDI parent closing, Task Manager and Windows shutdown really close it.
     ''' </summary>
-    Private Sub frmProdSalesTotalByMonthEnquiry_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSummaryReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Select Case e.CloseReason
             Case CloseReason.ApplicationExitCall
             Case CloseReason.FormOwnerClosing
@@ -143,7 +143,7 @@ Public Class frmSummaryReport
 
     End Sub
 
-    Private Sub frmMemberInfo_KeyDown(ByVal sender As Object, _
+    Private Sub frmSummaryReport_KeyDown(ByVal sender As Object, _
               ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.Escape Then
@@ -151,7 +151,7 @@ Public Class frmSummaryReport
         End If
     End Sub
 
-    Private Sub frmMemberInfo_Load(ByVal sender As Object, _
+    Private Sub frmSummaryReport_Load(ByVal sender As Object, _
               ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' EndTask sits in Finally so every BeginTask is paired even when loading throws. On
