@@ -36,13 +36,13 @@ Public Class frmSysTableProperty
         InitializeComponent()
     End Sub
 
-    Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmSysTableProperty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSysTableProperty_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             Call InitMe()
