@@ -40,7 +40,7 @@ Public Class frmTermsPaymentSimple
     ''' so the dialog stays centred. For example, a box at 15 with width 338 gives Right = 353, so
     ''' the width is 383.
     ''' </summary>
-    Private Sub frmTermsPayment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTermsPaymentSimple_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         PanelMid.Location = PanelLast.Location
         Dim nLastWidth As Integer = Me.Width
         Me.Width = GroupBox1.Right + GroupBox1.Left * 2
