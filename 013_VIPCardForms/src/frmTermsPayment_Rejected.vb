@@ -38,7 +38,7 @@ Public Class frmTermsPayment_Rejected
     Private Sub frmTermsPayment_Rejected_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
-    Private Sub frmTermsPayment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTermsPayment_Rejected_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PanelMid.Location = PanelFirst.Location
 
         RadioButton1.Checked = True
