@@ -47,7 +47,7 @@ Public Class frmTimeFrameD
         End If
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTimeFrameD_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' EndTask is in Finally so it runs even when InitMe throws. A failed load leaves the
             ' controls disabled.
