@@ -22,7 +22,7 @@ Public Class frmTimeFrameH
         InitializeComponent()
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTimeFrameH_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' The data task brackets the whole form set-up. EndTask in Finally closes it even when
             ' InitMe throws.
