@@ -124,7 +124,7 @@ Public Class frmTranslateShopData
         End With
     End Sub
 
-    Private Sub frmAdjustShopData_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTranslateShopData_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim oMyFormLoadCallback As MyFormLoadDelegate
         oMyFormLoadCallback = AddressOf MyFormLoad
         gCallMyFormLoadFunc(Me, oMyFormLoadCallback)
