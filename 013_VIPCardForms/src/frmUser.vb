@@ -29,7 +29,7 @@ Public Class frmUser
 
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmUser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask sits in Finally, so the task is closed even when InitMe throws. On failure
             ' the form's controls are disabled and the error is shown.
