@@ -28,12 +28,12 @@ Public Class frmVendor
         m_VendorTbl = Nothing
         InitializeComponent()
     End Sub
-    Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmVendor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVendor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitMe()
     End Sub
     Private Sub InitMe()
