@@ -55,13 +55,13 @@ Partial Public Class frmWKMentionOrdersHeaderSub
 
     End Sub
 
-    Private Sub frmProdSalesDetailEnquiry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmWKMentionOrdersHeaderSub_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmProdSalesDetailEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmWKMentionOrdersHeaderSub_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         CGridFormat.InitNetGrid(grd)
 
