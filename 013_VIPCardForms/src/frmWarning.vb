@@ -97,7 +97,7 @@ Public Class frmWarning
         End Set
     End Property
 
-    Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmWarning_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SafeRemoveHandlers()
     End Sub
 
@@ -114,11 +114,11 @@ Public Class frmWarning
         InitializeComponent()
     End Sub
 
-    Private Sub frmMemberInfo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmWarning_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If (e.KeyCode = Keys.Escape) Then Me.Close()
     End Sub
 
-    Private Sub frmMemberInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmWarning_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' BeginTask is always paired with EndTask in Finally, even when loading fails; on failure
         ' the form's controls are disabled and the message is shown.
         g_App.DB.BeginTask()
