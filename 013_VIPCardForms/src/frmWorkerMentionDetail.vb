@@ -27,7 +27,7 @@ Public Class frmWorkerMentionDetail
         End If
     End Sub
 
-    Private Sub frmMemberSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmWorkerMentionDetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         CGridFormat.InitNetGrid(Me.grd)
         grd.RowHeaders.Visible = False
 
@@ -108,7 +108,7 @@ Public Class frmWorkerMentionDetail
         grd.EndUpdate(False)
     End Sub
 
-    Private Sub frmMemberSearc_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub frmWorkerMentionDetail_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
     End Sub
 
     Public Sub DisposeForm() Implements lbnCommon.IGridInsightWindow.DisposeForm
