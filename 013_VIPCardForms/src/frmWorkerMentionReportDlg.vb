@@ -102,7 +102,7 @@ Partial Public Class frmWorkerMentionReportDlg
   ''' This runs only for the close reasons that FormClosing lets through, because a hidden form
   ''' never raises FormClosed.
   ''' </summary>
-  Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+  Private Sub frmWorkerMentionReportDlg_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     SafeRemoveHandlers()
   End Sub
 
@@ -133,7 +133,7 @@ Partial Public Class frmWorkerMentionReportDlg
   ''' Closing by the user only hides the form, so the same instance and its cached lists can be
   ''' shown again. Only system, owner or application shutdown lets it close for real.
   ''' </summary>
-  Private Sub frmProdSalesTotalByMonthEnquiry_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+  Private Sub frmWorkerMentionReportDlg_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     Select Case e.CloseReason
       Case CloseReason.WindowsShutDown, CloseReason.MdiFormClosing, CloseReason.TaskManagerClosing, CloseReason.FormOwnerClosing, CloseReason.ApplicationExitCall
       Case Else
@@ -145,7 +145,7 @@ Partial Public Class frmWorkerMentionReportDlg
     End Select
   End Sub
 
-  Private Sub frmMemberInfo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+  Private Sub frmWorkerMentionReportDlg_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
     ' Escape键关闭该窗体
     If e.KeyCode = Keys.Escape Then
       ' Escape goes through FormClosing like any other close, so it hides the form rather than
@@ -154,7 +154,7 @@ Partial Public Class frmWorkerMentionReportDlg
     End If
   End Sub
 
-  Private Sub frmMemberInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmWorkerMentionReportDlg_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     OnMyFormLoad()
   End Sub
 
