@@ -1290,7 +1290,7 @@ Public Class frmProductList
             c = UCase(e.KeyChar)
             If c >= "A" And c <= "Z" OrElse c >= "0" And c <= "9" Then
                 Select Case e.KeyChar
-                    Case Chr(8), Chr(13), Chr(27), "."
+                    Case Chr(Keys.Back), Chr(Keys.Enter), Chr(Keys.Escape), "."
                         ' BackSpace, Enter, Esc, Period
                         ' do nothing
                     Case Else
