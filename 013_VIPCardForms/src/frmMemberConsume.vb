@@ -379,7 +379,7 @@ Public Class frmMemberConsume
         If m_FormSetting IsNot Nothing Then
             m_FormSetting.StoreLastValues()
         End If
-        ' Slot 1 of the form's ini settings holds the splitter distance. Form1_Load reads the same
+        ' Slot 1 of the form's ini settings holds the splitter distance. frmMemberConsume_Load reads the same
         ' slot back and ignores it when it is not numeric.
         g_App.FileManager.Ini.FormSets(Me, 1) = CStr(SplitContainer1.SplitterDistance)
     End Sub
@@ -468,7 +468,7 @@ Public Class frmMemberConsume
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberConsume_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sTemp As String = g_App.FileManager.Ini.FormSets(Me, 1)
         If Len(sTemp) > 0 AndAlso IsNumeric(sTemp) Then
             SplitContainer1.SplitterDistance = CInt(sTemp)
