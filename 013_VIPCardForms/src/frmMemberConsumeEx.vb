@@ -464,7 +464,7 @@ Partial Public Class frmMemberConsumeEx
             m_FormSetting.StoreLastValues()
         End If
 
-        ' Stored under the same index that Form1_Load reads back.
+        ' Stored under the same index that frmMemberConsumeEx_Load reads back.
         g_App.FileManager.Ini.FormSets(Me, 1) = SplitContainer1.SplitterDistance
     End Sub
 
@@ -561,7 +561,7 @@ Partial Public Class frmMemberConsumeEx
             End If
         End If
     End Sub
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMemberConsumeEx_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sSplitDistance As String = g_App.FileManager.Ini.FormSets(Me, 1)
         If Len(sSplitDistance) > 0 AndAlso IsNumeric(sSplitDistance) Then
             SplitContainer1.SplitterDistance = CDbl(sSplitDistance)
@@ -1405,7 +1405,7 @@ Partial Public Class frmMemberConsumeEx
         ElseIf InStr(sFuncKey, "opConsumeRefresh", CompareMethod.Text) > 0 Then
             ' Refresh reruns the whole load, including a new empty order, so the current lines are
             ' discarded.
-            Form1_Load(sender, Nothing)
+            frmMemberConsumeEx_Load(sender, Nothing)
         End If
 
 
