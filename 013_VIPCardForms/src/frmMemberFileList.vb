@@ -177,11 +177,11 @@ Public Class frmMemberFileList
     End Sub
 #End Region
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberFileList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TCommonOperation.gCallMyFormLoadFunc(Me, AddressOf Me.OnMyFormLoad)
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberFileList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call OnMyFormClosed(sender, e)
     End Sub
 
