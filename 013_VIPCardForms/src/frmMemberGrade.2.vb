@@ -201,7 +201,7 @@ Partial Public Class frmMemberGrade
     ''' BeginTask and EndTask stay paired even if loading throws. Tab rights are applied after the
     ''' task ends.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberGrade_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             OnMyFormLoad()
@@ -287,7 +287,7 @@ Partial Public Class frmMemberGrade
             g_App.OnBeforeRefresh(m_MemberGradeTbl)
             ' Refresh reruns the whole load. The guards on the toolbar and the tab page manager
             ' stop buttons and the manager from being created twice.
-            Form1_Load(Me, Nothing)
+            frmMemberGrade_Load(Me, Nothing)
         End If
     End Sub
 
