@@ -142,7 +142,7 @@ Public Class frmMemberInvestRuleList
 
         CtlDataNavigate1.AttachEnquiry(m_MemberInvestRuleTbl, -1)
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberInvestRuleList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' BeginTask is always matched by EndTask in Finally, even when loading fails. On failure
         ' the form's controls are disabled and the error is shown.
         Try
@@ -156,7 +156,7 @@ Public Class frmMemberInvestRuleList
             g_App.DB.EndTask()
         End Try
     End Sub
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmMemberInvestRuleList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
     Private Sub CtlToolBar1_ExecuteFunc(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnUserRight.CFuncExecArgs) Handles CtlToolBar1.ExecuteFunc
