@@ -297,7 +297,7 @@ Public Class frmMemberList
             m_frmMemberSearchList.Close()
         End If
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The updating flag covers the whole load. The tree views pick their first node during
             ' load, and that must not query before the enquiry is attached to the navigator.
@@ -315,7 +315,7 @@ Public Class frmMemberList
         End Try
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberList_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
@@ -523,7 +523,7 @@ Public Class frmMemberList
             g_App.OnBeforeRefresh(m_MemberTbl)
             ' Refresh reruns the full load, which rebuilds the table, trees, menus, combos and
             ' navigator.
-            Form1_Load(Me, Nothing)
+            frmMemberList_Load(Me, Nothing)
         End If
     End Sub
 
