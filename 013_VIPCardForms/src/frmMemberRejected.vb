@@ -254,7 +254,7 @@ Public Class frmMemberRejected
 
         End Select
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMemberRejected_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask sits in Finally so it always pairs with BeginTask, even when loading throws.
             g_App.DB.BeginTask()
