@@ -210,11 +210,11 @@ Public Class frmMemberUpgradeList
         help.Show()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMemberUpgradeList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         OnMyFormLoad()
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberUpgradeList_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
