@@ -148,7 +148,7 @@ Partial Public Class frmOrderManage
         OnCreateMenus()
 
     End Sub
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmOrderManage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' EndTask is in Finally, so the task ends even when loading fails. On failure, the form
         ' stays open with its controls disabled.
         g_App.DB.BeginTask()
@@ -162,7 +162,7 @@ Partial Public Class frmOrderManage
         End Try
 
     End Sub
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmOrderManage_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
