@@ -159,11 +159,11 @@ Public Class frmPeriodList
         Me.CtlDataNavigate1.AttachEnquiry(m_PerioTbl)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPeriodList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         OnMyFormLoad()
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmPeriodList_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
