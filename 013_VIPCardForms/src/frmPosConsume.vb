@@ -424,7 +424,7 @@ Public Class frmPosConsume
         End Select
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPosConsume_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             OnMyFormLoad()
