@@ -171,7 +171,7 @@ Public Class frmProductCategoryList
         Me.CtlDataNavigate1.AttachEnquiry(Me.m_ProductCategoryTbl, -1)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProductCategoryList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask sits in Finally so each BeginTask is matched, even when the load fails and
             ' the controls are disabled.
@@ -185,7 +185,7 @@ Public Class frmProductCategoryList
         End Try
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmProductCategoryList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
@@ -286,7 +286,7 @@ Public Class frmProductCategoryList
 
         If InStr(e.Func.KeyValue, "Refresh", CompareMethod.Text) > 0 Then
             ' Refresh reruns the full load, which creates a new table and re-queries.
-            Form1_Load(sender, Nothing)
+            frmProductCategoryList_Load(sender, Nothing)
         End If
 
     End Sub
