@@ -350,7 +350,7 @@ Public Class frmProductList
         Dim SearchLabel As ToolStripLabel
         Dim sSearchButtonIndex As Integer
 
-        ' Form1_Load is also re-entered for refresh and category changes. Removing handlers first
+        ' frmProductList_Load is also re-entered for refresh and category changes. Removing handlers first
         ' keeps them from being attached twice and drops the previous table and menu manager.
         OnSafeRemoveHandlers()
 
@@ -502,7 +502,7 @@ Public Class frmProductList
     End Sub
 
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProductList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             ' m_BeginUpdating suppresses the tree AfterSelect, combo SelectedIndexChanged and
@@ -526,7 +526,7 @@ Public Class frmProductList
         Me.SetDefaultFocus()
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmProductList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Me.OnMyFormClosed(sender, e)
     End Sub
 
@@ -559,7 +559,7 @@ Public Class frmProductList
                 ' A category change during the add reloads the whole form, which also requeries,
                 ' so the normal refresh is skipped.
                 If frm.CategoryChanged Then
-                    Me.Form1_Load(Me, Nothing)
+                    Me.frmProductList_Load(Me, Nothing)
                     Exit Sub
                 End If
             End If
@@ -604,7 +604,7 @@ Public Class frmProductList
 
             ' The form reloads only if the flag is still set after the category dialog closes.
             If g_App.ObjectManager.EnumComboItems.gProductCategChanged Then
-                Me.Form1_Load(Me, Nothing)
+                Me.frmProductList_Load(Me, Nothing)
             End If
         ElseIf InStr(sFuncKey, "Enabled", CompareMethod.Text) Then
             Me.pSetRecordState(lbeState.Active)
@@ -677,7 +677,7 @@ Public Class frmProductList
 
         ElseIf InStr(sFuncKey, "pdRefresh", CompareMethod.Text) > 0 Then
             g_App.OnBeforeRefresh(m_ProductTbl)
-            Me.Form1_Load(Me, Nothing)
+            Me.frmProductList_Load(Me, Nothing)
         End If
 
     End Sub
