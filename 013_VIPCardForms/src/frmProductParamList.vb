@@ -185,7 +185,7 @@ Public Class frmProductParamList
         CtlDataNavigate1.AttachEnquiry(m_ProductParamTbl, -1)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProductParamList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' BeginTask is always paired with EndTask in Finally, even when loading fails. On
             ' failure the form's controls are disabled.
@@ -200,7 +200,7 @@ Public Class frmProductParamList
     End Sub
     
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmProductParamList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Me.OnMyFormClosed(sender, e)
     End Sub
     ''' <summary>
