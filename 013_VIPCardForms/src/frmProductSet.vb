@@ -127,7 +127,7 @@ Partial Public Class frmProductSet
         pInitProductSetTbl()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProductSet_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' BeginTask and EndTask are paired through Finally. If loading fails, the form's
             ' controls are disabled.
