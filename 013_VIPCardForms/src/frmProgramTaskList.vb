@@ -186,7 +186,7 @@ Public Class frmProgramTaskList
         End If
     End Sub
 #End Region
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProgramTaskList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask in the Finally block pairs with this call even when loading fails. A failed
             ' load disables the form controls.
@@ -199,7 +199,7 @@ Public Class frmProgramTaskList
             g_App.DB.EndTask()
         End Try
     End Sub
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmProgramTaskList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
     Private Sub CtlToolBar1_ExecuteFunc(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnUserRight.CFuncExecArgs) Handles CtlToolBar1.ExecuteFunc
@@ -242,7 +242,7 @@ Public Class frmProgramTaskList
         ElseIf InStr(strKey, "IPTRefresh", CompareMethod.Text) > 0 Then
             g_App.OnBeforeRefresh(Me.m_ProgramTaskTbl)
             ' Refresh runs the whole load again, including the database task and the tree reload.
-            Form1_Load(Me, Nothing)
+            frmProgramTaskList_Load(Me, Nothing)
         End If
     End Sub
     Private Sub CtlDataNavigate1_EnquiryGridRowsPerPage(ByVal sender As Object, ByVal e As lbDataAccessHelper.lbnDataAccess.CEnquiryRowsPerPageArgs) Handles CtlDataNavigate1.EnquiryGridRowsPerPage
