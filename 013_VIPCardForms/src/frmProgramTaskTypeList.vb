@@ -192,7 +192,7 @@ Public Class frmProgramTaskTypeList
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProgramTaskTypeList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
 
             ''初始化数据
@@ -210,7 +210,7 @@ Public Class frmProgramTaskTypeList
     End Sub
 
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmProgramTaskTypeList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 #End Region
