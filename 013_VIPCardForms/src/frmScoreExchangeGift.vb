@@ -227,7 +227,7 @@ Public Class frmScoreExchangeGift
     Private m_MemberGiftQtyTbl As CMemberGiftQtyTbl
     Private m_MemberGiftQtyRecord As CMemberGiftQtyTbl.CMemberGiftQtyRecord
     Private Sub frmScoreExchangeGift_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' Saves the send-message checkbox state registered in Form1_Load for the next opening.
+        ' Saves the send-message checkbox state registered in frmScoreExchangeGift_Load for the next opening.
         If Not m_FormSetting Is Nothing Then m_FormSetting.StoreLastValues()
     End Sub
     Private Sub frmScoreExchangeGift_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -244,7 +244,7 @@ Public Class frmScoreExchangeGift
                 If MsgBox("要退出吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then Me.Close()
         End Select
     End Sub
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmScoreExchangeGift_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         g_App.DB.BeginTask()
         Try
             m_FormSetting = New VIPCardLibrary.TFormSetting(g_App, Me)
