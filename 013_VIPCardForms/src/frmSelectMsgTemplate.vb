@@ -58,7 +58,7 @@ Public Class frmSelectMsgTemplate
 
     End Sub
     '窗体装载
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectMsgTemplate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask sits in Finally so it always pairs with BeginTask. A load error is
             ' shown to the user, and the dialog returns Cancel.
