@@ -298,7 +298,7 @@ Public Class frmShopList
     ''' The whole load runs inside one DB task, and EndTask always runs. On any failure the form's
     ''' controls are disabled and the message is shown.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmShopList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             Call OnMyFormLoad()
@@ -310,7 +310,7 @@ Public Class frmShopList
         End Try
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmShopList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Call OnMyFormClosed(sender, e)
     End Sub
 
