@@ -221,7 +221,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
     ''' BeginTask and EndTask bracket the whole load, and EndTask runs even on failure. A failed
     ''' load disables the form's controls rather than closing it.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmShopManager_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             Call OnMyFormLoad()
@@ -234,7 +234,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
 
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmShopManager_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
@@ -319,7 +319,7 @@ Public Class frmShopManager : Inherits DockContent : Implements INetGridEnquiry,
         ElseIf InStr(sFuncKey, "Refresh") <> 0 Then
             ' Refresh reloads the whole form through the load handler, including its error
             ' handling. The event args are not used there.
-            Form1_Load(Me, Nothing)
+            frmShopManager_Load(Me, Nothing)
         End If
     End Sub
 
