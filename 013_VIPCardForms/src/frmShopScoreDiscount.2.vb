@@ -182,7 +182,7 @@ Partial Public Class frmShopScoreDiscount
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmShopScoreDiscount_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' BeginTask and EndTask are paired, and EndTask sits in Finally so it also runs when
         ' loading fails.
         Try
