@@ -231,7 +231,7 @@ Public Class frmSysTableList
 
 
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSysTableList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The task stays open for the whole load and is closed in Finally, even when loading
             ' fails.
@@ -247,7 +247,7 @@ Public Class frmSysTableList
             g_App.DB.EndTask()
         End Try
     End Sub
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmSysTableList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
