@@ -169,11 +169,11 @@ Public Class frmTemplateFiles
         Me.CtlDataNavigate1.AttachEnquiry(m_TemplateFileTbl, -1)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTemplateFiles_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         OnMyFormLoad()
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmTemplateFiles_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
