@@ -211,7 +211,7 @@ CFuncTypeList.ToolStripMenuItem)
     End Sub
 
 #Region "Windows Event Handlers"
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTimeFrameList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask runs in Finally, so it is paired with BeginTask even when loading fails. On
             ' failure the form's controls are disabled so a half-loaded form cannot be used.
@@ -225,7 +225,7 @@ CFuncTypeList.ToolStripMenuItem)
         End Try
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmTimeFrameList_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
