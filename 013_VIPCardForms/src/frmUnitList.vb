@@ -173,7 +173,7 @@ Public Class frmUnitList
         CtlDataNavigate1.AttachEnquiry(m_UnitTbl, -1)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmUnitList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask sits in Finally so every BeginTask is matched, even when loading fails.
             g_App.DB.BeginTask()
@@ -197,7 +197,7 @@ Public Class frmUnitList
         m_UnionShopTreeViewControler.LoadTreeView()
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmUnitList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
