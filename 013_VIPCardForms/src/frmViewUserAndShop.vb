@@ -203,7 +203,7 @@ Partial Public Class frmViewUserAndShop
         CtlDataNavigate1.AttachEnquiry(m_UserTbl, -1)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmViewUserAndShop_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' EndTask sits in Finally so the task is closed even when loading throws.
             g_App.DB.BeginTask()
@@ -218,7 +218,7 @@ Partial Public Class frmViewUserAndShop
         End Try
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmViewUserAndShop_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
