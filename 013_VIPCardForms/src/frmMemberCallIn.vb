@@ -106,16 +106,14 @@ Public Class frmMemberCallIn
 
         ' UnicodeEncoding decodes the bytes as UTF-16 little-endian.
         Dim encoding As New System.Text.UnicodeEncoding()
-        Dim constructedString As String = encoding.GetString(characters)
-        Return (constructedString)
+        Return encoding.GetString(characters)
     End Function
 
     Public Shared Function FromASCIIByteArray(ByVal characters As Byte()) As String
 
         ' ASCIIEncoding turns any byte above 127 into '?'.
         Dim encoding As New System.Text.ASCIIEncoding()
-        Dim constructedString As String = encoding.GetString(characters)
-        Return constructedString
+        Return encoding.GetString(characters)
     End Function
 
     Private Sub OnShowCallInMemberInfo(ByVal sPhoneNo As String)
