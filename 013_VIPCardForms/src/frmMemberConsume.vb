@@ -1108,8 +1108,7 @@ Public Class frmMemberConsume
             m_MemberUpgradeTbl.LoadFromTable()
         End If
         Dim oAutoUpgradeOp As New VIPCardLibrary.Arithmetic.CMemberUpgradeOp(g_App)
-        Dim bResult As Boolean = oAutoUpgradeOp.AutoUpgrade(m_MemberUpgradeTbl, oMemberRecord, rtMsg)
-        Return bResult
+        Return oAutoUpgradeOp.AutoUpgrade(m_MemberUpgradeTbl, oMemberRecord, rtMsg)
     End Function
 
     Private Sub frmMemberConsume_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
