@@ -447,8 +447,7 @@ Partial Public Class frmMemberInfo
     '根据nTabIndex设置相关的值.
     Public Function GetUserFilterWhere(ByVal nTabIndex As Integer) As String Implements VIPCardLibrary.IFormEnquiryReport.GetUserFilterWhere
         '针对于界面上特别的选择，设置过滤条件。
-        Dim strReturn As String = ""
-        Return strReturn
+        Return ""
     End Function
 
     Public Function GetCurTabIndex() As Integer Implements VIPCardLibrary.IFormEnquiryReport.GetCurTabIndex
