@@ -49,8 +49,7 @@ Partial Public Class frmPurchAdjustOrderEnquiry
         If m_PurchOrderHeaderTbl Is Nothing Then
             Return ""
         End If
-        Dim sRet As String = ""
-        Return sRet
+        Return ""
     End Function
     Public Sub BeginUpdate() Implements IFormEnquiry.BeginUpdate
         m_Updating = True
