@@ -180,8 +180,7 @@ Public Class frmSummaryReport
     End Sub
 
     Private Function GetGroupByOption(ByVal nTabIndex As Integer) As Integer
-        Dim nGroupByOption As Integer = 0
-        Return nGroupByOption
+        Return 0
     End Function
 
     Public Function ExecEnquiry(ByVal nTabIndex As Integer) As Boolean Implements IChartEnquiryReport.ExecEnquiry
