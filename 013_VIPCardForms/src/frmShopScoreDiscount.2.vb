@@ -39,9 +39,7 @@ Partial Public Class frmShopScoreDiscount
     ''' Always returns a new, empty list, never Nothing.
     ''' </summary>
     Public Function GetSelectedMemberRecords() As List(Of CShopParameterRecord)
-        Dim lstRet As List(Of CShopParameterRecord)
-        lstRet = New List(Of CShopParameterRecord)
-        Return lstRet
+        Return New List(Of CShopParameterRecord)
     End Function
 
     ''' <summary>
