@@ -477,7 +477,7 @@ Partial Public Class frmMemberConsumeEx
 
     End Sub
 
-    Private Sub frmMemberConsume_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmMemberConsumeEx_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so these keys work wherever focus is on the form.
         With e
             Select Case .KeyCode

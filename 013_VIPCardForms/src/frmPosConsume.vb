@@ -404,7 +404,7 @@ Public Class frmPosConsume
     ''' KeyPreview is on, so F1 to F7 reach the form even while a child control has focus. Each key
     ''' calls the matching button handler directly.
     ''' </summary>
-    Private Sub frmMemberConsume_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmPosConsume_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         Select Case e.KeyCode
             Case Keys.F1 '添加项目

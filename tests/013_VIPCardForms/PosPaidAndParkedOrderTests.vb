@@ -26,7 +26,7 @@ Public Class PosPaidAndParkedOrderTests
                                     CType(d.AcceptButton, Button).PerformClick()
                                     If d.Visible Then d.Close()
                                 End Sub)
-                            f.GetType().GetMethod("frmMemberConsume_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.F7)})
+                            f.GetType().GetMethod("frmPosConsume_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.F7)})
                             Application.DoEvents()
                             sOrders = CheckoutJobTests.Scalar(oApp, "select count(*) from Sales_OrderHeader")
                             sValue = CheckoutJobTests.Scalar(oApp, "select StoredValueAmount from Sales_MemberData")
