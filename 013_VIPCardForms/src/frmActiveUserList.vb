@@ -54,7 +54,7 @@ Public Class frmActiveUserList
 
         Return True
     End Function
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmActiveUserList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With Me.CtlToolBar1
             .AttachUserRecord(g_App.CurrentUser)
             Dim oFunc As lbDataAccessHelper.lbnUserRight.CFunc
