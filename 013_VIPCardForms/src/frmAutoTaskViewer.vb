@@ -208,7 +208,7 @@ Public Class frmAutoTaskViewer
     ''' Removes the handlers before disposing the tab page manager. GetCurTabIndex must not run
     ''' after this.
     ''' </summary>
-    Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmAutoTaskViewer_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SafeRemoveHandlers()
         m_TabPageManager.SafeDispose()
         m_TabPageManager = Nothing
@@ -218,7 +218,7 @@ Public Class frmAutoTaskViewer
     ''' The worker is started only if OnMyFormLoad succeeds. On failure, the controls are disabled
     ''' and no background run happens.
     ''' </summary>
-    Private Sub frmMemberInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmAutoTaskViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             g_App.DB.BeginTask()
             OnMyFormLoad()
