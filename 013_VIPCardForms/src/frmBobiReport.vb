@@ -120,7 +120,7 @@ Public Class frmBobiReport
         End Set
     End Property
 
-    Private Sub frmMemberInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmBobiReport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SafeRemoveHandlers()
     End Sub
 
@@ -132,13 +132,13 @@ Public Class frmBobiReport
 
     End Sub
 
-    Private Sub frmMemberInfo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmBobiReport_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmMemberInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBobiReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' BeginTask and EndTask are paired through Finally so that a failed load still ends
             ' the task. The form's controls are disabled so that nothing runs against
