@@ -40,7 +40,7 @@ Public Class frmEmployeeConsumeMention
         End If
     End Sub
     '窗体装载事件
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmEmployeeConsumeMention_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             g_App.DB.BeginTask()
             Call InitMe()
