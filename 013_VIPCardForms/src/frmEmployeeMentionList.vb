@@ -481,7 +481,7 @@ Public Class frmEmployeeMentionList
         End Select
     End Function
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEmployeeMentionList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Loading runs between BeginTask and EndTask. EndTask is in Finally, so it runs even
             ' when loading fails.
@@ -497,7 +497,7 @@ Public Class frmEmployeeMentionList
         End Try
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmEmployeeMentionList_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
