@@ -34,7 +34,7 @@ Public Class frmEmployeeSaleCardMention
     ''' The database task is always ended, even when setup fails; on failure the controls are
     ''' disabled.
     ''' </summary>
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEmployeeSaleCardMention_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             InitMe()
