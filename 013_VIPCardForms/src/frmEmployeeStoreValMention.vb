@@ -29,7 +29,7 @@ Public Class frmEmployeeStoreValMention
         '该调用是 Windows 窗体设计器所必需的。
         InitializeComponent()
     End Sub
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEmployeeStoreValMention_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask sits in Finally so it runs even when loading fails; on failure the form
             ' controls are disabled.
