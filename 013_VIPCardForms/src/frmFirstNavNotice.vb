@@ -54,7 +54,7 @@ Public Class frmFirstNavNotice
         End Get
     End Property
 
-    Private Sub frmNavigate_Read_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmFirstNavNotice_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' CStr writes "True" or "False". The load step compares with "true" ignoring case, so both
         ' forms read back.
         g_App.FileManager.Ini.WriteValue("FirstNavNotice", "NotAppear", CStr(Me.chkNotAppear.Checked))
@@ -64,7 +64,7 @@ Public Class frmFirstNavNotice
     ''' EndTask is in Finally, so every BeginTask is paired even when loading throws. On failure the
     ''' form's controls are disabled and the message is shown.
     ''' </summary>
-    Private Sub frmNavigate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFirstNavNotice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             Me.OnMyFormLoad()
