@@ -19,7 +19,7 @@ Public Class frmGetEnterName
         Me.Close()
     End Sub
 
-    Private Sub frmMemberEnterName_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmGetEnterName_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.EnterName = ""
     End Sub
 
