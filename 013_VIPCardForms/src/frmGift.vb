@@ -45,7 +45,7 @@ Public Class frmGift
     ''' Load opens a DB task around InitMe so EndTask always runs; if InitMe fails, the form's
     ''' controls are disabled and the error is shown instead of closing.
     ''' </summary>
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmGift_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
 
