@@ -46,7 +46,7 @@ Public Class frmGiftCategory
 
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGiftCategory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' EndTask is in Finally so each BeginTask is matched even when InitMe throws.
             g_App.DB.BeginTask()
