@@ -24,7 +24,7 @@ Public Class frmGroup
 
 #Region "Form Events"
 
-  Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmGroup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     ' EndTask sits in Finally so the task opened here always ends, even when InitMe throws and the
     ' controls are disabled.
     Try
