@@ -48,7 +48,7 @@ Public Class frmGroupRights
     ''' m_CurGroupRecord must be set before the form loads. Any exception here is shown to the
     ''' user and the group record is dropped, so the form cannot save a partly loaded tree.
     ''' </summary>
-    Private Sub frmNavigate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGroupRights_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             g_App.DB.BeginTask()
             Me.lblGroupName.Text = m_CurGroupRecord.GroupName
