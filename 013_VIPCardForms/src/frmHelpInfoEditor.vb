@@ -82,7 +82,7 @@ Public Class frmHelpInfoEditor
     End Sub
 
 
-    Private Sub frmFuncList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmHelpInfoEditor_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing the form asks whether to save unsaved changes.
         SaveHelps(True)
     End Sub
@@ -336,7 +336,7 @@ Public Class frmHelpInfoEditor
         End With
     End Sub
 
-    Private Sub frmHelp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmHelpInfoEditor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ManagerControls()
     End Sub
 
