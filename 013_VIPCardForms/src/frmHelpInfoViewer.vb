@@ -29,7 +29,7 @@ Public Class frmHelpInfoViewer
         Me.NetPagesCtl1.CloseRootFile()
     End Sub
 
-    Private Sub frmSysFuncSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmHelpInfoViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Init(g_App.UR)
 
         Dim strFileName As String = g_App.FileManager.HelpUmlFile
