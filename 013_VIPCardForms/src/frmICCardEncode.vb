@@ -59,13 +59,13 @@ Public Class frmICCardEncode
             .Halt()
         End With
     End Sub
-    Private Sub frmICCardInit_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmICCardEncode_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Stop polling before closing the connection so no tick runs against it.
         Timer1.Enabled = False
         m_CardOp.CloseConnect()
     End Sub
 
-    Private Sub frmICCardInit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmICCardEncode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         m_CardOp = New Mwrf32API()
         Timer1.Interval = 500
         Timer1.Enabled = True
