@@ -15,7 +15,7 @@ Public Class frmICConfig
 
 #Region "Methods..."
 
-    Private Sub frmOwnerConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmICConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '将控件与字段绑定
         With g_App.ObjectManager.OwnerConfigRecord
             With .Table
