@@ -23,11 +23,11 @@ Public Class frmIntroducerRule
         ' 该调用是 Windows 窗体设计器所必需的。
         InitializeComponent()
     End Sub
-    Private Sub frmProfession_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmIntroducerRule_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Escape Then Me.Close()
     End Sub
 
-    Private Sub frmRegistry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmIntroducerRule_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call InitMe()
     End Sub
     Private Sub InitMe()
