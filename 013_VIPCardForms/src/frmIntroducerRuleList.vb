@@ -166,7 +166,7 @@ Public Class frmIntroducerRuleList
         ' The navigator is attached last, after the table has been created.
         Me.CtlDataNavigate1.AttachEnquiry(m_IntroducerRuleTbl)
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmIntroducerRuleList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The task is always ended in Finally. If loading fails, the form's controls are disabled
         ' and the error message is shown.
         g_App.DB.BeginTask()
@@ -180,7 +180,7 @@ Public Class frmIntroducerRuleList
         End Try
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmIntroducerRuleList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         OnMyFormClosed(sender, e)
     End Sub
 
