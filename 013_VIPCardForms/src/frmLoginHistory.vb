@@ -20,13 +20,13 @@ Public Class frmLoginHistory
         InitializeComponent()
     End Sub
 
-    Private Sub frmCommonEnquiry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmLoginHistory_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub frmCommonEnquiry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmLoginHistory_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.KeyPreview = True
         CGridFormat.InitNetGrid(grd)
         m_Enquiry.NewEnquiry()
