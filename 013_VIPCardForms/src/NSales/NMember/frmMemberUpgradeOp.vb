@@ -101,7 +101,7 @@ Public Class frmMemberUpgradeOp
     Private Function GetShopName(ByVal nShopID As Integer) As String
         Return m_Memberrecord.Table.Fields("ShopID").ComboBoxFillItems.GetValue(nShopID)
     End Function
-    Private Sub frmMemberChgShop_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmMemberUpgradeOp_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         m_Memberrecord.Table.EndUpdating()
         '存储窗体尺寸及控件值
         If m_FormSetting IsNot Nothing Then
