@@ -491,13 +491,11 @@ Public Class lbcDB_Firebird
     End Function
 
     Public Overrides Function GetRecordSet(ByVal oSQLCmds As lbnDB.CSQLCmds) As lbnDB.CRecordSetBase
-        Dim oRecordSet = New lbnDB.CRecordSet_Sql(Me, oSQLCmds)
-        Return oRecordSet
+        Return New lbnDB.CRecordSet_Sql(Me, oSQLCmds)
     End Function
 
     Public Overrides Function GetRecordSet(ByVal sql As String) As lbnDB.CRecordSetBase
-        Dim oRecordSet = New lbnDB.CRecordSet_Sql(Me, sql)
-        Return oRecordSet
+        Return New lbnDB.CRecordSet_Sql(Me, sql)
     End Function
 
     Public Overrides ReadOnly Property IsOpen() As Boolean
