@@ -82,7 +82,7 @@ Public Class lbcDB_Firebird
         ' nesting count, so the first Commit or Rollback ends it for every caller.
         If isTransacting() Then Return m_SqlTransaction
 
-        CType(Me, lbnDB.lbcDBBase).BeginTask()
+        Me.BeginTask()
 
         ' Errors is cleared here so the commit/rollback choice only sees errors raised inside this
         ' transaction.
