@@ -53,8 +53,7 @@ Public Class frmICCardEncode
             End If
             ' Recorded only after ChangePwds succeeds, so a card that failed is tried again.
             m_OKList.Add(oCardNbr, oCardNbr)
-            Dim oMsg As String = Format(Now, "HH:mm:ss") & " 加密" & oCardNbr & " 成功"
-            lblOK.Text = oMsg
+            lblOK.Text = Format(Now, "HH:mm:ss") & " 加密" & oCardNbr & " 成功"
             .Beep()
             .Halt()
         End With
