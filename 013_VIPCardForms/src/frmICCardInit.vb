@@ -55,8 +55,7 @@ Public Class frmICCardInit
                 lblStatus.Text = "初始化" & oCardNbr & "失败！"
                 Exit Sub
             End If
-            Dim oMsg As String = Format(Now, "HH:mm:ss") & " 初化化" & oCardNbr & " 成功"
-            lblOK.Text = oMsg
+            lblOK.Text = Format(Now, "HH:mm:ss") & " 初化化" & oCardNbr & " 成功"
             .Beep()
             .Halt()
         End With
