@@ -42,7 +42,7 @@ Public Class frmInvCheckOut
 
     Private Sub LoadTreeViews()
         m_CategTreeViewMgr = New lbDataAccessHelper.lbnDragTree.TreeViewManager(tvLeft)
-        Dim args As New CLoadProductTreeViewArgs(tvLeft, m_CategTreeViewMgr, CType(6, lbeLoadProductOption), True)
+        Dim args As New CLoadProductTreeViewArgs(tvLeft, m_CategTreeViewMgr, lbeLoadProductOption.AllWithGoodsMarkCountNominal, True)
 
         TCommonOperation.gLoadProductTreeView(args)
     End Sub
