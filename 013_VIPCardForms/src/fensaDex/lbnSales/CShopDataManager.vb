@@ -274,7 +274,7 @@ Namespace fensaDex.lbnSales
 					' On failure the grid is repainted and the message is shown with the critical
 					' icon (16) and an OK button.
 					m_Grid.RefreshMe()
-					MsgBox(ex.Message, 16 + 0, g_App.MsgBoxTitle)
+					MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, g_App.MsgBoxTitle)
 				End Try
 			End With
 		End Sub
