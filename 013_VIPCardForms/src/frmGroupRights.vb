@@ -33,9 +33,8 @@ Public Class frmGroupRights
     End Property
     Private Sub frmGroupRights_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If m_CurGroupRecord Is Nothing OrElse DTV.Changed = False Then Return
-        ' OkCancel (1) Or AbortRetryIgnore (2) gives 3, the Yes/No/Cancel buttons. Yes saves, No
-        ' closes without saving, and Cancel keeps the form open.
-        Dim oResult As MsgBoxResult = MsgBox("权限已改变，要保存吗？", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
+        ' Yes saves, No closes without saving, and Cancel keeps the form open.
+        Dim oResult As MsgBoxResult = MsgBox("权限已改变，要保存吗？", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
         If oResult = MsgBoxResult.Yes Then
             ' pSave uses neither argument, so passing Nothing here is fine.
             btnSave_Click(sender, Nothing)
