@@ -180,8 +180,7 @@ Public Class frmAutoTaskViewer
     End Sub
 
     Private Sub pExecStoreValues()
-        Dim sMsgTitle As String = "要立即执行，所有定时充值吗"
-        If MsgBox(sMsgTitle, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then
+        If MsgBox("要立即执行，所有定时充值吗", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1, g_App.MsgBoxTitle) = MsgBoxResult.Yes Then
             ' Every rule of the list (its filter, all pages) runs as its row's 立即执行 runs it; the
             ' formula leaves a rule that is not due today alone.
             m_RuleStoredValHistoryTblEx.LoadFromTable()
