@@ -15,10 +15,11 @@ Public Class Form1
 
         sAppPath = Application.StartupPath
         ' Both paths are quoted so spaces in them survive; -REP has gbak replace the client database
-        ' file with the backup (-R refuses a file that exists).
+        ' file with the backup (-R refuses a file that exists). The logon goes to gbak in its
+        ' environment (ISC_USER/ISC_PASSWORD), not on its command line.
         sCmd = SafePath(sAppPath) + "DB\gbak.exe" _
                   + " -REP """ + sBakFile + """ """ _
-                  + sClientDBFile + """ -user " + gFirebirdUser + " -password " + gFirebirdPwd
+                  + sClientDBFile + """"
 
         Return sCmd
 
@@ -42,6 +43,9 @@ Public Class Form1
                         Dim sExe As String = SafePath(Application.StartupPath) + "DB\gbak.exe"
                         Dim psi As New System.Diagnostics.ProcessStartInfo(sExe, bakcmd.Substring(sExe.Length))
                         psi.WindowStyle = System.Diagnostics.ProcessWindowStyle.Minimized
+                        psi.UseShellExecute = False
+                        psi.EnvironmentVariables("ISC_USER") = gFirebirdUser
+                        psi.EnvironmentVariables("ISC_PASSWORD") = gFirebirdPwd
                         Using p As System.Diagnostics.Process = System.Diagnostics.Process.Start(psi)
                             p.WaitForExit()
                             If p.ExitCode <> 0 Then

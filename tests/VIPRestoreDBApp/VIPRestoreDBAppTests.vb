@@ -70,4 +70,27 @@ Public Class VIPRestoreDBAppTests
             Directory.Delete(sTemp, True)
         End Try
     End Sub
+
+    ''' <summary>gbak gets the logon in its environment; no password stands on its command line.</summary>
+    <Fact>
+    Public Sub GivesGbakTheLogonOffItsCommandLine()
+        Dim sTemp As String = NewTempDir()
+        Dim sDbDir As String = Path.Combine(StartupDir(), "DB")
+        Try
+            Directory.CreateDirectory(sDbDir)
+            WriteScript(Path.Combine(sDbDir, "gbak.exe"), "printf '%s ' ""$ISC_USER:$ISC_PASSWORD"" ""$@"" > """ & sTemp & "/args""")
+            File.WriteAllText(sTemp & "/a.bak", "")
+            Using oForm As New VIPRestoreDBApp.Form1, oAnswerer As New MsgBoxAnswerer(DialogResult.Yes)
+                oForm.Show()
+                oForm.Controls.Find("txtFile", True)(0).Text = sTemp & "/a.bak"
+                CType(oForm.Controls.Find("btnRestore", True)(0), Button).PerformClick()
+            End Using
+            Dim sArgs As String = File.ReadAllText(sTemp & "/args")
+            Assert.StartsWith("sysdba:masterkey -REP " & sTemp & "/a.bak ", sArgs)
+            Assert.EndsWith("VIPCARDCLIENTDB.FDB ", sArgs)
+        Finally
+            Directory.Delete(sDbDir, True)
+            Directory.Delete(sTemp, True)
+        End Try
+    End Sub
 End Class
