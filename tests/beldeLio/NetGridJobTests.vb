@@ -201,4 +201,17 @@ Public Class NetGridJobTests
         Assert.Equal("select * from Member where Code = 'M''01' and Name like 'Li%'", _
             Triggers.TriggerDynamicSql.gGetlDynamicSql(g, "select * from Member where Code = @Code and Name like '@Name%'"))
     End Sub
+
+    <Fact>
+    Public Sub DynamicSqlKeepsQuotesAndDollarSignsOfValues()
+        Dim g As NetGrid = NewGrid()
+        g.Columns(0).Name = "Code"
+        g.Columns(1).Name = "Name"
+        g.Rows.Add()
+        g.Cells(0, 0).Text = "M$$01"
+        g.Cells(0, 1).Text = "O'Brien"
+        g.CurrentCell = g.Cells(0, 0)
+        Assert.Equal("select * from Member where Code = 'M$$01' and Name like 'O''Brien%'", _
+            Triggers.TriggerDynamicSql.gGetlDynamicSql(g, "select * from Member where Code = @Code and Name like '@Name%'"))
+    End Sub
 End Class

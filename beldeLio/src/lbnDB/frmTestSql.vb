@@ -318,10 +318,10 @@ Public MustInherit Class CDynamicSqlBase
     Public Overridable Function GetDestinationSql() As String
         Dim sSql As String = m_SourceSql
         Dim oParamField As CParamField
-        For i As Integer = 0 To m_ParamFields.Count - 1
+        For i As Integer = m_ParamFields.Count - 1 To 0 Step -1
             oParamField = m_ParamFields.Item(i)
-            sSql = Text.RegularExpressions.Regex.Replace _
-             (sSql, oParamField.MatchValue, oParamField.Value)
+            sSql = sSql.Remove(oParamField.StartPosition, oParamField.Length) _
+             .Insert(oParamField.StartPosition, oParamField.Value)
         Next i
         Return sSql
     End Function
