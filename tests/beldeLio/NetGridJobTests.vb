@@ -214,4 +214,17 @@ Public Class NetGridJobTests
         Assert.Equal("select * from Member where Code = 'M$$01' and Name like 'O''Brien%'", _
             Triggers.TriggerDynamicSql.gGetlDynamicSql(g, "select * from Member where Code = @Code and Name like '@Name%'"))
     End Sub
+
+    <Fact>
+    Public Sub CellTextThatIsNoNumberOrDateIsQuotedInSql()
+        Dim g As NetGrid = NewGrid()
+        g.DatabaseEngine = Enums.NetGridDBEngine.Access
+        g.Columns(0).DataType = Enums.NetGridDataType.DTDateTime
+        g.Columns(1).DataType = Enums.NetGridDataType.DTNumeric
+        g.Rows.Add()
+        g.Cells(0, 0).Text = "12a"
+        g.Cells(0, 1).Text = "12a"
+        Assert.Equal("'12a'", g.Cells(0, 0).AddC())
+        Assert.Equal("'12a'", g.Cells(0, 1).AddC())
+    End Sub
 End Class
