@@ -226,5 +226,8 @@ Public Class NetGridJobTests
         g.Cells(0, 1).Text = "12a"
         Assert.Equal("'12a'", g.Cells(0, 0).AddC())
         Assert.Equal("'12a'", g.Cells(0, 1).AddC())
+        Assert.Equal("'12a'", g.Cells(0, 0).AddNC())
+        Assert.Equal("'12a'", g.Cells(0, 1).AddNC())
+        Assert.Equal("'12a'", g.Cells(0, 0).LikeValue())
     End Sub
 End Class

@@ -743,14 +743,17 @@ Public Class ExportedCell
                 If IsEmpty(oValue) Then
                     Return Convert.DBNull
                 End If
-                If m_Grid.DatabaseEngine = NetGridDBEngine.SQL Then
+                If m_Grid.DatabaseEngine = NetGridDBEngine.SQL OrElse Not IsDate(oValue) Then
                     Return "'" & SqlText(oValue) & "'"
                 Else
                     Return "#" & oValue & "#"
                 End If
 
             Case NetGridDataType.DTNumeric
-                Return oValue
+                If IsEmpty(oValue) OrElse IsNumeric(oValue) Then
+                    Return oValue
+                End If
+                Return "'" & SqlText(oValue) & "'"
 
             Case Else
                 If m_Grid.DatabaseEngine = NetGridDBEngine.SQL Then
@@ -783,7 +786,7 @@ Public Class ExportedCell
                 If IsEmpty(oValue) Then
                     Return CStr(Convert.DBNull)
                 End If
-                If m_Grid.DatabaseEngine = NetGridDBEngine.SQL Then
+                If m_Grid.DatabaseEngine = NetGridDBEngine.SQL OrElse Not IsDate(oValue) Then
                     Return "'" & SqlText(oValue) & "'"
                 Else
                     Return "#" & oValue & "#"
