@@ -216,6 +216,14 @@ Public Class NetGridJobTests
     End Sub
 
     <Fact>
+    Public Sub EmptyCellsGiveNullInSql()
+        Dim g As NetGrid = NewGrid()
+        g.Columns(1).DataType = Enums.NetGridDataType.DTDateTime
+        g.Rows.Add()
+        Assert.Equal("NULL", g.Cells(0, 1).LikeValue())
+    End Sub
+
+    <Fact>
     Public Sub CellTextThatIsNoNumberOrDateIsQuotedInSql()
         Dim g As NetGrid = NewGrid()
         g.DatabaseEngine = Enums.NetGridDBEngine.Access

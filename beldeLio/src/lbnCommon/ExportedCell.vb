@@ -784,7 +784,7 @@ Public Class ExportedCell
 
             Case NetGridDataType.DTDateTime
                 If IsEmpty(oValue) Then
-                    Return CStr(Convert.DBNull)
+                    Return "NULL"
                 End If
                 If m_Grid.DatabaseEngine = NetGridDBEngine.SQL OrElse Not IsDate(oValue) Then
                     Return "'" & SqlText(oValue) & "'"
