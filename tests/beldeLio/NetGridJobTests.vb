@@ -220,7 +220,10 @@ Public Class NetGridJobTests
         Dim g As NetGrid = NewGrid()
         g.Columns(1).DataType = Enums.NetGridDataType.DTDateTime
         g.Rows.Add()
+        g.CurrentCell = g.Cells(0, 0)
         Assert.Equal("NULL", g.Cells(0, 1).LikeValue())
+        Assert.Equal("select * from Member where Points = NULL and Name like '%'", _
+            Triggers.TriggerDynamicSql.gGetlDynamicSql(g, "select * from Member where Points = @Points and Name like '@Name%'"))
     End Sub
 
     <Fact>

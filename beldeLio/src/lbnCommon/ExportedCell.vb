@@ -696,7 +696,7 @@ Public Class ExportedCell
 
             Case NetGridDataType.DTDateTime
                 If IsEmpty(oValue) Then
-                    Return Convert.DBNull
+                    Return "NULL"
                 End If
                 If m_Grid.DatabaseEngine = NetGridDBEngine.SQL OrElse Not IsDate(oValue) Then
                     Return "'" & SqlText(oValue) & "'"
@@ -705,7 +705,10 @@ Public Class ExportedCell
                 End If
 
             Case NetGridDataType.DTNumeric
-                If IsEmpty(oValue) OrElse IsNumeric(oValue) Then
+                If IsEmpty(oValue) Then
+                    Return "NULL"
+                End If
+                If IsNumeric(oValue) Then
                     Return oValue
                 End If
                 Return "'" & SqlText(oValue) & "'"
@@ -713,7 +716,7 @@ Public Class ExportedCell
             Case Else
                 If m_Grid.DatabaseEngine = NetGridDBEngine.SQL Then
                     If IsEmpty(oValue) Then
-                        Return Convert.DBNull
+                        Return "NULL"
                     End If
                     If oColumn.DataType = NetGridDataType.DTUnicodeString Then
                         Return "N'" & SqlText(oValue) & "'"
@@ -721,7 +724,7 @@ Public Class ExportedCell
                     Return "'" & SqlText(oValue) & "'"
                 Else
                     If IsEmpty(oValue) Then
-                        Return Convert.DBNull
+                        Return "NULL"
                     Else
                         Return "'" & SqlText(oValue) & "'"
                     End If
@@ -741,7 +744,7 @@ Public Class ExportedCell
 
             Case NetGridDataType.DTDateTime
                 If IsEmpty(oValue) Then
-                    Return Convert.DBNull
+                    Return "NULL"
                 End If
                 If m_Grid.DatabaseEngine = NetGridDBEngine.SQL OrElse Not IsDate(oValue) Then
                     Return "'" & SqlText(oValue) & "'"
@@ -750,7 +753,10 @@ Public Class ExportedCell
                 End If
 
             Case NetGridDataType.DTNumeric
-                If IsEmpty(oValue) OrElse IsNumeric(oValue) Then
+                If IsEmpty(oValue) Then
+                    Return "NULL"
+                End If
+                If IsNumeric(oValue) Then
                     Return oValue
                 End If
                 Return "'" & SqlText(oValue) & "'"
@@ -758,7 +764,7 @@ Public Class ExportedCell
             Case Else
                 If m_Grid.DatabaseEngine = NetGridDBEngine.SQL Then
                     If IsEmpty(oValue) Then
-                        Return Convert.DBNull
+                        Return "NULL"
                     Else
                         Return "N'" & SqlText(oValue) & "'"
                     End If
