@@ -241,4 +241,13 @@ Public Class NetGridJobTests
         Assert.Equal("'12a'", g.Cells(0, 1).AddNC())
         Assert.Equal("'12a'", g.Cells(0, 0).LikeValue())
     End Sub
+
+    <Fact>
+    Public Sub NumericLikeValueTakesTheGivenValue()
+        Dim g As NetGrid = NewGrid()
+        g.Columns(1).DataType = Enums.NetGridDataType.DTNumeric
+        g.Rows.Add()
+        g.Cells(0, 1).Text = "5"
+        Assert.Equal("'12%'", g.Cells(0, 1).LikeValue("12"))
+    End Sub
 End Class

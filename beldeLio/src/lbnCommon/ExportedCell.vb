@@ -799,7 +799,7 @@ Public Class ExportedCell
                 End If
 
             Case NetGridDataType.DTNumeric
-                Return "'" & SqlText(DBValue()) & "%'"
+                Return "'" & SqlText(oValue) & "%'"
 
             Case Else
                 If m_Grid.DatabaseEngine = NetGridDBEngine.SQL Then
