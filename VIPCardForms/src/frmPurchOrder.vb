@@ -156,13 +156,12 @@ Public Class frmPurchOrder
         CreateEmptySalesOrder()
     End Sub
 
-    Private Sub grdSelected_CellButtonClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Handles grdDetail.CellButtonClick
+    Private Sub grdSelected_CellButtonClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs)
         Dim grdTemp As NetGrid = grdDetail
         Dim isNotEmptyString As Boolean
 
         ' On the last row, removal happens only when a row exists above it and that row has no
-        ' product code. Other rows are removed when valid. grdDetail_CellButtonClick also handles
-        ' this same event.
+        ' product code. Other rows are removed when valid.
         If grdTemp.Rows.UBound = e.RowIndex Then
             If e.RowIndex - 1 >= 0 Then
                 isNotEmptyString = Len(grdTemp.Rows.Item(e.RowIndex - 1)("ProductCode").Text) > 0

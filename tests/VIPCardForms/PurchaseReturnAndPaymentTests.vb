@@ -132,4 +132,29 @@ Public Class PurchaseReturnAndPaymentTests
         Assert.Equal({"1.00", "1.20"}, sFooters)
         Assert.Equal(13.1D, CDec(oOwed))
     End Sub
+
+    ''' <summary>Runs sKey, clicks 删除 on the first of the lines P01, P02 and saves: the lines left and the products saved.</summary>
+    Private Function DeleteFirstLineAndSave(ByVal sKey As String) As String
+        Dim nLeft As Integer, oSaved As Object() = Nothing
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            m_Jobs.RunJob(
+                Sub(oMain, oApp, p)
+                    m_Jobs.OnDialog(Sub(f)
+                                        CType(f, VIPCardForms.IProductGet).AddProducts({p(0), p(1)})
+                                        Dim g As NetGrid = PurchaseAndStockJobTests.Ctl(Of NetGrid)(f, "grdDetail")
+                                        g.OnCellButtonClick(New lbnCommon.PositionEventArgs(0, g.Columns("DeleteBtn").Index))
+                                        nLeft = g.Rows.Count
+                                        SaveOrder(f, oApp)
+                                    End Sub)
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, sKey)
+                    oSaved = oApp.DB.GetDataTable("select p.ProductCode from Purch_OrderDetail d join Prod_Product p on p.ProductID=d.ProductID").Rows.Cast(Of DataRow)().Select(Function(r) r(0)).ToArray()
+                End Sub, False)
+        End Using
+        Return nLeft & ":" & String.Join(",", oSaved)
+    End Function
+
+    <Fact>
+    Public Sub PurchAddNew_DeleteButtonRemovesOnlyTheClickedLine()
+        Assert.Equal("1:P02", DeleteFirstLineAndSave("purchAddNew"))
+    End Sub
 End Class
