@@ -137,9 +137,9 @@ Public Class frmRejectedPurchOrder
         CreateEmptySalesOrder()
     End Sub
 
-    Private Sub grdSelected_CellButtonClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs) Handles grdDetail.CellButtonClick
+    Private Sub grdSelected_CellButtonClick(ByVal sender As Object, ByVal e As beldeLio.lbnCommon.PositionEventArgs)
         With Me.grdDetail
-            ' On the last row the delete button removes it only when the row above has no code. A
+            ' On the last row this removes it only when the row above has no code. A
             ' single row at index 0 is never removed here.
             If .Rows.UBound = e.RowIndex Then
                 If e.RowIndex - 1 >= 0 Then

@@ -157,4 +157,9 @@ Public Class PurchaseReturnAndPaymentTests
     Public Sub PurchAddNew_DeleteButtonRemovesOnlyTheClickedLine()
         Assert.Equal("1:P02", DeleteFirstLineAndSave("purchAddNew"))
     End Sub
+
+    <Fact>
+    Public Sub PurchRejected_DeleteButtonRemovesOnlyTheClickedLine()
+        Assert.Equal("1:P02", DeleteFirstLineAndSave("purchRejected"))
+    End Sub
 End Class
