@@ -254,7 +254,7 @@ Partial Public Class NetGrid : Inherits UserControl : Implements lbnCommon.IFind
         Dim r As String
         With Me.EditorManager
             If .IsStartEditing AndAlso .EditingRowIndex = RowIndex AndAlso _
-            .EditingRowIndex = ColumnIndex Then
+            .EditingColumnIndex = ColumnIndex Then
                 ' The editor text is replaced only when it differs from the new value.
                 r = CType(oValue, String)
                 If Me.EditingControl.GetText <> r Then

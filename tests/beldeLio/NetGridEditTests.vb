@@ -64,6 +64,36 @@ Public Class NetGridEditTests
             Assert.Equal("VIP 20", grd(1, 1))
         End Using
     End Sub
+
+    ''' <summary>Shows grd in a window, filled with Li (10) and Zhao (20), editing cell (r, c).</summary>
+    Private Function ShowGridEditing(ByVal r As Integer, ByVal c As Integer) As Form
+        Dim dt As New DataTable()
+        dt.Columns.Add("Name", GetType(String))
+        dt.Columns.Add("Points", GetType(Integer))
+        dt.Rows.Add("Li", 10)
+        dt.Rows.Add("Zhao", 20)
+        grd = New TestGrid With {.Dock = DockStyle.Fill}
+        Dim frm As New Form With {.Size = New Size(400, 200)}
+        frm.Controls.Add(grd)
+        frm.Show()
+        grd.SetDataSource(dt)
+        grd.Refresh()
+        Application.DoEvents()
+        grd.ClickCell(r, c)
+        Application.DoEvents()
+        grd.StartEdit(r, c)
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub ValidatingAnotherCellOfTheRowKeepsTheEditorText()
+        Using frm As Form = ShowGridEditing(1, 0)
+            grd.EditingControl.Control.Text = "Wang"
+            grd.OnCellValidating(New ValidatingCellEventArgs(grd, 1, 1, "30"))
+            Assert.Equal(30, CInt(grd.Cells(1, 1).Value))
+            Assert.Equal("Wang", grd.EditingControl.GetText())
+        End Using
+    End Sub
 End Class
 
 ''' <summary>A NetGrid that takes keys and clicks as a window gives them.</summary>
