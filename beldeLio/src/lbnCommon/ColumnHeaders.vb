@@ -434,7 +434,7 @@ Namespace lbnCommon
             Dim bShowed As Boolean = False
             If m_Grid.ColumnsInfo.ColumnIsValid(ColumnIndex) AndAlso m_Grid.CellErrors.HasColumnError(ColumnIndex) Then
                 Dim rc As Rectangle = m_Grid.F_ColumnHeaderRect(ColumnIndex)
-                m_Grid.ShowMyToolTip(ColumnIndex, -1, e.Location, m_Grid.CellErrors.RowError(ColumnIndex).Messsage, "Error")
+                m_Grid.ShowMyToolTip(ColumnIndex, -1, e.Location, m_Grid.CellErrors.ColumnError(ColumnIndex).Messsage, "Error")
                 bShowed = True
             End If
 
