@@ -1416,7 +1416,7 @@ Namespace lbnCommon
                 m_Grid.RefreshMe()
             End If
         End Sub
-        Public Function PrimaryColsCaptionList(Optional ByVal SepChars As String = "+") As Boolean
+        Public Function PrimaryColsCaptionList(Optional ByVal SepChars As String = "+") As String
             Dim strCaptionList As String = ""
 
             Dim coHeader As ColumnHeaders = m_Grid.ColumnHeaders
