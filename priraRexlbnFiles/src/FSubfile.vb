@@ -123,6 +123,7 @@ Public Class FSubfile
 
     Public Sub New(ByVal oRootFile As FRootFile, ByVal sName As String, ByVal nFileID As UInteger)
         m_RootFile = oRootFile
+        m_SubFileInfo = oRootFile.SubFileManager.SafeGetSubFileInfo(nFileID, sName, oRootFile.DefaultBlockSize)
         If FSubfileInfo.LastFileID < nFileID Then
             FSubfileInfo.LastFileID = nFileID
         End If

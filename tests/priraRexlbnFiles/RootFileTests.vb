@@ -86,4 +86,19 @@ Public Class RootFileTests
             IO.File.Delete(sDisk)
         End Try
     End Sub
+
+    ''' <summary>A subfile made from a name and an ID answers with them.</summary>
+    <Fact>
+    Public Sub SubfileMadeFromNameAndIDHasThem()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "p009_root_" & Guid.NewGuid().ToString("N") & ".dat")
+        Try
+            Dim oRoot As New FRootFile(sFile)
+            Dim oSub As New FSubfile(oRoot, "extra.txt", 77UI)
+            Assert.Equal(77UI, oSub.FileID)
+            Assert.Equal("extra.txt", oSub.Name)
+            oRoot.CloseFile()
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
 End Class
