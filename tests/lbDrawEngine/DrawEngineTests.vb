@@ -218,4 +218,17 @@ Public Class DrawEngineTests
             frm.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub SystemPackageKeepsItsViewTypeThroughWriteAndRead()
+        Dim oPackage As New RptSystemPackage(NetRptViewType.Logical)
+        Dim oBack As New RptSystemPackage()
+        Using ms As New IO.MemoryStream
+            oPackage.Write(New IO.BinaryWriter(ms))
+            ms.Position = 0
+            oBack.Read(New IO.BinaryReader(ms))
+        End Using
+        Assert.Equal(NetRptViewType.Logical, oBack.ViewType)
+        Assert.False(oBack.CanModify)
+    End Sub
 End Class

@@ -47,7 +47,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
         ''' <summary>
         ''' Leaves fields as the base parameterless constructor sets them; Read fills ID, parent,
-        ''' flags and name.
+        ''' flags, view type and name.
         ''' </summary>
         Public Sub New()
 
@@ -69,8 +69,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
         Public Property ViewType() As Enums.NetRptViewType
             Get
-                ' The view type lives in Type1, which Write and Read do not store; it always comes
-                ' from the constructor.
+                ' The view type lives in Type1, which Write and Read keep above the flag bits.
                 Return CType(Type1, Enums.NetRptViewType)
             End Get
             Set(ByVal value As Enums.NetRptViewType)
@@ -148,7 +147,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
 
         ''' <summary>
         ''' Bit 0 is CanModify, bit 1 CanDelete and bit 2 CanChangePosition. All three are saved as
-        ''' one byte.
+        ''' one byte, with Type1 in the bits above them.
         ''' </summary>
         Protected m_StateArray As MyBitArray
         Protected m_ParentID As Integer
@@ -252,6 +251,9 @@ Namespace lbDrawEngine.dorteVel.Shapes
             m_ID = rd.ReadInt32
             m_ParentID = rd.ReadInt32
             m_StateArray.ByteValue = rd.ReadByte
+            ' A byte with nothing above the flag bits leaves Type1 as the constructor set it.
+            If m_StateArray.ByteValue > 7 Then Type1 = CByte(m_StateArray.ByteValue >> 3)
+            m_StateArray.ByteValue = CByte(m_StateArray.ByteValue And 7)
             m_Name = rd.ReadString
             If LastID < m_ID Then LastID = m_ID
         End Sub
@@ -259,7 +261,7 @@ Namespace lbDrawEngine.dorteVel.Shapes
         Public Sub Write(ByVal wt As System.IO.BinaryWriter) Implements IReadWrite.Write
             wt.Write(m_ID)
             wt.Write(m_ParentID)
-            wt.Write(m_StateArray.ByteValue)
+            wt.Write(CByte(m_StateArray.ByteValue Or (Type1 << 3)))
             ' Name must not be Nothing here, because BinaryWriter.Write throws on a null string.
             wt.Write(m_Name)
         End Sub
