@@ -848,9 +848,9 @@ Description("Position the control is in when the form loads")> _
                     Case 1.0
                         TBoxZoom.SelectedIndex = 4
                     Case 1.5
-                        TBoxZoom.SelectedIndex = 5
-                    Case 2.0
                         TBoxZoom.SelectedIndex = 6
+                    Case 2.0
+                        TBoxZoom.SelectedIndex = 8
 
                     Case Else
                         TBoxZoom.SelectedIndex = 3

@@ -254,6 +254,21 @@ Public Class NetPreviewTests
         Assert.Equal(2, vp.HeaderColumns.VisibleCount())
     End Sub
 
+    <Fact>
+    Public Sub ZoomSetToListedValueShowsThatZoom()
+        m_Form = New Form With {.Width = 800, .Height = 600}
+        vp = New lbPreviewCtl With {.Dock = DockStyle.Fill}
+        m_Form.Controls.Add(vp)
+        m_Form.Show()
+        vp.StartDoc(TempFile(".rpd"), False)
+        vp.Drawer.AddText("Zoom")
+        vp.EndDoc()
+        vp.Zoom = 1.5!
+        Assert.Equal(1.5!, vp.Zoom)
+        vp.Zoom = 2.0!
+        Assert.Equal(2.0!, vp.Zoom)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_Form IsNot Nothing Then m_Form.Dispose()
         For Each s As String In m_Files
