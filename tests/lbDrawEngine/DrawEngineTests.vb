@@ -220,6 +220,16 @@ Public Class DrawEngineTests
     End Sub
 
     <Fact>
+    Public Sub DeclarationsConvertToReaderCallsThatExist()
+        Dim cvt As New LbnCodeHelper.CodeConvert.VBCodeConvertor
+        cvt.Parse("Public Count As Integer" & vbCrLf & "Public Total As Long" & vbCrLf & "Public Day As Date", "vbCrLf")
+        For Each sLine As String In Split(cvt.ConvertTo(LbnCodeHelper.CodeConvert.VBCodeConvertor.VBCodeLineType.BinaryReader_Read), vbCrLf)
+            Dim sMethod As String = sLine.Substring(sLine.IndexOf(".Read") + 1).TrimEnd("("c, ")"c)
+            Assert.True(GetType(IO.BinaryReader).GetMethod(sMethod, Type.EmptyTypes) IsNot Nothing, sLine)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub SystemPackageKeepsItsViewTypeThroughWriteAndRead()
         Dim oPackage As New RptSystemPackage(NetRptViewType.Logical)
         Dim oBack As New RptSystemPackage()

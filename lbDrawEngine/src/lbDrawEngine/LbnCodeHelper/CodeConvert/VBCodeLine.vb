@@ -335,8 +335,13 @@ Namespace lbDrawEngine.LbnCodeHelper.CodeConvert
 
             If Len(oLine.VarName) > 0 Then
                 ' The leading dot only compiles inside a With block. For example, Count of type
-                ' Int32 gives Count = .ReadInt32().
-                sCode = oLine.VarName & " = .Read" & oLine.VarType & "()"
+                ' Int32 gives Count = .ReadInt32(). BinaryReader names Integer and Long by their
+                ' sizes, and the writer line's .Write stores a Date as its text, read as a String.
+                Dim sReadType As String = oLine.VarType
+                If sReadType = "Integer" Then sReadType = "Int32"
+                If sReadType = "Long" Then sReadType = "Int64"
+                If sReadType = "Date" Then sReadType = "String"
+                sCode = oLine.VarName & " = .Read" & sReadType & "()"
             End If
 
             If oVBCodeConvertor.AllowHasNote = True AndAlso Len(oLine.Note) > 0 Then
