@@ -419,6 +419,34 @@ Public Class SystemJobTests
         Assert.Equal("S2", sTopUps)
     End Sub
 
+    ''' <summary>单据管理's 打印预览 of a quick-consume sales order (OrderType2 1): the ticket's 余额 is the member's stored value.</summary>
+    <Fact>
+    Public Sub OrderManage_QuickConsumeTicketShowsTheStoredValue()
+        Dim aLines As String() = Nothing
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                ReportJobTests.MakeData(oApp)
+                oApp.DB.ExecSql("update Sales_OrderHeader set OrderType2 = 1")
+                oApp.DB.ExecSql("update Sales_MemberData set StoredValueAmount = 88")
+                RunKey(oApp, oMain, "smOrderManage")
+                Dim f As Form = oMain.GetDockForm("frmOrderManage")
+                Dim oTree As TreeView = CType(f.Controls.Find("tvLeft", True)(0), TreeView)
+                oTree.SelectedNode = FindNode(oTree.Nodes, "销售单")
+                Application.DoEvents()
+                WhenShown(Of VIPCardForms.frmCommonPrint)(
+                    Sub(p)
+                        Dim sTxt As String = IO.Path.GetTempFileName()
+                        p.vp.ExportTo(NetPreview.lbeFileType.ftTextFile, sTxt, False)
+                        aLines = IO.File.ReadAllLines(sTxt)
+                        IO.File.Delete(sTxt)
+                        p.Close()
+                    End Sub)
+                MemberAndShopJobTests.ClickTool(f, "CtlToolBar1", "smomPrintPreview")
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Contains(aLines, Function(l) l.Contains("余额:88.00"))
+    End Sub
+
     ''' <summary>已注册帐号: the register list shows the registration rows under their captions.</summary>
     <Fact>
     Public Sub RegisterList_ShowsTheRowsWithCaptions()

@@ -50,8 +50,7 @@ Namespace Printing.Operations
                 sText = "现付:" & CFormat.FormatMoney(m_SalesOrderHeaderRecord.TotalAmountDiscount + m_SalesOrderHeaderRecord.TmpMemberRemainMoney) & "|" & _
                         "找零:" & CFormat.FormatMoney(m_SalesOrderHeaderRecord.TmpMemberRemainMoney)
                 .AddTable(sText, "<3/6|<3/6", "000000|000000")
-                ' The balance line always prints zero, whatever the member's stored value.
-                .AddTable("余额:" & CFormat.FormatMoney(0), "<1/1", "000000")
+                .AddTable("余额:" & CFormat.FormatMoney(oMemberRecord.MemberDataRecord.StoredValueAmount), "<1/1", "000000")
                 .AddTable("操作员:" & GetOpUserName, "<1/1", "000000")
                 .AddTable("单号:" & SalesOrderHeaderRecord.OrderNumber, "<1/1", "000000")
                 .AddTable("消费时间:" & Format(SalesOrderHeaderRecord.OrderDate, "yyyy/MM/dd HH:mm"), "<1/1", "000000")
