@@ -32,9 +32,9 @@ Public Class TGiftOp
     ''' CType raises an exception, rather than returning Nothing, if the stored record is not
     ''' this type.
     ''' </summary>
-    Public ReadOnly Property OpRecord() As VIPCardLibrary.Sales.CMemberGradeTbl.CMemberGradeRecord
+    Public ReadOnly Property OpRecord() As VIPCardLibrary.Products.CGiftTbl.CGiftRecord
         Get
-            Return CType(MyBase.m_MainTableRecord, VIPCardLibrary.Sales.CMemberGradeTbl.CMemberGradeRecord)
+            Return CType(MyBase.m_MainTableRecord, VIPCardLibrary.Products.CGiftTbl.CGiftRecord)
         End Get
     End Property
 
