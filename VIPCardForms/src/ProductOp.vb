@@ -53,9 +53,9 @@ Public Class TProductCategoryOp
     Public Overrides Sub OnStartModify(ByVal oModifiedRecord As VIPCardLibrary.TVIPCardRecord)
     End Sub
 
-    Public ReadOnly Property OpRecord() As VIPCardLibrary.Sales.CMemberGradeTbl.CMemberGradeRecord
+    Public ReadOnly Property OpRecord() As VIPCardLibrary.Products.CProductCategoryTbl.CProductCategoryRecord
         Get
-            Return CType(MyBase.m_MainTableRecord, VIPCardLibrary.Sales.CMemberGradeTbl.CMemberGradeRecord)
+            Return CType(MyBase.m_MainTableRecord, VIPCardLibrary.Products.CProductCategoryTbl.CProductCategoryRecord)
         End Get
     End Property
 
@@ -75,9 +75,9 @@ Public Class TProductOp
 
     End Sub
 
-    Public ReadOnly Property OpRecord() As VIPCardLibrary.Sales.CMemberGradeTbl.CMemberGradeRecord
+    Public ReadOnly Property OpRecord() As VIPCardLibrary.Products.CProductTbl.CProductRecord
         Get
-            Return CType(MyBase.m_MainTableRecord, VIPCardLibrary.Sales.CMemberGradeTbl.CMemberGradeRecord)
+            Return CType(MyBase.m_MainTableRecord, VIPCardLibrary.Products.CProductTbl.CProductRecord)
         End Get
     End Property
 
