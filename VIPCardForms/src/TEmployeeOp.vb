@@ -91,7 +91,7 @@ Public Class TMemberOp
     Public Overrides Sub OnStartModify( _
         ByVal oModifiedRecord As VIPCardLibrary.TVIPCardRecord)
     End Sub
-    Public ReadOnly Property OpRecord() As CMemberGradeTbl.CMemberGradeRecord
+    Public ReadOnly Property OpRecord() As CMemberTbl.CMemberRecord
         Get
             Return m_MainTableRecord
         End Get
