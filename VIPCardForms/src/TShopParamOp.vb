@@ -40,9 +40,9 @@ Public Class TShopParamOp
     Public Overrides Sub OnStartModify(ByVal oModifiedRecord As VIPCardLibrary.TVIPCardRecord)
 
     End Sub
-    Public ReadOnly Property OpRecord() As VIPCardLibrary.Sales.CMemberGradeTbl.CMemberGradeRecord
+    Public ReadOnly Property OpRecord() As VIPCardLibrary.Sales.CShopParameterTbl.CShopParameterRecord
         Get
-            Return CType(m_MainTableRecord, VIPCardLibrary.Sales.CMemberGradeTbl.CMemberGradeRecord)
+            Return CType(m_MainTableRecord, VIPCardLibrary.Sales.CShopParameterTbl.CShopParameterRecord)
         End Get
     End Property
     Protected Overrides Sub AfterFillGrid(ByVal oTable As VIPCardLibrary.TDetailTable, ByVal oGrid As beldeLio.NetGrid)
