@@ -685,7 +685,7 @@ Public Class ExportedCell
         Return AddC(Value())
     End Function
 
-    Private Shared Function SqlText(ByVal oValue As Object) As String
+    Friend Shared Function SqlText(ByVal oValue As Object) As String
         Dim sText As String = "" & oValue
         Return sText.Replace("'", "''")
     End Function

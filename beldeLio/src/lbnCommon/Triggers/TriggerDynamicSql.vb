@@ -31,7 +31,7 @@ Public Class TriggerDynamicSql
             pf = Me.ParamFields.Item(i)
             If m_Grid.Columns.Contains(pf.Name) Then
                 If pf.IsLikeParam Then      'Prevent Value set
-                    pf.Value = ("" & row(pf.Name).ValueEX(lbeValueOption.NormalValue)).Replace("'", "''")
+                    pf.Value = ExportedCell.SqlText(row(pf.Name).ValueEX(lbeValueOption.NormalValue))
                 Else
                     pf.Value = CStr(row(pf.Name).ValueEX(eValueOption))
                 End If
@@ -53,13 +53,13 @@ Public Class TriggerDynamicSql
             If m_Grid.Columns.Contains(pf.Name) Then
                 If pf.Name = sCellColumnName Then
                     If pf.IsLikeParam Then      'Prevent Value set
-                        pf.Value = ("" & row(pf.Name).ValueEX(sCellNewValue, lbeValueOption.NormalValue)).Replace("'", "''")
+                        pf.Value = ExportedCell.SqlText(row(pf.Name).ValueEX(sCellNewValue, lbeValueOption.NormalValue))
                     Else
                         pf.Value = CStr(row(pf.Name).ValueEX(sCellNewValue, eValueOption))
                     End If
                 Else
                     If pf.IsLikeParam Then      'Prevent Value set
-                        pf.Value = ("" & row(pf.Name).ValueEX(lbeValueOption.NormalValue)).Replace("'", "''")
+                        pf.Value = ExportedCell.SqlText(row(pf.Name).ValueEX(lbeValueOption.NormalValue))
                     Else
                         pf.Value = CStr(row(pf.Name).ValueEX(eValueOption))
                     End If
