@@ -35,21 +35,26 @@ Public Class NetGridEditTests
         Return grd.CurrentRowIndex = r + 1
     End Function
 
-    <Fact>
-    Public Sub EditCellWithValidationAndFormatting()
-        Dim dt As New DataTable()
+    ''' <summary>Shows grd in a window, filled from dt: Li (10) and Zhao (20).</summary>
+    Private Function ShowGrid(ByVal dt As DataTable) As Form
         dt.Columns.Add("Name", GetType(String))
         dt.Columns.Add("Points", GetType(Integer))
         dt.Rows.Add("Li", 10)
         dt.Rows.Add("Zhao", 20)
         grd = New TestGrid With {.Dock = DockStyle.Fill}
-        Using frm As New Form With {.Size = New Size(400, 200)}
-            frm.Controls.Add(grd)
-            frm.Show()
-            grd.SetDataSource(dt)
-            grd.Refresh()
-            Application.DoEvents()
+        Dim frm As New Form With {.Size = New Size(400, 200)}
+        frm.Controls.Add(grd)
+        frm.Show()
+        grd.SetDataSource(dt)
+        grd.Refresh()
+        Application.DoEvents()
+        Return frm
+    End Function
 
+    <Fact>
+    Public Sub EditCellWithValidationAndFormatting()
+        Dim dt As New DataTable()
+        Using frm As Form = ShowGrid(dt)
             Assert.True(TypeAndLeave(0, 1, "15"))
             Assert.Equal(15, CInt(grd.Cells(0, 1).Value))
             Assert.Equal(15, CInt(dt.Rows(0)("Points")))
@@ -65,29 +70,12 @@ Public Class NetGridEditTests
         End Using
     End Sub
 
-    ''' <summary>Shows grd in a window, filled with Li (10) and Zhao (20), editing cell (r, c).</summary>
-    Private Function ShowGridEditing(ByVal r As Integer, ByVal c As Integer) As Form
-        Dim dt As New DataTable()
-        dt.Columns.Add("Name", GetType(String))
-        dt.Columns.Add("Points", GetType(Integer))
-        dt.Rows.Add("Li", 10)
-        dt.Rows.Add("Zhao", 20)
-        grd = New TestGrid With {.Dock = DockStyle.Fill}
-        Dim frm As New Form With {.Size = New Size(400, 200)}
-        frm.Controls.Add(grd)
-        frm.Show()
-        grd.SetDataSource(dt)
-        grd.Refresh()
-        Application.DoEvents()
-        grd.ClickCell(r, c)
-        Application.DoEvents()
-        grd.StartEdit(r, c)
-        Return frm
-    End Function
-
     <Fact>
     Public Sub ValidatingAnotherCellOfTheRowKeepsTheEditorText()
-        Using frm As Form = ShowGridEditing(1, 0)
+        Using frm As Form = ShowGrid(New DataTable())
+            grd.ClickCell(1, 0)
+            Application.DoEvents()
+            grd.StartEdit(1, 0)
             grd.EditingControl.Control.Text = "Wang"
             grd.OnCellValidating(New ValidatingCellEventArgs(grd, 1, 1, "30"))
             Assert.Equal(30, CInt(grd.Cells(1, 1).Value))
