@@ -230,6 +230,25 @@ Public Class DrawEngineTests
     End Sub
 
     <Fact>
+    Public Sub ParserListsMembersAfterThoseWithoutEndLine()
+        ' An auto-implemented property, a delegate, a Declare and a MustOverride member have no End line.
+        Dim oParser As New lbnLanguageParser.ParserVBNet
+        oParser.Parse(String.Join(vbCrLf, {"Public MustInherit Class Shape",
+            "    Public Property Name As String", "    Public Count As Integer",
+            "    Public Delegate Sub Changed(ByVal sender As Object)", "    Public Total As Integer",
+            "    Private Declare Function GetTickCount Lib ""kernel32"" () As Integer", "    Private Size As Integer",
+            "    Protected Friend MustOverride Sub Draw(ByVal g As Object)", "    Public Sub Move(ByVal x As Integer)",
+            "        Dim nStep As Integer", "    End Sub", "    Public Property Width() As Integer", "        Get",
+            "            Return 0", "        End Get", "    End Property", "    Public Height As Integer", "End Class"}))
+        Dim sNames As New List(Of String)
+        For i As Integer = 0 To oParser.PropertyList.Count - 1
+            sNames.Add(oParser.PropertyList(i).Name)
+        Next
+        Assert.Equal({"Name", "Count", "Total", "Size", "Width", "Height"}, sNames)
+        Assert.Equal("Move", oParser.MethodList(oParser.MethodList.Count - 1).Name)
+    End Sub
+
+    <Fact>
     Public Sub SystemPackageKeepsItsViewTypeThroughWriteAndRead()
         Dim oPackage As New RptSystemPackage(NetRptViewType.Logical)
         Dim oBack As New RptSystemPackage()

@@ -20,6 +20,10 @@ Namespace lbDrawEngine.lbnLanguageParser
                         ' within a method or enum body are skipped.
                         If Not oParseResult.Starting Then
                             oParseResult = ParseLine(sLine)
+                            ' An auto-implemented property has no Get or Set below it and no End Property.
+                            If oParseResult.MethodCateg = lbeMethodCateg.Property AndAlso Not OpensAccessor(sLines, i + 1) Then
+                                oParseResult.Starting = False
+                            End If
                         Else '判断结束
                             sEndText = GetMethodEndText(oParseResult.MethodCateg)
                             ' Prefix match on the trimmed line. An empty end text (unknown
@@ -141,8 +145,8 @@ Namespace lbDrawEngine.lbnLanguageParser
                             End If
                             oParseResCurr.Starting = False
                         Case Else
-                            ' A MustOverride member has no body and no End line to wait for.
-                            If oWord(1) = "MustOverride" Then
+                            ' A MustOverride member, a delegate or a Declare has no body and no End line to wait for.
+                            If Array.IndexOf(oWord, "MustOverride") > 0 OrElse Array.IndexOf(oWord, "Delegate") > 0 OrElse Array.IndexOf(oWord, "Declare") > 0 Then
                                 oParseResCurr.Starting = False
                             Else
                                 oParseResCurr.Starting = True
@@ -157,6 +161,26 @@ Namespace lbDrawEngine.lbnLanguageParser
                 Case "Shared", "ReadOnly", "Const", "WithEvents", "Shadows", "Static", "MustInherit", "NotInheritable", "Partial", "Overloads", "Custom"
                     Return True
             End Select
+            Return False
+        End Function
+
+        ''' <summary>
+        ''' True when the first line from nLine on that is neither empty nor a note starts with Get or
+        ''' Set, after any access keyword.
+        ''' </summary>
+        Private Function OpensAccessor(ByVal sLines() As String, ByVal nLine As Integer) As Boolean
+            For i As Integer = nLine To sLines.GetUpperBound(0)
+                Dim sLine As String = Trim(sLines(i))
+                If Len(sLine) > 0 AndAlso Not IsNoteRow(sLine) Then
+                    Dim oWord() As String = Split(sLine, " ")
+                    Dim nWord As Integer = 0
+                    Do While nWord < oWord.GetUpperBound(0) AndAlso Me.GetVarMethodType(oWord(nWord)) <> lbeVarMethodType.None
+                        nWord += 1
+                    Loop
+                    Dim sWord As String = MdlFunctions.LeftString(oWord(nWord), "(")
+                    Return sWord = "Get" OrElse sWord = "Set"
+                End If
+            Next
             Return False
         End Function
 
