@@ -235,6 +235,14 @@ Public Class NetPreviewTests
         Assert.Equal(355.6!, p.HeightOnMM)
     End Sub
 
+    <Fact>
+    Public Sub DoubleReadsBackAsWritten()
+        Dim arr(7) As Byte
+        NetPreview.Utilities.ByteArray.SetDouble(0.1, arr, 0)
+        Dim d As Double = NetPreview.Utilities.ByteArray.GetDouble(arr, 0)
+        Assert.Equal(0.1, d)
+    End Sub
+
     ''' <summary>
     ''' Columns A, B, C with B hidden, saved and read back: only A and C count as visible.
     ''' </summary>

@@ -66,10 +66,10 @@ Namespace Utilities
         End Function
 
         ''' <summary>
-        ''' The eight bytes are read as a Double and then narrowed to Single on return.
+        ''' The eight bytes as SetDouble writes them, in machine order.
         ''' </summary>
-        Public Shared Function GetDouble(ByVal arr() As Byte, ByVal offset As Integer) As Single
-            Return CSng(BitConverter.ToDouble(arr, offset))
+        Public Shared Function GetDouble(ByVal arr() As Byte, ByVal offset As Integer) As Double
+            Return BitConverter.ToDouble(arr, offset)
         End Function
 
         ''' <summary>
