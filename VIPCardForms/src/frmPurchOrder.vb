@@ -580,7 +580,7 @@ Public Class frmPurchOrder
         Dim nRows As Integer
         Dim i As Integer
         Dim oDetailRecord As CPurchOrderDetailTbl.CPurchOrderDetailRecord
-        Dim nCurPayment As Single
+        Dim nCurPayment As Double
 
         If Len(txtVendorID.EditorValue) < 1 Then
             txtVendorID.Select()

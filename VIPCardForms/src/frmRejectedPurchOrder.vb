@@ -539,7 +539,7 @@ Public Class frmRejectedPurchOrder
 
         ' The refund is taken as an absolute value, so "-50" and "50" both give 50. A refund of
         ' zero adds no pay record.
-        Dim dblCurPay As Single = Math.Abs(TxtToNum(Me.txtCurPayAmount.EditorValue))
+        Dim dblCurPay As Double = Math.Abs(TxtToNum(Me.txtCurPayAmount.EditorValue))
         Dim VendorRecord As CVendorTbl.CVendorRecord
 
         With Me.m_PurchOrderHeaderRecord

@@ -133,6 +133,35 @@ Public Class PurchaseReturnAndPaymentTests
         Assert.Equal(13.1D, CDec(oOwed))
     End Sub
 
+    ''' <summary>Runs sKey, adds P01 three times (8.55) and saves it for V1 with 8.55 paid: the messages, the orders saved and V1's balance.</summary>
+    Private Function SavePaidInFull(ByVal sKey As String) As String
+        Dim sSaved As String = ""
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            m_Jobs.RunJob(
+                Sub(oMain, oApp, p)
+                    m_Jobs.OnDialog(Sub(f)
+                                        CType(f, VIPCardForms.IProductGet).AddProducts({p(0), p(0), p(0)})
+                                        PurchaseAndStockJobTests.Ctl(Of CtlTextEditor)(f, "txtCurPayAmount").EditorValue = "8.55"
+                                        SaveOrder(f, oApp)
+                                    End Sub)
+                    PurchaseAndStockJobTests.RunKey(oApp, oMain, sKey)
+                    sSaved = CStr(oApp.DB.GetDataTable("select count(*) from Purch_OrderHeader").Rows(0)(0)) & ":" &
+                             CDec(oApp.DB.GetDataTable("select PayAmount from Purch_Vendor where VendorName='V1'").Rows(0)(0)).ToString("0.00")
+                End Sub, False)
+            Return String.Join(",", oAnswerer.Texts) & ":" & sSaved
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub PurchAddNew_FullPaymentOfTheTotalIsTaken()
+        Assert.Equal("要打印当前采购单吗？,是否继续新增采购单？:1:0.00", SavePaidInFull("purchAddNew"))
+    End Sub
+
+    <Fact>
+    Public Sub PurchRejected_FullRefundOfTheTotalIsTaken()
+        Assert.Equal("要打印当前退货单吗？,是否继续新增单？:1:0.00", SavePaidInFull("purchRejected"))
+    End Sub
+
     ''' <summary>Runs sKey, clicks 删除 on the first of the lines P01, P02 and saves: the lines left and the products saved.</summary>
     Private Function DeleteFirstLineAndSave(ByVal sKey As String) As String
         Dim nLeft As Integer, oSaved As Object() = Nothing
