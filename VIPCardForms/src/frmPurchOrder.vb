@@ -391,7 +391,8 @@ Public Class frmPurchOrder
         grdTemp = grdDetail
 
         ' A product already in the grid is found by ProductID, and its quantity grows instead of a
-        ' second row being added. Adding the same product twice with nQty 1 gives QtyOrdered 2.
+        ' second row being added. Adding the same product twice with nQty 1 gives QtyOrdered 2
+        ' (-2 where the grid requires quantities below zero).
         nRow = grdTemp.Find("ProductID", CStr(nProductID))
         grdTemp.BeginUpdate()
         If nRow > -1 Then
@@ -400,7 +401,7 @@ Public Class frmPurchOrder
             ' Grid values are read back first so edits made in the row are kept before the
             ' increment.
             oPurchOrderDetailRecord.GetValuesFromGridRow(oRow, False)
-            oPurchOrderDetailRecord.QtyOrdered = oPurchOrderDetailRecord.QtyOrdered + nQty
+            oPurchOrderDetailRecord.QtyOrdered = oPurchOrderDetailRecord.QtyOrdered + IIf(Me.m_PurchOrderType = lbePurchOrderType.eInStockBoom, nQty, -nQty)
             oPurchOrderDetailRecord.CalculateFts()
         Else
             oRow = grdTemp.Rows.Add("")
@@ -416,7 +417,7 @@ Public Class frmPurchOrder
             m_PurchOrderHeaderTbl.PurchOrderDetailTbl.Rows.AddObject(oPurchOrderDetailRecord, -1)
 
             oPurchOrderDetailRecord.CopyDataFromProduct(oProductRecord)
-            oPurchOrderDetailRecord.QtyOrdered = oPurchOrderDetailRecord.QtyOrdered + nQty
+            oPurchOrderDetailRecord.QtyOrdered = oPurchOrderDetailRecord.QtyOrdered + IIf(Me.m_PurchOrderType = lbePurchOrderType.eInStockBoom, nQty, -nQty)
             oPurchOrderDetailRecord.CalculateFts()
 
             oRow.Tag = oPurchOrderDetailRecord

@@ -344,14 +344,15 @@ Public Class frmRejectedPurchOrder
         With grdDetail
             ' If the product already has a row, its quantity is increased instead of adding a
             ' duplicate row. The row's current values are read back first, so a shown 2 plus 1
-            ' becomes 3.
+            ' becomes 3. Where the grid requires quantities below zero, the quantity grows below
+            ' zero, so -3 becomes -4.
             Idx = .Find("ProductID", CStr(nProductID))
             .BeginUpdate()
             If Idx > -1 Then
                 oUIGridRow = .Rows.Item(Idx)
                 oRecord = CType(oUIGridRow.Tag, CPurchOrderDetailTbl.CPurchOrderDetailRecord)
                 oRecord.GetValuesFromGridRow(oUIGridRow, False)
-                oRecord.QtyOrdered += nQty
+                oRecord.QtyOrdered += IIf(m_PurchOrderType = lbePurchOrderType.ddicReceiptPurchOrder, nQty, -nQty)
                 oRecord.CalculateFts()
             Else
                 oUIGridRow = .Rows.Add("")
@@ -365,7 +366,7 @@ Public Class frmRejectedPurchOrder
                 ' that Tag.
                 m_PurchOrderHeaderTbl.PurchOrderDetailTbl.Rows.AddObject(oRecord, -1)
                 oRecord.CopyDataFromProduct(oProductRecord)
-                oRecord.QtyOrdered += nQty
+                oRecord.QtyOrdered += IIf(m_PurchOrderType = lbePurchOrderType.ddicReceiptPurchOrder, nQty, -nQty)
                 oRecord.CalculateFts()
                 oUIGridRow.Tag = oRecord
             End If
