@@ -24,7 +24,7 @@ Public Class frmMsgTemplateList
     Private m_CurMsgTemplateRecord As CMsgTemplateTbl.CMsgTemplateRecord = Nothing
     Dim m_IsLoading As Boolean = False
     ''' <summary>
-    ''' Set by the edit events. Cleared after loading, starting a new template, or saving.
+    ''' Set by the edit events. Cleared after loading, starting a new template, or a successful save.
     ''' </summary>
     Dim m_Changed As Boolean = False
 
@@ -303,6 +303,8 @@ Public Class frmMsgTemplateList
                     m_CurMsgTemplateRecord.Tag = nodX
                     m_CurMsgTemplateRecord.SetModified()
                 End If
+            Else
+                Exit Sub
             End If
             If m_CurMsgTemplateRecord.RecordState = lbeRecordState.rsAdded Then
                 m_CurMsgTemplateRecord.SetModified()

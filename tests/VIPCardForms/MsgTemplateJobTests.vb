@@ -1,0 +1,53 @@
+Imports System.Linq
+Imports lbDataAccessHelper.lbnDataAccess
+
+''' <summary>
+''' 短信模板 (MsgTemplate), run from the logged-on main window as the menu runs it (SystemJobTests.RunJob /
+''' RunKey): templates picked in the tree on the left, added with the tool bar's 新增 and saved with 保存.
+''' </summary>
+Public Class MsgTemplateJobTests
+    ''' <summary>
+    ''' Inserts the templates (ID, name, related function ID; member templates), opens 短信模板 and runs oJob on
+    ''' its window and tree; returns the stored templates (ID, name, content, related function) and the messages.
+    ''' </summary>
+    Private Shared Function RunTemplates(ByVal aTemplates As String(), ByVal oJob As Action(Of Form, TreeView), ByRef aTexts As String(), Optional ByVal eAnswer As DialogResult = DialogResult.OK) As String()
+        Dim aRows As String() = {}
+        Dim oError As Exception = SystemJobTests.RunJob(
+            Sub(oApp, oMain)
+                For Each s As String In aTemplates
+                    Dim a As String() = s.Split(","c)
+                    oApp.DB.ExecSql("insert into Sys_MsgTemplate (MsgTemplateID, RegisterID, TemplateName, TemplateType, TemplateContent, ReleatedFuncID) values (" & a(0) & ", 1, '" & a(1) & "', 4, '" & a(1) & "内容', " & a(2) & ")")
+                Next
+                SystemJobTests.RunKey(oApp, oMain, "MsgTemplate")
+                Dim f As Form = oMain.GetDockForm("frmMsgTemplateList")
+                oJob(f, ReportJobTests.Ctl(Of TreeView)(f, "tvLeft"))
+                aRows = SystemJobTests.Rows(oApp, "select MsgTemplateID, TemplateName, TemplateContent, ReleatedFuncID from Sys_MsgTemplate order by MsgTemplateID")
+            End Sub, aTexts, eAnswer)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Return aRows
+    End Function
+
+    ''' <summary>
+    ''' 新增 with a name longer than its column (100): 保存 fails with the database's message, and closing
+    ''' asks about the edits (answered Cancel, the window stays). With the name shortened, 保存 stores it.
+    ''' </summary>
+    <Fact>
+    Public Sub AddNew_SaveFails_EditsAreKeptAndSavedLater()
+        Dim aTexts As String() = {}
+        Dim aRows As String() = RunTemplates({},
+            Sub(f, tv)
+                SystemJobTests.ClickTool(f, "AddNew")
+                SystemJobTests.Editor(f, "txtTemplateName").EditorValue = New String("长"c, 101)
+                SystemJobTests.Editor(f, "txtTemplateContent").EditorValue = "新货到了"
+                ReportJobTests.Ctl(Of Button)(f, "cmdSave").PerformClick()
+                ReportJobTests.Ctl(Of Button)(f, "cmdExit").PerformClick()
+                SystemJobTests.Editor(f, "txtTemplateName").EditorValue = "到货通知"
+                ReportJobTests.Ctl(Of Button)(f, "cmdSave").PerformClick()
+                f.Close()
+            End Sub, aTexts, DialogResult.Cancel)
+        Assert.Equal(2, aTexts.Length)
+        Assert.Contains("truncation", aTexts(0))
+        Assert.Equal("内容已改变，要保存码？", aTexts(1))
+        Assert.Equal({"100,到货通知,新货到了,0"}, aRows)
+    End Sub
+End Class
