@@ -373,6 +373,8 @@ Public Class frmMsgTemplateList
         ' A Tag of Nothing tells pSave to add a tree node after the first successful submit.
         m_CurMsgTemplateRecord.Tag = Nothing
         m_CurMsgTemplateRecord.SetValuesToControls()
+        Me.txtRelatedFuncID.EditorValue = ""
+        txtRelatedFuncID.Tag = ""
         txtTemplateName.Select()
         m_Changed = False
     End Sub

@@ -28,6 +28,27 @@ Public Class MsgTemplateJobTests
     End Function
 
     ''' <summary>
+    ''' 新增 after looking at 开卡通知 (related to 会员登记): the new template is saved without that function.
+    ''' </summary>
+    <Fact>
+    Public Sub AddNew_AfterATemplateWithARelatedFunction_SavesNone()
+        Dim aTexts As String() = {}, sShown As String = ""
+        Dim aRows As String() = RunTemplates({"100,开卡通知,101"},
+            Sub(f, tv)
+                tv.SelectedNode = SystemJobTests.FindNode(tv.Nodes, "开卡通知")
+                sShown = SystemJobTests.Editor(f, "txtRelatedFuncID").EditorValue
+                SystemJobTests.ClickTool(f, "AddNew")
+                SystemJobTests.Editor(f, "txtTemplateName").EditorValue = "到货通知"
+                SystemJobTests.Editor(f, "txtTemplateContent").EditorValue = "新货到了"
+                ReportJobTests.Ctl(Of Button)(f, "cmdSave").PerformClick()
+                f.Close()
+            End Sub, aTexts)
+        Assert.Empty(aTexts)
+        Assert.Equal("会员登记", sShown)
+        Assert.Equal({"100,开卡通知,开卡通知内容,101", "101,到货通知,新货到了,0"}, aRows)
+    End Sub
+
+    ''' <summary>
     ''' 新增 with a name longer than its column (100): 保存 fails with the database's message, and closing
     ''' asks about the edits (answered Cancel, the window stays). With the name shortened, 保存 stores it.
     ''' </summary>
