@@ -296,9 +296,8 @@ Public Class frmMsgTemplateList
                     nodX.ImageIndex = VIPCardLibrary.Enums.lbeSEImageType.Table
                     nodX.SelectedImageIndex = VIPCardLibrary.Enums.lbeSEImageType.Table
                     nodX.EnsureVisible()
-                    ' m_Changed was already cleared, so BeforeSelect does not prompt. AfterSelect
-                    ' does not reload because the state is still rsAdded, and SetModified
-                    ' is called only after this.
+                    ' m_Changed was already cleared, so BeforeSelect does not prompt and AfterSelect
+                    ' loads the template just saved.
                     tvLeft.SelectedNode = nodX
                     m_CurMsgTemplateRecord.Tag = nodX
                     m_CurMsgTemplateRecord.SetModified()
@@ -380,11 +379,10 @@ Public Class frmMsgTemplateList
     End Sub
 
     Private Sub tvGroup_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvLeft.AfterSelect
-        ' While the current record is still in the rsAdded state, a node selection does
-        ' not load another record. This keeps an unsaved new template in the editor. pSave relies
-        ' on this when it selects the node it has just added.
+        ' While the current record is still in the rsAdded state with edits not saved, a node
+        ' selection does not load another record. This keeps an unsaved new template in the editor.
         If Not m_CurMsgTemplateRecord Is Nothing AndAlso _
-        m_CurMsgTemplateRecord.RecordState = lbeRecordState.rsAdded Then
+        m_CurMsgTemplateRecord.RecordState = lbeRecordState.rsAdded AndAlso m_Changed Then
             Exit Sub
         End If
         Dim nMsgTemplateID As Integer = TxtToNum(e.Node.Name)

@@ -49,8 +49,30 @@ Public Class MsgTemplateJobTests
     End Sub
 
     ''' <summary>
+    ''' 新增, nothing typed, then 生日祝福 picked in the tree: it is shown, and the content typed and saved
+    ''' goes to it, not to a new template.
+    ''' </summary>
+    <Fact>
+    Public Sub AddNew_Untouched_ThenATemplatePicked_LoadsAndSavesIt()
+        Dim aTexts As String() = {}, sShown As String = ""
+        Dim aRows As String() = RunTemplates({"100,开卡通知,0", "101,生日祝福,0"},
+            Sub(f, tv)
+                SystemJobTests.ClickTool(f, "AddNew")
+                tv.SelectedNode = SystemJobTests.FindNode(tv.Nodes, "生日祝福")
+                sShown = SystemJobTests.Editor(f, "txtTemplateName").EditorValue
+                SystemJobTests.Editor(f, "txtTemplateContent").EditorValue = "生日快乐"
+                ReportJobTests.Ctl(Of Button)(f, "cmdSave").PerformClick()
+                f.Close()
+            End Sub, aTexts)
+        Assert.Empty(aTexts)
+        Assert.Equal("生日祝福", sShown)
+        Assert.Equal({"100,开卡通知,开卡通知内容,0", "101,生日祝福,生日快乐,0"}, aRows)
+    End Sub
+
+    ''' <summary>
     ''' 新增 with a name longer than its column (100): 保存 fails with the database's message, and closing
-    ''' asks about the edits (answered Cancel, the window stays). With the name shortened, 保存 stores it.
+    ''' asks about the edits (answered Cancel, the window stays). With the name shortened, 保存 stores it,
+    ''' and a change of its content saved next updates it.
     ''' </summary>
     <Fact>
     Public Sub AddNew_SaveFails_EditsAreKeptAndSavedLater()
@@ -64,11 +86,13 @@ Public Class MsgTemplateJobTests
                 ReportJobTests.Ctl(Of Button)(f, "cmdExit").PerformClick()
                 SystemJobTests.Editor(f, "txtTemplateName").EditorValue = "到货通知"
                 ReportJobTests.Ctl(Of Button)(f, "cmdSave").PerformClick()
+                SystemJobTests.Editor(f, "txtTemplateContent").EditorValue = "新货已到"
+                ReportJobTests.Ctl(Of Button)(f, "cmdSave").PerformClick()
                 f.Close()
             End Sub, aTexts, DialogResult.Cancel)
         Assert.Equal(2, aTexts.Length)
         Assert.Contains("truncation", aTexts(0))
         Assert.Equal("内容已改变，要保存码？", aTexts(1))
-        Assert.Equal({"100,到货通知,新货到了,0"}, aRows)
+        Assert.Equal({"100,到货通知,新货已到,0"}, aRows)
     End Sub
 End Class
