@@ -142,7 +142,8 @@ Public Class frmMsgTemplateList
             g_App.DB.BeginTask()
             OnMyFormLoad()
         Catch ex As Exception
-
+            EnabledFormControls(Me, False, True)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         Finally
             ' EndTask is in Finally so it always pairs with BeginTask, even when loading throws.
             g_App.DB.EndTask()
