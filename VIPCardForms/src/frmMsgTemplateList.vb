@@ -269,6 +269,12 @@ Public Class frmMsgTemplateList
     End Sub
     Private Sub pSave()
         If Not m_CurMsgTemplateRecord Is Nothing AndAlso m_Changed Then
+            ' A category node loads as a record keyed by its type value, which no template row has,
+            ' so saving it would store nothing. Delete refuses categories the same way.
+            If m_CurMsgTemplateRecord.RecordState = lbeRecordState.rsModified AndAlso m_CurMsgTemplateRecord.MsgTemplateID <= lbeMsgTemplateType.Sys Then
+                MsgBox("不能保存模板类型，请选择或新增模板！", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
             m_CurMsgTemplateRecord.GetValuesFromControls()
             ' An empty related-function box stores 0. Otherwise the ID comes from Tag, which
             ' StartModify sets as an Integer and SelectFunc sets as a String, and TxtToNum reads

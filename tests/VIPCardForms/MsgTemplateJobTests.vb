@@ -28,6 +28,27 @@ Public Class MsgTemplateJobTests
     End Function
 
     ''' <summary>
+    ''' A template typed while the window has just opened on the category 系统模板 and saved with 保存: the save
+    ''' is refused with a message (closing then asks about the edits); the category keeps its name and no
+    ''' template is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub Save_OnACategory_IsRefused()
+        Dim aTexts As String() = {}, aRoots As String() = {}
+        Dim aRows As String() = RunTemplates({},
+            Sub(f, tv)
+                SystemJobTests.Editor(f, "txtTemplateName").EditorValue = "到货通知"
+                SystemJobTests.Editor(f, "txtTemplateContent").EditorValue = "新货到了"
+                ReportJobTests.Ctl(Of Button)(f, "cmdSave").PerformClick()
+                aRoots = tv.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
+                f.Close()
+            End Sub, aTexts)
+        Assert.Equal({"不能保存模板类型，请选择或新增模板！", "内容已改变，要保存码？"}, aTexts)
+        Assert.Equal({"系统模板", "会员模板", "普通模板"}, aRoots)
+        Assert.Empty(aRows)
+    End Sub
+
+    ''' <summary>
     ''' 新增 after looking at 开卡通知 (related to 会员登记): the new template is saved without that function.
     ''' </summary>
     <Fact>
