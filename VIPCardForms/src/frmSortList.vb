@@ -249,11 +249,16 @@ Public Class frmSortList
             Dim lIndex As Integer
             For lIndex = 0 To .Rows.UBound
                 oRecord = .Rows(lIndex)
+                Dim nSelected As Integer = Me.grdSelected.Rows.Count
                 ' A field name found in both tables is taken from the main table.
                 If Me.m_MainTbl.Fields.ContainsKey(oRecord.FieldName) Then
                     Me.pMoveToRight(Me.grdMain, oRecord.FieldName)
                 ElseIf Me.m_ExpandTbl.Fields.ContainsKey(oRecord.FieldName) Then
                     Me.pMoveToRight(Me.grdExpand, oRecord.FieldName)
+                End If
+                ' The moved field takes its saved direction in the "降序" column.
+                If Me.grdSelected.Rows.Count > nSelected Then
+                    Me.grdSelected.Rows(nSelected)("SortType").Value = (oRecord.SortType = lbeSortType.Desc)
                 End If
             Next
         End With

@@ -146,6 +146,30 @@ Public Class MemberAndShopJobTests
         Assert.Equal("李四四", sName)
     End Sub
 
+    ''' <summary>memMemberList, 排序器: a saved sort with a descending field, modified, shows 降序 ticked and is saved back descending.</summary>
+    <Fact>
+    Public Sub MemberList_SortModifyKeepsDescending()
+        Dim aTicked As Boolean() = Nothing, t As DataTable = Nothing
+        RunJob("memMemberList",
+            Sub(oApp)
+                oApp.DB.ExecSql("insert into Sys_SortHeader (SortID, RegisterID, OwnerTableName, SortName) values (1, 1, 'Sales_Member', '卡号倒序')")
+                oApp.DB.ExecSql("insert into Sys_SortDetail (SortID, SortLineID, TableAlias, FieldName, SortType) values (1, 1, 'a', 'CardNo', 1)")
+                oApp.DB.ExecSql("insert into Sys_SortDetail (SortID, SortLineID, TableAlias, FieldName, SortType) values (1, 2, 'a', 'MemberName', 0)")
+            End Sub,
+            Sub(oApp)
+                ClickTool(DockForm("frmMemberList"), "CtlToolBar1", "memSort")
+                Dim s As Form = Application.OpenForms.OfType(Of VIPCardForms.frmSortList)().First()
+                Dim g As beldeLio.NetGrid = CType(s.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                Dim gSel As beldeLio.NetGrid = CType(s.Controls.Find("grdSelected", True)(0), beldeLio.NetGrid)
+                g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(0, g.Columns("btnModify").Index))
+                aTicked = Enumerable.Range(0, gSel.Rows.Count).Select(Function(i) CBool(If(gSel.Rows(i)("SortType").Value, False))).ToArray()
+                Click(s, "btnSaveAndSort")
+                t = oApp.DB.GetDataTable("select FieldName, SortType from Sys_SortDetail where SortID = 1 order by SortLineID")
+            End Sub)
+        Assert.Equal({True, False}, aTicked)
+        Assert.Equal({"CardNo|1", "MemberName|0"}, t.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "|" & CInt(r(1))).ToArray())
+    End Sub
+
     ''' <summary>memMemberGrade: a grade added and saved appears in the grade list and the database.</summary>
     <Fact>
     Public Sub MemberGrade_NewGradeListed()
