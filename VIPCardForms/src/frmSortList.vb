@@ -269,6 +269,7 @@ Public Class frmSortList
 
             ' A fresh record is built from the clicked row each time, so every button works on
             ' that row's data and not on an earlier selection.
+            Dim oEditedRecord As CSortHeaderTbl.CSortHeaderRecord = Me.m_SortHeaderRecord
             Me.m_SortHeaderRecord = Me.m_SortHeaderTbl.NewRecord(lbeRecordState.rsUnknown)
             Me.m_SortHeaderTbl.CurRecord = Me.m_SortHeaderRecord
             Me.m_SortHeaderRecord.GetValuesFromGridRow(Me.grd.Rows(e.RowIndex))
@@ -289,6 +290,10 @@ Public Class frmSortList
 
                         Dim sSortDetailXML As String = Me.m_SortHeaderRecord.GenUserOrderBySegment(Me.m_MainTbl, Me.m_ExpandTbl)
                         Me.m_CallerForm.SortBy(Me.m_SortHeaderRecord.GetSortButtonText, sSortDetailXML)
+                        ' Sorting by a saved row does not change the sort being edited, which a
+                        ' later save still writes.
+                        Me.m_SortHeaderRecord = oEditedRecord
+                        Me.m_SortHeaderTbl.CurRecord = oEditedRecord
 
                     Case "btnDelete"
                         Me.m_SortHeaderRecord.DB.BeginTransaction()

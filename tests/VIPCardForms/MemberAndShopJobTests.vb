@@ -170,6 +170,32 @@ Public Class MemberAndShopJobTests
         Assert.Equal({"CardNo|1", "MemberName|0"}, t.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "|" & CInt(r(1))).ToArray())
     End Sub
 
+    ''' <summary>memMemberList, 排序器: while one saved sort is modified, 搜索 on another saved sort, then 保存, saves the modified sort and leaves the other as it was.</summary>
+    <Fact>
+    Public Sub MemberList_SortByAnotherWhileModifyingSavesTheModified()
+        Dim aTexts As List(Of String), t As DataTable = Nothing
+        aTexts = RunJob("memMemberList",
+            Sub(oApp)
+                oApp.DB.ExecSql("insert into Sys_SortHeader (SortID, RegisterID, OwnerTableName, SortName) values (1, 1, 'Sales_Member', '卡号')")
+                oApp.DB.ExecSql("insert into Sys_SortDetail (SortID, SortLineID, TableAlias, FieldName, SortType) values (1, 1, 'a', 'CardNo', 0)")
+                oApp.DB.ExecSql("insert into Sys_SortHeader (SortID, RegisterID, OwnerTableName, SortName) values (2, 1, 'Sales_Member', '姓名')")
+                oApp.DB.ExecSql("insert into Sys_SortDetail (SortID, SortLineID, TableAlias, FieldName, SortType) values (2, 1, 'a', 'MemberName', 0)")
+            End Sub,
+            Sub(oApp)
+                ClickTool(DockForm("frmMemberList"), "CtlToolBar1", "memSort")
+                Dim s As Form = Application.OpenForms.OfType(Of VIPCardForms.frmSortList)().First()
+                Dim g As beldeLio.NetGrid = CType(s.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                Dim nRow As Integer = If(CStr(g.Rows(0)("SortName").Value) = "卡号", 0, 1)
+                g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(nRow, g.Columns("btnModify").Index))
+                CType(s.Controls.Find("grdSelected", True)(0), beldeLio.NetGrid).Rows(0)("SortType").Value = True
+                g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(1 - nRow, g.Columns("btnSort").Index))
+                Click(s, "btnSaveAndSort")
+                t = oApp.DB.GetDataTable("select SortID, FieldName, SortType from Sys_SortDetail order by SortID, SortLineID")
+            End Sub)
+        Assert.Empty(aTexts)
+        Assert.Equal({"1|CardNo|1", "2|MemberName|0"}, t.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0)) & "|" & r(1) & "|" & CInt(r(2))).ToArray())
+    End Sub
+
     ''' <summary>memMemberGrade: a grade added and saved appears in the grade list and the database.</summary>
     <Fact>
     Public Sub MemberGrade_NewGradeListed()
