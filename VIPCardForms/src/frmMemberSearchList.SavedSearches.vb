@@ -227,6 +227,7 @@ Partial Public Class frmMemberSearchList
         If (grd.RowIsValid(e.RowIndex)) Then
             ' Each click rebuilds the header record from the clicked grid row, whatever was being
             ' edited before.
+            Dim oEditedRecord As Sys.CSearchHeaderTbl.CSearchHeaderRecord = m_SearchHeaderRecord
             m_SearchHeaderRecord = m_SearchHeaderTbl.NewRecord(lbeRecordState.rsUnknown)
             m_SearchHeaderTbl.CurRecord = m_SearchHeaderRecord
             m_SearchHeaderRecord.GetValuesFromGridRow(grd.Rows(e.RowIndex), False)
@@ -282,6 +283,10 @@ Partial Public Class frmMemberSearchList
                 m_SearchHeaderRecord.SearchDetailTbl.LoadFromTable()
                 Dim sWhere As String = m_SearchHeaderRecord.GenUserFilterWhere(m_MemberTbl)
                 m_CallerForm.SearchBy(m_SearchHeaderRecord.GetSearchButtonText, sWhere)
+                ' Searching by a saved row does not change the search being edited, which a later
+                ' save still writes.
+                m_SearchHeaderRecord = oEditedRecord
+                m_SearchHeaderTbl.CurRecord = oEditedRecord
 
             ElseIf (sFldName = "btnDelete") Then
                 ' The delete runs in a transaction. On any DB error it is rolled back and the grid

@@ -196,6 +196,34 @@ Public Class MemberAndShopJobTests
         Assert.Equal({"1|CardNo|1", "2|MemberName|0"}, t.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0)) & "|" & r(1) & "|" & CInt(r(2))).ToArray())
     End Sub
 
+    ''' <summary>memMemberList, 过滤器: while one saved search is modified, 搜索 on another saved search, then 保存, saves the modified search and leaves the other as it was.</summary>
+    <Fact>
+    Public Sub MemberList_SearchByAnotherWhileModifyingSavesTheModified()
+        Dim aTexts As List(Of String), t As DataTable = Nothing
+        aTexts = RunJob("memMemberList",
+            Sub(oApp)
+                oApp.DB.ExecSql("insert into Sys_SearchHeader (SearchID, RegisterID, OwnerTableName, SearchName) values (1, 1, 'Sales_Member', '卡号')")
+                oApp.DB.ExecSql("insert into Sys_SearchDetail (SearchID, SearchLineID, ConditionType, TableAlias, FieldName, ValueA, ValueB) values (1, 1, 1, 'a', 'CardNo', 'A001', '')")
+                oApp.DB.ExecSql("insert into Sys_SearchCtlValues (SearchID, CtlName, CtlValue) values (1, 'txtCardNo', 'A001')")
+                oApp.DB.ExecSql("insert into Sys_SearchHeader (SearchID, RegisterID, OwnerTableName, SearchName) values (2, 1, 'Sales_Member', '姓名')")
+                oApp.DB.ExecSql("insert into Sys_SearchDetail (SearchID, SearchLineID, ConditionType, TableAlias, FieldName, ValueA, ValueB) values (2, 2, 1, 'a', 'MemberName', '李四', '')")
+                oApp.DB.ExecSql("insert into Sys_SearchCtlValues (SearchID, CtlName, CtlValue) values (2, 'txtMemberName', '李四')")
+            End Sub,
+            Sub(oApp)
+                ClickTool(DockForm("frmMemberList"), "CtlToolBar1", "memSearch")
+                Dim s As Form = Application.OpenForms.OfType(Of VIPCardForms.frmMemberSearchList)().First()
+                Dim g As beldeLio.NetGrid = CType(s.Controls.Find("grd", True)(0), beldeLio.NetGrid)
+                Dim nRow As Integer = If(CStr(g.Rows(0)("SearchName").Value) = "卡号", 0, 1)
+                g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(nRow, g.Columns("btnModify").Index))
+                Editor(s, "txtCardNo").EditorValue = "A002"
+                g.OnCellButtonClick(New beldeLio.lbnCommon.PositionEventArgs(1 - nRow, g.Columns("btnSearch").Index))
+                Click(s, "btnSaveAndSerch")
+                t = oApp.DB.GetDataTable("select SearchID, FieldName, ValueA from Sys_SearchDetail where SearchID = 2 or FieldName = 'CardNo' union all select SearchID, CtlName, CtlValue from Sys_SearchCtlValues order by 1, 2")
+            End Sub)
+        Assert.Empty(aTexts)
+        Assert.Equal({"1|CardNo|A002", "1|txtCardNo|A002", "2|MemberName|李四", "2|txtMemberName|李四"}, t.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0)) & "|" & r(1) & "|" & r(2)).ToArray())
+    End Sub
+
     ''' <summary>memMemberGrade: a grade added and saved appears in the grade list and the database.</summary>
     <Fact>
     Public Sub MemberGrade_NewGradeListed()
