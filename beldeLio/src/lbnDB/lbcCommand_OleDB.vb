@@ -75,7 +75,7 @@ Public Class lbcCommand_OleDB
                 Return OleDbType.VarBinary
             Case lbeDataType.Bit
                 Return OleDbType.TinyInt
-            Case lbeDataType.Image
+            Case lbeDataType.Image, lbeDataType.File
                 Return OleDbType.VarBinary
             Case lbeDataType.LongVarBinary
                 Return OleDbType.LongVarBinary
@@ -93,9 +93,13 @@ Public Class lbcCommand_OleDB
                 Return OleDbType.Decimal
             Case lbeDataType.dtSingle
                 Return OleDbType.Single
+            Case lbeDataType.dtDouble
+                Return OleDbType.Double
+            Case lbeDataType.UniqueIdentifier
+                Return OleDbType.Guid
             Case lbeDataType.SmallDateTime
                 Return OleDbType.DBDate
-            Case lbeDataType.DateTime
+            Case lbeDataType.DateTime, lbeDataType.dtDate
                 Return OleDbType.Date
             ' Any type without a case here is sent as VarChar.
             Case Else
