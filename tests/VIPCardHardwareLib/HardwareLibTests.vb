@@ -68,6 +68,24 @@ Public Class HardwareLibTests
         End Try
     End Sub
 
+    ' A command longer than the 257-byte socket buffer (a long notice text) reaches the server
+    ' whole, and its reply comes back whole.
+    <Fact>
+    Public Sub LongCommandTravelsWhole()
+        Dim oServer As New CDoubleSocket(CType(Me, IAddConnectedPC))
+        Dim oClient As New CDoubleSocket(CType(Me, IExecServerCmd))
+        Listen(oServer)
+        Try
+            Dim sNotice As String = New String("通"c, 200)
+            Dim oCmd As New CUserCmd(7, 3, CUserCmd.lbeClientCmdType.Login) With {.PCName = "PC1", .Content = sNotice}
+            Dim oResult = oClient.SendCmd("127.0.0.1", CDoubleSocket.C_ServerListonPort, oCmd)
+            Assert.Equal(CUserCmd.lbeServerCmdType.AllowLogin, oResult.ServerCmdType)
+            Assert.Equal(sNotice, oResult.Content)
+        Finally
+            oServer.StopListen()
+        End Try
+    End Sub
+
     ' The recording button is joined to its handler: a click starts recording and enables Stop.
     <Fact>
     Public Sub KinescopeButtonStartsRecording()

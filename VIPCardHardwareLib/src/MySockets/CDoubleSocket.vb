@@ -63,10 +63,9 @@ Public Class CDoubleSocket
             Dim oSoketBuffer As Byte() = oUserCmd.ToBuffer
             Dim oNetworkStream As NetworkStream = oTClient.GetStream
             oNetworkStream.Write(oSoketBuffer, 0, oSoketBuffer.Length)
-            Dim oResultBuffer(C_BufferSize) As Byte
-            Dim nResultBufferIndex As Integer = oNetworkStream.Read(oResultBuffer, 0, oResultBuffer.Length)
             Dim oResultCmd As CUserCmd = oUserCmd.CreateCmd
-            oResultCmd.FromBuffer(oResultBuffer)
+            ' The reply is read whole from the stream: it may come in several segments.
+            oResultCmd.Read(New BinaryReader(oNetworkStream))
             oNetworkStream.Close()
             oTClient.Close()
             Return oResultCmd
@@ -94,13 +93,13 @@ Public Class CDoubleSocket
             Dim bytesRead = 0
             Dim networkStream As NetworkStream = tcpClient.GetStream
             ' 获取传递过来的数据 
-            bytesRead = networkStream.Read( _
-                oDoubleSocketArgs.Buffer, 0, _
-                oDoubleSocketArgs.Buffer.Length)
+            ' Peek only waits for it; the command is then read whole from the stream, as it may be
+            ' longer than the buffer or come in several segments.
+            bytesRead = tcpClient.Client.Receive(oDoubleSocketArgs.Buffer, SocketFlags.Peek)
 
             If bytesRead <> 0 Then
                 Dim oClientCmd As New CUserCmd
-                oClientCmd.FromBuffer(oDoubleSocketArgs.Buffer)
+                oClientCmd.Read(New BinaryReader(networkStream))
 #Region "命令处理"
                 If m_SocketType = lbeSocketType.ServerSocket Then
                     '处理客户端断开连接

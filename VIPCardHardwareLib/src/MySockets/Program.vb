@@ -27,10 +27,9 @@ Friend Class Program
             Dim oSoketBuffer As Byte() = oUserCmd.ToBuffer
             Dim oNetworkStream As NetworkStream = oTClient.GetStream
             oNetworkStream.Write(oSoketBuffer, 0, oSoketBuffer.Length)
-            Dim oResultBuffer(256) As Byte
-            Dim nResultBufferIndex As Integer = oNetworkStream.Read(oResultBuffer, 0, oResultBuffer.Length)
             Dim oResultCmd As CUserCmd = oUserCmd.CreateCmd
-            oResultCmd.FromBuffer(oResultBuffer)
+            ' The reply is read whole from the stream: it may come in several segments.
+            oResultCmd.Read(New System.IO.BinaryReader(oNetworkStream))
             oNetworkStream.Close()
             oTClient.Close()
             Return oResultCmd
@@ -38,6 +37,8 @@ Friend Class Program
         Catch ex As ArgumentNullException
             Return Nothing
         Catch ex As SocketException
+            Return Nothing
+        Catch ex As System.IO.IOException
             Return Nothing
         End Try
     End Function
