@@ -748,7 +748,7 @@ Public Class frmMemberRejected
         ' Nothing happens unless the cash drawer is enabled in the hardware settings.
         If oHardware.MoneyBoxEnabled = lbeYesNo.是 Then
             sPort = ""
-            If oHardware.MoneyBoxStartBy = lbeHardwareType.串口 Then
+            If oHardware.MoneyBoxStartBy = lbeHardwareType.LPT Then
                 VIPCardHardwareLib.lbnDevices.LPT.OpenMoneyBox("LPT1")
             Else
                 ' The drawer signal goes out through the customer display port using that

@@ -49,6 +49,28 @@ Public Class ReturnAndTopUpTests
         Assert.Equal("2", sOrders)
     End Sub
 
+    ''' <summary>opMemberRejected with the cash drawer on the customer display's serial port: 开钱箱 opens it through that port, not through LPT1.</summary>
+    <Fact>
+    Public Sub MemberRejected_DrawerOnTheSerialPortOpensThere()
+        Dim sLpt As String = "-", sSerial As String = ""
+        Dim oError As Exception = CheckoutJobTests.RunJob("opMemberRejected",
+            Sub(oApp)
+                oApp.DB.ExecSql("insert into Sys_HardwareSetting (RegisterID, ComputerName, MoneyBoxEnabled, MoneyBoxStartBy, CustomerDisplayPortNum, CustomerDisplayBaudRate) values (1, '" & Environment.MachineName & "', 1, " & CInt(Enums.lbeHardwareType.串口) & ", 2, 9600)")
+                VIPCardHardwareLib.lbnDevices.LPT.LastPort = ""
+                VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.LastCommand = ""
+                CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberRejected)(
+                    Sub(f)
+                        CheckoutJobTests.Click(f, "btnOpenMoneyBox")
+                        sLpt = VIPCardHardwareLib.lbnDevices.LPT.LastPort
+                        sSerial = VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.LastCommand
+                        f.Close()
+                    End Sub)
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal("", sLpt)
+        Assert.Equal("OpenMoneyBox:@COM2,9600", sSerial)
+    End Sub
+
     ''' <summary>opMemberStoreVal with 会员充值模式 = 1: the quick page shows; 充值 without an amount is refused, 200 at 10 % stores 220.</summary>
     <Fact>
     Public Sub MemberStoreVal_QuickPageShowsInMode1()
