@@ -238,7 +238,7 @@ Namespace Enums
     Public Enum lbeHardwareType
         LPT = 0
         串口 = 1
-        ComputerHardware = 2
+        ComputerHardware = LPT
         ht_LPT = LPT
     End Enum
 

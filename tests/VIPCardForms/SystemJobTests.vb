@@ -316,6 +316,25 @@ Public Class SystemJobTests
         Assert.Equal({"1,欢迎光临"}, aRows)
     End Sub
 
+    ''' <summary>硬件设置 with the cash drawer on the printer port (LPT): 测试钱箱 opens it on LPT1, not through the customer display port.</summary>
+    <Fact>
+    Public Sub HardwareSetup_DrawerOnLptTestsThere()
+        Dim sLpt As String = "", sSerial As String = "-"
+        Dim oError As Exception = RunJob(
+            Sub(oApp, oMain)
+                oApp.DB.ExecSql("insert into Sys_HardwareSetting (RegisterID, ComputerName, MoneyBoxEnabled, MoneyBoxStartBy) values (1, '" & Environment.MachineName & "', 1, " & CInt(Enums.lbeHardwareType.LPT) & ")")
+                VIPCardHardwareLib.lbnDevices.LPT.LastPort = ""
+                VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.LastCommand = ""
+                RunKey(oApp, oMain, "sysHardwareSetup")
+                CType(oMain.GetDockForm("frmHardwareSetting").Controls.Find("btnTestMoneyBox", True)(0), Button).PerformClick()
+                sLpt = VIPCardHardwareLib.lbnDevices.LPT.LastPort
+                sSerial = VIPCardHardwareLib.lbnDevices.Display.TCustomerDisplayFunc.LastCommand
+            End Sub)
+        Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()))
+        Assert.Equal("LPT1", sLpt)
+        Assert.Equal("", sSerial)
+    End Sub
+
     ''' <summary>日志查看器: the keyword and user searches list the logon's log row; a keyword found nowhere lists none.</summary>
     <Fact>
     Public Sub LogViewer_KeywordAndUserSearchesListTheLog()
