@@ -132,11 +132,11 @@ Public Class frmMemberStoreValue
             ' One mode removes the quick page (index 1) and the other removes the rule page (index
             ' 0). Code that switches on SelectedTab.Name then only ever sees the remaining page.
             Select Case g_App.CoreParameter.OtherParams.会员充值模式
-                Case lbeMemberStoreMode.快捷筐值
+                Case lbeMemberStoreMode.批量充值
 
                     Me.m_RemovedTabPage = Me.TabPage2
                     Me.TabControl1.TabPages.RemoveAt(1)
-                Case lbeMemberStoreMode.批量充值
+                Case lbeMemberStoreMode.快捷筐值
 
                     Me.m_RemovedTabPage = Me.TabPage1
                     ' The remaining page is selected before the selected one goes: under Mono,

@@ -71,15 +71,15 @@ Public Class ReturnAndTopUpTests
         Assert.Equal("OpenMoneyBox:@COM2,9600", sSerial)
     End Sub
 
-    ''' <summary>opMemberStoreVal with 会员充值模式 = 1: the quick page shows; 充值 without an amount is refused, 200 at 10 % stores 220.</summary>
+    ''' <summary>opMemberStoreVal with 会员充值模式 快捷筐值: the quick page shows; 充值 without an amount is refused, 200 at 10 % stores 220.</summary>
     <Fact>
-    Public Sub MemberStoreVal_QuickPageShowsInMode1()
+    Public Sub MemberStoreVal_QuickPageShowsInQuickMode()
         Dim bShown As Boolean, sTotal As String = "", sValue As String = ""
         Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
             Dim oError As Exception = CheckoutJobTests.RunJob("opMemberStoreVal",
                 Sub(oApp)
                     Dim oMember As CMemberTbl.CMemberRecord = CheckoutJobTests.NewMember(oApp, "C01", 0, 100)
-                    oApp.DB.ExecSql("update Sys_CoreParameter set ParamValue='1' where ParamName='会员充值模式'")
+                    oApp.DB.ExecSql("update Sys_CoreParameter set ParamValue='" & CInt(Enums.lbeMemberStoreMode.快捷筐值) & "' where ParamName='会员充值模式'")
                     oApp.DB.ExecSql("insert into Sales_MemberGradeQuickStore (MemberGradeID, LineNumber, RegisterID, StoredValueAmountFrom, StoredValueAmountTo, GivePercent) values (1, 1, 1, 100, 1000, 10)")
                     CheckoutJobTests.WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) CheckoutJobTests.FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
                     CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberStoreValue)(
@@ -101,6 +101,27 @@ Public Class ReturnAndTopUpTests
         Assert.True(bShown)
         Assert.Equal("220 元", sTotal)
         Assert.Equal(220.0, Val(sValue))
+    End Sub
+
+    ''' <summary>opMemberStoreVal with 会员充值模式 批量充值: only the rule page shows.</summary>
+    <Fact>
+    Public Sub MemberStoreVal_RulePageShowsInBatchMode()
+        Dim aPages As String() = {}
+        Using oAnswerer As New MsgBoxAnswerer(DialogResult.OK)
+            Dim oError As Exception = CheckoutJobTests.RunJob("opMemberStoreVal",
+                Sub(oApp)
+                    CheckoutJobTests.NewMember(oApp, "C01", 0, 100)
+                    oApp.DB.ExecSql("update Sys_CoreParameter set ParamValue='" & CInt(Enums.lbeMemberStoreMode.批量充值) & "' where ParamName='会员充值模式'")
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmGetMemberRecord)(Sub(g) CheckoutJobTests.FillAndClick(g, "txtCardNo", "C01", "OK_Button"))
+                    CheckoutJobTests.WhenShown(Of VIPCardForms.frmMemberStoreValue)(
+                        Sub(f)
+                            aPages = CType(f.Controls.Find("TabControl1", True)(0), TabControl).TabPages.Cast(Of TabPage)().Select(Function(t) t.Text).ToArray()
+                            f.Close()
+                        End Sub)
+                End Sub)
+            Assert.True(oError Is Nothing, If(oError Is Nothing, "", oError.ToString()) & String.Join("|", oAnswerer.Texts))
+        End Using
+        Assert.Equal({"规则充值"}, aPages)
     End Sub
 
     ''' <summary>rptConsumeReport tab 4: the sales lines of P01 and P02 each name their product; a product filter keeps P02's.</summary>
