@@ -160,7 +160,7 @@ Public Class frmMemberStoreValue
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, g_App.MsgBoxTitle)
         Finally
             g_App.DB.EndTask()
         End Try
