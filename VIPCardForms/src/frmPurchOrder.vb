@@ -387,6 +387,8 @@ Public Class frmPurchOrder
         ' In the stopped state left by a save, the product starts a fresh order, as a tree
         ' double-click does.
         If m_IsStoppedState Then Me.CreateEmptySalesOrder()
+        ' The grid requires quantities below zero for every type but eInStockBoom.
+        If Me.m_PurchOrderType <> lbePurchOrderType.eInStockBoom Then nQty = -nQty
 
         grdTemp = grdDetail
 
@@ -401,7 +403,7 @@ Public Class frmPurchOrder
             ' Grid values are read back first so edits made in the row are kept before the
             ' increment.
             oPurchOrderDetailRecord.GetValuesFromGridRow(oRow, False)
-            oPurchOrderDetailRecord.QtyOrdered = oPurchOrderDetailRecord.QtyOrdered + IIf(Me.m_PurchOrderType = lbePurchOrderType.eInStockBoom, nQty, -nQty)
+            oPurchOrderDetailRecord.QtyOrdered = oPurchOrderDetailRecord.QtyOrdered + nQty
             oPurchOrderDetailRecord.CalculateFts()
         Else
             oRow = grdTemp.Rows.Add("")
@@ -417,7 +419,7 @@ Public Class frmPurchOrder
             m_PurchOrderHeaderTbl.PurchOrderDetailTbl.Rows.AddObject(oPurchOrderDetailRecord, -1)
 
             oPurchOrderDetailRecord.CopyDataFromProduct(oProductRecord)
-            oPurchOrderDetailRecord.QtyOrdered = oPurchOrderDetailRecord.QtyOrdered + IIf(Me.m_PurchOrderType = lbePurchOrderType.eInStockBoom, nQty, -nQty)
+            oPurchOrderDetailRecord.QtyOrdered = oPurchOrderDetailRecord.QtyOrdered + nQty
             oPurchOrderDetailRecord.CalculateFts()
 
             oRow.Tag = oPurchOrderDetailRecord

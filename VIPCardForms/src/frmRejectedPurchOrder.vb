@@ -341,6 +341,8 @@ Public Class frmRejectedPurchOrder
         If nProductID < 1 Then Return Nothing
         ' In the stopped state, the product starts a fresh order, as a tree double-click does.
         If m_IsStoppedState Then CreateEmptySalesOrder()
+        ' The grid requires quantities below zero for every type but a receipt order.
+        If m_PurchOrderType <> lbePurchOrderType.ddicReceiptPurchOrder Then nQty = -nQty
         With grdDetail
             ' If the product already has a row, its quantity is increased instead of adding a
             ' duplicate row. The row's current values are read back first, so a shown 2 plus 1
@@ -352,7 +354,7 @@ Public Class frmRejectedPurchOrder
                 oUIGridRow = .Rows.Item(Idx)
                 oRecord = CType(oUIGridRow.Tag, CPurchOrderDetailTbl.CPurchOrderDetailRecord)
                 oRecord.GetValuesFromGridRow(oUIGridRow, False)
-                oRecord.QtyOrdered += IIf(m_PurchOrderType = lbePurchOrderType.ddicReceiptPurchOrder, nQty, -nQty)
+                oRecord.QtyOrdered += nQty
                 oRecord.CalculateFts()
             Else
                 oUIGridRow = .Rows.Add("")
@@ -366,7 +368,7 @@ Public Class frmRejectedPurchOrder
                 ' that Tag.
                 m_PurchOrderHeaderTbl.PurchOrderDetailTbl.Rows.AddObject(oRecord, -1)
                 oRecord.CopyDataFromProduct(oProductRecord)
-                oRecord.QtyOrdered += IIf(m_PurchOrderType = lbePurchOrderType.ddicReceiptPurchOrder, nQty, -nQty)
+                oRecord.QtyOrdered += nQty
                 oRecord.CalculateFts()
                 oUIGridRow.Tag = oRecord
             End If
