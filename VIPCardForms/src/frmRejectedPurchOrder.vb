@@ -535,8 +535,10 @@ Public Class frmRejectedPurchOrder
                 CurRec = CType(.Rows(nRow).Tag, CPurchOrderDetailTbl.CPurchOrderDetailRecord)
                 CurRec.PurchaseOrderLineID = nRow + 1
                 ' Quantities are made negative here whatever sign the grid holds, so 3 and -3 are
-                ' both saved as -3. A saved return line always has a quantity below zero.
+                ' both saved as -3. A saved return line always has a quantity below zero, and its
+                ' total is worked out again from it, so 3 at 2.85 is saved as -3 and -8.55.
                 CurRec.QtyOrdered = -System.Math.Abs(CurRec.QtyOrdered)
+                CurRec.CalculateFts()
             Next
         End With
 

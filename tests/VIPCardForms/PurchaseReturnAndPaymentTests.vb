@@ -22,7 +22,8 @@ Public Class PurchaseReturnAndPaymentTests
 
     ''' <summary>
     ''' InvPurchase 退货 takes a positive quantity as the purchRejected key's return does: P01 × 2 and
-    ''' P02 × 1 are returned (stored as −2, −1) with the total 8.55; 确定 without a vendor is refused first.
+    ''' P02 × 1 are returned (stored as −2, −1 with line totals −5.70, −2.85) with the total −8.55; 确定 without a
+    ''' vendor is refused first.
     ''' </summary>
     <Fact>
     Public Sub InvPurchase_ReturnTakesAPositiveQuantity()
@@ -44,11 +45,11 @@ Public Class PurchaseReturnAndPaymentTests
                                  SaveOrder(f, oApp)
                              End Sub)
                     PurchaseAndStockJobTests.Ctl(Of CtlToolBar)(oList, "CtlToolBar1").FindToolStripItem("Rejected").PerformClick()
-                    oReturn = oApp.DB.GetDataTable("select h.OrderType, h.TotalDue, d.QtyOrdered from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by d.PurchaseOrderLineID").Rows.Cast(Of DataRow)().ToArray()
+                    oReturn = oApp.DB.GetDataTable("select h.OrderType, h.TotalDue, d.QtyOrdered, d.LineTotal from Purch_OrderHeader h join Purch_OrderDetail d on d.OrderNumber=h.OrderNumber order by d.PurchaseOrderLineID").Rows.Cast(Of DataRow)().ToArray()
                 End Sub, False)
             Assert.Equal({"供应商不能为空！", "要打印当前退货单吗？", "是否继续新增单？"}, oAnswerer.Texts)
         End Using
-        Assert.Equal({"4 8.55 -2", "4 8.55 -1"}, oReturn.Select(Function(r) String.Join(" ", CInt(r(0)), CDec(r(1)).ToString("0.##"), CDec(r(2)).ToString("0.##"))).ToArray())
+        Assert.Equal({"4 -8.55 -2 -5.7", "4 -8.55 -1 -2.85"}, oReturn.Select(Function(r) String.Join(" ", CInt(r(0)), CDec(r(1)).ToString("0.##"), CDec(r(2)).ToString("0.##"), CDec(r(3)).ToString("0.##"))).ToArray())
     End Sub
 
     ''' <summary>InvPurchase 打印单据 of a purchase order (P01, P02; 确定 without a vendor refused first) is titled 采购单 in the preview.</summary>
