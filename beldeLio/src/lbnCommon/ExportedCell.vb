@@ -138,7 +138,7 @@ Public Class ExportedCell
 
     Public ReadOnly Property DisplayText() As String
         Get
-            Return CType(Value, String)
+            Return NZZ(Value)
         End Get
     End Property
 
